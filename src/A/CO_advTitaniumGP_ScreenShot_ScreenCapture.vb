@@ -1,0 +1,256 @@
+Imports System.Runtime.InteropServices
+
+
+Namespace A
+''' <summary>
+''' Captures windows, the whole desktop or a region of it as GDI+ images through raw GDI and user32
+''' calls.
+''' </summary>
+Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
+
+    ''' <summary>
+    ''' Private so the GDI declarations are reachable only from this class.
+    ''' </summary>
+    Private Class OS
+
+
+        ' ======================
+        ' DLL Import
+        ' ======================
+        Public Declare Function CO_BitBlt Lib "gdi32.dll" Alias "BitBlt" (ByVal p0 As IntPtr, ByVal p1 As Integer _
+        , ByVal p2 As Integer, ByVal p3 As Integer, ByVal p4 As Integer, ByVal p5 As IntPtr _
+        , ByVal p6 As Integer, ByVal p7 As Integer, ByVal p8 As Integer) As Integer
+
+        Public Declare Function CO_CreateCompatibleBitmap Lib "gdi32.dll" Alias "CreateCompatibleBitmap" (ByVal p0 As IntPtr, ByVal p1 As Integer _
+                                                      , ByVal p2 As Integer) As IntPtr
+
+        Public Declare Function CO_CreateCompatibleDC Lib "gdi32.dll" Alias "CreateCompatibleDC" (ByVal p0 As IntPtr) As IntPtr
+
+        Public Declare Function CO_DeleteDC Lib "gdi32.dll" Alias "DeleteDC" (ByVal p0 As IntPtr) As Integer
+
+        Public Declare Function CO_DeleteObject Lib "gdi32.dll" Alias "DeleteObject" (ByVal p0 As IntPtr) As Integer
+
+        Public Declare Function CO_SelectObject Lib "gdi32.dll" Alias "SelectObject" (ByVal p0 As IntPtr, ByVal p1 As IntPtr) As IntPtr
+
+        ''' <summary>
+        ''' Same raster code as rasterOp in CO_CaptureWindow: a straight copy of source pixels.
+        ''' </summary>
+        Public CO_SRCCOPY As Integer = &HCC0020
+    End Class
+
+    Public Class User
+
+
+        ' ==================
+        ' Structures
+        ' ==================
+
+        <StructLayout(LayoutKind.Sequential)> _
+        Public Structure RECT
+            ''' <summary>
+            ''' Field order and Integer width must match the Win32 RECT, since GetWindowRect fills
+            ''' it by position.
+            ''' </summary>
+            Public CO_left As Integer
+            Public CO_top As Integer
+            Public CO_right As Integer
+            Public CO_bottom As Integer
+        End Structure
+
+        ' =================
+        ' DLL Imports
+        ' =================
+
+        Public Declare Function CO_GetDesktopWindow Lib "user32.dll" Alias "GetDesktopWindow" () As IntPtr
+
+        Public Declare Function CO_GetWindowDC Lib "user32.dll" Alias "GetWindowDC" (ByVal p0 As IntPtr) As IntPtr
+
+        Public Declare Function CO_ReleaseDC Lib "user32.dll" Alias "ReleaseDC" (ByVal p0 As IntPtr, ByVal p1 As IntPtr) As Integer
+
+        Public Declare Function CO_GetWindowRect Lib "user32.dll" Alias "GetWindowRect" (ByVal p0 As IntPtr, ByRef p1 As RECT) As Integer
+    End Class
+
+    ''' <summary>
+    ''' Create an image of the whole desktop window.
+    ''' </summary>
+    ''' <returns>a valid image of the desktop</returns>
+    Public Function CO_CaptureScreen() As Image
+        Try
+
+            ' The desktop window handle is passed, so the capture covers the desktop window's
+            ' rectangle.
+            Return CO_CaptureWindow(User.CO_GetDesktopWindow()) ' Create a screen image of the window 
+
+        Catch ex As Exception
+            Throw
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Create an image from a window on the screen.
+    ''' </summary>
+    ''' <param name="p0">the pointer to the window to create the image of</param>
+    ''' <returns>a valid image of the window</returns>
+    Public Function CO_CaptureWindow(ByVal p0 As IntPtr) As Image
+
+        Dim ptr As IntPtr                                                                           ' create a device context we can copy to
+        Dim bmp As IntPtr                                                                           ' create a bitmap we can copy it to,using GetDeviceCaps to get the width / height
+        Dim win_ptr As IntPtr                                                                       ' Get a pointer to the window context
+        Dim height As Integer
+        Dim old_obj As IntPtr                                                                       ' store object
+        Dim img As Image                                                                            ' bitmap in .net not img
+        Dim rasterOp As Integer                                                                     ' raster operation used by BitBlt
+        Dim width As Integer                                                                        ' used for width of screen
+        Dim rect As User.RECT                                                                       ' used to get the rect of the window.
+
+        Try
+
+            ' SRCCOPY, so BitBlt copies source pixels unchanged.
+            rasterOp = &HCC0020
+
+            ' get a device context for the window
+            win_ptr = User.CO_GetWindowDC(p0)
+
+            ' Get the x,y values through getwindowrect
+            rect = New User.RECT()
+            ' GetWindowRect gives screen coordinates of the whole window including its frame, the
+            ' same area GetWindowDC covers. Example: left 100 and right 900 give a width of 800.
+            Dim CO_gpc_IBM_Rtn As Integer = User.CO_GetWindowRect(p0, rect)                         ' get the size
+            width = rect.CO_right - rect.CO_left
+            height = rect.CO_bottom - rect.CO_top
+
+            ' create a device context we can copy to
+            ptr = OS.CO_CreateCompatibleDC(win_ptr)
+
+            ' create a bitmap we can copy it to,using GetDeviceCaps to get the width/height
+            bmp = OS.CO_CreateCompatibleBitmap(win_ptr, width, height)
+
+            ' select the bitmap object
+            old_obj = OS.CO_SelectObject(ptr, bmp)
+
+            ' bitblt over
+            OS.CO_BitBlt(ptr, 0, 0, width, height, win_ptr, 0, 0, rasterOp)
+
+            ' restore the context
+            Dim CO_gpc_IBM_Select As IntPtr = OS.CO_SelectObject(ptr, old_obj)
+
+            ' By now the bitmap has been selected back out of the memory DC, which must happen
+            ' before the DC is deleted and before FromHbitmap reads the bitmap.
+            Dim CO_gpc_DeleteDCRtn As Integer = OS.CO_DeleteDC(ptr)                                 ' release the device context
+
+            ' ReleaseDC must receive the same window handle that GetWindowDC was given.
+            Dim CO_gpc_ReleaseDCRtn As Integer = User.CO_ReleaseDC(p0, win_ptr)                     ' release the window's DC
+
+            img = Bitmap.FromHbitmap(bmp)                                                           ' create an image from the bitmap
+
+            ' FromHbitmap made its own copy, so the GDI bitmap is deleted here; keeping it would
+            ' leak one GDI handle per capture.
+            Dim CO_gpc_DeleteObjectRtn As Integer = OS.CO_DeleteObject(bmp)                         ' don't forget to delete the bitmap
+
+            Return img
+
+        Catch ex As Exception
+            Throw
+        End Try
+
+    End Function
+
+
+    ''' <summary>
+    ''' Get an image from a specific window on the screen and save it to file
+    ''' </summary>
+    ''' <param name="p0">the pointer to the window</param>
+    ''' <param name="p1">the filename to save as</param>
+    ''' <param name="p2">the ImageFormat to save as</param>
+    Public Sub CO_CaptureWindowToFile(ByVal p0 As IntPtr, ByVal p1 As String, ByVal p2 As Imaging.ImageFormat)
+
+        Dim img As Image
+
+        Try
+
+            img = CO_CaptureWindow(p0)                                                   ' Create a screen image of the window 
+            ' The image is saved in format p2 regardless of the extension in p1.
+            img.Save(p1, p2)                                                             ' Save the image to file
+
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+    ''' <summary>
+    ''' Create an image from a window on the screen,and return it.
+    ''' </summary>
+    ''' <param name="p0">the pointer to the window to create the image of</param>
+    ''' <returns>a valid image of the window</returns>
+    Public Function CO_CaptureWindowToImage(ByVal p0 As IntPtr) As Image
+
+        Dim img As Image
+
+        Try
+
+            img = CO_CaptureWindow(p0)
+            Return img
+
+        Catch ex As Exception
+            Throw
+        End Try
+
+    End Function
+
+    ''' <summary>
+    ''' Create an image from the entire screen hopefully using the primairy screen.
+    ''' then save it to file,in the selected format.
+    ''' </summary>
+    ''' <param name="p0">the filename to save as</param>
+    ''' <param name="p1">ImageFormat to save the image as</param>
+    Public Sub CO_CaptureScreenToFile(ByVal p0 As String, ByVal p1 As Imaging.ImageFormat)
+        Dim img As Image                                                                            ' Create a screen image of the window 
+        Try
+
+            img = CO_CaptureScreen()                                                                ' Create a screen image of the window 
+            ' Saved in format p1 regardless of the file name's extension.
+            img.Save(p0, p1)                                                                        ' Save the image to file
+
+        Catch ex As Exception
+            Throw
+        End Try
+    End Sub
+
+
+
+    ''' <summary>
+    ''' Copies a p1 by p2 pixel block from a full desktop capture. Only the X and Y of p0 are used;
+    ''' its Width and Height are ignored. The caller owns the returned bitmap.
+    ''' </summary>
+    Public Function CO_CaptureDeskTopRectangle(ByVal p0 As Rectangle, ByVal p1 As Integer, ByVal p2 As Integer) As Bitmap
+        Dim CO_tgpc_BitmapOnDesktop As Bitmap                                                       ' Create an Image object 
+        Dim CO_tgpc_OriginalScreenShot As Bitmap                                                    ' Create an Image object    
+        Dim CO_tgpc_GraphicThing As Graphics                                                        '  Gets the "Graphics" stuff from the ScreenShotImage 
+        Dim CO_tgpc_Rectangle As Rectangle                                                          '  None so we create it 
+        Dim CO_tgpc_SelectionRectangle As Rectangle                                                 ' Create the selection rectangle 
+        Dim CO_tc_ScreenShot As CO_advTitaniumGP_ScreenShot_ScreenCapture                           ' Create a Class instance 
+
+        Try
+
+            CO_tc_ScreenShot = New CO_advTitaniumGP_ScreenShot_ScreenCapture                        ' Instatiate 
+            CO_tgpc_OriginalScreenShot = New Bitmap(CO_tc_ScreenShot.CO_CaptureScreen)              ' The One Larger Full Screen 
+
+            ' Keeps the result in the capture's pixel format.
+            CO_tgpc_BitmapOnDesktop = New Bitmap(p1, p2, CO_tgpc_OriginalScreenShot.PixelFormat)    ' The smaller Bitmap 
+            CO_tgpc_SelectionRectangle = New Rectangle(p0.X, p0.Y, p1, p2)                          ' Define the selection rectangle 
+            CO_tgpc_GraphicThing = Graphics.FromImage(CO_tgpc_BitmapOnDesktop)                      '  Gets the "Graphics" stuff from the ScreenShotImage 
+
+            CO_tgpc_Rectangle = New Rectangle(0, 0, p1, p2)                                         '  Create the Rectangle. Starts at 0,0. As the size was already matched 
+            ' Example: p0 at (50, 40) with p1 = 200 and p2 = 100 copies desktop pixels 50-249
+            ' across and 40-139 down into the result at (0, 0).
+            CO_tgpc_GraphicThing.DrawImage(CO_tgpc_OriginalScreenShot, CO_tgpc_Rectangle, CO_tgpc_SelectionRectangle.X, CO_tgpc_SelectionRectangle.Y, CO_tgpc_SelectionRectangle.Width, CO_tgpc_SelectionRectangle.Height, GraphicsUnit.Pixel)
+
+            Return CO_tgpc_BitmapOnDesktop
+
+        Catch
+            Throw
+        End Try
+
+    End Function
+
+End Class
+End Namespace

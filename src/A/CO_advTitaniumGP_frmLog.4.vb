@@ -1,0 +1,77 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_Connect
+Imports Dynamics
+Imports System.Data.SqlClient
+Imports MSForms = System.Windows.Forms
+Imports System.Drawing.Drawing2D
+Imports Microsoft.Dexterity.Applications
+Imports A.CO_GP
+Imports A.CO_advMSSQL
+Imports Microsoft.Office.Core
+Imports Microsoft.Office.Interop
+Imports Microsoft.Office.Interop.Excel
+
+Namespace A
+
+Partial Public Class CO_advTitaniumGP_frmLog
+    Inherits MSForms.Form
+
+#Region "Input"
+
+    Private Sub CO_dgvResults_DataError(ByVal e As Object, ByVal g As MSForms.DataGridViewDataErrorEventArgs)
+        Dim erN As Exception
+        Dim erL As Integer
+        Try
+            Try
+                ' A DBNull cell value is an empty cell, so its error is cancelled silently and no
+                ' message is shown.
+                If IsDBNull(e.Rows(g.RowIndex).Cells(g.ColumnIndex).Value) Then
+                    g.Cancel = True
+                    GoTo s
+                End If
+
+                Dim res As Boolean = CO_advMessage( _
+                g.Exception.Message, _
+                "Error", _
+                1, _
+                0, _
+                "", _
+                CO_advTitaniumGP_frmLog.ActiveForm.BackColor, _
+                "TXTMSGERRSAVE")
+
+                g.Cancel = True
+            Catch ex As Exception
+                ' Failures while showing the message are stored with level 1 and not rethrown, so
+                ' they never leave this handler.
+                erN = ex
+                erL = 1
+            End Try
+s:
+        Catch ex As Exception
+            ' The error is logged with the grid arguments, then rethrown to the caller.
+            tslError_ItemClicked(ex, Me, e, g, erN, erL)
+            Throw
+        End Try
+    End Sub
+    Private Sub CO_btnExcel_I_Click(ByVal e As Object, ByVal g As EventArgs) Handles CO_btnExcel_I.Click
+        Try
+            ' Exports the input grid under the title "CO_Input Log".
+            Call Me.CO_GenerateExcel(Me.CO_dgvInputLog, "CO_Input Log")
+        Catch ex As Exception
+            tslError_ItemClicked(ex, Me, e, g)
+            Throw
+        End Try
+    End Sub
+    Private Sub CO_btnExcel_U_Click(ByVal e As Object, ByVal g As EventArgs) Handles CO_btnExcel_U.Click
+        Try
+            Call Me.CO_GenerateExcel(Me.CO_dgvUndoLog, "CO_Undo Log")
+        Catch ex As Exception
+            tslError_ItemClicked(ex, Me, e, g)
+            Throw
+        End Try
+    End Sub
+#End Region
+
+End Class
+
+End Namespace

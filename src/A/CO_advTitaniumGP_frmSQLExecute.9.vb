@@ -1,0 +1,50 @@
+Imports Excel = Microsoft.Office.Interop.Excel
+Namespace A
+Partial Public Class CO_advTitaniumGP_frmSQLExecute
+    Inherits Microsoft.Dexterity.Shell.DexUIForm
+
+#Region "Object: dgvResults_DataError"
+
+    Private Sub CO_dgvResults_DataError(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+
+        Try
+
+            ' Empty database values skip the warning.
+            If IsDBNull(e.Rows(g.RowIndex).Cells(g.ColumnIndex).Value()) Then
+                'Is the value from the record added?
+
+                g.Cancel = False
+                Exit Sub
+            Else
+            End If
+
+            Dim bResult As Boolean = CO_advMessage(g.Exception.Message, "Invalid Data", vbOKOnly, eAcknowledge.OK, "", Nothing)
+            g.Cancel = True
+
+        Catch ex As System.Exception
+        End Try
+
+    End Sub
+
+#End Region
+
+#Region "Object: btnCancel"
+
+    Private Sub CO_btnCancel_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btnCancel.Click
+
+        Dim t As System.Threading.Thread
+        t = New System.Threading.Thread(AddressOf CO_SQLThread_Cancel)
+        ' Disabled before starting so a repeated click cannot launch a second cancel.
+        Me.CO_btnCancel.Enabled = False
+
+        t.Start()
+        ' Join blocks the UI thread until the cancel thread finishes, so the form does not respond
+        ' meanwhile.
+        t.Join()
+
+    End Sub
+
+#End Region
+
+End Class
+End Namespace

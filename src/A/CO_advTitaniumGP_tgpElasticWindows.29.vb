@@ -1,0 +1,239 @@
+Imports System.Windows.Forms
+Imports Dynamics
+Imports advLogin.advLogin
+Imports GPConnLib
+Imports System.Xml.Serialization
+Imports System.Data.SqlClient
+
+Namespace A
+Partial Public Class CO_advTitaniumGP_tgpElasticWindows
+
+    ''' <summary>
+    ''' Builds the notes panel for window name e on tab page g. Failures are reported to the user
+    ''' through a message and are not rethrown.
+    ''' </summary>
+    Public Shared Sub CO_ShowNotes(ByVal e As String, ByVal g As TabPage)
+        Dim WHWindow As Panel
+        WHWindow = New Panel
+
+        Dim btnResize As Button
+        Dim vertSplitterYPos As Integer
+        vertSplitterYPos = 6660
+
+        Dim sSQL As New SqlCommand
+        Dim cn As New SqlCommand
+
+        Dim WHID As String = ""
+
+        Dim dsAdd As Integer = 1
+        Dim ID As String = ""
+        Dim UName As String = ""
+        Dim WHName As String = ""
+        Dim Loc As String = ""
+        Dim Add As String = ""
+        Dim City As String = ""
+
+        Dim DB As Boolean = False
+        Dim DB1 As Boolean = False
+        Dim sWarehouseID As String = ""
+        Dim sDescription As String = ""
+
+        Dim iHeight As Integer
+        Dim iWidth As Integer
+
+        Dim bAllowHeight As Boolean
+
+        Dim iVert As Integer
+
+        Try
+
+            ' Width, height and vertical split are all derived from the elastic size returned for
+            ' this window name. Int truncates each product to a whole number.
+            iWidth = CO_advGetElasticSize(e)
+
+            iHeight = iWidth - Int(iWidth * Percent05)
+
+            iVert = Int(iWidth * Percent20)
+
+            ' The panel joins the tab page before anything else, so an exception later on leaves a
+            ' partly built panel on the page.
+            g.Controls.Add(WHWindow)
+
+            ' Anchoring on all four sides makes the panel stretch with the tab page when the
+            ' window is resized.
+            WHWindow.Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right Or AnchorStyles.Bottom
+            WHWindow.Enabled = True
+            WHWindow.Top = PadVertical
+            WHWindow.Left = PadHorizontal
+            WHWindow.Width = g.Width
+            ' Leaves a strip at the bottom of the tab page for the navigation buttons.
+            WHWindow.Height = g.Height - (NavButtonHeight + NavButtonTopOffset)
+            WHWindow.AutoScroll = False
+            WHWindow.VerticalScroll.Enabled = True
+            WHWindow.HorizontalScroll.Enabled = False
+            WHWindow.BorderStyle = BorderStyle.FixedSingle
+            WHWindow.Name = "WHNotes"
+
+            WHWindow.BackgroundImage = My.Resources.Envelope
+            ' ImageLayout.None draws the envelope once at the top-left instead of tiling or
+            ' stretching it.
+            WHWindow.BackgroundImageLayout = ImageLayout.None
+
+            btnResize = New Button
+            ' Places the button at the right edge, inset by the padding, using its default width.
+            ' Anchoring left and right makes it widen with the panel instead of sliding.
+            btnResize.Left = WHWindow.Width - btnResize.Width - PadHorizontal
+            btnResize.Top = PadVertical
+            btnResize.Text = "Refresh"
+            btnResize.Enabled = True
+            ' Tag and Source both receive the window name with every "CO_show" removed, so
+            ' "CO_showX" becomes "X". The match is case-sensitive.
+            btnResize.Tag = e.Replace("CO_show", "")
+            btnResize.Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right
+
+            Dim wh As New daltaDex.advNotes
+
+            wh.Source = e.Replace("CO_show", "")
+
+            wh.Name = "whNotes"
+            ' The list starts 102 pixels down, leaving the top band for the button and the
+            ' envelope image. Its height runs to the bottom of the panel.
+            wh.Top = 102
+            wh.Height = WHWindow.Height - 102
+
+            wh.Width = WHWindow.Width
+
+            wh.Anchor = AnchorStyles.Top Or AnchorStyles.Right Or AnchorStyles.Left Or AnchorStyles.Bottom
+
+
+            ' Select Case runs only the first Case that matches. A window name that matches no
+            ' Case still gets the panel, but the button and the notes list have no handlers.
+            Select Case e.Trim
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemMaintenance
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_ItemMaint
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_ItemMaint
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNSalesTransactionEntry
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_SalesTransactionEntry
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_SalesTransactionEntry
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNPurchaseOrderEntry
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_PurchaseOrderEntry
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_PurchaseOrderEntry
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerInquiry
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_CustomerInquiry
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_CustomerInquiry
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemInquiry
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_ItemInquiry
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_ItemInquiry
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNLotNumberInquiry
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_LotNumberInquiry
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_LotNumberInquiry
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNSerialNumberInquiry
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_SerialNumberInquiry
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_SerialNumberInquiry
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNVendorInquiry
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_VendorInquiry
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_VendorInquiry
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNEmployeeMaintenance
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_EmployeeMaint
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_EmployeeMaint
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNEmployeeInquiry
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_EmployeeInquiry
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_EmployeeInquiry
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerMaintenance
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_CustomerMaintenance
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_CustomerMaintenance
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerAddressMaintenance
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_CustomerAddress
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_CustomerAddress
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNVendorMaintenance
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_VendorMaint
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_VendorMaint
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNVendorInquiry
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_VendorInquiry
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_VendorInquiry
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNVendorAddressMaintenance
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_VendorAddress
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_VendorAddress
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNRMAEntry
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_RMAEntry
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_RMAEntry
+
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNEquipmentMaintenance
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_EquipmentMaint
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_EquipmentMaint
+
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNUserSetup
+                    AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
+                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_UserSetup
+                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_RMAEntry
+
+            End Select
+
+            ' The button and list are added only after their handlers are attached, so they are
+            ' wired before they become visible.
+            WHWindow.Controls.Add(btnResize)
+            WHWindow.Controls.Add(wh)
+
+
+            Dim lblWinLabel As New Label
+            lblWinLabel.Font = New Font("Arial", 9, FontStyle.Bold)
+            lblWinLabel.ForeColor = Color.Blue
+            ' The leading space keeps the caption text off the panel's left border.
+            lblWinLabel.Text = " " & e
+            lblWinLabel.Width = WHWindow.Width - 15
+            lblWinLabel.Height = lblWinLabel.Height - 2
+            lblWinLabel.TextAlign = ContentAlignment.MiddleLeft
+            ' Anchoring left and bottom keeps the caption 22 pixels above the panel's bottom edge
+            ' as the panel resizes.
+            lblWinLabel.Top = WHWindow.Height - 22
+            lblWinLabel.Left = 7
+            lblWinLabel.Anchor = AnchorStyles.Left Or AnchorStyles.Bottom
+
+
+            WHWindow.Controls.Add(lblWinLabel)
+
+        Catch ex As Exception
+
+            ' Any failure while building the panel ends up here, including one from a window name
+            ' the size lookup cannot handle.
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("Show Notes Error: " & ex.Message, "Show Notes", iiError)
+
+        End Try
+
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,21 @@
+Namespace A
+Partial Public Class CO_advTitaniumGP_tgpPaste
+
+   Public Shared Sub CO_POEntryPasteWC(ByVal e As Object, ByVal g As EventArgs)
+      Try
+
+      Catch _
+      ex As System.Exception
+
+         HandleUnexpectedError(ex, e, g)
+         ' Bare Throw rethrows the caught exception with its original stack trace.
+         Throw
+
+      End Try
+
+   End Sub
+
+End Class
+
+
+End Namespace

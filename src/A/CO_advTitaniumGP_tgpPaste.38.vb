@@ -1,0 +1,14 @@
+Namespace A
+Partial Public Class CO_advTitaniumGP_tgpPaste
+    Public Shared Sub CO_ItemCurrencyPasteWC(ByVal e As Object, ByVal g As EventArgs)
+        Try
+
+        Catch de As Exception
+            ErrorReporter.Report(de, e, g)
+            ' Bare Throw rethrows with the original stack trace intact.
+            Throw
+        End Try
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,18 @@
+Namespace A
+Partial Public Class CO_advTitaniumGP_tgpPaste
+#Region "Inventory_Transactions"
+#Region "Inventory_Transaction_Entry - Paste from Clipboard button click event"
+
+    Public Shared Sub CO_InvTransactionEntryPasteWC(ByVal e As Object, ByVal g As System.EventArgs)
+        Try
+        Catch ex As Exception
+            VelveTia_menu_CO.ErrorCatchInconnect(ex, e, g)
+            ' Bare Throw passes the same exception on to the caller with its original stack trace.
+            Throw
+        End Try
+    End Sub
+
+#End Region
+#End Region
+End Class
+End Namespace

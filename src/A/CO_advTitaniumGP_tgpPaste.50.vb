@@ -1,0 +1,17 @@
+Namespace A
+Partial Public Class CO_advTitaniumGP_tgpPaste
+
+    Public Shared Sub CO_ItemVendorPasteWC(ByVal e As Object, ByVal g As EventArgs)
+
+        Try
+
+        Catch ex As Exception
+            ShowErrorInLaanguage(ex, e, g)
+            ' Rethrow with the original stack trace after showing the error.
+            Throw
+        End Try
+
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,18 @@
+Imports Dynamics
+Imports System.Data.SqlClient
+Imports System.Windows.Forms
+Imports Dynamics.Constants
+Imports GPConnNet
+Namespace A
+Partial Public Class CO_advTitaniumGP_tgpPaste
+    Public Shared Sub CO_CustomerPasteWC(ByVal e As System.Object, ByVal g As System.EventArgs)
+        Try
+        Catch ex As Exception
+            ' Reporting runs first, so callers that catch the rethrow still get it logged.
+            CO_advTitaniumGP_Error.Catching(ex, e, g)
+            ' A bare Throw keeps the original stack trace.
+            Throw
+        End Try
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,353 @@
+Namespace App
+Partial Friend Class FormEventHandlers
+
+#Region "Methods"
+
+    ''' <summary>
+    ''' Records whether the user confirmed the prompt identified by string 782082 with Button3. The
+    ''' numbered variants below follow the same rule, each writing its own AnswerFlag.
+    ''' </summary>
+    Public Shared Sub RecordYesAnswer01(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        ' And does not short-circuit, so Contains runs even when Response is not Button3. The flag
+        ' is set only when both the message text matches and Button3 was pressed.
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag01 = True
+        Else
+            ' Any other dialog or button clears the flag, so it only reflects the most recent
+            ' dialog this handler saw, not whether the prompt was ever confirmed.
+            DictionaryAddIn.AnswerFlag01 = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' A TopMost form stays above all non-topmost windows, so clearing it here keeps the grid from
+    ''' covering the modal dialog that is about to open. TopMost is not restored in this handler.
+    ''' </summary>
+    Public Shared Sub BeforeDialogClearTopMost(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+        ' Cleared before every dialog, whether or not the grid form is visible.
+        DictionaryAddIn.ModalDialogFlag = False
+
+        ' The form is cast and changed only when IsFormVisible reports it visible. A hidden or
+        ' absent grid is left alone.
+        If IsFormVisible(DictionaryAddIn.MainGridForm) Then
+            DirectCast(DictionaryAddIn.MainGridForm, Form).TopMost = False
+        End If
+    End Sub
+
+    Public Shared Sub BeforeDialogNoOp(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    End Sub
+
+    Public Shared Sub RecordYesAnswer02(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag02 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag02 = False
+        End If
+    End Sub
+
+    Public Shared Sub RecordYesAnswer03(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag03 = True
+        Else
+            DictionaryAddIn.AnswerFlag03 = False
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Blocks every close request routed through this event. The window cannot be closed while this
+    ''' handler is attached.
+    ''' </summary>
+    Public Shared Sub CancelCloseWithWarning(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+        ' Cancel is set before the message box is shown, so the close is refused no matter how the
+        ' user dismisses the warning.
+        e.Cancel = True
+        Dim distributionchoice As DialogResult
+        ' MessageBox.Show with only text shows an OK button and blocks until it is dismissed. The
+        ' returned result does not affect the cancel.
+        distributionchoice = MessageBox.Show(StringTable.ReadString(782210))
+    End Sub
+
+    Public Shared Sub RecordYesAnswer04(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag04 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag04 = False
+        End If
+    End Sub
+
+
+    Public Shared Sub RecordYesAnswer05(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag01 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag01 = False
+        End If
+    End Sub
+
+    Public Shared Sub RecordYesAnswer06(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag06 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag06 = False
+        End If
+    End Sub
+
+    Public Shared Sub RecordYesAnswer07(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag07 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag07 = False
+        End If
+
+    End Sub
+
+    Public Shared Sub RecordYesAnswer08(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag08 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag08 = False
+        End If
+
+    End Sub
+
+    Public Shared Sub RecordYesAnswer09(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag09 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag09 = False
+        End If
+    End Sub
+
+    Public Shared Sub RecordYesAnswer10(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag10 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag10 = False
+        End If
+
+    End Sub
+
+    Public Shared Sub RecordYesAnswer11(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag11 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag11 = False
+        End If
+
+    End Sub
+
+
+    Public Shared Sub RecordYesAnswer12(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag12 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag12 = False
+        End If
+
+    End Sub
+    Public Shared Sub RecordYesAnswer13(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag13 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag13 = False
+        End If
+    End Sub
+    Public Shared Sub RecordYesAnswer14(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag14 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag14 = False
+        End If
+    End Sub
+    Public Shared Sub RecordYesAnswer15(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag15 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag15 = False
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Sets PoActionFlag by the same rule as the RecordYesAnswer handlers, then checks the message
+    ''' for the two lookups. The three checks are separate Ifs rather than ElseIf, so one message
+    ''' that matches several texts runs each matching branch.
+    ''' </summary>
+    Public Shared Sub AfterDialogSetFlagAndRunPoAction(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.PoActionFlag = True
+        Else
+            DictionaryAddIn.PoActionFlag = False
+        End If
+
+
+        ' Button1 here opens a record, while the confirmation check above uses Button3. Changing
+        ' either button check changes which action a response triggers.
+        If e.Message.Contains(StringTable.ReadString(781599)) Then   'order (SmartList)
+
+            If e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button1 Then
+                ' Opens the PO record by number alone. The number is trimmed here, while the line
+                ' lookup below passes every value untrimmed, so both forms can reach SaveForm.
+                SaveForm(DictionaryAddIn.PoForm, True, "", DictionaryAddIn.PurchasingWindow.PoNumber.Value.ToString.Trim, "", "", "", "", "")
+            End If
+        End If
+
+        If e.Message.Contains(StringTable.ReadString(781688)) Then   'Line Numbers (Selection List)
+            If e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button1 Then
+                ' Every key is read from PurchasingWindow after the dialog has closed. The record
+                ' opened is whatever PO, vendor, item, line and ordinal the window holds at that
+                ' moment.
+                Dim asdf = SaveForm(DictionaryAddIn.PoForm, False, "", DictionaryAddIn.PurchasingWindow.PoNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.VendorId.Value.ToString, DictionaryAddIn.PurchasingWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.Ord.Value.ToString, "")
+            End If
+        End If
+    End Sub
+    ''' <summary>
+    ''' Handles only the line-number lookup, with the same SaveForm call as in
+    ''' AfterDialogSetFlagAndRunPoAction. It leaves PoActionFlag unchanged.
+    ''' </summary>
+    Public Shared Sub AfterDialogLookupOrdinalItem(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+
+        If e.Message.Contains(StringTable.ReadString(781688)) Then   'Line Numbers (Selection List)
+            If e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button1 Then
+                Dim asdf = SaveForm(DictionaryAddIn.PoForm, False, "", DictionaryAddIn.PurchasingWindow.PoNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.VendorId.Value.ToString, DictionaryAddIn.PurchasingWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.Ord.Value.ToString, "")
+            End If
+        End If
+    End Sub
+
+    Public Shared Sub RecordYesAnswer16(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag16 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag16 = False
+        End If
+    End Sub
+    Public Shared Sub RecordYesAnswer17(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag17 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag17 = False
+        End If
+
+    End Sub
+
+    Public Shared Sub RecordYesAnswer18(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag18 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag18 = False
+        End If
+
+    End Sub
+    Public Shared Sub RecordYesAnswer19(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag19 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag19 = False
+        End If
+    End Sub
+    Public Shared Sub RecordYesAnswer20(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag20 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag20 = False
+        End If
+    End Sub
+
+    Public Shared Sub RecordYesAnswer21(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag21 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag21 = False
+        End If
+
+    End Sub
+    Public Shared Sub RecordYesAnswer22(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag22 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag22 = False
+        End If
+
+    End Sub
+    Public Shared Sub RecordYesAnswer23(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag23 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag23 = False
+        End If
+    End Sub
+    Public Shared Sub RecordYesAnswer24(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag24 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag24 = False
+        End If
+    End Sub
+    Public Shared Sub RecordYesAnswer25(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag25 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag25 = False
+        End If
+    End Sub
+    Public Shared Sub RecordYesAnswer26(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
+            DictionaryAddIn.AnswerFlag26 = True
+
+        Else
+            DictionaryAddIn.AnswerFlag26 = False
+        End If
+    End Sub
+    ''' <summary>
+    ''' Clears AnswerFlag16 before the dialog opens. If the dialog is cancelled before the
+    ''' after-dialog handler runs, no earlier confirmation is left behind.
+    ''' </summary>
+    Public Shared Sub BeforeDialogResetTopMostAndFlag(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+
+        ' Same TopMost rule as BeforeDialogClearTopMost, applied to SixthGridForm.
+        If IsFormVisible(DictionaryAddIn.SixthGridForm) Then
+            DirectCast(DictionaryAddIn.SixthGridForm, Form).TopMost = False
+        End If
+        DictionaryAddIn.AnswerFlag16 = False
+    End Sub
+    Public Shared Sub BeforeDialogClearTopMostB(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+
+        ' Same TopMost rule, applied to SecondGridForm.
+        If IsFormVisible(DictionaryAddIn.SecondGridForm) Then
+            DirectCast(DictionaryAddIn.SecondGridForm, Form).TopMost = False
+        End If
+    End Sub
+    Public Shared Sub BeforeDialogClearTopMostC(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+
+        ' Same TopMost rule, applied to DetailGridForm.
+        If IsFormVisible(DictionaryAddIn.DetailGridForm) Then
+            DirectCast(DictionaryAddIn.DetailGridForm, Form).TopMost = False
+        End If
+
+    End Sub
+#End Region
+End Class
+End Namespace

@@ -1,0 +1,164 @@
+Namespace App
+    Partial Friend Class FormEventHandlers
+
+        ''' <summary>
+        ''' Maps typed option text or a number to an option index, returning 0 when nothing matches.
+        ''' Any exception is swallowed, and Finally returns whatever index was set before it, so a
+        ''' numeric string too large for CInt gives 0.
+        ''' </summary>
+        Public Shared Function ParseCount(CheckBoxValue As String) As Integer
+            Dim IntCheckBoxValue As Integer = 0
+            Try
+                ' Only trailing blanks are removed. Leading blanks stay and can stop the text
+                ' cases from matching.
+                CheckBoxValue = RTrim(CheckBoxValue)
+                If IsNumeric(CheckBoxValue) Then
+                    ' Val accepts fractions and CInt rounds them, so "2.7" becomes 3.
+                    IntCheckBoxValue = CInt(Val(CheckBoxValue))
+                    ' Numbers above 2 shift down by one: "3" gives 2 and "5" gives 4. "1" and "2"
+                    ' are returned as typed, and 0 or negatives pass through unchanged.
+                    If IntCheckBoxValue > 2 Then IntCheckBoxValue = IntCheckBoxValue - 1
+                Else
+                    Select Case CheckBoxValue
+                        Case StringTable.ReadString(782307)
+                            IntCheckBoxValue = 1
+                        Case StringTable.ReadString(782336)
+                            IntCheckBoxValue = 2
+                        Case StringTable.ReadString(782373)
+                            IntCheckBoxValue = 3
+                        Case StringTable.ReadString(782394)
+                            IntCheckBoxValue = 4
+                        Case StringTable.ReadString(782423)
+                            IntCheckBoxValue = 5
+                        Case StringTable.ReadString(782456)
+                            IntCheckBoxValue = 6
+                        Case StringTable.ReadString(782473)
+                            IntCheckBoxValue = 7
+                        Case StringTable.ReadString(782496)
+                            IntCheckBoxValue = 8
+                        Case StringTable.ReadString(782509)
+                            IntCheckBoxValue = 9
+                        Case Else
+                            IntCheckBoxValue = 0
+                    End Select
+                End If
+            Catch ex As Exception
+            Finally
+                ParseCount = IntCheckBoxValue
+            End Try
+
+        End Function
+        ''' <summary>
+        ''' There is no Try here, so a Nothing argument throws. Input is upper-cased and trimmed, so
+        ''' the string table entries only match if they are stored that way.
+        ''' </summary>
+        Public Shared Function ParseKeyword(MapViewStr As String) As Integer
+            Dim MapViewInt As Integer
+            MapViewInt = 0
+            Select Case MapViewStr.ToUpper.Trim
+                ' Each group also lists its own numeric entry, so typing the number directly
+                ' returns that same number.
+                Case StringTable.ReadString(782524), StringTable.ReadString(782539), StringTable.ReadString(782546), StringTable.ReadString(13381)
+                    ' The result is parsed from the string table, so that entry must be numeric or
+                    ' CInt throws.
+                    MapViewInt = CInt(StringTable.ReadString(13381))
+                Case StringTable.ReadString(782549), StringTable.ReadString(782576), StringTable.ReadString(95054), StringTable.ReadString(13384)
+                    MapViewInt = CInt(StringTable.ReadString(13384))
+                Case StringTable.ReadString(782581), StringTable.ReadString(782620), StringTable.ReadString(782647), StringTable.ReadString(13387)
+                    MapViewInt = CInt(StringTable.ReadString(13387))
+                Case StringTable.ReadString(782656), StringTable.ReadString(782669), StringTable.ReadString(782684), StringTable.ReadString(782691), StringTable.ReadString(13390)
+                    MapViewInt = CInt(StringTable.ReadString(13390))
+                Case StringTable.ReadString(782694), StringTable.ReadString(782715), StringTable.ReadString(782728), StringTable.ReadString(13393)
+                    MapViewInt = CInt(StringTable.ReadString(13393))
+
+            End Select
+            ' Text that matches no group returns 0.
+            Return MapViewInt
+        End Function
+
+        Public Shared Sub ExportProductionDocument()
+            Try
+                ' The export window opens even with no document shown. Specifications are only
+                ' loaded when there is a key.
+                ShowElasticWindow(DictionaryAddIn.ExportFormTitle, DictionaryAddIn.PrePaymentExportForm)
+                If DictionaryAddIn.PrePaymentEntryWindow.PpDocumentNumber.Value.ToString.Trim <> "" Then
+                    OpenSpecs(DictionaryAddIn.PrePaymentExportForm, False, DictionaryAddIn.PrePaymentEntryWindow.PpDocumentNumber.Value.ToString, "", "", "", "", "", "")
+                End If
+            Catch ex As Exception
+
+            End Try
+
+        End Sub
+        Public Shared Sub ExportCustomer()
+            Try
+                ShowElasticWindow(DictionaryAddIn.ExportFormTitle, DictionaryAddIn.CustomerExportForm)
+                If DictionaryAddIn.CustomerNotesWindow.CustomerNumber.Value.ToString.Trim <> "" Then
+                    OpenSpecs(DictionaryAddIn.CustomerExportForm, False, DictionaryAddIn.CustomerNotesWindow.CustomerNumber.Value.ToString, "", "", "", "", "", "")
+                End If
+                ' Runs only if the steps above did not throw, and it runs whether or not
+                ' specifications were opened.
+                DictionaryAddIn.CustomerNotesWindow.IsChanged = False
+            Catch ex As Exception
+
+            End Try
+
+        End Sub
+        ''' <summary>
+        ''' Unlike the two methods above, this one and those below do not catch exceptions, so
+        ''' failures reach the caller.
+        ''' </summary>
+        Public Shared Sub ExportAsset()
+            ShowElasticWindow(DictionaryAddIn.ExportFormTitle, DictionaryAddIn.AssetExportForm)
+            ' The check is on the asset class, but the asset id is passed as the first key.
+            If DictionaryAddIn.GeneralMaintenanceWindow.AssetClassId.Value.ToString.Trim <> "" Then
+                OpenSpecs(DictionaryAddIn.AssetExportForm, False, DictionaryAddIn.GeneralMaintenanceWindow.AssetId.Value.ToString.Trim, DictionaryAddIn.GeneralMaintenanceWindow.AssetClassId.Value.ToString.Trim, "", "", "", "", "")
+            End If
+        End Sub
+        Public Shared Sub ExportTrxDimension()
+            ShowElasticWindow(DictionaryAddIn.ExportFormTitle, DictionaryAddIn.TrxDimensionExportForm)
+            If DictionaryAddIn.DimensionCodeWindow.AaTrxDim.Value.ToString.Trim <> "" Then
+                OpenSpecs(DictionaryAddIn.TrxDimensionExportForm, False, DictionaryAddIn.DimensionCodeWindow.AaTrxDim.Value.ToString.Trim, DictionaryAddIn.DimensionCodeWindow.AaTrxDimCode.Value.ToString.Trim, "", "", "", "", "")
+            End If
+        End Sub
+        ''' <summary>
+        ''' A title that matches none of the cases does nothing.
+        ''' </summary>
+        Public Shared Sub DispatchExport(ScreenTitle As String)
+            Select Case ScreenTitle
+                Case DictionaryAddIn.ScreenTitleSkipAm
+                    ShowElasticWindow(DictionaryAddIn.ExportFormTitle, DictionaryAddIn.ManufactureOrderExportForm)
+                    If DictionaryAddIn.ManufactureOrderWindow.ManufactureOrder.Value.ToString.Trim <> "" Then
+                        OpenSpecs(DictionaryAddIn.ManufactureOrderExportForm, False, DictionaryAddIn.ManufactureOrderWindow.ManufactureOrder.Value.ToString, DictionaryAddIn.ManufactureOrderWindow.ItemNumber.Value.ToString, "", "", "", "", "")
+                    End If
+                Case DictionaryAddIn.ScreenTitleSkipAn
+                    ShowElasticWindow(DictionaryAddIn.ExportFormTitle, DictionaryAddIn.ItemAnExportForm)
+                    If DictionaryAddIn.ItemAnWindow.ItemNumber.Value.ToString.Trim <> "" Then
+                        OpenSpecs(DictionaryAddIn.ItemAnExportForm, False, DictionaryAddIn.ItemAnWindow.ItemNumber.Value.ToString, "", "", "", "", "", "")
+                    End If
+                Case DictionaryAddIn.ScreenTitleSkipAo
+                    ShowElasticWindow(DictionaryAddIn.ExportFormTitle, DictionaryAddIn.ItemAoExportForm)
+                    If DictionaryAddIn.ItemAoWindow.ItemNumber.Value.ToString.Trim <> "" Then
+                        OpenSpecs(DictionaryAddIn.ItemAoExportForm, False, DictionaryAddIn.ItemAoWindow.ItemNumber.Value.ToString, "", "", "", "", "", "")
+                    End If
+                Case DictionaryAddIn.ScreenTitleSkipAk
+                    ShowElasticWindow(DictionaryAddIn.ExportFormTitle, DictionaryAddIn.BomAkExportForm)
+                    If DictionaryAddIn.BomAkWindow.ItemNumber.Value.ToString.Trim <> "" Then
+                        OpenSpecs(DictionaryAddIn.BomAkExportForm, False, DictionaryAddIn.BomAkWindow.ItemNumber.Value.ToString, DictionaryAddIn.BomAkWindow.BomCat.Value.ToString, DictionaryAddIn.BomAkWindow.BomName.Value.ToString, DictionaryAddIn.BomAkWindow.RevisionLevel.Value.ToString, DictionaryAddIn.BomAkWindow.RevisionLevelSequence.Value.ToString, "", "")
+                    End If
+                Case DictionaryAddIn.ScreenTitleSkipAj
+                    ShowElasticWindow(DictionaryAddIn.ExportFormTitle, DictionaryAddIn.BomAjExportForm)
+                    If DictionaryAddIn.BomAjWindow.ItemNumber.Value.ToString.Trim <> "" Then
+                        OpenSpecs(DictionaryAddIn.BomAjExportForm, False, DictionaryAddIn.BomAjWindow.ItemNumber.Value.ToString, DictionaryAddIn.BomAjWindow.BomCat.Value.ToString, DictionaryAddIn.BomAjWindow.BomName.Value.ToString, DictionaryAddIn.BomAjWindow.RevisionLevel.Value.ToString, DictionaryAddIn.BomAjWindow.RevisionLevelSequence.Value.ToString, "", "")
+                    End If
+                Case DictionaryAddIn.ScreenTitleSkipAl
+                    ShowElasticWindow(DictionaryAddIn.ExportFormTitle, DictionaryAddIn.PicklistExportForm)
+                    ' The check uses the window's item number, while the keys passed are the order
+                    ' number and the scroll line's item and sequence.
+                    If DictionaryAddIn.PicklistWindow.ItemNumber.Value.ToString.Trim <> "" Then
+                        OpenSpecs(DictionaryAddIn.PicklistExportForm, False, DictionaryAddIn.PicklistWindow.ManufactureOrder.Value.ToString, DictionaryAddIn.PicklistWindow.PicklistScroll.ItemNumber.Value.ToString, DictionaryAddIn.PicklistWindow.PicklistScroll.Seq.Value.ToString, "", "", "", "")
+                    End If
+            End Select
+        End Sub
+
+    End Class
+End Namespace

@@ -1,0 +1,219 @@
+Imports Microsoft.Dexterity.Bridge
+
+Namespace App
+    Partial Friend Class FormEventHandlers
+        ''' <summary>
+        ''' Runs when one of the watched screens opens. It records that screen's parent form, then
+        ''' schedules the paired extended window if the per-screen setting is on. Handlers 02 to 17
+        ''' follow the same pattern with their own key and window, so keep any change consistent
+        ''' across them.
+        ''' </summary>
+        Public Shared Sub SyncParentForm01(sender As Object, e As EventArgs)
+            ' If sender is not a Window, TryCast yields Nothing and reading .Parent throws. If the
+            ' parent is not a DictionaryForm, CType throws. Either error is swallowed,
+            ' ParentForm01 keeps whatever it held before, and the setting check below still runs.
+            Try
+                DictionaryAddIn.ParentForm01 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+            Catch ex As Exception
+            End Try
+            ' Every handler reads the same string table entry as the setting key, so changing that
+            ' entry affects all screens at once.
+            Dim settingKey As String = StringTable.ReadString(779973)
+            ' VB's And does not short-circuit, so IsFormVisible is evaluated even when the setting
+            ' is off. The visibility test stops a second open being scheduled while the window is
+            ' already shown.
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.MessageKey20, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm01) Then
+                ' The message key passed here must be the same one used in the lookup above, so
+                ' the scheduled open matches the setting that allowed it.
+                ScheduleDelayedExtend(DictionaryAddIn.MessageKey20, DictionaryAddIn.ElasticForm01)
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' Same steps as handler 01, using ScreenTitleSkipR and ElasticForm02.
+        ''' </summary>
+        Public Shared Sub SyncParentForm02(sender As Object, e As EventArgs)
+            Try
+                DictionaryAddIn.ParentForm02 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+            Catch ex As Exception
+            End Try
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipR, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm02) Then
+                ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipR, DictionaryAddIn.ElasticForm02)
+            End If
+        End Sub
+
+        Public Shared Sub SyncParentForm03(sender As Object, e As EventArgs)
+            Try
+                DictionaryAddIn.ParentForm03 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+            Catch ex As Exception
+            End Try
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipT, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm03) Then
+                ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipT, DictionaryAddIn.ElasticForm03)
+            End If
+        End Sub
+
+        Public Shared Sub SyncParentForm04(sender As Object, e As EventArgs)
+            Try
+                DictionaryAddIn.ParentForm04 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+            Catch ex As Exception
+            End Try
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.MessageKey21, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm04) Then
+                ScheduleDelayedExtend(DictionaryAddIn.MessageKey21, DictionaryAddIn.ElasticForm04)
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' Same steps as handler 01, keyed by ScreenTitleKey05 and paired with ElasticForm05.
+        ''' </summary>
+        Public Shared Sub SyncParentForm05(sender As Object, e As EventArgs)
+            Try
+                DictionaryAddIn.ParentForm05 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+            Catch ex As Exception
+            End Try
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleKey05, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm05) Then
+                ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleKey05, DictionaryAddIn.ElasticForm05)
+            End If
+        End Sub
+
+        Public Shared Sub SyncParentForm06(sender As Object, e As EventArgs)
+            Try
+                DictionaryAddIn.ParentForm06 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+            Catch ex As Exception
+            End Try
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleKey06, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm06) Then
+                ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleKey06, DictionaryAddIn.ElasticForm06)
+            End If
+        End Sub
+
+        Public Shared Sub SyncParentForm07(sender As Object, e As EventArgs)
+            Try
+                DictionaryAddIn.ParentForm07 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+            Catch ex As Exception
+            End Try
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.MessageKey22, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm07) Then
+                ScheduleDelayedExtend(DictionaryAddIn.MessageKey22, DictionaryAddIn.ElasticForm07)
+            End If
+        End Sub
+
+        Public Shared Sub SyncParentForm08(sender As Object, e As EventArgs)
+            Try
+                DictionaryAddIn.ParentForm08 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+            Catch ex As Exception
+            End Try
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipS, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm08) Then
+                ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipS, DictionaryAddIn.ElasticForm08)
+            End If
+        End Sub
+
+        Public Shared Sub SyncParentForm09(sender As Object, e As EventArgs)
+            Try
+                DictionaryAddIn.ParentForm09 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+            Catch ex As Exception
+            End Try
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipU, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm09) Then
+                ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipU, DictionaryAddIn.ElasticForm09)
+            End If
+        End Sub
+
+        Public Shared Sub SyncParentForm10(sender As Object, e As EventArgs)
+            Try
+                DictionaryAddIn.ParentForm10 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+            Catch ex As Exception
+            End Try
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipAh, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm10) Then
+                ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAh, DictionaryAddIn.ElasticForm10)
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' This handler does not record the sender's parent and goes straight to the setting check.
+        ''' A non-Window sender therefore cannot throw here.
+        ''' </summary>
+        Public Shared Sub SyncParentForm11(sender As Object, e As EventArgs)
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipAd, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm11) Then
+                ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAd, DictionaryAddIn.ElasticForm11)
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' Like handler 11, it stores no parent form and only checks the setting for
+        ''' ScreenTitleSkipAe and ElasticForm12.
+        ''' </summary>
+        Public Shared Sub SyncParentForm12(sender As Object, e As EventArgs)
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipAe, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm12) Then
+                ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAe, DictionaryAddIn.ElasticForm12)
+            End If
+        End Sub
+
+        Public Shared Sub SyncParentForm13(sender As Object, e As EventArgs)
+            Try
+                DictionaryAddIn.ParentForm13 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+            Catch ex As Exception
+            End Try
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipAi, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm13) Then
+                ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAi, DictionaryAddIn.ElasticForm13)
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' No parent capture here either. Only the ScreenTitleSkipAf setting and ElasticForm14
+        ''' visibility decide whether to schedule.
+        ''' </summary>
+        Public Shared Sub SyncParentForm14(sender As Object, e As EventArgs)
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipAf, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm14) Then
+                ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAf, DictionaryAddIn.ElasticForm14)
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' No parent capture. ScreenTitleSkipAg controls ElasticForm15.
+        ''' </summary>
+        Public Shared Sub SyncParentForm15(sender As Object, e As EventArgs)
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipAg, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm15) Then
+                ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAg, DictionaryAddIn.ElasticForm15)
+            End If
+        End Sub
+
+        Public Shared Sub SyncParentForm16(sender As Object, e As EventArgs)
+            Try
+                DictionaryAddIn.ParentForm16 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+            Catch ex As Exception
+            End Try
+            Dim settingKey As String = StringTable.ReadString(779973)
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipBn, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm16) Then
+                ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipBn, DictionaryAddIn.ElasticForm16)
+            End If
+        End Sub
+
+        ''' <summary>
+        ''' This screen is paired with FifthGridForm rather than an ElasticForm. The visibility test
+        ''' and the scheduled window must both refer to that form, or it could be scheduled while
+        ''' already shown.
+        ''' </summary>
+        Public Shared Sub SyncParentForm17(sender As Object, e As EventArgs)
+            Try
+                DictionaryAddIn.ParentForm17 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+            Catch ex As Exception
+            End Try
+            Dim settingKey As String = StringTable.ReadString(779973)
+            ' MessageKey17 is both the lookup key and the key handed to ScheduleDelayedExtend.
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.MessageKey17, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.FifthGridForm) Then
+                ScheduleDelayedExtend(DictionaryAddIn.MessageKey17, DictionaryAddIn.FifthGridForm)
+            End If
+        End Sub
+    End Class
+End Namespace
