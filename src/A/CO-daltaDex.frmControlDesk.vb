@@ -49,6 +49,6 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     ''' </summary>
     Dim CO_pPing As Net.NetworkInformation.Ping
 
-    Dim CO_r As CO_advTitaniumGP_TitaniumGP.cc
+    Dim CO_r As CO_advTitaniumGP_TitaniumGP.CO_RECT
 End Class
 End Namespace

@@ -1,4 +1,6 @@
 Option Compare Text
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 
 Namespace A
 Public Class CO_advTitaniumGP_frmInitialize
@@ -9,6 +11,8 @@ Public Class CO_advTitaniumGP_frmInitialize
     Private CO_sCaptcha As String
     Private CO_iTimesCaptcha As Integer = 0
     Private CO_isFormOpened As Boolean = False
+    ' The caption of this form's message boxes.
+    Private Const strMSGGlobalTMsg As String = "Titanium GP"
 
 #End Region
 #Region "Declaraciones Triple DES"

@@ -198,7 +198,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         ' as the grace in days.
         Dim CO_Cmd As New SqlCommand
         Dim CO_Cmd2 As New SqlCommand
-        Dim CO_License As New CO_class_License
+        Dim CO_License As New CO_TGPADVLicense
 
         Dim CO_sqlCommandText As String = ""
         Dim CO_ValueInDB As String = Dynamics.Globals.SiteName.Value.ToString.Trim

@@ -3,7 +3,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
 
     Public Shared Sub CO_SetLicenseFeatures(ByVal _
-          oLicense As CO_LicenseInfo)
+          oLicense As CO_TGPADVLicense)
         Try
             If oLicense.LicenseType = 13 And
             If(CO_IsExpiredLicense(oLicense), 1, 0) = 2 Then

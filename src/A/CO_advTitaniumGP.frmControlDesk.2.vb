@@ -1,3 +1,6 @@
+Imports A.CO_advTitaniumGP_TGPRemote
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 Imports Microsoft.Dexterity.Bridge
 Imports System.Security.Cryptography
 Imports Microsoft.Dexterity.Applications

@@ -1,3 +1,6 @@
+Imports A.CO_advTitaniumGP_TGPRemote
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 Imports System.Data.SqlClient
 Imports System.text.RegularExpressions
 Imports Dialogs = Microsoft.Dexterity.Applications.DynamicsDictionary.Dialogs

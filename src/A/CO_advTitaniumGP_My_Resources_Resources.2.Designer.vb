@@ -1,13 +1,11 @@
 Namespace A
 
-    Partial Friend NotInheritable Class CO_advTitaniumGP_My_Resources_Resources
-
-        Private Shared CO_resourceCulture As Global.System.Globalization.CultureInfo
+    Partial Friend Module CO_advTitaniumGP_My_Resources_Resources
 
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property excel_file() As System.Drawing.Bitmap
+        Friend ReadOnly Property excel_file() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("excel_file", CO_resourceCulture)
@@ -21,7 +19,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property ExcelTEmplate() As System.Drawing.Bitmap
+        Friend ReadOnly Property ExcelTEmplate() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("ExcelTemplate", CO_resourceCulture)
@@ -35,7 +33,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property Field_Calendar() As System.Drawing.Bitmap
+        Friend ReadOnly Property Field_Calendar() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("Field_Calendar", CO_resourceCulture)
@@ -49,7 +47,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property Field_Delete() As System.Drawing.Bitmap
+        Friend ReadOnly Property Field_Delete() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("Field_Delete", CO_resourceCulture)
@@ -63,7 +61,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property Field_Edit() As System.Drawing.Bitmap
+        Friend ReadOnly Property Field_Edit() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("Field_Edit", CO_resourceCulture)
@@ -77,7 +75,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property Field_Expansion() As System.Drawing.Bitmap
+        Friend ReadOnly Property Field_Expansion() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("Field_Expansion", CO_resourceCulture)
@@ -91,7 +89,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property Field_Lookup() As System.Drawing.Bitmap
+        Friend ReadOnly Property Field_Lookup() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("Field_Lookup", CO_resourceCulture)
@@ -105,7 +103,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property Field_MapPoint() As System.Drawing.Bitmap
+        Friend ReadOnly Property Field_MapPoint() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("Field_MapPoint", CO_resourceCulture)
@@ -119,7 +117,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property Field_NoteAbsent() As System.Drawing.Bitmap
+        Friend ReadOnly Property Field_NoteAbsent() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("Field_NoteAbsent", CO_resourceCulture)
@@ -133,7 +131,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property Field_NotePresent() As System.Drawing.Bitmap
+        Friend ReadOnly Property Field_NotePresent() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("Field_NotePresent", CO_resourceCulture)
@@ -147,7 +145,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property Field_Reconnect() As System.Drawing.Bitmap
+        Friend ReadOnly Property Field_Reconnect() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("Field_Reconnect", CO_resourceCulture)
@@ -161,7 +159,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property Files() As System.Drawing.Bitmap
+        Friend ReadOnly Property Files() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("Files", CO_resourceCulture)
@@ -175,7 +173,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property Folder() As System.Drawing.Bitmap
+        Friend ReadOnly Property Folder() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("Folder", CO_resourceCulture)
@@ -189,7 +187,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property folder_vectors_32() As System.Drawing.Bitmap
+        Friend ReadOnly Property folder_vectors_32() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("folder_vectors_32", CO_resourceCulture)
@@ -203,7 +201,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property Green_64() As System.Drawing.Bitmap
+        Friend ReadOnly Property Green_64() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("Green_64", CO_resourceCulture)
@@ -217,7 +215,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property GREENPHONE() As System.Drawing.Bitmap
+        Friend ReadOnly Property GREENPHONE() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("GREENPHONE", CO_resourceCulture)
@@ -231,7 +229,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property HeadsBW() As System.Drawing.Bitmap
+        Friend ReadOnly Property HeadsBW() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("headsbw", CO_resourceCulture)
@@ -245,7 +243,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property HeadsColor() As System.Drawing.Bitmap
+        Friend ReadOnly Property HeadsColor() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("headscolor", CO_resourceCulture)
@@ -259,7 +257,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property HelpImage() As System.Drawing.Bitmap
+        Friend ReadOnly Property HelpImage() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("helpimage", CO_resourceCulture)
@@ -273,7 +271,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconArrow() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconArrow() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconArrow", CO_resourceCulture)
@@ -287,7 +285,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconChart() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconChart() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconChart", CO_resourceCulture)
@@ -301,7 +299,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconClean() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconClean() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconClean", CO_resourceCulture)
@@ -315,7 +313,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconCloud() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconCloud() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconCloud", CO_resourceCulture)
@@ -329,7 +327,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconCode() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconCode() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconCode", CO_resourceCulture)
@@ -343,7 +341,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconConfig() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconConfig() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconConfig", CO_resourceCulture)
@@ -357,7 +355,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconEarBuds() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconEarBuds() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconEarBuds", CO_resourceCulture)
@@ -371,7 +369,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconEnvelope() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconEnvelope() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconEnvelope", CO_resourceCulture)
@@ -385,7 +383,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconExecute() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconExecute() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconExecute", CO_resourceCulture)
@@ -399,7 +397,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconForm() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconForm() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconForm", CO_resourceCulture)
@@ -413,7 +411,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconForm24() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconForm24() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconForm24", CO_resourceCulture)
@@ -427,7 +425,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconGear24() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconGear24() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconGear24", CO_resourceCulture)
@@ -441,7 +439,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconGlasses() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconGlasses() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconGlasses", CO_resourceCulture)
@@ -455,7 +453,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconGrid24() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconGrid24() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconGrid24", CO_resourceCulture)
@@ -469,7 +467,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconKey() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconKey() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconKey", CO_resourceCulture)
@@ -483,7 +481,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconLab() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconLab() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconLab", CO_resourceCulture)
@@ -497,7 +495,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconLibrary() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconLibrary() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconLibrary", CO_resourceCulture)
@@ -511,7 +509,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconLog() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconLog() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconLog", CO_resourceCulture)
@@ -525,7 +523,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconMarker() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconMarker() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconMarker", CO_resourceCulture)
@@ -539,7 +537,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconNotebook() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconNotebook() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconNotebook", CO_resourceCulture)
@@ -553,7 +551,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconPage() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconPage() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconPage", CO_resourceCulture)
@@ -567,7 +565,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconPills() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconPills() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconPills", CO_resourceCulture)
@@ -581,7 +579,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconReload() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconReload() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconReload", CO_resourceCulture)
@@ -595,7 +593,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconSecurity() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconSecurity() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconSecurity", CO_resourceCulture)
@@ -609,7 +607,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconShield() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconShield() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconShield", CO_resourceCulture)
@@ -623,7 +621,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconTape() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconTape() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconTape", CO_resourceCulture)
@@ -637,7 +635,7 @@ Namespace A
         '<summary>
         '  Looks up a localized resource of type System.Drawing.Bitmap.
         '</summary>
-        Friend Shared ReadOnly Property iconTesting() As System.Drawing.Bitmap
+        Friend ReadOnly Property iconTesting() As System.Drawing.Bitmap
             Get
                 Try
                     Dim _obj As System.Object = ResourceManager.GetObject("iconTesting", CO_resourceCulture)
@@ -647,5 +645,5 @@ Namespace A
                 End Try
             End Get
         End Property
-    End Class
+    End Module
 End Namespace

@@ -325,22 +325,22 @@ Namespace A
                                     If cmd.Command = "CloseGP" Then
                                         If CO_advTitaniumGP_TitaniumGP.CO_AmIDisconnected And CO_advTitaniumGP_TitaniumGP.CO_AmILocked Then
 
-                                            If Application.OpenForms.OfType(Of CO_advTitaniumGP_frmRemoteCommand).Any() Then
+                                            If Application.OpenForms.OfType(Of daltaDex.frmRemoteCommand).Any() Then
                                                 Exit Sub
                                             End If
 
                                             If CO_advTitaniumGP_TitaniumGP.CO_fRemoteCommand Is Nothing Then
-                                                CO_advTitaniumGP_TitaniumGP.CO_fRemoteCommand = New CO_advTitaniumGP_frmRemoteCommand
+                                                CO_advTitaniumGP_TitaniumGP.CO_fRemoteCommand = New daltaDex.frmRemoteCommand
                                             End If
 
                                             If CO_advTitaniumGP_TitaniumGP.CO_fRemoteCommand.IsDisposed Then
-                                                CO_advTitaniumGP_TitaniumGP.CO_fRemoteCommand = New CO_advTitaniumGP_frmRemoteCommand
+                                                CO_advTitaniumGP_TitaniumGP.CO_fRemoteCommand = New daltaDex.frmRemoteCommand
                                             End If
 
                                             CO_advTitaniumGP_TitaniumGP.CO_fRemoteCommand.TopMost = True
-                                            CO_advTitaniumGP_TitaniumGP.CO_fRemoteCommand.CO_fCommand = CO_sCommand
-                                            CO_advTitaniumGP_TitaniumGP.CO_fRemoteCommand.CO_fMessage = "TGP Remote IT Users Requesting to Close Dynamics GP. Do Not Continue Unless Your Manager Advises. Continueing will PREVENT Powering On SQL Servers."
-                                            CO_advTitaniumGP_TitaniumGP.CO_fRemoteCommand.CO_fRequestor = cmd.FromID
+                                            CO_advTitaniumGP_TitaniumGP.CO_fRemoteCommand.fCommand = CO_sCommand
+                                            CO_advTitaniumGP_TitaniumGP.CO_fRemoteCommand.fMessage = "TGP Remote IT Users Requesting to Close Dynamics GP. Do Not Continue Unless Your Manager Advises. Continueing will PREVENT Powering On SQL Servers."
+                                            CO_advTitaniumGP_TitaniumGP.CO_fRemoteCommand.fRequestor = cmd.FromID
 
                                             CO_advTitaniumGP_TitaniumGP.CO_fRemoteCommand.Show()
                                         Else

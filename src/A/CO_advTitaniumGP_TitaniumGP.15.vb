@@ -48,6 +48,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         Try
             CO_newwindowlist = New List(Of String)()
             Dim result As Integer = CO_EnumWindows(AddressOf CO_EnumWinProc, 0)
+        Catch ex As DllNotFoundException
+            ' Where the platform has no user32 there are no native windows to list.
         Catch ex As Exception
             Throw
         End Try

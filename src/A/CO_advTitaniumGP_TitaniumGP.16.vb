@@ -1,3 +1,4 @@
+Imports GPConnNet
 Imports System
 Imports System.Data
 Imports System.Data.SqlClient

@@ -104,12 +104,6 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     Public Shared CO_CancelWindowClose_MFGBOMView As Boolean = False
     Public Shared CO_CancelWindowClose_MFGBOMEntry As Boolean = False
 
-    ''' <summary>
-    ''' With no As clause this field is typed Object, not String, which the compiler accepts only
-    ''' with Option Strict Off. Uses of it are late-bound, and it can later hold a value of any
-    ''' type.
-    ''' </summary>
-    Public Shared CO_TGPOn = ""
     Public Shared CO_TGPSqlServer As String = ""
     Public Shared CO_TGPSystemDatabase As String = "Titanium_System_GP"
     ''' <summary>

@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports A.CO_advTitaniumGP_tgpFunctions
 Imports System.IO
 Imports Microsoft.VisualBasic.FileIO
 Imports System.Globalization

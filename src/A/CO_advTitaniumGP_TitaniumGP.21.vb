@@ -255,7 +255,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     Public Shared ReadOnly Property CO_IdleTime As String
         Get
             Try
-                Dim lastInPut As LASTINPUTINFO = New LASTINPUTINFO()
+                Dim lastInPut As CO_LASTINPUTINFO = New CO_LASTINPUTINFO()
                 lastInPut.CO_cbSize = Marshal.SizeOf(lastInPut)
                 If CO_GetLastInputInfo(lastInPut) Then
                     Dim elapsed As TimeSpan = TimeSpan.FromSeconds((Environment.TickCount - lastInPut.CO_dwTime) / 1000)

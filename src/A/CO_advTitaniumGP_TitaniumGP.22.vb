@@ -4,7 +4,6 @@ Namespace A
     Partial Public Class CO_advTitaniumGP_TitaniumGP
         Implements Microsoft.Dexterity.Bridge.IDexterityAddIn
 
-        Public Declare Function CO_GetLastInputInfo Lib "User32.dll" Alias "GetLastInputInfo" (ByRef plii As CO_LASTINPUTINFO) As Boolean
 
         Public Class CO_SqlConnectionInfo
             Public CO_sqlServer As String = ""

@@ -44,7 +44,11 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             ' seconds means Initialize took about 1.6 seconds.
             CO_TGPLoadLogSpan = Now - CO_TGPLoadLogTime
             CO_TGPLoadLog = CO_TGPLoadLog & vbNewLine & "TGP Load Log: " & Now.ToLongTimeString & " - " & CO_TGPLoadLogSpan.TotalSeconds.ToString & vbNewLine
-            CO_TGPMe = CO_GetParent(CO_MSDynamicsGPHwnd).GetType
+            Try
+                CO_TGPMe = CO_GetParent(CO_MSDynamicsGPHwnd).GetType
+            Catch CO_exNoUser32 As DllNotFoundException
+                ' Where the platform has no user32 the host window has no native parent to read.
+            End Try
 
             CO_NewFeaturesOn = CBool(IIf(Environment.GetEnvironmentVariable("CO_TGPNew") = "NewFeaturesOn", True, False))
 

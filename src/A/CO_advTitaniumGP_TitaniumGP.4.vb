@@ -34,7 +34,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     ''' failure before any licence decision still returns True.
     ''' </summary>
     Public Shared Function CO_VerifyInstallation() As Boolean
-        Dim CO_License As LicenseObject
+        Dim CO_License As CO_TGPADVLicense
         Dim CO_sSQLCmd As SqlCommand
         Dim CO_sSQLReader As SqlDataReader
         Dim CO_strSQLCmd As String

@@ -43,7 +43,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             Dim numberOfUsers As Integer = 0
             Dim sqlCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand
             Dim sqlCommand2 As SqlClient.SqlCommand = New SqlClient.SqlCommand
-            Dim tgplic As New CO_advTitaniumGP_PROD.com.CO_advTitaniumGP_tgpLic
+            Dim tgplic As New CO_TGPADVLicense
             Dim strSQL As String = ""
             Dim bExpired As Boolean = False
             Dim bDomainUser As Boolean = False
@@ -64,18 +64,18 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 strProd = ""
                 dateExpiration = "01/01/1900"
                 dateSDate = ""
-                CO_rFeatureElastic = True
-                CO_rFeatureCopyPaste = True
-                CO_rFeatureSearch = True
-                CO_rFeatureSaveToExcel = True
-                CO_rFeatureNextID = True
+                CO_rFeatureElastic = False
+                CO_rFeatureCopyPaste = False
+                CO_rFeatureSearch = False
+                CO_rFeatureSaveToExcel = False
+                CO_rFeatureNextID = False
                 CO_rFeatureFreeVersion = False
-                CO_rFeatureTGPExecute = True
-                CO_rFeatureTGPRemember = True
-                CO_rFeatureTGPPasswordReset = True
-                CO_rFeatureTGPValidate = True
-                CO_rFeatureAdmin = True
-                CO_rFeatureTGPRemoteControl = True
+                CO_rFeatureTGPExecute = False
+                CO_rFeatureTGPRemember = False
+                CO_rFeatureTGPPasswordReset = False
+                CO_rFeatureTGPValidate = False
+                CO_rFeatureAdmin = False
+                CO_rFeatureTGPRemoteControl = False
 
                 If Dynamics.Globals.CompanyId.Value = 2050 And (Dynamics.Globals.IntercompanyId.Value = "TITANIUM" = True Or Dynamics.Globals.CompanyName.Value.Trim = "Barcelona Training Center") = True Then
                     CO_FreeVersion = True
@@ -250,7 +250,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
             goodlicense = goodlicense & BadLicense
 
-            CO_GoodLicense = True
+            CO_GoodLicense = False
             If goodlicense.Trim = "" Then
                 If CO_rFeatureElastic = True Or CO_rFeatureCopyPaste = True Or CO_rFeatureSearch = True Or CO_rFeatureSaveToExcel = True Or CO_rFeatureFreeVersion = True Or CO_rFeatureNextID = True Or CO_rFeatureTGPExecute = True Or CO_rFeatureTGPRemember = True Or CO_rFeatureTGPValidate = True Or CO_rFeatureAdmin = True Or CO_rFeatureTGPRemoteControl = True Then
                     CO_GoodLicense = True

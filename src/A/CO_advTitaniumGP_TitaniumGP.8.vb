@@ -57,7 +57,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             If e = True Then
                 CO_NotificationIcon1.BalloonTipIcon = System.Windows.Forms.ToolTipIcon.Info
                 Dim user As String
-                If Dynamics.Globals.UserId.Value.ToUpper.Trim = "MANAGER" Or Dynamics.Globals.UserId.Value.ToUpper.Trim = "sa.dynamics" Then
+                If Dynamics.Globals.UserId.Value.ToUpper.Trim = "MANAGER" Or Dynamics.Globals.UserId.Value.ToUpper.Trim = "SA.DYNAMICS" Then
                     user = "Developer"
                 Else
                     ' This takes the second space-separated word of the user name, so "A B"

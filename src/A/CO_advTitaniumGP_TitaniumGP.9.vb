@@ -17,8 +17,6 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_TitaniumGP
     Implements IDexterityAddIn
 
-    Public Declare Ansi Function CO_GetWindowRect Lib "user32.dll" Alias "GetWindowRect" (ByVal p0 As System.IntPtr, ByRef p1 As cc) As Boolean
-    Public Declare Ansi Function CO_BringWindowToTop Lib "user32" Alias "BringWindowToTop" (ByVal p0 As System.IntPtr) As Integer
 
 #Region "Manufacturing"
 

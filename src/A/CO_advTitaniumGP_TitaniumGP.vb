@@ -146,7 +146,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     Private Shared CO_ProductName As String
 
     ' public variables
-    Public Shared CO_TGPOn As String
+    Public Shared CO_TGPOn As String = ""
     Public Shared CO_iStep As Decimal
     Public Shared CO_DisabledTitaniumGP As Boolean
     Public Shared CO_ShownLicenseMessages As Boolean
@@ -455,7 +455,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     Public Shared CO_ISMFGBOMViewExtended As Boolean
     Public Shared CO_IsMFGBOMEntryExtended As Boolean
 
-    Public Shared CO_fRemoteCommand As CO_advTitaniumGP_frmRemoteCommand
+    Public Shared CO_fRemoteCommand As daltaDex.frmRemoteCommand
 
     ''' <summary>
     ''' An instance field: the delegate stays with the instance that attached it. RemoveHandler has
@@ -982,8 +982,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     Public Shared CO_aNumSegments As Integer
     Public Shared CO_aAcctLength As Integer
 
-    Public Shared CO_r As cc
-    Public Shared CO_rForPastePosition As cc
+    Public Shared CO_r As CO_RECT
+    Public Shared CO_rForPastePosition As CO_RECT
 
     ''' <summary>
     ''' The coordinates are in screen space and cover the whole window, title bar and borders
@@ -991,7 +991,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     ''' invisible resize borders outside the visible frame.
     ''' </summary>
     Public Declare Function CO_GetWindowRect Lib "user32.dll" Alias "GetWindowRect" _
-        (ByVal CO_hwnd As System.IntPtr, ByRef r As cc) As Boolean
+        (ByVal CO_hwnd As System.IntPtr, ByRef r As CO_RECT) As Boolean
     ''' <summary>
     ''' Passing Nothing for either argument matches any class or any title. A given value must match
     ''' exactly, and the title comparison ignores case. Only top-level windows are searched and the
@@ -1071,7 +1071,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     ''' length of the call. i is handed unchanged to every callback invocation. A callback that
     ''' returns False stops the walk early, and EnumWindows then returns zero.
     ''' </summary>
-    Public Declare Function CO_EnumWindows Lib "user32.dll" Alias "EnumWindows" (ByVal x As cb, ByVal i As Integer) As Integer
+    Public Declare Function CO_EnumWindows Lib "user32.dll" Alias "EnumWindows" (ByVal x As CO_EnumWindowsProc, ByVal i As Integer) As Integer
     ''' <summary>
     ''' The result is True when the window and all its ancestors carry the visible style, even if
     ''' the window is covered or off-screen. It does not mean the user can actually see the window.
@@ -1134,14 +1134,14 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     ''' overflow by default, so subtracting the two raw values as Integer can throw
     ''' OverflowException near a wrap. Do the idle-time arithmetic in Long and mask it to 32 bits.
     ''' </summary>
-    Public Declare Function CO_GetLastInputInfo Lib "User32.dll" Alias "GetLastInputInfo" (ByRef CO_tgpTime As bz) As Boolean
+    Public Declare Function CO_GetLastInputInfo Lib "User32.dll" Alias "GetLastInputInfo" (ByRef CO_tgpTime As CO_LASTINPUTINFO) As Boolean
     ''' <summary>
     ''' cbFileInfo must equal the marshalled size of the structure passed, for example
     ''' Marshal.SizeOf of it. What the return value means depends on uFlags. With SHGFI_SYSICONINDEX
     ''' it is an image-list handle, and with SHGFI_EXETYPE it is an executable-type code. Otherwise
     ''' it is nonzero on success and zero on failure.
     ''' </summary>
-    Public Declare Function CO_SHGetFileInfo Lib "shell32.dll" Alias "SHGetFileInfo" (ByVal lpName As String, ByVal dwAttributes As Integer, ByRef FileInfo As bx, ByVal cbFileInfo As Integer, ByVal uFlags As Integer) As IntPtr
+    Public Declare Function CO_SHGetFileInfo Lib "shell32.dll" Alias "SHGetFileInfo" (ByVal lpName As String, ByVal dwAttributes As Integer, ByRef FileInfo As CO_SHFILEINFO, ByVal cbFileInfo As Integer, ByVal uFlags As Integer) As IntPtr
 
 #End Region
 

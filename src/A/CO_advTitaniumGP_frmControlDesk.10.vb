@@ -41,7 +41,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         Dim ServerErrorConStr As String
         Dim bndBind As System.ServiceModel.BasicHttpBinding
         Dim epEndP As System.ServiceModel.EndpointAddress
-        Dim svcService As CO_advTitaniumGPv2.CO_advTitaniumGP_CheckUpdatesSoapClient
+        Dim svcService As CO_advTitaniumGP_CheckUpdatesSoapClient
         Dim currentPrg As Integer
         Dim MessageBack As Drawing.Color
         Dim sUpdateWebService As String
@@ -80,7 +80,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             bndBind.ReaderQuotas.MaxArrayLength = 1000000000
             bndBind.ReaderQuotas.MaxStringContentLength = 1000000000
 
-            svcService = New CO_advTitaniumGPv2.CO_advTitaniumGP_CheckUpdatesSoapClient(bndBind, epEndP)
+            svcService = New CO_advTitaniumGP_CheckUpdatesSoapClient(bndBind, epEndP)
             currentPrg = 4
             currentPrg = 6
 

@@ -1,3 +1,4 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
 Imports adv.Transfer
 Imports Microsoft.Dexterity.ApplicationObjects
 Imports Microsoft.Dexterity.Bridge

@@ -163,7 +163,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     Private Sub CO_btnCollapseAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnCollapseAll.Click
         Dim CO_advTSTreeView As daltaDex.advTSTreeView
         Try
-            CO_advTSTreeView = CO_advPnlRemember.Controls("CO_advTreeViewRemember")
+            CO_advTSTreeView = CO_advPnlRemember.Controls("CO_advTitaniumGP_AdvancedTreeView")
             CO_advTSTreeView.CollapseAll()
             ' Keeps the top node open. On an empty tree, Item(0) throws and the click does
             ' nothing.

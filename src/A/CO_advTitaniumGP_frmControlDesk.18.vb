@@ -1,3 +1,5 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 Imports System.IO
 Imports System.Security.Cryptography
 Imports System.ServiceModel
@@ -81,7 +83,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         CO_LI = 5560
         Try
             CO_line1 = 0
-            Me.CO_lbl_P_Order.Text = Me.CO_lbl_P_Order.Text + TitaniumGP.REVersionInfo + vbNewLine
+            Me.CO_lbl_P_Order.Text = Me.CO_lbl_P_Order.Text + System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString() + vbNewLine
             Me.CO_lbl_P_Order.Text = Me.CO_lbl_P_Order.Text + "P_Order" + Strings.Right(Space(59) + Trim(FormatNumber(CO_line1, 2, TriState.True, TriState.True, TriState.UseDefault)), 59) + vbNewLine
             Me.CO_lbl_P_Order.Text = Me.CO_lbl_P_Order.Text + vbNewLine
             Me.CO_lbl_P_Order.Text = Me.CO_lbl_P_Order.Text + "AS E-MAILED WILL BE NO TOTALS PLACED ON P_ACCOUNT TABLE UNLESS I DO THEM" + vbNewLine

@@ -1,4 +1,7 @@
 Option Compare Text
+Imports A.CO_advTitaniumGP_TGPRemote
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 
 Imports System.Data.SqlClient
 Imports System.Security.Permissions
@@ -92,7 +95,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                         CO_grpRemoteControlConfig.Enabled = False
                         Dim pword As String = CO_CreateTitaniumGPLogin()
                         CO_StartRemoteControl()
-                        CO_tgpSaveConfig(, , , CO_cGlobalKey.chkEnableRemoteControl_Value2, CO_cGlobalKey.chkEnableRemoteControl_Enabled)  'We try to not save what we cannot load at next startup.
+                        CO_tgpSaveConfig(CO_CurrentLoad, "", "", CO_cGlobalKey.chkEnableRemoteControl_Value2, CO_cGlobalKey.chkEnableRemoteControl_Enabled)  'We try to not save what we cannot load at next startup.
                         CO_lvConfig.Items(CO_CurrentLoad).Checked = CO_cGlobalKey.chkEnableRemoteControl_Enabled
                         Try
                             Dim tChangeNotification As Boolean = False
@@ -134,7 +137,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                     CO_chkEnableRemoteControl.Checked = False  'This will not fire the _checkedchanged event.. so run code.
                     CO_grpRemoteControlConfig.Enabled = False
                     CO_StopRemoteControl()
-                    CO_tgpSaveConfig(, , , "0", CO_cGlobalKey.chkEnableRemoteControl_Disabled)  'We try to not save what we cannot load at next startup.
+                    CO_tgpSaveConfig(CO_CurrentLoad, "", "", "0", CO_cGlobalKey.chkEnableRemoteControl_Disabled)  'We try to not save what we cannot load at next startup.
                     CO_lvConfig.Items(CO_CurrentLoad).Checked = CO_cGlobalKey.chkEnableRemoteControl_Disabled
 
                     Try

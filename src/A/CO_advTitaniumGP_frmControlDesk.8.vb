@@ -60,6 +60,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     End Sub
 
     Private Sub CO_btnDashboardRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnDashboardRefresh.Click
+        CO_ProcessUnlocks()
     End Sub
 
 
@@ -100,7 +101,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 
             End If
 
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage(e.Exception.Message, , , CO_ig_IsLegal, "", CO_cl_clr, "Invalid data entered.")
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage(e.Exception.Message, "", , CO_ig_IsLegal, "", CO_cl_clr, "Invalid data entered.")
             e.Cancel = True
 
         Catch CO_er_Error

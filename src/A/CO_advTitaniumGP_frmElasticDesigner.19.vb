@@ -24,26 +24,6 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmElasticDesigner
     Inherits System.Windows.Forms.Form
 
-#Region "Fields"
-
-    ''' <summary>
-    ''' Shared by all four toolbox buttons. MouseDown sets it, and MouseUp and every MouseMove clear
-    ''' it, so a drag starts only on the first move after a press.
-    ''' </summary>
-    Private CO_MouseIsDown As Boolean
-
-    Friend WithEvents CO_tabControlDemo As System.Windows.Forms.TabControl
-    Friend WithEvents CO_SplitContainer2 As System.Windows.Forms.SplitContainer
-    Friend WithEvents CO_pnlDrawing As System.Windows.Forms.Panel
-    Friend WithEvents CO_tabDesigner As System.Windows.Forms.TabControl
-    Friend WithEvents CO_panelDesigner As System.Windows.Forms.Panel
-    Friend WithEvents CO_tsTextBox As System.Windows.Forms.ToolStripButton
-    Friend WithEvents CO_tsNumericBox As System.Windows.Forms.ToolStripButton
-    Friend WithEvents CO_tsCheckBox As System.Windows.Forms.ToolStripButton
-    Friend WithEvents CO_tsPictureBox As System.Windows.Forms.ToolStripButton
-
-#End Region
-
 #Region "Events"
 
     Private Sub CO_panelDesigner_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles CO_panelDesigner.DragDrop

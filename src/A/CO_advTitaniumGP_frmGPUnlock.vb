@@ -88,7 +88,7 @@ Class CO_advTitaniumGP_frmGPUnlock
         End Try
     End Sub
 
-    Private Sub CO_dgvLockedBatches_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub CO_dgvLockedBatches_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles CO_dgvLockedBatches.CellClick
         Dim CO_cmd As SqlClient.SqlCommand
         Dim returnvalue As DialogResult
         Dim CO_sMsg As String

@@ -1,3 +1,4 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
 Imports System.Data.SqlClient
 Namespace A
 Partial Public Class CO_advTitaniumGP_frmGrid

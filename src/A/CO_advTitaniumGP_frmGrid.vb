@@ -55,6 +55,10 @@ Partial Public Class CO_advTitaniumGP_frmGrid
     ''' Other parts of the program supply the grid type, size and lookup keys.
     ''' </summary>
     Public CO_GridType As String
+    ''' <summary>
+    ''' Values 1, 2 and 3 limit the order query to that currency index plus index 0; any other value
+    ''' leaves the currency unfiltered.
+    ''' </summary>
     Public CO_CurrencyCode As Integer
     Public CO_GridHeight As Integer, CO_GridWidth As Integer
     ''' <summary>

@@ -72,6 +72,14 @@ s:
     End Sub
 #End Region
 
+    ''' <summary>
+    ''' Records an error raised in one of this form's handlers, with the grid's arguments and any
+    ''' earlier failure; the handler rethrows it.
+    ''' </summary>
+    Private Sub tslError_ItemClicked(ByVal ex As Exception, ByVal form As Object, ByVal sender As Object, ByVal args As EventArgs, Optional ByVal inner As Exception = Nothing, Optional ByVal level As Integer = 0)
+        advTitaniumGPShared.CO_HandleException(ex, form, sender, args, inner, level)
+    End Sub
+
 End Class
 
 End Namespace

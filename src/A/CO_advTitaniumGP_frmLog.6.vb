@@ -8,11 +8,6 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmLog
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' This must be set before the clean-job button is clicked, or the range check throws.
-    ''' </summary>
-    Private CO_oEventLog As CO_advTitaniumGP_tgpEventLog
-
 #Region "Log Section"
     Private Sub CO_btnExpand_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btnExpand.Click
 #If DEBUG Then
@@ -45,7 +40,7 @@ Partial Public Class CO_advTitaniumGP_frmLog
         Try
 #End If
         'if user confirmed then Delete log
-        If CO_advTitaniumGP_TitaniumGP.CO_advInput("Delete Log Before " & Me.CO_dtClearLog.Value.ToShortDateString() & "?", , , , , , System.Drawing.Color.Gold) = Dialogs.DialogResultYes Then
+        If CO_advTitaniumGP_TitaniumGP.CO_advInput("Delete Log Before " & Me.CO_dtClearLog.Value.ToShortDateString() & "?", "", , , , , System.Drawing.Color.Gold) = Dialogs.DialogResultYes Then
             Dim SQLQuery As String
             Dim oSqlCommand As SqlCommand
             Dim oEx As System.Exception

@@ -6,7 +6,7 @@ Partial Public Class CO_advTitaniumGP_frmLog
     Inherits System.Windows.Forms.Form
 
     'Required by the Windows Form Designer
-    Private components As System.ComponentModel.IContainer
+    Private CO_components As System.ComponentModel.IContainer
 
     ''' <summary>
     ''' Being declared WithEvents, these fields connect any Handles clauses to whatever control the
@@ -78,7 +78,7 @@ Partial Public Class CO_advTitaniumGP_frmLog
     ''' </summary>
     <System.Diagnostics.DebuggerNonUserCode()> _
     Public Sub New()
-        InitializeComponent()
+        CO_InitializeComponent()
     End Sub
 
     'Form overrides dispose to clean up the component list.
@@ -88,8 +88,8 @@ Partial Public Class CO_advTitaniumGP_frmLog
             ' When disposing is False the call comes from the finalizer, and other managed objects
             ' must not be touched then. The container may also be Nothing if the form never
             ' created one.
-            If disposing AndAlso components IsNot Nothing Then
-                components.Dispose()
+            If disposing AndAlso CO_components IsNot Nothing Then
+                CO_components.Dispose()
             End If
         Finally
             ' Runs in Finally so the base form always releases its window handle and child

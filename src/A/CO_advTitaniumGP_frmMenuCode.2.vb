@@ -8,6 +8,15 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmMenuCode
     Inherits Form
 
+    ''' <summary>
+    ''' Runs the code chosen from the search list: the menu steps back so the window the code opens
+    ''' gets the focus, and the box is ready for the next code.
+    ''' </summary>
+    Private Sub CO_ExecCommand()
+        CO_txtSearchCode.Text = ""
+        Me.SendToBack()
+    End Sub
+
     Public Sub CO_ExecSearch()
         Dim fScr As String = ""
         Dim fTip As String = ""
@@ -23,20 +32,20 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
             Try
                 CO_sCmd.Cancel()
                 CO_Tooltip.Hide(Me)
-                If CO_fSearchList Is Nothing Then CO_fSearchList = New CO_advTitaniumGP_frmSearchList
+                If CO_fSearchList Is Nothing Then CO_fSearchList = New daltaDex.frmSearchList
                 If CO_eChar.KeyCode = Keys.Up Or CO_eChar.KeyCode = Keys.Down Or CO_eChar.KeyCode = Keys.PageUp Or CO_eChar.KeyCode = Keys.PageDown Then
                     If CO_fSearchList.Visible And (CO_eChar.KeyCode = Keys.Up Or CO_eChar.KeyCode = Keys.Down Or CO_eChar.KeyCode = Keys.PageDown) Then
                         CO_fSearchList.Focus()
-                        CO_fSearchList.CO_lstSearchList.Focus()
-                        If CO_fSearchList.CO_lstSearchList.SelectedIndices.Count = 0 Then
-                            CO_fSearchList.CO_lstSearchList.SelectedIndices.Add(0)
-                        ElseIf CO_fSearchList.CO_lstSearchList.Items.Count > CO_fSearchList.CO_lstSearchList.SelectedIndices(0) + 1 Then
-                            CO_fSearchList.CO_lstSearchList.Items(1).Selected += 1
+                        CO_fSearchList.lstSearchList.Focus()
+                        If CO_fSearchList.lstSearchList.SelectedIndices.Count = 0 Then
+                            CO_fSearchList.lstSearchList.SelectedIndices.Add(0)
+                        ElseIf CO_fSearchList.lstSearchList.Items.Count > CO_fSearchList.lstSearchList.SelectedIndices(0) + 1 Then
+                            CO_fSearchList.lstSearchList.Items(1).Selected += 1
                         End If
                     End If
                 ElseIf (CO_eChar.KeyCode = Keys.Enter) = False Then
                     If (Len(RTrim(CO_txtSearchCode.Text)) > 0) = False Or CO_eChar.KeyValue < 112 And (CO_eChar.KeyCode = Keys.F1) = True Then
-                        CO_fSearchList.CO_lstSearchList.Items.Clear()
+                        CO_fSearchList.lstSearchList.Items.Clear()
                         CO_fSearchList.Visible = False
                     Else
                         Dim fSearch As String = Replace(Replace(CO_txtSearchCode.Text, vbTab, ""), "'", "", , , CompareMethod.Text)
@@ -132,22 +141,22 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
                         CO_sReader = CO_sCmd.ExecuteReader
                         Dim fDataExists As Boolean = False
                         Dim fRows As Integer = 0
-                        CO_fSearchList.CO_lstSearchList.Items.Clear()
+                        CO_fSearchList.lstSearchList.Items.Clear()
                         lText = CO_txtSearchCode.Text
                         lPos = CO_txtSearchCode.SelectionStart
                         fRows = 0
                         While CO_sReader.Read
-                            CO_fSearchList.CO_lstSearchList.Groups.Add(CO_sReader("SORT").ToString.Trim, CO_sReader("SORT").ToString.Trim)
-                            CO_fSearchList.CO_lstSearchList.Items.Add(CO_sReader("SKU").ToString.Trim, CO_sReader("ICON"))
-                            CO_fSearchList.CO_lstSearchList.Items.Item(fRows).Group = CO_fSearchList.CO_lstSearchList.Groups(CO_sReader("SORT"))
-                            CO_fSearchList.CO_lstSearchList.Items(fRows).SubItems.Add(CO_sReader("PROJECT").ToString.Trim)
-                            CO_fSearchList.CO_lstSearchList.Items(fRows).SubItems.Add(CO_sReader("Qty Per").ToString.Trim)
+                            CO_fSearchList.lstSearchList.Groups.Add(CO_sReader("SORT").ToString.Trim, CO_sReader("SORT").ToString.Trim)
+                            CO_fSearchList.lstSearchList.Items.Add(CO_sReader("SKU").ToString.Trim, CO_sReader("ICON"))
+                            CO_fSearchList.lstSearchList.Items.Item(fRows).Group = CO_fSearchList.lstSearchList.Groups(CO_sReader("SORT"))
+                            CO_fSearchList.lstSearchList.Items(fRows).SubItems.Add(CO_sReader("PROJECT").ToString.Trim)
+                            CO_fSearchList.lstSearchList.Items(fRows).SubItems.Add(CO_sReader("Qty Per").ToString.Trim)
                             fRows = fRows + 1
                             fDataExists = True
                         End While
                         If fDataExists Then
                             If CO_fSearchList.Visible = False Then CO_fSearchList.Show(Me)
-                            CO_fSearchList.Height = CO_fSearchList.CO_lstSearchList.Height + 25
+                            CO_fSearchList.Height = CO_fSearchList.lstSearchList.Height + 25
                             CO_fSearchList.Left = Me.Left + CO_txtSearchCode.Left + 11
                             CO_fSearchList.Top = Me.Top + CO_txtSearchCode.Top + CO_txtSearchCode.Height + 25
                             Me.Focus()
@@ -155,18 +164,18 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
                             CO_txtSearchCode.SelectionStart = lPos
                             CO_txtSearchCode.Focus()
                         Else
-                            CO_fSearchList.CO_lstSearchList.Items.Clear()
+                            CO_fSearchList.lstSearchList.Items.Clear()
                             CO_fSearchList.Hide()
                         End If
                         CO_sReader.Close()
                     End If
                 Else
                     If CO_txtSearchCode.Text.IndexOf("") = 0 Then
-                        If CO_fSearchList.CO_lstSearchList.Items.Count = 1 Then
-                            CO_txtSearchCode.Text = CO_fSearchList.CO_lstSearchList.Items(0).SubItems.Item(1).Text
+                        If CO_fSearchList.lstSearchList.Items.Count = 1 Then
+                            CO_txtSearchCode.Text = CO_fSearchList.lstSearchList.Items(0).SubItems.Item(1).Text
                         End If
                     End If
-                    If CO_fSearchList.CO_lstSearchList.Items.Count < 3 Then
+                    If CO_fSearchList.lstSearchList.Items.Count < 3 Then
                         Dim fSearchText As String
                         fSearchText = System.Text.RegularExpressions.Regex.Replace(CO_txtSearchCode.Text, "[, ]+", "")
                         If CO_iSOP_Entry Then
@@ -183,7 +192,7 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
                             End If
                         End If
                     End If
-                    CO_fSearchList.CO_lstSearchList.Items.Clear()
+                    CO_fSearchList.lstSearchList.Items.Clear()
                     CO_fSearchList.Hide()
 
                     CO_fSearchList.Close()

@@ -9,7 +9,7 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
     ''' Field initializers run before the constructor body, so the search list form exists before
     ''' CO_InitializeComponent runs.
     ''' </summary>
-    Private CO_fSearchList As CO_advTitaniumGP_frmSearchList = New A.CO_advTitaniumGP_frmSearchList
+    Private CO_fSearchList As daltaDex.frmSearchList = New daltaDex.frmSearchList
 
     Private CO_fSearchCode As String
     Private CO_sCmd As New System.Data.SqlClient.SqlCommand

@@ -187,7 +187,7 @@ Public Class CO_advTitaniumGP_frmNextID
             Dim CO_Param6 As SqlParameter = CO_SqlCommand.Parameters.AddWithValue("@bUseClass", CO_chkByClass.Checked)
             Dim CO_Param7 As SqlParameter = CO_SqlCommand.Parameters.AddWithValue("@sClass", CO_tClass.Text)
             Dim CO_Param9 As SqlParameter = CO_SqlCommand.Parameters.AddWithValue("@bAgainst", CO_chkAgainst.Checked)
-            Dim CO_Param10 As SqlParameter = CO_SqlCommand.Parameters.Add("@nNextID", SqlDbType.Numeric, 20, "")
+            Dim CO_Param10 As SqlParameter = CO_SqlCommand.Parameters.Add("@nNextID", SqlDbType.Decimal, 20, "")
             CO_Param10.Direction = ParameterDirection.Output
             CO_SqlCommand.CommandTimeout = 0
             Dim nRows As Integer = CO_SqlCommand.ExecuteNonQuery()

@@ -12,7 +12,7 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
         Try
             CO_DebugWindow(CO_from_ & Me.Name, CO_sub_ & "CO_ReviewTGPInstall")
 
-            ok = CO_sConnOpen(True)
+            CO_sConnOpen(True)
             sqlCmd = New SqlClient.SqlCommand
 
             With Me

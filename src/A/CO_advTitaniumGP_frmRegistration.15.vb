@@ -1,3 +1,5 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 Imports Microsoft.Dexterity.Applications
 Imports Microsoft.Dexterity.Shell
 Imports System.Data.SqlClient

@@ -1,3 +1,5 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 Imports Microsoft.Win32
 Imports System.Drawing.Printing
 Imports System

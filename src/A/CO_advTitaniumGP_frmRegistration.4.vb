@@ -1,5 +1,7 @@
 Option Strict Off
 Option Explicit On
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 
 Imports System.Security.Cryptography
 
@@ -90,7 +92,7 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
             End If
 
         Catch ex As Exception
-            CO_advMessage("Startup error: " & ex.Message, , , , , System.Drawing.Color.Red)
+            CO_advMessage("Startup error: " & ex.Message, "", , , , System.Drawing.Color.Red)
 
 
         End Try

@@ -1,4 +1,6 @@
 Option Compare Text
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 
 Namespace A
     Partial Class CO_advTitaniumGP_frmRegistration

@@ -1,3 +1,5 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 Imports Microsoft.Dexterity.Bridge
 Imports Microsoft.Dexterity.Shell
 Imports Microsoft.Dexterity.Applications

@@ -97,7 +97,7 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
     ''' licence object therefore exists before any control does, and an exception thrown from
     ''' CO_CreateLicenseObject aborts construction of the whole form.
     ''' </summary>
-    Private CO_license As LicenseObject = CO_advTitaniumGP_TitaniumGP.CO_CreateLicenseObject()
+    Private CO_license As CO_TGPADVLicense = CO_advTitaniumGP_TitaniumGP.CO_CreateLicenseObject()
     Private CO_sSite As String
     Private CO_ConfirmationNo As String
     ''' <summary>

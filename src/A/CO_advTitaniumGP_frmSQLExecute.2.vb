@@ -22,7 +22,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             Return va
         Catch ex As System.Exception
             ' Report the error, then rethrow so the caller still sees the failure.
-            TGPResources.CO_Errors.CO_SendError(ex, Me, ln, CO_FixLabel, i, va)
+            ErrorReporter.ReportException(ex, Me, ln, CO_FixLabel, i, va)
             Throw
         End Try
     End Function
@@ -43,7 +43,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             Catch ex2
             End Try
         Catch ex As System.Exception
-            TGPResources.CO_Errors.CO_SendError(ex, Me, sender, e, ex2)
+            ErrorReporter.ReportException(ex, Me, sender, e, ex2)
             Throw
         End Try
     End Sub
@@ -55,7 +55,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                      Handles CO_btnEditName.Click
         Try
         Catch ex As System.Exception
-            TGPResources.CO_Errors.CO_SendError(ex, Me, sender, e)
+            ErrorReporter.ReportException(ex, Me, sender, e)
             Throw
         End Try
     End Sub

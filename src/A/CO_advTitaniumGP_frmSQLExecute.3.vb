@@ -1,3 +1,4 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Partial Public Class CO_advTitaniumGP_frmSQLExecute
     Inherits Microsoft.Dexterity.Shell.DexUIForm
@@ -20,7 +21,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
         ' Populate Output Parameters values at runtime 
         ' For Formating not preserve the paramters value.
-        CO_ShowParameters(CO_txtSPName.Text, CO_Panel2)
+        CO_ShowParameters(CO_txtSPName.Text, CO_Panel2, "View")
 
         Try
 
@@ -297,7 +298,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                 CO_sTransaction.Rollback()
                 CO_iRollback = True
             Catch rlex As Exception
-                CO_advMessage("Error during CO_sTransaction.Rollback(). " & rlex.Message & vbCrLf & vbCrLf & CO_sMessage, , Nothing, Nothing)
+                CO_advMessage("Error during CO_sTransaction.Rollback(). " & rlex.Message & vbCrLf & vbCrLf & CO_sMessage, "", Nothing, Nothing)
             End Try
 
             CO_tmrSQLExec.Enabled = False
@@ -357,13 +358,13 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                 CO_sTransaction.Rollback()
                 CO_iRollback = True
             Catch rlex As Exception
-                CO_advMessage("Error during CO_sTransaction.Rollback(). " & rlex.Message & vbCrLf & vbCrLf & CO_sMessage, , Nothing, Nothing)
+                CO_advMessage("Error during CO_sTransaction.Rollback(). " & rlex.Message & vbCrLf & vbCrLf & CO_sMessage, "", Nothing, Nothing)
             End Try
 
             CO_SPProcessCompleted = True
             CO_tmrSQLExec.Enabled = False
 
-            CO_advMessage("The following SQL error occurred during your SP execution - " & vbCrLf & ex.Message)
+            CO_advMessage("The following SQL error occurred during your SP execution - " & vbCrLf & ex.Message, "")
             CO_advLogging("SPExec", CO_txtSPName.Text.Trim & " Execute StoredProcedure", CO_sParamValues, ex.Message)
         Finally
 

@@ -14,7 +14,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             ' Cancel has no effect when nothing is executing, so a late cancel is not an error.
             CO_sCmd.Cancel()
         Catch ex As Exception
-            ExceptionReporter.ReportException(ex, Me)
+            ErrorReporter.ReportException(ex, Me)
             ' Plain Throw keeps the original stack trace.
             Throw
         End Try
@@ -23,7 +23,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
     Private Sub CO_tmrSQLExec_Tick(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tmrSQLExec.Tick
         Try
         Catch ex As Exception
-            ExceptionReporter.ReportEventException(ex, Me, e, g)
+            ErrorReporter.ReportException(ex, Me, e, g)
             Throw
         End Try
     End Sub

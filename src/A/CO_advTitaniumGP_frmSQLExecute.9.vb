@@ -1,3 +1,4 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
 Imports Excel = Microsoft.Office.Interop.Excel
 Namespace A
 Partial Public Class CO_advTitaniumGP_frmSQLExecute
@@ -18,7 +19,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             Else
             End If
 
-            Dim bResult As Boolean = CO_advMessage(g.Exception.Message, "Invalid Data", vbOKOnly, eAcknowledge.OK, "", Nothing)
+            Dim bResult As Boolean = CO_advMessage(g.Exception.Message, "Invalid Data", vbOKOnly, MsgBoxResult.Ok, "", Nothing)
             g.Cancel = True
 
         Catch ex As System.Exception

@@ -1,3 +1,5 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 Imports Vb = Microsoft.VisualBasic
 Imports System
 Imports System.Data

@@ -63,7 +63,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
     Public Sub New()
 
         ' This call is required by the designer.
-        InitializeComponent()
+        CO_InitializeComponent()
 
         ' Add any initialization after the InitializeComponent() call.
 

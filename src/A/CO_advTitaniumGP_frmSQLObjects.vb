@@ -1,4 +1,5 @@
 Option Explicit On
+Imports A.CO_advTitaniumGP_TitaniumGP
 Imports System.Data.SqlClient
 
 Namespace A

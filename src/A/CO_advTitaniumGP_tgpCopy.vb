@@ -13,7 +13,7 @@ Public Class CO_advTitaniumGP_tgpCopy
     ''' <summary>
     ''' This receives the rectangle of the window most recently looked up, shared by every call.
     ''' </summary>
-    Public Shared CO_r As CO_advTitaniumGP_TitaniumGP.cc
+    Public Shared CO_r As CO_advTitaniumGP_TitaniumGP.CO_RECT
 
     'GL Transaction
     Public Shared Sub CO_JEGridView(ByVal sender As Object, ByVal e As System.EventArgs)

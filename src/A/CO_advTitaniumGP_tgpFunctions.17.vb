@@ -144,7 +144,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
     ''' Returns True when the user must be barred. Any error from the session, such as a missing
     ''' session or site variable lookup, is rethrown to the caller.
     ''' </summary>
-    Public Shared Function CO_IsExpiredLicense(ByVal CO_iUser As CO_TGPSession) As Boolean
+    Public Shared Function CO_IsExpiredLicense(ByVal CO_iUser As CO_TGPADVLicense) As Boolean
         Dim CO_Return_Scroll As Boolean = Nothing
         Dim CO_sMsgRes As [String] = Nothing
 

@@ -335,7 +335,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
         Const Soundex As String = "A44B"
         Dim LicensesDownloaded As Boolean
-        Dim LicenseObject As CO_clsLicenseXml
+        Dim LicenseObject As CO_TGPADVLicense
         Dim LatestLicense As String
         Dim Licenses As String
         Dim cLicenseDownloadUrl As String
@@ -355,7 +355,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             xInstruction = ""
             xmlDoc = New XmlDocument
             LicensesDownloaded = True
-            LicenseObject = New CO_clsLicenseXml
+            LicenseObject = New CO_TGPADVLicense
             CO_DownloadLicensesFromTitaniumGP = ""
 
             Try

@@ -76,8 +76,8 @@ Public Class CO_advTitaniumGP_tgpRegistration
       lo_ByteK1 = lo_ByteK1 Xor lo_ByteB
       lo_ByteK2 = lo_ByteK2 Xor lo_ByteA
 
-      lo_ChrA = Chr$(lo_ByteK1)
-      lo_ChrB = Chr$(lo_ByteK2)
+      lo_ChrA = Chr(lo_ByteK1)
+      lo_ChrB = Chr(lo_ByteK2)
       lo_DigB = Mid$(lo_DigB, 1, Len(lo_DigB) - 2)
       lo_DigB = lo_DigB + lo_ChrB + lo_ChrA
 
@@ -244,7 +244,7 @@ Public Class CO_advTitaniumGP_tgpRegistration
       For lo_Actual = 1 To Len(ip_HexStr)
         lo_Pair = Mid$(ip_HexStr, lo_Actual, 2)
         lo_Byte = Val("&H" & lo_Pair)
-        lo_Char = Chr$(lo_Byte)
+        lo_Char = Chr(lo_Byte)
         lo_RetStr = lo_RetStr & lo_Char
       Next
       CO_HexStrToBinStr = lo_RetStr
@@ -290,7 +290,7 @@ Public Class CO_advTitaniumGP_tgpRegistration
 
 
         lo_Switch = (lo_Switch Or lo_ChrIn)
-        lo_TstC = Chr$((lo_Switch))
+        lo_TstC = Chr((lo_Switch))
         lo_DecStr = lo_DecStr & lo_TstC
       Next lo_Actual
 
@@ -345,13 +345,13 @@ Public Class CO_advTitaniumGP_tgpRegistration
               lo_RetStr = ""
             Else
               lo_CByte = (lo_CByte Or lo_EByte)
-              lo_RetStr = lo_RetStr & Chr$((lo_CByte))
+              lo_RetStr = lo_RetStr & Chr((lo_CByte))
               lo_CByte = lo_OByte
             End If
           Next
           'mask last char and add
           lo_CByte = lo_CByte Or (lo_EByte And (Not lo_Mask))
-          lo_RetStr = lo_RetStr & Chr$((lo_CByte))
+          lo_RetStr = lo_RetStr & Chr((lo_CByte))
         End If
       Else
         lo_RetStr = ""
@@ -456,11 +456,11 @@ Public Class CO_advTitaniumGP_tgpRegistration
               lo_WkInt = (lo_OByte Or lo_CByte)
               lo_CByte = lo_EByte
 
-              lo_RetStr = Chr$(lo_WkInt) & lo_RetStr
+              lo_RetStr = Chr(lo_WkInt) & lo_RetStr
             End If
           Next
 
-          lo_RetStr = Chr$(lo_CByte) & lo_RetStr
+          lo_RetStr = Chr(lo_CByte) & lo_RetStr
 
         End If
       Else

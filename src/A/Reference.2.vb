@@ -6,7 +6,7 @@ Namespace A
     ''' </summary>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
      System.Diagnostics.DebuggerStepThroughAttribute()>  _
-    Public Class CO_advTitaniumGP_TGPLicenseCheckSoapClient
+    Friend Class CO_advTitaniumGP_TGPLicenseCheckSoapClient
         Inherits System.ServiceModel.ClientBase(Of daltaDex.TGPLicenseCheckSoap)
         Implements daltaDex.TGPLicenseCheckSoap
 
@@ -350,7 +350,7 @@ Namespace A
     ''' </summary>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
      System.Diagnostics.DebuggerStepThroughAttribute()>  _
-    Public Class CO_advTitaniumGP_CreateSubscriptionSoapClient
+    Friend Class CO_advTitaniumGP_CreateSubscriptionSoapClient
         Inherits System.ServiceModel.ClientBase(Of daltaDex.CreateSubscriptionSoap)
         Implements daltaDex.CreateSubscriptionSoap
 

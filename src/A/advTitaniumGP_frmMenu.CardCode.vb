@@ -10,6 +10,9 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
 #Region "Card Level Window / Form Control Objects"
 
     'Card Level Window / Form Control Objects
+    ' The placeholder the search box shows while it is empty and unfocused (CO_txtSearchCode_LostFocus).
+    Private Const SearchText As String = "Type something to find the relevant window"
+    Private Const Not_WaterMark As Boolean = True
 #End Region
 #End Region
 

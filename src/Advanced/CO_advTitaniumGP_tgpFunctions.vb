@@ -27,8 +27,8 @@ Imports Microsoft.Dexterity.Applications.GpDictionary.UndistributedMulticurrency
 Imports Microsoft.Dexterity.Applications.GpDictionary.UoMMaintenanceForm
 Imports Microsoft.Dexterity.Applications.GpDictionary.ZoomInformationWindowForm
 Imports Microsoft.Dexterity.Applications.DynamicsDictionary.SopQuickInvoiceEntryForm
-Namespace Advanced
-Partial Class CO_advTitaniumGP_tgpFunctions
+Namespace A
+Partial Public Class CO_advTitaniumGP_tgpFunctions
     ''' <summary>
     ''' Opens the customer lookup pre-filled with the field text. The sender's Tag must hold at
     ''' least four colon-separated parts: the first three locate the text box, and the fourth is

@@ -34,11 +34,11 @@ Namespace App
                     Dim importStart As DateTime
                     Dim elapsed As TimeSpan
                     Dim worker As New Thread(AddressOf ImportWorker.Instance.Idle)
-                    DictionaryAddIn.WindowBounds.Left = 0
-                    DictionaryAddIn.WindowBounds.Top = 0
-                    DictionaryAddIn.WindowBounds.Right = 0
-                    DictionaryAddIn.WindowBounds.Bottom = 0
-                    DictionaryAddIn.GetWindowRect(DictionaryAddIn.FindWindowByTitle(DictionaryAddIn.MessageKey23), DictionaryAddIn.WindowBounds)
+                    DictionaryAddIn.CurrentBounds.Left = 0
+                    DictionaryAddIn.CurrentBounds.Top = 0
+                    DictionaryAddIn.CurrentBounds.Right = 0
+                    DictionaryAddIn.CurrentBounds.Bottom = 0
+                    DictionaryAddIn.GetWindowRect(DictionaryAddIn.FindWindowByTitle(DictionaryAddIn.MessageKey23), DictionaryAddIn.CurrentBounds)
                     Dim fieldNames(78) As String
                     Dim fieldLengths(78) As Integer
                     Dim fieldTypes(78) As String

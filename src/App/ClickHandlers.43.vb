@@ -76,11 +76,11 @@ Namespace App
             ElseIf DictionaryAddIn.HasErrors And Not DictionaryAddIn.IsProcessing Then
                 Dim UOMmsg As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(126762), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
             Else
-                DictionaryAddIn.WindowBounds.Left = 0
-                DictionaryAddIn.WindowBounds.Top = 0
-                DictionaryAddIn.WindowBounds.Right = 0
-                DictionaryAddIn.WindowBounds.Bottom = 0
-                DictionaryAddIn.GetWindowRect(DictionaryAddIn.FindWindowByTitle(DictionaryAddIn.MessageKey48), DictionaryAddIn.WindowBounds)
+                DictionaryAddIn.CurrentBounds.Left = 0
+                DictionaryAddIn.CurrentBounds.Top = 0
+                DictionaryAddIn.CurrentBounds.Right = 0
+                DictionaryAddIn.CurrentBounds.Bottom = 0
+                DictionaryAddIn.GetWindowRect(DictionaryAddIn.FindWindowByTitle(DictionaryAddIn.MessageKey48), DictionaryAddIn.CurrentBounds)
                 ColName = DictionaryAddIn.TransactionEntryWindow.BatchNumber.Value.ToString().Trim()
                 RowCount = DictionaryAddIn.TransactionEntryWindow.JournalEntry.Value
                 JEtype = DictionaryAddIn.TransactionEntryWindow.LocalIntercompany.Value

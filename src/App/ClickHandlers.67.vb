@@ -14,7 +14,7 @@ Namespace App
             Dim elapsed As TimeSpan
             Dim importSql As String
 
-            Dim progressThread As New Threading.Thread(AddressOf ImportWorker.Instance.Dormant)
+            Dim progressThread As New Threading.Thread(AddressOf ImportWorker.Instance.Idle)
 
             DictionaryAddIn.Importing = False
 

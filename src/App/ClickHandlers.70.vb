@@ -192,7 +192,7 @@ Namespace App
                                     sValidateArg = StringTable.ReadString(113341)
                                     Dim sReturnedID As String = LookupHandlers.LookupValue2(sValidateArg, sTable, "", "", False, False)
                                     If sReturnedID.Trim <> "" Then
-                                        sReturnedID = LookupHandlers.ExtractReturnedId(sReturnedID)
+                                        sReturnedID = LookupHandlers.DecodeValue(sReturnedID)
                                         If sReturnedID.Length > 11 Then
                                             sReturnedID = sReturnedID.Substring(11)
                                         End If

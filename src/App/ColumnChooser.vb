@@ -463,6 +463,11 @@ Friend Class ColumnChooser
 
 End Class
 ''' <summary>
+''' Handler of ColumnChooser.ColumnFiltering.
+''' </summary>
+Friend Delegate Sub ColumnFilterEventHandler(sender As Object, e As ColumnFilterEventArgs)
+
+''' <summary>
 ''' Class for is column additional 
 ''' </summary>
 Friend Class ColumnFilterEventArgs

@@ -269,7 +269,7 @@ Partial Friend Class DictionaryAddIn
         hnd = FindWindowByTitle(StringTable.ReadString(107527))
         Dim success As Boolean
 
-        success = GetWindowRect(hnd, WindowBounds)
+        success = GetWindowRect(hnd, CurrentBounds)
         Dim p As Integer = BringWindowToTop(hnd)
         ' If the host window's rectangle cannot be read, the search form keeps its current
         ' position.
@@ -277,17 +277,17 @@ Partial Friend Class DictionaryAddIn
 
             ' Host windows taller than 450 pixels get a lower offset. For example, top 100 and
             ' height 600 gives Top 500, while top 100 and height 400 gives Top 400.
-            If WindowBounds.GetHeight() > 450 Then
+            If CurrentBounds.GetHeight() > 450 Then
 
-                Notifier.Top = WindowBounds.Top + 400
+                Notifier.Top = CurrentBounds.Top + 400
 
             Else
 
-                Notifier.Top = WindowBounds.Top + 300
+                Notifier.Top = CurrentBounds.Top + 300
 
             End If
 
-            Notifier.Left = WindowBounds.Left + 5
+            Notifier.Left = CurrentBounds.Left + 5
 
         End If
 

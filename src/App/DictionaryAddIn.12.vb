@@ -1,3 +1,4 @@
+Imports GPConnNet
 Imports System.Data.SqlClient
 Imports Microsoft.Dexterity
 Imports Microsoft.Dexterity.Bridge
@@ -7,22 +8,6 @@ Namespace App
 
     Partial Friend Class DictionaryAddIn
         Implements IDexterityAddIn
-
-        Friend Shared Property tmrDelayExtend As Timer
-
-        Friend Shared Property tmrDelayDisplayRecord As Timer
-
-        Friend Shared Property tmrTGPCommand As Timer
-
-        Friend Shared Property tmrDayClose As Timer
-
-        Friend Shared Property tmrDayChange As Timer
-
-        Friend Shared Property tmrTGPCheckUpdates As Timer
-
-        Friend Shared Property tmrPasteProgress As Timer
-
-        Friend Shared Property tmrTurnOn As Timer
 
         Public Shared Sub ShowOptionsForm(sender As Object, e As EventArgs)
 

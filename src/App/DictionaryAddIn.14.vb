@@ -393,7 +393,7 @@ Partial Friend Class DictionaryAddIn
                 ' values of 11 characters or fewer are kept whole.
                 sRetryOption = LookupHandlers.LookupValue2(StringTable.ReadString(113341), CType(pForm, Microsoft.Dexterity.Bridge.DictionaryElement).Name.Trim & sTableSufix, "", "", False, False)
                 If sRetryOption.Trim <> "" Then
-                    sRetryOption = LookupHandlers.NormalizeLookup(sRetryOption)
+                    sRetryOption = LookupHandlers.DecodeValue(sRetryOption)
                     If sRetryOption.Length > 11 Then
                         sRetryOption = sRetryOption.Substring(11)
                     End If

@@ -59,7 +59,7 @@ Namespace App
 
                 script = LookupHandlers.LookupValue2(StringTable.ReadString(113341), settingKey, "", "", False, False)
                 If script.Trim <> "" Then
-                    script = LookupHandlers.ConvertValue(script)
+                    script = LookupHandlers.DecodeValue(script)
                     If script.Length > 11 Then
                         script = script.Substring(11)
                     End If

@@ -5,7 +5,6 @@ Partial Friend Class DictionaryAddIn
 
 
 
-    Public Shared EntryWindow As Microsoft.Dexterity.Applications.DynamicsDictionary.SopEntryForm.SopEntryWindow
 
     Shared Sub HandleFormClosing(ByVal control As Object, ByVal e As System.ComponentModel.CancelEventArgs)
         Try
@@ -212,7 +211,7 @@ Partial Friend Class DictionaryAddIn
 
             ' The windows are recorded before this check, so they stay tracked even when the close
             ' is cancelled.
-            If Not SopInvoiceFormWindow_SetDetails(form, win) Then
+            If Not Validate(form, win) Then
                 e.Cancel = True
                 ' The item number is cleared on the shared EntryWindow, not on win. EntryWindow
                 ' must already be assigned; if it is Nothing, the exception goes to the catch.

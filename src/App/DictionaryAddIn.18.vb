@@ -1,3 +1,4 @@
+Imports GPConnNet
 Imports System.Data.SqlClient
 Imports Microsoft.Dexterity
 Imports Microsoft.Dexterity.Bridge

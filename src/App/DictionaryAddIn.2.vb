@@ -115,164 +115,164 @@ Partial Class DictionaryAddIn
     Private Shared Flag101 As Boolean = False
     Private Shared Flag102 As Boolean = False
     Private Shared Flag103 As Boolean = False
-    Private Shared Choice42 As String = ""
-    Private Shared Choice44 As String = ""
+    Friend Shared Choice42 As String = ""
+    Friend Shared Choice44 As String = ""
     Private Shared Text01 As String = ""
     Private Shared Text02 As String = ""
-    Private Shared Choice48 As String = ""
-    Private Shared MessageKey01 As String = ""
-    Private Shared MessageKey02 As String = ""
+    Friend Shared Choice48 As String = ""
+    Friend Shared MessageKey01 As String = ""
+    Friend Shared MessageKey02 As String = ""
     Private Shared Text03 As String = ""
-    Private Shared MessageKey03 As String = ""
-    Private Shared MessageKey04 As String = ""
-    Private Shared MessageKey05 As String = ""
-    Private Shared MessageKey06 As String = ""
-    Private Shared MessageKey07 As String = ""
-    Private Shared MessageKey08 As String = ""
-    Private Shared MessageKey09 As String = ""
-    Private Shared MessageKey10 As String = ""
+    Friend Shared MessageKey03 As String = ""
+    Friend Shared MessageKey04 As String = ""
+    Friend Shared MessageKey05 As String = ""
+    Friend Shared MessageKey06 As String = ""
+    Friend Shared MessageKey07 As String = ""
+    Friend Shared MessageKey08 As String = ""
+    Friend Shared MessageKey09 As String = ""
+    Friend Shared MessageKey10 As String = ""
     Private Shared Text04 As String = ""
-    Private Shared Choice43 As String = ""
-    Private Shared ScreenTitleSkipB As String = ""
-    Private Shared Choice46 As String = ""
-    Private Shared Choice47 As String = ""
-    Private Shared MessageKey11 As String = ""
-    Private Shared MessageKey12 As String = ""
-    Private Shared MessageKey13 As String = ""
-    Private Shared MessageKey14 As String = ""
+    Friend Shared Choice43 As String = ""
+    Friend Shared ScreenTitleSkipB As String = ""
+    Friend Shared Choice46 As String = ""
+    Friend Shared Choice47 As String = ""
+    Friend Shared MessageKey11 As String = ""
+    Friend Shared MessageKey12 As String = ""
+    Friend Shared MessageKey13 As String = ""
+    Friend Shared MessageKey14 As String = ""
     Private Shared Text05 As String = ""
     Private Shared Text06 As String = ""
     Private Shared Text07 As String = ""
-    Private Shared MessageKey15 As String = ""
+    Friend Shared MessageKey15 As String = ""
     Private Shared Text08 As String = ""
-    Private Shared MessageKey16 As String = ""
-    Private Shared ScreenTitleProcB As String = ""
-    Private Shared ScreenTitleProcC As String = ""
-    Private Shared MessageKey17 As String = ""
-    Private Shared Choice33 As String = ""
-    Private Shared MessageKey18 As String = ""
-    Private Shared MessageKey19 As String = ""
-    Private Shared MessageKey20 As String = ""
-    Private Shared ScreenTitleSkipR As String = ""
-    Private Shared ScreenTitleSkipT As String = ""
-    Private Shared MessageKey21 As String = ""
+    Friend Shared MessageKey16 As String = ""
+    Friend Shared ScreenTitleProcB As String = ""
+    Friend Shared ScreenTitleProcC As String = ""
+    Friend Shared MessageKey17 As String = ""
+    Friend Shared Choice33 As String = ""
+    Friend Shared MessageKey18 As String = ""
+    Friend Shared MessageKey19 As String = ""
+    Friend Shared MessageKey20 As String = ""
+    Friend Shared ScreenTitleSkipR As String = ""
+    Friend Shared ScreenTitleSkipT As String = ""
+    Friend Shared MessageKey21 As String = ""
     Private Shared Text09 As String = ""
     Private Shared Text10 As String = ""
-    Private Shared MessageKey22 As String = ""
-    Private Shared ScreenTitleSkipS As String = ""
-    Private Shared ScreenTitleSkipU As String = ""
-    Private Shared ScreenTitleSkipAh As String = ""
-    Private Shared ScreenTitleSkipAd As String = ""
-    Private Shared ScreenTitleSkipAe As String = ""
-    Private Shared ScreenTitleSkipAi As String = ""
-    Private Shared ScreenTitleSkipAf As String = ""
-    Private Shared ScreenTitleSkipAg As String = ""
-    Private Shared Choice03 As String = ""
-    Private Shared Choice04 As String = ""
-    Private Shared MessageKey23 As String = ""
-    Private Shared MessageKey24 As String = ""
-    Private Shared Choice19 As String = ""
-    Private Shared Choice18 As String = ""
-    Private Shared ScreenTitleSkipAu As String = ""
-    Private Shared MessageKey25 As String = ""
-    Private Shared MessageKey26 As String = ""
-    Private Shared MessageKey27 As String = ""
+    Friend Shared MessageKey22 As String = ""
+    Friend Shared ScreenTitleSkipS As String = ""
+    Friend Shared ScreenTitleSkipU As String = ""
+    Friend Shared ScreenTitleSkipAh As String = ""
+    Friend Shared ScreenTitleSkipAd As String = ""
+    Friend Shared ScreenTitleSkipAe As String = ""
+    Friend Shared ScreenTitleSkipAi As String = ""
+    Friend Shared ScreenTitleSkipAf As String = ""
+    Friend Shared ScreenTitleSkipAg As String = ""
+    Friend Shared Choice03 As String = ""
+    Friend Shared Choice04 As String = ""
+    Friend Shared MessageKey23 As String = ""
+    Friend Shared MessageKey24 As String = ""
+    Friend Shared Choice19 As String = ""
+    Friend Shared Choice18 As String = ""
+    Friend Shared ScreenTitleSkipAu As String = ""
+    Friend Shared MessageKey25 As String = ""
+    Friend Shared MessageKey26 As String = ""
+    Friend Shared MessageKey27 As String = ""
     Private Shared Text11 As String = ""
     Private Shared MessageKey28 As String = ""
-    Private Shared ScreenTitleSkipAp As String = ""
-    Private Shared MessageKey29 As String = ""
-    Private Shared MessageKey30 As String = ""
-    Private Shared MessageKey31 As String = ""
+    Friend Shared ScreenTitleSkipAp As String = ""
+    Friend Shared MessageKey29 As String = ""
+    Friend Shared MessageKey30 As String = ""
+    Friend Shared MessageKey31 As String = ""
     Private Shared Text12 As String = ""
     Private Shared Text13 As String = ""
     Private Shared Text14 As String = ""
-    Private Shared ScreenTitleSkipAq As String = ""
-    Private Shared ScreenTitleSkipAr As String = ""
-    Private Shared Choice32 As String = ""
+    Friend Shared ScreenTitleSkipAq As String = ""
+    Friend Shared ScreenTitleSkipAr As String = ""
+    Friend Shared Choice32 As String = ""
     Private Shared Text15 As String = ""
-    Private Shared MessageKey32 As String = ""
-    Private Shared MessageKey33 As String = ""
-    Private Shared ScreenTitleSkipAt As String = ""
+    Friend Shared MessageKey32 As String = ""
+    Friend Shared MessageKey33 As String = ""
+    Friend Shared ScreenTitleSkipAt As String = ""
     Private Shared Text16 As String = ""
-    Private Shared MessageKey34 As String = ""
-    Private Shared ScreenTitleIndexC As String = ""
-    Private Shared Choice14 As String = ""
-    Private Shared Choice16 As String = ""
-    Private Shared MessageKey35 As String = ""
-    Private Shared MessageKey36 As String = ""
-    Private Shared Choice45 As String = ""
-    Private Shared ScreenTitleSkipBe As String = ""
-    Private Shared ScreenTitleSkipBf As String = ""
-    Private Shared MessageKey37 As String = ""
-    Private Shared MessageKey38 As String = ""
-    Private Shared Choice53 As String = ""
-    Private Shared Choice54 As String = ""
-    Private Shared Choice55 As String = ""
+    Friend Shared MessageKey34 As String = ""
+    Friend Shared ScreenTitleIndexC As String = ""
+    Friend Shared Choice14 As String = ""
+    Friend Shared Choice16 As String = ""
+    Friend Shared MessageKey35 As String = ""
+    Friend Shared MessageKey36 As String = ""
+    Friend Shared Choice45 As String = ""
+    Friend Shared ScreenTitleSkipBe As String = ""
+    Friend Shared ScreenTitleSkipBf As String = ""
+    Friend Shared MessageKey37 As String = ""
+    Friend Shared MessageKey38 As String = ""
+    Friend Shared Choice53 As String = ""
+    Friend Shared Choice54 As String = ""
+    Friend Shared Choice55 As String = ""
     Private Shared Text17 As String = ""
-    Private Shared Choice15 As String = ""
-    Private Shared MessageKey39 As String = ""
-    Private Shared MessageKey40 As String = ""
-    Private Shared Choice50 As String = ""
-    Private Shared MessageKey41 As String = ""
-    Private Shared MessageKey42 As String = ""
+    Friend Shared Choice15 As String = ""
+    Friend Shared MessageKey39 As String = ""
+    Friend Shared MessageKey40 As String = ""
+    Friend Shared Choice50 As String = ""
+    Friend Shared MessageKey41 As String = ""
+    Friend Shared MessageKey42 As String = ""
     Private Shared Text18 As String = ""
     Private Shared Text19 As String = ""
-    Private Shared Choice49 As String = ""
-    Private Shared MessageKey43 As String = ""
-    Private Shared ScreenTitleSkipBn As String = ""
-    Private Shared MessageKey44 As String = ""
-    Private Shared MessageKey45 As String = ""
+    Friend Shared Choice49 As String = ""
+    Friend Shared MessageKey43 As String = ""
+    Friend Shared ScreenTitleSkipBn As String = ""
+    Friend Shared MessageKey44 As String = ""
+    Friend Shared MessageKey45 As String = ""
     Private Shared Text20 As String = ""
-    Private Shared MessageKey46 As String = ""
+    Friend Shared MessageKey46 As String = ""
     Private Shared Text21 As String = ""
-    Private Shared MessageKey47 As String = ""
-    Private Shared MessageKey48 As String = ""
-    Private Shared Choice05 As String = ""
+    Friend Shared MessageKey47 As String = ""
+    Friend Shared MessageKey48 As String = ""
+    Friend Shared Choice05 As String = ""
     Private Shared Text22 As String = ""
-    Private Shared ScreenTitleMain As String = ""
-    Private Shared MessageKey49 As String = ""
-    Private Shared MessageKey50 As String = ""
-    Private Shared MessageKey51 As String = ""
+    Friend Shared ScreenTitleMain As String = ""
+    Friend Shared MessageKey49 As String = ""
+    Friend Shared MessageKey50 As String = ""
+    Friend Shared MessageKey51 As String = ""
     Private Shared Text23 As String = ""
-    Private Shared ScreenTitleSkipC As String = ""
+    Friend Shared ScreenTitleSkipC As String = ""
     Private Shared Text24 As String = ""
     Private Shared Text25 As String = ""
     Private Shared Text26 As String = ""
     Private Shared Text27 As String = ""
     Private Shared Text28 As String = ""
-    Private Shared MessageKey52 As String = ""
+    Friend Shared MessageKey52 As String = ""
     Private Shared Text29 As String = ""
     Private Shared Text30 As String = ""
     Private Shared Text31 As String = ""
     Private Shared Text32 As String = ""
     Private Shared Text33 As String = ""
-    Private Shared ScreenTitleSkipAm As String = ""
-    Private Shared ScreenTitleSkipAn As String = ""
-    Private Shared ScreenTitleSkipAo As String = ""
-    Private Shared ScreenTitleSkipAk As String = ""
-    Private Shared ScreenTitleSkipAj As String = ""
-    Private Shared ScreenTitleSkipAl As String = ""
+    Friend Shared ScreenTitleSkipAm As String = ""
+    Friend Shared ScreenTitleSkipAn As String = ""
+    Friend Shared ScreenTitleSkipAo As String = ""
+    Friend Shared ScreenTitleSkipAk As String = ""
+    Friend Shared ScreenTitleSkipAj As String = ""
+    Friend Shared ScreenTitleSkipAl As String = ""
     Private Shared Text34 As String = ""
     Private Shared Text35 As String = ""
-    Private Shared Choice06 As String = ""
-    Private Shared Choice57 As String = ""
-    Private Shared Choice56 As String = ""
+    Friend Shared Choice06 As String = ""
+    Friend Shared Choice57 As String = ""
+    Friend Shared Choice56 As String = ""
     Private Shared Text36 As String = ""
     Private Shared AmountValue As Decimal = 0D
-    Private Shared HasErrors As Boolean = False
+    Friend Shared HasErrors As Boolean = False
     Private Shared Switch01 As Boolean = False
-    Private Shared Initialized As Boolean = False
+    Friend Shared Initialized As Boolean = False
     Private Shared Switch02 As Boolean = False
     Private Shared Number01 As Integer = 0
-    Private Shared _sessionLocked As Boolean = False
-    Private Shared IsDailyReportEnabled As Boolean = False
-    Private Shared IsAdminBypass As Boolean = False
+    Friend Shared _sessionLocked As Boolean = False
+    Friend Shared IsDailyReportEnabled As Boolean = False
+    Friend Shared IsAdminBypass As Boolean = False
     Private Shared Value01 As String = ""
-    Private Shared IsDebugMode As Boolean = False
-    Private Shared _isSiteLicensed As Boolean = False
-    Private Shared _userLoggedOn As Boolean = False
-    Private Shared Connected As Boolean = False
-    Private Shared UseDexWarnings As Boolean = False
+    Friend Shared IsDebugMode As Boolean = False
+    Friend Shared _isSiteLicensed As Boolean = False
+    Friend Shared _userLoggedOn As Boolean = False
+    Friend Shared Connected As Boolean = False
+    Friend Shared UseDexWarnings As Boolean = False
     ''' <summary>
     ''' Switch03 starts True, unlike most switches here. The others that start True are UseFlatTabs,
     ''' Switch04, Switch07, Switch15 and Switch19.
@@ -284,15 +284,15 @@ Partial Class DictionaryAddIn
     ''' </summary>
     Private Shared FormSettingsList As New List(Of FormSettings)
     Private Shared Value02 As String = ""
-    Private Shared IsAuthenticated As Boolean = False
-    Private Shared UseFlatTabs As Boolean = True
+    Friend Shared IsAuthenticated As Boolean = False
+    Friend Shared UseFlatTabs As Boolean = True
     ''' <summary>
     ''' This and every other initializer that calls StringTable.ReadString, CDate, New Version or
     ''' ConvertSetting runs once, inside the shared type initializer. An exception in any of them
     ''' surfaces as TypeInitializationException. After that, every access to any shared member of
     ''' the class throws the same way for the life of the AppDomain.
     ''' </summary>
-    Private Shared ServerName2 As String = StringTable.ReadString(92900)
+    Friend Shared ServerName2 As String = StringTable.ReadString(92900)
     ''' <summary>
     ''' Now.ToString is evaluated once, when the type initializes, and is formatted with the current
     ''' thread's culture. This text keeps that moment and that format and does not follow the clock
@@ -304,14 +304,14 @@ Partial Class DictionaryAddIn
     ''' any later call.
     ''' </summary>
     Private Shared StartTime As Date = Now
-    Private Shared SelectedAccountNumber As String = ""
-    Private Shared Tab2 As String = ""
-    Private Shared Space2 As String = ""
+    Friend Shared SelectedAccountNumber As String = ""
+    Friend Shared Tab2 As String = ""
+    Friend Shared Space2 As String = ""
     Private Shared VersionValue As New Version(StringTable.ReadString(124046))
     Private Shared Value04 As String = ""
     Private Shared Value05 As String = StringTable.ReadString(11207)
     Private Shared Value06 As String = ""
-    Private Shared IsCloseSucceeded As Boolean = False
+    Friend Shared IsCloseSucceeded As Boolean = False
     Private Shared Number02 As Integer = -1
     Private Shared Value07 As String = ""
     Private Shared Value08 As String = ""
@@ -325,8 +325,8 @@ Partial Class DictionaryAddIn
     Private Shared Switch04 As Boolean = True
     Private Shared Switch05 As Boolean = False
     Private Shared Switch06 As Boolean = False
-    Private Shared IsStopping As Boolean = False
-    Private Shared CurrentUser As Integer = 0
+    Friend Shared IsStopping As Boolean = False
+    Friend Shared CurrentUser As Integer = 0
     ''' <summary>
     ''' CDate parses with the current culture, so the same string can give a different date, or
     ''' throw, under other regional settings. _lastCheckDate, LastRunTime, DayStartTime, DayEndTime
@@ -338,10 +338,10 @@ Partial Class DictionaryAddIn
     ''' Today is read once, with no time part, during type initialization. It does not change when
     ''' the date rolls over unless something assigns it again.
     ''' </summary>
-    Private Shared BaseDate As Date = Today
-    Private Shared UseLocalSettings As Boolean = False
+    Friend Shared BaseDate As Date = Today
+    Friend Shared UseLocalSettings As Boolean = False
     Private Shared Switch07 As Boolean = True
-    Private Shared Importing As Boolean = False
+    Friend Shared Importing As Boolean = False
     Private Shared Switch08 As Boolean = False
     Private Shared Switch09 As Boolean = False
     Private Shared Switch10 As Boolean = False
@@ -352,13 +352,13 @@ Partial Class DictionaryAddIn
     Private Shared Switch15 As Boolean = True
     Private Shared Switch16 As Boolean = False
     Private Shared Switch17 As Boolean = False
-    Private Shared SiteMatches As Boolean = False
+    Friend Shared SiteMatches As Boolean = False
     Private Shared Switch18 As Boolean = False
     ''' <summary>
     ''' Read as milliseconds, 60000 is one minute; read as seconds, it is 16 hours 40 minutes.
     ''' SqlCommand.CommandTimeout is measured in seconds.
     ''' </summary>
-    Private Shared CommandTimeoutSeconds As Integer = 60000
+    Friend Shared CommandTimeoutSeconds As Integer = 60000
     ''' <summary>
     ''' Read as milliseconds, 600000 is ten minutes, ten times the value above.
     ''' </summary>
@@ -367,28 +367,28 @@ Partial Class DictionaryAddIn
     Private Shared Value13 As String = ""
     Private Shared Value14 As String = ""
     Private Shared Value15 As String = ""
-    Private Shared AuditEnabled As Boolean = False
+    Friend Shared AuditEnabled As Boolean = False
     Private Shared Switch19 As Boolean = True
-    Private Shared ShowErrorMessages As Boolean = False
-    Private Shared LastRunTime As Date = CDate(StringTable.ReadString(95327))
+    Friend Shared ShowErrorMessages As Boolean = False
+    Friend Shared LastRunTime As Date = CDate(StringTable.ReadString(95327))
     Private Shared Value16 As String = StringTable.ReadString(126738)
-    Private Shared IsProcessing As Boolean = False
+    Friend Shared IsProcessing As Boolean = False
     Private Shared Switch20 As Boolean = False
-    Private Shared ProductName As String = ""
+    Friend Shared ProductName As String = ""
     Private Shared Switch21 As Boolean = False
     Private Shared Value17 As String = ""
     Private Shared Number04 As Integer = 0
-    Private Shared LookupResult As String = ""
+    Friend Shared LookupResult As String = ""
     Private Shared Switch22 As Boolean = False
-    Private Shared FixedAssetsEnabled As Boolean = False
+    Friend Shared FixedAssetsEnabled As Boolean = False
     Private Shared Switch23 As Boolean = False
-    Private Shared CustomerNotesEnabled As Boolean = False
+    Friend Shared CustomerNotesEnabled As Boolean = False
     Private Shared Switch24 As Boolean = False
-    Private Shared AnalyticalAccountingEnabled As Boolean = False
-    Private Shared FieldServiceEnabled As Boolean = False
-    Private Shared PrePaymentEnabled As Boolean = False
+    Friend Shared AnalyticalAccountingEnabled As Boolean = False
+    Friend Shared FieldServiceEnabled As Boolean = False
+    Friend Shared PrePaymentEnabled As Boolean = False
     Private Shared Switch25 As Boolean = False
-    Private Shared FlagsMenuEnabled As Boolean = False
+    Friend Shared FlagsMenuEnabled As Boolean = False
     Private Shared ShowGreenFlag As Boolean = False
     Private Shared Number05 As Integer = 0
     Private Shared Value18 As String = StringTable.ReadString(126747)
@@ -401,11 +401,11 @@ Partial Class DictionaryAddIn
     Private Shared IsDayCloseEnabled As Boolean = False
     Private Shared IsAlwaysCheck As Boolean = False
     Private Shared IsAutoLogoffEnabled As Boolean = False
-    Private Shared FlagsSuppressed As Boolean = False
-    Private Shared BypassTriggers As Boolean = False
-    Private Shared ExecutablePath As String = ""
+    Friend Shared FlagsSuppressed As Boolean = False
+    Friend Shared BypassTriggers As Boolean = False
+    Friend Shared ExecutablePath As String = ""
     Private Shared Value19 As String = ""
-    Private Shared GrantFileAccess As Boolean = False
+    Friend Shared GrantFileAccess As Boolean = False
     ''' <summary>
     ''' Each TripleDESCryptoServiceProvider creates its own random Key and IV when constructed. The
     ''' three therefore start with different keys, and with new ones on every process start. Data
@@ -431,7 +431,7 @@ Partial Class DictionaryAddIn
     ''' set. If it is still visible when the process ends, it can remain in the tray until the
     ''' pointer passes over it.
     ''' </summary>
-    Private Shared TrayIcon As New NotifyIcon
+    Friend Shared TrayIcon As New NotifyIcon
     Private Shared TrayMenu As New ContextMenuStrip
     Private Shared UiRefreshInterval As String = ConvertSetting(StringTable.ReadString(107527))
     ''' <summary>
@@ -440,7 +440,7 @@ Partial Class DictionaryAddIn
     Private Shared WindowHandle As IntPtr = 0
     Private Shared Switch27 As Boolean = False
     Private Shared SchemaChecked As Integer = -1
-    Private Shared IsReloading As Boolean = False
+    Friend Shared IsReloading As Boolean = False
     Private Shared Switch28 As Boolean = False
     Private Shared ReloadPending As Boolean = False
     ''' <summary>
@@ -448,63 +448,55 @@ Partial Class DictionaryAddIn
     ''' it. Ticks arrive only while that thread pumps messages, and a slow Tick handler holds up
     ''' that thread's UI. Each of these timers starts disabled, with the default Interval of 100 ms.
     ''' </summary>
-    Private Shared tmrDelayExtend As New System.Windows.Forms.Timer
-    Private Shared tmrDelayDisplayRecord As New System.Windows.Forms.Timer
-    Private Shared tmrTGPCommand As New System.Windows.Forms.Timer
-    Private Shared tmrDayClose As New System.Windows.Forms.Timer
-    Private Shared tmrDayChange As New System.Windows.Forms.Timer
-    Private Shared tmrTGPCheckUpdates As New System.Windows.Forms.Timer
-    Private Shared tmrPasteProgress As New System.Windows.Forms.Timer
-    Private Shared tmrTurnOn As New System.Windows.Forms.Timer
     Private Shared Value22 As String = ""
     Private Shared Value23 As String = ""
-    Private Shared ClientName As String = ""
-    Private Shared UserName As String = ""
-    Private Shared DatabaseName As String = ""
-    Private Shared CompanyId As Integer = 0
-    Private Shared SiteName As String = ""
+    Friend Shared ClientName As String = ""
+    Friend Shared UserName As String = ""
+    Friend Shared DatabaseName As String = ""
+    Friend Shared CompanyId As Integer = 0
+    Friend Shared SiteName As String = ""
     Private Shared Value24 As String = ""
     Private Shared Value25 As String = ""
     Private Shared SqlServer As String = ""
-    Private Shared ServerName As String = ""
+    Friend Shared ServerName As String = ""
     Private Shared Password As String = ""
     Private Shared Value26 As String = ""
-    Private Shared UserDate As Date = CDate(StringTable.ReadString(95327))
-    Private Shared CompanyName As String = ""
+    Friend Shared UserDate As Date = CDate(StringTable.ReadString(95327))
+    Friend Shared CompanyName As String = ""
     ''' <summary>
     ''' The FlagBit fields are declared out of numeric order, with 7 and 9 before 6 and 8. All of
     ''' them start False, so their order has no effect.
     ''' </summary>
-    Private Shared FlagBit0 As Boolean = False
+    Friend Shared FlagBit0 As Boolean = False
     Private Shared Switch29 As Boolean = False
-    Private Shared FlagBit1 As Boolean = False
-    Private Shared FlagBit2 As Boolean = False
-    Private Shared FlagBit3 As Boolean = False
-    Private Shared FlagBit4 As Boolean = False
-    Private Shared FlagBit5 As Boolean = False
-    Private Shared FlagBit7 As Boolean = False
-    Private Shared FlagBit9 As Boolean = False
-    Private Shared FlagBit6 As Boolean = False
-    Private Shared FlagBit8 As Boolean = False
-    Private Shared FlagBit10 As Boolean = False
-    Private Shared FlagBit11 As Boolean = False
-    Private Shared FlagBit12 As Boolean = False
-    Private Shared FlagBit13 As Boolean = False
-    Private Shared FlagBit14 As Boolean = False
+    Friend Shared FlagBit1 As Boolean = False
+    Friend Shared FlagBit2 As Boolean = False
+    Friend Shared FlagBit3 As Boolean = False
+    Friend Shared FlagBit4 As Boolean = False
+    Friend Shared FlagBit5 As Boolean = False
+    Friend Shared FlagBit7 As Boolean = False
+    Friend Shared FlagBit9 As Boolean = False
+    Friend Shared FlagBit6 As Boolean = False
+    Friend Shared FlagBit8 As Boolean = False
+    Friend Shared FlagBit10 As Boolean = False
+    Friend Shared FlagBit11 As Boolean = False
+    Friend Shared FlagBit12 As Boolean = False
+    Friend Shared FlagBit13 As Boolean = False
+    Friend Shared FlagBit14 As Boolean = False
     Private Shared FlagBit15 As Boolean = False
-    Private Shared CanAddMenuHandlers As Boolean = False
+    Friend Shared CanAddMenuHandlers As Boolean = False
     Private Shared Switch30 As Boolean = False
-    Private Shared DeferredFlag As Boolean = False
-    Private Shared LookupMenuEnabled As Boolean = False
+    Friend Shared DeferredFlag As Boolean = False
+    Friend Shared LookupMenuEnabled As Boolean = False
     Private Shared Switch31 As Boolean = False
     Private Shared Switch32 As Boolean = False
     Private Shared Switch33 As Boolean = False
     Private Shared Switch34 As Boolean = False
     Private Shared Switch35 As Boolean = False
-    Private Shared IsEnabled As Boolean = False
+    Friend Shared IsEnabled As Boolean = False
     Private Shared Switch36 As Boolean = False
-    Private Shared DynamicTabEnabled As Boolean = False
-    Private Shared FlagsRoleAllowed As Boolean = False
+    Friend Shared DynamicTabEnabled As Boolean = False
+    Friend Shared FlagsRoleAllowed As Boolean = False
     Private Shared Feature001 As Boolean = False
     Private Shared Feature002 As Boolean = False
     Private Shared Feature003 As Boolean = False
@@ -636,16 +628,16 @@ Partial Class DictionaryAddIn
     ''' MARS, a connection runs only one command or open reader at a time, so overlapping work
     ''' cannot share a single one of these.
     ''' </summary>
-    Private Shared Connection As New SqlClient.SqlConnection
-    Private Shared ReportConnection As New SqlClient.SqlConnection
-    Private Shared AuxConnection As New SqlClient.SqlConnection
-    Private Shared FourthConnection As New SqlClient.SqlConnection
+    Friend Shared Connection As New SqlClient.SqlConnection
+    Friend Shared ReportConnection As New SqlClient.SqlConnection
+    Friend Shared AuxConnection As New SqlClient.SqlConnection
+    Friend Shared FourthConnection As New SqlClient.SqlConnection
     ''' <summary>
     ''' ViewerForm and CompaniesForm are single shared instances, built during type initialization.
     ''' A form shown with Show and then closed is disposed, and showing that same instance again
     ''' throws ObjectDisposedException. A form shown with ShowDialog is not disposed when it closes.
     ''' </summary>
-    Private Shared ViewerForm As New LicenseForm
+    Friend Shared ViewerForm As New LicenseForm
     Private Shared CompaniesForm As New GenerateCompaniesForm
     ''' <summary>
     ''' Fields declared without an As clause are typed Object, which also requires Option Strict
@@ -653,226 +645,48 @@ Partial Class DictionaryAddIn
     ''' so a misspelt form, window or scroll name still compiles and fails only when that line first
     ''' runs.
     ''' </summary>
-    Private Shared CommandSystemForm = Forms.CommandSystem
-    Private Shared MainMenuForm = Forms.MainMenu
-    Private Shared CommandSbmForm = Forms.CommandSbm
-    Private Shared LoginForm = Forms.Login
     ''' <summary>
     ''' LoginForm must stay declared above this line. Shared field initializers run in textual
     ''' order, so if the two were swapped, LoginForm would still be Nothing here and the late-bound
     ''' .Login access would throw while the type initializes. The same holds for every window,
     ''' preview and scroll below that reads an earlier field.
     ''' </summary>
-    Private Shared LoginWindow = LoginForm.Login
     ''' <summary>
     ''' AsiExplorerForm is taken from SmartList.Forms, not from the Dynamics Forms used by the
     ''' fields around it.
     ''' </summary>
-    Private Shared AsiExplorerForm = SmartList.Forms.AsiExplorer
     ''' <summary>
     ''' RegisteredForms and RegisteredElements are shared for the AppDomain. Anything added stays
     ''' referenced until it is removed, and the lists share the single-writer rule of List(Of T).
     ''' </summary>
     Private Shared RegisteredForms As New List(Of DictionaryForm)
     Private Shared RegisteredElements As New List(Of DictionaryElement)
-    Private Shared SopInquiryForm = Forms.SopInquiry
-    Private Shared IvReconcileForm = Forms.IvReconcile
-    Private Shared IvReconcileWindow = IvReconcileForm.IvReconcile
-    Private Shared SyCompanyOptionsForm = Forms.SyCompanyOptions
-    Private Shared SyCompanyOptionsWindow = SyCompanyOptionsForm.SyCompanyOptions
-    Private Shared CoINetAddrsEntryForm = Forms.CoINetAddrsEntry
-    Private Shared InternetAddressesWindow = CoINetAddrsEntryForm.InternetAddresses
-    Private Shared AboutBoxForm = Forms.AboutBox
-    Private Shared AboutBoxWindow = AboutBoxForm.AboutBox
-    Private Shared SyErrorMessageForm = Forms.SyErrorMessage
-    Private Shared SyErrorMessageWindow = SyErrorMessageForm.SyErrorMessage
-    Private Shared GlAccountMaintenanceForm = Forms.GlAccountMaintenance
-    Private Shared GlAccountMaintenanceWindow = GlAccountMaintenanceForm.GlAccountMaintenance
-    Private Shared GlSegmentMaintenanceForm = Forms.GlSegmentMaintenance
-    Private Shared GlSegmentMaintenanceWindow = GlSegmentMaintenanceForm.GlSegmentMaintenance
-    Private Shared GlTransactionEntryForm = Forms.GlTransactionEntry
-    Private Shared GlTransactionEntryWindow = GlTransactionEntryForm.GlTransactionEntry
-    Private Shared GlJournalEntryInquiryForm = Forms.GlJournalEntryInquiry
-    Private Shared GlJournalEntryInquiryWindow = GlJournalEntryInquiryForm.GlJournalEntryInquiry
-    Private Shared JournalTransactionScroll = GlJournalEntryInquiryForm.GlJournalEntryInquiry.TransactionScroll
-    Private Shared GlZoomHistoryTransactionForm = Forms.GlZoomHistoryTransaction
-    Private Shared GlZoomHistoryTransactionsWindow = GlZoomHistoryTransactionForm.GlZoomHistoryTransactions
-    Private Shared JournalTransactionScroll2 = GlJournalEntryInquiryForm.GlJournalEntryInquiry.TransactionScroll
-    Private Shared CmTransactionEntryForm = Forms.CmTransactionEntry
-    Private Shared CmTransactionEntryWindow = CmTransactionEntryForm.CmTransactionEntry
-    Private Shared CmTransferEntryForm = Forms.CmTransferEntry
-    Private Shared CmTransferEntryWindow = CmTransferEntryForm.TransferEntry
-    Private Shared GlBusinessFormEntryForm = Forms.GlBusinessFormEntry
-    Private Shared GlBusinessFormEntryWindow = GlBusinessFormEntryForm.GlBusinessFormEntry
-    Private Shared XFieldInformationForm = Forms.XFieldInformation
-    Private Shared XTableInformationForm = Forms.XTableInformation
-    Private Shared RmAddressEftMaintForm = Forms.RmAddressEftMaint
+    Private Shared JournalTransactionScroll2 = Forms.GlJournalEntryInquiry.GlJournalEntryInquiry.TransactionScroll
     ''' <summary>
     ''' This reads Forms.RmAddressEftMaint directly rather than the field above. Unlike its
     ''' neighbours, it does not depend on declaration order.
     ''' </summary>
-    Private Shared RmAddressEftMaintWindow = Forms.RmAddressEftMaint.RmAddressEftMaint
-    Private Shared SopCustomerItemMntForm = Forms.SopCustomerItemMnt
-    Private Shared SopCustomerItemMntWindow = SopCustomerItemMntForm.SopCustomerItemMnt
-    Private Shared RmCustomerInquiryForm = Forms.RmCustomerInquiry
-    Private Shared RmCustomerInquiryWindow = RmCustomerInquiryForm.RmCustomerInquiry
-    Private Shared IvItemInquiryForm = Forms.IvItemInquiry
-    Private Shared IvItemInquiryWindow = IvItemInquiryForm.IvItemInquiry
-    Private Shared IvLotNumberInquiryForm = Forms.IvLotNumberInquiry
-    Private Shared IvLotNumberInquiryWindow = IvLotNumberInquiryForm.IvLotNumberInquiry
-    Private Shared IvSerialNumberInquiryForm = Forms.IvSerialNumberInquiry
-    Private Shared IvSerialNumberInquiryWindow = IvSerialNumberInquiryForm.IvSerialNumberInquiry
-    Private Shared PmVendorInquiryForm = Forms.PmVendorInquiry
-    Private Shared PmVendorInquiryWindow = PmVendorInquiryForm.PmVendorInquiry
-    Private Shared UprInquiryEmployeeForm = Forms.UprInquiryEmployee
-    Private Shared UprInquiryEmployeeWindow = UprInquiryEmployeeForm.UprInquiryEmployee
-    Private Shared RmCustomerAddressForm = Forms.RmCustomerAddress
-    Private Shared RmCustomerAddressWindow = RmCustomerAddressForm.RmCustomerAddress
-    Private Shared SopProspectMaintenanceForm = Forms.SopProspectMaintenance
-    Private Shared SopProspectMaintenanceWindow = SopProspectMaintenanceForm.SopProspectMaintenance
-    Private Shared RmSalespersonForm = Forms.RmSalesperson
-    Private Shared RmSalespersonWindow = RmSalespersonForm.RmSalesperson
-    Private Shared RmSalesTerritoryForm = Forms.RmSalesTerritory
-    Private Shared RmSalesTerritoryWindow = RmSalesTerritoryForm.RmSalesTerritory
-    Private Shared SopEntryForm = Forms.SopEntry
-    Private Shared EntryWindow = SopEntryForm.SopEntry
     ''' <summary>
-    ''' SopLineScroll reaches through EntryWindow, which in turn reads SopEntryForm. All three must
+    ''' SopLineScroll reaches through EntryWindow, which in turn reads SopEntry. All three must
     ''' stay in this order.
     ''' </summary>
-    Private Shared SopLineScroll = EntryWindow.LineScroll
-    Private Shared SopLotEntryForm = Forms.SopLotEntry
-    Private Shared SopLotEntryWindow = SopLotEntryForm.SopLotEntry
-    Private Shared SopSerialEntryForm = Forms.SopSerialEntry
-    Private Shared SopSerialEntryWindow = SopSerialEntryForm.SopSerialEntry
-    Private Shared SopAllocateFulfillOptionsForm = Forms.SopAllocateFulfillOptions
-    Private Shared SopAllocateFulfillOptionsWindow = SopAllocateFulfillOptionsForm.SopAllocateFulfillOptions
-    Private Shared SopBoAllocationForm = Forms.SopBoAllocation
     ''' <summary>
     ''' SopBoAllocationForm, SopBoAllocationPreview and SopBoAllocationScroll form a chain. Each one
     ''' reads the field directly above it.
     ''' </summary>
-    Private Shared SopBoAllocationPreview = SopBoAllocationForm.Preview
-    Private Shared SopBoAllocationScroll = SopBoAllocationPreview.Scroll
-    Private Shared SopPriceSheetMaintenanceForm = Forms.SopPriceSheetMaintenance
-    Private Shared SopPriceSheetMaintenanceWindow = SopPriceSheetMaintenanceForm.SopPriceSheetMaintenance
-    Private Shared SopBatchEntryForm = Forms.SopBatchEntry
-    Private Shared SopBatchEntryWindow = SopBatchEntryForm.SopBatchEntry
     Private Shared Switch37 As Boolean = False
     ''' <summary>
     ''' SopInquiryWindow reads SopInquiryForm, which is declared much higher up. Moving
     ''' SopInquiryForm below this line would leave it Nothing here.
     ''' </summary>
-    Private Shared SopInquiryWindow = SopInquiryForm.SopInquiry
-    Private Shared PmVendorAddressForm = Forms.PmVendorAddress
-    Private Shared PmVendorAddressWindow = PmVendorAddressForm.PmVendorAddress
-    Private Shared PmAddressEftMaintForm = Forms.PmAddressEftMaint
     ''' <summary>
     ''' Like RmAddressEftMaintWindow, this goes straight to Forms.PmAddressEftMaint, so moving the
     ''' form field would not affect it.
     ''' </summary>
-    Private Shared PmAddressEftMaintWindow = Forms.PmAddressEftMaint.PmAddressEftMaint
-    Private Shared PopRequisitionEntryForm = Forms.PopRequisitionEntry
-    Private Shared PopRequisitionEntryWindow = PopRequisitionEntryForm.PopRequisitionEntry
-    Private Shared PopRequisitionInquiryZoomForm = Forms.PopRequisitionInquiryZoom
-    Private Shared PopRequisitionInquiryZoomWindow = PopRequisitionInquiryZoomForm.PopRequisitionInquiryZoom
-    Private Shared PmTransactionEntryForm = Forms.PmTransactionEntry
-    Private Shared VoucherScreen = PmTransactionEntryForm.PmTransactionEntry
-    Private Shared PmManualPaymentsForm = Forms.PmManualPayments
-    Private Shared PmManualPaymentsWindow = PmManualPaymentsForm.PmManualPayments
-    Private Shared PmTransactionEntryDistributionForm = Forms.PmTransactionEntryDistribution
-    Private Shared DistributionScreen = PmTransactionEntryDistributionForm.PmTransactionEntryDistribution
-    Private Shared PmEditCheckBatchForm = Forms.PmEditCheckBatch
-    Private Shared BatchScreen = PmEditCheckBatchForm.EditCheckBatch
-    Private Shared PmTransactionEntryZoomForm = Forms.PmTransactionEntryZoom
-    Private Shared PmTransactionEntryZoomWindow = PmTransactionEntryZoomForm.PmTransactionEntryZoom
-    Private Shared PmManualPaymentsZoomForm = Forms.PmManualPaymentsZoom
-    Private Shared VendorVoucherScreen = PmManualPaymentsZoomForm.PmManualPaymentsZoom
-    Private Shared PmDistributionZoomForm = Forms.PmDistributionZoom
-    Private Shared PayablesScreen = PmDistributionZoomForm.PmDistributionZoom
-    Private Shared PmBatchEntryForm = Forms.PmBatchEntry
-    Private Shared PmBatchEntryWindow = PmBatchEntryForm.PmBatchEntry
-    Private Shared GlSeriesPostForm = Forms.GlSeriesPost
-    Private Shared GlSeriesPostWindow = GlSeriesPostForm.SeriesPost
-    Private Shared GlBatchEntryForm = Forms.GlBatchEntry
-    Private Shared GlBatchEntryWindow = GlBatchEntryForm.GlBatchEntry
-    Private Shared IvSeriesPostForm = Forms.IvSeriesPost
-    Private Shared IvSeriesPostWindow = IvSeriesPostForm.IvSeriesPost
-    Private Shared PmSeriesPostForm = Forms.PmSeriesPost
-    Private Shared PmSeriesPostWindow = PmSeriesPostForm.PmSeriesPost
-    Private Shared RmSeriesPostForm = Forms.RmSeriesPost
-    Private Shared RmSeriesPostWindow = RmSeriesPostForm.RmSeriesPost
-    Private Shared IvItemMaintenanceForm = Forms.IvItemMaintenance
-    Private Shared IvItemMaintenanceWindow = IvItemMaintenanceForm.IvItemMaintenance
-    Private Shared IvItemAdditionalInfoWindow = IvItemMaintenanceForm.IvItemAdditionalInfo
-    Private Shared IvClassMaintenanceForm = Forms.IvClassMaintenance
-    Private Shared IvClassMaintenanceWindow = IvClassMaintenanceForm.IvClassMaintenance
-    Private Shared IvItemCurrMntForm = Forms.IvItemCurrMnt
-    Private Shared IvItemCurrMntWindow = IvItemCurrMntForm.IvItemCurrMnt
-    Private Shared IvLocationSetupForm = Forms.IvLocationSetup
-    Private Shared IvLocationSetupWindow = IvLocationSetupForm.IvLocationSetup
-    Private Shared IvRpItemSiteMntForm = Forms.IvRpItemSiteMnt
-    Private Shared IvRpItemSiteMntWindow = IvRpItemSiteMntForm.IvRpItemSiteMnt
-    Private Shared IvItemQtysLocsForm = Forms.IvItemQtysLocs
-    Private Shared IvItemQtysLocsWindow = IvItemQtysLocsForm.IvItemQtysLocs
-    Private Shared IvItemVendorsForm = Forms.IvItemVendors
-    Private Shared IvItemVendorsWindow = IvItemVendorsForm.IvItemVendors
-    Private Shared IvTransactionEntryForm = Forms.IvTransactionEntry
-    Private Shared InventoryVoucherScreen = IvTransactionEntryForm.IvTransactionEntry
-    Private Shared SerialSelectionScreen = IvTransactionEntryForm.IvTransactionSerialNumbers
-    Private Shared LotSelectionScreen = IvTransactionEntryForm.IvTransactionLotNumbers
-    Private Shared IvTransferEntryForm = Forms.IvTransferEntry
-    Private Shared TransferScreen = IvTransferEntryForm.IvTransferEntry
-    Private Shared IvTransferSerialNumbersWindow = IvTransferEntryForm.IvTransferSerialNumbers
-    Private Shared IvTransferLotNumbersWindow = IvTransferEntryForm.IvTransferLotNumbers
-    Private Shared IvTransactionInquiryForm = Forms.IvTransactionInquiry
-    Private Shared InventoryDocumentScreen = IvTransactionInquiryForm.IvTransactionInquiry
-    Private Shared SerialInquiryScreen = IvTransactionInquiryForm.IvTransactionInquirySerials
-    Private Shared LotInquiryScreen = IvTransactionInquiryForm.IvTransactionInquiryLots
-    Private Shared IvBinToBinTransferEntryForm = Forms.IvBinToBinTransferEntry
-    Private Shared IvBinToBinTransferEntryWindow = IvBinToBinTransferEntryForm.IvBinToBinTransferEntry
-    Private Shared IvBinToBinLotEntryWindow = IvBinToBinTransferEntryForm.IvBinToBinLotEntry
-    Private Shared IvBinToBinSerialEntryWindow = IvBinToBinTransferEntryForm.IvBinToBinSerialEntry
-    Private Shared IvBinToBinTransferInquiryForm = Forms.IvBinToBinTransferInquiry
-    Private Shared IvBinToBinTransferInquiryWindow = IvBinToBinTransferInquiryForm.IvBinToBinTransferInquiry
-    Private Shared IvBinToBinLotInquiryWindow = IvBinToBinTransferInquiryForm.IvBinToBinLotInquiry
-    Private Shared IvBinToBinSerialInquiryWindow = IvBinToBinTransferInquiryForm.IvBinToBinSerialInquiry
-    Private Shared IvItemPriceListMntForm = Forms.IvItemPriceListMnt
-    Private Shared IvItemPriceListMntWindow = IvItemPriceListMntForm.IvItemPriceListMnt
-    Private Shared BmTrxEntryForm = Forms.BmTrxEntry
-    Private Shared BmTrxEntryWindow = BmTrxEntryForm.BmTrxEntry
-    Private Shared BmTrxInquiryForm = Forms.BmTrxInquiry
-    Private Shared BmTrxInquiryWindow = BmTrxInquiryForm.BmTrxInquiry
-    Private Shared IvStockCountScheduleMntForm = Forms.IvStockCountScheduleMnt
-    Private Shared IvStockCountScheduleMntWindow = IvStockCountScheduleMntForm.IvStockCountScheduleMnt
-    Private Shared IvStockCountEntryForm = Forms.IvStockCountEntry
-    Private Shared IvStockCountEntryWindow = IvStockCountEntryForm.IvStockCountEntry
     ''' <summary>
     ''' StockCountLineScroll reads IvStockCountEntryWindow, which in turn reads
     ''' IvStockCountEntryForm. Both must stay above it.
     ''' </summary>
-    Private Shared StockCountLineScroll = IvStockCountEntryWindow.LineScroll
-    Private Shared BmBillMaintenanceForm = Forms.BmBillMaintenance
-    Private Shared BmBillMaintenanceWindow = BmBillMaintenanceForm.BmBillMaintenance
-    Private Shared IvBatchEntryForm = Forms.IvBatchEntry
-    Private Shared IvBatchEntryWindow = IvBatchEntryForm.IvBatchEntry
-    Private Shared IvSiteBinMntForm = Forms.IvSiteBinMnt
-    Private Shared IvSiteBinMntWindow = IvSiteBinMntForm.IvSiteBinMnt
-    Private Shared IvItemStandardCostChangeForm = Forms.IvItemStandardCostChange
-    Private Shared IvItemStandardCostChangeWindow = IvItemStandardCostChangeForm.IvItemStandardCostChange
-    Private Shared UprEmpAddrForm = Forms.UprEmpAddr
-    Private Shared UprEmployeeMntDeductionForm = Forms.UprEmployeeMntDeduction
-    Private Shared UprEmployeeMntDeductionWindow = UprEmployeeMntDeductionForm.UprEmployeeMntDeduction
-    Private Shared UprEmployeeMntBenefitForm = Forms.UprEmployeeMntBenefit
-    Private Shared UprEmployeeMntBenefitWindow = UprEmployeeMntBenefitForm.UprEmployeeMntBenefit
-    Private Shared UprEmployeeMntPayTypeForm = Forms.UprEmployeeMntPayType
-    Private Shared Window3 = UprEmployeeMntPayTypeForm.UprEmployeeMntPayType
-    Private Shared UprTrxStandardEntryForm = Forms.UprTrxStandardEntry
-    Private Shared UprTrxStandardEntryWindow = UprTrxStandardEntryForm.UprTrxStandardEntry
-    Private Shared SyPaymentTermsForm = Forms.SyPaymentTerms
-    Private Shared SyPaymentTermsWindow = SyPaymentTermsForm.SyPaymentTerms
-    Private Shared EnterUserNamesForm = Forms.EnterUserNames
-    Private Shared EnterUserNamesWindow = EnterUserNamesForm.EnterUserNames
     Private Shared AddRecordDeletedRecordProcedure = Dynamics.Procedures.AddRecordDeletedRecord
     Private Shared IvcDeleteLineProcedure = Dynamics.Procedures.IvcDeleteLine
     Private Shared IvDeleteLineItemProcedure = Dynamics.Procedures.IvDeleteLineItem
@@ -880,63 +694,46 @@ Partial Class DictionaryAddIn
     Private Shared SopDeleteDocumentProcedure = Dynamics.Procedures.SopDeleteDocument
     Private Shared IvDeleteDocumentProcedure = Dynamics.Procedures.IvDeleteDocument
     Private Shared PmTransactionEntryDeleteProcedure = Dynamics.Procedures.PmTransactionEntryDelete
-    Private Shared AccountLookupForm = SmartList.Forms.AccountLookup
-    Private Shared CustomerClassLookupForm = SmartList.Forms.CustomerClassLookup
-    Private Shared EmployeeClassLookupForm = SmartList.Forms.EmployeeClassLookup
-    Private Shared VendorClassLookupForm = SmartList.Forms.VendorClassLookup
-    Private Shared IvItemClassLookupForm = SmartList.Forms.IvItemClassLookup
-    Private Shared CustomerLookupForm = SmartList.Forms.CustomerLookup
-    Private Shared IvItemNumberLookupForm = SmartList.Forms.IvItemNumberLookup
-    Private Shared IvLocationLookupForm = SmartList.Forms.IvLocationLookup
-    Private Shared VendorLookupForm = SmartList.Forms.VendorLookup
-    Private Shared SopProspectLookupForm = SmartList.Forms.SopProspectLookup
-    Private Shared VoucherLookupForm = SmartList.Forms.VoucherLookup
     ''' <summary>
     ''' SmartListIvDocumentLookupForm and IvDocumentLookupForm below come from different
     ''' dictionaries, SmartList and Dynamics, even though the form names match.
     ''' </summary>
-    Private Shared SmartListIvDocumentLookupForm = SmartList.Forms.IvDocumentLookup
-    Private Shared PopDocumentLookupForm = Forms.PopDocumentLookup
-    Private Shared PopReceiptLookupForm = Forms.PopReceiptLookup
-    Private Shared SopDocumentLookupForm = Forms.SopDocumentLookup
-    Private Shared IvDocumentLookupForm = Forms.IvDocumentLookup
-    Private Shared AccountLookupWindow = AccountLookupForm.AccountLookup
     ''' <summary>
     ''' This goes through AccountLookupForm directly rather than through AccountLookupWindow, so it
     ''' depends only on the form field.
     ''' </summary>
-    Private Shared AccountLookupScroll = AccountLookupForm.AccountLookup.AccountScroll
+    Private Shared AccountLookupScroll = SmartList.Forms.AccountLookup.AccountLookup.AccountScroll
     ''' <summary>
     ''' Each of the first thirteen flags here pairs by prefix with a Target string declared below,
     ''' for example CustomerPending with CustomerTarget.
     ''' </summary>
-    Private Shared CustomerPending As Boolean = False
-    Private Shared VendorPending As Boolean = False
-    Private Shared PoPending As Boolean = False
-    Private Shared SopPending As Boolean = False
-    Private Shared ProspectPending As Boolean = False
-    Private Shared ItemPending As Boolean = False
-    Private Shared LocationPending As Boolean = False
-    Private Shared ClassPending As Boolean = False
-    Private Shared EmployeeClassPending As Boolean = False
-    Private Shared VendorClassPending As Boolean = False
-    Private Shared ItemClassPending As Boolean = False
+    Friend Shared CustomerPending As Boolean = False
+    Friend Shared VendorPending As Boolean = False
+    Friend Shared PoPending As Boolean = False
+    Friend Shared SopPending As Boolean = False
+    Friend Shared ProspectPending As Boolean = False
+    Friend Shared ItemPending As Boolean = False
+    Friend Shared LocationPending As Boolean = False
+    Friend Shared ClassPending As Boolean = False
+    Friend Shared EmployeeClassPending As Boolean = False
+    Friend Shared VendorClassPending As Boolean = False
+    Friend Shared ItemClassPending As Boolean = False
     Private Shared DocumentPending As Boolean = False
-    Private Shared AssetPending As Boolean = False
-    Private Shared PrimaryKeyPending As Boolean = False
-    Private Shared CustomerTarget As String = ""
-    Private Shared VendorTarget As String = ""
-    Private Shared PoTarget As String = ""
-    Private Shared SopTarget As String = ""
-    Private Shared ProspectTarget As String = ""
-    Private Shared ItemTarget As String = ""
-    Private Shared LocationTarget As String = ""
+    Friend Shared AssetPending As Boolean = False
+    Friend Shared PrimaryKeyPending As Boolean = False
+    Friend Shared CustomerTarget As String = ""
+    Friend Shared VendorTarget As String = ""
+    Friend Shared PoTarget As String = ""
+    Friend Shared SopTarget As String = ""
+    Friend Shared ProspectTarget As String = ""
+    Friend Shared ItemTarget As String = ""
+    Friend Shared LocationTarget As String = ""
     Private Shared ClassTarget As String = ""
     Private Shared EmployeeClassTarget As String = ""
     Private Shared VendorClassTarget As String = ""
     Private Shared ItemClassTarget As String = ""
     Private Shared DocumentTarget As String = ""
-    Private Shared AssetTarget As String = ""
+    Friend Shared AssetTarget As String = ""
     Private Shared CurrentExportOptions As New ExportOptions
     ''' <summary>
     ''' _pendingWindow follows the same rule as ViewerForm: it is one instance for the whole
@@ -944,9 +741,9 @@ Partial Class DictionaryAddIn
     ''' </summary>
     Private Shared _pendingWindow As New CaptchaRecoveryForm
     Private Shared FlaggedIndex As Integer = 0
-    Private Shared RecordCount As Integer = 0
-    Private Shared RecordTotal As Integer = 0
-    Private Shared LookupValue As String = StringTable.ReadString(108101)
+    Friend Shared RecordCount As Integer = 0
+    Friend Shared RecordTotal As Integer = 0
+    Friend Shared LookupValue As String = StringTable.ReadString(108101)
     ' #Static_Fields_End
 End Class
 End Namespace

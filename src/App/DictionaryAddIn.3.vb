@@ -297,7 +297,7 @@ Public Shared Function RunLoginCheck() As Boolean
                     End If
 
                     Dim sResult As String
-                    sResult = LookupHandlers.CleanValue(LookupHandlers.LookupValue2(StringTable.ReadString(92096), StringTable.ReadString(9819), ClientName, "", False, False))
+                    sResult = LookupHandlers.DecodeValue(LookupHandlers.LookupValue2(StringTable.ReadString(92096), StringTable.ReadString(9819), ClientName, "", False, False))
                     ' The removal happens before the test, so the removed text cannot supply
                     ' either marker.
                     sResult = sResult.Replace(StringTable.ReadString(92127), "")

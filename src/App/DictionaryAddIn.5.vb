@@ -4,8 +4,6 @@ Namespace App
 
 #Region "Check for Updates"
 
-    Friend Shared Property tmrTGPCheckUpdates As Timer
-
     Public Shared Sub OnUpdateCheckTick(ByVal sender As Object, ByVal e As EventArgs)
       Try
         Dim settingName As String = StringTable.ReadString(95223)

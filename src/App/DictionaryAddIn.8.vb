@@ -9,8 +9,6 @@ Namespace App
 Partial Friend Class DictionaryAddIn
     Implements IDexterityAddIn
 
-    Friend Shared Property tmrDayClose As Windows.Forms.Timer
-
     ''' <summary>
     ''' Builds the menu only on the first call, while TrayMenu is still empty, and reuses it
     ''' afterwards. The icon itself is replaced on every call. TrayMenu must already exist, because

@@ -296,9 +296,9 @@ Partial Friend Class DictionaryAddIn
     Friend Shared TextValue34 As String
     Friend Shared TextValue35 As String
     ''' <summary>
-    ''' As a Private Const, AppTitle is substituted at compile time into each use within this class.
+    ''' As a Const, AppTitle is substituted at compile time into each use, here and in the other classes.
     ''' </summary>
-    Private Const AppTitle As String = "TitaniumGP"
+    Friend Const AppTitle As String = "TitaniumGP"
     Friend Shared SettingText01 As String
 
     Friend Shared DecimalSetting As Decimal
@@ -486,15 +486,15 @@ Partial Friend Class DictionaryAddIn
     ''' instance the field holds. Assigning a new timer moves the handlers to it, and setting the
     ''' field to Nothing detaches them. Neither step stops or disposes the timer that was replaced.
     ''' </summary>
-    Friend Shared WithEvents tmrDelayExtend As Timer
-    Friend Shared WithEvents tmrDelayDisplayRecord As Timer
-    Friend Shared WithEvents tmrTGPCommand As Timer
-    Friend Shared WithEvents tmrDayClose As Timer
+    Friend Shared WithEvents tmrDelayExtend As New Timer
+    Friend Shared WithEvents tmrDelayDisplayRecord As New Timer
+    Friend Shared WithEvents tmrTGPCommand As New Timer
+    Friend Shared WithEvents tmrDayClose As New Timer
     Friend Shared DayCloseTime As Date
-    Friend Shared WithEvents tmrDayChange As Timer
-    Friend Shared WithEvents tmrTGPCheckUpdates As Timer
-    Friend Shared WithEvents tmrPasteProgress As Timer
-    Friend Shared WithEvents tmrTurnOn As Timer
+    Friend Shared WithEvents tmrDayChange As New Timer
+    Friend Shared WithEvents tmrTGPCheckUpdates As New Timer
+    Friend Shared WithEvents tmrPasteProgress As New Timer
+    Friend Shared WithEvents tmrTurnOn As New Timer
 
 
     Friend Shared SettingText23 As String
@@ -748,12 +748,12 @@ Partial Friend Class DictionaryAddIn
     Private Shared MenuHandler079 As EventHandler
     Private Shared MenuHandler080 As EventHandler
 
-    Friend Shared CommandSystem As CommandSystemForm
-    Friend Shared GpMainMenu As MainMenuForm
-    Friend Shared CommandSbm As CommandSbmForm
-    Friend Shared Login As LoginForm
-    Friend Shared LoginWindow As LoginForm.LoginWindow
-    Friend Shared AsiExplorer As SmartListDictionary.AsiExplorerForm
+    Friend Shared CommandSystem As CommandSystemForm = Dynamics.Forms.CommandSystem
+    Friend Shared GpMainMenu As MainMenuForm = Dynamics.Forms.MainMenu
+    Friend Shared CommandSbm As CommandSbmForm = Dynamics.Forms.CommandSbm
+    Friend Shared Login As LoginForm = Dynamics.Forms.Login
+    Friend Shared LoginWindow As LoginForm.LoginWindow = Login.Login
+    Friend Shared AsiExplorer As SmartListDictionary.AsiExplorerForm = SmartList.Forms.AsiExplorer
 
 #End Region
     Friend Shared OpenForms As List(Of DictionaryForm)
@@ -762,10 +762,10 @@ Partial Friend Class DictionaryAddIn
 
 
 #Region "Sales Order Processing"
-    Public Shared SopInquiry As SopInquiryForm
+    Public Shared SopInquiry As SopInquiryForm = Dynamics.Forms.SopInquiry
 #End Region
-    Public Shared IvReconcile As IvReconcileForm
-    Public Shared IvReconcileWindow As IvReconcileForm.IvReconcileWindow
+    Public Shared IvReconcile As IvReconcileForm = Dynamics.Forms.IvReconcile
+    Public Shared IvReconcileWindow As IvReconcileForm.IvReconcileWindow = IvReconcile.IvReconcile
     Private Shared MenuHandler081 As EventHandler
     Private Shared MenuHandler082 As EventHandler
     Private Shared MenuHandler083 As EventHandler
@@ -773,50 +773,50 @@ Partial Friend Class DictionaryAddIn
     Private Shared MenuHandler085 As EventHandler
     Private Shared MenuHandler086 As EventHandler
     Private Shared MenuHandler087 As EventHandler
-    Public Shared SyCompanyOptions As SyCompanyOptionsForm
-    Public Shared SyCompanyOptionsWindow As SyCompanyOptionsForm.SyCompanyOptionsWindow
-    Public Shared CoINetAddrsEntry As CoINetAddrsEntryForm
-    Public Shared InternetAddressesWindow As CoINetAddrsEntryForm.InternetAddressesWindow
-    Public Shared AboutBox As AboutBoxForm
-    Public Shared AboutBoxWindow As AboutBoxForm.AboutBoxWindow
-    Private Shared SyErrorMessage As SyErrorMessageForm
-    Public Shared SyErrorMessageWindow As SyErrorMessageForm.SyErrorMessageWindow
+    Public Shared SyCompanyOptions As SyCompanyOptionsForm = Dynamics.Forms.SyCompanyOptions
+    Public Shared SyCompanyOptionsWindow As SyCompanyOptionsForm.SyCompanyOptionsWindow = SyCompanyOptions.SyCompanyOptions
+    Public Shared CoINetAddrsEntry As CoINetAddrsEntryForm = Dynamics.Forms.CoINetAddrsEntry
+    Public Shared InternetAddressesWindow As CoINetAddrsEntryForm.InternetAddressesWindow = CoINetAddrsEntry.InternetAddresses
+    Public Shared AboutBox As AboutBoxForm = Dynamics.Forms.AboutBox
+    Public Shared AboutBoxWindow As AboutBoxForm.AboutBoxWindow = AboutBox.AboutBox
+    Private Shared SyErrorMessage As SyErrorMessageForm = Dynamics.Forms.SyErrorMessage
+    Public Shared SyErrorMessageWindow As SyErrorMessageForm.SyErrorMessageWindow = SyErrorMessage.SyErrorMessage
     Private Shared MenuHandler088 As EventHandler
 #Region "General Ledger Processing Form"
-    Public Shared GlAccountMaintenance As GlAccountMaintenanceForm
-    Public Shared GlAccountMaintenanceWindow As GlAccountMaintenanceForm.GlAccountMaintenanceWindow
+    Public Shared GlAccountMaintenance As GlAccountMaintenanceForm = Dynamics.Forms.GlAccountMaintenance
+    Public Shared GlAccountMaintenanceWindow As GlAccountMaintenanceForm.GlAccountMaintenanceWindow = GlAccountMaintenance.GlAccountMaintenance
     Private Shared MenuHandler089 As EventHandler
-    Public Shared GlSegmentMaintenance As GlSegmentMaintenanceForm
-    Public Shared GlSegmentMaintenanceWindow As GlSegmentMaintenanceForm.GlSegmentMaintenanceWindow
+    Public Shared GlSegmentMaintenance As GlSegmentMaintenanceForm = Dynamics.Forms.GlSegmentMaintenance
+    Public Shared GlSegmentMaintenanceWindow As GlSegmentMaintenanceForm.GlSegmentMaintenanceWindow = GlSegmentMaintenance.GlSegmentMaintenance
     Private Shared MenuHandler090 As EventHandler
-    Public Shared GlTransactionEntry As GlTransactionEntryForm
-    Public Shared GlTransactionEntryWindow As GlTransactionEntryForm.GlTransactionEntryWindow
+    Public Shared GlTransactionEntry As GlTransactionEntryForm = Dynamics.Forms.GlTransactionEntry
+    Public Shared GlTransactionEntryWindow As GlTransactionEntryForm.GlTransactionEntryWindow = GlTransactionEntry.GlTransactionEntry
     Private Shared MenuHandler091 As EventHandler
     Private Shared PrePaymentEntryMenuHandler As EventHandler
     Public Shared PrePaymentEntryForm As Microsoft.Dexterity.Applications.RevenueExpenseDeferralsDictionary.PpGlPrePaymentEntryForm
     Public Shared PrePaymentEntryWindow As Microsoft.Dexterity.Applications.RevenueExpenseDeferralsDictionary.PpGlPrePaymentEntryForm.PpGlPrePaymentEntryWindow
     Private Shared MenuHandler092 As EventHandler
-    Public Shared GlJournalEntryInquiry As GlJournalEntryInquiryForm
-    Public Shared GlJournalEntryInquiryWindow As GlJournalEntryInquiryForm.GlJournalEntryInquiryWindow
-    Public Shared JournalTransactionScroll As GlJournalEntryInquiryForm.TransactionScrollScrollingWindow
+    Public Shared GlJournalEntryInquiry As GlJournalEntryInquiryForm = Dynamics.Forms.GlJournalEntryInquiry
+    Public Shared GlJournalEntryInquiryWindow As GlJournalEntryInquiryForm.GlJournalEntryInquiryWindow = GlJournalEntryInquiry.GlJournalEntryInquiry
+    Public Shared JournalTransactionScroll As GlJournalEntryInquiryForm.TransactionScrollScrollingWindow = GlJournalEntryInquiry.GlJournalEntryInquiry.TransactionScroll
     Private Shared MenuHandler093 As EventHandler
-    Public Shared GlZoomHistoryTransaction As GlZoomHistoryTransactionForm
-    Public Shared GlZoomHistoryTransactionsWindow As GlZoomHistoryTransactionForm.GlZoomHistoryTransactionsWindow
+    Public Shared GlZoomHistoryTransaction As GlZoomHistoryTransactionForm = Dynamics.Forms.GlZoomHistoryTransaction
+    Public Shared GlZoomHistoryTransactionsWindow As GlZoomHistoryTransactionForm.GlZoomHistoryTransactionsWindow = GlZoomHistoryTransaction.GlZoomHistoryTransactions
     Public Shared HistoryTransactionScroll As GlJournalEntryInquiryForm.TransactionScrollScrollingWindow
     Private Shared MenuHandler094 As EventHandler
     Private Shared MenuHandler095 As EventHandler
 #End Region
 #Region "Cash Management Form"
-    Public Shared CmTransactionEntry As CmTransactionEntryForm           'Cash Management Trx Entry
-    Public Shared CmTransactionEntryWindow As CmTransactionEntryForm.CmTransactionEntryWindow
+    Public Shared CmTransactionEntry As CmTransactionEntryForm = Dynamics.Forms.CmTransactionEntry           'Cash Management Trx Entry
+    Public Shared CmTransactionEntryWindow As CmTransactionEntryForm.CmTransactionEntryWindow = CmTransactionEntry.CmTransactionEntry
     Private Shared MenuHandler096 As EventHandler
 
-    Public Shared CmTransferEntry As CmTransferEntryForm            'Cash Management Funds Transfer Entry
-    Public Shared CmTransferEntryWindow As CmTransferEntryForm.TransferEntryWindow
+    Public Shared CmTransferEntry As CmTransferEntryForm = Dynamics.Forms.CmTransferEntry            'Cash Management Funds Transfer Entry
+    Public Shared CmTransferEntryWindow As CmTransferEntryForm.TransferEntryWindow = CmTransferEntry.TransferEntry
     Private Shared MenuHandler097 As EventHandler
 
-    Public Shared GlBusinessFormEntry As GlBusinessFormEntryForm
-    Public Shared GlBusinessFormEntryWindow As GlBusinessFormEntryForm.GlBusinessFormEntryWindow
+    Public Shared GlBusinessFormEntry As GlBusinessFormEntryForm = Dynamics.Forms.GlBusinessFormEntry
+    Public Shared GlBusinessFormEntryWindow As GlBusinessFormEntryForm.GlBusinessFormEntryWindow = GlBusinessFormEntry.GlBusinessFormEntry
     Private Shared FaGeneralMaintenanceMenuHandler As EventHandler
 
 #End Region
@@ -826,69 +826,69 @@ Partial Friend Class DictionaryAddIn
     Public Shared BookMaintenanceWindow As FixedAssetsDictionary.FaBookMaintenanceForm.FaBookMaintenanceWindow
     Private Shared MenuHandler098 As EventHandler
     Private Shared MenuHandler099 As EventHandler
-    Public Shared XFieldInformation As XFieldInformationForm
-    Public Shared XTableInformation As XTableInformationForm
-    Friend Shared RmCustomerMaintenance As RmCustomerMaintenanceForm
-    Friend Shared RmCustomerMaintenanceWindow As RmCustomerMaintenanceForm.RmCustomerMaintenanceWindow
-    Public Shared RmAddressEftMaint As RmAddressEftMaintForm
-    Public Shared RmAddressEftMaintWindow As RmAddressEftMaintForm.RmAddressEftMaintWindow
+    Public Shared XFieldInformation As XFieldInformationForm = Dynamics.Forms.XFieldInformation
+    Public Shared XTableInformation As XTableInformationForm = Dynamics.Forms.XTableInformation
+    Friend Shared RmCustomerMaintenance As ProjectAccountingDictionary.RmCustomerMaintenanceForm
+    Friend Shared RmCustomerMaintenanceWindow As ProjectAccountingDictionary.RmCustomerMaintenanceForm.RmCustomerMaintenanceWindow
+    Public Shared RmAddressEftMaint As RmAddressEftMaintForm = Dynamics.Forms.RmAddressEftMaint
+    Public Shared RmAddressEftMaintWindow As RmAddressEftMaintForm.RmAddressEftMaintWindow = Dynamics.Forms.RmAddressEftMaint.RmAddressEftMaint
     Private Shared MenuHandler100 As EventHandler
-    Public Shared SopCustomerItemMnt As SopCustomerItemMntForm
-    Public Shared SopCustomerItemMntWindow As SopCustomerItemMntForm.SopCustomerItemMntWindow
+    Public Shared SopCustomerItemMnt As SopCustomerItemMntForm = Dynamics.Forms.SopCustomerItemMnt
+    Public Shared SopCustomerItemMntWindow As SopCustomerItemMntForm.SopCustomerItemMntWindow = SopCustomerItemMnt.SopCustomerItemMnt
     Private Shared MenuHandler101 As EventHandler
-    Public Shared RmCustomerInquiry As RmCustomerInquiryForm
-    Public Shared RmCustomerInquiryWindow As RmCustomerInquiryForm.RmCustomerInquiryWindow
+    Public Shared RmCustomerInquiry As RmCustomerInquiryForm = Dynamics.Forms.RmCustomerInquiry
+    Public Shared RmCustomerInquiryWindow As RmCustomerInquiryForm.RmCustomerInquiryWindow = RmCustomerInquiry.RmCustomerInquiry
     Private Shared MenuHandler102 As EventHandler
-    Public Shared IvItemInquiry As IvItemInquiryForm
-    Public Shared IvItemInquiryWindow As IvItemInquiryForm.IvItemInquiryWindow
+    Public Shared IvItemInquiry As IvItemInquiryForm = Dynamics.Forms.IvItemInquiry
+    Public Shared IvItemInquiryWindow As IvItemInquiryForm.IvItemInquiryWindow = IvItemInquiry.IvItemInquiry
     Private Shared MenuHandler103 As EventHandler
-    Public Shared IvLotNumberInquiry As IvLotNumberInquiryForm
-    Public Shared IvLotNumberInquiryWindow As IvLotNumberInquiryForm.IvLotNumberInquiryWindow
+    Public Shared IvLotNumberInquiry As IvLotNumberInquiryForm = Dynamics.Forms.IvLotNumberInquiry
+    Public Shared IvLotNumberInquiryWindow As IvLotNumberInquiryForm.IvLotNumberInquiryWindow = IvLotNumberInquiry.IvLotNumberInquiry
     Private Shared MenuHandler104 As EventHandler
-    Public Shared IvSerialNumberInquiry As IvSerialNumberInquiryForm
-    Public Shared IvSerialNumberInquiryWindow As IvSerialNumberInquiryForm.IvSerialNumberInquiryWindow
+    Public Shared IvSerialNumberInquiry As IvSerialNumberInquiryForm = Dynamics.Forms.IvSerialNumberInquiry
+    Public Shared IvSerialNumberInquiryWindow As IvSerialNumberInquiryForm.IvSerialNumberInquiryWindow = IvSerialNumberInquiry.IvSerialNumberInquiry
     Private Shared MenuHandler105 As EventHandler
-    Public Shared PmVendorInquiry As PmVendorInquiryForm
-    Public Shared PmVendorInquiryWindow As PmVendorInquiryForm.PmVendorInquiryWindow
+    Public Shared PmVendorInquiry As PmVendorInquiryForm = Dynamics.Forms.PmVendorInquiry
+    Public Shared PmVendorInquiryWindow As PmVendorInquiryForm.PmVendorInquiryWindow = PmVendorInquiry.PmVendorInquiry
     Private Shared MenuHandler106 As EventHandler
-    Public Shared UprInquiryEmployee As UprInquiryEmployeeForm
-    Public Shared UprInquiryEmployeeWindow As UprInquiryEmployeeForm.UprInquiryEmployeeWindow
+    Public Shared UprInquiryEmployee As UprInquiryEmployeeForm = Dynamics.Forms.UprInquiryEmployee
+    Public Shared UprInquiryEmployeeWindow As UprInquiryEmployeeForm.UprInquiryEmployeeWindow = UprInquiryEmployee.UprInquiryEmployee
     Private Shared MenuHandler107 As EventHandler
-    Public Shared RmCustomerAddress As RmCustomerAddressForm          'Customer address form
-    Public Shared RmCustomerAddressWindow As RmCustomerAddressForm.RmCustomerAddressWindow
+    Public Shared RmCustomerAddress As RmCustomerAddressForm = Dynamics.Forms.RmCustomerAddress          'Customer address form
+    Public Shared RmCustomerAddressWindow As RmCustomerAddressForm.RmCustomerAddressWindow = RmCustomerAddress.RmCustomerAddress
     Private Shared MenuHandler108 As EventHandler
     Private Shared MenuHandler109 As EventHandler
-    Public Shared SopProspectMaintenance As SopProspectMaintenanceForm       'Prospect Form
-    Public Shared SopProspectMaintenanceWindow As SopProspectMaintenanceForm.SopProspectMaintenanceWindow
+    Public Shared SopProspectMaintenance As SopProspectMaintenanceForm = Dynamics.Forms.SopProspectMaintenance       'Prospect Form
+    Public Shared SopProspectMaintenanceWindow As SopProspectMaintenanceForm.SopProspectMaintenanceWindow = SopProspectMaintenance.SopProspectMaintenance
     Private Shared MenuHandler110 As EventHandler
-    Public Shared RmSalesperson As RmSalespersonForm                'Salesperson maintenance form
-    Public Shared RmSalespersonWindow As RmSalespersonForm.RmSalespersonWindow
+    Public Shared RmSalesperson As RmSalespersonForm = Dynamics.Forms.RmSalesperson                'Salesperson maintenance form
+    Public Shared RmSalespersonWindow As RmSalespersonForm.RmSalespersonWindow = RmSalesperson.RmSalesperson
     Private Shared MenuHandler111 As EventHandler
-    Public Shared RmSalesTerritory As RmSalesTerritoryForm             'Salesperson Territory Form
-    Public Shared RmSalesTerritoryWindow As RmSalesTerritoryForm.RmSalesTerritoryWindow
+    Public Shared RmSalesTerritory As RmSalesTerritoryForm = Dynamics.Forms.RmSalesTerritory             'Salesperson Territory Form
+    Public Shared RmSalesTerritoryWindow As RmSalesTerritoryForm.RmSalesTerritoryWindow = RmSalesTerritory.RmSalesTerritory
 
     Private Shared MenuHandler112 As EventHandler
     Private Shared MenuHandler113 As EventHandler
     Private Shared MenuHandler114 As EventHandler
-    Public Shared SopEntry As SopEntryForm
-    Public Shared EntryWindow As SopEntryForm.SopEntryWindow
-    Public Shared SopLineScroll As SopEntryForm.LineScrollScrollingWindow
-    Public Shared SopLotEntry As SopLotEntryForm            'Lot Entry Form
-    Public Shared SopLotEntryWindow As SopLotEntryForm.SopLotEntryWindow
-    Public Shared SopSerialEntry As SopSerialEntryForm         'Serial Entry Form
-    Public Shared SopSerialEntryWindow As SopSerialEntryForm.SopSerialEntryWindow
-    Public Shared SopAllocateFulfillOptions As SopAllocateFulfillOptionsForm 'Allocate Fulfill Options Form
-    Public Shared SopAllocateFulfillOptionsWindow As SopAllocateFulfillOptionsForm.SopAllocateFulfillOptionsWindow
+    Public Shared SopEntry As SopEntryForm = Dynamics.Forms.SopEntry
+    Public Shared EntryWindow As SopEntryForm.SopEntryWindow = SopEntry.SopEntry
+    Public Shared SopLineScroll As SopEntryForm.LineScrollScrollingWindow = EntryWindow.LineScroll
+    Public Shared SopLotEntry As SopLotEntryForm = Dynamics.Forms.SopLotEntry            'Lot Entry Form
+    Public Shared SopLotEntryWindow As SopLotEntryForm.SopLotEntryWindow = SopLotEntry.SopLotEntry
+    Public Shared SopSerialEntry As SopSerialEntryForm = Dynamics.Forms.SopSerialEntry         'Serial Entry Form
+    Public Shared SopSerialEntryWindow As SopSerialEntryForm.SopSerialEntryWindow = SopSerialEntry.SopSerialEntry
+    Public Shared SopAllocateFulfillOptions As SopAllocateFulfillOptionsForm = Dynamics.Forms.SopAllocateFulfillOptions 'Allocate Fulfill Options Form
+    Public Shared SopAllocateFulfillOptionsWindow As SopAllocateFulfillOptionsForm.SopAllocateFulfillOptionsWindow = SopAllocateFulfillOptions.SopAllocateFulfillOptions
     Private Shared MenuHandler115 As EventHandler
-    Public Shared SopBoAllocation As SopBoAllocationForm            'Sales Back Order Allocation Form
-    Public Shared SopBoAllocationPreview As SopBoAllocationForm.PreviewWindow
-    Public Shared SopBoAllocationScroll As SopBoAllocationForm.ScrollScrollingWindow
+    Public Shared SopBoAllocation As SopBoAllocationForm = Dynamics.Forms.SopBoAllocation            'Sales Back Order Allocation Form
+    Public Shared SopBoAllocationPreview As SopBoAllocationForm.PreviewWindow = SopBoAllocation.Preview
+    Public Shared SopBoAllocationScroll As SopBoAllocationForm.ScrollScrollingWindow = SopBoAllocationPreview.Scroll
     Private Shared MenuHandler116 As EventHandler
-    Public Shared SopPriceSheetMaintenance As SopPriceSheetMaintenanceForm     'SOP Price Sheet Maintenance form
-    Public Shared SopPriceSheetMaintenanceWindow As SopPriceSheetMaintenanceForm.SopPriceSheetMaintenanceWindow
+    Public Shared SopPriceSheetMaintenance As SopPriceSheetMaintenanceForm = Dynamics.Forms.SopPriceSheetMaintenance     'SOP Price Sheet Maintenance form
+    Public Shared SopPriceSheetMaintenanceWindow As SopPriceSheetMaintenanceForm.SopPriceSheetMaintenanceWindow = SopPriceSheetMaintenance.SopPriceSheetMaintenance
 #Region "Batch Entry Form"
-    Public Shared SopBatchEntry As SopBatchEntryForm
-    Public Shared SopBatchEntryWindow As SopBatchEntryForm.SopBatchEntryWindow
+    Public Shared SopBatchEntry As SopBatchEntryForm = Dynamics.Forms.SopBatchEntry
+    Public Shared SopBatchEntryWindow As SopBatchEntryForm.SopBatchEntryWindow = SopBatchEntry.SopBatchEntry
     Private Shared CustomerNotesMenuHandler As EventHandler
 #End Region
 
@@ -899,13 +899,13 @@ Partial Friend Class DictionaryAddIn
     Public Shared CustomerNotesWindow As VelveTiaCollectionsDictionary.CnCustomerNotesForm.CustomerNotesMainWindow
     Private Shared MenuHandler117 As EventHandler
 #End Region
-    Public Shared SopInquiryWindow As SopInquiryForm.SopInquiryWindow
+    Public Shared SopInquiryWindow As SopInquiryForm.SopInquiryWindow = SopInquiry.SopInquiry
     Private Shared MenuHandler118 As EventHandler
 
-    Public Shared PmVendorAddress As PmVendorAddressForm
-    Public Shared PmVendorAddressWindow As PmVendorAddressForm.PmVendorAddressWindow
-    Public Shared PmAddressEftMaint As PmAddressEftMaintForm         'EFT address window
-    Public Shared PmAddressEftMaintWindow As PmAddressEftMaintForm.PmAddressEftMaintWindow
+    Public Shared PmVendorAddress As PmVendorAddressForm = Dynamics.Forms.PmVendorAddress
+    Public Shared PmVendorAddressWindow As PmVendorAddressForm.PmVendorAddressWindow = PmVendorAddress.PmVendorAddress
+    Public Shared PmAddressEftMaint As PmAddressEftMaintForm = Dynamics.Forms.PmAddressEftMaint         'EFT address window
+    Public Shared PmAddressEftMaintWindow As PmAddressEftMaintForm.PmAddressEftMaintWindow = Dynamics.Forms.PmAddressEftMaint.PmAddressEftMaint
     Private Shared MenuHandler119 As EventHandler
     Private Shared MenuHandler120 As EventHandler
     Private Shared MenuHandler121 As EventHandler
@@ -921,238 +921,238 @@ Partial Friend Class DictionaryAddIn
     Private Shared MenuHandler130 As EventHandler, MenuHandler131 As EventHandler
     Private Shared MenuHandler132 As EventHandler, MenuHandler133 As EventHandler, MenuHandler134 As EventHandler, MenuHandler135 As EventHandler, MenuHandler136 As EventHandler, MenuHandler137 As EventHandler, MenuHandler138 As EventHandler, MenuHandler139 As EventHandler
 
-    Friend Shared PmVendorMaintenance As PmVendorMaintenanceForm
-    Friend Shared PmVendorMaintenanceWindow As PmVendorMaintenanceForm.PmVendorMaintenanceWindow
+    Friend Shared PmVendorMaintenance As ProjectAccountingDictionary.PmVendorMaintenanceForm
+    Friend Shared PmVendorMaintenanceWindow As ProjectAccountingDictionary.PmVendorMaintenanceForm.PmVendorMaintenanceWindow
 
-    Public Shared PopPoEntry As PopPoEntryForm
-    Public Shared PopPoEntryWindow As PopPoEntryForm.PopPoEntryWindow
-    Public Shared PopBatchEntry As PopBatchEntryForm           'POP Batch Entry Form
-    Public Shared PopBatchEntryWindow As PopBatchEntryForm.PopBatchEntryWindow
-    Public Shared PopPoItemDetailEntry As PopPoItemDetailEntryForm    'POP Item Detailed Entry Form
-    Public Shared PopPoItemDetailEntryWindow As PopPoItemDetailEntryForm.PopPoItemDetailEntryWindow
-    Public Shared PopRequisitionEntry As PopRequisitionEntryForm     'POP Requisition Entry Form
-    Public Shared PopRequisitionEntryWindow As PopRequisitionEntryForm.PopRequisitionEntryWindow
-    Public Shared PopRequisitionInquiryZoom As PopRequisitionInquiryZoomForm   'POP Requisition Inquiry Form
-    Public Shared PopRequisitionInquiryZoomWindow As PopRequisitionInquiryZoomForm.PopRequisitionInquiryZoomWindow
-    Public Shared PopInquiryPoEntry As PopInquiryPoEntryForm
-    Public Shared PopInquiryPoEntryWindow As PopInquiryPoEntryForm.PopInquiryPoEntryWindow
+    Public Shared PopPoEntry As ProjectAccountingDictionary.PopPoEntryForm
+    Public Shared PopPoEntryWindow As ProjectAccountingDictionary.PopPoEntryForm.PopPoEntryWindow
+    Public Shared PopBatchEntry As ProjectAccountingDictionary.PopBatchEntryForm           'POP Batch Entry Form
+    Public Shared PopBatchEntryWindow As ProjectAccountingDictionary.PopBatchEntryForm.PopBatchEntryWindow
+    Public Shared PopPoItemDetailEntry As ProjectAccountingDictionary.PopPoItemDetailEntryForm    'POP Item Detailed Entry Form
+    Public Shared PopPoItemDetailEntryWindow As ProjectAccountingDictionary.PopPoItemDetailEntryForm.PopPoItemDetailEntryWindow
+    Public Shared PopRequisitionEntry As PopRequisitionEntryForm = Dynamics.Forms.PopRequisitionEntry     'POP Requisition Entry Form
+    Public Shared PopRequisitionEntryWindow As PopRequisitionEntryForm.PopRequisitionEntryWindow = PopRequisitionEntry.PopRequisitionEntry
+    Public Shared PopRequisitionInquiryZoom As PopRequisitionInquiryZoomForm = Dynamics.Forms.PopRequisitionInquiryZoom   'POP Requisition Inquiry Form
+    Public Shared PopRequisitionInquiryZoomWindow As PopRequisitionInquiryZoomForm.PopRequisitionInquiryZoomWindow = PopRequisitionInquiryZoom.PopRequisitionInquiryZoom
+    Public Shared PopInquiryPoEntry As ProjectAccountingDictionary.PopInquiryPoEntryForm
+    Public Shared PopInquiryPoEntryWindow As ProjectAccountingDictionary.PopInquiryPoEntryForm.PopInquiryPoEntryWindow
 
-    Public Shared PmVoidPayments As PmVoidPaymentsForm
-    Public Shared PaymentScreen As PmVoidPaymentsForm.PmVoidPaymentsWindow
-    Public Shared PaymentScroll As PmVoidPaymentsForm.PaymentScrollScrollingWindow
-    Public Shared PmVoidVouchers As PmVoidVouchersForm
-    Public Shared TransactionsScreen As PmVoidVouchersForm.PmVoidVouchersWindow
-    Public Shared TransactionsScroll As PmVoidVouchersForm.TransactionsScrollScrollingWindow
+    Public Shared PmVoidPayments As ProjectAccountingDictionary.PmVoidPaymentsForm
+    Public Shared PaymentScreen As ProjectAccountingDictionary.PmVoidPaymentsForm.PmVoidPaymentsWindow
+    Public Shared PaymentScroll As ProjectAccountingDictionary.PmVoidPaymentsForm.PaymentScrollScrollingWindow
+    Public Shared PmVoidVouchers As ProjectAccountingDictionary.PmVoidVouchersForm
+    Public Shared TransactionsScreen As ProjectAccountingDictionary.PmVoidVouchersForm.PmVoidVouchersWindow
+    Public Shared TransactionsScroll As ProjectAccountingDictionary.PmVoidVouchersForm.TransactionsScrollScrollingWindow
 
     Public Shared Pm1099Detail As Pm1099DetailForm
     Public Shared Pm1099DetailWindow As Pm1099DetailForm.Pm1099DetailWindow
 
-    Public Shared PopReceivingsEntry As PopReceivingsEntryForm
-    Public Shared PopReceivingsEntryWindow As PopReceivingsEntryForm.PopReceivingsEntryWindow
-    Public Shared PorReturnsEntry As PorReturnsEntryForm
-    Public Shared PorReturnsEntryWindow As PorReturnsEntryForm.PorReturnsEntryWindow
+    Public Shared PopReceivingsEntry As ProjectAccountingDictionary.PopReceivingsEntryForm
+    Public Shared PopReceivingsEntryWindow As ProjectAccountingDictionary.PopReceivingsEntryForm.PopReceivingsEntryWindow
+    Public Shared PorReturnsEntry As ProjectAccountingDictionary.PorReturnsEntryForm
+    Public Shared PorReturnsEntryWindow As ProjectAccountingDictionary.PorReturnsEntryForm.PorReturnsEntryWindow
     Public Shared PopDistributionEntry As PopDistributionEntryForm
     Public Shared PopDistributionEntryWindow As PopDistributionEntryForm.PopDistributionEntryWindow
-    Public Shared PopInvoiceEntry As PopInvoiceEntryForm
-    Public Shared Window4 As PopInvoiceEntryForm.PopInvoiceEntryWindow
+    Public Shared PopInvoiceEntry As ProjectAccountingDictionary.PopInvoiceEntryForm
+    Public Shared Window4 As ProjectAccountingDictionary.PopInvoiceEntryForm.PopInvoiceEntryWindow
     Public Shared PopSerialEntry As PopSerialEntryForm          'Serial Entry Form
     Public Shared PopReceiptLineScreen As PopSerialEntryForm.PopSerialEntryWindow
     Public Shared PopLotEntry As PopLotEntryForm            'Lot Entry Form
     Public Shared PopLotEntryWindow As PopLotEntryForm.PopLotEntryWindow
-    Public Shared PopInquiryInvoiceEntry As PopInquiryInvoiceEntryForm
-    Public Shared PopReceiptScreen As PopInquiryInvoiceEntryForm.PopInquiryInvoiceEntryWindow
-    Public Shared PopInquiryPoItemDetail As PopInquiryPoItemDetailForm
-    Public Shared PopInquiryPurchasingItemDetailWindow As PopInquiryPoItemDetailForm.PopInquiryPurchasingItemDetailWindow
-    Public Shared PopInquiryReceivingsEntry As PopInquiryReceivingsEntryForm
-    Public Shared PopInquiryReceivingsEntryWindow As PopInquiryReceivingsEntryForm.PopInquiryReceivingsEntryWindow
-    Public Shared PopInquiryRecItemDetail As PopInquiryRecItemDetailForm
-    Public Shared PopInquiryReceivingsItemDetailWindow As PopInquiryRecItemDetailForm.PopInquiryReceivingsItemDetailWindow
+    Public Shared PopInquiryInvoiceEntry As ProjectAccountingDictionary.PopInquiryInvoiceEntryForm
+    Public Shared PopReceiptScreen As ProjectAccountingDictionary.PopInquiryInvoiceEntryForm.PopInquiryInvoiceEntryWindow
+    Public Shared PopInquiryPoItemDetail As ProjectAccountingDictionary.PopInquiryPoItemDetailForm
+    Public Shared PopInquiryPurchasingItemDetailWindow As ProjectAccountingDictionary.PopInquiryPoItemDetailForm.PopInquiryPurchasingItemDetailWindow
+    Public Shared PopInquiryReceivingsEntry As ProjectAccountingDictionary.PopInquiryReceivingsEntryForm
+    Public Shared PopInquiryReceivingsEntryWindow As ProjectAccountingDictionary.PopInquiryReceivingsEntryForm.PopInquiryReceivingsEntryWindow
+    Public Shared PopInquiryRecItemDetail As ProjectAccountingDictionary.PopInquiryRecItemDetailForm
+    Public Shared PopInquiryReceivingsItemDetailWindow As ProjectAccountingDictionary.PopInquiryRecItemDetailForm.PopInquiryReceivingsItemDetailWindow
     Public Shared PopInquirySerialLot As PopInquirySerialLotForm      'Serial Lot Inquiry
     Public Shared PopInquirySerialLotWindow As PopInquirySerialLotForm.PopInquirySerialLotWindow
-    Public Shared PopInquiryInvoiceEntry2 As PopInquiryInvoiceEntryForm
-    Public Shared PopInquiryInvoiceEntryWindow2 As PopInquiryInvoiceEntryForm.PopInquiryInvoiceEntryWindow
+    Public Shared PopInquiryInvoiceEntry2 As ProjectAccountingDictionary.PopInquiryInvoiceEntryForm
+    Public Shared PopInquiryInvoiceEntryWindow2 As ProjectAccountingDictionary.PopInquiryInvoiceEntryForm.PopInquiryInvoiceEntryWindow
     Public Shared PopInquiryDistribution As PopInquiryDistributionForm  'POP Inquiry Invoice Distribution Form
     Public Shared PopInquiryDistributionWindow As PopInquiryDistributionForm.PopInquiryDistributionWindow
     Private Shared MenuHandler140 As EventHandler
 
 
-    Public Shared PmTransactionEntry As PmTransactionEntryForm        'Payables Management Transaction Entry
-    Public Shared VoucherScreen As PmTransactionEntryForm.PmTransactionEntryWindow
+    Public Shared PmTransactionEntry As PmTransactionEntryForm = Dynamics.Forms.PmTransactionEntry        'Payables Management Transaction Entry
+    Public Shared VoucherScreen As PmTransactionEntryForm.PmTransactionEntryWindow = PmTransactionEntry.PmTransactionEntry
     Private Shared MenuHandler141 As EventHandler
-    Public Shared PmManualPayments As PmManualPaymentsForm
-    Public Shared PmManualPaymentsWindow As PmManualPaymentsForm.PmManualPaymentsWindow
+    Public Shared PmManualPayments As PmManualPaymentsForm = Dynamics.Forms.PmManualPayments
+    Public Shared PmManualPaymentsWindow As PmManualPaymentsForm.PmManualPaymentsWindow = PmManualPayments.PmManualPayments
     Private Shared MenuHandler142 As EventHandler
-    Public Shared PmTransactionEntryDistribution As PmTransactionEntryDistributionForm  'PM Distribution Data Entry Form
-    Public Shared DistributionScreen As PmTransactionEntryDistributionForm.PmTransactionEntryDistributionWindow
+    Public Shared PmTransactionEntryDistribution As PmTransactionEntryDistributionForm = Dynamics.Forms.PmTransactionEntryDistribution  'PM Distribution Data Entry Form
+    Public Shared DistributionScreen As PmTransactionEntryDistributionForm.PmTransactionEntryDistributionWindow = PmTransactionEntryDistribution.PmTransactionEntryDistribution
     Private Shared MenuHandler143 As EventHandler
 
 
-    Public Shared PmEditCheckBatch As PmEditCheckBatchForm
-    Public Shared BatchScreen As PmEditCheckBatchForm.EditCheckBatchWindow
+    Public Shared PmEditCheckBatch As PmEditCheckBatchForm = Dynamics.Forms.PmEditCheckBatch
+    Public Shared BatchScreen As PmEditCheckBatchForm.EditCheckBatchWindow = PmEditCheckBatch.EditCheckBatch
     Private Shared MenuHandler144 As EventHandler
 
-    Public Shared PmTransactionEntryZoom As PmTransactionEntryZoomForm
-    Public Shared PmTransactionEntryZoomWindow As PmTransactionEntryZoomForm.PmTransactionEntryZoomWindow
+    Public Shared PmTransactionEntryZoom As PmTransactionEntryZoomForm = Dynamics.Forms.PmTransactionEntryZoom
+    Public Shared PmTransactionEntryZoomWindow As PmTransactionEntryZoomForm.PmTransactionEntryZoomWindow = PmTransactionEntryZoom.PmTransactionEntryZoom
     Private Shared MenuHandler145 As EventHandler
 
-    Public Shared PmManualPaymentsZoom As PmManualPaymentsZoomForm
-    Public Shared VendorVoucherScreen As PmManualPaymentsZoomForm.PmManualPaymentsZoomWindow
+    Public Shared PmManualPaymentsZoom As PmManualPaymentsZoomForm = Dynamics.Forms.PmManualPaymentsZoom
+    Public Shared VendorVoucherScreen As PmManualPaymentsZoomForm.PmManualPaymentsZoomWindow = PmManualPaymentsZoom.PmManualPaymentsZoom
     Private Shared MenuHandler146 As EventHandler
 
-    Public Shared PmDistributionZoom As PmDistributionZoomForm        'PM Distribution Zoom Window
-    Public Shared PayablesScreen As PmDistributionZoomForm.PmDistributionZoomWindow
-    Public Shared PmBatchEntry As PmBatchEntryForm
-    Public Shared PmBatchEntryWindow As PmBatchEntryForm.PmBatchEntryWindow
-    Public Shared RmSalesEntry As RmSalesEntryForm
-    Public Shared RmSalesEntryWindow As RmSalesEntryForm.RmSalesEntryWindow
+    Public Shared PmDistributionZoom As PmDistributionZoomForm = Dynamics.Forms.PmDistributionZoom        'PM Distribution Zoom Window
+    Public Shared PayablesScreen As PmDistributionZoomForm.PmDistributionZoomWindow = PmDistributionZoom.PmDistributionZoom
+    Public Shared PmBatchEntry As PmBatchEntryForm = Dynamics.Forms.PmBatchEntry
+    Public Shared PmBatchEntryWindow As PmBatchEntryForm.PmBatchEntryWindow = PmBatchEntry.PmBatchEntry
+    Public Shared RmSalesEntry As ProjectAccountingDictionary.RmSalesEntryForm
+    Public Shared RmSalesEntryWindow As ProjectAccountingDictionary.RmSalesEntryForm.RmSalesEntryWindow
     Public Shared RmSalesInquiry As RmSalesInquiryForm
     Public Shared RmSalesInquiryWindow As RmSalesInquiryForm.RmSalesInquiryWindow
-    Public Shared RmCashApply As RmCashApplyForm             'Cash Receipt Apply Form
+    Public Shared RmCashApply As ProjectAccountingDictionary.RmCashApplyForm             'Cash Receipt Apply Form
 
-    Public Shared Window5 As RmCashApplyForm.RmApplyDocumentWindow  'Cash Receipt Apply Window
-    Public Shared AppliedDocumentScroll As RmCashApplyForm.RmAppliedDocumentScrollScrollingWindow
-    Public Shared RmBatchEntry As RmBatchEntryForm             'Cash Receipt Batch Form
-    Public Shared RmBatchEntryWindow As RmBatchEntryForm.RmBatchEntryWindow
+    Public Shared Window5 As ProjectAccountingDictionary.RmCashApplyForm.RmApplyDocumentWindow  'Cash Receipt Apply Window
+    Public Shared AppliedDocumentScroll As ProjectAccountingDictionary.RmCashApplyForm.RmAppliedDocumentScrollScrollingWindow
+    Public Shared RmBatchEntry As ProjectAccountingDictionary.RmBatchEntryForm             'Cash Receipt Batch Form
+    Public Shared RmBatchEntryWindow As ProjectAccountingDictionary.RmBatchEntryForm.RmBatchEntryWindow
 
-    Public Shared RmCashReceipts As RmCashReceiptsForm
-    Public Shared RmCashReceiptsWindow As RmCashReceiptsForm.RmCashReceiptsWindow
-    Public Shared GlSeriesPost As GlSeriesPostForm          'GL Series Post Form
-    Public Shared GlSeriesPostWindow As GlSeriesPostForm.SeriesPostWindow
+    Public Shared RmCashReceipts As ProjectAccountingDictionary.RmCashReceiptsForm
+    Public Shared RmCashReceiptsWindow As ProjectAccountingDictionary.RmCashReceiptsForm.RmCashReceiptsWindow
+    Public Shared GlSeriesPost As GlSeriesPostForm = Dynamics.Forms.GlSeriesPost          'GL Series Post Form
+    Public Shared GlSeriesPostWindow As GlSeriesPostForm.SeriesPostWindow = GlSeriesPost.SeriesPost
 
-    Public Shared GlBatchEntry As GlBatchEntryForm             'Batch Entry Form
-    Public Shared GlBatchEntryWindow As GlBatchEntryForm.GlBatchEntryWindow
+    Public Shared GlBatchEntry As GlBatchEntryForm = Dynamics.Forms.GlBatchEntry             'Batch Entry Form
+    Public Shared GlBatchEntryWindow As GlBatchEntryForm.GlBatchEntryWindow = GlBatchEntry.GlBatchEntry
 
 
-    Public Shared IvSeriesPost As IvSeriesPostForm
-    Public Shared IvSeriesPostWindow As IvSeriesPostForm.IvSeriesPostWindow
-    Public Shared PmSeriesPost As PmSeriesPostForm
-    Public Shared PmSeriesPostWindow As PmSeriesPostForm.PmSeriesPostWindow
-    Public Shared RmSeriesPost As RmSeriesPostForm
-    Public Shared RmSeriesPostWindow As RmSeriesPostForm.RmSeriesPostWindow
+    Public Shared IvSeriesPost As IvSeriesPostForm = Dynamics.Forms.IvSeriesPost
+    Public Shared IvSeriesPostWindow As IvSeriesPostForm.IvSeriesPostWindow = IvSeriesPost.IvSeriesPost
+    Public Shared PmSeriesPost As PmSeriesPostForm = Dynamics.Forms.PmSeriesPost
+    Public Shared PmSeriesPostWindow As PmSeriesPostForm.PmSeriesPostWindow = PmSeriesPost.PmSeriesPost
+    Public Shared RmSeriesPost As RmSeriesPostForm = Dynamics.Forms.RmSeriesPost
+    Public Shared RmSeriesPostWindow As RmSeriesPostForm.RmSeriesPostWindow = RmSeriesPost.RmSeriesPost
 #Region "Inventory Item Maintenance Form Item Class Maintenance Forms"
     Private Shared MenuHandler147 As EventHandler
     Private Shared MenuHandler148 As EventHandler
-    Public Shared IvItemMaintenance As IvItemMaintenanceForm
-    Public Shared IvItemMaintenanceWindow As IvItemMaintenanceForm.IvItemMaintenanceWindow
-    Public Shared IvItemAdditionalInfoWindow As IvItemMaintenanceForm.IvItemAdditionalInfoWindow
-    Public Shared IvClassMaintenance As IvClassMaintenanceForm
-    Public Shared IvClassMaintenanceWindow As IvClassMaintenanceForm.IvClassMaintenanceWindow
-    Public Shared IvItemCurrMnt As IvItemCurrMntForm
-    Public Shared IvItemCurrMntWindow As IvItemCurrMntForm.IvItemCurrMntWindow
+    Public Shared IvItemMaintenance As IvItemMaintenanceForm = Dynamics.Forms.IvItemMaintenance
+    Public Shared IvItemMaintenanceWindow As IvItemMaintenanceForm.IvItemMaintenanceWindow = IvItemMaintenance.IvItemMaintenance
+    Public Shared IvItemAdditionalInfoWindow As IvItemMaintenanceForm.IvItemAdditionalInfoWindow = IvItemMaintenance.IvItemAdditionalInfo
+    Public Shared IvClassMaintenance As IvClassMaintenanceForm = Dynamics.Forms.IvClassMaintenance
+    Public Shared IvClassMaintenanceWindow As IvClassMaintenanceForm.IvClassMaintenanceWindow = IvClassMaintenance.IvClassMaintenance
+    Public Shared IvItemCurrMnt As IvItemCurrMntForm = Dynamics.Forms.IvItemCurrMnt
+    Public Shared IvItemCurrMntWindow As IvItemCurrMntForm.IvItemCurrMntWindow = IvItemCurrMnt.IvItemCurrMnt
 
     Private Shared MenuHandler149 As EventHandler
-    Public Shared IvLocationSetup As IvLocationSetupForm
-    Public Shared IvLocationSetupWindow As IvLocationSetupForm.IvLocationSetupWindow
+    Public Shared IvLocationSetup As IvLocationSetupForm = Dynamics.Forms.IvLocationSetup
+    Public Shared IvLocationSetupWindow As IvLocationSetupForm.IvLocationSetupWindow = IvLocationSetup.IvLocationSetup
     Private Shared MenuHandler150 As EventHandler
 
-    Public Shared IvRpItemSiteMnt As IvRpItemSiteMntForm
-    Public Shared IvRpItemSiteMntWindow As IvRpItemSiteMntForm.IvRpItemSiteMntWindow
+    Public Shared IvRpItemSiteMnt As IvRpItemSiteMntForm = Dynamics.Forms.IvRpItemSiteMnt
+    Public Shared IvRpItemSiteMntWindow As IvRpItemSiteMntForm.IvRpItemSiteMntWindow = IvRpItemSiteMnt.IvRpItemSiteMnt
     Private Shared MenuHandler151 As EventHandler
 #End Region
-    Public Shared IvItemQtysLocs As IvItemQtysLocsForm        'Item Quantities Maintenance Form
-    Public Shared IvItemQtysLocsWindow As IvItemQtysLocsForm.IvItemQtysLocsWindow
+    Public Shared IvItemQtysLocs As IvItemQtysLocsForm = Dynamics.Forms.IvItemQtysLocs        'Item Quantities Maintenance Form
+    Public Shared IvItemQtysLocsWindow As IvItemQtysLocsForm.IvItemQtysLocsWindow = IvItemQtysLocs.IvItemQtysLocs
     Private Shared MenuHandler152 As EventHandler
-    Public Shared IvItemVendors As IvItemVendorsForm          'Item Vendor Form.
-    Public Shared IvItemVendorsWindow As IvItemVendorsForm.IvItemVendorsWindow
+    Public Shared IvItemVendors As IvItemVendorsForm = Dynamics.Forms.IvItemVendors          'Item Vendor Form.
+    Public Shared IvItemVendorsWindow As IvItemVendorsForm.IvItemVendorsWindow = IvItemVendors.IvItemVendors
     Private Shared MenuHandler153 As EventHandler
 #Region "Inventory Transaction Entry Form"
-    Public Shared IvTransactionEntry As IvTransactionEntryForm
-    Public Shared InventoryVoucherScreen As IvTransactionEntryForm.IvTransactionEntryWindow
-    Public Shared SerialSelectionScreen As IvTransactionEntryForm.IvTransactionSerialNumbersWindow
-    Public Shared LotSelectionScreen As IvTransactionEntryForm.IvTransactionLotNumbersWindow
+    Public Shared IvTransactionEntry As IvTransactionEntryForm = Dynamics.Forms.IvTransactionEntry
+    Public Shared InventoryVoucherScreen As IvTransactionEntryForm.IvTransactionEntryWindow = IvTransactionEntry.IvTransactionEntry
+    Public Shared SerialSelectionScreen As IvTransactionEntryForm.IvTransactionSerialNumbersWindow = IvTransactionEntry.IvTransactionSerialNumbers
+    Public Shared LotSelectionScreen As IvTransactionEntryForm.IvTransactionLotNumbersWindow = IvTransactionEntry.IvTransactionLotNumbers
     Private Shared MenuHandler154 As EventHandler
 #End Region
 
 #Region "Inventory Transfer Entry Form"
-    Public Shared IvTransferEntry As IvTransferEntryForm          'Inventory Transfer Entry Form
-    Public Shared TransferScreen As IvTransferEntryForm.IvTransferEntryWindow
-    Public Shared IvTransferSerialNumbersWindow As IvTransferEntryForm.IvTransferSerialNumbersWindow
-    Public Shared IvTransferLotNumbersWindow As IvTransferEntryForm.IvTransferLotNumbersWindow
+    Public Shared IvTransferEntry As IvTransferEntryForm = Dynamics.Forms.IvTransferEntry          'Inventory Transfer Entry Form
+    Public Shared TransferScreen As IvTransferEntryForm.IvTransferEntryWindow = IvTransferEntry.IvTransferEntry
+    Public Shared IvTransferSerialNumbersWindow As IvTransferEntryForm.IvTransferSerialNumbersWindow = IvTransferEntry.IvTransferSerialNumbers
+    Public Shared IvTransferLotNumbersWindow As IvTransferEntryForm.IvTransferLotNumbersWindow = IvTransferEntry.IvTransferLotNumbers
     Private Shared MenuHandler155 As EventHandler
 #End Region
 
 #Region "Inventory Transaction Inquiry"
-    Public Shared IvTransactionInquiry As IvTransactionInquiryForm
-    Public Shared InventoryDocumentScreen As IvTransactionInquiryForm.IvTransactionInquiryWindow
-    Public Shared SerialInquiryScreen As IvTransactionInquiryForm.IvTransactionInquirySerialsWindow
-    Public Shared LotInquiryScreen As IvTransactionInquiryForm.IvTransactionInquiryLotsWindow
+    Public Shared IvTransactionInquiry As IvTransactionInquiryForm = Dynamics.Forms.IvTransactionInquiry
+    Public Shared InventoryDocumentScreen As IvTransactionInquiryForm.IvTransactionInquiryWindow = IvTransactionInquiry.IvTransactionInquiry
+    Public Shared SerialInquiryScreen As IvTransactionInquiryForm.IvTransactionInquirySerialsWindow = IvTransactionInquiry.IvTransactionInquirySerials
+    Public Shared LotInquiryScreen As IvTransactionInquiryForm.IvTransactionInquiryLotsWindow = IvTransactionInquiry.IvTransactionInquiryLots
     Private Shared MenuHandler156 As EventHandler
 #End Region
 
 #Region "Inventory Bin-to-Bin Transfer Form"
-    Public Shared IvBinToBinTransferEntry As IvBinToBinTransferEntryForm  'Inventory Bin to Bin Transfer
-    Public Shared IvBinToBinTransferEntryWindow As IvBinToBinTransferEntryForm.IvBinToBinTransferEntryWindow
-    Public Shared IvBinToBinLotEntryWindow As IvBinToBinTransferEntryForm.IvBinToBinLotEntryWindow
-    Public Shared IvBinToBinSerialEntryWindow As IvBinToBinTransferEntryForm.IvBinToBinSerialEntryWindow
+    Public Shared IvBinToBinTransferEntry As IvBinToBinTransferEntryForm = Dynamics.Forms.IvBinToBinTransferEntry  'Inventory Bin to Bin Transfer
+    Public Shared IvBinToBinTransferEntryWindow As IvBinToBinTransferEntryForm.IvBinToBinTransferEntryWindow = IvBinToBinTransferEntry.IvBinToBinTransferEntry
+    Public Shared IvBinToBinLotEntryWindow As IvBinToBinTransferEntryForm.IvBinToBinLotEntryWindow = IvBinToBinTransferEntry.IvBinToBinLotEntry
+    Public Shared IvBinToBinSerialEntryWindow As IvBinToBinTransferEntryForm.IvBinToBinSerialEntryWindow = IvBinToBinTransferEntry.IvBinToBinSerialEntry
     Private Shared MenuHandler157 As EventHandler
 #End Region
 #Region "Inventory Bin-to-Bin Transfer Inquiry"
-    Public Shared IvBinToBinTransferInquiry As IvBinToBinTransferInquiryForm      'Inventory Bin to Bin Transfer inquiry
+    Public Shared IvBinToBinTransferInquiry As IvBinToBinTransferInquiryForm = Dynamics.Forms.IvBinToBinTransferInquiry      'Inventory Bin to Bin Transfer inquiry
 
-    Public Shared IvBinToBinTransferInquiryWindow As IvBinToBinTransferInquiryForm.IvBinToBinTransferInquiryWindow
-    Public Shared IvBinToBinLotInquiryWindow As IvBinToBinTransferInquiryForm.IvBinToBinLotInquiryWindow
-    Public Shared IvBinToBinSerialInquiryWindow As IvBinToBinTransferInquiryForm.IvBinToBinSerialInquiryWindow
+    Public Shared IvBinToBinTransferInquiryWindow As IvBinToBinTransferInquiryForm.IvBinToBinTransferInquiryWindow = IvBinToBinTransferInquiry.IvBinToBinTransferInquiry
+    Public Shared IvBinToBinLotInquiryWindow As IvBinToBinTransferInquiryForm.IvBinToBinLotInquiryWindow = IvBinToBinTransferInquiry.IvBinToBinLotInquiry
+    Public Shared IvBinToBinSerialInquiryWindow As IvBinToBinTransferInquiryForm.IvBinToBinSerialInquiryWindow = IvBinToBinTransferInquiry.IvBinToBinSerialInquiry
     Private Shared MenuHandler158 As EventHandler
 #End Region
-    Public Shared IvItemPriceListMnt As IvItemPriceListMntForm        'Item Pricing Maintenance Form
-    Public Shared IvItemPriceListMntWindow As IvItemPriceListMntForm.IvItemPriceListMntWindow
+    Public Shared IvItemPriceListMnt As IvItemPriceListMntForm = Dynamics.Forms.IvItemPriceListMnt        'Item Pricing Maintenance Form
+    Public Shared IvItemPriceListMntWindow As IvItemPriceListMntForm.IvItemPriceListMntWindow = IvItemPriceListMnt.IvItemPriceListMnt
     Private Shared MenuHandler159 As EventHandler
-    Public Shared BmTrxEntry As BmTrxEntryForm
-    Public Shared BmTrxEntryWindow As BmTrxEntryForm.BmTrxEntryWindow
+    Public Shared BmTrxEntry As BmTrxEntryForm = Dynamics.Forms.BmTrxEntry
+    Public Shared BmTrxEntryWindow As BmTrxEntryForm.BmTrxEntryWindow = BmTrxEntry.BmTrxEntry
     Private Shared MenuHandler160 As EventHandler
-    Public Shared BmTrxInquiry As BmTrxInquiryForm
-    Public Shared BmTrxInquiryWindow As BmTrxInquiryForm.BmTrxInquiryWindow
+    Public Shared BmTrxInquiry As BmTrxInquiryForm = Dynamics.Forms.BmTrxInquiry
+    Public Shared BmTrxInquiryWindow As BmTrxInquiryForm.BmTrxInquiryWindow = BmTrxInquiry.BmTrxInquiry
     Private Shared MenuHandler161 As EventHandler
 
 #Region "Inventory Physical Count"
-    Public Shared IvStockCountScheduleMnt As IvStockCountScheduleMntForm
-    Public Shared IvStockCountScheduleMntWindow As IvStockCountScheduleMntForm.IvStockCountScheduleMntWindow
+    Public Shared IvStockCountScheduleMnt As IvStockCountScheduleMntForm = Dynamics.Forms.IvStockCountScheduleMnt
+    Public Shared IvStockCountScheduleMntWindow As IvStockCountScheduleMntForm.IvStockCountScheduleMntWindow = IvStockCountScheduleMnt.IvStockCountScheduleMnt
     Private Shared MenuHandler162 As EventHandler
 
-    Public Shared IvStockCountEntry As IvStockCountEntryForm
-    Public Shared IvStockCountEntryWindow As IvStockCountEntryForm.IvStockCountEntryWindow
-    Public Shared StockCountLineScroll As IvStockCountEntryForm.LineScrollScrollingWindow
+    Public Shared IvStockCountEntry As IvStockCountEntryForm = Dynamics.Forms.IvStockCountEntry
+    Public Shared IvStockCountEntryWindow As IvStockCountEntryForm.IvStockCountEntryWindow = IvStockCountEntry.IvStockCountEntry
+    Public Shared StockCountLineScroll As IvStockCountEntryForm.LineScrollScrollingWindow = IvStockCountEntryWindow.LineScroll
     Private Shared MenuHandler163 As EventHandler
 
 #End Region
 
-    Public Shared BmBillMaintenance As BmBillMaintenanceForm             'Bill Maintenance Form
-    Public Shared BmBillMaintenanceWindow As BmBillMaintenanceForm.BmBillMaintenanceWindow
+    Public Shared BmBillMaintenance As BmBillMaintenanceForm = Dynamics.Forms.BmBillMaintenance             'Bill Maintenance Form
+    Public Shared BmBillMaintenanceWindow As BmBillMaintenanceForm.BmBillMaintenanceWindow = BmBillMaintenance.BmBillMaintenance
     Private Shared MenuHandler164 As EventHandler
 
-    Public Shared IvBatchEntry As IvBatchEntryForm        'Inventory Batch Entry Window
-    Public Shared IvBatchEntryWindow As IvBatchEntryForm.IvBatchEntryWindow
+    Public Shared IvBatchEntry As IvBatchEntryForm = Dynamics.Forms.IvBatchEntry        'Inventory Batch Entry Window
+    Public Shared IvBatchEntryWindow As IvBatchEntryForm.IvBatchEntryWindow = IvBatchEntry.IvBatchEntry
     Private Shared MenuHandler165 As EventHandler
 
-    Public Shared IvSiteBinMnt As IvSiteBinMntForm
-    Public Shared IvSiteBinMntWindow As IvSiteBinMntForm.IvSiteBinMntWindow
+    Public Shared IvSiteBinMnt As IvSiteBinMntForm = Dynamics.Forms.IvSiteBinMnt
+    Public Shared IvSiteBinMntWindow As IvSiteBinMntForm.IvSiteBinMntWindow = IvSiteBinMnt.IvSiteBinMnt
 
-    Public Shared IvItemStandardCostChange As IvItemStandardCostChangeForm           'Item Standard Cost Change Form
-    Public Shared IvItemStandardCostChangeWindow As IvItemStandardCostChangeForm.IvItemStandardCostChangeWindow
+    Public Shared IvItemStandardCostChange As IvItemStandardCostChangeForm = Dynamics.Forms.IvItemStandardCostChange           'Item Standard Cost Change Form
+    Public Shared IvItemStandardCostChangeWindow As IvItemStandardCostChangeForm.IvItemStandardCostChangeWindow = IvItemStandardCostChange.IvItemStandardCostChange
     Private Shared MenuHandler166 As EventHandler
     Private Shared MenuHandler167 As EventHandler
     Private Shared MenuHandler168 As EventHandler
     Private Shared MenuHandler169 As EventHandler
 
-    Public Shared UprEmpAddr As UprEmpAddrForm
+    Public Shared UprEmpAddr As UprEmpAddrForm = Dynamics.Forms.UprEmpAddr
     Private Shared AaTrxMenuHandler As EventHandler
 
 #Region "Analytical Accounting Form"
     Public Shared DimensionCodeForm As AnalyticalAccountingDictionary.AaTrxDimensionCodeMntForm         'Analytical Accounting Form
     Public Shared DimensionCodeWindow As AnalyticalAccountingDictionary.AaTrxDimensionCodeMntForm.MainWindow
 #End Region
-    Public Shared UprEmployeeMnt As UprEmployeeMntForm
-    Public Shared Window2 As UprEmployeeMntForm.UprEmployeeMntWindow
-    Public Shared UprEmployeeMntAddressWindow As UprEmployeeMntForm.UprEmployeeMntAddressWindow
+    Public Shared UprEmployeeMnt As ProjectAccountingDictionary.UprEmployeeMntForm
+    Public Shared Window2 As ProjectAccountingDictionary.UprEmployeeMntForm.UprEmployeeMntWindow
+    Public Shared UprEmployeeMntAddressWindow As ProjectAccountingDictionary.UprEmployeeMntForm.UprEmployeeMntAddressWindow
 
-    Public Shared UprEmployeeMntDeduction As UprEmployeeMntDeductionForm
-    Public Shared UprEmployeeMntDeductionWindow As UprEmployeeMntDeductionForm.UprEmployeeMntDeductionWindow
-    Public Shared UprEmployeeMntBenefit As UprEmployeeMntBenefitForm
-    Public Shared UprEmployeeMntBenefitWindow As UprEmployeeMntBenefitForm.UprEmployeeMntBenefitWindow
-    Public Shared UprEmployeeMntPayType As UprEmployeeMntPayTypeForm
-    Public Shared Window3 As UprEmployeeMntPayTypeForm.UprEmployeeMntPayTypeWindow
-    Public Shared UprTrxStandardEntry As UprTrxStandardEntryForm
-    Public Shared UprTrxStandardEntryWindow As UprTrxStandardEntryForm.UprTrxStandardEntryWindow
+    Public Shared UprEmployeeMntDeduction As UprEmployeeMntDeductionForm = Dynamics.Forms.UprEmployeeMntDeduction
+    Public Shared UprEmployeeMntDeductionWindow As UprEmployeeMntDeductionForm.UprEmployeeMntDeductionWindow = UprEmployeeMntDeduction.UprEmployeeMntDeduction
+    Public Shared UprEmployeeMntBenefit As UprEmployeeMntBenefitForm = Dynamics.Forms.UprEmployeeMntBenefit
+    Public Shared UprEmployeeMntBenefitWindow As UprEmployeeMntBenefitForm.UprEmployeeMntBenefitWindow = UprEmployeeMntBenefit.UprEmployeeMntBenefit
+    Public Shared UprEmployeeMntPayType As UprEmployeeMntPayTypeForm = Dynamics.Forms.UprEmployeeMntPayType
+    Public Shared Window3 As UprEmployeeMntPayTypeForm.UprEmployeeMntPayTypeWindow = UprEmployeeMntPayType.UprEmployeeMntPayType
+    Public Shared UprTrxStandardEntry As UprTrxStandardEntryForm = Dynamics.Forms.UprTrxStandardEntry
+    Public Shared UprTrxStandardEntryWindow As UprTrxStandardEntryForm.UprTrxStandardEntryWindow = UprTrxStandardEntry.UprTrxStandardEntry
 #Region "Project Accounting Dictionary"
     Public Shared PaEmployeeExpenseEntry As ProjectAccountingDictionary.PaEmployeeExpenseEntryForm
     Public Shared PaEmployeeExpenseEntryWindow As ProjectAccountingDictionary.PaEmployeeExpenseEntryForm.PaEmployeeExpenseEntryWindow
@@ -1262,13 +1262,13 @@ Partial Friend Class DictionaryAddIn
 
 
 #Region "Payment Terms Form"
-    Public Shared SyPaymentTerms As SyPaymentTermsForm
-    Public Shared SyPaymentTermsWindow As SyPaymentTermsForm.SyPaymentTermsWindow
+    Public Shared SyPaymentTerms As SyPaymentTermsForm = Dynamics.Forms.SyPaymentTerms
+    Public Shared SyPaymentTermsWindow As SyPaymentTermsForm.SyPaymentTermsWindow = SyPaymentTerms.SyPaymentTerms
     Private Shared MenuHandler186 As EventHandler
 #End Region
 
-    Public Shared EnterUserNames As EnterUserNamesForm
-    Public Shared EnterUserNamesWindow As EnterUserNamesForm.EnterUserNamesWindow
+    Public Shared EnterUserNames As EnterUserNamesForm = Dynamics.Forms.EnterUserNames
+    Public Shared EnterUserNamesWindow As EnterUserNamesForm.EnterUserNamesWindow = EnterUserNames.EnterUserNames
     Public Shared AddRecordDeletedRecord As AddRecordDeletedRecordProcedure
     Public Shared IvcDeleteLine As IvcDeleteLineProcedure
     Public Shared IvDeleteLineItem As IvDeleteLineItemProcedure
@@ -1277,32 +1277,32 @@ Partial Friend Class DictionaryAddIn
     Public Shared IvDeleteDocument As IvDeleteDocumentProcedure
     Public Shared PmTransactionEntryDelete As PmTransactionEntryDeleteProcedure
 
-    Public Shared AccountLookup As SmartListDictionary.AccountLookupForm
+    Public Shared AccountLookup As SmartListDictionary.AccountLookupForm = SmartList.Forms.AccountLookup
 
-    Public Shared CustomerClassLookup As SmartListDictionary.CustomerClassLookupForm
-    Public Shared EmployeeClassLookup As SmartListDictionary.EmployeeClassLookupForm
-    Public Shared VendorClassLookup As SmartListDictionary.VendorClassLookupForm
-    Public Shared IvItemClassLookup As SmartListDictionary.IvItemClassLookupForm
-    Public Shared CustomerLookup As SmartListDictionary.CustomerLookupForm
-    Public Shared IvItemNumberLookup As SmartListDictionary.IvItemNumberLookupForm
-    Public Shared IvLocationLookup As SmartListDictionary.IvLocationLookupForm
-    Public Shared VendorLookup As SmartListDictionary.VendorLookupForm               'Vendor LookupForm
-    Public Shared SopProspectLookup As SmartListDictionary.SopProspectLookupForm
-    Public Shared VoucherLookup As SmartListDictionary.VoucherLookupForm
-    Public Shared IvDocumentLookup As SmartListDictionary.IvDocumentLookupForm
+    Public Shared CustomerClassLookup As SmartListDictionary.CustomerClassLookupForm = SmartList.Forms.CustomerClassLookup
+    Public Shared EmployeeClassLookup As SmartListDictionary.EmployeeClassLookupForm = SmartList.Forms.EmployeeClassLookup
+    Public Shared VendorClassLookup As SmartListDictionary.VendorClassLookupForm = SmartList.Forms.VendorClassLookup
+    Public Shared IvItemClassLookup As SmartListDictionary.IvItemClassLookupForm = SmartList.Forms.IvItemClassLookup
+    Public Shared CustomerLookup As SmartListDictionary.CustomerLookupForm = SmartList.Forms.CustomerLookup
+    Public Shared IvItemNumberLookup As SmartListDictionary.IvItemNumberLookupForm = SmartList.Forms.IvItemNumberLookup
+    Public Shared IvLocationLookup As SmartListDictionary.IvLocationLookupForm = SmartList.Forms.IvLocationLookup
+    Public Shared VendorLookup As SmartListDictionary.VendorLookupForm = SmartList.Forms.VendorLookup               'Vendor LookupForm
+    Public Shared SopProspectLookup As SmartListDictionary.SopProspectLookupForm = SmartList.Forms.SopProspectLookup
+    Public Shared VoucherLookup As SmartListDictionary.VoucherLookupForm = SmartList.Forms.VoucherLookup
+    Public Shared IvDocumentLookup As SmartListDictionary.IvDocumentLookupForm = SmartList.Forms.IvDocumentLookup
     Public Shared GeneralLookupForm As FixedAssetsDictionary.FaGeneralLookupForm
-    Public Shared PopDocumentLookup As PopDocumentLookupForm
-    Public Shared PopReceiptLookup As PopReceiptLookupForm
-    Public Shared SopDocumentLookup As SopDocumentLookupForm
+    Public Shared PopDocumentLookup As PopDocumentLookupForm = Dynamics.Forms.PopDocumentLookup
+    Public Shared PopReceiptLookup As PopReceiptLookupForm = Dynamics.Forms.PopReceiptLookup
+    Public Shared SopDocumentLookup As SopDocumentLookupForm = Dynamics.Forms.SopDocumentLookup
     ''' <summary>
     ''' Two different form types share the name IvDocumentLookupForm. The namespace prefix picks the
     ''' dictionary: IvDocumentLookup uses the SmartList one and IvDocumentLookup2 the
     ''' DynamicsDictionary one.
     ''' </summary>
-    Public Shared IvDocumentLookup2 As DynamicsDictionary.IvDocumentLookupForm
+    Public Shared IvDocumentLookup2 As DynamicsDictionary.IvDocumentLookupForm = Dynamics.Forms.IvDocumentLookup
 
 
-    Public Shared AccountLookupWindow As SmartListDictionary.AccountLookupForm.AccountLookupWindow
+    Public Shared AccountLookupWindow As SmartListDictionary.AccountLookupForm.AccountLookupWindow = AccountLookup.AccountLookup
     Public Shared AccountScroll As SmartListDictionary.AccountLookupForm.AccountScrollScrollingWindow
     Public Shared ExtraPending As Boolean
     Public Shared ExtraTarget As String

@@ -16,7 +16,7 @@ Friend Class ElasticWindowSettings
 
     <Category("Global Settings")>
     <Description("Case formatting")>
-    <TypeConverter(GetType(CaseFormatConverter))>
+    <TypeConverter(GetType(daltaDex.ElasticWindowConverter_))>
     <DefaultValue("330px - Small")>
     Public Property CaseFormatting() As String
         Get

@@ -6,7 +6,7 @@ Namespace App
 
         ''' <summary>
         ''' Each handler here shows its companion window first. It then sets any GPTable values on
-        ''' that window, and only then calls Detect_Page_Action with the window, False and seven key
+        ''' that window, and only then calls OpenSpecs with the window, False and seven key
         ''' strings. The meaning of each key position depends on the window, and unused positions
         ''' are passed as empty strings.
         ''' </summary>
@@ -15,7 +15,7 @@ Namespace App
             ShowElasticWindow(DictionaryAddIn.MessageKey34, DictionaryAddIn.PoLineElastic)
             DictionaryAddIn.PoLineElastic.GPTable1 = StringTable.ReadString(780703)
             DictionaryAddIn.PoLineElastic.GPTable2 = StringTable.ReadString(780720)
-            Detect_Page_Action(DictionaryAddIn.PoLineElastic, False, DictionaryAddIn.PoEntryForm.PoNumber.Value.ToString, DictionaryAddIn.PoEntryForm.VendorId.Value.ToString, DictionaryAddIn.PoEntryForm.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PoEntryForm.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PoEntryForm.Ord.Value.ToString, "", "")
+            OpenSpecs(DictionaryAddIn.PoLineElastic, False, DictionaryAddIn.PoEntryForm.PoNumber.Value.ToString, DictionaryAddIn.PoEntryForm.VendorId.Value.ToString, DictionaryAddIn.PoEntryForm.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PoEntryForm.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PoEntryForm.Ord.Value.ToString, "", "")
 
         End Sub
 
@@ -27,7 +27,7 @@ Namespace App
             ' empty string explicitly. This keeps a value assigned in an earlier call from
             ' carrying over to this record.
             DictionaryAddIn.ReceiptLineElastic.GPTable2 = ""
-            Detect_Page_Action(DictionaryAddIn.ReceiptLineElastic, False, DictionaryAddIn.ReceiptLineForm.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReceiptLineForm.VendorId.Value.ToString, DictionaryAddIn.ReceiptLineForm.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReceiptLineForm.LineScroll.ReceiptLineNumber.Value.ToString, "", "", "")
+            OpenSpecs(DictionaryAddIn.ReceiptLineElastic, False, DictionaryAddIn.ReceiptLineForm.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReceiptLineForm.VendorId.Value.ToString, DictionaryAddIn.ReceiptLineForm.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReceiptLineForm.LineScroll.ReceiptLineNumber.Value.ToString, "", "", "")
 
         End Sub
 
@@ -36,7 +36,7 @@ Namespace App
             ShowElasticWindow(DictionaryAddIn.MessageKey52, DictionaryAddIn.ReceiptDistElastic)
             DictionaryAddIn.ReceiptDistElastic.GPTable1 = StringTable.ReadString(780737)
             DictionaryAddIn.ReceiptDistElastic.GPTable2 = ""
-            Detect_Page_Action(DictionaryAddIn.ReceiptDistElastic, False, DictionaryAddIn.ReceiptDistForm.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReceiptDistForm.VendorId.Value.ToString, DictionaryAddIn.ReceiptDistForm.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReceiptDistForm.LineScroll.ReceiptLineNumber.Value.ToString, "", "", "")
+            OpenSpecs(DictionaryAddIn.ReceiptDistElastic, False, DictionaryAddIn.ReceiptDistForm.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReceiptDistForm.VendorId.Value.ToString, DictionaryAddIn.ReceiptDistForm.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReceiptDistForm.LineScroll.ReceiptLineNumber.Value.ToString, "", "", "")
 
         End Sub
 
@@ -45,7 +45,7 @@ Namespace App
             ShowElasticWindow(DictionaryAddIn.MessageKey36, DictionaryAddIn.ReturnsElastic)
             DictionaryAddIn.ReturnsElastic.GPTable1 = StringTable.ReadString(780737)
             DictionaryAddIn.ReturnsElastic.GPTable2 = ""
-            Detect_Page_Action(DictionaryAddIn.ReturnsElastic, False, DictionaryAddIn.ReturnsForm.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReturnsForm.VendorId.Value.ToString, DictionaryAddIn.ReturnsForm.ReturnsScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReturnsForm.ReturnsScroll.ReceiptLineNumber.Value.ToString, "", "", "")
+            OpenSpecs(DictionaryAddIn.ReturnsElastic, False, DictionaryAddIn.ReturnsForm.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReturnsForm.VendorId.Value.ToString, DictionaryAddIn.ReturnsForm.ReturnsScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReturnsForm.ReturnsScroll.ReceiptLineNumber.Value.ToString, "", "", "")
 
         End Sub
 
@@ -54,7 +54,7 @@ Namespace App
             ShowElasticWindow(DictionaryAddIn.ReceiptDistributionKey, DictionaryAddIn.ReceiptDistributionElastic)
             ' The second key here is the formatted account number from the distribution line, not
             ' a vendor ID. The third key is the line's sequence number.
-            Detect_Page_Action(DictionaryAddIn.ReceiptDistributionElastic, False, DictionaryAddIn.ReceiptDistributionForm.ReceiptNumber.Value.ToString, LookupHandlers.FormatAccountNumber(DictionaryAddIn.ReceiptDistributionForm.DistScroll.AccountNumber.Value), DictionaryAddIn.ReceiptDistributionForm.DistScroll.SequenceNumber.Value.ToString, "", "", "", "")
+            OpenSpecs(DictionaryAddIn.ReceiptDistributionElastic, False, DictionaryAddIn.ReceiptDistributionForm.ReceiptNumber.Value.ToString, LookupHandlers.FormatAccountNumber(DictionaryAddIn.ReceiptDistributionForm.DistScroll.AccountNumber.Value), DictionaryAddIn.ReceiptDistributionForm.DistScroll.SequenceNumber.Value.ToString, "", "", "", "")
 
         End Sub
 
@@ -64,14 +64,14 @@ Namespace App
             ' Seven keys are passed: receipt, vendor, item, PO number, the line's
             ' matched-to-shipment value and receipt line number, with the last slot empty.
             ' OnPopReceiptMatchLineOpen passes the same fields in the same order.
-            Detect_Page_Action(DictionaryAddIn.ReceiptMatchElastic, False, DictionaryAddIn.ReceiptMatchForm.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReceiptMatchForm.VendorId.Value.ToString, DictionaryAddIn.ReceiptMatchForm.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReceiptMatchForm.LineScroll.PoNumber.Value.ToString, DictionaryAddIn.ReceiptMatchForm.LineScroll.MatchedToShipment.Value.ToString, DictionaryAddIn.ReceiptMatchForm.LineScroll.ReceiptLineNumber.Value.ToString, "")
+            OpenSpecs(DictionaryAddIn.ReceiptMatchElastic, False, DictionaryAddIn.ReceiptMatchForm.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReceiptMatchForm.VendorId.Value.ToString, DictionaryAddIn.ReceiptMatchForm.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReceiptMatchForm.LineScroll.PoNumber.Value.ToString, DictionaryAddIn.ReceiptMatchForm.LineScroll.MatchedToShipment.Value.ToString, DictionaryAddIn.ReceiptMatchForm.LineScroll.ReceiptLineNumber.Value.ToString, "")
 
         End Sub
 
         Public Shared Sub OnPopReceiptMatchLineOpen(sender As Object, e As EventArgs)
 
             ShowElasticWindow(DictionaryAddIn.MatchLineKey, DictionaryAddIn.MatchLineElastic)
-            Detect_Page_Action(DictionaryAddIn.MatchLineElastic, False, DictionaryAddIn.MatchLineForm.PopReceiptNumber.Value.ToString, DictionaryAddIn.MatchLineForm.VendorId.Value.ToString, DictionaryAddIn.MatchLineForm.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.MatchLineForm.LineScroll.PoNumber.Value.ToString, DictionaryAddIn.MatchLineForm.LineScroll.MatchedToShipment.Value.ToString, DictionaryAddIn.MatchLineForm.LineScroll.ReceiptLineNumber.Value.ToString, "")
+            OpenSpecs(DictionaryAddIn.MatchLineElastic, False, DictionaryAddIn.MatchLineForm.PopReceiptNumber.Value.ToString, DictionaryAddIn.MatchLineForm.VendorId.Value.ToString, DictionaryAddIn.MatchLineForm.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.MatchLineForm.LineScroll.PoNumber.Value.ToString, DictionaryAddIn.MatchLineForm.LineScroll.MatchedToShipment.Value.ToString, DictionaryAddIn.MatchLineForm.LineScroll.ReceiptLineNumber.Value.ToString, "")
 
         End Sub
 
@@ -81,14 +81,14 @@ Namespace App
             ' The second key is the receipt line number rather than a vendor ID. Receipt number
             ' and line come from PopReceiptLineData, and the serial/lot values come from the
             ' selected scroll line.
-            Detect_Page_Action(DictionaryAddIn.SerialLotSelectionElastic, False, DictionaryAddIn.SerialLotSelectionForm.PopReceiptLineData.PopReceiptNumber.Value.ToString, DictionaryAddIn.SerialLotSelectionForm.PopReceiptLineData.ReceiptLineNumber.Value.ToString, DictionaryAddIn.SerialLotSelectionForm.ItemNumber.Value.ToString, DictionaryAddIn.SerialLotSelectionForm.SelectedScroll.SerialLotNumber.Value.ToString, DictionaryAddIn.SerialLotSelectionForm.SelectedScroll.SerialLotSeqNumber.Value.ToString, "", "")
+            OpenSpecs(DictionaryAddIn.SerialLotSelectionElastic, False, DictionaryAddIn.SerialLotSelectionForm.PopReceiptLineData.PopReceiptNumber.Value.ToString, DictionaryAddIn.SerialLotSelectionForm.PopReceiptLineData.ReceiptLineNumber.Value.ToString, DictionaryAddIn.SerialLotSelectionForm.ItemNumber.Value.ToString, DictionaryAddIn.SerialLotSelectionForm.SelectedScroll.SerialLotNumber.Value.ToString, DictionaryAddIn.SerialLotSelectionForm.SelectedScroll.SerialLotSeqNumber.Value.ToString, "", "")
 
         End Sub
 
         Public Shared Sub OnSerialLotEntryOpen(sender As Object, e As EventArgs)
 
             ShowElasticWindow(DictionaryAddIn.SerialLotEntryKey, DictionaryAddIn.SerialLotEntryElastic)
-            Detect_Page_Action(DictionaryAddIn.SerialLotEntryElastic, False, DictionaryAddIn.SerialLotEntryForm.PopReceiptLineData.PopReceiptNumber.Value.ToString, DictionaryAddIn.SerialLotEntryForm.PopReceiptLineData.ReceiptLineNumber.Value.ToString, DictionaryAddIn.SerialLotEntryForm.ItemNumber.Value.ToString, DictionaryAddIn.SerialLotEntryForm.SelectedScroll.SerialLotNumber.Value.ToString, "", "", "")
+            OpenSpecs(DictionaryAddIn.SerialLotEntryElastic, False, DictionaryAddIn.SerialLotEntryForm.PopReceiptLineData.PopReceiptNumber.Value.ToString, DictionaryAddIn.SerialLotEntryForm.PopReceiptLineData.ReceiptLineNumber.Value.ToString, DictionaryAddIn.SerialLotEntryForm.ItemNumber.Value.ToString, DictionaryAddIn.SerialLotEntryForm.SelectedScroll.SerialLotNumber.Value.ToString, "", "", "")
 
         End Sub
 
@@ -97,7 +97,7 @@ Namespace App
             ShowElasticWindow(DictionaryAddIn.SerialLotReturnKey, DictionaryAddIn.PopReturnSerialLot)
             ' The vendor position is left empty, so this window is keyed by receipt, item and
             ' serial/lot number only.
-            Detect_Page_Action(DictionaryAddIn.PopReturnSerialLot, False, DictionaryAddIn.PopLotReturn.PopReceiptNumber.Value.ToString, "", DictionaryAddIn.PopLotReturn.ItemNumber.Value.ToString, DictionaryAddIn.PopLotReturn.SerialLotScroll.SerialLotNumber.Value.ToString, "", "", "")
+            OpenSpecs(DictionaryAddIn.PopReturnSerialLot, False, DictionaryAddIn.PopLotReturn.PopReceiptNumber.Value.ToString, "", DictionaryAddIn.PopLotReturn.ItemNumber.Value.ToString, DictionaryAddIn.PopLotReturn.SerialLotScroll.SerialLotNumber.Value.ToString, "", "", "")
 
         End Sub
 
@@ -110,7 +110,7 @@ Namespace App
             ShowElasticWindow(DictionaryAddIn.MessageKey23, DictionaryAddIn.DocumentTypeElastic)
             DictionaryAddIn.DocumentTypeElastic.GPTable1 = StringTable.ReadString(780754)
             DictionaryAddIn.DocumentTypeElastic.GPTable2 = ""
-            Detect_Page_Action(DictionaryAddIn.DocumentTypeElastic, False, DictionaryAddIn.DocumentTypeWindow.DocumentType.Value.ToString, DictionaryAddIn.DocumentTypeWindow.VoucherNumberWork.Value.ToString, DictionaryAddIn.DocumentTypeWindow.VendorId.Value.ToString, "", "", "", "")
+            OpenSpecs(DictionaryAddIn.DocumentTypeElastic, False, DictionaryAddIn.DocumentTypeWindow.DocumentType.Value.ToString, DictionaryAddIn.DocumentTypeWindow.VoucherNumberWork.Value.ToString, DictionaryAddIn.DocumentTypeWindow.VendorId.Value.ToString, "", "", "", "")
 
         End Sub
 
@@ -125,7 +125,7 @@ Namespace App
             If (DistAcctNumber.Replace(StringTable.ReadString(108101), "").Replace(StringTable.ReadString(96365), "").Trim = "") Then DistAcctNumber = DictionaryAddIn.DistributionEntryWindow.DistributionScroll.AccountNumberString.Value
             ' The sequence number is read from the open PmDistributionWork table of
             ' PmDistributionEntryForm, not from the scroll line.
-            Detect_Page_Action(DictionaryAddIn.DistributionEntryElastic, False, DictionaryAddIn.DistributionEntryWindow.DocumentType.Value.ToString, DictionaryAddIn.DistributionEntryWindow.VoucherNumber.Value.ToString, DistAcctNumber, DictionaryAddIn.PmDistributionEntryForm.Tables.PmDistributionWorkOpen.DistributionSequenceNumber.Value.ToString, "", "", "")
+            OpenSpecs(DictionaryAddIn.DistributionEntryElastic, False, DictionaryAddIn.DistributionEntryWindow.DocumentType.Value.ToString, DictionaryAddIn.DistributionEntryWindow.VoucherNumber.Value.ToString, DistAcctNumber, DictionaryAddIn.PmDistributionEntryForm.Tables.PmDistributionWorkOpen.DistributionSequenceNumber.Value.ToString, "", "", "")
 
         End Sub
 
@@ -138,7 +138,7 @@ Namespace App
             ' This window gives a document type description rather than a type value, so it goes
             ' through ParseKeyword first. The result is converted with CStr and passed as the
             ' first key.
-            Detect_Page_Action(DictionaryAddIn.VendorPaymApplHistQueueNa, False, CStr(ParseKeyword(DictionaryAddIn.VendorPaymApplHistQueue.LocalDocumentTypeDescription.Value.ToString)), DictionaryAddIn.VendorPaymApplHistQueue.VoucherNumber.Value.ToString, DistAcctNumber, DictionaryAddIn.VendorPaymApplHistQueue.DistributionScroll.DistributionSequenceNumber.Value.ToString, "", "", "")
+            OpenSpecs(DictionaryAddIn.VendorPaymApplHistQueueNa, False, CStr(ParseKeyword(DictionaryAddIn.VendorPaymApplHistQueue.LocalDocumentTypeDescription.Value.ToString)), DictionaryAddIn.VendorPaymApplHistQueue.VoucherNumber.Value.ToString, DistAcctNumber, DictionaryAddIn.VendorPaymApplHistQueue.DistributionScroll.DistributionSequenceNumber.Value.ToString, "", "", "")
 
         End Sub
 
@@ -148,7 +148,7 @@ Namespace App
             ShowElasticWindow(DictionaryAddIn.MessageKey06, DictionaryAddIn.PayablesAccountingSelectVendor)
             ' These fields are strings and are trimmed, so trailing blanks are not part of the
             ' keys. Other handlers in this class pass ToString without trimming.
-            Detect_Page_Action(DictionaryAddIn.PayablesAccountingSelectVendor, False, DictionaryAddIn.PayablesPaymentsLookup.BatchNumber.Value.Trim, DictionaryAddIn.PayablesPaymentsLookup.Vendors.VendorId.Value.Trim, DictionaryAddIn.PayablesPaymentsLookup.Debits.VoucherNumber.Value.Trim, "", "", "", "")
+            OpenSpecs(DictionaryAddIn.PayablesAccountingSelectVendor, False, DictionaryAddIn.PayablesPaymentsLookup.BatchNumber.Value.Trim, DictionaryAddIn.PayablesPaymentsLookup.Vendors.VendorId.Value.Trim, DictionaryAddIn.PayablesPaymentsLookup.Debits.VoucherNumber.Value.Trim, "", "", "", "")
 
         End Sub
 
@@ -169,7 +169,7 @@ Namespace App
             ShowElasticWindow(DictionaryAddIn.VoucherDocumentKey, DictionaryAddIn.VoucherDocumentElastic)
             ' Only document type and voucher number identify this record, so the remaining five
             ' keys are empty.
-            Detect_Page_Action(DictionaryAddIn.VoucherDocumentElastic, False, DictionaryAddIn.VoucherDocumentWindow.DocumentType.Value.ToString, DictionaryAddIn.VoucherDocumentWindow.VoucherNumber.Value.ToString, "", "", "", "", "")
+            OpenSpecs(DictionaryAddIn.VoucherDocumentElastic, False, DictionaryAddIn.VoucherDocumentWindow.DocumentType.Value.ToString, DictionaryAddIn.VoucherDocumentWindow.VoucherNumber.Value.ToString, "", "", "", "", "")
 
         End Sub
 
@@ -179,7 +179,7 @@ Namespace App
             ShowElasticWindow(DictionaryAddIn.VendorVoucherKey, DictionaryAddIn.PopTransactionHistWithId)
             ' Here the vendor ID is the first key and the voucher number the second, the reverse
             ' of the handlers above that pass a document number first.
-            Detect_Page_Action(DictionaryAddIn.PopTransactionHistWithId, False, DictionaryAddIn.PopTransHistVendNum.VendorId.Value.ToString, DictionaryAddIn.PopTransHistVendNum.VoucherNumber.Value.ToString, "", "", "", "", "")
+            OpenSpecs(DictionaryAddIn.PopTransactionHistWithId, False, DictionaryAddIn.PopTransHistVendNum.VendorId.Value.ToString, DictionaryAddIn.PopTransHistVendNum.VoucherNumber.Value.ToString, "", "", "", "", "")
 
         End Sub
 

@@ -7,9 +7,9 @@ Partial Friend Class FormEventHandlers
         ' to events raised by such a form.
         DictionaryAddIn.form_PmVoucher_gcRow2 = DirectCast(sender, DictionaryForm)
         ShowElasticWindow(DictionaryAddIn.MessageKey26, DictionaryAddIn.local_dict_PmVoucher_gcRow2)
-        ' ShowElasticRecord always takes seven key strings after the False flag. Slots this screen
+        ' OpenSpecs always takes seven key strings after the False flag. Slots this screen
         ' does not use are passed as empty strings so the later keys stay in their positions.
-        ShowElasticRecord(DictionaryAddIn.local_dict_PmVoucher_gcRow2, False, DictionaryAddIn.window_PmVoucherPayment.PaymentScroll.DocumentNumber.Value.ToString(), _
+        OpenSpecs(DictionaryAddIn.local_dict_PmVoucher_gcRow2, False, DictionaryAddIn.window_PmVoucherPayment.PaymentScroll.DocumentNumber.Value.ToString(), _
             DictionaryAddIn.window_PmVoucherPayment.PaymentScroll.VoucherNumber.Value.ToString(), DictionaryAddIn.window_PmVoucherPayment.PaymentScroll.VendorId.Value.ToString(), "", "", "", "")
         Return
     End Sub
@@ -18,7 +18,7 @@ Partial Friend Class FormEventHandlers
         ShowElasticWindow(DictionaryAddIn.MessageKey27, DictionaryAddIn.local_dict_PmVoucher_gcRow)
         ' Unlike the payment screen, the vendor comes from the window header, not from the scroll
         ' row.
-        ShowElasticRecord(DictionaryAddIn.local_dict_PmVoucher_gcRow, False, DictionaryAddIn.window_PmVoucherTransactions.TransactionsScroll.DocumentNumber.Value.ToString(), _
+        OpenSpecs(DictionaryAddIn.local_dict_PmVoucher_gcRow, False, DictionaryAddIn.window_PmVoucherTransactions.TransactionsScroll.DocumentNumber.Value.ToString(), _
             DictionaryAddIn.window_PmVoucherTransactions.TransactionsScroll.VoucherNumber.Value.ToString(), DictionaryAddIn.window_PmVoucherTransactions.VendorId.Value.ToString(), "", "", "", "")
         Return
     End Sub
@@ -29,14 +29,14 @@ Partial Friend Class FormEventHandlers
         ' only when neither is open.
         If DictionaryAddIn.IvLocWithSerialsList_gcRow.IsOpen Then
             ShowElasticWindow(DictionaryAddIn.IvLocWithSerialsListKey, DictionaryAddIn.local_dict_IvLocWithSerialsList_gcRow)
-            ShowElasticRecord(DictionaryAddIn.local_dict_IvLocWithSerialsList_gcRow, False, DictionaryAddIn.window_IvTransactionInquiry.IvDocumentType.Value.ToString(), _
+            OpenSpecs(DictionaryAddIn.local_dict_IvLocWithSerialsList_gcRow, False, DictionaryAddIn.window_IvTransactionInquiry.IvDocumentType.Value.ToString(), _
                 DictionaryAddIn.window_IvTransactionInquiry.IvDocumentNumber.Value.ToString(), DictionaryAddIn.window_IvTransactionInquiry.IvTransactionScroll.ItemNumber.Value.ToString(), DictionaryAddIn.window_IvTransactionInquiry.IvTransactionScroll.LineSeqNumber.Value.ToString(), DictionaryAddIn.IvLocWithSerialsList_gcRow.IvTransactionLotSelected.SerialLotNumber.Value.ToString(), DictionaryAddIn.IvLocWithSerialsList_gcRow.IvTransactionLotSelected.SerialLotSeqNumber.Value.ToString(), "")
             Return
         End If
 
         If DictionaryAddIn.SerialLotsSelect_gcRow.IsOpen Then
             ShowElasticWindow(DictionaryAddIn.SerialLotsSelectKey, DictionaryAddIn.local_dict_SerialLotsSelect_gcRow)
-            ShowElasticRecord(DictionaryAddIn.local_dict_SerialLotsSelect_gcRow, False, DictionaryAddIn.window_IvTransactionInquiry.IvDocumentType.Value.ToString(), _
+            OpenSpecs(DictionaryAddIn.local_dict_SerialLotsSelect_gcRow, False, DictionaryAddIn.window_IvTransactionInquiry.IvDocumentType.Value.ToString(), _
                 DictionaryAddIn.window_IvTransactionInquiry.IvDocumentNumber.Value.ToString(), DictionaryAddIn.window_IvTransactionInquiry.IvTransactionScroll.ItemNumber.Value.ToString(), DictionaryAddIn.window_IvTransactionInquiry.IvTransactionScroll.LineSeqNumber.Value.ToString(), CStr(DictionaryAddIn.SerialLotsSelect_gcRow.LocalSerialsSelected.Value), "", "")
             Return
         End If
@@ -47,7 +47,7 @@ Partial Friend Class FormEventHandlers
         ' are.
         DictionaryAddIn.local_dict_IvTransactionLineInquiry_gcRow.GPTable1 = StringTable.ReadString(780769)
         DictionaryAddIn.local_dict_IvTransactionLineInquiry_gcRow.GPTable2 = StringTable.ReadString(780784)
-        ShowElasticRecord(DictionaryAddIn.local_dict_IvTransactionLineInquiry_gcRow, False, DictionaryAddIn.window_IvTransactionInquiry.IvDocumentType.Value.ToString(), _
+        OpenSpecs(DictionaryAddIn.local_dict_IvTransactionLineInquiry_gcRow, False, DictionaryAddIn.window_IvTransactionInquiry.IvDocumentType.Value.ToString(), _
             DictionaryAddIn.window_IvTransactionInquiry.IvDocumentNumber.Value.ToString(), DictionaryAddIn.window_IvTransactionInquiry.IvTransactionScroll.ItemNumber.Value.ToString(), DictionaryAddIn.window_IvTransactionInquiry.IvTransactionScroll.LineSeqNumber.Value.ToString(), "", "", "")
         Return
     End Sub
@@ -55,14 +55,14 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.form_SopTransactionInquiry_gcRow = DirectCast(sender, DictionaryForm)
         If DictionaryAddIn.IvTransactionInquirySerialsList_gcRow.IsOpen Then
             ShowElasticWindow(DictionaryAddIn.IvTransactionInquirySerialsListKey, DictionaryAddIn.local_dict_IvTransactionInquirySerialsList_gcRow)
-            ShowElasticRecord(DictionaryAddIn.local_dict_IvTransactionInquirySerialsList_gcRow, False, DictionaryAddIn.window_SopIvTransactionInquiry.IvDocumentType.Value.ToString(), _
+            OpenSpecs(DictionaryAddIn.local_dict_IvTransactionInquirySerialsList_gcRow, False, DictionaryAddIn.window_SopIvTransactionInquiry.IvDocumentType.Value.ToString(), _
                 DictionaryAddIn.window_SopIvTransactionInquiry.DocumentNumber.Value.ToString(), DictionaryAddIn.window_SopIvTransactionInquiry.IvTransactionScroll.ItemNumber.Value.ToString(), DictionaryAddIn.window_SopIvTransactionInquiry.IvTransactionScroll.LineSeqNumber.Value.ToString(), DictionaryAddIn.IvTransactionInquirySerialsList_gcRow.IvTransactionInquiryLotsScroll.SerialLotNumber.Value.ToString(), DictionaryAddIn.IvTransactionInquirySerialsList_gcRow.IvTransactionInquiryLotsScroll.SerialLotSeqNumber.Value.ToString(), "")
             Return
         End If
 
         If DictionaryAddIn.IvTransactionSerialsListInquirySerial_gcRow.IsOpen Then
             ShowElasticWindow(DictionaryAddIn.IvTransactionSerialsListInquirySerialKey, DictionaryAddIn.local_dict_IvTransactionSerialsListInquirySerial_gcRow)
-            ShowElasticRecord(DictionaryAddIn.local_dict_IvTransactionSerialsListInquirySerial_gcRow, False, DictionaryAddIn.window_SopIvTransactionInquiry.IvDocumentType.Value.ToString(), _
+            OpenSpecs(DictionaryAddIn.local_dict_IvTransactionSerialsListInquirySerial_gcRow, False, DictionaryAddIn.window_SopIvTransactionInquiry.IvDocumentType.Value.ToString(), _
                 DictionaryAddIn.window_SopIvTransactionInquiry.DocumentNumber.Value.ToString(), DictionaryAddIn.window_SopIvTransactionInquiry.IvTransactionScroll.ItemNumber.Value.ToString(), DictionaryAddIn.window_SopIvTransactionInquiry.IvTransactionScroll.LineSeqNumber.Value.ToString(), DictionaryAddIn.IvTransactionSerialsListInquirySerial_gcRow.IvTransactionInquirySerialsScroll.SerialLotNumber.Value, "", "")
             Return
         End If
@@ -70,7 +70,7 @@ Partial Friend Class FormEventHandlers
         ShowElasticWindow(DictionaryAddIn.MessageKey21, DictionaryAddIn.local_dict_SopTransactionLineInquiry_gcRow)
         DictionaryAddIn.local_dict_SopTransactionLineInquiry_gcRow.GPTable1 = StringTable.ReadString(780769)
         DictionaryAddIn.local_dict_SopTransactionLineInquiry_gcRow.GPTable2 = StringTable.ReadString(780784)
-        ShowElasticRecord(DictionaryAddIn.local_dict_SopTransactionLineInquiry_gcRow, False, DictionaryAddIn.window_SopIvTransactionInquiry.IvDocumentType.Value.ToString(), _
+        OpenSpecs(DictionaryAddIn.local_dict_SopTransactionLineInquiry_gcRow, False, DictionaryAddIn.window_SopIvTransactionInquiry.IvDocumentType.Value.ToString(), _
             DictionaryAddIn.window_SopIvTransactionInquiry.DocumentNumber.Value.ToString(), DictionaryAddIn.window_SopIvTransactionInquiry.IvTransactionScroll.ItemNumber.Value.ToString(), DictionaryAddIn.window_SopIvTransactionInquiry.IvTransactionScroll.LineSeqNumber.Value.ToString(), "", "", "")
         Return
     End Sub
@@ -85,14 +85,14 @@ Partial Friend Class FormEventHandlers
             ShowElasticWindow(DictionaryAddIn.IvTransferLocationSelectKey, DictionaryAddIn.local_dict_IvTransferLocationSelect_gcRow)
             ' Serial and lot values are trimmed only in the transfer handlers. Trimming changes
             ' the key text, so adding or removing it changes which record is matched.
-            ShowElasticRecord(DictionaryAddIn.local_dict_IvTransferLocationSelect_gcRow, False, DictionaryAddIn.window_IvTransfer.IvDocumentType.Value.ToString(), _
+            OpenSpecs(DictionaryAddIn.local_dict_IvTransferLocationSelect_gcRow, False, DictionaryAddIn.window_IvTransfer.IvDocumentType.Value.ToString(), _
                 DictionaryAddIn.window_IvTransfer.IvDocumentNumber.Value.ToString(), DictionaryAddIn.window_IvTransfer.IvTransferScroll.ItemNumber.Value.ToString(), DictionaryAddIn.window_IvTransfer.IvTransferScroll.LineSeqNumber.Value.ToString(), DictionaryAddIn.IvTransferLocationSelect_gcRow.IvTransferSelected.SerialLotNumber.Value.ToString().Trim(), DictionaryAddIn.IvTransferLocationSelect_gcRow.IvTransferSelected.SerialLotSeqNumber.Value.ToString().Trim(), "")
             Return
         End If
 
         If DictionaryAddIn.IvTransferSerialsSelect_gcRow.IsOpen Then
             ShowElasticWindow(DictionaryAddIn.IvTransferSerialsSelectKey, DictionaryAddIn.local_dict_IvTransferSerialsSelect_gcRow)
-            ShowElasticRecord(DictionaryAddIn.local_dict_IvTransferSerialsSelect_gcRow, False, DictionaryAddIn.window_IvTransfer.IvDocumentType.Value.ToString(), _
+            OpenSpecs(DictionaryAddIn.local_dict_IvTransferSerialsSelect_gcRow, False, DictionaryAddIn.window_IvTransfer.IvDocumentType.Value.ToString(), _
                 DictionaryAddIn.window_IvTransfer.IvDocumentNumber.Value.ToString(), DictionaryAddIn.window_IvTransfer.IvTransferScroll.ItemNumber.Value.ToString(), DictionaryAddIn.window_IvTransfer.IvTransferScroll.LineSeqNumber.Value.ToString(), DictionaryAddIn.IvTransferSerialsSelect_gcRow.LocalSerialsSelected.Value.ToString().Trim(), "", "")
             Return
         End If
@@ -100,7 +100,7 @@ Partial Friend Class FormEventHandlers
         ShowElasticWindow(DictionaryAddIn.MessageKey22, DictionaryAddIn.local_dict_IvTransferLineEntry_gcRow)
         DictionaryAddIn.local_dict_IvTransferLineEntry_gcRow.GPTable1 = StringTable.ReadString(780769)
         DictionaryAddIn.local_dict_IvTransferLineEntry_gcRow.GPTable2 = StringTable.ReadString(780784)
-        ShowElasticRecord(DictionaryAddIn.local_dict_IvTransferLineEntry_gcRow, False, DictionaryAddIn.window_IvTransfer.IvDocumentType.Value.ToString(), _
+        OpenSpecs(DictionaryAddIn.local_dict_IvTransferLineEntry_gcRow, False, DictionaryAddIn.window_IvTransfer.IvDocumentType.Value.ToString(), _
             DictionaryAddIn.window_IvTransfer.IvDocumentNumber.Value.ToString(), DictionaryAddIn.window_IvTransfer.IvTransferScroll.ItemNumber.Value.ToString(), DictionaryAddIn.window_IvTransfer.IvTransferScroll.LineSeqNumber.Value.ToString(), "", "", "")
         Return
     End Sub
@@ -121,7 +121,7 @@ Partial Friend Class FormEventHandlers
             ' The key order differs from the other handlers. Here it is the document, then the
             ' item from the lot window, then the serial or lot, its sequence number, and the from
             ' and to bins. Each argument's position decides what it keys, so keep this order.
-            ShowElasticRecord(DictionaryAddIn.local_dict_BinTransferLotSelect_gcRow, False, DictionaryAddIn.window_BinTransfer.BinTransferDocumentNumber.Value.ToString(), _
+            OpenSpecs(DictionaryAddIn.local_dict_BinTransferLotSelect_gcRow, False, DictionaryAddIn.window_BinTransfer.BinTransferDocumentNumber.Value.ToString(), _
                 DictionaryAddIn.BinTransferLotSelect_gcRow.ItemNumber.Value.ToString(), DictionaryAddIn.BinTransferLotSelect_gcRow.SelLotScroll.SerialLotNumber.Value.ToString.Trim(), DictionaryAddIn.BinTransferLotSelect_gcRow.SelLotScroll.SequenceNumber.Value.ToString, DictionaryAddIn.BinTransferLotSelect_gcRow.LocalFromBin.Value.ToString.Trim(), DictionaryAddIn.BinTransferLotSelect_gcRow.LocalToBin.Value.ToString.Trim(), "")
 
             Return
@@ -131,7 +131,7 @@ Partial Friend Class FormEventHandlers
             ShowElasticWindow(DictionaryAddIn.BinTransferLotSelectFillKey, DictionaryAddIn.local_dict_BinTransferLotSelectFill_gcRow)
             ' The fill scroll value alone takes the third slot, and the remaining four keys are
             ' empty.
-            ShowElasticRecord(DictionaryAddIn.local_dict_BinTransferLotSelectFill_gcRow, False, DictionaryAddIn.window_BinTransfer.BinTransferDocumentNumber.Value.ToString(), _
+            OpenSpecs(DictionaryAddIn.local_dict_BinTransferLotSelectFill_gcRow, False, DictionaryAddIn.window_BinTransfer.BinTransferDocumentNumber.Value.ToString(), _
                 DictionaryAddIn.BinTransferLotSelectFill_gcRow.ItemNumber.Value.ToString(), DictionaryAddIn.BinTransferLotSelectFill_gcRow.LocalFillSelScroll.Value.ToString(), "", "", "", "")
             Return
         End If
@@ -140,7 +140,7 @@ Partial Friend Class FormEventHandlers
         ' For a plain line, the location code takes the third key slot, which the lot branch uses
         ' for the serial or lot. Both bins come from the main window here, not from the lot
         ' window.
-        ShowElasticRecord(DictionaryAddIn.local_dict_BinTransferLine_gcRow, False, DictionaryAddIn.window_BinTransfer.BinTransferDocumentNumber.Value.ToString(), _
+        OpenSpecs(DictionaryAddIn.local_dict_BinTransferLine_gcRow, False, DictionaryAddIn.window_BinTransfer.BinTransferDocumentNumber.Value.ToString(), _
             DictionaryAddIn.window_BinTransfer.ItemNumber.Value.ToString(), DictionaryAddIn.window_BinTransfer.LocationCode.Value.ToString(), DictionaryAddIn.window_BinTransfer.LocalFromBin.Value.ToString(), DictionaryAddIn.window_BinTransfer.LocalToBin.Value.ToString(), "", "")
         Return
     End Sub

@@ -8,37 +8,37 @@ Partial Friend Class FormEventHandlers
     ''' </summary>
     Public Shared Sub ShowItemBuyerReport(sender As Object, e As EventArgs)
         ShowElasticWindow(DictionaryAddIn.MessageKey45, DictionaryAddIn.ItemBuyerElastic)
-        ' LoadElasticReport takes seven text values in a fixed order. Unused slots are passed as
+        ' OpenSpecs takes seven text values in a fixed order. Unused slots are passed as
         ' empty strings, and field values go in as text via ToString.
-        LoadElasticReport(DictionaryAddIn.ItemBuyerElastic, False, DictionaryAddIn.ItemBuyerWindow.ItemNumber.Value.ToString(), DictionaryAddIn.ItemBuyerWindow.LocationCode.Value.ToString(), DictionaryAddIn.ItemBuyerWindow.BuyerId.Value.ToString(), DictionaryAddIn.ItemBuyerWindow.LocalPlanner.Value.ToString(), "", "", "")
+        OpenSpecs(DictionaryAddIn.ItemBuyerElastic, False, DictionaryAddIn.ItemBuyerWindow.ItemNumber.Value.ToString(), DictionaryAddIn.ItemBuyerWindow.LocationCode.Value.ToString(), DictionaryAddIn.ItemBuyerWindow.BuyerId.Value.ToString(), DictionaryAddIn.ItemBuyerWindow.LocalPlanner.Value.ToString(), "", "", "")
     End Sub
 
     Public Shared Sub ShowItemLocationReport(sender As Object, e As EventArgs)
         ShowElasticWindow(DictionaryAddIn.MessageKey18, DictionaryAddIn.ItemLocationElastic)
-        LoadElasticReport(DictionaryAddIn.ItemLocationElastic, False, DictionaryAddIn.ItemLocationWindow.ItemNumber.Value.ToString(), DictionaryAddIn.ItemLocationWindow.LocationCode.Value.ToString(), "", "", "", "", "")
+        OpenSpecs(DictionaryAddIn.ItemLocationElastic, False, DictionaryAddIn.ItemLocationWindow.ItemNumber.Value.ToString(), DictionaryAddIn.ItemLocationWindow.LocationCode.Value.ToString(), "", "", "", "", "")
     End Sub
 
     Public Shared Sub ShowVendorItemReport(sender As Object, e As EventArgs)
         ShowElasticWindow(DictionaryAddIn.MessageKey19, DictionaryAddIn.VendorItemElastic)
-        ' Table names are set after the window is shown and before the load, so LoadElasticReport
+        ' Table names are set after the window is shown and before the load, so OpenSpecs
         ' sees them.
         DictionaryAddIn.VendorItemElastic.GPTable1 = StringTable.ReadString(780889)
         ' VendorItemElastic is a shared field, so a value left here by an earlier call would
         ' otherwise carry into this load.
         DictionaryAddIn.VendorItemElastic.GPTable2 = ""
-        LoadElasticReport(DictionaryAddIn.VendorItemElastic, False, DictionaryAddIn.VendorItemWindow.ItemNumber.Value.ToString(), DictionaryAddIn.VendorItemWindow.VendorId.Value.ToString(), DictionaryAddIn.VendorItemWindow.VendorItemNumber.Value.ToString(), "", "", "", "")
+        OpenSpecs(DictionaryAddIn.VendorItemElastic, False, DictionaryAddIn.VendorItemWindow.ItemNumber.Value.ToString(), DictionaryAddIn.VendorItemWindow.VendorId.Value.ToString(), DictionaryAddIn.VendorItemWindow.VendorItemNumber.Value.ToString(), "", "", "", "")
     End Sub
 
     Public Shared Sub ShowPriceSheetReport(sender As Object, e As EventArgs)
         ShowElasticWindow(DictionaryAddIn.PriceSheetKey, DictionaryAddIn.PriceSheetElastic)
         ' The item number is read from the scrolling window's current line, so the report follows
         ' the selected row rather than the header.
-        LoadElasticReport(DictionaryAddIn.PriceSheetElastic, False, DictionaryAddIn.PriceSheetWindow.PriceSheetId.Value.ToString(), DictionaryAddIn.PriceSheetWindow.PriceSheetScroll.ItemNumber.Value.ToString(), "", "", "", "", "")
+        OpenSpecs(DictionaryAddIn.PriceSheetElastic, False, DictionaryAddIn.PriceSheetWindow.PriceSheetId.Value.ToString(), DictionaryAddIn.PriceSheetWindow.PriceSheetScroll.ItemNumber.Value.ToString(), "", "", "", "", "")
     End Sub
 
     Public Shared Sub ShowPriceListReport(sender As Object, e As EventArgs)
         ShowElasticWindow(DictionaryAddIn.PriceListKey, DictionaryAddIn.PriceListElastic)
-        LoadElasticReport(DictionaryAddIn.PriceListElastic, False, DictionaryAddIn.PriceListWindow.ItemNumber.Value.ToString(), DictionaryAddIn.PriceListWindow.PriceListScroll.PriceLevel.Value.ToString(), "", "", "", "", "")
+        OpenSpecs(DictionaryAddIn.PriceListElastic, False, DictionaryAddIn.PriceListWindow.ItemNumber.Value.ToString(), DictionaryAddIn.PriceListWindow.PriceListScroll.PriceLevel.Value.ToString(), "", "", "", "", "")
     End Sub
 
     Public Shared Sub SetItemForm(sender As Object, e As EventArgs)
@@ -50,7 +50,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.CompanyForm = CType(sender, DictionaryForm)
         ShowElasticWindow(DictionaryAddIn.MessageKey01, DictionaryAddIn.CompanyElastic)
         DictionaryAddIn.CompanyElastic.GPTable1 = StringTable.ReadString(780904)
-        LoadElasticReport(DictionaryAddIn.CompanyElastic, False, DictionaryAddIn.CompanyWindow.CompanyId.Value.ToString(), "", "", "", "", "", "")
+        OpenSpecs(DictionaryAddIn.CompanyElastic, False, DictionaryAddIn.CompanyWindow.CompanyId.Value.ToString(), "", "", "", "", "", "")
     End Sub
 
     Public Shared Sub ShowAddressReport(sender As Object, e As EventArgs)
@@ -59,7 +59,7 @@ Partial Friend Class FormEventHandlers
         ' Cleared so a table name left on the shared AddressElastic by an earlier call does not
         ' reach this load.
         DictionaryAddIn.AddressElastic.GPTable1 = ""
-        LoadElasticReport(DictionaryAddIn.AddressElastic, False, DictionaryAddIn.AddressWindow.LocalMasterType.Value.ToString(), DictionaryAddIn.AddressWindow.MasterId.Value.ToString(), DictionaryAddIn.AddressWindow.AddressCode.Value.ToString(), "", "", "", "")
+        OpenSpecs(DictionaryAddIn.AddressElastic, False, DictionaryAddIn.AddressWindow.LocalMasterType.Value.ToString(), DictionaryAddIn.AddressWindow.MasterId.Value.ToString(), DictionaryAddIn.AddressWindow.AddressCode.Value.ToString(), "", "", "", "")
     End Sub
 
     Public Shared Sub ConfirmParentPageLookup(sender As Object, e As EventArgs)
@@ -167,20 +167,20 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.RmaEntryForm = CType(sender, DictionaryForm)
         ShowElasticWindow(DictionaryAddIn.MessageKey37, DictionaryAddIn.RmaEntryElastic)
         ' The third value comes from the line scroll, so it reflects the current return line.
-        LoadElasticReport(DictionaryAddIn.RmaEntryElastic, False, DictionaryAddIn.RmaEntryDropDownWindow.ReturnDocumentId.Value.ToString(), DictionaryAddIn.RmaEntryDropDownWindow.CustomerNumber.Value.ToString(), DictionaryAddIn.RmaEntryDropDownWindow.SvcRmaLineScroll.ReturnItemNumber.Value.ToString(), "", "", "", "")
+        OpenSpecs(DictionaryAddIn.RmaEntryElastic, False, DictionaryAddIn.RmaEntryDropDownWindow.ReturnDocumentId.Value.ToString(), DictionaryAddIn.RmaEntryDropDownWindow.CustomerNumber.Value.ToString(), DictionaryAddIn.RmaEntryDropDownWindow.SvcRmaLineScroll.ReturnItemNumber.Value.ToString(), "", "", "", "")
     End Sub
 
     Public Shared Sub ShowReturnToVendorReport(sender As Object, e As EventArgs)
         DictionaryAddIn.RtvMaintenanceForm = CType(sender, DictionaryForm)
         ShowElasticWindow(DictionaryAddIn.MessageKey38, DictionaryAddIn.RtvMaintenanceElastic)
-        LoadElasticReport(DictionaryAddIn.RtvMaintenanceElastic, False, DictionaryAddIn.RtvMaintenanceWindow.RtvNumber.Value.ToString(), DictionaryAddIn.RtvMaintenanceWindow.VendorId.Value.ToString(), DictionaryAddIn.RtvMaintenanceWindow.SvcRtvLineScroll.ItemNumber.Value.ToString(), "", "", "", "")
+        OpenSpecs(DictionaryAddIn.RtvMaintenanceElastic, False, DictionaryAddIn.RtvMaintenanceWindow.RtvNumber.Value.ToString(), DictionaryAddIn.RtvMaintenanceWindow.VendorId.Value.ToString(), DictionaryAddIn.RtvMaintenanceWindow.SvcRtvLineScroll.ItemNumber.Value.ToString(), "", "", "", "")
     End Sub
 
     Public Shared Sub ShowRtvShippingReport(sender As Object, e As EventArgs)
         DictionaryAddIn.RtvShippingForm = CType(sender, DictionaryForm)
         ShowElasticWindow(DictionaryAddIn.RtvShippingKey, DictionaryAddIn.RtvShippingElastic)
         ' All three values come from the shipping scroll's current line.
-        LoadElasticReport(DictionaryAddIn.RtvShippingElastic, False, DictionaryAddIn.RtvReceivingMultiUserWindow.SvcRtvShippingScroll.RtvNumber.Value.ToString(), DictionaryAddIn.RtvReceivingMultiUserWindow.SvcRtvShippingScroll.ReturnItemNumber.Value.ToString(), DictionaryAddIn.RtvReceivingMultiUserWindow.SvcRtvShippingScroll.RtvLine.Value.ToString(), "", "", "", "")
+        OpenSpecs(DictionaryAddIn.RtvShippingElastic, False, DictionaryAddIn.RtvReceivingMultiUserWindow.SvcRtvShippingScroll.RtvNumber.Value.ToString(), DictionaryAddIn.RtvReceivingMultiUserWindow.SvcRtvShippingScroll.ReturnItemNumber.Value.ToString(), DictionaryAddIn.RtvReceivingMultiUserWindow.SvcRtvShippingScroll.RtvLine.Value.ToString(), "", "", "", "")
     End Sub
 
 End Class

@@ -13,15 +13,15 @@ Namespace App
             Call SaveFormData(DictionaryAddIn.RequisitionLineForm, DictionaryAddIn.RequisitionEntryWindow.PopRequisitionNumber.Value.ToString, DictionaryAddIn.RequisitionEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.RequisitionEntryWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.RequisitionEntryWindow.Ord.Value.ToString, "", "")
         End Sub
         Public Shared Sub ValidateRequisitionLine(ByVal callingTable As Object, ByVal args As System.EventArgs)
-            ' SetSecurityUser takes the form, a False flag, then seven key strings. Unused
+            ' OpenSpecs takes the form, a False flag, then seven key strings. Unused
             ' trailing slots are padded with empty strings.
-            Call SetSecurityUser(DictionaryAddIn.RequisitionLineForm, False, DictionaryAddIn.RequisitionEntryWindow.PopRequisitionNumber.Value.ToString, DictionaryAddIn.RequisitionEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.RequisitionEntryWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.RequisitionEntryWindow.Ord.Value.ToString, "", "", "")
+            Call OpenSpecs(DictionaryAddIn.RequisitionLineForm, False, DictionaryAddIn.RequisitionEntryWindow.PopRequisitionNumber.Value.ToString, DictionaryAddIn.RequisitionEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.RequisitionEntryWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.RequisitionEntryWindow.Ord.Value.ToString, "", "", "")
         End Sub
         Public Shared Sub ExecuteSecondaryRequisitionLine(ByVal callingTable As Object, ByVal args As System.EventArgs)
             Call SaveFormData(DictionaryAddIn.SecondaryRequisitionLineForm, DictionaryAddIn.SecondaryRequisitionWindow.PopRequisitionNumber.Value.ToString, DictionaryAddIn.SecondaryRequisitionWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.SecondaryRequisitionWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.SecondaryRequisitionWindow.Ord.Value.ToString, "", "")
         End Sub
         Public Shared Sub ValidateSecondaryRequisitionLine(ByVal callingTable As Object, ByVal args As System.EventArgs)
-            Call SetSecurityUser(DictionaryAddIn.SecondaryRequisitionLineForm, False, DictionaryAddIn.SecondaryRequisitionWindow.PopRequisitionNumber.Value.ToString, DictionaryAddIn.SecondaryRequisitionWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.SecondaryRequisitionWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.SecondaryRequisitionWindow.Ord.Value.ToString, "", "", "")
+            Call OpenSpecs(DictionaryAddIn.SecondaryRequisitionLineForm, False, DictionaryAddIn.SecondaryRequisitionWindow.PopRequisitionNumber.Value.ToString, DictionaryAddIn.SecondaryRequisitionWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.SecondaryRequisitionWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.SecondaryRequisitionWindow.Ord.Value.ToString, "", "", "")
         End Sub
         ''' <summary>
         ''' This makes the same save call as ExecutePoLine but leaves the line form filled, because
@@ -31,7 +31,7 @@ Namespace App
             Call SaveFormData(DictionaryAddIn.PoLineForm, DictionaryAddIn.PoEntryWindow.PoNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.VendorId.Value.ToString, DictionaryAddIn.PoEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.Ord.Value.ToString, "")
         End Sub
         Public Shared Sub ValidatePoLine(ByVal callingTable As Object, ByVal args As System.EventArgs)
-            Call SetSecurityUser(DictionaryAddIn.PoLineForm, False, DictionaryAddIn.PoEntryWindow.PoNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.VendorId.Value.ToString, DictionaryAddIn.PoEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.Ord.Value.ToString, "", "")
+            Call OpenSpecs(DictionaryAddIn.PoLineForm, False, DictionaryAddIn.PoEntryWindow.PoNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.VendorId.Value.ToString, DictionaryAddIn.PoEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.Ord.Value.ToString, "", "")
         End Sub
         Public Shared Sub ExecuteReturnLineOnCheck(ByVal callingTable As Object, ByVal args As System.EventArgs)
             ' Any exception from the property read, the save or the clear is caught and dropped
@@ -78,7 +78,7 @@ Namespace App
             Call SaveFormData(DictionaryAddIn.ReceiptLineForm, DictionaryAddIn.ReceivingEntryWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReceivingEntryWindow.VendorId.Value.ToString, DictionaryAddIn.ReceivingEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReceivingEntryWindow.LineScroll.ReceiptLineNumber.Value.ToString, "", "")
         End Sub
         Public Shared Sub ValidateReceiptLine(ByVal callingTable As Object, ByVal args As System.EventArgs)
-            Call SetSecurityUser(DictionaryAddIn.ReceiptLineForm, False, DictionaryAddIn.ReceivingEntryWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReceivingEntryWindow.VendorId.Value.ToString, DictionaryAddIn.ReceivingEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReceivingEntryWindow.LineScroll.ReceiptLineNumber.Value.ToString, "", "", "")
+            Call OpenSpecs(DictionaryAddIn.ReceiptLineForm, False, DictionaryAddIn.ReceivingEntryWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReceivingEntryWindow.VendorId.Value.ToString, DictionaryAddIn.ReceivingEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReceivingEntryWindow.LineScroll.ReceiptLineNumber.Value.ToString, "", "", "")
         End Sub
         Public Shared Sub LookupReceiptLine(ByVal callingTable As Object, ByVal args As System.EventArgs)
             ' SaveForm takes the form, a False flag, an empty string, then six key strings, one
@@ -86,7 +86,7 @@ Namespace App
             Call SaveForm(DictionaryAddIn.ReceiptLineForm, False, "", DictionaryAddIn.ReceivingEntryWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReceivingEntryWindow.VendorId.Value.ToString, DictionaryAddIn.ReceivingEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReceivingEntryWindow.LineScroll.ReceiptLineNumber.Value.ToString, "", "")
         End Sub
         Public Shared Sub ValidateReceiptReturn(ByVal callingTable As Object, ByVal args As System.EventArgs)
-            Call SetSecurityUser(DictionaryAddIn.ReceiptReturnForm, False, DictionaryAddIn.ReceiptReturnWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReceiptReturnWindow.VendorId.Value.ToString, DictionaryAddIn.ReceiptReturnWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReceiptReturnWindow.LineScroll.ReceiptLineNumber.Value.ToString, "", "", "")
+            Call OpenSpecs(DictionaryAddIn.ReceiptReturnForm, False, DictionaryAddIn.ReceiptReturnWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReceiptReturnWindow.VendorId.Value.ToString, DictionaryAddIn.ReceiptReturnWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReceiptReturnWindow.LineScroll.ReceiptLineNumber.Value.ToString, "", "", "")
         End Sub
         Public Shared Sub ExecuteReturnLine(ByVal callingTable As Object, ByVal args As System.EventArgs)
             ' Return lines come from ReturnsScroll, not LineScroll. Keep the scroll name in step
@@ -94,7 +94,7 @@ Namespace App
             Call SaveFormData(DictionaryAddIn.ReturnLineForm, DictionaryAddIn.ReturnsEntryWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.VendorId.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.ReturnsScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.ReturnsScroll.ReceiptLineNumber.Value.ToString, "", "")
         End Sub
         Public Shared Sub ValidateReturnLine(ByVal callingTable As Object, ByVal args As System.EventArgs)
-            Call SetSecurityUser(DictionaryAddIn.ReturnLineForm, False, DictionaryAddIn.ReturnsEntryWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.VendorId.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.ReturnsScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.ReturnsScroll.ReceiptLineNumber.Value.ToString, "", "", "")
+            Call OpenSpecs(DictionaryAddIn.ReturnLineForm, False, DictionaryAddIn.ReturnsEntryWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.VendorId.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.ReturnsScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.ReturnsScroll.ReceiptLineNumber.Value.ToString, "", "", "")
         End Sub
         Public Shared Sub LookupReturnLine(ByVal callingTable As Object, ByVal args As System.EventArgs)
             Call SaveForm(DictionaryAddIn.ReturnLineForm, False, "", DictionaryAddIn.ReturnsEntryWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.VendorId.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.ReturnsScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.ReturnsScroll.ReceiptLineNumber.Value.ToString, "", "")

@@ -53,7 +53,7 @@ Namespace App
     End Sub
 
     Public Shared Sub RefreshCustomerWindow(ByVal sender As Object, ByVal e As System.EventArgs)
-      LoadFormRecord(DictionaryAddIn.CustomerForm, False, DictionaryAddIn.CustomerNotesWindow.CustomerNumber.Value.ToString(), "", "", "", "", "", "")
+      OpenSpecs(DictionaryAddIn.CustomerForm, False, DictionaryAddIn.CustomerNotesWindow.CustomerNumber.Value.ToString(), "", "", "", "", "", "")
       ' Reset after the reload so the next PromptSaveCustomerChanges sees no pending edits and
       ' does not prompt.
       DictionaryAddIn.CustomerNotesWindow.IsChanged = False
@@ -87,7 +87,7 @@ Namespace App
         End If
         ' Runs whether or not there were changes. It is skipped only after a failed save or an
         ' exception.
-        LoadFormRecord(DictionaryAddIn.CustomerForm, False, DictionaryAddIn.CustomerNotesWindow.CustomerNumber.Value.ToString(), "", "", "", "", "", "")
+        OpenSpecs(DictionaryAddIn.CustomerForm, False, DictionaryAddIn.CustomerNotesWindow.CustomerNumber.Value.ToString(), "", "", "", "", "", "")
       Catch ex As Exception
       End Try
     End Sub

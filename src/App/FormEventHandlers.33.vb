@@ -48,14 +48,14 @@ Partial Friend Class FormEventHandlers
                     ' Without both a type and a number there is no document to read, so the panel
                     ' is cleared instead of keeping the previous line's profile.
                     If DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString.Trim() <> "" And DictionaryAddIn.EntryWindow.SopNumber.Value.ToString.Trim() <> "" Then
-                        CustomerItemProfileElasticTzBodyBuild(DictionaryAddIn.ItemProfileForm, False, DictionaryAddIn.EntryWindow.SopNumber.Value.ToString(), DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString, DictionaryAddIn.EntryWindow.CustomerNumber.Value.ToString(), DictionaryAddIn.EntryWindow.LineScroll.ItemNumber.Value.ToString(), DictionaryAddIn.EntryWindow.LineScroll.LineItemSequence.Value.ToString, CStr(LookupHandlers.ReadRecordValue(CInt(DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString()), DictionaryAddIn.EntryWindow.SopNumber.Value.ToString())), "")
+                        OpenSpecs(DictionaryAddIn.ItemProfileForm, False, DictionaryAddIn.EntryWindow.SopNumber.Value.ToString(), DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString, DictionaryAddIn.EntryWindow.CustomerNumber.Value.ToString(), DictionaryAddIn.EntryWindow.LineScroll.ItemNumber.Value.ToString(), DictionaryAddIn.EntryWindow.LineScroll.LineItemSequence.Value.ToString, CStr(LookupHandlers.ReadRecordValue(CInt(DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString()), DictionaryAddIn.EntryWindow.SopNumber.Value.ToString())), "")
                     Else
                         ClearForm(DictionaryAddIn.ItemProfileForm)
                     End If
                     Exit Select
 
                 Case DictionaryAddIn.mLotQtyAvailTz
-                    CustomerItemProfileElasticTzBodyBuild(DictionaryAddIn.LotQtyAvailForm, False, DictionaryAddIn.EntryWindow.SopNumber.Value.ToString(), DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString, DictionaryAddIn.SerialLotWindow.ItemNumber.Value.ToString(), DictionaryAddIn.SerialLotWindow.SelectedScroll.SerialLotNumber.Value.ToString(), DictionaryAddIn.SerialLotWindow.SelectedScroll.SerialLotSeqNumber.Value.ToString(), DictionaryAddIn.EntryWindow.LineScroll.LineItemSequence.Value.ToString(), "")
+                    OpenSpecs(DictionaryAddIn.LotQtyAvailForm, False, DictionaryAddIn.EntryWindow.SopNumber.Value.ToString(), DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString, DictionaryAddIn.SerialLotWindow.ItemNumber.Value.ToString(), DictionaryAddIn.SerialLotWindow.SelectedScroll.SerialLotNumber.Value.ToString(), DictionaryAddIn.SerialLotWindow.SelectedScroll.SerialLotSeqNumber.Value.ToString(), DictionaryAddIn.EntryWindow.LineScroll.LineItemSequence.Value.ToString(), "")
                     Exit Select
 
             End Select

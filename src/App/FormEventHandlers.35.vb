@@ -1829,37 +1829,37 @@ Namespace App
                         End If
 
                         ' In this mode each control reports changes to
-                        ' HeaderCheckBox_CheckedChanged through the event that fits its exact
+                        ' ApplyTextValue through the event that fits its exact
                         ' type. Types not listed use TextChanged and get HandleDecimalValidating
                         ' on Validating. Every control also gets the shared KeyUp handler.
                         If sMode = StringTable.ReadString(786191) Then
                             If sControl.GetType Is GetType(daltaDex.advCheckBox) Then
                                 nCheckBox = sControl
-                                AddHandler nCheckBox.CheckedChanged, AddressOf HeaderCheckBox_CheckedChanged
+                                AddHandler nCheckBox.CheckedChanged, AddressOf ApplyTextValue
                                 Dim PrimaryKeyFlag As Boolean = DictionaryAddIn.WriteTrace(StringTable.ReadString(788839), StringTable.ReadString(793139), StringTable.ReadString(109851))
                             ElseIf sControl.GetType Is GetType(ComboBox) Then
                                 ncmb = sControl
-                                AddHandler ncmb.SelectedIndexChanged, AddressOf HeaderCheckBox_CheckedChanged
+                                AddHandler ncmb.SelectedIndexChanged, AddressOf ApplyTextValue
                             ElseIf sControl.GetType Is GetType(daltaDex.advMultiColumnComboBox) Then
                                 ncmb = sControl
-                                AddHandler ncmb.SelectedIndexChanged, AddressOf HeaderCheckBox_CheckedChanged
+                                AddHandler ncmb.SelectedIndexChanged, AddressOf ApplyTextValue
                             ElseIf sControl.GetType Is GetType(PictureBox) Then
                                 HTextBoxPictureBx = sControl
-                                AddHandler HTextBoxPictureBx.BackgroundImageChanged, AddressOf HeaderCheckBox_CheckedChanged
+                                AddHandler HTextBoxPictureBx.BackgroundImageChanged, AddressOf ApplyTextValue
                             ElseIf sControl.GetType Is GetType(daltaDex.advDataGridView) Then
                                 nDataGridView = sControl
-                                AddHandler nDataGridView.SelectionChanged, AddressOf HeaderCheckBox_CheckedChanged
+                                AddHandler nDataGridView.SelectionChanged, AddressOf ApplyTextValue
                             ElseIf sControl.GetType Is GetType(daltaDex.advTreeView) Then
                                 myTreeView = sControl
-                                AddHandler myTreeView.AfterSelect, AddressOf HeaderCheckBox_CheckedChanged
+                                AddHandler myTreeView.AfterSelect, AddressOf ApplyTextValue
                             ElseIf sControl.GetType Is GetType(daltaDex.advHtmlTextBox) Then
                                 nHtmlTextBox = sControl
-                                AddHandler nHtmlTextBox.TextChanged, AddressOf HeaderCheckBox_CheckedChanged
+                                AddHandler nHtmlTextBox.TextChanged, AddressOf ApplyTextValue
                             Else
                                 AddHandler sControl.Validating, AddressOf HandleDecimalValidating
-                                AddHandler sControl.TextChanged, AddressOf HeaderCheckBox_CheckedChanged
+                                AddHandler sControl.TextChanged, AddressOf ApplyTextValue
                             End If
-                            AddHandler sControl.KeyUp, AddressOf sGenericControl_KeyUp
+                            AddHandler sControl.KeyUp, AddressOf HandleEnterKeyDown
                         End If
 
                         ' Multi-line types sit 12 pixels below the row to leave room for the label

@@ -167,7 +167,7 @@ Namespace App
             ''
             If e.KeyCode = Keys.C Then
                 If e.Modifiers = Keys.Control Then
-                    _clipboardHelper.CopySelection()
+                    _clipboardHelper.CopySelectedCellsToClipboard()
                 End If
             End If
         End Sub

@@ -289,7 +289,7 @@ Partial Class FormEventHandlers
                     ' Widths are fitted after the loop so they reflect the icons and styles just
                     ' applied. The extra 60 pixels leave room beside the image.
                     ApplyMergedCellLayout(grid)
-                    fColumnChooser.LoadColumns(grid)
+                    fColumnChooser.SetTargetGrid(grid)
                     grid.Cols(StringTable.ReadString(806997)).AutoWidth()
                     grid.Cols(StringTable.ReadString(806997)).AutoWidth()
                     grid.Cols(StringTable.ReadString(806982)).AutoWidth()

@@ -11,14 +11,14 @@ Namespace App
             Try
                 ' The sender must be a DictionaryForm. Any other type throws here, the exception
                 ' is logged, and no grid window is shown.
-                DictionaryAddIn.SopEntryForm = CType(sender, DictionaryForm)
+                DictionaryAddIn.SopEntry = CType(sender, DictionaryForm)
                 ShowElasticWindow(DictionaryAddIn.MessageKey42, DictionaryAddIn.SixthGridForm)
                 DictionaryAddIn.SixthGridForm.GPTable1 = StringTable.ReadString(780111)
                 DictionaryAddIn.SixthGridForm.GPTable2 = StringTable.ReadString(780128)
                 ' CInt throws on non-numeric SOP type text. ShowElasticWindow and the table
                 ' assignments have already run by then, so the window stays shown but is not
                 ' filled, and only the log records it.
-                LoadElasticWindow(DictionaryAddIn.SixthGridForm, False, DictionaryAddIn.EntryWindow.SopNumber.Value.ToString(), DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString(), DictionaryAddIn.EntryWindow.CustomerNumber.Value.ToString(), DictionaryAddIn.EntryWindow.LineScroll.ItemNumber.Value.ToString(), DictionaryAddIn.EntryWindow.LineScroll.LineItemSequence.Value.ToString(), CStr(LookupHandlers.ReadRecordValue(CInt(DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString()), DictionaryAddIn.EntryWindow.SopNumber.Value.ToString())), "")
+                OpenSpecs(DictionaryAddIn.SixthGridForm, False, DictionaryAddIn.EntryWindow.SopNumber.Value.ToString(), DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString(), DictionaryAddIn.EntryWindow.CustomerNumber.Value.ToString(), DictionaryAddIn.EntryWindow.LineScroll.ItemNumber.Value.ToString(), DictionaryAddIn.EntryWindow.LineScroll.LineItemSequence.Value.ToString(), CStr(LookupHandlers.ReadRecordValue(CInt(DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString()), DictionaryAddIn.EntryWindow.SopNumber.Value.ToString())), "")
             Catch ex As Exception
                 DictionaryAddIn.WriteSessionLog(StringTable.ReadString(779764), StringTable.ReadString(780145), "", ex.Message)
             End Try
@@ -33,7 +33,7 @@ Namespace App
             Try
                 DictionaryAddIn.SerialEntryForm = CType(sender, DictionaryForm)
                 ShowElasticWindow(DictionaryAddIn.SerialEntryKey, DictionaryAddIn.SerialGridForm)
-                LoadElasticWindow(DictionaryAddIn.SerialGridForm, False, DictionaryAddIn.EntryWindow.SopNumber.Value.ToString(), DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString(), DictionaryAddIn.SerialLotEntryWindow.ItemNumber.Value.ToString(), DictionaryAddIn.SerialNumberWindow.SerialNumber.Value.ToString(), "", "", "")
+                OpenSpecs(DictionaryAddIn.SerialGridForm, False, DictionaryAddIn.EntryWindow.SopNumber.Value.ToString(), DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString(), DictionaryAddIn.SerialLotEntryWindow.ItemNumber.Value.ToString(), DictionaryAddIn.SerialNumberWindow.SerialNumber.Value.ToString(), "", "", "")
             Catch ex As Exception
                 DictionaryAddIn.WriteSessionLog(StringTable.ReadString(779764), StringTable.ReadString(780186), "", ex.Message)
             End Try
@@ -46,7 +46,7 @@ Namespace App
                 ' The lot number and its sequence come from the currently selected scroll row. The
                 ' line sequence comes from the sales entry window's line scroll, so both must
                 ' point at the same line when the save fires.
-                LoadElasticWindow(DictionaryAddIn.LotGridForm, False, DictionaryAddIn.EntryWindow.SopNumber.Value.ToString(), DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString(), DictionaryAddIn.SerialLotEntryWindow.ItemNumber.Value.ToString(), DictionaryAddIn.SerialLotEntryWindow.SelectedScroll.SerialLotNumber.Value.ToString(), DictionaryAddIn.SerialLotEntryWindow.SelectedScroll.SerialLotSeqNumber.Value.ToString(), DictionaryAddIn.EntryWindow.LineScroll.LineItemSequence.Value.ToString(), "")
+                OpenSpecs(DictionaryAddIn.LotGridForm, False, DictionaryAddIn.EntryWindow.SopNumber.Value.ToString(), DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString(), DictionaryAddIn.SerialLotEntryWindow.ItemNumber.Value.ToString(), DictionaryAddIn.SerialLotEntryWindow.SelectedScroll.SerialLotNumber.Value.ToString(), DictionaryAddIn.SerialLotEntryWindow.SelectedScroll.SerialLotSeqNumber.Value.ToString(), DictionaryAddIn.EntryWindow.LineScroll.LineItemSequence.Value.ToString(), "")
             Catch ex As Exception
                 DictionaryAddIn.WriteSessionLog(StringTable.ReadString(779764), StringTable.ReadString(780186), "", ex.Message)
             End Try

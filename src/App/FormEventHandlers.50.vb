@@ -235,10 +235,10 @@ Partial Class FormEventHandlers
                     If aTF = StringTable.ReadString(786191) Then
                         If uc.GetType Is GetType(daltaDex.advCheckBox) Then
                             c1 = uc
-                            AddHandler c1.CheckedChanged, AddressOf OnFieldValueChanged
+                            AddHandler c1.CheckedChanged, AddressOf ApplyTextValue
                         Else
                             AddHandler uc.Validating, AddressOf HandleDecimalValidating
-                            AddHandler uc.TextChanged, AddressOf OnFieldValueChanged
+                            AddHandler uc.TextChanged, AddressOf ApplyTextValue
                         End If
                     End If
                     If rs.Item(StringTable.ReadString(791240)) = StringTable.ReadString(793029) Or rs.Item(StringTable.ReadString(791240)) = StringTable.ReadString(793020) Then uc.Top = topos + 12

@@ -2,8 +2,8 @@ Imports System.Drawing.Design
 Imports System.Reflection
 Imports daltaDex
 Namespace App
-Partial Module FormEventHandlers
-    Public Sub ValidateTabSelection(sender As Object, e As TabControlCancelEventArgs)
+Partial Class FormEventHandlers
+    Public Shared Sub ValidateTabSelection(sender As Object, e As TabControlCancelEventArgs)
 
         Try
             ' Exact type match: a control derived from TabControl fails this test and the handler
@@ -25,7 +25,7 @@ Partial Module FormEventHandlers
         End Try
 
     End Sub
-    Public Sub SaveChangesOnTabChange(sender As Object, e As TabControlCancelEventArgs)
+    Public Shared Sub SaveChangesOnTabChange(sender As Object, e As TabControlCancelEventArgs)
 
         Try
             If sender.GetType() Is GetType(TabControl) Then
@@ -48,7 +48,7 @@ Partial Module FormEventHandlers
         End Try
 
     End Sub
-    Public Sub SaveTabState(sender As Object, e As TabControlCancelEventArgs)
+    Public Shared Sub SaveTabState(sender As Object, e As TabControlCancelEventArgs)
 
         Try
             If sender.GetType() Is GetType(TabControl) Then
@@ -70,5 +70,5 @@ Partial Module FormEventHandlers
     End Sub
 
 
-End Module
+End Class
 End Namespace

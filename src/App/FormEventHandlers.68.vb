@@ -360,10 +360,5 @@ Namespace App
 
         End Sub
 
-        ''' <summary>
-        ''' One shared value for every form and call. After a call it holds the last checkbox
-        ''' cleared.
-        ''' </summary>
-        Private Shared Property cCheckBox As daltaDex.advCheckBox
     End Class
 End Namespace

@@ -112,7 +112,7 @@ Class LogTableSettings
     ''' </summary>
     <System.ComponentModel.DisplayName("Frequency")> _
     <System.ComponentModel.DefaultValue("Daily")> _
-    <System.ComponentModel.TypeConverterAttribute(GetType(FrequencyConverter))> _
+    <System.ComponentModel.TypeConverterAttribute(GetType(A.CO_advTitaniumGP_FrequencyConverter))> _
     <System.ComponentModel.Description("Frequency that this job should execute")> _
     <System.ComponentModel.Category("Clean up SQL Job")> _
     Public Property Frequency As String
@@ -133,7 +133,7 @@ Class LogTableSettings
     ''' </summary>
     <System.ComponentModel.DisplayName("Limit In")> _
     <System.ComponentModel.DefaultValue("Days")> _
-    <System.ComponentModel.TypeConverterAttribute(GetType(LimitUnitConverter))> _
+    <System.ComponentModel.TypeConverterAttribute(GetType(A.CO_advTitaniumGP_LimitInConverter))> _
     <System.ComponentModel.Description("Number of Days or KB to allow in the table")> _
     <System.ComponentModel.Category("Clean up SQL Job")> _
     Public Property LimitIn As String
@@ -174,7 +174,7 @@ Class LogTableSettings
     <System.ComponentModel.DisplayName("Cleanup Job")> _
     <System.ComponentModel.Description("Enable or Disable SQL Job to clean up older entries")> _
     <System.ComponentModel.Category("Clean up SQL Job")> _
-    <System.ComponentModel.TypeConverterAttribute(GetType(CleanupJobConverter))> _
+    <System.ComponentModel.TypeConverterAttribute(GetType(A.CO_advTitaniumGP_EnableDisableConverter))> _
     <System.ComponentModel.ReadOnly(True)> _
     Public Property CleanupJob As String
         Get

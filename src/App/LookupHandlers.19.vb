@@ -172,17 +172,17 @@ Partial Friend Class LookupHandlers
             DictionaryAddIn.PoTarget = CStr(CallByName(sender, StringTable.ReadString(814340), CallType.Get))
 
 
-            DictionaryAddIn.PopDocumentLookupForm.Open()
+            DictionaryAddIn.PopDocumentLookup.Open()
 
-            DictionaryAddIn.PopDocumentLookupForm.PopDocumentLookup.IncludeGb.Value = 0
+            DictionaryAddIn.PopDocumentLookup.PopDocumentLookup.IncludeGb.Value = 0
 
-            DictionaryAddIn.PopDocumentLookupForm.PopDocumentLookup.LocalSortBy.Value = 1
+            DictionaryAddIn.PopDocumentLookup.PopDocumentLookup.LocalSortBy.Value = 1
 
-            DictionaryAddIn.PopDocumentLookupForm.PopDocumentLookup.PopPoLookup.PoNumber.Value = lookupValue
+            DictionaryAddIn.PopDocumentLookup.PopDocumentLookup.PopPoLookup.PoNumber.Value = lookupValue
 
             ' Validating the sort after the PO number is set makes the list refresh start from the
             ' typed value.
-            DictionaryAddIn.PopDocumentLookupForm.PopDocumentLookup.LocalSortBy.RunValidate()
+            DictionaryAddIn.PopDocumentLookup.PopDocumentLookup.LocalSortBy.RunValidate()
 
         Catch ex As Exception
             MessageBox.Show(StringTable.ReadString(862351) & ex.Message, StringTable.ReadString(862722), MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -212,23 +212,23 @@ Partial Friend Class LookupHandlers
             DictionaryAddIn.SopPending = True
             DictionaryAddIn.SopTarget = CStr(CallByName(sender, StringTable.ReadString(814340), CallType.Get))
 
-            DictionaryAddIn.SopDocumentLookupForm.Open()
+            DictionaryAddIn.SopDocumentLookup.Open()
 
 
-            DictionaryAddIn.SopDocumentLookupForm.SopDocumentLookup.SopSortBy.Value = 1
-            DictionaryAddIn.SopDocumentLookupForm.SopDocumentLookup.LocalWhatToDisplay.Value = 0
-            DictionaryAddIn.SopDocumentLookupForm.SopDocumentLookup.LocalRestrictToSopType.Value = 2
-            DictionaryAddIn.SopDocumentLookupForm.SopDocumentLookup.IncludeGb.Value = 1
+            DictionaryAddIn.SopDocumentLookup.SopDocumentLookup.SopSortBy.Value = 1
+            DictionaryAddIn.SopDocumentLookup.SopDocumentLookup.LocalWhatToDisplay.Value = 0
+            DictionaryAddIn.SopDocumentLookup.SopDocumentLookup.LocalRestrictToSopType.Value = 2
+            DictionaryAddIn.SopDocumentLookup.SopDocumentLookup.IncludeGb.Value = 1
 
-            DictionaryAddIn.SopDocumentLookupForm.SopDocumentLookup.TrxSource.Value = DictionaryAddIn.SopDocumentLookupForm.SopDocumentLookup.TrxSource.Value
-            DictionaryAddIn.SopDocumentLookupForm.SopDocumentLookup.SopType.Value = DictionaryAddIn.SopDocumentLookupForm.SopDocumentLookup.SopType.Value
+            DictionaryAddIn.SopDocumentLookup.SopDocumentLookup.TrxSource.Value = DictionaryAddIn.SopDocumentLookup.SopDocumentLookup.TrxSource.Value
+            DictionaryAddIn.SopDocumentLookup.SopDocumentLookup.SopType.Value = DictionaryAddIn.SopDocumentLookup.SopDocumentLookup.SopType.Value
 
-            DictionaryAddIn.SopDocumentLookupForm.SopDocumentLookup.SopNumber.Value = lookupValue
+            DictionaryAddIn.SopDocumentLookup.SopDocumentLookup.SopNumber.Value = lookupValue
 
             ' emptyDate is New Date, which is Date.MinValue, and is passed for the date argument.
             Dynamics.Forms.SopDocumentLookup.Procedures.Open.Invoke(1, 0, 1, 0, 0, lookupValue, "", "", "", emptyDate, 0, False, CShort(StringTable.ReadString(13384)))
 
-            DictionaryAddIn.SopDocumentLookupForm.SopDocumentLookup.RedisplayButton.RunValidate()
+            DictionaryAddIn.SopDocumentLookup.SopDocumentLookup.RedisplayButton.RunValidate()
 
         Catch ex As Exception
             Dim msg = MessageBox.Show(StringTable.ReadString(862351) & ex.Message, StringTable.ReadString(862741), MessageBoxButtons.OK, MessageBoxIcon.Error)

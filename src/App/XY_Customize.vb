@@ -85,7 +85,7 @@ Namespace App
         ''' </summary>
         Public Shared Sub CaptureAndShowPreview(ByVal windowTitle As String, ByVal currencyView As Integer, ByVal keyValue1 As String, Optional ByVal keyValue2 As String = "")
             Try
-                Dim windowHandle As IntPtr = DictionaryAddIn.FindWindow(windowTitle)
+                Dim windowHandle As IntPtr = DictionaryAddIn.FindWindowByTitle(windowTitle)
                 ' GetWindowRect fills the shared CaptureBounds. When it returns False, the later
                 ' block is skipped and no form or error appears.
                 Dim found As Boolean = DictionaryAddIn.GetWindowRect(windowHandle, CaptureBounds)

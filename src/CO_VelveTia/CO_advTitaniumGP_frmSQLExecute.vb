@@ -5,7 +5,7 @@ Imports Microsoft.Office.Interop
 Imports Microsoft.Office.Core
 Imports Microsoft.Dexterity.Shell
 Imports Microsoft.Win32
-Namespace CO_VelveTia
+Namespace A
 Partial Public Class CO_advTitaniumGP_frmSQLExecute
     Inherits DexUIForm
 

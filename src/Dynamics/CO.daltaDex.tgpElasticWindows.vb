@@ -1,4 +1,4 @@
-Namespace Dynamics
+Namespace A
 Partial Class CO_advTitaniumGP_tgpElasticWindows
 
 

@@ -4,7 +4,7 @@ Option Explicit On
 Imports Microsoft.Dexterity.Bridge
 Imports Microsoft.Dexterity.Applications
 
-Namespace Dynamics
+Namespace A
     Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 #Region "BeforeDialog: More Window Extensions"

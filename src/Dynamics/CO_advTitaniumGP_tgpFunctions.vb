@@ -10,7 +10,7 @@ Imports Microsoft.Dexterity.Bridge
 Imports VB = Microsoft.VisualBasic
 Imports Excel = Microsoft.Office.Interop.Excel
 
-Namespace Dynamics
+Namespace A
 	Partial Public Class CO_advTitaniumGP_tgpFunctions
 
 		'****************************************************************************************************************************************************

@@ -3,7 +3,7 @@ Imports Microsoft.Dexterity.Applications
 Imports Microsoft.Dexterity.Applications.Dynamics
 Imports Microsoft.Dexterity.Applications.DynamicsDictionary
 
-Namespace Dynamics
+Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
 
     ''' <summary>

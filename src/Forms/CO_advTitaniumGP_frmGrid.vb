@@ -1,14 +1,8 @@
 Imports Microsoft.Dexterity.Bridge
 
-Namespace Forms
+Namespace A
 Partial Public Class CO_advTitaniumGP_frmGrid
     Inherits Microsoft.Dexterity.Shell.DexUIForm
-
-    ''' <summary>
-    ''' Values 1, 2 and 3 limit the order query to that currency index plus index 0; any other value
-    ''' leaves the currency unfiltered.
-    ''' </summary>
-    Public CO_CurrencyCode As Integer
 
 #Region "Constructors & Handlers"
 

@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports Microsoft.Dexterity.Applications
 Imports System.Runtime.InteropServices
-Namespace VelveTia
+Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     Public Shared Sub CO_ShowTabs(ByVal e As CO_advTitaniumGP_frmElastic)
         Dim TC As Windows.Forms.TabControl

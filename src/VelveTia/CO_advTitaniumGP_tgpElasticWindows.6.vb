@@ -1,7 +1,7 @@
 Imports Microsoft.Dexterity.Bridge
 Imports System.Data.SqlClient
 Imports System.ServiceModel
-Namespace VelveTia
+Namespace A
 	Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 #Region "Additional field TXTChanged"

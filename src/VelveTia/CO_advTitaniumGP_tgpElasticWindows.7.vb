@@ -3,7 +3,7 @@ Option Explicit On
 
 Imports System.Data.SqlClient
 
-Namespace VelveTia
+Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     '#################################################################################

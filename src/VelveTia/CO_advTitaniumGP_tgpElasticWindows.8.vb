@@ -4,7 +4,7 @@ Imports Dynamics
 Imports Microsoft.Dexterity.Bridge
 Imports System.Windows.Forms.LinkLabel
 
-Namespace VelveTia
+Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Maps a window name to the key-set identifier that window uses. Windows not listed get an

@@ -8,7 +8,7 @@ Imports System.Data.Services.Client
 
 Imports Microsoft.Office.Interop
 
-Namespace VelveTia
+Namespace A
 Partial Public Class CO_advTitaniumGP_tgpFunctions
 
     Public Shared Function CO_GetAccountNo(ByVal lIndexNo As String) As String

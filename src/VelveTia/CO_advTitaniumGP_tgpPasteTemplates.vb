@@ -1,4 +1,4 @@
-Namespace VelveTia
+Namespace A
 
 Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
 

@@ -10,7 +10,7 @@ Public Class TGPBridge
 
 #Region "---------------------------------------------------------- FUNCTIONS SINGLE RECORD ----------------------------------------------------------"
 
-	Public Shared Function Paste(ByVal AccessID As System.Guid, Entity As String, Range As System.Data.DataTable, Sequence) As String
+	Public Shared Function Paste(ByVal AccessID As System.Guid, Entity As String, Range As System.Data.DataTable, Sequence As Object) As String
 		App.ClickHandlers.ImportJournal(AccessID, Nothing)
 		Return App.StringTable.ReadString(885934)
 	End Function

@@ -3,7 +3,7 @@ Namespace daltaDex
 ''' <summary>
 ''' Create a win link label (advLinkLabel) that is independent of Dex inner workings..
 ''' </summary>
-Friend Class advLinkLabel
+Public Class advLinkLabel
     Inherits LinkLabel
     '***** Setup Common Properties
     Dim dOrigValue As String

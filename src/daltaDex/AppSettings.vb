@@ -443,6 +443,10 @@ Friend Class AppSettings_Textbox
         End Set
     End Property
 
+    <ComponentModel.Category("Data Settings"),
+    System.ComponentModel.Description("Regular expression the entered text must match; empty for any text")>
+    Public Property RegEx() As String = ""
+
     <System.ComponentModel.Category("Global Settings")>
     <System.ComponentModel.Description("Tooltip for this control")>
     Public Property ToolTip() As String

@@ -168,6 +168,10 @@ Friend Class AppSettings_CommentsBox
         End Set
     End Property
 
+    <ComponentModel.Category("Data Settings"),
+    System.ComponentModel.Description("Regular expression the entered text must match; empty for any text")>
+    Public Property RegEx() As String = ""
+
     <ComponentModel.Category("Global Settings"),
     System.ComponentModel.Description("Tooltip for this control")>
     Public Property ToolTip() As String

@@ -30,7 +30,7 @@ Partial Class advElasticWindowTitle
         Me.Description = New System.Windows.Forms.TextBox()
         Me.CreatedDate = New System.Windows.Forms.TextBox()
         Me.Records = New System.Windows.Forms.TextBox()
-        Me.AdvPanel1 = New Global.App.AdvPanel(False)
+        Me.AdvPanel1 = New Global.daltaDex.advPanel(False)
         CType(Me.WindowIcon, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -143,7 +143,7 @@ Partial Class advElasticWindowTitle
     Friend WithEvents Description As System.Windows.Forms.TextBox
     Friend WithEvents CreatedDate As System.Windows.Forms.TextBox
     Friend WithEvents Records As System.Windows.Forms.TextBox
-    Friend WithEvents AdvPanel1 As Global.App.AdvPanel
+    Friend WithEvents AdvPanel1 As Global.daltaDex.advPanel
     Public GPModule, SQLName As String
 End Class
 End Namespace

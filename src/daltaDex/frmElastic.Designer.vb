@@ -28,6 +28,7 @@ Partial Class frmElastic
         Dim ListViewItem2 As System.Windows.Forms.ListViewItem = New System.Windows.Forms.ListViewItem("BALANCE")
         Dim ListViewItem3 As System.Windows.Forms.ListViewItem = New System.Windows.Forms.ListViewItem("CUSTNMBR")
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmElastic))
+        Me.toolTip = New System.Windows.Forms.ToolTip(Me.components)
         Me.advTabControl = New System.Windows.Forms.TabControl()
         Me.TabPage1 = New System.Windows.Forms.TabPage()
         Me.TabPage2 = New System.Windows.Forms.TabPage()
@@ -406,5 +407,6 @@ Partial Class frmElastic
     Friend WithEvents picHelp_Elastic As System.Windows.Forms.PictureBox
     Friend WithEvents ilTabImages As System.Windows.Forms.ImageList
     Friend WithEvents pChanged As System.Windows.Forms.PictureBox
+    Friend WithEvents toolTip As System.Windows.Forms.ToolTip
 End Class
 End Namespace

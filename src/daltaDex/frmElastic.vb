@@ -215,7 +215,7 @@ Public Class frmElastic
             CollapseAllMenus()
         End Try
     End Sub
-    Private Sub frmElastic_DoubleClick(sender As Object, e As EventArgs)
+    Private Sub frmElastic_DoubleClick(sender As Object, e As EventArgs) Handles Me.DoubleClick
         Try
 
             App.DictionaryAddIn.IsReloading = False

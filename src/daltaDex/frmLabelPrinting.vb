@@ -342,7 +342,7 @@ Public Class frmLabelPrinting
     End Sub
 #End Region
 
-    Private Sub rdSelection(sender As Object, e As EventArgs)
+    Private Sub rdSelection(sender As Object, e As EventArgs) Handles btnRefresh.Click
         Try
             If rdReceiving.Checked Then
                 If cmbReceivingTransaction.SelectedItem Is Nothing Then
@@ -417,13 +417,13 @@ Public Class frmLabelPrinting
         If rdScript.Checked Then txtCustomScript.Enabled = True
     End Sub
 
-    Private Sub btnMarkAll_Click(sender As Object, e As EventArgs)
+    Private Sub btnMarkAll_Click(sender As Object, e As EventArgs) Handles btnMarkAll.Click
         For Each row As DataGridViewRow In dgvLabels.Rows
             CType(row.Cells(0), DataGridViewCheckBoxCell).Value = True
         Next
     End Sub
 
-    Private Sub btnUnMarkAll_Click(sender As Object, e As EventArgs)
+    Private Sub btnUnMarkAll_Click(sender As Object, e As EventArgs) Handles btnUnMarkAll.Click
         For Each row As DataGridViewRow In dgvLabels.Rows
             CType(row.Cells(0), DataGridViewCheckBoxCell).Value = False
         Next
@@ -657,8 +657,8 @@ Public Class frmLabelPrinting
             cmbQuantityField.Items.Clear()
             ' The list always starts with 1, ahead of any field names.
             Dim nIndex As Integer = cmbQuantityField.Items.Add(1)
-            For Each row As DataRow In dt.Rows
-                cmbQuantityField.Items.Add(row("FieldName"))
+            For Each row As DataGridViewRow In dgvFields.Rows
+                If Not row.IsNewRow Then cmbQuantityField.Items.Add(row.Cells("FieldName").Value)
             Next
         Catch ex As Exception
             DictionaryAddIn.ShowMessage("Unable to read the label fields: " & ex.Message, "TAGS - Label Printing", 0, 0, "", Color.Red, "OK")

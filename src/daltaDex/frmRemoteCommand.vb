@@ -27,7 +27,7 @@ Public Class frmRemoteCommand
             Me.tmrCommand.Enabled = False
             Me.tmrCommand.Stop()
             Me.Close()
-            TGPRemote.SetTGPConnection()
+            A.CO_advTitaniumGP_TGPRemote.CO_SetTGPConnection()
         Catch ex As Exception
             iCatch = 1
         End Try
@@ -65,10 +65,10 @@ Public Class frmRemoteCommand
                 ' Exactly one branch runs: "Close GP" logs and closes all windows, and any other
                 ' command calls CloseGP.
                 If Me.fCommand = "Close GP" = True Then
-                    Call TitaniumGP.advLogging("", "Command execute by : " + My.Computer.Name.Trim, Me.fCommand, "")
-                    Call TitaniumGP.tn_frmCommandSystem.Commands.CloseAllWindows.Run()
+                    Call A.CO_advTitaniumGP_TitaniumGP.CO_advLogging("", "Command execute by : " + My.Computer.Name.Trim, Me.fCommand, "")
+                    Call A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmCommandSystem.Commands.CloseAllWindows.Run()
                 End If
-                If Me.fCommand <> "Close GP" = True Then Call tgpFunctions.CloseGP()
+                If Me.fCommand <> "Close GP" = True Then Call A.CO_advTitaniumGP_tgpFunctions.CO_CloseGP()
                 Me.Close()
             End If
 

@@ -39,5 +39,12 @@ Partial Public Class frmSearchList
     End Try
   End Sub
 
+  ''' <summary>
+  ''' The list's setup failed: the user is told so, and the list stays as far as it got.
+  ''' </summary>
+  Private Sub DexError()
+    MessageBox.Show("The search list could not be set up.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
+  End Sub
+
 End Class
 End Namespace

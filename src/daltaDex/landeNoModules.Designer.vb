@@ -27,7 +27,7 @@ Partial Class landeNoModules
     Private Sub InitializeComponent()
         Me.Image = New System.Windows.Forms.PictureBox()
         Me.ModuleName = New System.Windows.Forms.TextBox()
-        Me.AdvPanel1 = New App.AdvPanel(False)
+        Me.AdvPanel1 = New daltaDex.advPanel(False)
         CType(Me.Image, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -77,7 +77,7 @@ Partial Class landeNoModules
     End Sub
     Friend WithEvents Image As System.Windows.Forms.PictureBox
     Friend WithEvents ModuleName As System.Windows.Forms.TextBox
-    Friend WithEvents AdvPanel1 As App.AdvPanel
+    Friend WithEvents AdvPanel1 As daltaDex.advPanel
 
 End Class
 End Namespace

@@ -5,7 +5,7 @@ Imports System.Security
 Imports System.Security.Permissions
 Imports Excel = Microsoft.Office.Interop.Excel
 
-Namespace Forte.Menus
+Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
     ''' <summary>
     ''' Builds the Item Maintenance paste template for table IV00101 and places it on the clipboard.

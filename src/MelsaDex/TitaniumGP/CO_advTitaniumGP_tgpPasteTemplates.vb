@@ -4,7 +4,7 @@ Imports Microsoft.Dexterity.Bridge
 Imports System.Runtime.CompilerServices
 Imports System.Windows.Forms
 
-Namespace MelsaDex.TitaniumGP
+Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
 
     ''' <summary>

@@ -7,7 +7,7 @@ Imports System.Drawing
 
 #End Region
 
-Namespace VelveTia.TitaniumGP
+Namespace A
 Partial Public Class CO_advTitaniumGP_TitaniumGP
     Implements Microsoft.Dexterity.Bridge.IDexterityAddIn
 

@@ -1,13 +1,8 @@
 Imports Microsoft.Dexterity.Bridge
 
-Namespace VelveTia.TitaniumGP
+Namespace A
 Partial Public Class CO_advTitaniumGP_frmProperties
     Inherits Microsoft.Dexterity.Shell.DexUIForm
-
-    Friend WithEvents CO_btn_TGPVal_Copy As System.Windows.Forms.Button
-    Friend WithEvents CO_Button4 As System.Windows.Forms.Button
-    Friend WithEvents CO_rtfTGPValidate As System.Windows.Forms.RichTextBox
-    Friend WithEvents CO_rtfTGPValidateLine As System.Windows.Forms.RichTextBox
 
     Private Sub CO_btn_TGPVal_Copy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btn_TGPVal_Copy.Click
         ' TextDataFormat.Text puts only plain text on the clipboard, so the box's rich-text

@@ -4,7 +4,7 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 Imports Dynamics
 
-Namespace VelveTia.TitaniumGP
+Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     
     ''' <summary>

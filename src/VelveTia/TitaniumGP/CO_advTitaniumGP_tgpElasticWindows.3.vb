@@ -1,4 +1,4 @@
-Namespace VelveTia.TitaniumGP
+Namespace A
 Partial Class CO_advTitaniumGP_tgpElasticWindows
 
 #Region ".Validating()"

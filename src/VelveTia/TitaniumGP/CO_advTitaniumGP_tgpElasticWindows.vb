@@ -8,7 +8,7 @@ Imports Microsoft.Dexterity.Applications
 Imports Microsoft.Dexterity.Applications.SanscriptEnumerations
 Imports System.Data.Services.Client
 
-Namespace VelveTia.TitaniumGP
+Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     ''' <summary>

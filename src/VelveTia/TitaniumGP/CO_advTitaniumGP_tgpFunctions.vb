@@ -1,5 +1,5 @@
 Imports System.Data.SqlClient
-Namespace VelveTia.TitaniumGP
+Namespace A
 Partial Public Class CO_advTitaniumGP_tgpFunctions
 
 

@@ -1,5 +1,5 @@
 Imports GP = Microsoft.Dexterity.Applications
-Namespace VelveTia.TitaniumGP
+Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
 #Region "Global"
     ''' <summary>

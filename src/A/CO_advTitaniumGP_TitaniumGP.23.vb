@@ -1,0 +1,646 @@
+Namespace A
+' Members of the add-in class that the other parts of A read and that no file of the first commit
+' declares: the shared constants and flags (empty like their declared neighbours where the first
+' commit holds no value for them), the hidden-text lookups, the logging call, the company switch and
+' CO_TurnOnTitanium, which registers the menu handlers the ...Handler fields hold.
+Partial Public Class CO_advTitaniumGP_TitaniumGP
+    Implements Microsoft.Dexterity.Bridge.IDexterityAddIn
+
+    Public Shared CO_DestinationCompany As String = ""
+    Public Shared CO_EnabledCopyPasteT As String = ""
+    Public Shared CO_False As Boolean = False
+    Public Shared CO_IHUI As Integer = 0
+    Public Shared CO_ITIME As Integer = 0
+    Public Shared CO_MacroLineDateType As String = ""
+    Public Shared CO_MacroLineFieldName As String = ""
+    Public Shared CO_MacroLineFinalType As String = ""
+    Public Shared CO_MacroLineTextType As String = ""
+    Public Shared CO_MsgCloseSitemaint As String = ""
+    Public Shared CO_MsgCloseWindow As String = ""
+    Public Shared CO_MsgDistributing As String = ""
+    Public Shared CO_MsgEnableSelect As String = ""
+    Public Shared CO_MsgExcelTemplate As String = ""
+    Public Shared CO_MsgFreeWindow As String = ""
+    Public Shared CO_MsgNotDeterminedColumn As String = ""
+    Public Shared CO_MsgNotTitaniumGP As String = ""
+    Public Shared CO_MsgPasteErrorMsg As String = ""
+    Public Shared CO_MsgSiteNonTemplate As String = ""
+    Public Shared CO_MsgSitePasted As String = ""
+    Public Shared CO_MsgTitaniumConnector As String = ""
+    Public Shared CO_MsgYouHaveToLogin As String = ""
+    Public Shared CO_Null As String = ""
+    Public Shared CO_SQLsp As String = ""
+    Public Shared CO_StartUp As String = ""
+    Public Shared CO_True As Boolean = True
+    Public Shared CO_adv_GPCHECKMULTIBIN As String = ""
+    Public Shared CO_adv_GPGetSegments As String = ""
+    Public Shared CO_adv_ITMTBLE As String = ""
+    Public Shared CO_adv_ITMTBLE2 As String = ""
+    Public Shared CO_adv_MAINLENGTH As String = ""
+    Public Shared CO_adv_TEXTBOX As String = "TextBox"
+    Public Shared CO_adv_TGPPURCHASEORDERENTRY As String = ""
+    Public Shared CO_adv_TGPPURCHASEREQUISITIONENTRY As String = ""
+    Public Shared CO_adv_TGPRECEIVINGSTRANSACTIONENTRY As String = ""
+    Public Shared CO_adv_TGPSALESTRANSACTIONENTRY As String = ""
+    Public Shared CO_adv_TGPTRANSACTIONENTRY As String = ""
+    Public Shared CO_adv_VALIDATEMESSAGE As String = "TitaniumGP Validate"
+    Public Shared CO_bUseFormSecurity As Integer = 0
+    Public Shared CO_bln_Navigate_Restriction_Array As Boolean = False
+    Public Shared CO_bln_Scrollable_Array As Boolean = False
+    Public Shared CO_buttonOK As Integer = 0
+    Public Shared CO_cDB As String = ""
+    Public Shared CO_cMsgReg As String = ""
+    Public Shared CO_cMsgTitle As String = ""
+    Public Shared CO_cwAddress1 As String = ""
+    Public Shared CO_cwAddress2 As String = ""
+    Public Shared CO_cwAddress3 As String = ""
+    Public Shared CO_cwCity As String = ""
+    Public Shared CO_cwCommentID1 As String = ""
+    Public Shared CO_cwCommentID2 As String = ""
+    Public Shared CO_cwContact As String = ""
+    Public Shared CO_cwCountry As String = ""
+    Public Shared CO_cwDescription As String = ""
+    Public Shared CO_cwFax As String = ""
+    Public Shared CO_cwID As String = ""
+    Public Shared CO_cwPhone1 As String = ""
+    Public Shared CO_cwPhone2 As String = ""
+    Public Shared CO_cwPhone3 As String = ""
+    Public Shared CO_cwSiteField16 As String = ""
+    Public Shared CO_cwSiteField17 As String = ""
+    Public Shared CO_cwSiteField18 As String = ""
+    Public Shared CO_cwSiteField19 As String = ""
+    Public Shared CO_cwSiteField20 As String = ""
+    Public Shared CO_cwSiteField21 As String = ""
+    Public Shared CO_cwSiteField22 As String = ""
+    Public Shared CO_cwSiteField23 As String = ""
+    Public Shared CO_cwSiteField24 As String = ""
+    Public Shared CO_cwSiteField25 As String = ""
+    Public Shared CO_cwSiteField26 As String = ""
+    Public Shared CO_cwSiteField27 As String = ""
+    Public Shared CO_cwSiteField28 As String = ""
+    Public Shared CO_cwSiteField29 As String = ""
+    Public Shared CO_cwSiteField30 As String = ""
+    Public Shared CO_cwState As String = ""
+    Public Shared CO_cwZIP As String = ""
+    Public Shared CO_fEmptyCHR As Integer = 0
+    Public Shared CO_fNoImage As Integer = 0
+    Public Shared CO_fNofArrowCHR As Integer = 0
+    Public Shared CO_fOneCHR As Integer = 1
+    Public Shared CO_fPMode2 As Boolean = False
+    Public Shared CO_fStbOK As Integer = 0
+    Public Shared CO_fTwoCHR As Integer = 2
+    Public Shared CO_fYES As Boolean = True
+    Public Shared CO_flCity As String = ""
+    Public Shared CO_flCommentID1 As String = ""
+    Public Shared CO_flCommentID2 As String = ""
+    Public Shared CO_flContactPerson As String = ""
+    Public Shared CO_flCountry As String = ""
+    Public Shared CO_flFax As String = ""
+    Public Shared CO_flSiteAddress1 As String = ""
+    Public Shared CO_flSiteAddress2 As String = ""
+    Public Shared CO_flSiteAddress3 As String = ""
+    Public Shared CO_flSiteDescription As String = ""
+    Public Shared CO_flSiteField16 As String = ""
+    Public Shared CO_flSiteField17 As String = ""
+    Public Shared CO_flSiteField18 As String = ""
+    Public Shared CO_flSiteField19 As String = ""
+    Public Shared CO_flSiteField20 As String = ""
+    Public Shared CO_flSiteField21 As String = ""
+    Public Shared CO_flSiteField22 As String = ""
+    Public Shared CO_flSiteField23 As String = ""
+    Public Shared CO_flSiteField24 As String = ""
+    Public Shared CO_flSiteField25 As String = ""
+    Public Shared CO_flSiteField26 As String = ""
+    Public Shared CO_flSiteField27 As String = ""
+    Public Shared CO_flSiteField28 As String = ""
+    Public Shared CO_flSiteField29 As String = ""
+    Public Shared CO_flSiteField30 As String = ""
+    Public Shared CO_flSiteID As String = ""
+    Public Shared CO_flState As String = ""
+    Public Shared CO_flTelephone1 As String = ""
+    Public Shared CO_flTelephone2 As String = ""
+    Public Shared CO_flTelephone3 As String = ""
+    Public Shared CO_flZip As String = ""
+    Public Shared CO_iGranted As String = "True"
+    Public Shared CO_iUseTitaniumSecurity As Integer = 0
+    Public Shared CO_localizedText As String = ""
+    Public Shared CO_mainPort As Integer = 0
+    Public Shared CO_messagestyleno As Integer = 0
+    Public Shared CO_nWindow As Boolean = True
+    Public Shared CO_sElasticCaptionExtender As String = " - TitaniumGP"
+    Public Shared CO_sGPWNCompanySetup As String = ""
+    Public Shared CO_sGPWNCustomerAddressMaintenance As String = ""
+    Public Shared CO_sGPWNEmployeeMaintenance As String = ""
+    Public Shared CO_sGPWNItemMaintenance As String = ""
+    Public Shared CO_sGPWNMOEntry As String = ""
+    Public Shared CO_sGPWNPayablesTransactionEntry As String = ""
+    Public Shared CO_sGPWNQuickJournal As String = ""
+    Public Shared CO_sGPWNRMAEntry As String = ""
+    Public Shared CO_sGPWNSYPaymentTerms As String = ""
+    Public Shared CO_sSpaceChar As String = " "
+    Public Shared CO_sWNCustomerAddressMaintenance_T As String = ""
+    Public Shared CO_sWNCustomerItemMaintenance_T As String = ""
+    Public Shared CO_sWNCustomerMaintenance_T As String = ""
+    Public Shared CO_sWNCustomerMaintenance_T2 As String = ""
+    Public Shared CO_sWNECustAddrId As String = ""
+    Public Shared CO_sWNECustomerId As String = ""
+    Public Shared CO_sWNEEmployeeId As String = ""
+    Public Shared CO_sWNEEquipId As String = ""
+    Public Shared CO_sWNERMAEntry As String = ""
+    Public Shared CO_sWNEUserId As String = ""
+    Public Shared CO_sWNEVendAddrId As String = ""
+    Public Shared CO_sWNEVendorId As String = ""
+    Public Shared CO_slBTN_ As String = "BTN_"
+    Public Shared CO_slFilePICs As String = ""
+    Public Shared CO_slLBL As String = "LBL"
+    Public Shared CO_slLogin As String = "Login"
+    Public Shared CO_slMessage As String = "Message"
+    Public Shared CO_slPanel As String = "Panel"
+    Public Shared CO_slSourcePICs As String = ""
+    Public Shared CO_slSplitContainer As String = "SplitContainer"
+    Public Shared CO_spParamMessage As String = ""
+    Public Shared CO_spSiteMaintenancePaste As String = ""
+    Public Shared CO_sqlDateClose As String = ""
+    Public Shared CO_sqlDateFormat As String = ""
+    Public Shared CO_sqlDateOpen As String = ""
+    Public Shared CO_sqlEmptyValue As String = "NULL"
+    Public Shared CO_sqlPasteBegin As String = ""
+    Public Shared CO_sqlPasteEnd As String = ""
+    Public Shared CO_sqlPasteReset As String = ""
+    Public Shared CO_sqlPasteSetup As String = ""
+    Public Shared CO_sqlQuote As String = "'"
+    Public Shared CO_sqlRowEnd As String = ""
+    Public Shared CO_sqlSiteInsertInto As String = ""
+    Public Shared CO_sqlSiteResult As String = ""
+    Public Shared CO_sqlSiteTempColumns As String = ""
+    Public Shared CO_sqlSiteTempTable As String = ""
+    Public Shared CO_sqlValues As String = ""
+    Public Shared CO_tgpConfiguration As String = "TitaniumGP Configuration"
+    Public Shared CO_tgpError As String = "Error: "
+    Public Shared CO_tgpFalse As Boolean = False
+    Public Shared CO_tgpMessagesSendRecieveMessages As String = ""
+    Public Shared CO_tgpTGP As String = "TitaniumGP"
+    Public Shared CO_tgpTGPCalendar As String = ""
+    Public Shared CO_tgpTitaniumURL As String = ""
+    Public Shared CO_tgpTitaniumwindowList As String = "TitaniumGP Windows"
+    Public Shared CO_tgpTrue As Boolean = True
+    Public Shared CO_tnMenuOperations As String = "Operations"
+    Public Shared CO_tnPaste As String = "Paste"
+    Public Shared CO_tnRibbonMenuEdit As String = "Edit"
+    Public Shared CO_tnRibbonMenuExtensions As String = "Extensions"
+    Public Shared CO_tyAmount As String = ""
+    Public Shared CO_tyDate As String = ""
+    Public Shared CO_tyString As String = ""
+    Public Shared CO_vDelimiter As String = ""
+    Public Shared CO_xmlWebServiceSender As String = ""
+    Public Shared SWNotice As String = ""
+    Public Shared TheStaticText As String = ""
+    Public Shared mAcct_Entry_pr_AcctCategory As String = ""
+    Public Shared mAcct_Entry_pr_AcctNum As String = ""
+    Public Shared mAcct_Entry_pr_AcctNumDesc As String = ""
+    Public Shared mAcct_Entry_pr_AcctOfficial As String = ""
+    Public Shared mAcct_Entry_pr_AcctSegDesc As String = ""
+    Public Shared mAcct_Entry_pr_AcctSum As String = ""
+    Public Shared mAcct_Entry_pr_AcctSumDesc As String = ""
+    Public Shared mAcct_Entry_pr_Active As String = ""
+    Public Shared mAcct_Entry_pr_AllowMultCurrTrans As String = ""
+    Public Shared mAcct_Entry_pr_AutoConsolidation As String = ""
+    Public Shared mAcct_Entry_pr_Class As String = ""
+    Public Shared mAcct_Entry_pr_ClassDesc As String = ""
+    Public Shared mAcct_Entry_pr_CorpOrFidDesc As String = ""
+    Public Shared mAcct_Entry_pr_CorpOrFidTotal As String = ""
+    Public Shared mAcct_Entry_pr_CorporateOrFiduciary As String = ""
+    Public Shared mAcct_Entry_pr_CreateHC As String = ""
+    Public Shared mAcct_Entry_pr_DefaultCurr As String = ""
+    Public Shared mAcct_Entry_pr_DefaultCurrID As String = ""
+    Public Shared mAcct_Entry_pr_FinType As String = ""
+    Public Shared mAcct_Entry_pr_FinTypeDesc As String = ""
+    Public Shared mAcct_Entry_pr_IncDecBV As String = ""
+    Public Shared mAcct_Entry_pr_NewPostingStatus As String = ""
+    Public Shared mAcct_Entry_pr_PostToRetEarnAcct As String = ""
+    Public Shared mAcct_Entry_pr_PostToRetEarnAcctNum As String = ""
+    Public Shared mAcct_Entry_pr_PostingStatus As String = ""
+    Public Shared mAcct_Entry_pr_RevPostingStatus As String = ""
+    Public Shared mAcct_Entry_pr_Rounding As String = ""
+    Public Shared mAcct_Entry_pr_TypeDesc As String = ""
+    Public Shared mAcct_Entry_pr_TypeNum As String = ""
+    Public Shared mAcct_Entry_pr_TypeOfAcct As String = ""
+    Public Shared mAcct_Entry_pr_TypeOfAcctDesc As String = ""
+    Public Shared mAcct_Entry_pr_Units As String = ""
+    Public Shared rCancel As Integer = 0
+    Public Shared rFalse As Integer = 0
+    Public Shared rLargeFont As Integer = 0
+    Public Shared rNotRegistered As String = ""
+    Public Shared rRed As Integer = 0
+    Public Shared rTrue As Integer = 1
+    Public Shared rYes As Integer = 0
+    Public Shared sWindowType As String = ""
+    Public Shared WNAssemblyEntry As String = ""
+    Public Shared WNAssemblyInquiry As String = ""
+    Public Shared WNBillOfMaterials As String = ""
+    Public Shared WNCompanySetup As String = ""
+    Public Shared WNCustomerAddressMaintenance As String = ""
+    Public Shared WNCustomerInquiry As String = ""
+    Public Shared WNCustomerItemMaintenance As String = ""
+    Public Shared WNCustomerMaintenance As String = ""
+    Public Shared WNDeferrals As String = ""
+    Public Shared WNEditPayablesCheckBatch As String = ""
+    Public Shared WNEmployeeBenefit As String = ""
+    Public Shared WNEmployeeDeduction As String = ""
+    Public Shared WNEmployeeInquiry As String = ""
+    Public Shared WNEmployeeMaintenance As String = ""
+    Public Shared WNEquipmentMaintenance As String = ""
+    Public Shared WNInTransit As String = ""
+    Public Shared WNInternetAddress As String = ""
+    Public Shared WNItemCurrency As String = ""
+    Public Shared WNItemInquiry As String = ""
+    Public Shared WNItemMaintenance As String = ""
+    Public Shared WNItemQuantitiesMaintenance As String = ""
+    Public Shared WNItemResourcePlanning As String = ""
+    Public Shared WNItemTransInquiry As String = ""
+    Public Shared WNItemTransactionEntry As String = ""
+    Public Shared WNItemTransferEntry As String = ""
+    Public Shared WNItemVendorMaintenance As String = ""
+    Public Shared WNPMManualPayment As String = ""
+    Public Shared WNPOInquiry As String = ""
+    Public Shared WNPORequisition As String = ""
+    Public Shared WNPayablesTransactionEntry As String = ""
+    Public Shared WNPayablesTransactionEntryDist As String = ""
+    Public Shared WNPayrollTransactionEntry As String = ""
+    Public Shared WNPurchaseOrderEntry As String = ""
+    Public Shared WNRMAEntry As String = ""
+    Public Shared WNReceivingsTransactionEntry As String = ""
+    Public Shared WNSYPaymentTerms As String = ""
+    Public Shared WNSalesProspectMaintenance As String = ""
+    Public Shared WNSalesTerritoryMaintenance As String = ""
+    Public Shared WNSalesTransactionEntry As String = ""
+    Public Shared WNSalespersonMaintenance As String = ""
+    Public Shared WNSiteMaintenance As String = ""
+    Public Shared WNTransactionEntry As String = ""
+    Public Shared WNVendorAddressMaintenance As String = ""
+    Public Shared WNVendorInquiry As String = ""
+    Public Shared WNVendorMaintenance As String = ""
+    Public Shared WNVoidHistoric As String = ""
+    Public Shared WNVoidOpen As String = ""
+
+    Public Shared CO_iCommandTimeout As Integer = 0
+    Public Shared CO_iCriticalError As Integer = 0
+    Public Shared CO_iShowErrorYN As Integer = 0
+    Public Shared CO_isTrue As Boolean = True
+    Public Shared CO_MAINSystemDatabase As String = ""
+    Public Shared CO_MateriaSystemDatabase As String = ""
+    Public Shared CO_IntegrationFactory As Object
+    Friend Shared ReadOnly tgpt As New CO_advTitaniumGP_tgptText
+
+    ' Set once CO_TurnOnTitanium has registered its handlers, so a later company switch does not
+    ' register every menu item a second time.
+    Private Shared CO_TitaniumTurnedOn As Boolean
+
+    Public Enum CO_SHGFI
+        CO_SHGFI_ICON = &H100
+        CO_SHGFI_DISPLAYNAME = &H200
+    End Enum
+
+    ' Button sets of CO_advTitaniumGP_frmInputMessage (3 = Yes, No, Cancel) and the DialogResult that
+    ' CO_advInput returns.
+    Public Enum CO_EnumInputType
+        DEXCL_TASK_ACTION_DECISION_BUTTON = 3
+    End Enum
+
+    Public Enum CO_EnumInputDefaultButton
+        DEXCL_BUTTON_YES = DialogResult.Yes
+    End Enum
+
+    Public Enum CO_EnumMessageReturn
+        DEXCL_MSG_RETURN_YES = DialogResult.Yes
+    End Enum
+
+    Public Class CO_tmAppName
+        Public Shared AppShortName As String = "TitaniumGP"
+    End Class
+
+    ''' <summary>
+    ''' The user signed in to the host.
+    ''' </summary>
+    Public Shared ReadOnly Property CO_UserID As String
+        Get
+            Return Microsoft.Dexterity.Applications.Dynamics.Globals.UserId.Value.Trim
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Text from the add-in's hidden string table, which the project does not hold.
+    ''' </summary>
+    Public Shared Function CO_advresourceString(ByVal CO_iId As Integer) As String
+        Return CO_advTitaniumGP_HiddenText.CO_Marker(CO_iId.ToString)
+    End Function
+
+    Public Shared Function VDECompanyNameFromUser(ByVal CO_sKey As String) As String
+        Return CO_advTitaniumGP_HiddenText.CO_Marker(CO_sKey)
+    End Function
+
+    ''' <summary>
+    ''' Writes one log line (action, source, event, message) to the trace listeners, and to the
+    ''' debug window while debugging is on.
+    ''' </summary>
+    Public Shared Sub CO_advLogging(ByVal CO_sAction As String, Optional ByVal CO_sSource As String = "", Optional ByVal CO_sEvent As String = "", Optional ByVal CO_sMessage As String = "")
+        Dim CO_sLine As String = Now.ToString("s") & " | " & CO_sAction & " | " & CO_sSource & " | " & CO_sEvent & " | " & CO_sMessage
+        Trace.WriteLine(CO_sLine, "TitaniumGP")
+        If CO_DebugEnabled Then CO_DebugWindow(CO_sLine, CO_sSource, CO_sAction)
+    End Sub
+
+    ''' <summary>
+    ''' The host raised a company switch: the shared connections follow the new company and its
+    ''' installation, licence and module switches are checked again.
+    ''' </summary>
+    Public Shared Sub CO_ChangeCompany()
+        CO_sConnOpen(False)
+        CO_VerifyInstallation()
+    End Sub
+
+    Private Shared Function CO_ModuleSwitch(ByVal CO_sKey As String) As Boolean
+        Return CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CO_sKey, "", "", "FALSE", True).Trim.ToUpper = "TRUE"
+    End Function
+
+    ''' <summary>
+    ''' Turns on the add-in once the licence check in CO_VerifyInstallation has passed: reads the
+    ''' module switches the Control Desk saves, registers the menu handlers of the features that are
+    ''' enabled on the host forms, turns on the modules and the notification icon, and starts the
+    ''' timers that CO_TurnOffTitanium stops.
+    ''' </summary>
+    Public Shared Sub CO_TurnOnTitanium()
+        Try
+            CO_InterceptMessages = CO_ModuleSwitch("3365454")
+            CO_tgpAnalyticalAccounting = CO_ModuleSwitch("DYNAMICSAP")
+            CO_tgpProjectAccounting = CO_ModuleSwitch("DYNAMICSAF")
+            CO_tgpCollections = CO_ModuleSwitch("3365483")
+            CO_tgpManufacturing = CO_ModuleSwitch("GPADVANCEDHR")
+            CO_tgpFixedAssets = CO_ModuleSwitch("DYNAMICSFAM")
+            CO_tgpHumanResources = CO_ModuleSwitch("DYNAMICSAFS")
+            CO_tgpFieldService = CO_ModuleSwitch("DYNAMICSSERVICES")
+            CO_tgpRevenueExpenseDeferrals = CO_ModuleSwitch("DYNAMICSRMC")
+
+            If CO_TitaniumTurnedOn Then Exit Sub
+            CO_TitaniumTurnedOn = True
+
+            If CO_EnabledCopyPaste And CO_rFeatureCopyPaste Then
+                CO_tnActMaint_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_ActMaintPaste)
+                CO_tn_frmActMaint.AddMenuHandler(CO_tnActMaint_PasteHandler, "Paste", "Edit")
+                CO_tnBillOfMaterials_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_BillOfMaterialsPaste)
+                CO_tn_frmBillofMaterials.AddMenuHandler(CO_tnBillOfMaterials_PasteHandler, "Paste", "Edit")
+                CO_tnCustAddr_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_CustomerAddressPaste)
+                CO_tn_frmCustAddr.AddMenuHandler(CO_tnCustAddr_PasteHandler, "Paste", "Edit")
+                CO_tnEmployeeBenefit_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_EmployeeBenefitPaste)
+                CO_tn_frmEmployeeBenefit.AddMenuHandler(CO_tnEmployeeBenefit_PasteHandler, "Paste", "Edit")
+                CO_tnEmployeeDeduction_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_EmployeeDeductionPaste)
+                CO_tn_frmEmployeeDeduction.AddMenuHandler(CO_tnEmployeeDeduction_PasteHandler, "Paste", "Edit")
+                CO_tnEmployeePayCode_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_EmployeePayCodePaste)
+                CO_tn_frmEmployeePayCode.AddMenuHandler(CO_tnEmployeePayCode_PasteHandler, "Paste", "Edit")
+                CO_tnInvTransaction_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_InvTransactionEntryPaste)
+                CO_tn_frmInvTran.AddMenuHandler(CO_tnInvTransaction_PasteHandler, "Paste", "Edit")
+                CO_tnInvTransfer_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_InvTransferEntryPaste)
+                CO_tn_frmInvTransfer.AddMenuHandler(CO_tnInvTransfer_PasteHandler, "Paste", "Edit")
+                CO_tnItemCurrency_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_ItemCurrencyPaste)
+                CO_tn_frmItemCurrency.AddMenuHandler(CO_tnItemCurrency_PasteHandler, "Paste", "Edit")
+                CO_tnItemMaint_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_ItemMaintPaste)
+                CO_tn_frmItem.AddMenuHandler(CO_tnItemMaint_PasteHandler, "Paste", "Edit")
+                CO_tnItemQuantities_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_ItemQuantitiesPaste)
+                CO_tn_frmItemQuantities.AddMenuHandler(CO_tnItemQuantities_PasteHandler, "Paste", "Edit")
+                CO_tnItemVendor_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_ItemVendorPaste)
+                CO_tn_frmItemVendor.AddMenuHandler(CO_tnItemVendor_PasteHandler, "Paste", "Edit")
+                CO_tnJE_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_JEntryPaste)
+                CO_tn_frmJE.AddMenuHandler(CO_tnJE_PasteHandler, "Paste", "Edit")
+                CO_tnPOPInvoices_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_POPInvoicesPaste)
+                CO_tn_frmPOPInvoices.AddMenuHandler(CO_tnPOPInvoices_PasteHandler, "Paste", "Edit")
+                CO_tnPayrollTransactionEntry_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_PayrollTransactionEntryPaste)
+                CO_tn_frmPayrollTransactionEntry.AddMenuHandler(CO_tnPayrollTransactionEntry_PasteHandler, "Paste", "Edit")
+                CO_tnPriceSheet_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_PriceSheetPaste)
+                CO_tn_frmPriceSheetMnt.AddMenuHandler(CO_tnPriceSheet_PasteHandler, "Paste", "Edit")
+                CO_tnProspects_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_ProspectsPaste)
+                CO_tn_frmProspects.AddMenuHandler(CO_tnProspects_PasteHandler, "Paste", "Edit")
+                CO_tnRMCashReceipts_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_RMCashReceiptsPaste)
+                CO_tn_frmRMCashReceipts.AddMenuHandler(CO_tnRMCashReceipts_PasteHandler, "Paste", "Edit")
+                CO_tnReceivables_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_ReceivablesPaste)
+                CO_tn_frmReceivables.AddMenuHandler(CO_tnReceivables_PasteHandler, "Paste", "Edit")
+                CO_tnReceivings_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_ReceivingsEntryPaste)
+                CO_tn_frmReceivings.AddMenuHandler(CO_tnReceivings_PasteHandler, "Paste", "Edit")
+                CO_tnSalesTerritory_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_SalesTerritoryPaste)
+                CO_tn_frmTerritory.AddMenuHandler(CO_tnSalesTerritory_PasteHandler, "Paste", "Edit")
+                CO_tnSiteBinMaint_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_SiteBinMaintPaste)
+                CO_tn_frmSiteBinMaint.AddMenuHandler(CO_tnSiteBinMaint_PasteHandler, "Paste", "Edit")
+                CO_tnSiteMaint_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_SiteMaintPaste)
+                CO_tn_frmSite.AddMenuHandler(CO_tnSiteMaint_PasteHandler, "Paste", "Edit")
+                CO_tnVendorAddress_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_VendorAddressPaste)
+                CO_tn_frmVendAddr.AddMenuHandler(CO_tnVendorAddress_PasteHandler, "Paste", "Edit")
+                CO_tnPriceSheet_FindHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpFunctions.CO_PriceSheetFind)
+                CO_tn_frmPriceSheetMnt.AddMenuHandler(CO_tnPriceSheet_FindHandler, "Find", "Edit")
+            End If
+
+            If CO_EnabledCopy Then
+                CO_tnBillofMaterials_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_BillOfMaterialsGridView)
+                CO_tn_frmBillofMaterials.AddMenuHandler(CO_tnBillofMaterials_GridHandler, "Copy", "Edit")
+                CO_tnInvTransaction_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_ITGridView)
+                CO_tn_frmInvTran.AddMenuHandler(CO_tnInvTransaction_GridHandler, "Copy", "Edit")
+                CO_tnInvTransfer_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_IXGridView)
+                CO_tn_frmInvTransfer.AddMenuHandler(CO_tnInvTransfer_GridHandler, "Copy", "Edit")
+                CO_tnItemPriceList_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_PriceListGridView)
+                CO_tn_frmItemPriceList.AddMenuHandler(CO_tnItemPriceList_GridHandler, "Copy", "Edit")
+                CO_tnJE_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_JEGridView)
+                CO_tn_frmJE.AddMenuHandler(CO_tnJE_GridHandler, "Copy", "Edit")
+                CO_tnJE_I_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_JE_I_GridView)
+                CO_tn_frmJE_I.AddMenuHandler(CO_tnJE_I_GridHandler, "Copy", "Edit")
+                CO_tnPMBatch_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_PMBatchGridView)
+                CO_tn_frmPMBatch.AddMenuHandler(CO_tnPMBatch_GridHandler, "Copy", "Edit")
+                CO_tnPOPInvoices_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_POPInvoiceGridView)
+                CO_tn_frmPOPInvoices.AddMenuHandler(CO_tnPOPInvoices_GridHandler, "Copy", "Edit")
+                CO_tnPOP_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_POPGridView)
+                CO_tn_frmPOEntry.AddMenuHandler(CO_tnPOP_GridHandler, "Copy", "Edit")
+                CO_tnQuickJournal_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_QuickJournalGridView)
+                CO_tn_frmQuickJournal.AddMenuHandler(CO_tnQuickJournal_GridHandler, "Copy", "Edit")
+                CO_tnRMBatch_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_RMBatchGridView)
+                CO_tn_frmRMBatch.AddMenuHandler(CO_tnRMBatch_GridHandler, "Copy", "Edit")
+                CO_tnReceivings_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_RVGridView)
+                CO_tn_frmReceivings.AddMenuHandler(CO_tnReceivings_GridHandler, "Copy", "Edit")
+                CO_tnSOPInq_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_SOPInqGridView)
+                CO_tn_frmSOPInquiry.AddMenuHandler(CO_tnSOPInq_GridHandler, "Copy", "Edit")
+                CO_tnSOP_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_SOPGridView)
+                CO_tn_frmSOPEntry.AddMenuHandler(CO_tnSOP_GridHandler, "Copy", "Edit")
+                CO_tnStockCountEntry_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_StockCountEntryGridView)
+                CO_tn_frmStockCountEntry.AddMenuHandler(CO_tnStockCountEntry_GridHandler, "Copy", "Edit")
+                CO_tnStockCountSch_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_StockCountSchGridView)
+                CO_tn_frmStockCountSch.AddMenuHandler(CO_tnStockCountSch_GridHandler, "Copy", "Edit")
+                CO_tn_PriceSheet_GridHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpCopy.CO_SOPPriceSheetGridView)
+                CO_tn_frmPriceSheetMnt.AddMenuHandler(CO_tn_PriceSheet_GridHandler, "Copy", "Edit")
+            End If
+
+            If CO_EnabledElastic Then
+                CO_tnApplySalesDoc_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ApplySalesDocumentOperations)
+                CO_tn_frmRMCashApply.AddMenuHandler(CO_tnApplySalesDoc_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnAssemblyEntry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_AssemblyEntryOperations)
+                CO_tn_frmAssemblyEntry.AddMenuHandler(CO_tnAssemblyEntry_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnAssemblyInquiry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_AssemblyInquiryOperations)
+                CO_tn_frmAssemblyInquiry.AddMenuHandler(CO_tnAssemblyInquiry_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnBillofMaterials_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_BillOfMaterialsOperations)
+                CO_tn_frmBillofMaterials.AddMenuHandler(CO_tnBillofMaterials_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnCompany_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CompanyOperations)
+                CO_tn_frmCompany.AddMenuHandler(CO_tnCompany_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnCustAddr_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CustAddrOperations)
+                CO_tn_frmCustAddr.AddMenuHandler(CO_tnCustAddr_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnCustomerInquiry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CustomerInquiryOperations)
+                CO_tn_frmCustomerInquiry.AddMenuHandler(CO_tnCustomerInquiry_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnCustomerItem_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CustomerItemOperations)
+                CO_tn_frmCustomerItem.AddMenuHandler(CO_tnCustomerItem_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnCustomer_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CustomerOperations)
+                CO_tn_frmCustomer.AddMenuHandler(CO_tnCustomer_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnEditPayablesCheckBatch_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_EditPayablesCheckBatchOperations)
+                CO_tn_frmEditPayablesCheckBatch.AddMenuHandler(CO_tnEditPayablesCheckBatch_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnEmployeeBenefit_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_EmployeeBenefitOperations)
+                CO_tn_frmEmployeeBenefit.AddMenuHandler(CO_tnEmployeeBenefit_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnEmployeeDeduction_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_EmployeeDeductionOperations)
+                CO_tn_frmEmployeeDeduction.AddMenuHandler(CO_tnEmployeeDeduction_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnEmployeeInquiry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_EmployeeInquiryOperations)
+                CO_tn_frmEmployeeInquiry.AddMenuHandler(CO_tnEmployeeInquiry_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnEmployee_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_EmployeeOperations)
+                CO_tn_frmEmployee.AddMenuHandler(CO_tnEmployee_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnGLBatch_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_GLBatchOperations)
+                CO_tn_frmGLBatchEntry.AddMenuHandler(CO_tnGLBatch_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnGLSegment_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_GLSegmentOperations)
+                CO_tn_frmGLSegment.AddMenuHandler(CO_tnGLSegment_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnInternetAddress_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_InternetAddressOperations)
+                CO_tn_frmInternetAddress.AddMenuHandler(CO_tnInternetAddress_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnInvTranInq_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_InvTransInqOperations)
+                CO_tn_frmInvTranInq.AddMenuHandler(CO_tnInvTranInq_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnInvTran_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_InvTransactionOperations)
+                CO_tn_frmInvTran.AddMenuHandler(CO_tnInvTran_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnInvTransfer_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_InvTransferOperations)
+                CO_tn_frmInvTransfer.AddMenuHandler(CO_tnInvTransfer_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnItemInquiry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ItemInquiryOperations)
+                CO_tn_frmitemInquiry.AddMenuHandler(CO_tnItemInquiry_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnItemQuantities_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ItemQuantitiesOperations)
+                CO_tn_frmItemQuantities.AddMenuHandler(CO_tnItemQuantities_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnItemResourcePlanning_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ItemResourcePlanningOperations)
+                CO_tn_frmItemResourcePlanning.AddMenuHandler(CO_tnItemResourcePlanning_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnItemVendor_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ItemVendorOperations)
+                CO_tn_frmItemVendor.AddMenuHandler(CO_tnItemVendor_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnItem_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ItemOperations)
+                CO_tn_frmItem.AddMenuHandler(CO_tnItem_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnJE_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_JEOperations)
+                CO_tn_frmJE.AddMenuHandler(CO_tnJE_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnJE_I_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_JE_I_Operations)
+                CO_tn_frmJE_I.AddMenuHandler(CO_tnJE_I_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnLotNumberInquiry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_LotNumberInquiryOperations)
+                CO_tn_frmLotNumberInquiry.AddMenuHandler(CO_tnLotNumberInquiry_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnPOEntry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_POEntryOperations)
+                CO_tn_frmPOEntry.AddMenuHandler(CO_tnPOEntry_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnPOInquiry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_POInquiryOperations)
+                CO_tn_frmPOInquiry.AddMenuHandler(CO_tnPOInquiry_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnPOPDistributionEntry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_POPDistributionEntryOperations)
+                CO_tn_frmPOPDistributionEntry.AddMenuHandler(CO_tnPOPDistributionEntry_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnPOPInvoice_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_POPInvoiceOperations)
+                CO_tn_frmPOPInvoices.AddMenuHandler(CO_tnPOPInvoice_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnPayInq_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_PayInqOperations)
+                CO_tn_frmPayInquiry.AddMenuHandler(CO_tnPayInq_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnPayablesDist_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_PayablesDistOperations)
+                CO_tn_frmPayablesDist.AddMenuHandler(CO_tnPayablesDist_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnPayables_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_PayablesOperations)
+                CO_tn_frmPayables.AddMenuHandler(CO_tnPayables_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnPoInquirySerialLot_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_POInquirySerialLotOperations)
+                CO_tn_frmPOInquirySerialLot.AddMenuHandler(CO_tnPoInquirySerialLot_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnPopLot_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_POPLotOperations)
+                CO_tn_frmPopLot.AddMenuHandler(CO_tnPopLot_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnPopSerial_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_POPSerialOperations)
+                CO_tn_frmPopSerial.AddMenuHandler(CO_tnPopSerial_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnPriceList_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPriceListOperations)
+                CO_tn_frmItemPriceList.AddMenuHandler(CO_tnPriceList_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnPriceSheet_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPriceSheetOperations)
+                CO_tn_frmPriceSheetMnt.AddMenuHandler(CO_tnPriceSheet_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnProspects_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ProspectOperations)
+                CO_tn_frmProspects.AddMenuHandler(CO_tnProspects_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnReceivablesInquiry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ReceivablesInquiryOperations)
+                CO_tn_frmReceivablesInquiry.AddMenuHandler(CO_tnReceivablesInquiry_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnReceivables_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ReceivablesOperations)
+                CO_tn_frmReceivables.AddMenuHandler(CO_tnReceivables_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnReceivings_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ReceivingsOperations)
+                CO_tn_frmReceivings.AddMenuHandler(CO_tnReceivings_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnSOPEntry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_SOPEntryOperations)
+                CO_tn_frmSOPEntry.AddMenuHandler(CO_tnSOPEntry_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnSOPInquiry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_SOPInquiryOperations)
+                CO_tn_frmSOPInquiry.AddMenuHandler(CO_tnSOPInquiry_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnSYPaymentTerms_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_SyPaymentTermsOperations)
+                CO_tn_frmSYPaymentTerms.AddMenuHandler(CO_tnSYPaymentTerms_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnSalesPerson_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_SalesPersonOperations)
+                CO_tn_frmSalesPerson.AddMenuHandler(CO_tnSalesPerson_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnSerialNumberInquiry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_SerialNumberInquiryOperations)
+                CO_tn_frmSerialNumberInquiry.AddMenuHandler(CO_tnSerialNumberInquiry_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnSiteBinMaint_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_SiteBinOperations)
+                CO_tn_frmSiteBinMaint.AddMenuHandler(CO_tnSiteBinMaint_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnSite_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_SiteOperations)
+                CO_tn_frmSite.AddMenuHandler(CO_tnSite_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnTerritory_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TerritoryOperations)
+                CO_tn_frmTerritory.AddMenuHandler(CO_tnTerritory_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnUserSetup_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_UserSetupOperations)
+                CO_tn_frmUserSetup.AddMenuHandler(CO_tnUserSetup_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnVendAddr_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_VendorAddressOperations)
+                CO_tn_frmVendAddr.AddMenuHandler(CO_tnVendAddr_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnVendorInquiry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_VendorInquiryOperations)
+                CO_tn_frmVendorInquiry.AddMenuHandler(CO_tnVendorInquiry_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnVendor_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_VendorOperations)
+                CO_tn_frmVendor.AddMenuHandler(CO_tnVendor_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnVoidHistoric_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_PMVoidHistoricOperations)
+                CO_tn_frmPMVoidHistoric.AddMenuHandler(CO_tnVoidHistoric_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnVoidOpen_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_PMVoidOpenOperations)
+                CO_tn_frmPMVoidOpen.AddMenuHandler(CO_tnVoidOpen_ExtHandler, "Extension Maintenance", "Utilities")
+            End If
+
+            If CO_EnabledSaveToExcel Then
+                CO_SOPEntryExcelHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpSaveToExcel.CO_SOPEntryExcel)
+                CO_tn_frmSOPEntry.AddMenuHandler(CO_SOPEntryExcelHandler, "Save to Excel", "File")
+                CO_JEExcelHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpSaveToExcel.CO_JEEntryExcel)
+                CO_tn_frmJE.AddMenuHandler(CO_JEExcelHandler, "Save to Excel", "File")
+                CO_POExcelHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpSaveToExcel.CO_POExcel)
+                CO_tn_frmPOEntry.AddMenuHandler(CO_POExcelHandler, "Save to Excel", "File")
+                CO_ReceivingsExcelHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpSaveToExcel.CO_ReceivingsExcel)
+                CO_tn_frmReceivings.AddMenuHandler(CO_ReceivingsExcelHandler, "Save to Excel", "File")
+                CO_InventoryTransactionExcelHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpSaveToExcel.CO_InventoryTransactionExcel)
+                CO_tn_frmInvTran.AddMenuHandler(CO_InventoryTransactionExcelHandler, "Save to Excel", "File")
+                CO_InventoryTransferExcelHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpSaveToExcel.CO_InventoryTransferExcel)
+                CO_tn_frmInvTransfer.AddMenuHandler(CO_InventoryTransferExcelHandler, "Save to Excel", "File")
+            End If
+
+            If CO_EnabledNextID Then
+                CO_tnNextCustID_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpNextID.CO_NextCustID)
+                CO_tn_frmCustomer.AddMenuHandler(CO_tnNextCustID_ExtHandler, "Next ID", "Utilities")
+                CO_tnNextEmplID_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpNextID.CO_NextEmplID)
+                CO_tn_frmEmployee.AddMenuHandler(CO_tnNextEmplID_ExtHandler, "Next ID", "Utilities")
+                CO_tnNextItemID_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpNextID.CO_NextItemID)
+                CO_tn_frmItem.AddMenuHandler(CO_tnNextItemID_ExtHandler, "Next ID", "Utilities")
+                CO_tnNextProspectID_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpNextID.CO_NextProspectID)
+                CO_tn_frmProspects.AddMenuHandler(CO_tnNextProspectID_ExtHandler, "Next ID", "Utilities")
+                CO_tnNextVendorID_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpNextID.CO_NextVendorID)
+                CO_tn_frmVendor.AddMenuHandler(CO_tnNextVendorID_ExtHandler, "Next ID", "Utilities")
+            End If
+
+            CO_TurnOnCollections()
+            CO_TurnOnFixedAssets()
+            CO_TurnOnAnalyticalAccounting()
+            CO_TurnOnManufacturing()
+            CO_TurnOnNotification()
+            If CO_EnabledRemoteControl And CO_rFeatureTGPRemoteControl Then
+                CO_advTitaniumGP_TGPRemote.CO_TurnOnRemoteControl()
+                AddHandler CO_tmrTGPCommand.Tick, AddressOf CO_tmrTGPCommand_Tick
+                AddHandler CO_tmrDayClose.Tick, AddressOf CO_tmrDayClose_Tick
+                CO_tmrTGPCommand.Enabled = True
+                CO_tmrDayClose.Enabled = True
+            End If
+            AddHandler CO_tmrDayChange.Tick, AddressOf CO_tmrDayChange_Tick
+            AddHandler CO_tmrTGPCheckUpdates.Tick, AddressOf CO_tmrTGPCheckUpdates_Tick
+            CO_tmrDayChange.Enabled = True
+            CO_tmrTGPCheckUpdates.Enabled = True
+
+        Catch ex As Exception
+            MessageBox.Show("TitaniumGP, turn on error: " + ex.Message, CO_tgpTGP)
+        End Try
+    End Sub
+
+End Class
+End Namespace

@@ -1,0 +1,14 @@
+Namespace App
+
+    ''' <summary>
+    ''' The add-in's view of the machine it runs on, read by the session log and the file explorer
+    ''' (VbFileServices.Name is the computer's name); no file of the first commit holds it.
+    ''' </summary>
+    Friend NotInheritable Class AppContext
+        Private Sub New()
+        End Sub
+
+        Friend Shared ReadOnly VbFileServices As New Microsoft.VisualBasic.Devices.Computer()
+    End Class
+
+End Namespace

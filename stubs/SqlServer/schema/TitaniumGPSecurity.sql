@@ -1,0 +1,59 @@
+-- Stand-in for the company database server: the add-in's own system database (CO_TGPSystemDatabase).
+-- Plain SQLite; applied once when the database file is first created. The add-in tables its jobs read and write,
+-- in their plainest form, where the installer's T-SQL (triggers, SELECT INTO from other servers) cannot run here.
+
+CREATE TABLE CO_CONFIGURATION (
+  CO_RowID INTEGER PRIMARY KEY AUTOINCREMENT,
+  CONFIGGROUP varchar(50) COLLATE NOCASE,
+  CONFIGTYPE varchar(50) COLLATE NOCASE,
+  CONFIGNAME varchar(100) COLLATE NOCASE,
+  CONFIGVALUE varchar(255) COLLATE NOCASE
+);
+
+CREATE TABLE TGPadvSystemConfig (
+  varTGPsystemConfigCode varchar(100) COLLATE NOCASE,
+  varTGPsystemConfigModule varchar(100) COLLATE NOCASE,
+  varTGPsystemConfigWindow varchar(100) COLLATE NOCASE,
+  varTGPsystemConfigField varchar(255) COLLATE NOCASE
+);
+
+CREATE TABLE Companies (                    -- companies the add-in is installed in
+  INTERID varchar(5) COLLATE NOCASE PRIMARY KEY,
+  CMPNYNAM varchar(64) COLLATE NOCASE,
+  TRXBDB varchar(5) COLLATE NOCASE,
+  CMPDBNAM varchar(64) COLLATE NOCASE,
+  Inactive tinyint DEFAULT 0,
+  LastChangeDateTime datetime,
+  CreationDateTime datetime
+);
+
+CREATE TABLE CompanySample (
+  CMPANYID varchar(5) COLLATE NOCASE,
+  INTERID varchar(5) COLLATE NOCASE,
+  CMPNYNAM varchar(64) COLLATE NOCASE
+);
+
+CREATE TABLE SY01400 (                      -- the add-in's account row (UserID '~TGP_System~')
+  USERID varchar(15) COLLATE NOCASE PRIMARY KEY,
+  USERNAME varchar(30) COLLATE NOCASE,
+  CMPANYID smallint,
+  DBName varchar(50) COLLATE NOCASE
+);
+
+CREATE TABLE TGP_ExtraValues (              -- remote commands: per session values
+  SQL_Session_ID int,
+  EXTRAS_TYPE varchar(30) COLLATE NOCASE,
+  Extra2 varchar(255) COLLATE NOCASE,
+  Extra3 varchar(255) COLLATE NOCASE,
+  Extra4 varchar(255) COLLATE NOCASE
+);
+
+CREATE TABLE TGP_Messages (                 -- remote commands: messages to sessions
+  "USER ID" varchar(15) COLLATE NOCASE,
+  IPAddress varchar(50) COLLATE NOCASE,
+  "Application Name" varchar(100) COLLATE NOCASE,
+  "Message From User" varchar(50) COLLATE NOCASE,
+  "Message Is Read" tinyint DEFAULT 0,
+  "Message Is Processed" tinyint DEFAULT 0,
+  Message varchar(255) COLLATE NOCASE
+);

@@ -1,0 +1,110 @@
+-- Stand-in for the company database server: a company database (e.g. TWO), any database name without its own
+-- schema file. Plain SQLite; applied once when the database file is first created. The host's master tables the
+-- jobs look up (a few rows a person can change) and the add-in tables its jobs read and write.
+
+CREATE TABLE RM00101 (                      -- customers
+  CUSTNMBR varchar(15) COLLATE NOCASE PRIMARY KEY,
+  CUSTNAME varchar(64) COLLATE NOCASE
+);
+INSERT INTO RM00101 VALUES ('AARONFIT0001', 'Aaron Fitz Electrical');
+INSERT INTO RM00101 VALUES ('ADAMPARK0001', 'Adam Park Resort');
+
+CREATE TABLE PM00200 (                      -- vendors
+  VENDORID varchar(15) COLLATE NOCASE PRIMARY KEY,
+  VENDNAME varchar(64) COLLATE NOCASE
+);
+INSERT INTO PM00200 VALUES ('ACETRAVE0001', 'A Travel Company');
+
+CREATE TABLE IV00101 (                      -- items
+  ITEMNMBR varchar(31) COLLATE NOCASE PRIMARY KEY,
+  ITEMDESC varchar(100) COLLATE NOCASE
+);
+INSERT INTO IV00101 VALUES ('100XLG', 'Green Phone');
+
+CREATE TABLE UPR00100 (                     -- employees
+  EMPLOYID varchar(15) COLLATE NOCASE PRIMARY KEY,
+  EMPLNAME varchar(64) COLLATE NOCASE
+);
+INSERT INTO UPR00100 VALUES ('ACKE0001', 'Ackerman, Pilar');
+
+CREATE TABLE GL00105 (                      -- account index
+  ACTINDX int PRIMARY KEY,
+  ACTNUMBR_1 varchar(9) COLLATE NOCASE,
+  ACTNUMST varchar(129) COLLATE NOCASE
+);
+INSERT INTO GL00105 VALUES (1, '000', '000-1100-00');
+
+CREATE TABLE SOP10100 (                     -- sales documents (work)
+  SOPTYPE smallint,
+  SOPNUMBE varchar(21) COLLATE NOCASE,
+  BACHNUMB varchar(15) COLLATE NOCASE,
+  ORKEY varchar(21) COLLATE NOCASE,
+  PRIMARY KEY (SOPTYPE, SOPNUMBE)
+);
+
+CREATE TABLE SOP30100 (                     -- sales documents (history)
+  SOPTYPE smallint,
+  SOPNUMBE varchar(21) COLLATE NOCASE,
+  BACHNUMB varchar(15) COLLATE NOCASE,
+  ORKEY varchar(21) COLLATE NOCASE,
+  PRIMARY KEY (SOPTYPE, SOPNUMBE)
+);
+
+CREATE TABLE TGPsystemConfig (              -- the add-in's settings per company
+  varTGPsystemConfigCode varchar(100) COLLATE NOCASE,
+  varTGPsystemConfigModule varchar(100) COLLATE NOCASE,
+  varTGPsystemConfigWindow varchar(100) COLLATE NOCASE,
+  varTGPsystemConfigField varchar(255) COLLATE NOCASE
+);
+
+CREATE TABLE CO00400 (                      -- the add-in's users
+  USERID varchar(15) COLLATE NOCASE PRIMARY KEY,
+  CO_DES_EMAIL varchar(255) COLLATE NOCASE
+);
+
+CREATE TABLE CO00101 (                      -- extension window tabs
+  CO_snamecfg varchar(100) COLLATE NOCASE,
+  CO_sgpwindowcfg varchar(100) COLLATE NOCASE,
+  CO_stabcfg varchar(100) COLLATE NOCASE
+);
+
+CREATE TABLE CO00301 (                      -- clean-up codes
+  codeId int,
+  CmpanyId smallint
+);
+
+CREATE TABLE CO00302 (                      -- scheduled jobs (event log clean-up)
+  CmpanyId smallint,
+  JobType varchar(10) COLLATE NOCASE,
+  JobCode int,
+  codeId int,
+  NbOcc int,
+  FromDate datetime,
+  FreqCode varchar(20) COLLATE NOCASE,
+  LastExecution datetime,
+  LastOcc int,
+  Category varchar(50) COLLATE NOCASE,
+  User_Name varchar(30) COLLATE NOCASE,
+  Enabled tinyint,
+  LimitTo int,
+  LimitBy varchar(20) COLLATE NOCASE,
+  LimitOcc int,
+  LimitIn varchar(20) COLLATE NOCASE,
+  LimitNext datetime
+);
+
+CREATE TABLE CO_NextIDConfig (              -- next ID rules per entity
+  Entity varchar(30) COLLATE NOCASE,
+  NextIDField varchar(30) COLLATE NOCASE,
+  FieldValue varchar(100) COLLATE NOCASE
+);
+
+CREATE TABLE CO_CUSTMNTS_Notes_Header (     -- notes of an extension window
+  RECORD_ID INTEGER PRIMARY KEY AUTOINCREMENT,
+  KEY_ID varchar(50) COLLATE NOCASE,
+  Create_Date datetime,
+  INITIALS varchar(10) COLLATE NOCASE,
+  ALERT_REMINDER tinyint,
+  ALERT_REQUIRED tinyint,
+  NOTE text COLLATE NOCASE
+);

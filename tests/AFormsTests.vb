@@ -1,0 +1,134 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Windows.Forms
+
+''' <summary>
+''' The company database the A add-in connects to through the host's settings (HostSettings.xml:
+''' SqlServer, SqlPort): the database server stand-in is started on that port unless one already
+''' listens there.
+''' </summary>
+Public Class AFormsDatabaseFixture
+    Implements IDisposable
+
+    Private ReadOnly _server As Process
+
+    Public Sub New()
+        Dim port As Integer = CInt(Microsoft.Dexterity.Bridge.HostSettings.Value("SqlPort"))
+        If Listening(port) Then Return
+        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        Dim exe As String = ""
+        While dir IsNot Nothing AndAlso Not File.Exists(exe)
+            exe = Path.Combine(dir.FullName, "stubs", "SqlServer", "bin", "Debug", "net48", "SqlServer.exe")
+            dir = dir.Parent
+        End While
+        Dim data As String = Path.Combine(Path.GetTempPath(), "aforms-tests-" & Guid.NewGuid().ToString("N"))
+        Dim info As New ProcessStartInfo("mono", """" & exe & """ " & port & " """ & data & """")
+        info.UseShellExecute = False
+        info.RedirectStandardOutput = True
+        info.RedirectStandardError = True
+        _server = Process.Start(info)
+        _server.BeginOutputReadLine()
+        _server.BeginErrorReadLine()
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(30)
+        While Not Listening(port)
+            If DateTime.Now > deadline OrElse _server.HasExited Then Throw New InvalidOperationException("the database server stand-in did not start on port " & port)
+            Threading.Thread.Sleep(200)
+        End While
+    End Sub
+
+    Private Shared Function Listening(ByVal port As Integer) As Boolean
+        Try
+            Using c As New TcpClient()
+                c.Connect(IPAddress.Loopback, port)
+                Return True
+            End Using
+        Catch ex As SocketException
+            Return False
+        End Try
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If _server IsNot Nothing AndAlso Not _server.HasExited Then _server.Kill()
+    End Sub
+End Class
+
+''' <summary>
+''' A's Control Desk: its load fills the switch list and the trees from the saved configuration, and
+''' its Start button for the password reset stays behind the licensed feature.
+''' </summary>
+Public Class AFormsTests
+    Implements IClassFixture(Of AFormsDatabaseFixture)
+
+    Public Sub New(ByVal db As AFormsDatabaseFixture)
+    End Sub
+
+    ''' <summary>
+    ''' Runs a form's code on a thread of its own, as the host runs its windows; a dialog that waits
+    ''' for a person fails the test instead of holding it.
+    ''' </summary>
+    Private Shared Sub OnWindowThread(ByVal body As Action)
+        Dim failure As Exception = Nothing
+        Dim t As New Threading.Thread(Sub()
+                                          Try
+                                              body()
+                                          Catch ex As Exception
+                                              failure = ex
+                                          End Try
+                                      End Sub)
+        t.SetApartmentState(Threading.ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        If Not t.Join(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("the form waited on a dialog")
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    <Fact>
+    Public Sub ControlDeskLoadFillsItsSwitchesAndTreesFromTheSavedConfiguration()
+        A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
+        OnWindowThread(Sub()
+                           A.CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("TGP_COPYEMAILS", "", "", "desk@example.test", True)
+                           A.CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("156197", "", "", "TRUE", True)
+                           Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                               desk.Show()
+                               Assert.Equal("desk@example.test", desk.CO_txtCopyRecipients.Text)
+                               Assert.True(desk.CO_chkPerformUpdate.Checked)
+                               Assert.True(desk.CO_txtNewDLLLocation.Enabled)
+                               For Each key As String In {"5", "6", "TGPOVERIDESPOTRANSFERQTY", "3365375", "DYNAMICSRMC", "3365574", "CO_PasswordReset", "CO_RemoteControl"}
+                                   Assert.NotNull(desk.CO_lvConfig.Items(key))
+                               Next
+                               Assert.Equal(48, desk.CO_tvCopyPaste.Nodes.Count)
+                               Assert.Equal("Titanium GP", desk.CO_tvFormConfig.Nodes(0).Text)
+                               desk.Hide()
+                           End Using
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StartPasswordResetTurnsTheResetOnOnlyWhenTheFeatureIsLicensed()
+        A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
+        A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureTGPPasswordReset = False
+        A.CO_advTitaniumGP_TitaniumGP.CO_EnabledPasswordReset = False
+        OnWindowThread(Sub()
+                           Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                               desk.Show()
+                               desk.CO_pnlHome.Visible = False
+                               desk.CO_pnlPasswordReset.Visible = True
+
+                               desk.CO_btnStartPasswordReset.PerformClick()
+                               Assert.False(A.CO_advTitaniumGP_TitaniumGP.CO_EnabledPasswordReset)
+                               Assert.False(desk.CO_lvConfig.Items("CO_PasswordReset").Checked)
+
+                               A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureTGPPasswordReset = True
+                               desk.CO_btnStartPasswordReset.PerformClick()
+                               Assert.True(A.CO_advTitaniumGP_TitaniumGP.CO_EnabledPasswordReset)
+                               Assert.True(desk.CO_lvConfig.Items("CO_PasswordReset").Checked)
+                               desk.Hide()
+                           End Using
+                       End Sub)
+        A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureTGPPasswordReset = False
+        A.CO_advTitaniumGP_TitaniumGP.CO_EnabledPasswordReset = False
+    End Sub
+
+End Class

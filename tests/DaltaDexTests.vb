@@ -1,0 +1,118 @@
+Imports System.Drawing
+Imports System.ServiceModel
+
+''' <summary>
+''' The daltaDex part: the service clients against the vendor services' stand-in (stubs/Services,
+''' started here on a free loopback port), and the rules the shared controls hold.
+''' </summary>
+Public Class DaltaDexTests
+    Implements IDisposable
+
+    Private ReadOnly _mail As String = IO.Path.Combine(IO.Path.GetTempPath(), "ddmail-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly _services As VendorServices
+
+    Public Sub New()
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        _services = VendorServices.Start("http://localhost:" & port & "/", _mail)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _services.Stop()
+        If IO.Directory.Exists(_mail) Then IO.Directory.Delete(_mail, True)
+    End Sub
+
+    Private Function Address(ByVal path As String) As EndpointAddress
+        Return New EndpointAddress(_services.Prefix & path)
+    End Function
+
+    <Fact>
+    Public Sub FeedbackReachesTheServiceAndLandsInItsFolder()
+        Dim client As New A.CO_advTitaniumGP_EmailFunctionsSoapClient(New BasicHttpBinding(), Address("services/TGPEmailFunctions.asmx"))
+        Dim answer As String = client.CO_SaveFeedback("1234", "ENCRYPTED-FEEDBACK")
+        Dim files() As String = IO.Directory.GetFiles(_mail, "*SaveFeedback.txt")
+        Assert.Single(files)
+        Assert.Contains(IO.Path.GetFileName(files(0)), answer)
+        Assert.Contains("tEncMessage: ENCRYPTED-FEEDBACK", IO.File.ReadAllText(files(0)))
+    End Sub
+
+    <Fact>
+    Public Sub LicenceDownloadIsRefused()
+        Dim client As New A.CO_advTitaniumGP_TGPLicenseCheckSoapClient(New BasicHttpBinding(), Address("license/TGPLicenseCheck.asmx"))
+        Assert.Equal("", If(client.GetLatestLicense("3", "<request/>", ""), ""))
+        Assert.Empty(IO.Directory.GetFiles(_mail))
+    End Sub
+
+    <Fact>
+    Public Sub RegistrationUploadIsRefusedWithAFault()
+        Dim service As New daltaDex.TGPService()
+        service.Url = _services.Prefix & "registration/TGPService.asmx"
+        Dim refused = Assert.ThrowsAny(Of Exception)(Function() service.Upload("c", "First", "Last", "a@b.example", "Site", "0001", "Co", "1 Road", "", "Town", "ST", "12345", "Land", "555"))
+        Assert.Contains("refused", refused.Message)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateCheckFindsNoNewerVersion()
+        Dim client As New App.UpdateServiceClient(New BasicHttpBinding(), Address("updates/CheckUpdates.asmx"))
+        Dim latest As New Version(client.GetClientVersion("TitaniumGP"))
+        Assert.True(latest <= GetType(daltaDex.advPanel).Assembly.GetName().Version)
+    End Sub
+
+    <Fact>
+    Public Sub TreeNodeStateCarriesToEveryNodeBelow()
+        Dim states As New Windows.Forms.ImageList()
+        For i As Integer = 1 To 3
+            states.Images.Add(New Bitmap(16, 16))
+        Next
+        Using tree As New daltaDex.advTSTreeView(states)
+            Dim root = tree.AddTreeNode(tree.Nodes, "root", 0, 0)
+            Dim group = tree.AddTreeNode(root.Nodes, "group", 1, 0)
+            Dim leaf = tree.AddTreeNode(group.Nodes, "leaf", 2, 0)
+            Assert.Equal(daltaDex.TreeNodeStates.Unchecked, tree.GetTreeNodeState(leaf))
+            tree.SetTreeNodeState(root, daltaDex.TreeNodeStates.Checked)
+            Assert.Equal(daltaDex.TreeNodeStates.Checked, tree.GetTreeNodeState(group))
+            Assert.Equal(daltaDex.TreeNodeStates.Checked, tree.GetTreeNodeState(leaf))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub HtmlTextKeepsItsStyledRunsAndLineBreaks()
+        Using box As New daltaDex.advHtmlTextBox()
+            box.BrowserText = "plain <b>bold</b><br>a &amp; b"
+            Assert.Equal("plain " & "bold" & vbLf & "a & b", box.Text)
+            Assert.Equal("plain <b>bold</b><br>a &amp; b", box.BrowserText)
+            box.CleanText()
+            Assert.Null(box.BrowserText)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AddedFileIsListedAndAnnouncedButAMissingOneIsNot()
+        Dim path As String = IO.Path.GetTempFileName()
+        Try
+            Using files As New daltaDex.advFiles()
+                Dim announced As Windows.Forms.ListViewItem = Nothing
+                AddHandler files.advAddFile, Sub(sender, e) announced = CType(sender, Windows.Forms.ListViewItem)
+                files.AddFile(path, Nothing)
+                Assert.Equal(path, CStr(announced.Tag))
+                Assert.Equal(1, files.nListView.Items.Count)
+                announced = Nothing
+                Assert.Null(files.AddFile(path & ".missing", Nothing))
+                Assert.Null(announced)
+                Assert.Equal(1, files.nListView.Items.Count)
+            End Using
+        Finally
+            IO.File.Delete(path)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TableDisplayNameIsTheTypeNameInWords()
+        Dim helper As New TGPResources.TGPHelper()
+        Assert.Equal("Rm Customer Mstr", helper.GetTableDisplayName("RmCustomerMstrTable", 0))
+        Assert.Equal("", helper.GetTableFieldNames("NoSuchTable", 0))
+    End Sub
+
+End Class
