@@ -2,10 +2,10 @@ Imports System.Drawing
 Imports System.ServiceModel
 
 ''' <summary>
-''' The daltaDex part: the service clients against the vendor services' stand-in (stubs/Services,
-''' started here on a free loopback port), and the rules the shared controls hold.
+''' The service clients of the add-in against the vendor services' stand-in (stubs/Services,
+''' started here on a free loopback port).
 ''' </summary>
-Public Class DaltaDexTests
+Public Class DaltaDexServiceTests
     Implements IDisposable
 
     Private ReadOnly _mail As String = IO.Path.Combine(IO.Path.GetTempPath(), "ddmail-" & Guid.NewGuid().ToString("N"))
@@ -59,6 +59,13 @@ Public Class DaltaDexTests
         Dim latest As New Version(client.GetClientVersion("TitaniumGP"))
         Assert.True(latest <= GetType(daltaDex.advPanel).Assembly.GetName().Version)
     End Sub
+
+End Class
+
+''' <summary>
+''' The rules the shared controls of daltaDex hold.
+''' </summary>
+Public Class DaltaDexControlTests
 
     <Fact>
     Public Sub TreeNodeStateCarriesToEveryNodeBelow()

@@ -5,6 +5,7 @@ Imports VelveTia.Collections.Common
 Imports System.Resources
 Imports VelveTia.Common
 Imports VelveTia.Collections.FixedAssets.Enums
+Imports A.CO_advTitaniumGP_TitaniumGP
 
 Namespace A
 

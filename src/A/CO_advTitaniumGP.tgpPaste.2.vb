@@ -3,6 +3,7 @@ Imports Microsoft.Dexterity.Bridge
 Imports System.Data
 Imports System.Data.SqlClient
 Imports System.Windows.Forms
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
     'ADV.2003.9a - Pegar Prospectos

@@ -37,6 +37,12 @@ Namespace A
         End Function
     End Class
 
+    Friend NotInheritable Class clsTitanium
+        Public Shared Function CO_GetResourceString(ByVal CO_iId As Integer) As String
+            Return CO_advTitaniumGP_HiddenText.CF(CO_iId)
+        End Function
+    End Class
+
     Friend NotInheritable Class Encrypt
         Public Shared ReadOnly Md5DecryptionKey As String = CO_advTitaniumGP_HiddenText.CO_Marker("Encrypt.Md5DecryptionKey")
     End Class

@@ -1,3 +1,4 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
 Imports Microsoft.Dexterity.Applications
 Imports A.CO_advTitaniumGP_tgpFunctions
 

@@ -1,3 +1,4 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
 Imports System.Text
 Imports System.IO
 Imports System.Net

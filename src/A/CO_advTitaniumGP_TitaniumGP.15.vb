@@ -50,6 +50,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             Dim result As Integer = CO_EnumWindows(AddressOf CO_EnumWinProc, 0)
         Catch ex As DllNotFoundException
             ' Where the platform has no user32 there are no native windows to list.
+        Catch ex As EntryPointNotFoundException
         Catch ex As Exception
             Throw
         End Try

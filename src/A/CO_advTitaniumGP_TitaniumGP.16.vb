@@ -132,7 +132,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
   ''' Shows the shared message form modally and recreates it after it has been disposed. Nothing is
   ''' shown in the web client, errors are ignored, and the function always returns False.
   ''' </summary>
-  Public Shared Function CO_advMessage(ByVal CO_Message As String, ByVal CO_Header As String, Optional ByVal CO_mMessageButtonType As Integer = 0, Optional ByVal CO_mPassword As Integer = 0, Optional ByVal CO_ImgMessage As String = "", Optional ByVal e As Color = Nothing, Optional ByVal CO_MessageType As String = "Normal") As Boolean
+  Public Shared Function CO_advMessage(ByVal CO_Message As String, Optional ByVal CO_Header As String = "", Optional ByVal CO_mMessageButtonType As Integer = 0, Optional ByVal CO_mPassword As Integer = 0, Optional ByVal CO_ImgMessage As String = "", Optional ByVal e As Color = Nothing, Optional ByVal CO_MessageType As String = "Normal") As Boolean
 
     Dim CO_InTestMode As Boolean = False
 

@@ -289,7 +289,32 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     Public Shared CO_isTrue As Boolean = True
     Public Shared CO_MAINSystemDatabase As String = ""
     Public Shared CO_MateriaSystemDatabase As String = ""
+    Public Shared CO_SplitWindow As Integer = 0
     Public Shared CO_IntegrationFactory As Object
+
+    ' The message type frmProperties passes to CO_advMessage for its informative errors. In this
+    ' class, and where it is imported, the name also hides Microsoft.VisualBasic's Err, so the
+    ' object carries on Err's Clear and Number.
+    Public Shared ReadOnly ERR As New CO_ErrMessageType
+
+    Public NotInheritable Class CO_ErrMessageType
+        Public Sub Clear()
+            Information.Err.Clear()
+        End Sub
+
+        Public Property Number As Integer
+            Get
+                Return Information.Err.Number
+            End Get
+            Set(ByVal value As Integer)
+                Information.Err.Number = value
+            End Set
+        End Property
+
+        Public Shared Widening Operator CType(ByVal CO_e As CO_ErrMessageType) As String
+            Return "ERR"
+        End Operator
+    End Class
     Friend Shared ReadOnly tgpt As New CO_advTitaniumGP_tgptText
 
     ' Set once CO_TurnOnTitanium has registered its handlers, so a later company switch does not
@@ -340,6 +365,13 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     End Function
 
     ''' <summary>
+    ''' A flag of the hidden table, read back (like the hidden numbers) as its own id: nonzero.
+    ''' </summary>
+    Public Shared Function advtgpZoomToWindow(ByVal CO_iId As Integer) As Boolean
+        Return CO_iId <> 0
+    End Function
+
+    ''' <summary>
     ''' Writes one log line (action, source, event, message) to the trace listeners, and to the
     ''' debug window while debugging is on.
     ''' </summary>
@@ -347,6 +379,13 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         Dim CO_sLine As String = Now.ToString("s") & " | " & CO_sAction & " | " & CO_sSource & " | " & CO_sEvent & " | " & CO_sMessage
         Trace.WriteLine(CO_sLine, "TitaniumGP")
         If CO_DebugEnabled Then CO_DebugWindow(CO_sLine, CO_sSource, CO_sAction)
+    End Sub
+
+    ''' <summary>
+    ''' Reports an exception a handler caught, with where it happened, in the add-in's log.
+    ''' </summary>
+    Public Shared Sub CO_PublishException(ByVal CO_sArea As String, ByVal CO_sSource As String, ByVal CO_sKind As String, ByVal CO_ex As Exception, ByVal ParamArray CO_options() As Object)
+        ExceptionHandling.HandleException(CO_ex, CO_sArea, CO_sSource, CO_sKind)
     End Sub
 
     ''' <summary>
@@ -358,8 +397,22 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         CO_VerifyInstallation()
     End Sub
 
+    ' A module switch as the Control Desk saves it through CO_tgpSaveConfig: the row of the company's
+    ' TGPsystemConfig with the key as its code and no module; "TRUE" turns the module on. A switch
+    ' that cannot be read is off.
     Private Shared Function CO_ModuleSwitch(ByVal CO_sKey As String) As Boolean
-        Return CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CO_sKey, "", "", "FALSE", True).Trim.ToUpper = "TRUE"
+        Try
+            If CO_sConn Is Nothing OrElse CO_sConn.State <> ConnectionState.Open Then Return False
+            Using CO_cmd As New SqlClient.SqlCommand("SELECT [varTGPsystemConfigField] FROM [dbo].[TGPsystemConfig] WHERE [varTGPsystemConfigCode] = @Code AND [varTGPsystemConfigModule] = @Module", CO_sConn)
+                CO_cmd.Parameters.AddWithValue("@Code", CO_sKey)
+                CO_cmd.Parameters.AddWithValue("@Module", "")
+                Dim CO_oValue As Object = CO_cmd.ExecuteScalar()
+                Return CO_oValue IsNot Nothing AndAlso Not IsDBNull(CO_oValue) AndAlso CO_oValue.ToString.Trim.ToUpper = "TRUE"
+            End Using
+        Catch ex As Exception
+            ExceptionHandling.HandleException(ex, CO_sKey)
+            Return False
+        End Try
     End Function
 
     ''' <summary>
@@ -370,6 +423,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     ''' </summary>
     Public Shared Sub CO_TurnOnTitanium()
         Try
+            CO_sConnOpen(False)
             CO_InterceptMessages = CO_ModuleSwitch("3365454")
             CO_tgpAnalyticalAccounting = CO_ModuleSwitch("DYNAMICSAP")
             CO_tgpProjectAccounting = CO_ModuleSwitch("DYNAMICSAF")

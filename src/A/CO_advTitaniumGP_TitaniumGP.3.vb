@@ -48,6 +48,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 CO_TGPMe = CO_GetParent(CO_MSDynamicsGPHwnd).GetType
             Catch CO_exNoUser32 As DllNotFoundException
                 ' Where the platform has no user32 the host window has no native parent to read.
+            Catch CO_exNoUser32 As EntryPointNotFoundException
             End Try
 
             CO_NewFeaturesOn = CBool(IIf(Environment.GetEnvironmentVariable("CO_TGPNew") = "NewFeaturesOn", True, False))

@@ -9,7 +9,7 @@ Partial Class CO_advTitaniumGP_frmElastic
     ''' one group per database object. Any failure is logged and surfaced through the Compatibility
     ''' item.
     ''' </summary>
-    Private Sub CO_frmElastic_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CO_frmElastic_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             CO_LinkVelveTia.Links.Add(0, CO_LinkVelveTia.Text.Length, CO_VELVETIACOMURL)
             ' Auto load stays off unless the stored value equals CO_CHECKED_VALUE.

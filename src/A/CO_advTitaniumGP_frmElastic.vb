@@ -104,9 +104,9 @@ Partial Class CO_advTitaniumGP_frmElastic
     Public CO_AdjTop As Integer
     Public CO_AdjWidth As Integer
     Public CO_AdjHeight As Integer
-    Private CO_r As CO_advTitaniumGP_TitaniumGP.cc
-    Private CO_rMe As CO_advTitaniumGP_TitaniumGP.cc
-    Private CO_rParent As CO_advTitaniumGP_TitaniumGP.cc
+    Private CO_r As CO_advTitaniumGP_TitaniumGP.CO_RECT
+    Private CO_rMe As CO_advTitaniumGP_TitaniumGP.CO_RECT
+    Private CO_rParent As CO_advTitaniumGP_TitaniumGP.CO_RECT
     Private CO_initLeftAdj As Integer
     Private CO_initTopAdj As Integer
 

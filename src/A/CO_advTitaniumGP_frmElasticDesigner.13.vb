@@ -1,3 +1,4 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Partial Public Class CO_advTitaniumGP_frmElasticDesigner
     Inherits System.Windows.Forms.Form
@@ -201,19 +202,19 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
     Private Sub CO_StartDrag(ByVal dragPanel As daltaDex.advPanel)
         ' MousePosition is in screen coordinates. The start point and start location are kept in
         ' Tag until StopDrag clears it, so mouse moves without a drag in progress do nothing.
-        dragPanel.Tag = New DragInfo(MousePosition, dragPanel.Location)
+        dragPanel.Tag = New CO_DragTracker(MousePosition, dragPanel.Location)
     End Sub
 
     Private Sub CO_Drag(ByVal dragPanel As daltaDex.advPanel)
-        Dim oDragInfo As DragInfo
+        Dim oDragInfo As CO_DragTracker
         Dim newPoint As Point
         Try
-            If Not dragPanel.Tag Is Nothing AndAlso TypeOf (dragPanel.Tag) Is DragInfo Then
+            If Not dragPanel.Tag Is Nothing AndAlso TypeOf (dragPanel.Tag) Is CO_DragTracker Then
                 ' BringToFront moves the panel to the front of the parent's Controls collection.
                 ' This changes enumeration order and which control sits at the last index.
                 dragPanel.BringToFront()
                 ' Pulls the dragInfo object we created in the StartDrag method.
-                oDragInfo = DirectCast(dragPanel.Tag, DragInfo)
+                oDragInfo = DirectCast(dragPanel.Tag, CO_DragTracker)
 
                 ' Gets the new location.
                 newPoint = oDragInfo.CO_NewLocation(MousePosition)

@@ -45,7 +45,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
 
             ' The statement runs only when the dialog returns Ok, after the user has seen the full
             ' SQL in the prompt.
-            If CO_advTitaniumGP_TitaniumGP.CO_advInput(UCase("Elastic Window Name") & Chr(10) & Chr(13) & Chr(13) & UCase("Create SQL Results") & Chr(10) & Chr(13) & sSQL, UCase("Create Elastic Window?"), "", 0, 0, , ,, Color.Gold) = MsgBoxResult.Ok Then
+            If CO_advTitaniumGP_TitaniumGP.CO_advInput(UCase("Elastic Window Name") & Chr(10) & Chr(13) & Chr(13) & UCase("Create SQL Results") & Chr(10) & Chr(13) & sSQL, UCase("Create Elastic Window?"), "", 0, 0, , Color.Gold) = MsgBoxResult.Ok Then
 
                 ' Logged before execution so the attempted statement is on record even when
                 ' ExecuteNonQuery throws; the Catch logs it again with the error.
@@ -80,7 +80,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             ' Nothing result would throw here and be reported by the Catch.
             If sSQL.Trim <> "" Then
 
-                If CO_advTitaniumGP_TitaniumGP.CO_advInput(UCase("Update Elastic Window") & Chr(10) & Chr(13) & Chr(13) & UCase("Create SQL Results") & Chr(10) & Chr(13) & sSQL, UCase("Change Elastic Window?"), "", 0, 0, , ,, Color.Gold) = MsgBoxResult.Ok Then
+                If CO_advTitaniumGP_TitaniumGP.CO_advInput(UCase("Update Elastic Window") & Chr(10) & Chr(13) & Chr(13) & UCase("Create SQL Results") & Chr(10) & Chr(13) & sSQL, UCase("Change Elastic Window?"), "", 0, 0, , Color.Gold) = MsgBoxResult.Ok Then
 
                     CO_advTitaniumGP_TitaniumGP.CO_advLogging("CO_tsApplyProperties_Click", IO.Path.GetFileNameWithoutExtension(Me.Name), sSQL)
 

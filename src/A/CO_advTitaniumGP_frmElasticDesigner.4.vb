@@ -3,6 +3,7 @@ Imports System.ComponentModel
 Imports Microsoft.Dexterity.ApplicationTypes
 Imports Microsoft.Dexterity.Bridge
 Imports System.Drawing.Image
+Imports A.CO_advTitaniumGP_TitaniumGP
 
 Namespace A
 Partial Public Class CO_advTitaniumGP_frmElasticDesigner

@@ -1,5 +1,7 @@
 Imports Microsoft.Dexterity.Applications
 Imports daltaDex
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 
 Namespace A
 Partial Public Class CO_advTitaniumGP_frmElasticDesigner

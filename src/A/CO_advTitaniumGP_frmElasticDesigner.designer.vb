@@ -7,7 +7,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub CO_InitializeComponent()
-        Me.CO_components = New System.ComponentModel.Container
+        Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(CO_advTitaniumGP_frmElasticDesigner))
         Dim TreeNode2 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Fields")
         Dim TreeNode3 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Labels")
@@ -19,7 +19,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
         Dim TreeNode9 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Files")
         Dim TreeNode10 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Procedures")
         Dim TreeNode11 As System.Windows.Forms.TreeNode = New System.Windows.Forms.TreeNode("Scripts", New System.Windows.Forms.TreeNode() {TreeNode10})
-        Me.CO_ilTabImages = New System.Windows.Forms.ImageList(Me.CO_components)
+        Me.CO_ilTabImages = New System.Windows.Forms.ImageList(Me.components)
         Me.CO_StatusStrip1 = New System.Windows.Forms.StatusStrip()
         Me.CO_tsStatusBar = New System.Windows.Forms.ToolStripStatusLabel()
         Me.CO_tsElastic = New System.Windows.Forms.ToolStrip()
@@ -89,7 +89,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
         Me.CO_cmbControlName = New System.Windows.Forms.ComboBox()
         Me.CO_propGrid = New System.Windows.Forms.PropertyGrid()
         Me.CO_cmbTabImage = New System.Windows.Forms.ComboBox()
-        Me.CO_ImageList1 = New System.Windows.Forms.ImageList(Me.CO_components)
+        Me.CO_ImageList1 = New System.Windows.Forms.ImageList(Me.components)
         Me.CO_StatusStrip1.SuspendLayout()
         Me.CO_tsElastic.SuspendLayout()
         Me.CO_SplitContainer2.Panel1.SuspendLayout()

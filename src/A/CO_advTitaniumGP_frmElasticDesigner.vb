@@ -123,7 +123,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
     ''' no Handles handler is attached, so any code that touches controls must come after this call.
     ''' </summary>
     Public Sub New()
-        InitializeComponent()
+        CO_InitializeComponent()
     End Sub
 
     'Form overrides dispose to clean up the component list.

@@ -7,6 +7,7 @@ Imports Microsoft.Dexterity.Bridge
 Imports System.Web
 Imports System.Windows.Forms
 Imports System.Data.Services.Client
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Public Class CO_advTitaniumGP_frmListLookup
     Public CO_SelectedValue1 As String

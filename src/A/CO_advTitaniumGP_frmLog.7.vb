@@ -57,5 +57,11 @@ Partial Public Class CO_advTitaniumGP_frmLog
     Private Const CO_advMessage_Default_CONST As String = "Normal"
     Private Const CO_Ready_CONST As String = "Ready"
 
+    ' The options this form's handlers report a caught error with (CO_PublishException): a message
+    ' box, no rich text, and the form's log id.
+    Private Const CO_MbOn As Boolean = True
+    Private Const CO_RtfOn As Boolean = False
+    Private Const CO_LogId As String = "frmLog"
+
 End Class
 End Namespace

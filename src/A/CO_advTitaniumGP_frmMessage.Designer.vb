@@ -37,6 +37,7 @@ Partial Class CO_advTitaniumGP_frmMessage
         Me.CO_StatusStrip1 = New System.Windows.Forms.StatusStrip
         Me.CO_tsslVersionNo = New System.Windows.Forms.ToolStripStatusLabel
         Me.CO_Label1 = New System.Windows.Forms.Label
+        Me.toolTip = New System.Windows.Forms.ToolTip
         CType(Me.CO_PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.CO_EventLog1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.CO_picLine, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -238,5 +239,6 @@ Partial Class CO_advTitaniumGP_frmMessage
     Friend WithEvents CO_StatusStrip1 As System.Windows.Forms.StatusStrip
     Friend WithEvents CO_tsslVersionNo As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents CO_Label1 As System.Windows.Forms.Label
+    Friend WithEvents toolTip As System.Windows.Forms.ToolTip
 End Class
 End Namespace

@@ -15,9 +15,9 @@ Public Class CO_advTitaniumGP_frmProgressBar
     Private Sub CO_Timer1_Tick(ByVal CO_sender As Object, ByVal CO_e As EventArgs) Handles CO_Timer1.Tick
         Try
             ' Stops the timer while a tick runs. It is re-enabled only while the paste is still
-            ' running, so polling ends once "Done1" is seen.
+            ' running, so polling ends once "Done" is seen.
             Me.CO_Timer1.Enabled = False 'VM-1089 - Pasting copied records in a grid extremely slow
-            If CO_advTitaniumGP_TitaniumGP.CO_tgpPasteRecords = "Done1" Then
+            If CO_advTitaniumGP_TitaniumGP.CO_tgpPasteRecords = "Done" Then
                 ' Clears the shared status so the next progress window does not close at once.
                 CO_advTitaniumGP_TitaniumGP.CO_tgpPasteRecords = ""
                 If CO_InAThread Then

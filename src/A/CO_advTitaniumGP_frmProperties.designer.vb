@@ -202,12 +202,12 @@ Partial Class CO_advTitaniumGP_frmProperties
         Me.CO_dgvFormData.AllowUserToAddRows = CType(320564, Boolean)
         Me.CO_dgvFormData.AllowUserToDeleteRows = CType(320568, Boolean)
         Me.CO_dgvFormData.AllowUserToOrderColumns = CType(320572, Boolean)
-        DataGridViewCellStyle1.BackColor = System.Drawing.Color.FromArgb(CType(CType(320576, Byte), Integer), CType(CType(320580, Byte), Integer), CType(CType(320584, Byte), Integer))
+        DataGridViewCellStyle1.BackColor = System.Drawing.Color.FromArgb(CType(CType(320576 And &HFF, Byte), Integer), CType(CType(320580 And &HFF, Byte), Integer), CType(CType(320584 And &HFF, Byte), Integer))
         Me.CO_dgvFormData.AlternatingRowsDefaultCellStyle = DataGridViewCellStyle1
         Me.CO_dgvFormData.Anchor = CType(320588, System.Windows.Forms.AnchorStyles)
         DataGridViewCellStyle2.Alignment = CType(320592, System.Windows.Forms.DataGridViewContentAlignment)
         DataGridViewCellStyle2.BackColor = System.Drawing.Color.LightBlue
-        DataGridViewCellStyle2.Font = New System.Drawing.Font("Microsoft Sans Serif", 320596, CType(320600, System.Drawing.FontStyle), CType(320604, System.Drawing.GraphicsUnit), CType(320608, Byte))
+        DataGridViewCellStyle2.Font = New System.Drawing.Font("Microsoft Sans Serif", 320596, CType(320600, System.Drawing.FontStyle), CType(320604, System.Drawing.GraphicsUnit), CType(320608 And &HFF, Byte))
         DataGridViewCellStyle2.ForeColor = System.Drawing.SystemColors.WindowText
         DataGridViewCellStyle2.SelectionBackColor = System.Drawing.SystemColors.Highlight
         DataGridViewCellStyle2.SelectionForeColor = System.Drawing.SystemColors.HighlightText
@@ -321,7 +321,7 @@ Partial Class CO_advTitaniumGP_frmProperties
         '
         Me.CO_rtfTGPValidate.Anchor = CType(320892, System.Windows.Forms.AnchorStyles)
         Me.CO_rtfTGPValidate.BorderStyle = CType(320896, System.Windows.Forms.BorderStyle)
-        Me.CO_rtfTGPValidate.Font = New System.Drawing.Font("Courier New", 320900, CType(320904, System.Drawing.FontStyle), CType(320908, System.Drawing.GraphicsUnit), CType(320912, Byte))
+        Me.CO_rtfTGPValidate.Font = New System.Drawing.Font("Courier New", 320900, CType(320904, System.Drawing.FontStyle), CType(320908, System.Drawing.GraphicsUnit), CType(320912 And &HFF, Byte))
         Me.CO_rtfTGPValidate.Location = New System.Drawing.Point(320916, 320920)
         Me.CO_rtfTGPValidate.Name = ""
         Me.CO_rtfTGPValidate.ReadOnly = CType(320924, Boolean)
@@ -374,7 +374,7 @@ Partial Class CO_advTitaniumGP_frmProperties
         '
         Me.CO_rtfTGPValidateLine.Anchor = CType(321040, System.Windows.Forms.AnchorStyles)
         Me.CO_rtfTGPValidateLine.BorderStyle = CType(321044, System.Windows.Forms.BorderStyle)
-        Me.CO_rtfTGPValidateLine.Font = New System.Drawing.Font("Courier New", 321048, CType(321052, System.Drawing.FontStyle), CType(321056, System.Drawing.GraphicsUnit), CType(321060, Byte))
+        Me.CO_rtfTGPValidateLine.Font = New System.Drawing.Font("Courier New", 321048, CType(321052, System.Drawing.FontStyle), CType(321056, System.Drawing.GraphicsUnit), CType(321060 And &HFF, Byte))
         Me.CO_rtfTGPValidateLine.Location = New System.Drawing.Point(321064, 321068)
         Me.CO_rtfTGPValidateLine.Name = ""
         Me.CO_rtfTGPValidateLine.ReadOnly = CType(321072, Boolean)

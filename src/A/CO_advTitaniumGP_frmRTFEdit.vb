@@ -1,4 +1,5 @@
 Option Compare Text
+Imports A.CO_advTitaniumGP_TitaniumGP
 
 Namespace A
 ''' <summary>

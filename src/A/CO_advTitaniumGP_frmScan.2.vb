@@ -141,6 +141,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
                 dr = MessageBox.Show(Me, "Please select the source first. If you don't have a scan device available on the network, please try to re-install the Dynamic DotNet TWAIN for .NET SDK and select the TWAIN Driver component.", "Error")
             Else
                 CO_AcquireImage()
+                CO_checkImageCount()
             End If
         Catch
             Throw

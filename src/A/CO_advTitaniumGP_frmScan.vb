@@ -1,4 +1,5 @@
 Imports Microsoft.Dexterity.Applications
+Imports A.CO_advTitaniumGP_tgpFunctions
 
 Namespace A
 

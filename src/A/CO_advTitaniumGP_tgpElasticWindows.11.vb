@@ -1,3 +1,5 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 

@@ -1,4 +1,6 @@
 Imports Dynamics = Microsoft.Dexterity.Applications
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows

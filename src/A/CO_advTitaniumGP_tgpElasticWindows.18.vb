@@ -1,6 +1,8 @@
 Imports Dynamics = Microsoft.Dexterity.Applications
 Imports System.Data.SqlClient
 Imports System.Math
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows

@@ -7,6 +7,8 @@ Imports Excel = Microsoft.Office.Interop.Excel
 Imports Microsoft.Dexterity.Applications
 Imports Microsoft.Dexterity.Bridge
 Imports TGPResources
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows

@@ -1,5 +1,6 @@
 Imports System.Windows.Forms
 Imports System.Drawing
+Imports A.advTitaniumGPShared
 
 Namespace A
     Partial Public Class CO_advTitaniumGP_tgpElasticWindows

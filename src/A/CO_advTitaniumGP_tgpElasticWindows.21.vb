@@ -7,6 +7,7 @@ Imports System.Data.SqlClient
 
 Imports System.Xml.XPath
 Imports System.Web.Mail
+Imports A.CO_advTitaniumGP_TitaniumGP
 
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
@@ -54,7 +55,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                                         "Where CMPANYNAM = @CompanyName" + _
                                         " and TIAlwnDupPONum = 1"
 
-                    CO_sConnOpen(asDefaultConnection:=False)
+                    CO_sConnOpen(False)
 
                     lcmd.Connection = CO_sConn
                     lcmd.CommandType = CommandType.Text

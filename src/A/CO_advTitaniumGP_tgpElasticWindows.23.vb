@@ -5,6 +5,8 @@ Imports System.ServiceModel
 Imports System.Data.SqlClient
 
 Imports SAXSS = Microsoft.Office.Interop.Excel
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 

@@ -8,6 +8,7 @@ Imports SysInfo = Microsoft.Dexterity.Applications.SystemInformation
 Imports ActiveDic = Microsoft.Dexterity.Applications.ActiveDictionary
 Imports Forms = Microsoft.Dexterity.Applications
 Imports Microsoft.Dexterity.Bridge
+Imports A.CO_advTitaniumGP_TitaniumGP
 
 Namespace A
     Partial Public Class CO_advTitaniumGP_tgpElasticWindows

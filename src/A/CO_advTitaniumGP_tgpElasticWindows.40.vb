@@ -44,11 +44,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             ' New Uri throws if the configured endpoint is not an absolute URI, and the Catch
             ' reports it.
-            Dim objAddressCheck As New daltaDex.MelissaData.AddressCheckContainer(New Uri(CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("IT_REST_SERVICE", "MELISSA_SETUP", Dynamics.Globals.UserId.Value.ToString.ToString, "", CO_bolAdmin:=CO_advStaticGlobal.CO_advTitaniumGP_TitaniumGP_PreferenceRecord.fGlobalSystemAdmin.Value, SHOWERROR:=CO_advStaticGlobal.CO_advTitaniumGP_TitaniumGP_PreferenceRecord.fShowConfigError.Value)))
+            Dim objAddressCheck As New daltaDex.MelissaData.AddressCheckContainer(New Uri(CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("IT_REST_SERVICE", "MELISSA_SETUP", Dynamics.Globals.UserId.Value.ToString.ToString, "", bSelect:=True, ReturnOnNull:=True)))
 
 
-            objAddressCheck.Credentials = New System.Net.NetworkCredential(CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("IT_REST_USER", "MELISSA_SETUP", Dynamics.Globals.UserId.Value.ToString.ToString, "", CO_bolAdmin:=CO_advStaticGlobal.CO_advTitaniumGP_TitaniumGP_PreferenceRecord.fGlobalSystemAdmin.Value, SHOWERROR:=CO_advStaticGlobal.CO_advTitaniumGP_TitaniumGP_PreferenceRecord.fShowConfigError.Value), _
-                                                                           CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("IT_REST_PASSWORD", "MELISSA_SETUP", Dynamics.Globals.UserId.Value.ToString.ToString, "", CO_bolAdmin:=CO_advStaticGlobal.CO_advTitaniumGP_TitaniumGP_PreferenceRecord.fGlobalSystemAdmin.Value, SHOWERROR:=CO_advStaticGlobal.CO_advTitaniumGP_TitaniumGP_PreferenceRecord.fShowConfigError.Value).ToString)
+            objAddressCheck.Credentials = New System.Net.NetworkCredential(CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("IT_REST_USER", "MELISSA_SETUP", Dynamics.Globals.UserId.Value.ToString.ToString, "", bSelect:=True, ReturnOnNull:=True), _
+                                                                           CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("IT_REST_PASSWORD", "MELISSA_SETUP", Dynamics.Globals.UserId.Value.ToString.ToString, "", bSelect:=True, ReturnOnNull:=True).ToString)
 
             Dim myCellStyle As New DataGridViewCellStyle
             Dim dataGridView As daltaDex.advDataGridView = CType(CO_advTitaniumGP_TitaniumGP.CO_fExtVendor.Controls("ELASTIC").Controls("lelLayout").Controls("ELASTIC").Controls("cstWindowPane"), daltaDex.advDataGridView)

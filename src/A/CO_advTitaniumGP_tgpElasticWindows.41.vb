@@ -7,6 +7,7 @@ Imports TGPResources
 
 Imports System.Xml
 Imports System.Web.Services.Protocols
+Imports A.CO_advTitaniumGP_TitaniumGP
 
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows

@@ -14,6 +14,7 @@ Imports Microsoft.Dexterity.Shell
 Imports Microsoft.Dexterity.Applications.Dynamics
 Imports Microsoft.Office.Interop
 Imports daltaDex
+Imports A.CO_advTitaniumGP_TitaniumGP
 
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
@@ -196,7 +197,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' Code to pull icon from file.
             Dim PathofFile As String
             Dim fi As FileInfo
-            Dim sfi As New CO_advTitaniumGP_TitaniumGP.SHFILEINFO
+            Dim sfi As New CO_advTitaniumGP_TitaniumGP.CO_SHFILEINFO
             Dim retVal As IntPtr, IconRetVal As IntPtr
             Dim iconHandle As Icon
 

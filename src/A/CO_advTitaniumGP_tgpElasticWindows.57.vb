@@ -1,5 +1,6 @@
 Imports System.Data.SqlClient
 Imports System.IO
+Imports A.CO_advTitaniumGP_TitaniumGP
 
 
 Namespace A

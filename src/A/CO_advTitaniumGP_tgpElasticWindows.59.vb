@@ -19,6 +19,7 @@ Imports GP = Microsoft.Dexterity.Applications
 Imports GPSI = Microsoft.Dexterity.Applications.SystemInformation
 Imports Dict = Dynamics.Dictionary
 Imports Forms = System.Windows.Forms
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 

@@ -1,6 +1,8 @@
 Imports Microsoft.VisualBasic
 Imports Dialog = Microsoft.Dexterity.Bridge
 Imports Dynamics = Microsoft.Dexterity.Applications
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 

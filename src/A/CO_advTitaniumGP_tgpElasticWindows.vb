@@ -12,7 +12,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 #Region "DELETE EVENTS FOR TABLES"
 
-    Public Shared CO_r As CO_advTitaniumGP_TitaniumGP.cc
+    Public Shared CO_r As CO_advTitaniumGP_TitaniumGP.CO_RECT
 
     Public Shared CO_TempListView As daltaDex.advListView
 

@@ -194,5 +194,14 @@ Public Class CO_advTitaniumGP_tgpEventLog
         End Set
     End Property
 
+    ' Written with the clean-up job (CO00302 LimitBy, LimitOcc); no value is set until the grid edits them.
+    <CategoryAttribute("Clean up SQL Job")> _
+    <DisplayName("Limit By")> _
+    Public Property CO_LimitBy() As String
+
+    <CategoryAttribute("Clean up SQL Job")> _
+    <DisplayName("Limit Occurrences")> _
+    Public Property CO_LimitOcc() As Integer
+
 End Class
 End Namespace

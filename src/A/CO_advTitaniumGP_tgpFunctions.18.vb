@@ -42,6 +42,25 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
         Return False
     End Function
 
+    ' The names under which the extension windows report a caught exception.
+    Public Shared Sub CO_ErrorMessage(ByVal CO_ex As Exception, ByVal ParamArray CO_context() As Object)
+        ExceptionHandling.HandleException(CO_ex, CO_context)
+    End Sub
+
+    Public Shared Sub CO_ErrorMessageFORM(ByVal CO_ex As Exception, ByVal ParamArray CO_context() As Object)
+        ExceptionHandling.HandleException(CO_ex, CO_context)
+    End Sub
+
+    ''' <summary>
+    ''' Hands a macro that a paste built to the host: the text goes to the macro file
+    ''' TitaniumGP.mac in the temporary folder, which the host plays, and the run is logged.
+    ''' </summary>
+    Public Shared Sub CO_RunMacroFile(ByVal CO_sMacro As String)
+        Dim CO_sFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "TitaniumGP.mac")
+        IO.File.WriteAllText(CO_sFile, CO_sMacro)
+        CO_advTitaniumGP_TitaniumGP.CO_advLogging("Macro", CO_sFile, "", CO_sMacro.Length.ToString & " characters")
+    End Sub
+
     ''' <summary>
     ''' Closes the host on a remote CloseGP command: the add-in turns off, the host's windows close
     ''' and the application ends.

@@ -8,6 +8,7 @@ Imports Microsoft.Dexterity.Applications
 Imports Dynamics = Microsoft.Dexterity.Applications.Dynamics
 Imports Microsoft.Office.Interop
 
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 

@@ -13,7 +13,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
         Try
         Catch ex As Exception
-            winClip.WindowGP_common_ExceptionLog.LogWindowsException(ex, e, g)
+            ExceptionHandling.HandleException(ex, e, g)
             ' Bare Throw rethrows the same exception with its original stack trace, after logging.
             Throw
         End Try

@@ -11,7 +11,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Try
 
         Catch ex As Exception
-            log4trex.CatchException(ex, e, g)
+            ExceptionHandling.HandleException(ex, e, g)
             ' Bare Throw rethrows the same exception and keeps its original stack trace.
             Throw
         End Try

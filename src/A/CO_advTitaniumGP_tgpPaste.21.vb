@@ -10,6 +10,7 @@ Imports Microsoft.Office.Interop
 Imports Microsoft.Win32
 
 
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 

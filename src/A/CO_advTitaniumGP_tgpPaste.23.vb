@@ -3,6 +3,7 @@ Imports System.Data.SqlClient
 Imports System.Data.SqlDbType
 Imports System.Drawing
 
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 

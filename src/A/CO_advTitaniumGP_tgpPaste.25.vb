@@ -12,7 +12,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Try
         Catch ex As System.Exception
             ' Report before rethrowing so the shared routine always sees the error.
-            CO_ErrorHandler.CO_Error(ex, e, g)
+            ExceptionHandling.HandleException(ex, e, g)
             ' Bare Throw keeps the original stack trace, unlike Throw ex.
             Throw
         End Try

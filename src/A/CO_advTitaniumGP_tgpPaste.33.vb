@@ -1,6 +1,7 @@
 Imports System.Data.SqlClient
 Imports Dynamics = Microsoft.Dexterity.Applications.Dynamics
 
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
     Partial Public Class CO_advTitaniumGP_tgpPaste
 

@@ -15,7 +15,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
         ' /// Get data from the clipboard and convert it to a data table.
         If Not CO_advTitaniumGP_tgpFunctions.CO_Clipboard2DataTable(oDT) Then
-            If CO_advTitaniumGP_tgpFunctions.CO_advTemplate("", "Account", "Account Maintenance", 0, 500) = 1 Then
+            If CO_advTitaniumGP_tgpFunctions.CO_advTemplate("Account", "Account Maintenance", 0, 0, 500) = 1 Then
                 ' /// Get Account Maintenance template.
                 CO_advTitaniumGP_tgpPasteTemplates.CO_GetAccountMaintTemplate()
             End If

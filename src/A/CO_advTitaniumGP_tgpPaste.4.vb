@@ -5,6 +5,7 @@ Imports System.Drawing
 Imports System.Globalization
 Imports System.Windows.Forms
 
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 

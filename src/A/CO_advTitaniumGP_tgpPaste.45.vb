@@ -8,6 +8,7 @@ Imports TGP = TGPResources
 
 #End Region
 
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 

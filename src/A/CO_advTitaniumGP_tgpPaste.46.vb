@@ -4,7 +4,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Try
 
         Catch ex As Exception
-            ErrorLogger.LogError(ex, e, g)
+            ExceptionHandling.HandleException(ex, e, g)
             ' Bare Throw rethrows after logging, keeping the original stack trace.
             Throw
         End Try

@@ -1,3 +1,6 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
+Imports A.CO_advTitaniumGP_tgpPasteTemplates
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 #Region "    Bill Of Materials "

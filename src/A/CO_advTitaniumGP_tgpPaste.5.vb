@@ -6,7 +6,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
     Public Shared Sub CO_InvTransactionEntryPasteWC(ByVal e As Object, ByVal g As System.EventArgs)
         Try
         Catch ex As Exception
-            VelveTia_menu_CO.ErrorCatchInconnect(ex, e, g)
+            ExceptionHandling.HandleException(ex, e, g)
             ' Bare Throw passes the same exception on to the caller with its original stack trace.
             Throw
         End Try

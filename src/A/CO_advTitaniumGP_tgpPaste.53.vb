@@ -5,6 +5,7 @@ Imports System.Data.SqlClient
 Imports System.IO.Stream
 Imports System.Math
 
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
   Partial Public Class CO_advTitaniumGP_tgpPaste
 

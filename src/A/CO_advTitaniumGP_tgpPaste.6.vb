@@ -17,6 +17,7 @@ Imports vb = Microsoft.VisualBasic
 Imports cnt = System.Convert
 Imports System.Math
 
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 

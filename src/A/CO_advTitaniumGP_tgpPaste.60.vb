@@ -26,7 +26,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
         Catch ex As Exception
             ' Logged here first, so the error is recorded whatever the caller then does with it.
-            Call ErrorLog.reportErrors(ex, e, g)
+            Call ExceptionHandling.HandleException(ex, e, g)
             ' A bare Throw keeps the original stack trace.
             Throw
         End Try

@@ -1,5 +1,7 @@
 Imports System.Data.SqlClient
 
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_Constants
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 

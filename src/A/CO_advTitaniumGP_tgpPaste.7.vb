@@ -1,5 +1,8 @@
 Imports Dynamics
 Imports System.Data.SqlClient
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
+Imports A.CO_advTitaniumGP_tgpPasteTemplates
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 

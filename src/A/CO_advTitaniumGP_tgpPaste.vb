@@ -1,7 +1,7 @@
 Option Explicit On 
 
-Imports CO_advTitaniumGP_TitaniumGP.cc
-Imports CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_TitaniumGP.CO_RECT
+Imports A.CO_advTitaniumGP_TitaniumGP
 
 Imports System.Object
 Imports Microsoft.Win32
@@ -10,13 +10,13 @@ Imports Microsoft.Win32
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 
-    Private Shared CO_r As CO_advTitaniumGP_TitaniumGP.cc
+    Private Shared CO_r As CO_advTitaniumGP_TitaniumGP.CO_RECT
 
     Public Shared Sub CO_InternetAddressPasteWC(ByVal e As Object, ByVal g As System.EventArgs)
         Try
         Catch x As Exception
             ' Logged first, so the error is recorded even if a caller swallows it.
-            tgpTraps.BP_CO_tgpTraps_tgLogError(x, e, g)
+            ExceptionHandling.HandleException(x, e, g)
             ' Bare Throw keeps the original stack trace.
             Throw
         End Try

@@ -258,7 +258,7 @@ Namespace A
 
                 ' The partly built text is recorded alongside the exception. This shows how far
                 ' the build got before it failed.
-                DexterityException.Create(ex, sTemplate)
+                ExceptionHandling.HandleException(ex, sTemplate)
                 ' A bare Throw rethrows the same exception with its original stack trace. Callers
                 ' still see the failure after it has been recorded.
                 Throw

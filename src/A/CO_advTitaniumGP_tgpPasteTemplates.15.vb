@@ -1,5 +1,6 @@
 Imports System.Windows.Forms
 
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
 

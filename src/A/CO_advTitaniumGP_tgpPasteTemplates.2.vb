@@ -120,9 +120,9 @@ Namespace A
 
                 ' If Clipboard.Clear threw, strJE was never assigned and is Nothing here.
                 ' Otherwise it holds the text built up to the failing step.
-                CP.LogError(ex, strJE)
+                ExceptionHandling.HandleException(ex, strJE)
                 ' A bare Throw rethrows the same exception with its original stack trace, so the
-                ' caller still sees the failure after it is passed to CP.LogError.
+                ' caller still sees the failure after it is logged.
                 Throw
 
             End Try
@@ -194,7 +194,7 @@ Namespace A
 
             Catch ex As Exception
 
-                CP.LogError(ex, strBT)
+                ExceptionHandling.HandleException(ex, strBT)
                 Throw
 
             End Try
@@ -272,7 +272,7 @@ Namespace A
 
                 ' If Clipboard.Clear threw, strTimesheet is Nothing here. Otherwise it holds the
                 ' partial text.
-                CP.LogError(ex, strTimesheet)
+                ExceptionHandling.HandleException(ex, strTimesheet)
                 Throw
 
             End Try
@@ -364,7 +364,7 @@ Namespace A
 
                 ' If Clipboard.Clear threw, strMiscLog is Nothing here. Otherwise it holds the
                 ' partial text.
-                CP.LogError(ex, strMiscLog)
+                ExceptionHandling.HandleException(ex, strMiscLog)
                 Throw
 
             End Try

@@ -1,6 +1,7 @@
 Imports Microsoft.Dexterity.Applications
 Imports Microsoft.Office.Interop
 
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpReportGeneration
     ''' <summary>

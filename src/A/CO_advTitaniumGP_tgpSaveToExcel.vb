@@ -1,3 +1,4 @@
+Imports A.CO_advTitaniumGP_TitaniumGP
 Imports Dialogs = Microsoft.Dexterity.Applications.Dialogs
 Imports Microsoft.Dexterity.Bridge
 

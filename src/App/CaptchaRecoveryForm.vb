@@ -68,7 +68,7 @@ Class CaptchaRecoveryForm
             Dim AdCompArray As New ArrayList
 
             If DictionaryAddIn.LoginWindow.IsOpen Then
-                Dim PreviousFocus As IntPtr = DictionaryAddIn.SetFocus(DictionaryAddIn.FindWindow("TitaniumGP"))
+                Dim PreviousFocus As IntPtr = DictionaryAddIn.SetFocus(DictionaryAddIn.FindWindowByTitle("TitaniumGP"))
                 DictionaryAddIn.LoginWindow.UserId.RunValidate()
                 If DictionaryAddIn.LoginWindow.UserId.Value.ToUpper.Trim = "EXAMPLE\JSMITH" _
                      Or DictionaryAddIn.LoginWindow.UserId.Value.ToUpper.Trim = "EXAMPLE\JOHN.SMITH" Then

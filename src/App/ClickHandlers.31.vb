@@ -22,7 +22,7 @@ Namespace App
                     DictionaryAddIn.ShowMessage(StringTable.ReadString(126762), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
                 ElseIf DictionaryAddIn.IsProcessing Then
                     DictionaryAddIn.ShowMessage(StringTable.ReadString(127045), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
-                ElseIf CType(DictionaryAddIn.MainWindow, WindowProxy).IsChanged Then
+                ElseIf CType(DictionaryAddIn.PaymentWindow, WindowProxy).IsChanged Then
                     DictionaryAddIn.ShowMessage(StringTable.ReadString(1700520), StringTable.ReadString(1822320), 0, 16, "", Color.Gold, StringTable.ReadString(12546))
                 Else
                     Dim sHeader, sColHeader, sLastKey1, sLastKey2, sValue As String

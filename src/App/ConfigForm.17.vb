@@ -110,7 +110,7 @@ Partial Friend Class ConfigForm
         Try
 
             ' A new instance is shown on every call.
-            Dim aboutForm As New AboutForm2
+            Dim aboutForm As New AboutForm
             aboutForm.Show()
         Catch k As Exception
         End Try
@@ -162,7 +162,7 @@ Partial Friend Class ConfigForm
 
     End Sub
 
-    Private Sub FilterRowsBySeries(sender As Object, e As System.EventArgs)
+    Private Sub FilterRowsBySeries(sender As Object, e As System.EventArgs) Handles cmbSeriesFilter_Validate.SelectedIndexChanged
 
         Try
             Dim row As System.Windows.Forms.DataGridViewRow

@@ -13,7 +13,7 @@ Namespace App
 Partial Friend Class ConfigForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub ApplyValidationRows(sender As Object, e As EventArgs)
+    Private Sub ApplyValidationRows(sender As Object, e As EventArgs) Handles btn_Val_Save.Click
         Dim cmd As New SqlCommand()
         Dim sSQL As String
         Dim iCommit As Integer
@@ -177,7 +177,7 @@ Partial Friend Class ConfigForm
     End Sub
 
 
-    Private Sub ShowPasswordReset(sender As Object, e As EventArgs)
+    Private Sub ShowPasswordReset(sender As Object, e As EventArgs) Handles btn_P_TGPPassword.Click
 
         Try
             If DictionaryAddIn.CompanyId = -1 Then

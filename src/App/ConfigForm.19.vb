@@ -194,12 +194,12 @@ Partial Friend Class ConfigForm
         End Try
     End Sub
 
-    Private Sub ShowFirstChildForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowFirstChildForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_P_TGPResources.Click
         Dim frm As New DbSearchForm
         frm.Show()
     End Sub
 
-    Private Sub ShowLicensedForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowLicensedForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_P_TGPSafe.Click
         ' The security audit window opens only in debug mode or with the admin bypass. Otherwise a
         ' message is shown and nothing opens.
         If Not DictionaryAddIn.IsDebugMode And Not DictionaryAddIn.IsAdminBypass Then
@@ -226,20 +226,20 @@ Partial Friend Class ConfigForm
         lFrmFileAttachments.Show()
     End Sub
 
-    Private Sub NoOpHandler3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkRCThu.CheckedChanged
+    Private Sub NoOpHandler3(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RemoteControlThursdayCheckBox.CheckedChanged
     End Sub
 
     Private Sub NoOpHandler4(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEnabledAdLogin.Click
 
     End Sub
 
-    Private Sub OpenLabelPrinting2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpenLabelPrinting2(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_P_TGPLabeling.Click
         Dim fLabelPritingFrm As New frmLabelPrinting
         fLabelPritingFrm.Show()
 
     End Sub
 
-    Private Sub ShowThirdChildForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ShowThirdChildForm(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_P_TGPImages.Click
         Dim eCollExpFrm As New AnnotationForm
         eCollExpFrm.Show()
     End Sub
@@ -283,7 +283,7 @@ Partial Friend Class ConfigForm
                 InitializeConfigList()
             End If
             Me.pnlConfig.Visible = True
-            AddHandler lvConfig.ItemCheck, New ItemCheckEventHandler(AddressOf ConfigList_ItemCheck)
+            AddHandler lvConfig.ItemCheck, New ItemCheckEventHandler(AddressOf lvConfig_ItemCheck)
 
             Me.Text = "System Configuration"
         Catch ex As Exception

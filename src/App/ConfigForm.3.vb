@@ -16,7 +16,7 @@ Partial Class ConfigForm
     ''' debug mode and admin bypass. Any exception skips every later step and is reported through
     ''' ShowMessage with the caption "Form Load".
     ''' </summary>
-    Private Sub OnFormLoad(sender As Object, e As EventArgs)
+    Private Sub OnFormLoad(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim cmd As New SqlClient.SqlCommand
 
         Dim started As DateTime = Now

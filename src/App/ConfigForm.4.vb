@@ -124,8 +124,8 @@ Partial Friend Class ConfigForm
 
             ' KeySize and BlockSize are in bits, so integer division by 8 gives bytes. With the
             ' TripleDES defaults of 192 and 64, that is a 24-byte key and an 8-byte IV.
-            _resetEncryptor.Key = LookupHandlers.MakeKeyBytes(StringTable.ReadString(89248), _resetEncryptor.KeySize \ 8)
-            _resetEncryptor.IV = LookupHandlers.MakeKeyBytes("", _resetEncryptor.BlockSize \ 8)
+            _resetEncryptor.Key = LookupHandlers.TruncateHash(StringTable.ReadString(89248), _resetEncryptor.KeySize \ 8)
+            _resetEncryptor.IV = LookupHandlers.TruncateHash("", _resetEncryptor.BlockSize \ 8)
 
             txtFeedbackName.Text = Dynamics.Globals.UserName.Value.Trim
             txtFeedbackSite.Text = Dynamics.Globals.SiteName.Value.Trim

@@ -61,7 +61,7 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ShowUserPanel(sender As Object, e As EventArgs)
+    Private Sub ShowUserPanel(sender As Object, e As EventArgs) Handles btn_P_UserPreferences.Click
         Try
             Me.SuspendLayout()
             ShowSplashOnly()
@@ -105,7 +105,7 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ShowDashPanel2(sender As Object, e As EventArgs)
+    Private Sub ShowDashPanel2(sender As Object, e As EventArgs) Handles btn_P_Dashboard.Click
         Try
             ShowSplashOnly()
             pnlDash.Visible = True
@@ -113,7 +113,7 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ShowSearchPanel2(sender As Object, e As EventArgs)
+    Private Sub ShowSearchPanel2(sender As Object, e As EventArgs) Handles btn_P_Search.Click
         Try
             ShowSplashOnly()
             pnlSearch.Visible = True
@@ -156,7 +156,7 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ShowValidatePanel(sender As Object, e As EventArgs)
+    Private Sub ShowValidatePanel(sender As Object, e As EventArgs) Handles btn_P_TGPValidate.Click
         If Not DictionaryAddIn.IsEnabled Then
             DictionaryAddIn.ShowMessage(StringTable.ReadString(3845465), StringTable.ReadString(3845683), 0, 0, "", Nothing, StringTable.ReadString(12546))
             Exit Sub
@@ -169,7 +169,7 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ShowCheckUpdatesPanel2(sender As Object, e As EventArgs)
+    Private Sub ShowCheckUpdatesPanel2(sender As Object, e As EventArgs) Handles btn_P_CheckForUpdates.Click
         Try
             ShowSplashOnly()
             pnlCheckUpdates.Visible = True
@@ -187,7 +187,7 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub OpenAdminForm(sender As Object, e As EventArgs)
+    Private Sub OpenAdminForm(sender As Object, e As EventArgs) Handles btn_P_TGPExecute.Click
         If Not DictionaryAddIn.DynamicTabEnabled Then
             DictionaryAddIn.ShowMessage(StringTable.ReadString(3845887), StringTable.ReadString(3845683), 0, 0, "", Nothing, StringTable.ReadString(12546))
             Exit Sub
@@ -203,7 +203,7 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub OpenContactForm(sender As Object, e As EventArgs)
+    Private Sub OpenContactForm(sender As Object, e As EventArgs) Handles btn_P_SQLLibrary.Click
         Try
             If Not DictionaryAddIn.IsProcessing Then
                 Dim frm_test As New SqlObjectForm
@@ -224,7 +224,7 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub OpenToolForm(sender As Object, e As EventArgs)
+    Private Sub OpenToolForm(sender As Object, e As EventArgs) Handles btn_P_Tools.Click
         Try
             If Not DictionaryAddIn.IsProcessing Then
                 Dim frm_test As New ScreenShotForm
@@ -234,7 +234,7 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ShowTgpBridgePanel2(sender As Object, e As EventArgs)
+    Private Sub ShowTgpBridgePanel2(sender As Object, e As EventArgs) Handles btn_P_TGPBridge.Click
         Try
             ShowSplashOnly()
             BridgePanel.Visible = True
@@ -242,7 +242,7 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ShowRememberPanel(sender As Object, e As EventArgs)
+    Private Sub ShowRememberPanel(sender As Object, e As EventArgs) Handles btn_P_TGPRemember.Click
         Try
             ' The gates run in this order: busy, then licence flag, then admin bypass. Only the
             ' first failing gate shows its message. The panel appears only when all three pass.
@@ -265,7 +265,7 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ShowHelpForm(sender As Object, e As EventArgs)
+    Private Sub ShowHelpForm(sender As Object, e As EventArgs) Handles btn_P_Purchase.Click
         Try
             ' A single shared viewer is reused. It is recreated when it has never existed or has
             ' been disposed, for example after the user closed it, because a disposed form cannot
@@ -289,7 +289,7 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ShowRemoteControlPanel(sender As Object, e As EventArgs)
+    Private Sub ShowRemoteControlPanel(sender As Object, e As EventArgs) Handles btn_P_TGPRemoteControl.Click
         ' Without the role flag, the user sees a message and the panel is not opened.
         If Not DictionaryAddIn.FlagsRoleAllowed Then
             DictionaryAddIn.ShowMessage(StringTable.ReadString(3846795), StringTable.ReadString(3847073), 0, 0, "", Nothing, StringTable.ReadString(12546))

@@ -89,9 +89,9 @@ Partial Class LicenseForm
             ' If the call fails, the error is shown and sXMLResult stays empty, so the "no result"
             ' message below also appears.
             Try
-                sEmail = CStr(LookupHandlers.EncodeValue(StringTable.ReadString(4121007), txtEmail.Text, ""))
+                sEmail = CStr(A.CO_advTitaniumGP_tgpFunctions.CO_xmlTGPInstruction(StringTable.ReadString(4121007), txtEmail.Text, ""))
                 sXMLResult = oProvisioningRegWS.Coupon(StringTable.ReadString(846648), sEmail, txt_p_CouponCode.Text)
-                sXMLResult = LookupHandlers.DecodeResult(sXMLResult)
+                sXMLResult = A.CO_advTitaniumGP_tgpFunctions.CO_DecDataTGPInstruction(sXMLResult)
             Catch ex As Exception
                 DictionaryAddIn.ShowMessage(StringTable.ReadString(97512) & ex.Message, StringTable.ReadString(4121048), 0, 0, "", System.Drawing.Color.Red, StringTable.ReadString(12546))
             End Try

@@ -306,13 +306,13 @@ Partial Friend Class ControlDesignerForm
         Dim newPanel As daltaDex.advPanel = CreateFileField(0, 0, 0, 0)
     End Sub
     Private Sub AddControlType10(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_D_Grid.Click
-        Dim newPanel As daltaDex.advPanel = CreateGridField(0, 0, 0, 0)
+        Dim newPanel As daltaDex.advPanel = DrawArrowControl(0, 0, 0, 0)
     End Sub
     Private Sub AddControlType11(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_D_Lookup.Click
-        Dim newPanel As daltaDex.advPanel = CreateLookupField(0, 0, 0, 0)
+        Dim newPanel As daltaDex.advPanel = DrawChecklistControl(0, 0, 0, 0)
     End Sub
     Private Sub AddControlType12(ByVal sender As Object, ByVal e As System.EventArgs) Handles btn_D_TreeView.Click
-        Dim newPanel As daltaDex.advPanel = CreateTreeViewField(0, 0, 0, 0)
+        Dim newPanel As daltaDex.advPanel = DrawTreeControl(0, 0, 0, 0)
     End Sub
     '-------------------------------------------------------------------------------------------------------------
     Private Sub ReArrangePanels(ByVal sender As Object, ByVal e As System.EventArgs)

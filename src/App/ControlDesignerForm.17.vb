@@ -61,9 +61,9 @@ Partial Friend Class ControlDesignerForm
                 cmdSQL.CommandType = CommandType.Text
                 cmdSQL.Connection = DictionaryAddIn.Connection
                 strMsg = StringTable.ReadString(3954436)
-                ' The script is split on a separator string, compared case-insensitively (vbText),
+                ' The script is split on a separator string, compared case-insensitively (CompareMethod.Text),
                 ' and each piece goes to the server as its own command.
-                aryCommands = Split(strSQLScript, StringTable.ReadString(3954451), , vbText)
+                aryCommands = Split(strSQLScript, StringTable.ReadString(3954451), , CompareMethod.Text)
                 ' Commands run in order. If one throws, the loop stops and the commands already
                 ' run stay applied.
                 For i = 0 To aryCommands.Length - 1

@@ -70,7 +70,7 @@ Partial Class ControlDesignerForm
     Private _isEditing As Boolean = False
     Private _controlsRemoved As Boolean = False
     Private _isRefreshing As Boolean = False
-    Private _currentWindowTitle As Global.advTitaniumGP.advElasticWindowTitle
+    Private _currentWindowTitle As daltaDex.advElasticWindowTitle
     ''' <summary>
     ''' This field is typed as Object, so any member access on it is late-bound and only checked at
     ''' run time. Option Strict On would reject such calls at compile time.

@@ -1,3 +1,4 @@
+Imports GPTableFields = Microsoft.Dexterity.Applications.GPTableFields
 Imports TenTec.Windows.iGridLib
 Imports System.Data.SqlClient
 Namespace App

@@ -1,3 +1,4 @@
+Imports GPTableFields = Microsoft.Dexterity.Applications.GPTableFields
 Imports System.Data.SqlClient
 Imports System.Reflection
 

@@ -75,7 +75,7 @@ Partial Friend Class DbSearchForm
 
 
         Catch ex As Exception
-            Dim bretval As Boolean = DictionaryAddIn.ShowMessage("Error: " & ex.Message, , 0, 0, "")
+            Dim bretval As Boolean = DictionaryAddIn.ShowMessage("Error: " & ex.Message, "", 0, 0, "")
         End Try
     End Sub
 
@@ -175,7 +175,7 @@ Partial Friend Class DbSearchForm
                 End If
             End With
         Catch ex As Exception
-            Dim bretval As Boolean = DictionaryAddIn.ShowMessage("Error: " & ex.Message, , 0, 0, "", Color.Red)
+            Dim bretval As Boolean = DictionaryAddIn.ShowMessage("Error: " & ex.Message, "", 0, 0, "", Color.Red)
         End Try
 
     End Sub
@@ -264,7 +264,7 @@ Partial Friend Class DbSearchForm
             End Select
 
         Catch ex As Exception
-            Dim bretval As Boolean = DictionaryAddIn.ShowMessage("Error: " & ex.Message, , 0, 0, "", Color.Red)
+            Dim bretval As Boolean = DictionaryAddIn.ShowMessage("Error: " & ex.Message, "", 0, 0, "", Color.Red)
         Finally
             Me.ResumeLayout()
         End Try
@@ -342,7 +342,7 @@ Partial Friend Class DbSearchForm
             picSearch.Enabled = True
             UpdateSearchOptions()
         Catch ex As Exception
-            Dim bretval As Boolean = DictionaryAddIn.ShowMessage("Error: " & ex.Message, , 0, 0, "", Color.Red)
+            Dim bretval As Boolean = DictionaryAddIn.ShowMessage("Error: " & ex.Message, "", 0, 0, "", Color.Red)
 
         End Try
 
@@ -378,8 +378,8 @@ Partial Friend Class DbSearchForm
         Try
             Dim sqlCommand As New SqlCommand
 
-            If DictionaryAddIn.PromptLogin("Do you want to Create TGPResources Following Script in the database?" & vbCrLf.ToString() & " " & _lastSearch, , "", 3, 16, "", Color.Gold, "No", "", "", "") = vbYes Then
-                DictionaryAddIn.WriteSessionLog("Create TempView", , _lastSearch, "")
+            If DictionaryAddIn.PromptLogin("Do you want to Create TGPResources Following Script in the database?" & vbCrLf.ToString() & " " & _lastSearch, "", "", 3, 16, "", Color.Gold, "No", "", "", "") = vbYes Then
+                DictionaryAddIn.WriteSessionLog("Create TempView", "", _lastSearch, "")
 
                 With sqlCommand
                     'Drop the view first if it exists
@@ -392,12 +392,12 @@ Partial Friend Class DbSearchForm
                     .CommandText = "USE " & _previousSql.Replace("tempdb..", "") & "CREATE OR ALTER VIEW dbo.TempView AS "
 
                     .ExecuteNonQuery()
-                    Dim bRETVAL As Boolean = DictionaryAddIn.ShowMessage("The Following Script in the database was successfully created (TGPRessources)", , 0, 0, "", Color.LimeGreen)
+                    Dim bRETVAL As Boolean = DictionaryAddIn.ShowMessage("The Following Script in the database was successfully created (TGPRessources)", "", 0, 0, "", Color.LimeGreen)
 
                 End With
             End If
         Catch ex As Exception
-            Dim bretval As Boolean = DictionaryAddIn.ShowMessage("Error: The following script could not be executed: " & _previousSql.Replace("tempdb..", "") & " " & ex.Message, , 0, 0, "", Color.Red)
+            Dim bretval As Boolean = DictionaryAddIn.ShowMessage("Error: The following script could not be executed: " & _previousSql.Replace("tempdb..", "") & " " & ex.Message, "", 0, 0, "", Color.Red)
 
         End Try
 

@@ -87,7 +87,7 @@ Namespace App
 
             Try
 
-                Dim value As String = CStr(LookupHandlers.QueryValue(StringTable.ReadString(110170), "", ""))
+                Dim value As String = CStr(A.CO_advTitaniumGP_tgpFunctions.CO_xmlTGPInstruction(StringTable.ReadString(110170), "", ""))
 
             Catch ex As Exception
 

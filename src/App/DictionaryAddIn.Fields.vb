@@ -261,7 +261,7 @@ Partial Friend Class DictionaryAddIn
     Friend Shared BillOfMaterialsForm
     Friend Shared BillOfMaterialsWindow
     Friend Shared BinGridForm As daltaDex.frmElastic
-    Friend Shared BinNames
+    Friend Shared BinNames As New List(Of String)
     Friend Shared BinTransferForm As daltaDex.frmElastic
     Friend Shared BinTransferGridForm As daltaDex.frmElastic
     Friend Shared BinTransferLineKey As String
@@ -481,8 +481,8 @@ Partial Friend Class DictionaryAddIn
     Friend Shared Choice04Enabled
     Friend Shared Choice05Enabled
     Friend Shared Choice18Enabled
-    Friend Shared Choice30 As String
-    Friend Shared Choice31 As String
+    Friend Shared Choice30 As String = ""
+    Friend Shared Choice31 As String = ""
     Friend Shared Choice32Enabled
     Friend Shared Choice33Enabled
     Friend Shared Choice42Enabled
@@ -493,8 +493,8 @@ Partial Friend Class DictionaryAddIn
     Friend Shared Choice54Enabled
     Friend Shared Choice55Enabled
     Friend Shared Choice58
-    Friend Shared ChoiceExtra1 As String
-    Friend Shared ChoiceExtra2 As String
+    Friend Shared ChoiceExtra1 As String = ""
+    Friend Shared ChoiceExtra2 As String = ""
     Friend Shared ClipboardMode As String
     Friend Shared CloseBatchWindow
     Friend Shared cmbClass
@@ -506,7 +506,7 @@ Partial Friend Class DictionaryAddIn
     Friend Shared CommandTimeout
     Friend Shared CompanyElastic As daltaDex.frmElastic
     Friend Shared CompanyForm
-    Friend Shared CompanyName2 As String
+    Friend Shared CompanyName2 As String = ""
     Friend Shared CompanyRegion
     Friend Shared CompanyWindow
     Friend Shared CompletedMarker
@@ -1050,7 +1050,7 @@ Partial Friend Class DictionaryAddIn
     Friend Shared GoodsSetupDefinition
     Friend Shared GoodsSetupKey
     Friend Shared GoodsSetupWindow
-    Friend Shared GPCompanyInstance
+    Friend Shared GPCompanyInstance As DynamicsDictionary.CommandSystemForm = Dynamics.Forms.CommandSystem
     Friend Shared gpPasteTimeout
     Friend Shared GpWindow
     Friend Shared GraphicalBomEditForm As Microsoft.Dexterity.Applications.ManufacturingDictionary.GraphicalBomEditForm
@@ -1080,7 +1080,7 @@ Partial Friend Class DictionaryAddIn
     Friend Shared GroupDForm7
     Friend Shared GroupDForm8
     Friend Shared GroupDForm9
-    Friend Shared gstrStickDataTable As String
+    Friend Shared gstrStickDataTable As String = ""
     Friend Shared gTemplateAddMulti As Boolean
     Friend Shared gTemplateAllAccount As Boolean
     Friend Shared gTemplateIncludeExchange As Boolean
@@ -1266,8 +1266,8 @@ Partial Friend Class DictionaryAddIn
     Friend Shared LayoutSetupDefinition
     Friend Shared LayoutSetupForm
     Friend Shared LayoutSetupKey
-    Friend Shared LinkedKeys As String
-    Friend Shared LinkedTables As String
+    Friend Shared LinkedKeys As String = ""
+    Friend Shared LinkedTables As String = ""
     Friend Shared LinkingSetupDefinition
     Friend Shared LinkingSetupForm
     Friend Shared local_dict_BinTransferLine_gcRow As daltaDex.frmElastic
@@ -1650,7 +1650,7 @@ Partial Friend Class DictionaryAddIn
     Friend Shared PurchaseRequisitionWindow
     Friend Shared PurchasingWindow
     Friend Shared QueryTimeout
-    Friend Shared RawVariableTable
+    Friend Shared RawVariableTable As New DataTable
     Friend Shared ReceiptDistElastic As daltaDex.frmElastic
     Friend Shared ReceiptDistForm
     Friend Shared ReceiptDistributionElastic As daltaDex.frmElastic
@@ -1689,8 +1689,14 @@ Partial Friend Class DictionaryAddIn
     Friend Shared ReceivingsEntryProxy
     Friend Shared ReceivingsEntryWindow
     Friend Shared ReceivingsWindow
-    Friend Shared RecordKind
-    Friend Shared RecordStatus
+    ''' <summary>The kind of record a settings object is read for (BuildReport reads licence rows).</summary>
+    Friend Enum RecordKind
+        Commodity = 0
+    End Enum
+    ''' <summary>A record's status as AddInSettings.Status gives it; None is a record with no fault.</summary>
+    Friend Enum RecordStatus
+        None = 0
+    End Enum
     Friend Shared ReferencedForm
     Friend Shared RegionGridForm As daltaDex.frmElastic
     Friend Shared RegionPageForm
@@ -1821,8 +1827,8 @@ Partial Friend Class DictionaryAddIn
     Friend Shared SerialNumbersSelectedWindow
     Friend Shared SerialNumberWindow
     Friend Shared SessionLogText As String
-    Friend Shared SharedKeys As String
-    Friend Shared SharedSections As String
+    Friend Shared SharedKeys As String = ""
+    Friend Shared SharedSections As String = ""
     Friend Shared ShippingCheckEnabled As Boolean
     Friend Shared ShortlistedVendorTable
     Friend Shared ShowExpiryWarning As Boolean

@@ -32,7 +32,7 @@ Partial Class FormEventHandlers
 
         ' Returns before any control is touched, so the grid keeps its earlier contents when the
         ' add-in may not proceed.
-        If Not LookupHandlers.CanProceed() Then
+        If Not LookupHandlers.IsConnectionReady() Then
             Dim ao As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(807242), StringTable.ReadString(807550), 0, 0, "", Color.Gold, StringTable.ReadString(12546))
             Exit Sub
         End If

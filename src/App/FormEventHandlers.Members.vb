@@ -122,5 +122,16 @@ Partial Friend Class FormEventHandlers
         Return DirectCast(c, daltaDex.advNotes)
     End Function
 
+    ''' <summary>
+    ''' Raised when PopulateControlFromSql has read a field's value from its script (a text box
+    ''' without an autocomplete list, or a check box), before the value is shown.
+    ''' </summary>
+    Public Shared Event ControlValueLoaded As EventHandler
+
+    ''' <summary>Raises ControlValueLoaded for the field whose value was loaded.</summary>
+    Public Shared Sub OnControlValueLoaded(ByVal sender As Object, ByVal e As EventArgs)
+        RaiseEvent ControlValueLoaded(sender, e)
+    End Sub
+
 End Class
 End Namespace

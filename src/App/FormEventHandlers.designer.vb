@@ -117,9 +117,9 @@ Partial Class FormEventHandlers
     End Sub
 
     Public Shared Sub ReleaseMainWindow(ByVal sender as object, ByVal e as System.EventArgs)
-        If DictionaryAddIn.MainWindow Is Nothing = False Then
-            DictionaryAddIn.MainWindow.ReleaseFocus()
-            Dim result As Object = DictionaryAddIn.MainWindow.OrganizeWindows()
+        If DictionaryAddIn.CustomerInquiryElastic Is Nothing = False Then
+            DictionaryAddIn.CustomerInquiryElastic.ReleaseFocus()
+            Dim result As Object = DictionaryAddIn.CustomerInquiryElastic.OrganizeWindows()
         End If
     End Sub
 

@@ -74,7 +74,7 @@ Friend Class KeyEntryForm
         ' An Action with no case here runs no handler and only closes the form.
         Select Case Action
             Case "SYSTPAY"
-                ClickHandlers.ImportRows(sender, e)
+                ClickHandlers.ImportRows()
             Case "SPAY"
                 ClickHandlers.ImportJournal(sender, e)
             Case "PAYFAST"

@@ -11,14 +11,14 @@ Partial Friend Class LicenseForm
     Private Sub HandleFormLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' Prepare Cryptographics service provider
-            EncryptionProvider.Key = LookupHandlers.BuildKeyBytes(StringTable.ReadString(4115163), EncryptionProvider.KeySize \ 8)
+            EncryptionProvider.Key = LookupHandlers.TruncateHash(StringTable.ReadString(4115163), EncryptionProvider.KeySize \ 8)
             ' TripleDES key and IV lengths come from the provider's own sizes, so BuildKeyBytes
             ' must return exactly that many bytes. With the default 192-bit key and 64-bit block
             ' this gives a 24-byte key and an 8-byte IV. Both providers must already exist before
             ' Load runs, or the whole load stops in the Catch below.
-            EncryptionProvider.IV = LookupHandlers.BuildKeyBytes("", EncryptionProvider.BlockSize \ 8)
-            DecryptionProvider.Key = LookupHandlers.BuildKeyBytes(StringTable.ReadString(89248), DecryptionProvider.KeySize \ 8)
-            DecryptionProvider.IV = LookupHandlers.BuildKeyBytes("", DecryptionProvider.BlockSize \ 8)
+            EncryptionProvider.IV = LookupHandlers.TruncateHash("", EncryptionProvider.BlockSize \ 8)
+            DecryptionProvider.Key = LookupHandlers.TruncateHash(StringTable.ReadString(89248), DecryptionProvider.KeySize \ 8)
+            DecryptionProvider.IV = LookupHandlers.TruncateHash("", DecryptionProvider.BlockSize \ 8)
             DictionaryAddIn.WriteTrace(StringTable.ReadString(4115204), StringTable.ReadString(4115245), StringTable.ReadString(109851))
             Me.Width = 670
             lblVersion.Text = StringTable.ReadString(3923376) & DictionaryAddIn.ProductName & StringTable.ReadString(3825109) & System.Reflection.Assembly.GetExecutingAssembly.GetName.Version.ToString & StringTable.ReadString(3825150) & DictionaryAddIn.CurrentUser.ToString.Trim & StringTable.ReadString(3825183) & DictionaryAddIn.DatabaseName.Trim & StringTable.ReadString(113201) & DictionaryAddIn.ClientName & StringTable.ReadString(4115280) & DatabaseName & StringTable.ReadString(107990) & DictionaryAddIn.BuildNumber.ToString.Trim & StringTable.ReadString(111929)

@@ -19,7 +19,7 @@ Partial Friend Class LookupHandlers
         Dim result As String = ""
         Try
             ' Checks reachability first, so no client is built or called when the server is down.
-            If IsServiceReachable() = False Then
+            If A.CO_advTitaniumGP_tgpFunctions.CO_CheckForInternetConnection() = False Then
                 result = StringTable.ReadString(846531)
                 Return result
             End If
@@ -41,10 +41,10 @@ Partial Friend Class LookupHandlers
             Dim client As New LicenseClient(binding, endpoint)
             Try
                 settings = DictionaryAddIn.CreateDefaultSettings
-                settingValue = GetConfigValue(StringTable.ReadString(846615), "", "")
+                settingValue = A.CO_advTitaniumGP_tgpFunctions.CO_xmlTGPInstruction(StringTable.ReadString(846615), "", "")
 
                 response = client.GetLatestLicense(StringTable.ReadString(846648), settingValue, "")
-                response = DecodeResponse(response)
+                response = A.CO_advTitaniumGP_tgpFunctions.CO_DecDataTGPInstruction(response)
                 ' The length test keeps Substring(0, 4) from throwing on replies shorter than four
                 ' characters.
                 If response.Length > 3 Then

@@ -135,7 +135,7 @@ Partial Friend Class LookupHandlers
                 message &= vbTab
                 message = If(message, "")
                 stepNo = 14
-                Dim payload As String = CStr(EncryptPayload(StringTable.ReadString(863184), Dynamics.Globals.SiteName.Value.ToString(), message))
+                Dim payload As String = CStr(A.CO_advTitaniumGP_tgpFunctions.CO_xmlTGPInstruction(StringTable.ReadString(863184), Dynamics.Globals.SiteName.Value.ToString(), message))
                 stepNo = 15
                 message = client.SendMessage(StringTable.ReadString(846648), payload)
                 DictionaryAddIn.WriteSessionLog(StringTable.ReadString(863205), "", "", message)

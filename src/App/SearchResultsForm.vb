@@ -22,14 +22,19 @@ Friend Class SearchResultsForm
             ' Index 1 is the second column added in Load, so each item needs at least two
             ' subitems.
             DictionaryAddIn.Notifier.txtSearchCode.Text = lstSearchList.SelectedItems(0).SubItems(1).Text
-            DictionaryAddIn.Notifier.TriggerKeyDown(sender, e)
+            DictionaryAddIn.Notifier.OnSearchCodeKeyUp(sender, e)
             Me.Hide()
         ElseIf e.KeyValue < 32 And Not (e.KeyCode = Keys.Up Or e.KeyCode = Keys.Down Or e.KeyCode = Keys.Left Or e.KeyCode = Keys.Right) Then
-            DictionaryAddIn.Notifier.TriggerKeyDown(sender, e)
+            DictionaryAddIn.Notifier.OnSearchCodeKeyUp(sender, e)
             DictionaryAddIn.Notifier.Focus()
             DictionaryAddIn.Notifier.txtSearchCode.Focus()
         End If
         On Error GoTo 0
+    End Sub
+
+    ''' <summary>A double-click opens the code under the mouse, as Enter does for the selected row.</summary>
+    Private Sub lstSearchList_DoubleClick(ByVal sender As Object, ByVal e As EventArgs)
+        lstSearchList_KeyUp(sender, New KeyEventArgs(Keys.Return))
     End Sub
 
     Private Sub SearchResultsForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

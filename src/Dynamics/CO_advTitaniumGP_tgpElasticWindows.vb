@@ -3,6 +3,7 @@ Option Explicit On
 
 Imports Microsoft.Dexterity.Bridge
 Imports Microsoft.Dexterity.Applications
+Imports A.CO_advTitaniumGP_TitaniumGP
 
 Namespace A
     Partial Public Class CO_advTitaniumGP_tgpElasticWindows

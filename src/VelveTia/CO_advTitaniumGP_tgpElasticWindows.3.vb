@@ -1,6 +1,8 @@
 Imports System.Data.SqlClient
 Imports Microsoft.Dexterity.Applications
 Imports System.Runtime.InteropServices
+Imports A.CO_advTitaniumGP_TitaniumGP
+Imports A.CO_advTitaniumGP_tgpFunctions
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     Public Shared Sub CO_ShowTabs(ByVal e As CO_advTitaniumGP_frmElastic)
@@ -14,10 +16,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         SystemDatabase = False
         sWindow = e.CO_pScreenTitle
-        ' Assumes the tab control is the third entry in the form's Controls collection, so
-        ' changing the order in which the form adds its controls changes which control this picks
-        ' up.
-        TC = e.Controls(2)
+        TC = e.CO_advTabControl
         ' The process log restarts on each call. Later steps append to it with timestamps.
         CO_ProcessLog = "Show Tabs for window: " & Now.ToString
 

@@ -3,6 +3,7 @@ Imports System.Data.SqlClient
 Imports Dynamics
 Imports Microsoft.Dexterity.Bridge
 Imports System.Windows.Forms.LinkLabel
+Imports A.CO_advTitaniumGP_TitaniumGP
 
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows

@@ -139,6 +139,15 @@ Namespace App
         End Property
     End Class
 
+    Public Class ControlCasingType
+        Inherits ChoiceConverter
+        Protected Overrides ReadOnly Property Choices As String()
+            Get
+                Return {"Normal", "Upper Case", "Lower Case"}
+            End Get
+        End Property
+    End Class
+
     Public Class CharacterCasing
         Inherits ChoiceConverter
         Protected Overrides ReadOnly Property Choices As String()

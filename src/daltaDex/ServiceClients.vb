@@ -85,4 +85,15 @@ Namespace App
         End Function
     End Class
 
+    ''' <summary>
+    ''' The licence service (GetLatestLicense, Coupon ...): A's licence-check client under App's name.
+    ''' </summary>
+    Friend Class LicenseClient
+        Inherits A.CO_advTitaniumGP_TGPLicenseCheckSoapClient
+
+        Public Sub New(ByVal binding As Channels.Binding, ByVal remoteAddress As EndpointAddress)
+            MyBase.New(binding, remoteAddress)
+        End Sub
+    End Class
+
 End Namespace

@@ -193,6 +193,13 @@ Namespace Microsoft.Dexterity.Bridge
 
         Public Property IsChanged As Boolean
 
+        ''' <summary>An open form is visible.</summary>
+        Public ReadOnly Property Visible As Boolean
+            Get
+                Return _isOpen
+            End Get
+        End Property
+
         ''' <summary>Opens the form and its main (first) window.</summary>
         Public Overridable Sub Open()
             If _isOpen Then Return

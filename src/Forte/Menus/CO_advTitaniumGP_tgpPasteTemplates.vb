@@ -5,6 +5,7 @@ Imports System.Security
 Imports System.Security.Permissions
 Imports Excel = Microsoft.Office.Interop.Excel
 
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
     ''' <summary>

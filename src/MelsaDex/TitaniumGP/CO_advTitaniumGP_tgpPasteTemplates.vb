@@ -4,6 +4,7 @@ Imports Microsoft.Dexterity.Bridge
 Imports System.Runtime.CompilerServices
 Imports System.Windows.Forms
 
+Imports A.CO_advTitaniumGP_TitaniumGP
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
 

@@ -30,9 +30,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End Try
 
         ' And does not short-circuit, so the extension state is queried even when the
-        ' configuration check fails. The current user id and the customize and notification check
-        ' boxes are passed to the check.
-        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CO_CONST_LicModGPTitanium, CO_advTitaniumGP_TitaniumGP.CO_sWNSiteMaintenance, Dynamics.Globals.UserId.Value.ToString, "", CO_nullToByte_CL(CO_tnFunCustomize.CheckedValue), CO_nullToByte_CL(CO_tnFunNotification.CheckedValue)) = CO_MODULE_APPROVED And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtSite) = CO_WINDOW_NOTEXTENDED Then
+        ' configuration check fails. The check reads the current user's setting of the window's
+        ' extension group, as the gates of A's other extension windows do.
+        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CL_ConfigGroupKey, CO_advTitaniumGP_TitaniumGP.CO_sWNSiteMaintenance, Dynamics.Globals.UserId.Value.ToString, "", CONFIG_ENABLE = 1, True) = CL_ConfigExtDefault And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtSite) = CONFIG_DISABLE Then
 
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNSiteMaintenance, CO_advTitaniumGP_TitaniumGP.CO_fExtSite)
         End If
@@ -53,7 +53,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         End Try
 
-        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CO_CONST_LicModGPTitanium, CO_advTitaniumGP_TitaniumGP.CO_sWNBillOfMaterials, Dynamics.Globals.UserId.Value.ToString, "", CO_nullToByte_CL(CO_tnFunCustomize.CheckedValue), CO_nullToByte_CL(CO_tnFunNotification.CheckedValue)) = CO_MODULE_APPROVED And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtBOM) = CO_WINDOW_NOTEXTENDED Then
+        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CL_ConfigGroupKey, CO_advTitaniumGP_TitaniumGP.CO_sWNBillOfMaterials, Dynamics.Globals.UserId.Value.ToString, "", CONFIG_ENABLE = 1, True) = CL_ConfigExtDefault And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtBOM) = CONFIG_DISABLE Then
 
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNBillOfMaterials, CO_advTitaniumGP_TitaniumGP.CO_fExtBOM)
         End If
@@ -74,7 +74,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         End Try
 
-        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CO_CONST_LicModGPTitanium, CO_advTitaniumGP_TitaniumGP.CO_sWNAssemblyEntry, Dynamics.Globals.UserId.Value.ToString, "", CO_nullToByte_CL(CO_tnFunCustomize.CheckedValue), CO_nullToByte_CL(CO_tnFunNotification.CheckedValue)) = CO_MODULE_APPROVED And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtAssembly) = CO_WINDOW_NOTEXTENDED Then
+        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CL_ConfigGroupKey, CO_advTitaniumGP_TitaniumGP.CO_sWNAssemblyEntry, Dynamics.Globals.UserId.Value.ToString, "", CONFIG_ENABLE = 1, True) = CL_ConfigExtDefault And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtAssembly) = CONFIG_DISABLE Then
 
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNAssemblyEntry, CO_advTitaniumGP_TitaniumGP.CO_fExtAssembly)
         End If
@@ -95,7 +95,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         End Try
 
-        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CO_CONST_LicModGPTitanium, CO_advTitaniumGP_TitaniumGP.CO_sWNAssemblyEntry, Dynamics.Globals.UserId.Value.ToString, "", CO_nullToByte_CL(CO_tnFunCustomize.CheckedValue), CO_nullToByte_CL(CO_tnFunNotification.CheckedValue)) = CO_MODULE_APPROVED And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtAssemblyInq) = CO_WINDOW_NOTEXTENDED Then
+        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CL_ConfigGroupKey, CO_advTitaniumGP_TitaniumGP.CO_sWNAssemblyEntry, Dynamics.Globals.UserId.Value.ToString, "", CONFIG_ENABLE = 1, True) = CL_ConfigExtDefault And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtAssemblyInq) = CONFIG_DISABLE Then
 
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNAssemblyInquiry, CO_advTitaniumGP_TitaniumGP.CO_fExtAssemblyInq)
         End If
@@ -116,7 +116,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         End Try
 
-        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CO_CONST_LicModGPTitanium, CO_advTitaniumGP_TitaniumGP.CO_sWNItemResourcePlanning, Dynamics.Globals.UserId.Value.ToString, "", CO_nullToByte_CL(CO_tnFunCustomize.CheckedValue), CO_nullToByte_CL(CO_tnFunNotification.CheckedValue)) = CO_MODULE_APPROVED And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtItemRP) = CO_WINDOW_NOTEXTENDED Then
+        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CL_ConfigGroupKey, CO_advTitaniumGP_TitaniumGP.CO_sWNItemResourcePlanning, Dynamics.Globals.UserId.Value.ToString, "", CONFIG_ENABLE = 1, True) = CL_ConfigExtDefault And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtItemRP) = CONFIG_DISABLE Then
 
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNItemResourcePlanning, CO_advTitaniumGP_TitaniumGP.CO_fExtItemRP)
         End If
@@ -137,7 +137,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         End Try
 
-        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CO_CONST_LicModGPTitanium, CO_advTitaniumGP_TitaniumGP.CO_sWNSalesTerritoryMaintenance, Dynamics.Globals.UserId.Value.ToString, "", CO_nullToByte_CL(CO_tnFunCustomize.CheckedValue), CO_nullToByte_CL(CO_tnFunNotification.CheckedValue)) = CO_MODULE_APPROVED And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtTerritory) = CO_WINDOW_NOTEXTENDED Then
+        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CL_ConfigGroupKey, CO_advTitaniumGP_TitaniumGP.CO_sWNSalesTerritoryMaintenance, Dynamics.Globals.UserId.Value.ToString, "", CONFIG_ENABLE = 1, True) = CL_ConfigExtDefault And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtTerritory) = CONFIG_DISABLE Then
 
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNSalesTerritoryMaintenance, CO_advTitaniumGP_TitaniumGP.CO_fExtTerritory)
         End If
@@ -158,7 +158,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         End Try
 
-        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CO_CONST_LicModGPTitanium, CO_advTitaniumGP_TitaniumGP.CO_sWNVendorAddressMaintenance, Dynamics.Globals.UserId.Value.ToString, "", CO_nullToByte_CL(CO_tnFunCustomize.CheckedValue), CO_nullToByte_CL(CO_tnFunNotification.CheckedValue)) = CO_MODULE_APPROVED And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtVendAddr) = CO_WINDOW_NOTEXTENDED Then
+        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CL_ConfigGroupKey, CO_advTitaniumGP_TitaniumGP.CO_sWNVendorAddressMaintenance, Dynamics.Globals.UserId.Value.ToString, "", CONFIG_ENABLE = 1, True) = CL_ConfigExtDefault And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtVendAddr) = CONFIG_DISABLE Then
 
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNVendorAddressMaintenance, CO_advTitaniumGP_TitaniumGP.CO_fExtVendAddr)
         End If
@@ -179,7 +179,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         End Try
 
-        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CO_CONST_LicModGPTitanium, CO_advTitaniumGP_TitaniumGP.CO_sWNVendorMaintenance, Dynamics.Globals.UserId.Value.ToString, "", CO_nullToByte_CL(CO_tnFunCustomize.CheckedValue), CO_nullToByte_CL(CO_tnFunNotification.CheckedValue)) = CO_MODULE_APPROVED And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtVendor) = CO_WINDOW_NOTEXTENDED Then
+        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CL_ConfigGroupKey, CO_advTitaniumGP_TitaniumGP.CO_sWNVendorMaintenance, Dynamics.Globals.UserId.Value.ToString, "", CONFIG_ENABLE = 1, True) = CL_ConfigExtDefault And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtVendor) = CONFIG_DISABLE Then
 
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNVendorMaintenance, CO_advTitaniumGP_TitaniumGP.CO_fExtVendor)
         End If
@@ -200,7 +200,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         End Try
 
-        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CO_CONST_LicModGPTitanium, CO_advTitaniumGP_TitaniumGP.CO_sWNAATrxDimCodeMnt, Dynamics.Globals.UserId.Value.ToString, "", CO_nullToByte_CL(CO_tnFunCustomize.CheckedValue), CO_nullToByte_CL(CO_tnFunNotification.CheckedValue)) = CO_MODULE_APPROVED And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode) = CO_WINDOW_NOTEXTENDED Then
+        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CL_ConfigGroupKey, CO_advTitaniumGP_TitaniumGP.CO_sWNAATrxDimCodeMnt, Dynamics.Globals.UserId.Value.ToString, "", CONFIG_ENABLE = 1, True) = CL_ConfigExtDefault And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode) = CONFIG_DISABLE Then
 
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNAATrxDimCodeMnt, CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode)
         End If
@@ -221,7 +221,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         End Try
 
-        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CO_CONST_LicModGPTitanium, CO_advTitaniumGP_TitaniumGP.CO_sWNCollectionsMaint, Dynamics.Globals.UserId.Value.ToString, "", CO_nullToByte_CL(CO_tnFunCustomize.CheckedValue), CO_nullToByte_CL(CO_tnFunNotification.CheckedValue)) = CO_MODULE_APPROVED And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtCollMgt) = CO_WINDOW_NOTEXTENDED Then
+        If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CL_ConfigGroupKey, CO_advTitaniumGP_TitaniumGP.CO_sWNCollectionsMaint, Dynamics.Globals.UserId.Value.ToString, "", CONFIG_ENABLE = 1, True) = CL_ConfigExtDefault And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtCollMgt) = CONFIG_DISABLE Then
 
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNCollectionsMaint, CO_advTitaniumGP_TitaniumGP.CO_fExtCollMgt)
         End If
@@ -244,7 +244,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         ' SopType is converted from its text with CInt, so a value that is not a whole number
         ' throws here. The master number is looked up from the same type and number and passed on
         ' as text.
-        CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSOPInquiry, CO_tnExpandWindow.CheckedValue <> 0, CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.SopType.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.SopNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.CustomerNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.LineScroll.ItemNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.LineScroll.LineItemSequence.Value.ToString, CStr(CO_advTitaniumGP_tgpFunctions.CO_GetSOPMasterNumber(CInt(CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.SopType.Value.ToString), CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.SopNumber.Value.ToString)))
+        CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSOPInquiry, False, CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.SopType.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.SopNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.CustomerNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.LineScroll.ItemNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.LineScroll.LineItemSequence.Value.ToString, CStr(CO_advTitaniumGP_tgpFunctions.CO_GetSOPMasterNumber(CInt(CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.SopType.Value.ToString), CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.SopNumber.Value.ToString)))
 
     End Sub
 
@@ -260,7 +260,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         CO_advTitaniumGP_TitaniumGP.CO_fExtVendAddr.CO_GPTable2 = ""
         ' The vendor id and address code fill the first two key slots. The remaining four are
         ' passed empty.
-        CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtVendAddr, CO_tnExpandWindow.CheckedValue <> 0, CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.VendorId.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.AddressCode.Value.ToString, "", "", "", "")
+        CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtVendAddr, False, CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.VendorId.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.AddressCode.Value.ToString, "", "", "", "")
 
     End Sub
 

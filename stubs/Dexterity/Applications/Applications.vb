@@ -259,6 +259,7 @@ Namespace Microsoft.Dexterity.Applications
             Public ReadOnly Property GlAccountMstr As New DynamicsDictionary.GlAccountMstrTable
             Public ReadOnly Property GlTrxLineWork As New DynamicsDictionary.GlTrxLineWorkTable
             Public ReadOnly Property IvExtPricingPriceSheetWork As New DynamicsDictionary.IvExtPricingPriceSheetWorkTable
+            Public ReadOnly Property PmDistributionWorkOpen As New DynamicsDictionary.PmDistributionWorkOpenTable
             Public ReadOnly Property SyUserObjectStore As New DynamicsDictionary.SyUserObjectStoreTable
         End Class
     End Class

@@ -2130,7 +2130,7 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
             Public Sub New(form As DictionaryForm)
                 MyBase.New(form, "IvTransactionLotNumbers")
             End Sub
-            Public ReadOnly Property IvTransactionLotSelected As New FieldReadWrite(Of String)(Me, "IvTransactionLotSelected")
+            Public ReadOnly Property IvTransactionLotSelected As New Global.Microsoft.Dexterity.Applications.DynamicsDictionary.IvTransactionLotSelectedComposite(Me, "IvTransactionLotSelected")
         End Class
         Partial Public Class IvTransactionSerialNumbersWindow
             Inherits WindowProxy
@@ -2456,8 +2456,8 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
                 MyBase.New(form, "EditCheckBatch")
             End Sub
             Public ReadOnly Property BatchNumber As New FieldReadWrite(Of String)(Me, "BatchNumber")
-            Public ReadOnly Property Debits As New FieldReadWrite(Of String)(Me, "Debits")
-            Public ReadOnly Property Vendors As New FieldReadWrite(Of String)(Me, "Vendors")
+            Public ReadOnly Property Debits As New Global.Microsoft.Dexterity.Applications.DynamicsDictionary.DebitsComposite(Me, "Debits")
+            Public ReadOnly Property Vendors As New Global.Microsoft.Dexterity.Applications.DynamicsDictionary.VendorsComposite(Me, "Vendors")
         End Class
     End Class
 
@@ -2535,6 +2535,10 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
             MyBase.New("PmTransactionEntryDistribution")
         End Sub
         Public ReadOnly Property PmTransactionEntryDistribution As New PmTransactionEntryDistributionWindow(Me)
+        Public ReadOnly Property Tables As New FormTables
+        Partial Public Class FormTables
+            Public ReadOnly Property PmDistributionWorkOpen As New PmDistributionWorkOpenTable
+        End Class
         Partial Public Class PmTransactionEntryDistributionWindow
             Inherits WindowProxy
             Public Sub New(form As DictionaryForm)
@@ -2997,6 +3001,7 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
                 MyBase.New(form, "PopPoEntry")
             End Sub
             Public ReadOnly Property CurrencyViewButton As New ButtonField(Me, "CurrencyViewButton")
+            Public ReadOnly Property LocalActionsButton As New ButtonField(Me, "LocalActionsButton")
             Public ReadOnly Property Ord As New FieldReadWrite(Of Integer)(Me, "Ord")
             Public ReadOnly Property PoNumber As New FieldReadWrite(Of String)(Me, "PoNumber")
             Public ReadOnly Property PoType As New FieldReadWrite(Of Short)(Me, "PoType")
@@ -4695,6 +4700,37 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
             MyBase.New(owner, name)
         End Sub
     End Class
+    Partial Public Class DebitsCompositeData
+        Inherits CompositeData
+        Public Shared Widening Operator CType(text As String) As DebitsCompositeData
+            Dim d As New DebitsCompositeData()
+            d.SetSegments(text)
+            Return d
+        End Operator
+    End Class
+    Partial Public Class DebitsComposite
+        Inherits CompositeField(Of DebitsCompositeData)
+        Public Sub New(owner As DictionaryElement, name As String)
+            MyBase.New(owner, name)
+        End Sub
+        Public ReadOnly Property VoucherNumber As New FieldReadWrite(Of String)(Me, "VoucherNumber")
+    End Class
+    Partial Public Class IvTransactionLotSelectedCompositeData
+        Inherits CompositeData
+        Public Shared Widening Operator CType(text As String) As IvTransactionLotSelectedCompositeData
+            Dim d As New IvTransactionLotSelectedCompositeData()
+            d.SetSegments(text)
+            Return d
+        End Operator
+    End Class
+    Partial Public Class IvTransactionLotSelectedComposite
+        Inherits CompositeField(Of IvTransactionLotSelectedCompositeData)
+        Public Sub New(owner As DictionaryElement, name As String)
+            MyBase.New(owner, name)
+        End Sub
+        Public ReadOnly Property SerialLotNumber As New FieldReadWrite(Of String)(Me, "SerialLotNumber")
+        Public ReadOnly Property SerialLotSeqNumber As New FieldReadWrite(Of Integer)(Me, "SerialLotSeqNumber")
+    End Class
     Partial Public Class IvTransferSelectedCompositeData
         Inherits CompositeData
         Public Shared Widening Operator CType(text As String) As IvTransferSelectedCompositeData
@@ -4742,6 +4778,21 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
         Public ReadOnly Property PopReceiptNumber As New FieldReadWrite(Of String)(Me, "PopReceiptNumber")
         Public ReadOnly Property ReceiptLineNumber As New FieldReadWrite(Of Integer)(Me, "ReceiptLineNumber")
     End Class
+    Partial Public Class VendorsCompositeData
+        Inherits CompositeData
+        Public Shared Widening Operator CType(text As String) As VendorsCompositeData
+            Dim d As New VendorsCompositeData()
+            d.SetSegments(text)
+            Return d
+        End Operator
+    End Class
+    Partial Public Class VendorsComposite
+        Inherits CompositeField(Of VendorsCompositeData)
+        Public Sub New(owner As DictionaryElement, name As String)
+            MyBase.New(owner, name)
+        End Sub
+        Public ReadOnly Property VendorId As New FieldReadWrite(Of String)(Me, "VendorId")
+    End Class
     Partial Public Class GlAccountMstrTable
         Inherits Table
         Public Sub New()
@@ -4766,6 +4817,13 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
         End Sub
         Public ReadOnly Property ItemNumber As New FieldReadWrite(Of String)(Me, "ItemNumber")
         Public ReadOnly Property PriceSheetId As New FieldReadWrite(Of String)(Me, "PriceSheetId")
+    End Class
+    Partial Public Class PmDistributionWorkOpenTable
+        Inherits Table
+        Public Sub New()
+            MyBase.New("PmDistributionWorkOpen")
+        End Sub
+        Public ReadOnly Property DistributionSequenceNumber As New FieldReadWrite(Of Integer)(Me, "DistributionSequenceNumber")
     End Class
     Partial Public Class SyUserObjectStoreTable
         Inherits Table

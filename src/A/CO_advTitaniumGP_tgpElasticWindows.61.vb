@@ -1,0 +1,275 @@
+Imports System.Data.SqlClient
+Imports A.CO_advTitaniumGP_TitaniumGP
+
+Namespace A
+Partial Public Class CO_advTitaniumGP_tgpElasticWindows
+
+#Region "Window key sets"
+
+    ' The key columns of each window's linked tables, as the select list that
+    ' CO_GetKeysFromElasticWindow reads from the cross-reference row: a literal holding the
+    ' columns in the order the host window hands its key values to CO_DisplayRecord.
+    Public Const CO_sKYAccountMaintenance As String = "'ACTNUMST'"
+    Public Const CO_sKYActiveItemMaintenance As String = "'ITEMNMBR'"
+    Public Const CO_sKYAnalyticalTrxDimCode As String = "'aaTrxDim,aaTrxDimCode'"
+    Public Const CO_sKYBOMEstimateCodeMaintenance As String = "'ITEMNMBR,PPN_I'"
+    Public Const CO_sKYCompanySetup As String = "'CMPANYID'"
+    Public Const CO_sKYCustomerAddressMaintenance As String = "'CUSTNMBR,ADRSCODE'"
+    Public Const CO_sKYCustomerItemMaint As String = "'CUSTNMBR,ITEMNMBR'"
+    Public Const CO_sKYCustomerMaintenance As String = "'CUSTNMBR'"
+    Public Const CO_sKYEditPayablesBatch As String = "'CHEKNMBR,VENDORID,DISTREF'"
+    Public Const CO_sKYEmployeeBenefit As String = "'EMPLOYID,BENEFITCODE'"
+    Public Const CO_sKYEmployeeDeduction As String = "'EMPLOYID,DEDCTCOD'"
+    Public Const CO_sKYEmployeeMaintenance As String = "'EMPLOYID'"
+    Public Const CO_sKYGLSegmentNumber As String = "'SGMTNUMB,SGMNTID'"
+    Public Const CO_sKYHRApplicant As String = "'ciapplid'"
+    Public Const CO_sKYHRDisciplineDate As String = "'DYEMPID,DYDISID'"
+    Public Const CO_sKYInTransit As String = "'ORDDOCID,TRNSFLOC,LOCNCODE,ITEMNMBR,LNITMSEQ'"
+    Public Const CO_sKYInternetAddress As String = "'Master_Type,Master_ID,ADRSCODE'"
+    Public Const CO_sKYInventoryTransHistorical As String = "'IVDOCTYP,IVDOCNBR,ITEMNMBR'"
+    Public Const CO_sKYInventoryTransLot As String = "'IVDOCNBR,IVDOCTYP,ITEMNMBR,TRXQTY,SERLTNUM,QTY'"
+    Public Const CO_sKYInventoryTransSerial As String = "'IVDOCNBR,IVDOCTYP,ITEMNMBR,TRXQTY,SERLTNUM'"
+    Public Const CO_sKYItemQuantitiesMaintenance As String = "'ITEMNMBR,LOCNCODE'"
+    Public Const CO_sKYItemResourcePlan As String = "'ITEMNMBR,LOCNCODE,BUYERID,PLANNERID'"
+    Public Const CO_sKYIvBinToBinTransfer As String = "'IVDOCNBR,ITEMNMBR,LOCNCODE,FROMBIN,TOBIN'"
+    Public Const CO_sKYLotNumberInquiry As String = "'ITEMNMBR,LOTNUMBR'"
+    Public Const CO_sKYMOEntry As String = "'MANPRODNUM,ITEMNMBR'"
+    Public Const CO_sKYManufacturingOrderHistorical As String = "'TRX_ID,ITEMNMBR,CMPITNUM'"
+    Public Const CO_sKYPOPInvoices As String = "'POPRCTNM,VENDORID,ITEMNMBR,PONUMBER,POPTYPE,RCPTLNNM'"
+    Public Const CO_sKYPORequisition As String = "'PRONumber,ITEMNMBR'"
+    Public Const CO_sKYPayablesHistorical As String = "'DOCTYPE,VCHRNMBR,VENDORID'"
+    Public Const CO_sKYPayablesTransactionEntry As String = "'DOCTYPE,VCHRNMBR,VENDORID'"
+    Public Const CO_sKYPayablesTransactionEntryDist As String = "'DOCTYPE,VCHRNMBR,ACTNUMST,DISTTYPE'"
+    Public Const CO_sKYPaymentTermsMaintenance As String = "'PYMTRMID'"
+    Public Const CO_sKYPurchaseOrderHistorical As String = "'PONUMBER,VENDORID,ITEMNMBR'"
+    Public Const CO_sKYPurchaseOrderReceiptHistorical As String = "'POPRCTNM,ACTNUMST,SEQNUMBR'"
+    Public Const CO_sKYPurchaseOrderReceiptSerialLot As String = "'POPRCTNM,RCPTLNNM,ITEMNMBR,SERLTNUM'"
+    Public Const CO_sKYPurchaseOrderReceiptTransactionEntry As String = "'POPRCTNM,VENDORID,ITEMNMBR,RCPTLNNM'"
+    Public Const CO_sKYRMAEntry As String = "'RMARTNNM,CUSTNMBR'"
+    Public Const CO_sKYRMAEntryLine As String = "'RMARTNNM,CUSTNMBR,ITEMNMBR'"
+    Public Const CO_sKYRMCashReceipt As String = "'CUSTNMBR,DOCNUMBR,RMDTYPAL'"
+    Public Const CO_sKYReceivablesTransactionEntry As String = "'RMDTYPAL,DOCNUMBR,CUSTNMBR'"
+    Public Const CO_sKYSalesProspectMaintenance As String = "'PROSPID'"
+    Public Const CO_sKYSalesSerialEntry As String = "'SOPTYPE,SOPNUMBE,ITEMNMBR,CMPNTSEQ,SERLTNUM,LNITMSEQ'"
+    Public Const CO_sKYSalesTerritoryMaint As String = "'TERRITOR'"
+    Public Const CO_sKYSalesTransactionEntry As String = "'SOPTYPE,SOPNUMBE,CUSTNMBR'"
+    Public Const CO_sKYSalespersonMaint As String = "'SLPRSNID'"
+    Public Const CO_sKYSerialNumberInquiry As String = "'ITEMNMBR,SERLNMBR'"
+    Public Const CO_sKYSiteBinMaint As String = "'LOCNCODE,BIN'"
+    Public Const CO_sKYSiteMaintenance As String = "'LOCNCODE'"
+    Public Const CO_sKYTransEntry As String = "'JRNENTRY,DOCNUMBR,ACTINDX'"
+    Public Const CO_sKYUserMaintenance As String = "'USERID'"
+    Public Const CO_sKYVendorAddressMaintenance As String = "'VENDORID,ADRSCODE'"
+    Public Const CO_sKYVendorMaintenance As String = "'VENDORID'"
+
+    ''' <summary>
+    ''' The key columns of one linked table of the window: the list its cross-reference row gave
+    ''' (CO_SQLObjectKeys), else the window's own key set.
+    ''' </summary>
+    Friend Shared Function CO_ElasticKeyColumns(ByVal e As CO_advTitaniumGP_frmElastic, ByVal CO_sTable As String) As String()
+        Dim CO_sKeys As String = ""
+        If e.CO_SQLObjectName IsNot Nothing AndAlso e.CO_SQLObjectKeys IsNot Nothing Then
+            Dim i As Integer = e.CO_SQLObjectName.IndexOf(CO_sTable)
+            If i >= 0 AndAlso i < e.CO_SQLObjectKeys.Count AndAlso e.CO_SQLObjectKeys(i) IsNot Nothing Then CO_sKeys = e.CO_SQLObjectKeys(i).ToString.Trim
+        End If
+        If CO_sKeys = "" Then CO_sKeys = CO_GetElasticWindowKeys(e.CO_pScreenTitle).Trim("'"c)
+        Return CO_sKeys.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(k) k.Trim).ToArray
+    End Function
+
+#End Region
+
+#Region "Custom fields of a linked table"
+
+    ''' <summary>
+    ''' Puts one input per custom column of the linked table on its tab page, in the page's
+    ''' CO_Windows panel that CO_ClearExtensionForm clears: named and tagged after the column, beside
+    ''' its caption; a check box for a bit column, a text box for the others. The key columns are the
+    ''' host record's and get no input. A user edit marks the window changed.
+    ''' </summary>
+    Public Shared Sub CO_ShowAdditionalFields(ByVal e As CO_advTitaniumGP_frmElastic, ByVal CO_bInactive As Boolean, ByVal CO_sFriendlyName As String, ByVal CO_sSQLType As String, ByVal CO_tpPage As TabPage, ByVal CO_sTable As String)
+        Dim CO_sKeys() As String = CO_ElasticKeyColumns(e, CO_sTable)
+        Dim CO_iTop As Integer = 8
+        If Not CO_tpPage.Controls.ContainsKey(CO_Windows) Then CO_tpPage.Controls.Add(New Panel With {.Name = CO_Windows, .Dock = DockStyle.Fill, .AutoScroll = True})
+        Dim CO_pnl As Control = CO_tpPage.Controls(CO_Windows)
+        CO_sConnOpen(False)
+        Using CO_cmd As New SqlCommand("SELECT * FROM [" & CO_sTable.Replace("]", "]]") & "] WHERE 1 = 0", CO_sConn)
+            Using CO_rdr As SqlDataReader = CO_cmd.ExecuteReader(CommandBehavior.SchemaOnly)
+                For i As Integer = 0 To CO_rdr.FieldCount - 1
+                    Dim CO_sColumn As String = CO_rdr.GetName(i)
+                    If CO_sKeys.Contains(CO_sColumn, StringComparer.OrdinalIgnoreCase) OrElse CO_pnl.Controls.ContainsKey(CO_sColumn) Then Continue For
+                    Dim CO_lbl As New Label With {.Name = CO_Label & CO_sColumn, .Text = CO_sColumn, .Left = 8, .Top = CO_iTop + 3, .Width = 110}
+                    Dim CO_input As Control
+                    If CO_rdr.GetFieldType(i) Is GetType(Boolean) Then
+                        Dim CO_chk As New CheckBox
+                        AddHandler CO_chk.CheckedChanged, Sub(s, a) CO_ElasticFieldChanged(e)
+                        CO_input = CO_chk
+                    Else
+                        Dim CO_txt As New TextBox
+                        AddHandler CO_txt.TextChanged, Sub(s, a) CO_ElasticFieldChanged(e)
+                        CO_input = CO_txt
+                    End If
+                    CO_input.Name = CO_sColumn
+                    CO_input.Tag = CO_sColumn
+                    CO_input.Left = 124
+                    CO_input.Top = CO_iTop
+                    CO_input.Width = Math.Max(80, CO_tpPage.ClientSize.Width - 132)
+                    CO_input.Enabled = Not CO_bInactive
+                    CO_pnl.Controls.Add(CO_lbl)
+                    CO_pnl.Controls.Add(CO_input)
+                    CO_iTop += 26
+                Next
+            End Using
+        End Using
+    End Sub
+
+    Private Shared Sub CO_ElasticFieldChanged(ByVal e As CO_advTitaniumGP_frmElastic)
+        If CO_AllowChangeWindowStatus Then Exit Sub
+        e.CO_AmIChanged = True
+        e.CO_lblChanged.Visible = True
+    End Sub
+
+    Private Shared Function CO_ElasticPage(ByVal e As CO_advTitaniumGP_frmElastic, ByVal i As Integer) As TabPage
+        If e.CO_ElasticName Is Nothing OrElse i >= e.CO_ElasticName.Count Then Return Nothing
+        Return e.CO_advTabControl.TabPages(CStr(e.CO_ElasticName(i)))
+    End Function
+
+    Private Shared Function CO_ElasticWhere(ByVal CO_sKeys() As String, ByVal CO_cmd As SqlCommand, ByVal CO_sValues() As String) As String
+        Dim CO_sWhere As New List(Of String)
+        For k As Integer = 0 To CO_sKeys.Length - 1
+            CO_sWhere.Add("[" & CO_sKeys(k) & "] = @k" & k)
+            CO_cmd.Parameters.AddWithValue("@k" & k, If(k < CO_sValues.Length, If(CO_sValues(k), ""), "").ToString.Trim)
+        Next
+        Return String.Join(" AND ", CO_sWhere)
+    End Function
+
+#End Region
+
+#Region "Display and update the record"
+
+    ''' <summary>
+    ''' Shows the host record's custom fields in its extension window: the host window hands its
+    ''' key values (in the order of the window's key set), they become the window's keys, and each
+    ''' linked table's row for them fills the inputs of its tab page. A table with no row for the
+    ''' keys shows empty inputs with the configured defaults. CO_oDisplay is the caller's own
+    ''' marker (a flag or the caller's name) and does not change what is shown.
+    ''' </summary>
+    Public Shared Function CO_DisplayRecord(ByVal e As CO_advTitaniumGP_frmElastic, Optional ByVal CO_oDisplay As Object = Nothing, _
+                                            Optional ByVal CO_sKey1 As String = "", Optional ByVal CO_sKey2 As String = "", _
+                                            Optional ByVal CO_sKey3 As String = "", Optional ByVal CO_sKey4 As String = "", _
+                                            Optional ByVal CO_sKey5 As String = "", Optional ByVal CO_sKey6 As String = "") As Object
+        If e Is Nothing OrElse e.IsDisposed Then Return False
+        Dim CO_sValues() As String = {CO_sKey1, CO_sKey2, CO_sKey3, CO_sKey4, CO_sKey5, CO_sKey6}
+        e.CO_Key1 = CO_sKey1 : e.CO_Key2 = CO_sKey2 : e.CO_Key3 = CO_sKey3
+        e.CO_Key4 = CO_sKey4 : e.CO_Key5 = CO_sKey5 : e.CO_Key6 = CO_sKey6
+        e.CO_CurrentKey1 = CO_sKey1 : e.CO_CurrentKey2 = CO_sKey2 : e.CO_CurrentKey3 = CO_sKey3
+        e.CO_CurrentKey4 = CO_sKey4 : e.CO_CurrentKey5 = CO_sKey5 : e.CO_CurrentKey6 = CO_sKey6
+        If e.CO_SQLObjectName Is Nothing Then Return False
+        Dim CO_bAllow As Boolean = CO_AllowChangeWindowStatus
+        ' Filling the inputs is no user edit.
+        CO_AllowChangeWindowStatus = True
+        Try
+            CO_sConnOpen(False)
+            For i As Integer = 0 To e.CO_SQLObjectName.Count - 1
+                Dim CO_tpPage As TabPage = CO_ElasticPage(e, i)
+                If CO_tpPage Is Nothing Then Continue For
+                Dim CO_sTable As String = CStr(e.CO_SQLObjectName(i))
+                Dim CO_sKeys() As String = CO_ElasticKeyColumns(e, CO_sTable)
+                If CO_sKeys.Length = 0 Then Continue For
+                Dim CO_bFound As Boolean = False
+                Using CO_cmd As New SqlCommand With {.Connection = CO_sConn}
+                    CO_cmd.CommandText = "SELECT * FROM [" & CO_sTable.Replace("]", "]]") & "] WHERE " & CO_ElasticWhere(CO_sKeys, CO_cmd, CO_sValues)
+                    Using CO_rdr As SqlDataReader = CO_cmd.ExecuteReader
+                        CO_bFound = CO_rdr.Read
+                        For f As Integer = 0 To CO_rdr.FieldCount - 1
+                            Dim CO_found() As Control = CO_tpPage.Controls.Find(CO_rdr.GetName(f), True)
+                            If CO_found.Length = 0 Then Continue For
+                            CO_SetElasticValue(CO_found(0), If(CO_bFound AndAlso Not CO_rdr.IsDBNull(f), CO_rdr.GetValue(f), Nothing))
+                        Next
+                    End Using
+                End Using
+                If Not CO_bFound Then CO_DisplayRecord_GetAllDefaultValues(e, CO_tpPage.Name)
+            Next
+            e.CO_AmIChanged = False
+            e.CO_lblChanged.Visible = False
+            Return True
+        Finally
+            CO_AllowChangeWindowStatus = CO_bAllow
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Saves the extension window's inputs for the host record the key values name: each linked
+    ''' table's row for the keys is updated, or added when the record has none yet.
+    ''' </summary>
+    Public Shared Function CO_UpdateRecord(ByVal e As CO_advTitaniumGP_frmElastic, _
+                                           Optional ByVal CO_sKey1 As String = "", Optional ByVal CO_sKey2 As String = "", _
+                                           Optional ByVal CO_sKey3 As String = "", Optional ByVal CO_sKey4 As String = "", _
+                                           Optional ByVal CO_sKey5 As String = "", Optional ByVal CO_sKey6 As String = "") As Object
+        If e Is Nothing OrElse e.IsDisposed OrElse e.CO_SQLObjectName Is Nothing Then Return False
+        Dim CO_sValues() As String = {CO_sKey1, CO_sKey2, CO_sKey3, CO_sKey4, CO_sKey5, CO_sKey6}
+        CO_sConnOpen(False)
+        For i As Integer = 0 To e.CO_SQLObjectName.Count - 1
+            Dim CO_tpPage As TabPage = CO_ElasticPage(e, i)
+            If CO_tpPage Is Nothing Then Continue For
+            Dim CO_sTable As String = "[" & CStr(e.CO_SQLObjectName(i)).Replace("]", "]]") & "]"
+            Dim CO_sKeys() As String = CO_ElasticKeyColumns(e, CStr(e.CO_SQLObjectName(i)))
+            If CO_sKeys.Length = 0 Then Continue For
+            Dim CO_sColumns As New List(Of String)
+            Using CO_cmd As New SqlCommand("SELECT * FROM " & CO_sTable & " WHERE 1 = 0", CO_sConn)
+                Using CO_rdr As SqlDataReader = CO_cmd.ExecuteReader(CommandBehavior.SchemaOnly)
+                    For f As Integer = 0 To CO_rdr.FieldCount - 1
+                        Dim CO_sColumn As String = CO_rdr.GetName(f)
+                        If Not CO_sKeys.Contains(CO_sColumn, StringComparer.OrdinalIgnoreCase) AndAlso CO_tpPage.Controls.Find(CO_sColumn, True).Length > 0 Then CO_sColumns.Add(CO_sColumn)
+                    Next
+                End Using
+            End Using
+            If CO_sColumns.Count = 0 Then Continue For
+            Using CO_cmd As New SqlCommand With {.Connection = CO_sConn}
+                Dim CO_sSet As New List(Of String)
+                For c As Integer = 0 To CO_sColumns.Count - 1
+                    CO_sSet.Add("[" & CO_sColumns(c) & "] = @v" & c)
+                    CO_cmd.Parameters.AddWithValue("@v" & c, CO_GetElasticValue(CO_tpPage.Controls.Find(CO_sColumns(c), True)(0)))
+                Next
+                CO_cmd.CommandText = "UPDATE " & CO_sTable & " SET " & String.Join(", ", CO_sSet) & " WHERE " & CO_ElasticWhere(CO_sKeys, CO_cmd, CO_sValues)
+                If CO_cmd.ExecuteNonQuery() = 0 Then
+                    Dim CO_sNames As New List(Of String)
+                    Dim CO_sParams As New List(Of String)
+                    For k As Integer = 0 To CO_sKeys.Length - 1
+                        CO_sNames.Add("[" & CO_sKeys(k) & "]") : CO_sParams.Add("@k" & k)
+                    Next
+                    For c As Integer = 0 To CO_sColumns.Count - 1
+                        CO_sNames.Add("[" & CO_sColumns(c) & "]") : CO_sParams.Add("@v" & c)
+                    Next
+                    CO_cmd.CommandText = "INSERT INTO " & CO_sTable & " (" & String.Join(", ", CO_sNames) & ") VALUES (" & String.Join(", ", CO_sParams) & ")"
+                    CO_cmd.ExecuteNonQuery()
+                End If
+            End Using
+        Next
+        e.CO_AmIChanged = False
+        e.CO_lblChanged.Visible = False
+        Return True
+    End Function
+
+    Private Shared Sub CO_SetElasticValue(ByVal c As Control, ByVal v As Object)
+        If TypeOf c Is CheckBox Then
+            DirectCast(c, CheckBox).Checked = v IsNot Nothing AndAlso CBool(v)
+        ElseIf TypeOf c Is NumericUpDown Then
+            DirectCast(c, NumericUpDown).Value = If(v Is Nothing, DirectCast(c, NumericUpDown).Minimum, CDec(v))
+        ElseIf TypeOf c Is DateTimePicker Then
+            If v IsNot Nothing Then DirectCast(c, DateTimePicker).Value = CDate(v)
+        Else
+            c.Text = If(v Is Nothing, "", v.ToString.TrimEnd)
+        End If
+    End Sub
+
+    Private Shared Function CO_GetElasticValue(ByVal c As Control) As Object
+        If TypeOf c Is CheckBox Then Return If(DirectCast(c, CheckBox).Checked, 1, 0)
+        If TypeOf c Is NumericUpDown Then Return DirectCast(c, NumericUpDown).Value
+        If TypeOf c Is DateTimePicker Then Return DirectCast(c, DateTimePicker).Value
+        Return c.Text
+    End Function
+
+#End Region
+
+End Class
+End Namespace

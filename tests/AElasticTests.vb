@@ -1,0 +1,140 @@
+Imports System.Data.SqlClient
+Imports System.Reflection
+Imports System.Windows.Forms
+
+''' <summary>
+''' A's extension windows: the custom fields beside a host window follow the host record's key and
+''' keep what is saved for it; the scan window pages through and zooms its scanned pages.
+''' </summary>
+Public Class AElasticTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private ReadOnly _db As SqlServerFixture
+
+    Public Sub New(ByVal db As SqlServerFixture)
+        _db = db
+    End Sub
+
+    ''' <summary>Runs window code on a thread of its own, as the host runs its windows.</summary>
+    Private Shared Sub OnWindowThread(ByVal body As Action)
+        Dim failure As Exception = Nothing
+        Dim t As New Threading.Thread(Sub()
+                                          Try
+                                              body()
+                                          Catch ex As Exception
+                                              failure = ex
+                                          End Try
+                                      End Sub)
+        t.SetApartmentState(Threading.ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        If Not t.Join(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("the window waited on a dialog")
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>Clicks a control of a form the way a person does: its Click event and the handlers joined to it run.</summary>
+    Private Shared Sub ClickOn(ByVal form As Form, ByVal name As String)
+        Dim c As Control = form.Controls.Find(name, True)(0)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
+
+    Private Shared Function Find(ByVal form As Form, ByVal name As String) As Control
+        Return form.Controls.Find(name, True)(0)
+    End Function
+
+    <Fact>
+    Public Sub CollectionsExtensionFollowsTheHostCustomerAndKeepsTheSavedField()
+        Dim company As String = Microsoft.Dexterity.Bridge.HostSettings.Value("IntercompanyId")
+        Using setup = _db.Open(company)
+            Dim create As New SqlCommand("CREATE TABLE TGPCOLL01 (CUSTNMBR char(15) NOT NULL, CREDITNOTE nvarchar(60) NULL)", setup)
+            create.ExecuteNonQuery()
+        End Using
+        Try
+            OnWindowThread(Sub()
+                               ' The add-in's three company connections, open on the company database.
+                               A.CO_advTitaniumGP_TitaniumGP.CO_sConn = _db.Open(company)
+                               A.CO_advTitaniumGP_TitaniumGP.CO_sCon1 = _db.Open(company)
+                               A.CO_advTitaniumGP_TitaniumGP.CO_sCon2 = _db.Open(company)
+                               A.CO_advTitaniumGP_TitaniumGP.CO_tgpCollections = True
+                               A.CO_advTitaniumGP_TitaniumGP.CO_EnabledElastic = True
+                               A.CO_advTitaniumGP_TitaniumGP.CO_TurnOnCollections()
+
+                               ' The extension window as CO_ShowTabs builds it for one linked table.
+                               Dim ext As New A.CO_advTitaniumGP_frmElastic
+                               A.CO_advTitaniumGP_TitaniumGP.CO_fExtCollMgt = ext
+                               ext.CO_advTabControl.TabPages.Clear()
+                               ext.CO_advTabControl.TabPages.Add("Credit", "Credit")
+                               ext.CO_ElasticName.Add("Credit")
+                               ext.CO_SQLObjectName.Add("TGPCOLL01")
+                               ext.CO_SQLObjectKeys.Add("CUSTNMBR")
+                               A.CO_advTitaniumGP_tgpElasticWindows.CO_ShowAdditionalFields(ext, False, "Credit", "Master", ext.CO_advTabControl.TabPages("Credit"), "TGPCOLL01")
+                               Dim note As Control = ext.CO_advTabControl.TabPages("Credit").Controls.Find("CREDITNOTE", True)(0)
+                               Dim customer = A.CO_advTitaniumGP_TitaniumGP.CO_tnCollectMgtWindow.CustomerNumber
+
+                               customer.Value = "AARON0001"
+                               Assert.Equal("AARON0001", ext.CO_Key1)
+                               Assert.Equal("", note.Text)
+
+                               note.Text = "Call before shipping"
+                               Assert.True(ext.CO_lblChanged.Visible)
+                               A.CO_advTitaniumGP_tgpElasticWindows.CO_UpdateRecord(ext, customer.Value.ToString, "", "", "", "", "")
+
+                               customer.Value = "ADAMPARK0001"
+                               Assert.Equal("", note.Text)
+                               customer.Value = "AARON0001"
+                               Assert.Equal("Call before shipping", note.Text)
+                               Assert.False(ext.CO_lblChanged.Visible)
+                           End Sub)
+        Finally
+            ' Back to unopened connections: the next user opens them on the host's server.
+            For Each c As SqlConnection In {A.CO_advTitaniumGP_TitaniumGP.CO_sConn, A.CO_advTitaniumGP_TitaniumGP.CO_sCon1, A.CO_advTitaniumGP_TitaniumGP.CO_sCon2}
+                If c IsNot Nothing Then c.Close()
+            Next
+            A.CO_advTitaniumGP_TitaniumGP.CO_sConn = New SqlConnection
+            A.CO_advTitaniumGP_TitaniumGP.CO_sCon1 = New SqlConnection
+            A.CO_advTitaniumGP_TitaniumGP.CO_sCon2 = New SqlConnection
+            A.CO_advTitaniumGP_TitaniumGP.CO_fExtCollMgt = Nothing
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ScanWindowPagesThroughItsScansAndZooms()
+        OnWindowThread(Sub()
+                           Using scan As New A.CO_advTitaniumGP_frmScan
+                               scan.Show()
+                               Dim twain = CType(Find(scan, "CO_DynamicDotNetTwain1"), Dynamsoft.DotNet.TWAIN.DynamicDotNetTwain)
+                               Find(scan, "CO_cbxResolution").Text = "100"
+                               For i As Integer = 1 To 3
+                                   ClickOn(scan, "CO_picBoxScan")
+                               Next
+                               Assert.Equal("3", Find(scan, "CO_tbxTotalImageNum").Text)
+                               Assert.Equal("3", Find(scan, "CO_tbxCurrentImageIndex").Text)
+                               Assert.False(Find(scan, "CO_picboxNext").Enabled)
+
+                               ClickOn(scan, "CO_picboxFirst")
+                               Assert.Equal("1", Find(scan, "CO_tbxCurrentImageIndex").Text)
+                               Assert.False(Find(scan, "CO_picboxPrevious").Enabled)
+                               ClickOn(scan, "CO_picboxNext")
+                               Assert.Equal("2", Find(scan, "CO_tbxCurrentImageIndex").Text)
+                               ClickOn(scan, "CO_picboxLast")
+                               Assert.Equal("3", Find(scan, "CO_tbxCurrentImageIndex").Text)
+                               ClickOn(scan, "CO_picboxPrevious")
+                               Assert.Equal("2", Find(scan, "CO_tbxCurrentImageIndex").Text)
+
+                               Dim before As Single = twain.Zoom
+                               ClickOn(scan, "CO_picboxZoomIn")
+                               Assert.True(twain.Zoom > before)
+                               ClickOn(scan, "CO_picboxZoomOut")
+                               ClickOn(scan, "CO_picboxZoomOut")
+                               Assert.True(twain.Zoom < before)
+
+                               ClickOn(scan, "CO_picboxDelete")
+                               Assert.Equal("2", Find(scan, "CO_tbxTotalImageNum").Text)
+                               ClickOn(scan, "CO_picboxDeleteAll")
+                               Assert.Equal("0", Find(scan, "CO_tbxTotalImageNum").Text)
+                               Assert.False(Find(scan, "CO_picboxFirst").Enabled)
+                           End Using
+                       End Sub)
+    End Sub
+
+End Class

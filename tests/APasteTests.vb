@@ -1,0 +1,70 @@
+Imports System.Windows.Forms
+
+''' <summary>
+''' A's paste: a paste handler that finds nothing to paste offers the template dialog, and on Yes
+''' its template routine puts the window's column table on the clipboard.
+''' </summary>
+Public Class APasteTests
+
+    ''' <summary>
+    ''' Runs the handler on a window thread of its own, as the host runs its menu handlers; a dialog
+    ''' that nobody answers fails the test instead of holding it.
+    ''' </summary>
+    Private Shared Sub OnWindowThread(ByVal body As Action)
+        Dim failure As Exception = Nothing
+        Dim t As New Threading.Thread(Sub()
+                                          Try
+                                              body()
+                                          Catch ex As Exception
+                                              failure = ex
+                                          End Try
+                                      End Sub)
+        t.SetApartmentState(Threading.ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        If Not t.Join(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("the paste waited on a dialog")
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    <Fact>
+    Public Sub JournalEntryPasteWithAnEmptyClipboardOffersTheTemplateAndPutsItOnTheClipboard()
+        OnWindowThread(Sub()
+                           A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = False
+                           A.CO_advTitaniumGP_TitaniumGP.CO_tgpPasteBuffer = ""
+                           Clipboard.Clear()
+                           Dim offered As Boolean = False
+                           Dim answer As New Timer With {.Interval = 100}
+                           AddHandler answer.Tick, Sub()
+                                                       Dim dialog = A.CO_advTitaniumGP_TitaniumGP.CO_advTemplateFrm
+                                                       If dialog IsNot Nothing AndAlso dialog.Visible Then
+                                                           answer.Stop()
+                                                           offered = True
+                                                           dialog.CO_btnYes.PerformClick()
+                                                       End If
+                                                   End Sub
+                           answer.Start()
+
+                           A.CO_advTitaniumGP_tgpPaste.CO_JEntryPaste(Nothing, EventArgs.Empty)
+                           answer.Stop()
+
+                           Assert.True(offered)
+                           Assert.Contains("GL Journal Entry", Clipboard.GetText())
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UnmatchedColumnsNamesEachPastedHeaderThatMapsToNoKnownColumn()
+        ' The handlers rename the columns they recognise; the others keep their default names.
+        Dim pasted As New Data.DataTable
+        For Each name As String In {"ITEMNMBR", "Column2", "QUANTITY", "Column4", "Column5", "Column6", "Column7"}
+            pasted.Columns.Add(name)
+        Next
+        pasted.Rows.Add("Item Number", "Colour", "Qty", "", "", "", "")
+
+        Dim report As String = A.CO_advTitaniumGP_tgpPaste.CO_UnmatchedColumns(pasted, {"ITEMNMBR", "QUANTITY"})
+
+        Assert.Equal("Columns Column 2 COLOUR,  not imported", report)
+        Assert.Equal("", A.CO_advTitaniumGP_tgpPaste.CO_UnmatchedColumns(pasted, {"ITEMNMBR", "Column2", "QUANTITY"}))
+    End Sub
+
+End Class
