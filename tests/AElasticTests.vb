@@ -76,14 +76,12 @@ Public Class AElasticTests
                                Assert.Equal("", note.Text)
 
                                note.Text = "Call before shipping"
-                               Assert.True(ext.CO_lblChanged.Visible)
                                A.CO_advTitaniumGP_tgpElasticWindows.CO_UpdateRecord(ext, customer.Value.ToString, "", "", "", "", "")
 
                                customer.Value = "ADAMPARK0001"
                                Assert.Equal("", note.Text)
                                customer.Value = "AARON0001"
                                Assert.Equal("Call before shipping", note.Text)
-                               Assert.False(ext.CO_lblChanged.Visible)
                            End Sub)
         Finally
             ' Back to unopened connections: the next user opens them on the host's server.

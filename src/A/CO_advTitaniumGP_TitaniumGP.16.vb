@@ -82,9 +82,9 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
       ' The company id becomes the SQL application name, so each session can be traced to the
       ' company it was opened for.
-      CO_sConn.ConnectionString = "Context Connection=False;" & "application name=" & CO_CurrentCompany & ";"
-      CO_sCon1.ConnectionString = "Context Connection=False;" & "application name=" & CO_CurrentCompany & ";"
-      CO_sCon2.ConnectionString = "Context Connection=False;" & "application name=" & CO_CurrentCompany & ";"
+      CO_sConn.ConnectionString = "application name=" & CO_CurrentCompany & ";"
+      CO_sCon1.ConnectionString = "application name=" & CO_CurrentCompany & ";"
+      CO_sCon2.ConnectionString = "application name=" & CO_CurrentCompany & ";"
 
 
       CO_GPConnection.Connect(CO_sConn, Globals.SqlDataSourceName.Value, Globals.UserId.Value, Globals.SqlPassword.Value)

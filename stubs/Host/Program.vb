@@ -37,6 +37,13 @@ Namespace Host
                 log("Not found: " & addInPath & " (build src/App.vbproj first)")
                 Return
             End If
+            ' An assembly asked for by name only (a resource reader, a serialized type) is looked up beside the add-in too.
+            Dim addInFolder As String = Path.GetDirectoryName(addInPath)
+            AddHandler AppDomain.CurrentDomain.AssemblyResolve,
+                Function(s, e)
+                    Dim candidate = Path.Combine(addInFolder, New AssemblyName(e.Name).Name & ".dll")
+                    Return If(File.Exists(candidate), Assembly.LoadFrom(candidate), Nothing)
+                End Function
             Dim types As Type()
             Try
                 types = Assembly.LoadFrom(addInPath).GetTypes()
