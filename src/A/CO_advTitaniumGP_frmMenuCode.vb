@@ -40,7 +40,7 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
     Private CO_iGL_Journal_Entry_Inquiry As Boolean = CBool(0)
 
     Public Sub New()
-        SetStyle(ControlStyles.DoubleBuffer Or ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint, True)
+        SetStyle(ControlStyles.DoubleBuffer Or ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.SupportsTransparentBackColor, True)
         BackColor = Color.Transparent
         CO_InitializeComponent()
 

@@ -4,7 +4,7 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmSQLLibrary
     Inherits System.Windows.Forms.Form
 
-    Dim CO_LoadingData As Boolean
+    Dim CO_LoadingData As Boolean = True
 
     Private Sub CO_cmbSecurity_SelectedIndexChanged(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_cmbSecurity.SelectedIndexChanged
 

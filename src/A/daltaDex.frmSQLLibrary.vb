@@ -6,7 +6,7 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmSQLLibrary
     Inherits System.Windows.Forms.Form
 
-    Dim CO_SQLLibAppSet As CO_advTitaniumGP_tgpAppSettings
+    Dim CO_SQLLibAppSet As New CO_advTitaniumGP_tgpAppSettings
 #Region "SQLLibrary events"
     Dim CO_sConn As SqlConnection
 
