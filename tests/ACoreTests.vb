@@ -4,6 +4,62 @@ Imports Microsoft.Dexterity.Bridge
 ''' The A add-in's core: its start from the host stand-in and the rules its shared functions hold.
 ''' </summary>
 Public Class ACoreTests
+    Implements IClassFixture(Of AFormsDatabaseFixture)
+
+    Public Sub New(ByVal db As AFormsDatabaseFixture)
+    End Sub
+
+    ''' <summary>
+    ''' The host runs the registered menu item: with the licence refused, a user who is no power user
+    ''' reaches the Control Desk and a power user the Registration form. The messages the add-in shows
+    ''' on the way (the SQL objects check reports its failure) are answered as a person would.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfigurationMenuOpensTheControlDeskOrWhileTheLicenceIsRefusedThePowerUsersRegistration()
+        A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = False
+        AFormsTests.OnWindowThread(Sub()
+                                       Dim answer As New System.Windows.Forms.Timer With {.Interval = 250}
+                                       AddHandler answer.Tick, Sub()
+                                                                   For Each f In System.Windows.Forms.Application.OpenForms.OfType(Of A.CO_advTitaniumGP_frmMessage)().ToList()
+                                                                       f.Close()
+                                                                   Next
+                                                               End Sub
+                                       answer.Start()
+                                       Dim addIn As IDexterityAddIn = New A.CO_advTitaniumGP_TitaniumGP()
+                                       addIn.Initialize()
+                                       Dim config As HostMenuItem = HostRegistry.MenuItems.Last(Function(m) m.Caption = "TitaniumGP Configuration")
+                                       Microsoft.Dexterity.Applications.Dynamics.Globals.PowerUser.Value = False
+                                       config.Run()
+                                       Assert.False(A.CO_advTitaniumGP_TitaniumGP.CO_GoodLicense)
+                                       Assert.True(A.CO_advTitaniumGP_TitaniumGP.CO_fTitaniumGPConfig.Visible)
+                                       Assert.False(A.CO_advTitaniumGP_TitaniumGP.CO_fRegistration.Visible)
+                                       A.CO_advTitaniumGP_TitaniumGP.CO_fTitaniumGPConfig.Close()
+
+                                       Microsoft.Dexterity.Applications.Dynamics.Globals.PowerUser.Value = True
+                                       config.Run()
+                                       Assert.True(A.CO_advTitaniumGP_TitaniumGP.CO_fRegistration.Visible)
+                                       Assert.True(A.CO_advTitaniumGP_TitaniumGP.CO_fTitaniumGPConfig.IsDisposed)
+                                       A.CO_advTitaniumGP_TitaniumGP.CO_fRegistration.Hide()
+                                       Microsoft.Dexterity.Applications.Dynamics.Globals.PowerUser.Value = False
+                                       answer.Stop()
+                                   End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A preference saved through CO_tgpSaveConfig is what CO_tgpCheckConfig reads back, from the
+    ''' database after the connections were closed; a user who saved none gets the default.
+    ''' </summary>
+    <Fact>
+    Public Sub SavedPreferenceIsReadBackAfterTheConnectionsAreReopened()
+        AFormsTests.OnWindowThread(Sub()
+                                       A.CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("CO_TGPSQLTimeout", "", "USER1", "45", True)
+                                       A.CO_advTitaniumGP_TitaniumGP.CO_sConn.Close()
+                                       A.CO_advTitaniumGP_TitaniumGP.CO_sCon1.Close()
+                                       A.CO_advTitaniumGP_TitaniumGP.CO_sCon2.Close()
+                                       Assert.Equal("45", A.CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("CO_TGPSQLTimeout", "", "USER1", "30", True))
+                                       Assert.Equal("30", A.CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("CO_TGPSQLTimeout", "", "USER2", "30", True))
+                                   End Sub)
+    End Sub
 
     <Fact>
     Public Sub InitializeRegistersTheConfigurationMenuOnCompanyOptionsAndAboutAndHooksTheCompanySwitch()

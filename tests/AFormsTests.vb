@@ -68,7 +68,7 @@ Public Class AFormsTests
     ''' Runs a form's code on a thread of its own, as the host runs its windows; a dialog that waits
     ''' for a person fails the test instead of holding it.
     ''' </summary>
-    Private Shared Sub OnWindowThread(ByVal body As Action)
+    Friend Shared Sub OnWindowThread(ByVal body As Action)
         Dim failure As Exception = Nothing
         Dim t As New Threading.Thread(Sub()
                                           Try

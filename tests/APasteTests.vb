@@ -67,4 +67,64 @@ Public Class APasteTests
         Assert.Equal("", A.CO_advTitaniumGP_tgpPaste.CO_UnmatchedColumns(pasted, {"ITEMNMBR", "Column2", "QUANTITY"}))
     End Sub
 
+    <Fact>
+    Public Sub ClipboardRowsBecomeATableWithTheHeaderAsItsFirstRow()
+        OnWindowThread(Sub()
+                           A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = False
+                           A.CO_advTitaniumGP_TitaniumGP.CO_tgpPasteBuffer = ""
+                           Clipboard.SetText("CLASSID" & vbTab & "DESCRIPTN" & vbCrLf & "FINISHED" & vbTab & "Finished goods" & vbCrLf & vbTab)
+                           Dim table As New Data.DataTable
+
+                           Assert.True(A.CO_advTitaniumGP_tgpFunctions.CO_Clipboard2DataTable(table))
+
+                           ' the row of empty cells is dropped, and the LF of each CRLF leaves the cells
+                           Assert.Equal(2, table.Columns.Count)
+                           Assert.Equal(2, table.Rows.Count)
+                           Assert.Equal("CLASSID", table.Rows(0)(0))
+                           Assert.Equal("FINISHED", table.Rows(1)(0))
+                           Assert.Equal("Finished goods", table.Rows(1)(1))
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ItemClassPasteReadsTheRowsAndRefusesWhileTheHostWindowHasUnsavedChanges()
+        ' Run as the host runs the menu item, with its form as sender. The insert itself goes to the
+        ' database; the part of the path before it runs here: the rows are read from the clipboard
+        ' (no template offer) and the host window is consulted.
+        OnWindowThread(Sub()
+                           A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = False
+                           A.CO_advTitaniumGP_TitaniumGP.CO_tgpPasteBuffer = ""
+                           A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = True
+                           A.CO_advTitaniumGP_TitaniumGP.CO_tnItemClassWindow.IsChanged = True
+                           Clipboard.SetText("CLASSID" & vbTab & "DESCRIPTN" & vbCrLf & "FINISHED" & vbTab & "Finished goods" & vbCrLf & "RAW" & vbTab & "Raw material")
+                           Dim header As String = Nothing
+                           Dim answer As New Timer With {.Interval = 100}
+                           AddHandler answer.Tick, Sub()
+                                                       Dim template = A.CO_advTitaniumGP_TitaniumGP.CO_advTemplateFrm
+                                                       If template IsNot Nothing AndAlso template.Visible Then
+                                                           answer.Stop()
+                                                           header = "template offered"
+                                                           template.Close()
+                                                       End If
+                                                       Dim message = A.CO_advTitaniumGP_TitaniumGP.CO_advMessageFrm
+                                                       If message IsNot Nothing AndAlso message.Visible Then
+                                                           answer.Stop()
+                                                           header = message.CO_Header
+                                                           message.Close()
+                                                       End If
+                                                   End Sub
+                           answer.Start()
+                           Try
+                               A.CO_advTitaniumGP_tgpPaste.CO_ItemClassPaste(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmItemClass, EventArgs.Empty)
+                           Finally
+                               answer.Stop()
+                               A.CO_advTitaniumGP_TitaniumGP.CO_tnItemClassWindow.IsChanged = False
+                               A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = False
+                           End Try
+
+                           Assert.Equal("Save / Discard", header)
+                           Assert.Contains("FINISHED", Clipboard.GetText())
+                       End Sub)
+    End Sub
+
 End Class

@@ -222,8 +222,8 @@ Public Class CO_advTitaniumGP_frmInitialize
                 l_iRegister = 17
                 Try
                     Dim EmailFunctions_SOAP_Binding As New System.ServiceModel.BasicHttpBinding()
-                    Dim email_endpointAddress As _
-                    New System.ServiceModel.EndpointAddress(sURI)
+                    Dim email_endpointAddress As System.ServiceModel.EndpointAddress = _
+                    daltaDex.VendorServiceAddress.For(sURI, EmailFunctions_SOAP_Binding)
 
                     'Applying property values explicitly
                     EmailFunctions_SOAP_Binding.Name = _

@@ -136,6 +136,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                             Else
                                 CO_DebugWindow("advDevTools.CO_CreateSQLObjects", "Follow", "Start")
                                 CO_Exists = True
+                                CO_Reader.Close()
                             End If
                         End If
                     End If

@@ -118,7 +118,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     ''' window = the user for per-user settings); the default stands for a setting never saved or
     ''' unreadable.
     ''' </summary>
-    Private Function CO_ReadConfig(ByVal CO_sKey As String, ByVal CO_sUser As String, ByVal CO_sDefault As String, Optional ByVal CO_sModule As String = "") As String
+    Friend Shared Function CO_ReadConfig(ByVal CO_sKey As String, ByVal CO_sUser As String, ByVal CO_sDefault As String, Optional ByVal CO_sModule As String = "") As String
         Try
             CO_advTitaniumGP_TitaniumGP.CO_sConnOpen()
             Using CO_cmd As New SqlCommand("SELECT [varTGPsystemConfigField] FROM [dbo].[TGPsystemConfig] WHERE [varTGPsystemConfigCode] = @Code AND [varTGPsystemConfigModule] = @Module AND [varTGPsystemConfigWindow] = @Window", CO_advTitaniumGP_TitaniumGP.CO_sConn)

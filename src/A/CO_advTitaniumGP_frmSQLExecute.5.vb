@@ -16,8 +16,8 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
     Private Sub CO_dvgTGPExecute_RowPostPaint(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewRowPostPaintEventArgs)
         Using Brush As New System.Drawing.SolidBrush(e.RowHeadersDefaultCellStyle.ForeColor)
             ' Rows are numbered from 1, so RowIndex 0 shows "1", drawn 2 px right and 4 px down
-            ' from the row's top-left corner.
-            g.Graphics.DrawString((g.RowIndex + 1).ToString(), g.InheritedRowStyle.Font, Brush, g.RowBounds.Location.X + 2, g.RowBounds.Location.Y + 4)
+            ' from the row's top-left corner. Mono can hand a row style without a font; the grid's own font stands in.
+            g.Graphics.DrawString((g.RowIndex + 1).ToString(), If(g.InheritedRowStyle.Font, CType(e, DataGridView).Font), Brush, g.RowBounds.Location.X + 2, g.RowBounds.Location.Y + 4)
         End Using
     End Sub
 

@@ -132,7 +132,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
     End Function
 
     ''' <summary>
-    ''' A completed paste returns False, and any exception also returns False.
+    ''' A completed paste returns True; an empty clipboard, or any exception, returns False.
     ''' </summary>
     Public Shared Function CO_Clipboard2DataTable(ByRef DT As DataTable)
 
@@ -234,7 +234,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                     Next
 
 
-                    If (bPaste = True = True And dataRows.Length < 1 = True) Then
+                    If (bPaste = True = True And dataRows.Length > 0 = True) Then
 
                         CO_Clipboard2DataTable = True
                     Else

@@ -2,8 +2,8 @@ Option Strict On
 Option Explicit On
 
 ' My.Settings: the settings class of Settings.settings (beside this file), in the form the settings
-' generator writes it. The code reads the class through its Settings properties and reads no setting
-' from it, so it declares none.
+' generator writes it. The one setting is where the vendor's web services are reached
+' (daltaDex.VendorServiceAddress): on this machine, the services' stand-in.
 Namespace My
 
     <Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute(),
@@ -16,6 +16,14 @@ Namespace My
         Public Shared ReadOnly Property [Default]() As MySettings
             Get
                 Return defaultInstance
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8731/")>
+        Public ReadOnly Property VendorServicesUrl() As String
+            Get
+                Return CType(Me("VendorServicesUrl"), String)
             End Get
         End Property
     End Class

@@ -153,7 +153,10 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             End If
 
             'OP0000247:attachmentpath not filling in notepad
-            If bSelect = True Then
+            If bSelect = True And cResult.StartsWith(CC0018) Then
+                ' The setting as CO_tgpSaveConfig stores it, read as the Control Desk reads it.
+                cSelect = CO_advTitaniumGP_frmControlDesk.CO_ReadConfig(sKey.Trim, RTrim(sText1), sText2, sResult.Trim)
+            ElseIf bSelect = True Then
                 cmd = New SqlCommand
                 CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(CO_Reopen)
                 ' If the reopen leaves the connection closed, CC0015 is returned without querying.

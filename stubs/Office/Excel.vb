@@ -394,7 +394,7 @@ Namespace Microsoft.Office.Interop.Excel
             Return Global.Microsoft.Office.Interop.Excel.Range.Parse(Me, CStr(cell))
         End Function
 
-        Friend Sub Activate()
+        Public Sub Activate()
             _book.ActiveSheet = Me
             _book.Activate()
         End Sub

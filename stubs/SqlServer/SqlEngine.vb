@@ -118,7 +118,7 @@ Public Class SqlEngine
         CreateCatalogViews(schemaAlias, schemaAlias & "$", database)
     End Sub
 
-    ''' <summary>The catalog views the add-in reads (sysobjects, syscolumns, sys.*, INFORMATION_SCHEMA.*), over SQLite's own.</summary>
+    ''' <summary>The catalog views the add-in reads (sysobjects, syscolumns, systypes, sysprocedures, sys.*, INFORMATION_SCHEMA.*), over SQLite's own.</summary>
     Private Sub CreateCatalogViews(schema As String, prefix As String, database As String)
         Dim procedures As String = If(schema = "temp", "SELECT NULL AS name, NULL AS rowid, NULL AS body WHERE 0", "SELECT name, rowid, body FROM """ & schema & """.__procedures")
         Dim s As String = """" & schema & """"
@@ -127,7 +127,9 @@ Public Class SqlEngine
         Dim columns As String = "SELECT m.rowid AS id, m.name AS table_name, c.name AS name, c.type AS type, c.cid + 1 AS colid, c.""notnull"" AS nn, c.dflt_value AS dflt FROM " & s & ".sqlite_master m JOIN pragma_table_info(m.name, '" & schema & "') c WHERE m.type IN ('table','view') AND m.name NOT LIKE 'sqlite%' AND m.name <> '__procedures'"
         Dim views As New Dictionary(Of String, String) From {
             {"sysobjects", "SELECT name, id, xtype, xtype AS type, 1 AS uid, 0 AS parent_obj FROM (" & objects & ")"},
-            {"syscolumns", "SELECT id, name, type AS xtype, colid, CASE nn WHEN 1 THEN 0 ELSE 1 END AS isnullable FROM (" & columns & ")"},
+            {"syscolumns", "SELECT id, name, type AS xtype, lower(type) AS xusertype, 0 AS length, NULL AS collationid, 0 AS isoutparam, colid, CASE nn WHEN 1 THEN 0 ELSE 1 END AS isnullable FROM (" & columns & ")"},
+            {"systypes", "SELECT DISTINCT lower(type) AS name, lower(type) AS xusertype, 0 AS length FROM (" & columns & ")"},
+            {"sysprocedures", "SELECT 1000000 + rowid AS id, NULL AS grantor, 1 AS sequence FROM (" & procedures & ")"},
             {"sys_objects", "SELECT name, id AS object_id, xtype AS type, CASE xtype WHEN 'U' THEN 'USER_TABLE' WHEN 'V' THEN 'VIEW' WHEN 'P' THEN 'SQL_STORED_PROCEDURE' WHEN 'TR' THEN 'SQL_TRIGGER' ELSE 'INDEX' END AS type_desc, 1 AS schema_id FROM (" & objects & ")"},
             {"sys_tables", "SELECT name, id AS object_id, 1 AS schema_id FROM (" & objects & ") WHERE xtype = 'U'"},
             {"sys_procedures", "SELECT name, id AS object_id, 1 AS schema_id FROM (" & objects & ") WHERE xtype = 'P'"},

@@ -1,0 +1,147 @@
+Imports System.Data.SqlClient
+Imports System.IO
+Imports System.Windows.Forms
+
+''' <summary>
+''' A's SQL execute window (job 5): its Execute button runs the named procedure on the company database through
+''' the add-in's own connection and shows each result set in a grid; a failing statement shows the server's
+''' message in the results pane; the Excel button writes the grids' values to a workbook.
+''' </summary>
+Public Class SqlExecuteTests
+    Implements IClassFixture(Of SqlServerFixture), IDisposable
+
+    ''' <summary>The add-in's three company connections, opened on the company database of this class's server.</summary>
+    Public Sub New(ByVal db As SqlServerFixture)
+        Dim company As String = Microsoft.Dexterity.Bridge.HostSettings.Value("IntercompanyId")
+        A.CO_advTitaniumGP_TitaniumGP.CO_sConn = db.Open(company)
+        A.CO_advTitaniumGP_TitaniumGP.CO_sCon1 = db.Open(company)
+        A.CO_advTitaniumGP_TitaniumGP.CO_sCon2 = db.Open(company)
+    End Sub
+
+    ''' <summary>Back to unopened connections: the next user opens them on the host's server.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each c As SqlConnection In {A.CO_advTitaniumGP_TitaniumGP.CO_sConn, A.CO_advTitaniumGP_TitaniumGP.CO_sCon1, A.CO_advTitaniumGP_TitaniumGP.CO_sCon2}
+            If c IsNot Nothing Then c.Close()
+        Next
+        A.CO_advTitaniumGP_TitaniumGP.CO_sConn = New SqlConnection
+        A.CO_advTitaniumGP_TitaniumGP.CO_sCon1 = New SqlConnection
+        A.CO_advTitaniumGP_TitaniumGP.CO_sCon2 = New SqlConnection
+    End Sub
+
+    ''' <summary>Runs a form's code on a thread of its own; a dialog that waits for a person fails the test instead of holding it.</summary>
+    Private Shared Sub OnWindowThread(ByVal body As Action)
+        Dim failure As Exception = Nothing
+        Dim t As New Threading.Thread(Sub()
+                                          Try
+                                              body()
+                                          Catch ex As Exception
+                                              failure = ex
+                                          End Try
+                                      End Sub)
+        t.SetApartmentState(Threading.ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        If Not t.Join(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("the form waited on a dialog")
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>Creates a table with the given rows and a procedure with the given body, on the add-in's company connection.</summary>
+    Private Shared Function CreateProcedure(ByVal body As String) As String
+        A.CO_advTitaniumGP_TitaniumGP.CO_sConnOpen()
+        Dim name As String = "tst_SqlExec_" & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Using cmd As New SqlCommand("CREATE TABLE " & name & "_t (ITEMNMBR varchar(31), QTY int)", A.CO_advTitaniumGP_TitaniumGP.CO_sConn)
+            cmd.ExecuteNonQuery()
+            cmd.CommandText = "INSERT INTO " & name & "_t (ITEMNMBR, QTY) VALUES ('WIDGET-1', 7)"
+            cmd.ExecuteNonQuery()
+            cmd.CommandText = "INSERT INTO " & name & "_t (ITEMNMBR, QTY) VALUES ('WIDGET-2', 9)"
+            cmd.ExecuteNonQuery()
+            cmd.CommandText = "CREATE PROCEDURE dbo." & name & " AS" & vbCrLf & body.Replace("{t}", name & "_t")
+            cmd.ExecuteNonQuery()
+        End Using
+        Return name
+    End Function
+
+    ''' <summary>
+    ''' Shows the form. Its load sizes the five buttons from hidden numbers, which read back here as their ids (README,
+    ''' "Stand-ins inside the add-in"), so the buttons are given their designed size again before anything paints them.
+    ''' </summary>
+    Private Shared Sub ShowForm(ByVal form As A.CO_advTitaniumGP_frmSQLExecute)
+        form.Show()
+        For Each button As Button In {form.CO_btnExecute, form.CO_btnClear, form.CO_btnCancel, form.CO_btnExcel, form.CO_btnConfig}
+            button.Size = New Drawing.Size(100, 25)
+        Next
+    End Sub
+
+    ''' <summary>Types the procedure's name and presses Enter, as a person picks a procedure before Execute is enabled.</summary>
+    Private Shared Sub ChooseProcedure(ByVal form As A.CO_advTitaniumGP_frmSQLExecute, ByVal name As String)
+        form.CO_txtSPName.Text = name
+        GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.CO_txtSPName, {New KeyEventArgs(Keys.Enter)})
+        Assert.True(form.CO_btnExecute.Enabled)
+    End Sub
+
+    Private Shared Function ResultGrids(ByVal form As A.CO_advTitaniumGP_frmSQLExecute) As List(Of DataGridView)
+        Return form.CO_Panel2.Controls.OfType(Of DataGridView)().ToList()
+    End Function
+
+    <Fact>
+    Public Sub ExecuteShowsTheProceduresSelectInAGrid()
+        A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
+        OnWindowThread(Sub()
+                           Dim name As String = CreateProcedure("SELECT ITEMNMBR, QTY FROM {t} ORDER BY ITEMNMBR")
+                           Using form As New A.CO_advTitaniumGP_frmSQLExecute
+                               ShowForm(form)
+                               ChooseProcedure(form, name)
+                               form.CO_btnExecute.PerformClick()
+                               Dim grids As List(Of DataGridView) = ResultGrids(form)
+                               Assert.Single(grids)
+                               Assert.Equal(2, grids(0).RowCount)
+                               Assert.Equal("WIDGET-1", CStr(grids(0).Rows(0).Cells("ITEMNMBR").Value).Trim())
+                               Assert.Equal(9, CInt(grids(0).Rows(1).Cells("QTY").Value))
+                               Assert.True(form.CO_btnExcel.Enabled)
+                               form.Hide()
+                           End Using
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AStatementWithASyntaxErrorShowsTheServersMessageInTheResults()
+        A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
+        OnWindowThread(Sub()
+                           Dim name As String = CreateProcedure("SELEC ITEMNMBR FROM {t}")
+                           Using form As New A.CO_advTitaniumGP_frmSQLExecute
+                               ShowForm(form)
+                               ChooseProcedure(form, name)
+                               form.CO_btnExecute.PerformClick()
+                               Assert.Empty(ResultGrids(form))
+                               Assert.Contains("The number of errors detected: 1", form.CO_rtResults.Text)
+                               Assert.Contains("syntax", form.CO_rtResults.Text.ToLowerInvariant())
+                               Assert.Contains("there were Errors reported", form.CO_ToolStripStatusLabel1.Text)
+                               form.Hide()
+                           End Using
+                       End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ExcelExportWritesTheResultsValues()
+        A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "Excel")
+        Dim started As DateTime = DateTime.Now.AddSeconds(-1)
+        OnWindowThread(Sub()
+                           Dim name As String = CreateProcedure("SELECT ITEMNMBR, QTY FROM {t} ORDER BY ITEMNMBR")
+                           Using form As New A.CO_advTitaniumGP_frmSQLExecute
+                               ShowForm(form)
+                               ChooseProcedure(form, name)
+                               form.CO_btnExecute.PerformClick()
+                               form.CO_btnExcel.PerformClick()
+                               Assert.StartsWith("Excel finished.", form.CO_ToolStripStatusLabel1.Text)
+                               form.Hide()
+                           End Using
+                       End Sub)
+        Dim written As FileInfo = New DirectoryInfo(folder).GetFiles("*.csv").Where(Function(f) f.LastWriteTime >= started).OrderByDescending(Function(f) f.LastWriteTime).First()
+        Dim text As String = File.ReadAllText(written.FullName)
+        Assert.Contains("WIDGET-1", text)
+        Assert.Contains("WIDGET-2", text)
+        Assert.Contains("QTY", text)
+    End Sub
+
+End Class
