@@ -20,7 +20,7 @@ Public Class ACoreTests
         AFormsTests.OnWindowThread(Sub()
                                        Dim answer As New System.Windows.Forms.Timer With {.Interval = 250}
                                        AddHandler answer.Tick, Sub()
-                                                                   For Each f In System.Windows.Forms.Application.OpenForms.OfType(Of A.CO_advTitaniumGP_frmMessage)().ToList()
+                                                                   For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().Where(Function(x) TypeOf x Is A.CO_advTitaniumGP_frmMessage OrElse x.GetType().Name = "MessageBoxForm").ToList()
                                                                        f.Close()
                                                                    Next
                                                                End Sub

@@ -50,7 +50,10 @@ Public Class AFormsDatabaseFixture
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        If _server IsNot Nothing AndAlso Not _server.HasExited Then _server.Kill()
+        If _server IsNot Nothing AndAlso Not _server.HasExited Then
+            _server.Kill()
+            _server.WaitForExit()
+        End If
     End Sub
 End Class
 

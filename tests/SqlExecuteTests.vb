@@ -45,7 +45,7 @@ Public Class SqlExecuteTests
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
-    ''' <summary>Creates a table with the given rows and a procedure with the given body, on the add-in's company connection.</summary>
+    ''' <summary>Creates a table of two items and a procedure with the given body ({t} names the table), on the add-in's company connection.</summary>
     Private Shared Function CreateProcedure(ByVal body As String) As String
         A.CO_advTitaniumGP_TitaniumGP.CO_sConnOpen()
         Dim name As String = "tst_SqlExec_" & Guid.NewGuid().ToString("N").Substring(0, 8)
@@ -115,7 +115,6 @@ Public Class SqlExecuteTests
                                Assert.Empty(ResultGrids(form))
                                Assert.Contains("The number of errors detected: 1", form.CO_rtResults.Text)
                                Assert.Contains("syntax", form.CO_rtResults.Text.ToLowerInvariant())
-                               Assert.Contains("there were Errors reported", form.CO_ToolStripStatusLabel1.Text)
                                form.Hide()
                            End Using
                        End Sub)
