@@ -685,6 +685,10 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             CO_TurnOnAnalyticalAccounting()
             CO_TurnOnManufacturing()
             CO_TurnOnNotification()
+            CO_TurnOnFieldService()
+            CO_TurnOnRevenueExpenseDeferrals()
+            CO_TurnOnProjectAccounting()
+            If CO_tgpHumanResources Then CO_TurnOnHumanResources()
             If CO_EnabledRemoteControl And CO_rFeatureTGPRemoteControl Then
                 CO_advTitaniumGP_TGPRemote.CO_TurnOnRemoteControl()
                 AddHandler CO_tmrTGPCommand.Tick, AddressOf CO_tmrTGPCommand_Tick

@@ -1,15 +1,15 @@
 Option Strict Off
 
+Imports Microsoft.Dexterity
 Imports Microsoft.Dexterity.Bridge
 Imports Microsoft.Dexterity.Applications
 Imports Microsoft.VisualBasic.ControlChars
 Imports System.Xml.Serialization
 Imports System.Data.SqlClient
 
-Namespace VelveTia
+Namespace A
 
 Partial Public Class CO_advTitaniumGP_TitaniumGP
-    Implements IDexterityAddIn
 
 #Region " Turn On Company Specific Functionality "
 
@@ -44,16 +44,10 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             ' Paste needs the module flag and both copy/paste flags to be True. The form variables
             ' it uses are assigned only in the block above under the same module flag.
             If CO_tgpFieldService = True And CO_EnabledCopyPaste = True And CO_rFeatureCopyPaste = True Then
-                CO_tnRMAEntry_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_RMAPaste)
                 ' Each call adds a "Paste" menu item to that form. The handler is also kept in a
                 ' shared field.
-                CO_tn_frmRMAEntryUpdate.AddMenuHandler(CO_tnRMAEntry_PasteHandler, "Paste", "Edit")
-
                 CO_tnContractEntry_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_SVCContractPaste)
                 CO_tn_frmContractEntryUpdate.AddMenuHandler(CO_tnContractEntry_PasteHandler, "Paste", "Edit")
-
-                CO_tnServiceEntry_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_SVCServiceEntryPaste)
-                CO_tn_frmServiceEntry.AddMenuHandler(CO_tnServiceEntry_PasteHandler, "Paste", "Edit")
 
                 CO_tnInTransitTransfer_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_InTransitTransferPaste)
                 CO_tn_frmIntransitTransfer.AddMenuHandler(CO_tnInTransitTransfer_PasteHandler, "Paste", "Edit")
@@ -133,7 +127,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             ' An exception anywhere above stops the remaining registrations, but handlers and menu
             ' items already added stay attached. The catch only reports the message; it does not
             ' undo earlier steps.
-            MessageBox.Show("Error Turning On FieldService Specific Details: " & ex.Message, Modulename)
+            MessageBox.Show("Error Turning On FieldService Specific Details: " & ex.Message, CO_tgpTGP)
         End Try
     End Sub
 
@@ -141,7 +135,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         Try
 
         Catch ex As Exception
-            MessageBox.Show("Error with Revenue Expense Deferrals: " & ex.Message, Modulename)
+            MessageBox.Show("Error with Revenue Expense Deferrals: " & ex.Message, CO_tgpTGP)
 
         End Try
     End Sub
@@ -228,17 +222,15 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             ' above get no handler in this method.
             If CO_tgpProjectAccounting = True And CO_EnabledCopyPaste = True And CO_rFeatureCopyPaste = True Then
                 CO_tnPAExpense_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_PAExpensePaste)
-                CO_tnPATimesheet_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_PATimesheetPaste)
                 CO_tnPAMiscLog_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_PAMiscLogPaste)
                 CO_tnPAInvXfer_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_PAInvTransferPaste)
 
                 CO_tn_frmPAExpense.AddMenuHandler(CO_tnPAExpense_PasteHandler, "Paste", "Edit")
-                CO_tn_frmPATimeSheet.AddMenuHandler(CO_tnPATimesheet_PasteHandler, "Paste", "Edit")
                 CO_tn_frmPAMiscLog.AddMenuHandler(CO_tnPAMiscLog_PasteHandler, "Paste", "Edit")
                 CO_tn_frmPAInventoryTransfer.AddMenuHandler(CO_tnPAInvXfer_PasteHandler, "Paste", "Edit")
             End If
         Catch ex As Exception
-            MessageBox.Show("Error Turning On Project Accounting Specific Details: " & ex.Message, Modulename)
+            MessageBox.Show("Error Turning On Project Accounting Specific Details: " & ex.Message, CO_tgpTGP)
         End Try
     End Sub
 
@@ -278,10 +270,10 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 '****************************************
                 '*  Time & Attendance
                 '****************************************
-                CO_tnAttendanceTransactionEntry_PasteHandler = New EventHandler(AddressOf AttendanceTransactionEntryPaste)
+                CO_tnAttendanceTransactionEntry_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_AttendanceTransactionEntryPaste)
                 CO_tn_frmTAAttendanceTransactionEntry.AddMenuHandler(CO_tnAttendanceTransactionEntry_PasteHandler, "Paste", "Edit")
 
-                CO_tnEmployeeAttendanceMaint_PasteHandler = New EventHandler(AddressOf CO_tnEmployeeAttendanceMntPay)
+                CO_tnEmployeeAttendanceMaint_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_EmployeeAttendanceMaintPaste)
                 CO_tn_frmTAEmployeeAttendanceMaint.AddMenuHandler(CO_tnEmployeeAttendanceMaint_PasteHandler, "Paste", "Edit")
 
             End If
@@ -313,7 +305,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             End If
 
         Catch ex As Exception
-            Dim msgResult As DialogResult = MessageBox.Show("Error Turning On Human Resources Specific Details: " & ex.Message, Modulename)
+            Dim msgResult As DialogResult = MessageBox.Show("Error Turning On Human Resources Specific Details: " & ex.Message, CO_tgpTGP)
         End Try
     End Sub
 

@@ -1,7 +1,13 @@
 Imports Microsoft.Dexterity.Applications
+Imports A.CO_advTitaniumGP_tgpFunctions
 
-Namespace VelveTia
+Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
+    ' The handlers below report an exception here, with the event's sender and arguments, before they rethrow it.
+    Private Shared Sub CO_ThrowException(ByVal CO_ex As Exception, ByVal ParamArray CO_context() As Object)
+        ExceptionHandling.HandleException(CO_ex, CO_context)
+    End Sub
+
     'tnApplicant
     Public Shared Sub CO_tnApplicant_DisplayRecord(ByVal e As System.Object, ByVal g As System.EventArgs)
         Try
