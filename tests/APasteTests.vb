@@ -1,10 +1,19 @@
+Imports System.Data.SqlClient
 Imports System.Windows.Forms
 
 ''' <summary>
-''' A's paste: a paste handler that finds nothing to paste offers the template dialog, and on Yes
-''' its template routine puts the window's column table on the clipboard.
+''' A's paste: a paste handler reads rows copied from a spreadsheet and writes them to the company;
+''' one that finds nothing to paste offers the template dialog, and on Yes its template routine
+''' puts the window's column table on the clipboard.
 ''' </summary>
 Public Class APasteTests
+    Implements IClassFixture(Of SqlServerFixture)
+
+    Private ReadOnly _db As SqlServerFixture
+
+    Public Sub New(ByVal db As SqlServerFixture)
+        _db = db
+    End Sub
 
     ''' <summary>
     ''' Runs the handler on a window thread of its own, as the host runs its menu handlers; a dialog
@@ -24,6 +33,59 @@ Public Class APasteTests
         t.Start()
         If Not t.Join(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("the paste waited on a dialog")
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    <Fact>
+    Public Sub ItemClassPasteCreatesAClassForEachRowCopiedFromASpreadsheet()
+        Dim company As String = Microsoft.Dexterity.Bridge.HostSettings.Value("IntercompanyId")
+        Dim messages As New List(Of String)
+        Try
+            OnWindowThread(Sub()
+                               A.CO_advTitaniumGP_TitaniumGP.CO_sConn = _db.Open(company)
+                               A.CO_advTitaniumGP_TitaniumGP.CO_sCon1 = _db.Open(company)
+                               A.CO_advTitaniumGP_TitaniumGP.CO_sCon2 = _db.Open(company)
+                               A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = False
+                               A.CO_advTitaniumGP_TitaniumGP.CO_tgpPasteBuffer = ""
+                               A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = True
+                               ' as a spreadsheet puts a header and two rows on the clipboard: each row ends in CRLF
+                               Clipboard.SetText("Class ID" & vbTab & "DESCRIPTN" & vbTab & "U of M" & vbCrLf &
+                                                 "METAL" & vbTab & "Metals" & vbTab & "Each" & vbCrLf &
+                                                 "PACK" & vbTab & "Boxes" & vbTab & "Box" & vbCrLf)
+                               Dim answer As New Timer With {.Interval = 100}
+                               AddHandler answer.Tick, Sub()
+                                                           Dim shown = A.CO_advTitaniumGP_TitaniumGP.CO_advMessageFrm
+                                                           If shown IsNot Nothing AndAlso shown.Visible Then
+                                                               messages.Add(shown.CO_Header & " | " & shown.CO_Message)
+                                                               shown.Close()
+                                                           End If
+                                                       End Sub
+                               answer.Start()
+                               Try
+                                   A.CO_advTitaniumGP_tgpPaste.CO_ItemClassPaste(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmItemClass, EventArgs.Empty)
+                               Finally
+                                   answer.Stop()
+                                   A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = False
+                               End Try
+                           End Sub)
+
+            Assert.Equal({"Successfully Created  | 2 Item Class(es)"}, messages)
+            Using c = _db.Open(company), cmd As New SqlCommand("SELECT CLASSID, DESCRIPTN, UOFM FROM tglItemClass ORDER BY CLASSID", c)
+                Dim rows As New List(Of String)
+                Using r = cmd.ExecuteReader()
+                    While r.Read()
+                        rows.Add(r(0).ToString() & "/" & r(1).ToString() & "/" & r(2).ToString())
+                    End While
+                End Using
+                Assert.Equal({"METAL/Metals/Each", "PACK/Boxes/Box"}, rows)
+            End Using
+        Finally
+            For Each c As SqlConnection In {A.CO_advTitaniumGP_TitaniumGP.CO_sConn, A.CO_advTitaniumGP_TitaniumGP.CO_sCon1, A.CO_advTitaniumGP_TitaniumGP.CO_sCon2}
+                If c IsNot Nothing Then c.Close()
+            Next
+            A.CO_advTitaniumGP_TitaniumGP.CO_sConn = New SqlConnection
+            A.CO_advTitaniumGP_TitaniumGP.CO_sCon1 = New SqlConnection
+            A.CO_advTitaniumGP_TitaniumGP.CO_sCon2 = New SqlConnection
+        End Try
     End Sub
 
     <Fact>

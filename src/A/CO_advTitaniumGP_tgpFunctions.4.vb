@@ -190,7 +190,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                             ' shows a message and returns True.
                             columnCount = columns.Length
                         End If
-                        If ((columnCount = columns.Length) = False And columns.Length > 0) Then
+                        If ((columnCount = columns.Length) = False And dataRows(row).ToString().Trim().Length > 0) Then
 
                             CO_advTitaniumGP_TitaniumGP.CO_advMessage("New:" & columnCount.ToString().Trim & ". Old:" & row.ToString() & ". Columns: " & columns.Length.ToString().Trim & ".", "DataTable Error!", 1, 1, "", Color.Gold, "Error with DataTable.")
                             Return True
