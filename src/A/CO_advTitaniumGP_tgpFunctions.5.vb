@@ -85,13 +85,13 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 End If
             Next
 
-            ' Input with no letters, such as "123", gives "[CAMPO_SIN_NOMBRE]".
+            ' Input with no letters, such as "123", gives "CAMPO_SIN_NOMBRE".
             If _strNewVal.Trim() <> "" Then _strValor = _strNewVal Else _strValor = "CAMPO_SIN_NOMBRE"
 
             '-----------------------------------------------
             'return del valor
             '-----------------------------------------------
-            Return ("[" & _strValor & "]")
+            Return _strValor
         Catch ex As Exception
             Throw
         End Try
