@@ -29,16 +29,6 @@ Public Class DaltaDexServiceTests
     End Function
 
     <Fact>
-    Public Sub FeedbackReachesTheServiceAndLandsInItsFolder()
-        Dim client As New A.CO_advTitaniumGP_EmailFunctionsSoapClient(New BasicHttpBinding(), Address("services/TGPEmailFunctions.asmx"))
-        Dim answer As String = client.CO_SaveFeedback("1234", "ENCRYPTED-FEEDBACK")
-        Dim files() As String = IO.Directory.GetFiles(_mail, "*SaveFeedback.txt")
-        Assert.Single(files)
-        Assert.Contains(IO.Path.GetFileName(files(0)), answer)
-        Assert.Contains("tEncMessage: ENCRYPTED-FEEDBACK", IO.File.ReadAllText(files(0)))
-    End Sub
-
-    <Fact>
     Public Sub LicenceDownloadIsRefused()
         Dim client As New A.CO_advTitaniumGP_TGPLicenseCheckSoapClient(New BasicHttpBinding(), Address("license/TGPLicenseCheck.asmx"))
         Assert.Equal("", If(client.GetLatestLicense("3", "<request/>", ""), ""))
@@ -58,6 +48,64 @@ Public Class DaltaDexServiceTests
         Dim client As New App.UpdateServiceClient(New BasicHttpBinding(), Address("updates/CheckUpdates.asmx"))
         Dim latest As New Version(client.GetClientVersion("TitaniumGP"))
         Assert.True(latest <= GetType(daltaDex.advPanel).Assembly.GetName().Version)
+    End Sub
+
+End Class
+
+''' <summary>
+''' A's Control Desk sends feedback through its own code to the address the setting VendorServicesUrl
+''' points at (the vendor services' stand-in on a free loopback port): the message lands in the
+''' stand-in's folder and the desk thanks the user.
+''' </summary>
+Public Class DaltaDexControlDeskTests
+    Implements IClassFixture(Of AFormsDatabaseFixture)
+
+    Public Sub New(ByVal db As AFormsDatabaseFixture)
+    End Sub
+
+    <Fact>
+    Public Sub FeedbackFromTheControlDeskLandsInTheServicesFolder()
+        Dim mail As String = IO.Path.Combine(IO.Path.GetTempPath(), "ddmail-" & Guid.NewGuid().ToString("N"))
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim services As VendorServices = VendorServices.Start("http://localhost:" & port & "/", mail)
+        Dim setting As Object = My.MySettings.Default("VendorServicesUrl")
+        My.MySettings.Default("VendorServicesUrl") = services.Prefix
+        Try
+            Dim answers As New List(Of String)
+            AFormsTests.OnWindowThread(Sub()
+                                           Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                               desk.Show()
+                                               desk.CO_btnContactUs.PerformClick()
+                                               desk.CO_txtFeedbackName.Text = "Pat"
+                                               desk.CO_txtFeedbackEmail.Text = "pat@example.test"
+                                               desk.CO_txtFeedbackComments.Text = "Works well"
+                                               Dim answer As New Windows.Forms.Timer With {.Interval = 100}
+                                               AddHandler answer.Tick, Sub()
+                                                                           For Each box In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                                                                               answers.Add(box.Text)
+                                                                               box.Close()
+                                                                           Next
+                                                                       End Sub
+                                               answer.Start()
+                                               desk.CO_btnSendFeedback.PerformClick()
+                                               answer.Stop()
+                                               desk.Hide()
+                                           End Using
+                                       End Sub)
+            Assert.Equal({"Titanium"}, answers)
+            Dim files() As String = IO.Directory.GetFiles(mail, "*SaveFeedback.txt")
+            Assert.Single(files)
+            Dim message As String = IO.File.ReadAllText(files(0))
+            Assert.Contains("CCode: " & Microsoft.Dexterity.Applications.Dynamics.Globals.CompanyId.Value.ToString().Trim(), message)
+            Assert.Matches("tEncMessage: [A-Za-z0-9+/]+=*", message)
+        Finally
+            My.MySettings.Default("VendorServicesUrl") = setting
+            services.Stop()
+            If IO.Directory.Exists(mail) Then IO.Directory.Delete(mail, True)
+        End Try
     End Sub
 
 End Class

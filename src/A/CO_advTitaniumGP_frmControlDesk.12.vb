@@ -49,7 +49,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             'This will allow you to download the file from the Internet
             Dim oBHB As BasicHttpBinding = New BasicHttpBinding
 
-            Dim oEA As New EndpointAddress(myNewLocation)
+            Dim oEA As EndpointAddress = daltaDex.VendorServiceAddress.For(myNewLocation, oBHB)
             oBHB.Name = "CO_advTitaniumGP_CheckUpdatesSoap"
             oBHB.AllowCookies = False
             oBHB.MaxReceivedMessageSize = 2147483647

@@ -66,7 +66,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         Dim CO_TGPEmailServiceURL As String = "http://mailservice.example/services/TGPEmailFunctions.asmx"
         Try
             Dim CO_basicHttpBind As New System.ServiceModel.BasicHttpBinding
-            Dim CO_endPntAdd As EndpointAddress = New EndpointAddress(CO_TGPEmailServiceURL)
+            Dim CO_endPntAdd As EndpointAddress = daltaDex.VendorServiceAddress.For(CO_TGPEmailServiceURL, CO_basicHttpBind)
 
             CO_basicHttpBind.Name = "CO_advTitaniumGP_EmailFunctionsSoap"
             CO_basicHttpBind.AllowCookies = True

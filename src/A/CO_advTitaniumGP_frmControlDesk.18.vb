@@ -28,7 +28,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         Try
             Try
                 CO_binding = New BasicHttpBinding
-                CO_endpoint = New EndpointAddress(CO_strServiceURL)
+                CO_endpoint = daltaDex.VendorServiceAddress.For(CO_strServiceURL, CO_binding)
                 CO_binding.Name = "BasicHttpBinding_ICO_advTitaniumGP_EmailFunctions"
                 CO_binding.AllowCookies = True
                 CO_binding.MaxReceivedMessageSize = 2147483647

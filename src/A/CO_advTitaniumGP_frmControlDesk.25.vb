@@ -171,7 +171,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     Private Const CO_TGPRemoteCommandDisconnect As String = "CloseGP"
 
     ' The update service and the add-in's file it hands out.
-    Private Const uLblTGPWebService As String = "https://addon-services.example/services/TGPCheckUpdates.asmx"
+    Private Shared ReadOnly uLblTGPWebService As String = daltaDex.VendorServiceAddress.For("https://addon-services.example/services/TGPCheckUpdates.asmx")
     Private Const uLblTitaniumGP As String = "TitaniumGP.dll"
 
     ' The company a feedback message is sent for.

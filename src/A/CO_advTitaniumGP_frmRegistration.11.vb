@@ -46,7 +46,7 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
 
             Dim basicBinding As ServiceModel.BasicHttpBinding = New BasicHttpBinding()
             Dim CO_MyEndPointAddress As ServiceModel.EndpointAddress
-            CO_MyEndPointAddress = New ServiceModel.EndpointAddress(str_WebService)
+            CO_MyEndPointAddress = daltaDex.VendorServiceAddress.For(str_WebService, basicBinding)
 
             Dim clientCO_SG As CO_advTitaniumGP_TGPLicenseCheckSoapClient
 

@@ -38,7 +38,7 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
                 Else
 
                     Dim binding As New BasicHttpBinding
-                    Dim endpoint As New EndpointAddress(SBHTTP)
+                    Dim endpoint As EndpointAddress = daltaDex.VendorServiceAddress.For(SBHTTP, binding)
                     binding.[Name] = "CO_advTitaniumGP_CreateSubscriptionSoap"
                     binding.AllowCookies = False
                     binding.MaxReceivedMessageSize = 50000

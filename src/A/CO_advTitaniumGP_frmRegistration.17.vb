@@ -59,7 +59,6 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
                 ' The binding is built in code, so no client section in the application config is
                 ' needed for this call.
                 Dim CO_basicHTTPs As New System.ServiceModel.BasicHttpBinding
-                usEndpoint = New System.ServiceModel.EndpointAddress(URLbrokerService)
                 CO_basicHTTPs.Name = "CO_HttpsEndpoint"
                 CO_basicHTTPs.AllowCookies = True
                 ' With the default buffered transfer mode, WCF requires MaxBufferSize to equal
@@ -74,6 +73,7 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
                 CO_basicHTTPs.ReaderQuotas.MaxArrayLength = 16384
                 CO_basicHTTPs.ReaderQuotas.MaxStringContentLength = 8192
 
+                usEndpoint = daltaDex.VendorServiceAddress.For(URLbrokerService, CO_basicHTTPs)
                 CO_subscriptionSoapClient = New CO_advTitaniumGP_CreateSubscriptionSoapClient(CO_basicHTTPs, usEndpoint)
 
                 Try

@@ -37,7 +37,6 @@ Partial Friend Class ConfigForm
 
             Dim binding As New ServiceModel.BasicHttpBinding
 
-            Dim endpoint As New ServiceModel.EndpointAddress(vTGPurl)
             binding.Name = "BasicHttpBinding_IService1"
             binding.AllowCookies = True
             binding.MaxReceivedMessageSize = 400000000
@@ -48,6 +47,7 @@ Partial Friend Class ConfigForm
             binding.ReaderQuotas.MaxArrayLength = 400000000
             binding.ReaderQuotas.MaxStringContentLength = 400000000
 
+            Dim endpoint As ServiceModel.EndpointAddress = daltaDex.VendorServiceAddress.For(vTGPurl, binding)
             client = New UpdateServiceClient(binding, endpoint)
             SQLLogin = CStr(LookupHandlers.GetEntryFromAnyTable("DBNAME", "", ""))
             If client Is Nothing Then

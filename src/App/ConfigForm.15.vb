@@ -32,7 +32,6 @@ Partial Friend Class ConfigForm
 
             Dim b As New BasicHttpBinding
 
-            Dim endp As New EndpointAddress(url)
 
 
             b.Name = "SmartDotNetTools"
@@ -49,6 +48,7 @@ Partial Friend Class ConfigForm
             b.ReaderQuotas.MaxArrayLength = 400000000
             b.ReaderQuotas.MaxStringContentLength = 400000000
 
+            Dim endp As EndpointAddress = daltaDex.VendorServiceAddress.For(url, b)
             Dim x As New UpdateServiceClient(b, endp)
 
             temp_oprep = LookupHandlers.GetSettingValueGlobal("TGP_DLL_FOLDER", "", "")

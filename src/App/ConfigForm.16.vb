@@ -42,7 +42,6 @@ Partial Friend Class ConfigForm
 
 
             Dim basicBinding As ServiceModel.BasicHttpBinding = New ServiceModel.BasicHttpBinding()
-            Dim vEndPointAddress As ServiceModel.EndpointAddress = New ServiceModel.EndpointAddress(varService)
 
             If txtTGPPwdResetEmailTest.Text.ToString.Trim = "" Then
                 DictionaryAddIn.ShowMessage(StringTable.ReadString(3908743), "Password Reset Email Check", 0, 0, "", Drawing.Color.Gold, StringTable.ReadString(12546))
@@ -64,6 +63,7 @@ Partial Friend Class ConfigForm
                 .ReaderQuotas.MaxStringContentLength = 400000000
             End With
 
+            Dim vEndPointAddress As ServiceModel.EndpointAddress = daltaDex.VendorServiceAddress.For(varService, basicBinding)
             vService = New EmailServiceClient(basicBinding, vEndPointAddress)
 
             Dim varWindowsUser As String = ""

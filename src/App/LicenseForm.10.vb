@@ -41,7 +41,6 @@ Partial Friend Class LicenseForm
             End If
 
             Dim myBasic As New BasicHttpBinding()
-            Dim myEndpoint As New EndpointAddress(lStr_URL)
 
             myBasic.Name = "BasicHttpBinding_IQService"
             myBasic.AllowCookies = True
@@ -56,6 +55,7 @@ Partial Friend Class LicenseForm
             myBasic.ReaderQuotas.MaxArrayLength = 400000000
             myBasic.ReaderQuotas.MaxStringContentLength = 400000000
 
+            Dim myEndpoint As EndpointAddress = daltaDex.VendorServiceAddress.For(lStr_URL, myBasic)
             Dim IGTService As New ProductServiceClient(myBasic, myEndpoint)
             Dim lstr_Xml As String = ""
             lstr_Xml = "SiteId=US"
