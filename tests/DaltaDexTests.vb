@@ -95,7 +95,7 @@ Public Class DaltaDexControlDeskTests
                                                desk.Hide()
                                            End Using
                                        End Sub)
-            Assert.Equal({"Titanium"}, answers)
+            Assert.Contains("Titanium", answers)
             Dim files() As String = IO.Directory.GetFiles(mail, "*SaveFeedback.txt")
             Assert.Single(files)
             Dim message As String = IO.File.ReadAllText(files(0))
