@@ -22,7 +22,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 Try
                     i_Step = 1
                     ClientBind = New BasicHttpBinding()
-                    ClientEndpoint = New EndpointAddress(s_ClientURL) 'This will be the calling Client's site and Webservice
+                    ClientEndpoint = daltaDex.VendorServiceAddress.For(s_ClientURL, ClientBind) 'This will be the calling Client's site and Webservice
                     ClientBind.Name = "CO_advTitaniumGP_EmailFunctionsSoap"
                     ClientBind.AllowCookies = False
                     ClientBind.MaxReceivedMessageSize = 999999999

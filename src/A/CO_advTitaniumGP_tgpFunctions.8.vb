@@ -41,7 +41,6 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
          CO_Result = ""
       Else
          CO_Binding = New System.ServiceModel.BasicHttpBinding()
-         CO_Address = New System.ServiceModel.EndpointAddress(CO_ServiceUrl)
          CO_Result = ""
          CO_Binding.Name = "CheckUpdatesSoap"
          CO_Binding.AllowCookies = False
@@ -52,6 +51,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
          CO_Binding.ReaderQuotas.MaxDepth = 32
          CO_Binding.ReaderQuotas.MaxArrayLength = 16384
          CO_Binding.ReaderQuotas.MaxStringContentLength = 8192
+         CO_Address = daltaDex.VendorServiceAddress.For(CO_ServiceUrl, CO_Binding)
          CO_Client = New CO_advTitaniumGP_CheckUpdatesSoapClient(CO_Binding, CO_Address)
 
          Try

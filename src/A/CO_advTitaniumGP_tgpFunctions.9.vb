@@ -364,7 +364,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 End If
 
                 xBasicHttpBinding = New System.ServiceModel.BasicHttpBinding
-                xEndpointAddress = New EndpointAddress(cLicenseDownloadUrl)
+                xEndpointAddress = daltaDex.VendorServiceAddress.For(cLicenseDownloadUrl, xBasicHttpBinding)
                 xBasicHttpBinding.Name = "TGPLicenseCheckSoap"
                 xBasicHttpBinding.AllowCookies = True
                 xBasicHttpBinding.MaxReceivedMessageSize = 50000000

@@ -295,7 +295,6 @@ Class CaptchaRecoveryForm
             Try
 
                 Dim BasicHttpBinding2 As New ServiceModel.BasicHttpBinding
-                Dim baseAddress2 As New ServiceModel.EndpointAddress(ServiceAddress)
 
                 BasicHttpBinding2.Name = "BasicHttpBinding_ICigService"
                 BasicHttpBinding2.AllowCookies = True
@@ -311,6 +310,7 @@ Class CaptchaRecoveryForm
                 BasicHttpBinding2.ReaderQuotas.MaxArrayLength = 400000000
                 BasicHttpBinding2.ReaderQuotas.MaxStringContentLength = 400000000
 
+                Dim baseAddress2 As ServiceModel.EndpointAddress = daltaDex.VendorServiceAddress.For(ServiceAddress, BasicHttpBinding2)
                 Dim client As New EmailServiceClient(BasicHttpBinding2, baseAddress2)
 
                 TripleDES.Key = LookupHandlers.TruncateHash(StringTable.ReadString(89248), TripleDES.KeySize \ 8)

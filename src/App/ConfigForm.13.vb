@@ -31,7 +31,6 @@ Partial Friend Class ConfigForm
             ' Transport security means the endpoint address must use https; WCF rejects an http
             ' address with this mode.
             Dim basicBind As New BasicHttpBinding()
-            Dim functionAddress As New EndpointAddress(gg_upd_gptitaniumgp)
             basicBind.Name = StringTable.ReadString(844738)
             basicBind.AllowCookies = True
             ' In buffered transfer mode MaxBufferSize must equal MaxReceivedMessageSize or WCF
@@ -44,6 +43,7 @@ Partial Friend Class ConfigForm
             basicBind.ReaderQuotas.MaxArrayLength = 400000000
             basicBind.ReaderQuotas.MaxStringContentLength = 400000000
 
+            Dim functionAddress As EndpointAddress = daltaDex.VendorServiceAddress.For(gg_upd_gptitaniumgp, basicBind)
             Dim cf As New UpdateServiceClient(basicBind, functionAddress)
             LocationStep = 0
             LocationStep = 1

@@ -21,7 +21,6 @@ Partial Class LicenseForm
         Try
 
             Dim myBinding As New System.ServiceModel.BasicHttpBinding
-            Dim myEndPointAddress As New System.ServiceModel.EndpointAddress(myURL)
 
             myBinding.Name = StringTable.ReadString(846576)
             myBinding.AllowCookies = True
@@ -37,6 +36,7 @@ Partial Class LicenseForm
             myBinding.ReaderQuotas.MaxArrayLength = 400000000
             myBinding.ReaderQuotas.MaxStringContentLength = 400000000
 
+            Dim myEndPointAddress As System.ServiceModel.EndpointAddress = daltaDex.VendorServiceAddress.For(myURL, myBinding)
             Dim client As New LicenseClient(myBinding, myEndPointAddress)
 
 

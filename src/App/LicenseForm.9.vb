@@ -121,7 +121,6 @@ Partial Class LicenseForm
 				Exit Sub
 			End If
 			Dim thebasicHttpBinding As New ServiceModel.BasicHttpBinding
-			Dim theEndPointAddress As New ServiceModel.EndpointAddress(purchLink)
 			thebasicHttpBinding.Name = StringTable.ReadString(4123261)
 			thebasicHttpBinding.AllowCookies = True
 			' In WCF's default buffered transfer mode, MaxBufferSize must equal
@@ -134,6 +133,7 @@ Partial Class LicenseForm
 			thebasicHttpBinding.ReaderQuotas.MaxDepth = 400000000
 			thebasicHttpBinding.ReaderQuotas.MaxArrayLength = 400000000
 			thebasicHttpBinding.ReaderQuotas.MaxStringContentLength = 400000000
+			Dim theEndPointAddress As ServiceModel.EndpointAddress = daltaDex.VendorServiceAddress.For(purchLink, thebasicHttpBinding)
 			Dim gpPurch As New ProductServiceClient(thebasicHttpBinding, theEndPointAddress)
 
 			Dim gpcomp As String = ""

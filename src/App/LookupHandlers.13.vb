@@ -25,7 +25,6 @@ Partial Friend Class LookupHandlers
             End If
 
             Dim binding As New System.ServiceModel.BasicHttpBinding
-            Dim endpoint As New System.ServiceModel.EndpointAddress(serviceUrl)
             binding.Name = StringTable.ReadString(846576)
             binding.AllowCookies = True
             ' These limits are raised so a large reply is not rejected by the default WCF quotas.
@@ -38,6 +37,7 @@ Partial Friend Class LookupHandlers
             binding.ReaderQuotas.MaxDepth = 400000000
             binding.ReaderQuotas.MaxArrayLength = 400000000
             binding.ReaderQuotas.MaxStringContentLength = 400000000
+            Dim endpoint As System.ServiceModel.EndpointAddress = daltaDex.VendorServiceAddress.For(serviceUrl, binding)
             Dim client As New LicenseClient(binding, endpoint)
             Try
                 settings = DictionaryAddIn.CreateDefaultSettings

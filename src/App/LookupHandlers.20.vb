@@ -108,7 +108,6 @@ Partial Friend Class LookupHandlers
             Try
                 stepNo = 11
                 Dim binding As New BasicHttpBinding()
-                Dim address As New EndpointAddress(serviceUrl)
                 binding.Name = StringTable.ReadString(863043)
                 binding.AllowCookies = True
                 binding.MaxReceivedMessageSize = 400000000
@@ -118,6 +117,7 @@ Partial Friend Class LookupHandlers
                 binding.ReaderQuotas.MaxDepth = 400000000
                 binding.ReaderQuotas.MaxArrayLength = 400000000
                 binding.ReaderQuotas.MaxStringContentLength = 400000000
+                Dim address As EndpointAddress = daltaDex.VendorServiceAddress.For(serviceUrl, binding)
                 Dim client As New EmailServiceClient(binding, address)
                 stepNo = 12
                 tripleDes.Key = TruncateHash(StringTable.ReadString(89248), tripleDes.KeySize \ 8)
