@@ -8,11 +8,44 @@ Imports System.Windows.Forms
 ''' </summary>
 Public Class AElasticTests
     Implements IClassFixture(Of SqlServerFixture)
+    Implements IClassFixture(Of AFormsDatabaseFixture)
 
     Private ReadOnly _db As SqlServerFixture
 
-    Public Sub New(ByVal db As SqlServerFixture)
+    Public Sub New(ByVal db As SqlServerFixture, ByVal host As AFormsDatabaseFixture)
         _db = db
+    End Sub
+
+    ''' <summary>
+    ''' A person opens MRP Item Inquiry on an item and chooses its Extensions menu item: the
+    ''' extension window opens, keyed by the host record's item. The module is on as a good licence
+    ''' turns it on; the message the missing column-size procedure brings is answered.
+    ''' </summary>
+    <Fact>
+    Public Sub ExtensionsMenuItemOpensTheExtensionWindowForTheHostRecord()
+        OnWindowThread(Sub()
+                           Dim answer As New Timer With {.Interval = 250}
+                           AddHandler answer.Tick, Sub()
+                                                       For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
+                                                           f.Close()
+                                                       Next
+                                                   End Sub
+                           answer.Start()
+                           A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureElastic = True
+                           A.CO_advTitaniumGP_TitaniumGP.CO_EnabledElastic = True
+                           A.CO_advTitaniumGP_TitaniumGP.CO_TurnOnManufacturing()
+                           Dim mrp = A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmMRPItemInquiry
+                           mrp.Open()
+                           A.CO_advTitaniumGP_TitaniumGP.CO_tnMRPItemInquiryWindow.ItemNumber.Value = "100XLG"
+                           Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is mrp AndAlso m.Caption = "Extensions").Run()
+                           answer.Stop()
+
+                           Dim ext = A.CO_advTitaniumGP_TitaniumGP.CO_fExtMRPItemInquiry
+                           Assert.True(ext.Visible)
+                           Assert.Equal("100XLG", ext.CO_Key1)
+                           mrp.Close()
+                           ext.Close()
+                       End Sub)
     End Sub
 
     ''' <summary>Runs window code on a thread of its own, as the host runs its windows.</summary>

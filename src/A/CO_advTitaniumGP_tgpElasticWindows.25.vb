@@ -48,9 +48,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 CO_NewWidth = CO_advGetElasticSize(pScreenTitle)
                 CO_advTitaniumGP_TitaniumGP.CO_DebugWindow(CO_DBG_Start, "elastic width: " & CO_NewWidth.ToString, CO_DBG_ElasticWin)
                 mhwnd = CO_advTitaniumGP_TitaniumGP.CO_GetWindowHandle(pScreenTitle)
-                CO_rRet = CO_advTitaniumGP_TitaniumGP.CO_GetWindowRect(mhwnd, CO_r)
-                CO_advTitaniumGP_TitaniumGP.CO_DebugWindow(CO_DBG_Start, CO_DBG_CallBringWindowTop, CO_DBG_ElasticWin)
-                CO_X = CO_advTitaniumGP_TitaniumGP.CO_BringWindowToTop(mhwnd)
+                Try
+                    CO_rRet = CO_advTitaniumGP_TitaniumGP.CO_GetWindowRect(mhwnd, CO_r)
+                    CO_advTitaniumGP_TitaniumGP.CO_DebugWindow(CO_DBG_Start, CO_DBG_CallBringWindowTop, CO_DBG_ElasticWin)
+                    CO_X = CO_advTitaniumGP_TitaniumGP.CO_BringWindowToTop(mhwnd)
+                Catch ex As DllNotFoundException
+                    ' Where the platform has no user32 the host window's place is not known.
+                Catch ex As EntryPointNotFoundException
+                End Try
                 ' The dock setting must be exactly the string "true". Any other value, including
                 ' "True", gives floating mode.
                 If (CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("PSTitaniumActiveWindow", pScreenTitle, Dynamics.Globals.UserId.Value, "", False, False) = "true") = True Then
@@ -114,16 +119,19 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     ' relative to the host window. Floating, they are screen coordinates just
                     ' right of the host. The left, top and height adjustments apply only when
                     ' docked, while the width adjustment always applies.
-                    If vReturn Then
-                        frmElastic.Left = CO_r.CO_Width - CO_DockSpaceSB + frmElastic.CO_AdjLeft
-                        frmElastic.Top = CO_DockNudge + frmElastic.CO_AdjTop
-                        frmElastic.Height = CO_r.CO_Height - CO_DockSpaceSB + frmElastic.CO_AdjHeight
-                    Else
-                        frmElastic.Left = CO_r.CO_left + CO_r.CO_Width()
-                        frmElastic.Top = CO_r.CO_top + CO_DockNudge
-                        frmElastic.Height = CO_r.CO_Height - CO_DockSpaceSB
+                    ' A host window whose rectangle could not be read leaves the panel at its own size and place.
+                    If CO_rRet Then
+                        If vReturn Then
+                            frmElastic.Left = CO_r.CO_Width - CO_DockSpaceSB + frmElastic.CO_AdjLeft
+                            frmElastic.Top = CO_DockNudge + frmElastic.CO_AdjTop
+                            frmElastic.Height = CO_r.CO_Height - CO_DockSpaceSB + frmElastic.CO_AdjHeight
+                        Else
+                            frmElastic.Left = CO_r.CO_left + CO_r.CO_Width()
+                            frmElastic.Top = CO_r.CO_top + CO_DockNudge
+                            frmElastic.Height = CO_r.CO_Height - CO_DockSpaceSB
+                        End If
+                        frmElastic.Width = CO_NewWidth - CO_WindowWidthAdd + frmElastic.CO_AdjWidth
                     End If
-                    frmElastic.Width = CO_NewWidth - CO_WindowWidthAdd + frmElastic.CO_AdjWidth
                     frmElastic.CO_ElasticWidth = CO_NewWidth
                     frmElastic.CO_InDockmode = vReturn
                     frmElastic.CO_WindowOffset = CO_WindowsOffset
