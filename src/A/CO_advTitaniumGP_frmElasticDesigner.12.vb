@@ -42,7 +42,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             'Textbox Property Control
             If oPanel.GetType Is GetType(daltaDex.advPanel) Then
                 If Not oPanel Is Nothing Then
-                    If oPanel.Tag = "Textbox" Then
+                    If oPanel.ControlType = "Textbox" Then
                         Dim textboxProp As New daltaDex.AppSettings_Textbox
                         ' The grid must hold the settings type that matches the panel's tag. Any
                         ' other type fails this assignment and the catch logs it before anything

@@ -198,7 +198,7 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
             CO_lblDescription.Left = 10
             CO_lblDescription.Height = 24
             CO_lblDescription.Enabled = False
-            CO_lblDescription.Name = "CO_lblLabel"
+            CO_lblDescription.Name = "label"
             CO_aPanel.Controls.Add(CO_lblDescription)
 
             'Build the Input Area..
@@ -208,7 +208,7 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
             ' a 395-wide panel and a 385-wide box.
             CO_txtInput.Width = CO_aPanel.Width - 10
             CO_txtInput.Enabled = False
-            CO_txtInput.Name = "CO_txtInput"
+            CO_txtInput.Name = "textcontrol"
             ' A default made only of whitespace becomes an empty string.
             CO_txtInput.Text = (If(CO_aPanel.DefaultValue.Trim = "", "", CO_aPanel.DefaultValue))
             ' Anchored on three sides so the box stretches when the panel is resized.

@@ -372,7 +372,7 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
         ' Catch followed by a bare Throw rethrows with the original stack trace, so these wrappers
         ' do not change error behaviour.
         Try
-            SaveProperties(CStr(s.SelectedObject.Name))
+            SaveProperties(CStr(s.SelectedObject.ControlName))
         Catch
             Throw
         End Try

@@ -34,7 +34,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
     Private Const CO_bDefaultReadOnly As Boolean = False
     Private Const CO_bDefaultLocationReset As Boolean = False
     Private Const CO_sDefaultNumericDefaultValue As String = "0"
-    Private Const P_CH_advTextBox As String = "TextBox"
+    Private Const P_CH_advTextBox As String = "Textbox"
     Private Const CO_Tilde As String = "~"
 
     ' The sizes of the extension window the ribbon button settings store.
