@@ -75,6 +75,31 @@ Public Class AElasticTests
         Return form.Controls.Find(name, True)(0)
     End Function
 
+    ''' <summary>
+    ''' The designer: a text box dropped from the toolbox lands on the design surface with its
+    ''' settings in the property grid, and a field name changed in the grid renames the control.
+    ''' </summary>
+    <Fact>
+    Public Sub DesignerPlacesADroppedTextBoxAndTheGridRenamesIt()
+        OnWindowThread(Sub()
+                           Using designer As New A.CO_advTitaniumGP_frmElasticDesigner
+                               designer.Show()
+                               designer.CO_tsbEdit.PerformClick()
+                               Dim drop As New DragEventArgs(New DataObject(DataFormats.Text, "{TEXTBOX}"), 0, 0, 0, DragDropEffects.All, DragDropEffects.All)
+                               GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(designer.CO_panelDesigner, New Object() {drop})
+                               Dim placed = designer.CO_panelDesigner.Controls.OfType(Of daltaDex.advPanel)().Single()
+                               Dim settings = CType(designer.CO_propGrid.SelectedObject, daltaDex.AppSettings_Textbox)
+
+                               Dim fieldName = System.ComponentModel.TypeDescriptor.GetProperties(settings)("FieldName")
+                               Dim before As Object = fieldName.GetValue(settings)
+                               fieldName.SetValue(settings, "CreditNote")
+                               GetType(PropertyGrid).GetMethod("OnPropertyValueChanged", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(designer.CO_propGrid, New Object() {New PropertyValueChangedEventArgs(designer.CO_propGrid.SelectedGridItem, before)})
+                               Assert.Equal("CreditNote", placed.FieldName)
+                               Assert.Equal("CreditNote", placed.Controls("label").Text)
+                           End Using
+                       End Sub)
+    End Sub
+
     <Fact>
     Public Sub CollectionsExtensionFollowsTheHostCustomerAndKeepsTheSavedField()
         Dim company As String = Microsoft.Dexterity.Bridge.HostSettings.Value("IntercompanyId")
