@@ -45,6 +45,8 @@ Public Class AElasticTests
                            Assert.Equal("100XLG", ext.CO_Key1)
                            mrp.Close()
                            ext.Close()
+                           A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureElastic = False
+                           A.CO_advTitaniumGP_TitaniumGP.CO_EnabledElastic = False
                        End Sub)
     End Sub
 
