@@ -8,11 +8,46 @@ Imports System.Windows.Forms
 ''' </summary>
 Public Class AElasticTests
     Implements IClassFixture(Of SqlServerFixture)
+    Implements IClassFixture(Of AFormsDatabaseFixture)
 
     Private ReadOnly _db As SqlServerFixture
 
-    Public Sub New(ByVal db As SqlServerFixture)
+    Public Sub New(ByVal db As SqlServerFixture, ByVal host As AFormsDatabaseFixture)
         _db = db
+    End Sub
+
+    ''' <summary>
+    ''' A person opens MRP Item Inquiry on an item and chooses its Extensions menu item: the
+    ''' extension window opens, keyed by the host record's item. The module is on as a good licence
+    ''' turns it on; the message the missing column-size procedure brings is answered.
+    ''' </summary>
+    <Fact>
+    Public Sub ExtensionsMenuItemOpensTheExtensionWindowForTheHostRecord()
+        OnWindowThread(Sub()
+                           Dim answer As New Timer With {.Interval = 250}
+                           AddHandler answer.Tick, Sub()
+                                                       For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
+                                                           f.Close()
+                                                       Next
+                                                   End Sub
+                           answer.Start()
+                           A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureElastic = True
+                           A.CO_advTitaniumGP_TitaniumGP.CO_EnabledElastic = True
+                           A.CO_advTitaniumGP_TitaniumGP.CO_TurnOnManufacturing()
+                           Dim mrp = A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmMRPItemInquiry
+                           mrp.Open()
+                           A.CO_advTitaniumGP_TitaniumGP.CO_tnMRPItemInquiryWindow.ItemNumber.Value = "100XLG"
+                           Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is mrp AndAlso m.Caption = "Extensions").Run()
+                           answer.Stop()
+
+                           Dim ext = A.CO_advTitaniumGP_TitaniumGP.CO_fExtMRPItemInquiry
+                           Assert.True(ext.Visible)
+                           Assert.Equal("100XLG", ext.CO_Key1)
+                           mrp.Close()
+                           ext.Close()
+                           A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureElastic = False
+                           A.CO_advTitaniumGP_TitaniumGP.CO_EnabledElastic = False
+                       End Sub)
     End Sub
 
     ''' <summary>Runs window code on a thread of its own, as the host runs its windows.</summary>
@@ -41,6 +76,31 @@ Public Class AElasticTests
     Private Shared Function Find(ByVal form As Form, ByVal name As String) As Control
         Return form.Controls.Find(name, True)(0)
     End Function
+
+    ''' <summary>
+    ''' The designer: a text box dropped from the toolbox lands on the design surface with its
+    ''' settings in the property grid, and a field name changed in the grid renames the control.
+    ''' </summary>
+    <Fact>
+    Public Sub DesignerPlacesADroppedTextBoxAndTheGridRenamesIt()
+        OnWindowThread(Sub()
+                           Using designer As New A.CO_advTitaniumGP_frmElasticDesigner
+                               designer.Show()
+                               designer.CO_tsbEdit.PerformClick()
+                               Dim drop As New DragEventArgs(New DataObject(DataFormats.Text, "{TEXTBOX}"), 0, 0, 0, DragDropEffects.All, DragDropEffects.All)
+                               GetType(Control).GetMethod("OnDragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(designer.CO_panelDesigner, New Object() {drop})
+                               Dim placed = designer.CO_panelDesigner.Controls.OfType(Of daltaDex.advPanel)().Single()
+                               Dim settings = CType(designer.CO_propGrid.SelectedObject, daltaDex.AppSettings_Textbox)
+
+                               Dim fieldName = System.ComponentModel.TypeDescriptor.GetProperties(settings)("FieldName")
+                               Dim before As Object = fieldName.GetValue(settings)
+                               fieldName.SetValue(settings, "CreditNote")
+                               GetType(PropertyGrid).GetMethod("OnPropertyValueChanged", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(designer.CO_propGrid, New Object() {New PropertyValueChangedEventArgs(designer.CO_propGrid.SelectedGridItem, before)})
+                               Assert.Equal("CreditNote", placed.FieldName)
+                               Assert.Equal("CreditNote", placed.Controls("label").Text)
+                           End Using
+                       End Sub)
+    End Sub
 
     <Fact>
     Public Sub CollectionsExtensionFollowsTheHostCustomerAndKeepsTheSavedField()
