@@ -135,6 +135,20 @@ Public Class SqlServerTests
     End Sub
 
     <Fact>
+    Public Sub SchemaQualifiedNamesReachTheTableInTheCompanyAndTheSystemDatabase()
+        ' CO_ShowTabs names its table by schema ([schema].[table].[column]), and for some windows with the system
+        ' database in front ([db].[schema].[table].[column]); a schema other than dbo names the database's own table.
+        Using c = _db.Open("TWO")
+            Dim save As New SqlCommand("INSERT INTO [VelveTia_tgp01100].[tgp_FormTabs] (SQLWindow, SQLTable) VALUES ('Tabs Test', 'TGP_Company')", c)
+            save.ExecuteNonQuery()
+            save.CommandText = "INSERT INTO [TitaniumGPSecurity].[VelveTia_tgp01100].[tgp_FormTabs] (SQLWindow, SQLTable) VALUES ('Tabs Test', 'TGP_System')"
+            save.ExecuteNonQuery()
+            Assert.Equal("TGP_Company", New SqlCommand("SELECT [VelveTia_tgp01100].[tgp_FormTabs].[SQLTable] FROM [VelveTia_tgp01100].[tgp_FormTabs] WHERE [VelveTia_tgp01100].[tgp_FormTabs].[SQLWindow] = 'Tabs Test' ;", c).ExecuteScalar())
+            Assert.Equal("TGP_System", New SqlCommand("SELECT [TitaniumGPSecurity].[VelveTia_tgp01100].[tgp_FormTabs].[SQLTable] FROM [TitaniumGPSecurity].[VelveTia_tgp01100].[tgp_FormTabs] WHERE [TitaniumGPSecurity].[VelveTia_tgp01100].[tgp_FormTabs].[SQLWindow] = 'Tabs Test' ;", c).ExecuteScalar())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub StoredProcedureReturnsRowsOutputAndReturnValue()
         ' frmSQLExecute runs a procedure by name with VarChar parameters that the procedure may write back.
         Using c = _db.Open("TWO")

@@ -1,6 +1,6 @@
 ' Part of the host start stand-in: the host's one window. It lists the menu items the add-ins registered
-' (HostRegistry.MenuItems; running one calls its handler) and the host forms they hooked (HostRegistry.Forms with
-' IsHooked; opening one shows its windows' fields in a HostFormView), and a log of the start.
+' (HostRegistry.MenuItems; running one calls its handler) and the host forms they hooked or gave a menu item
+' (HostRegistry.Forms; opening one shows its windows' fields in a HostFormView), and a log of the start.
 Imports Microsoft.Dexterity.Bridge
 
 Namespace Host
@@ -33,7 +33,7 @@ Namespace Host
             Dim grpMenu As New GroupBox() With {.Text = "Menu items", .Dock = DockStyle.Fill}
             grpMenu.Controls.Add(lstMenu)
             grpMenu.Controls.Add(btnRun)
-            Dim grpForms As New GroupBox() With {.Text = "Hooked host forms", .Dock = DockStyle.Fill}
+            Dim grpForms As New GroupBox() With {.Text = "Host forms (hooked, or with a menu item)", .Dock = DockStyle.Fill}
             grpForms.Controls.Add(lstForms)
             grpForms.Controls.Add(btnOpen)
 
@@ -65,7 +65,7 @@ Namespace Host
             Next
             lstForms.Items.Clear()
             For Each f In HostRegistry.Forms.ToList()
-                If HostRegistry.IsHooked(f) Then lstForms.Items.Add(New Entry(Of DictionaryForm)(f, f.Name))
+                If HostRegistry.IsHooked(f) OrElse HostRegistry.MenuItems.Any(Function(m) m.Form Is f) Then lstForms.Items.Add(New Entry(Of DictionaryForm)(f, f.Name))
             Next
         End Sub
 

@@ -1,7 +1,7 @@
 ' Stand-in for the ERP host's start: it does the host's part for the add-in and no more. It loads the add-in's
 ' assembly (TitaniumGP.dll: the first argument, else src/bin/Debug/net48/ of the repo), creates every class that
 ' implements Microsoft.Dexterity.Bridge.IDexterityAddIn, calls its Initialize, and shows one window with the menu
-' items the add-ins registered and the host forms they hooked.
+' items the add-ins registered and the host forms they hooked or gave a menu item.
 Imports System.IO
 Imports System.Reflection
 Imports Microsoft.Dexterity.Bridge

@@ -78,6 +78,15 @@ Public Class SqlEngine
         Return _attached(database)
     End Function
 
+    Public Function IsDatabase(name As String) As Boolean Implements IRewriteContext.IsDatabase
+        Try
+            SchemaOf(name)
+            Return True
+        Catch ex As SqlError
+            Return False
+        End Try
+    End Function
+
     ' ---- databases ----
 
     Public Sub UseDatabase(name As String, Optional create As Boolean = False)

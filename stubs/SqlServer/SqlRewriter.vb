@@ -10,6 +10,7 @@ Public Interface IRewriteContext
     ReadOnly Property TransactionCount As Integer
     ''' <summary>The SQLite schema that holds a database's tables: "" for the current one, else its attached alias.</summary>
     Function SchemaOf(database As String) As String
+    Function IsDatabase(name As String) As Boolean
     Function IsStringVariable(name As String) As Boolean
 End Interface
 
@@ -95,10 +96,22 @@ Public Module SqlRewriter
             Dim n As Integer = parts.Count
             Dim isSchema = Function(p As Token) p Is Nothing OrElse p.Name.Equals("dbo", StringComparison.OrdinalIgnoreCase)
             Dim isCatalog = Function(p As Token) p IsNot Nothing AndAlso (p.Name.Equals("sys", StringComparison.OrdinalIgnoreCase) OrElse p.Name.Equals("INFORMATION_SCHEMA", StringComparison.OrdinalIgnoreCase))
+            ' A schema other than dbo goes as dbo does (one namespace a database here): in db.schema.table[.column],
+            ' schema.table.column, and schema.table where a table is named.
+            If n >= 2 AndAlso Not parts.Take(2).Any(Function(p) isSchema(p) OrElse isCatalog(p)) Then
+                If n >= 4 OrElse (n = 3 AndAlso ctx.IsDatabase(parts(0).Name)) Then
+                    parts(1) = Nothing
+                ElseIf (n = 3 OrElse (i > 0 AndAlso t(i - 1).IsWord("FROM", "JOIN", "UPDATE", "INTO"))) AndAlso Not ctx.IsDatabase(parts(0).Name) Then
+                    parts(0) = Nothing
+                End If
+            End If
             If n = 1 Then
                 If t(i).Name.StartsWith("#") Then repl = New List(Of Token) From {Token.Quote(t(i).Name)}
-            ElseIf n = 2 AndAlso isSchema(parts(0)) Then
+            ElseIf parts(0) Is Nothing OrElse (n = 2 AndAlso isSchema(parts(0))) Then
                 repl = New List(Of Token) From {Named(parts(1))}
+                For k As Integer = 2 To n - 1
+                    repl.Add(New Token(TokenKind.Sym, ".", False)) : repl.Add(parts(k))
+                Next
             ElseIf n = 2 AndAlso isCatalog(parts(0)) Then
                 repl = New List(Of Token) From {Token.Quote(parts(0).Name & "_" & parts(1).Name)}
             ElseIf n >= 3 AndAlso parts(0) IsNot Nothing AndAlso (isSchema(parts(1)) OrElse isCatalog(parts(1))) Then

@@ -57,3 +57,13 @@ CREATE TABLE TGP_Messages (                 -- remote commands: messages to sess
   "Message Is Processed" tinyint DEFAULT 0,
   Message varchar(255) COLLATE NOCASE
 );
+
+CREATE TABLE tgp_FormTabs (                 -- extension window tabs of each host window (schema VelveTia_tgp01100)
+  SQLWindow varchar(100) COLLATE NOCASE,
+  SQLTable varchar(128) COLLATE NOCASE,
+  SQLType varchar(30) COLLATE NOCASE,
+  PostImage varchar(100) COLLATE NOCASE,
+  WindowCaption varchar(100) COLLATE NOCASE,
+  Error varchar(255) COLLATE NOCASE,
+  PopulateFields varchar(30) COLLATE NOCASE
+);

@@ -68,6 +68,72 @@ CREATE TABLE CO00101 (                      -- extension window tabs
   CO_stabcfg varchar(100) COLLATE NOCASE
 );
 
+CREATE TABLE tgp_FormTabs (                 -- extension window tabs of each host window (schema VelveTia_tgp01100)
+  SQLWindow varchar(100) COLLATE NOCASE,
+  SQLTable varchar(128) COLLATE NOCASE,
+  SQLType varchar(30) COLLATE NOCASE,
+  PostImage varchar(100) COLLATE NOCASE,
+  WindowCaption varchar(100) COLLATE NOCASE,
+  Error varchar(255) COLLATE NOCASE,
+  PopulateFields varchar(30) COLLATE NOCASE
+);
+
+CREATE TABLE TGPElasticFormDesigner (       -- extension window designer: the size of each window's extension
+  WINDOW varchar(100) COLLATE NOCASE PRIMARY KEY,
+  ELASTICSIZE int
+);
+
+CREATE TABLE TGPElasticFormDefine (         -- extension window designer: the fields, read by position (0-38)
+  WINDOW varchar(100) COLLATE NOCASE,
+  COL01 varchar(255) COLLATE NOCASE,
+  CONTROLTYPE varchar(30) COLLATE NOCASE,   -- Date, ComboBox, TreeView, Grid, else a text box
+  COL03 varchar(255) COLLATE NOCASE,
+  COL04 varchar(255) COLLATE NOCASE,
+  EXTEND varchar(1) COLLATE NOCASE,         -- '1': the combo box's list can be extended
+  COL06 varchar(255) COLLATE NOCASE,
+  DATATYPE varchar(30) COLLATE NOCASE,
+  COL08 varchar(255) COLLATE NOCASE,
+  TABNAME varchar(100) COLLATE NOCASE,      -- also the field's name
+  COL10 varchar(255) COLLATE NOCASE,
+  COL11 varchar(255) COLLATE NOCASE,
+  COL12 varchar(255) COLLATE NOCASE,
+  CONTROLTOP int DEFAULT 0,
+  CONTROLLEFT int DEFAULT 0,
+  COL15 varchar(255) COLLATE NOCASE,
+  ELASTICCONTROLID int DEFAULT 0,
+  SQLSCRIPT varchar(4000) COLLATE NOCASE DEFAULT '',
+  COMBOVALUES varchar(4000) COLLATE NOCASE, -- a combo box's values, else 'id,left,top,tab[,extra]'
+  COL19 varchar(255) COLLATE NOCASE,
+  COL20 varchar(255) COLLATE NOCASE,
+  TABID int DEFAULT 0,                      -- also a combo box's default value
+  COL22 varchar(255) COLLATE NOCASE,
+  COL23 varchar(255) COLLATE NOCASE,
+  COL24 varchar(255) COLLATE NOCASE,
+  COL25 varchar(255) COLLATE NOCASE,
+  LISTSQLSCRIPT varchar(4000) COLLATE NOCASE DEFAULT '', -- a tree view's or grid's SQL
+  COL27 varchar(255) COLLATE NOCASE,
+  COL28 varchar(255) COLLATE NOCASE,
+  DISPLAYONLY varchar(1) COLLATE NOCASE DEFAULT '0',
+  COL30 varchar(255) COLLATE NOCASE,
+  COL31 varchar(255) COLLATE NOCASE,
+  COL32 varchar(255) COLLATE NOCASE,
+  COL33 varchar(255) COLLATE NOCASE,
+  COL34 varchar(255) COLLATE NOCASE,
+  COL35 varchar(255) COLLATE NOCASE,
+  TABIMAGE varchar(100) COLLATE NOCASE,
+  TOOLTIP varchar(255) COLLATE NOCASE,
+  GPLINK varchar(255) COLLATE NOCASE DEFAULT ''
+);
+
+CREATE TABLE ElasticTabs (                  -- extension window designer: windows whose tables are created
+  CREATED int DEFAULT 0,
+  WINDOW varchar(100) COLLATE NOCASE
+);
+
+-- The extension window's width, by the host window's name (the designer keeps it without spaces); no row gives 0.
+INSERT INTO __procedures (name, params, body) VALUES ('CO_advGet_ElasticSizeColumn', '@COLUMN varchar(100)',
+  'SELECT ELASTICSIZE FROM TGPElasticFormDesigner WHERE WINDOW = REPLACE(@COLUMN, '' '', '''')');
+
 CREATE TABLE CO00301 (                      -- clean-up codes
   codeId int,
   CmpanyId smallint
