@@ -19,7 +19,7 @@ Public Class AElasticTests
     ''' <summary>
     ''' A person opens MRP Item Inquiry on an item and chooses its Extensions menu item: the
     ''' extension window opens, keyed by the host record's item. The module is on as a good licence
-    ''' turns it on; the message the missing column-size procedure brings is answered.
+    ''' turns it on; a message box shown on the way is answered.
     ''' </summary>
     <Fact>
     Public Sub ExtensionsMenuItemOpensTheExtensionWindowForTheHostRecord()
