@@ -36,6 +36,30 @@ Public Class ACoreModulesTests
     End Sub
 
     ''' <summary>
+    ''' Behind a good licence (extension windows and Next ID licensed and enabled), turning the add-in on runs to its end:
+    ''' the extension item from the first form of its block to the last, the Next ID items after it, and the timers it
+    ''' starts last.
+    ''' </summary>
+    <Fact>
+    Public Sub TurningOnTitaniumRegistersTheExtensionAndNextIdItemsAndStartsItsTimers()
+        AFormsTests.OnWindowThread(Sub()
+                                       Try
+                                           TGP.CO_EnabledElastic = True : TGP.CO_rFeatureElastic = True
+                                           TGP.CO_EnabledNextID = True
+                                           TGP.CO_TurnOnTitanium()
+                                           Assert.Contains("CO_ApplySalesDocumentOperations", ItemsOn(Dynamics.Forms.RmCashApply, "Extension Maintenance"))
+                                           Assert.Contains("CO_PMVoidOpenOperations", ItemsOn(Dynamics.Forms.PmVoidVouchers, "Extension Maintenance"))
+                                           Assert.Contains("CO_NextVendorID", ItemsOn(Dynamics.Forms.PmVendorMaintenance, "Next ID"))
+                                           Assert.True(TGP.CO_tmrTGPCheckUpdates.Enabled)
+                                       Finally
+                                           TGP.CO_EnabledElastic = False : TGP.CO_rFeatureElastic = False
+                                           TGP.CO_EnabledNextID = False
+                                           TGP.CO_tmrDayChange.Enabled = False : TGP.CO_tmrTGPCheckUpdates.Enabled = False
+                                       End Try
+                                   End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Field Service registers nothing while its module switch is off, even with paste licensed and enabled.
     ''' </summary>
     <Fact>

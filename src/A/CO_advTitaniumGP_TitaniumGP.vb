@@ -600,8 +600,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     Public Shared CO_tnAssetBookWindow As FaBookMaintenanceForm.FaBookMaintenanceWindow
     Private Shared CO_tnCustomer_ExtHandler As EventHandler
     Private Shared CO_tnNextCustID_ExtHandler As EventHandler
-    Public Shared CO_tn_frmCustomer As RmCustomerMaintenanceForm
-    Public Shared CO_tnCustomerWindow As RmCustomerMaintenanceForm.RmCustomerMaintenanceWindow
+    Public Shared CO_tn_frmCustomer As RmCustomerMaintenanceForm = Dynamics.Forms.RmCustomerMaintenance
+    Public Shared CO_tnCustomerWindow As RmCustomerMaintenanceForm.RmCustomerMaintenanceWindow = CO_tn_frmCustomer.RmCustomerMaintenance
 
     Private Shared CO_tnCustomerItem_ExtHandler As EventHandler
 
@@ -655,44 +655,44 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     Private Shared CO_tnReceivables_ExtHandler As EventHandler
     Private Shared CO_tnReceivablesInquiry_ExtHandler As EventHandler
     Private Shared CO_tnApplySalesDoc_ExtHandler As EventHandler
-    Public Shared CO_tn_frmVendor As PmVendorMaintenanceForm
-    Public Shared CO_tnVendorWindow As PmVendorMaintenanceForm.PmVendorMaintenanceWindow
-    Public Shared CO_tn_frmPOEntry As PopPoEntryForm
-    Public Shared CO_tnPOEntryWindow As PopPoEntryForm.PopPoEntryWindow
+    Public Shared CO_tn_frmVendor As PmVendorMaintenanceForm = Dynamics.Forms.PmVendorMaintenance
+    Public Shared CO_tnVendorWindow As PmVendorMaintenanceForm.PmVendorMaintenanceWindow = CO_tn_frmVendor.PmVendorMaintenance
+    Public Shared CO_tn_frmPOEntry As PopPoEntryForm = Dynamics.Forms.PopPoEntry
+    Public Shared CO_tnPOEntryWindow As PopPoEntryForm.PopPoEntryWindow = CO_tn_frmPOEntry.PopPoEntry
 
     Public Shared CO_tn_frmPOPBatch As PopBatchEntryForm
     Public Shared CO_tnPOPBatchWindow As PopBatchEntryForm.PopBatchEntryWindow
     Public Shared CO_tn_frmPOItemDetailEntry As PopPoItemDetailEntryForm
     Public Shared CO_tnPOItemDetailEntryWindow As PopPoItemDetailEntryForm.PopPoItemDetailEntryWindow
 
-    Public Shared CO_tn_frmPOInquiry As PopInquiryPoEntryForm
-    Public Shared CO_tnPOPInquiryWindow As PopInquiryPoEntryForm.PopInquiryPoEntryWindow
-    Public Shared CO_tn_frmPMVoidHistoric As PmVoidPaymentsForm
-    Public Shared CO_tnPMVoidHistoricWindow As PmVoidPaymentsForm.PmVoidPaymentsWindow
+    Public Shared CO_tn_frmPOInquiry As PopInquiryPoEntryForm = Dynamics.Forms.PopInquiryPoEntry
+    Public Shared CO_tnPOPInquiryWindow As PopInquiryPoEntryForm.PopInquiryPoEntryWindow = CO_tn_frmPOInquiry.PopInquiryPoEntry
+    Public Shared CO_tn_frmPMVoidHistoric As PmVoidPaymentsForm = Dynamics.Forms.PmVoidPayments
+    Public Shared CO_tnPMVoidHistoricWindow As PmVoidPaymentsForm.PmVoidPaymentsWindow = CO_tn_frmPMVoidHistoric.PmVoidPayments
     Public Shared CO_tnPMVoidHistoricScrollWindow As PmVoidPaymentsForm.PaymentScrollScrollingWindow
-    Public Shared CO_tn_frmPMVoidOpen As PmVoidVouchersForm
-    Public Shared CO_tnPMVoidOpenWindow As PmVoidVouchersForm.PmVoidVouchersWindow
+    Public Shared CO_tn_frmPMVoidOpen As PmVoidVouchersForm = Dynamics.Forms.PmVoidVouchers
+    Public Shared CO_tnPMVoidOpenWindow As PmVoidVouchersForm.PmVoidVouchersWindow = CO_tn_frmPMVoidOpen.PmVoidVouchers
     Public Shared CO_tnPMVoidOpenScrollWindow As PmVoidVouchersForm.TransactionsScrollScrollingWindow
     Public Shared CO_tn_frm1099Details As Pm1099DetailForm
     Public Shared CO_tn1099DetailWindow As Pm1099DetailForm.Pm1099DetailWindow
-    Public Shared CO_tn_frmReceivings As PopReceivingsEntryForm
-    Public Shared CO_tnReceivingsWindow As PopReceivingsEntryForm.PopReceivingsEntryWindow
-    Public Shared CO_tn_frmPOPDistributionEntry As PopDistributionEntryForm
-    Public Shared CO_tnPOPDistributionEntryWindow As PopDistributionEntryForm.PopDistributionEntryWindow
-    Public Shared CO_tn_frmPOPInvoices As PopInvoiceEntryForm
-    Public Shared CO_tnPOPInvoiceWindow As PopInvoiceEntryForm.PopInvoiceEntryWindow
-    Public Shared CO_tn_frmPopSerial As PopSerialEntryForm
-    Public Shared CO_tnPopSerialWindow As PopSerialEntryForm.PopSerialEntryWindow
-    Public Shared CO_tn_frmPopLot As PopLotEntryForm
-    Public Shared CO_tnPOPLotWindow As PopLotEntryForm.PopLotEntryWindow
+    Public Shared CO_tn_frmReceivings As PopReceivingsEntryForm = Dynamics.Forms.PopReceivingsEntry
+    Public Shared CO_tnReceivingsWindow As PopReceivingsEntryForm.PopReceivingsEntryWindow = CO_tn_frmReceivings.PopReceivingsEntry
+    Public Shared CO_tn_frmPOPDistributionEntry As PopDistributionEntryForm = Dynamics.Forms.PopDistributionEntry
+    Public Shared CO_tnPOPDistributionEntryWindow As PopDistributionEntryForm.PopDistributionEntryWindow = CO_tn_frmPOPDistributionEntry.PopDistributionEntry
+    Public Shared CO_tn_frmPOPInvoices As PopInvoiceEntryForm = Dynamics.Forms.PopInvoiceEntry
+    Public Shared CO_tnPOPInvoiceWindow As PopInvoiceEntryForm.PopInvoiceEntryWindow = CO_tn_frmPOPInvoices.PopInvoiceEntry
+    Public Shared CO_tn_frmPopSerial As PopSerialEntryForm = Dynamics.Forms.PopSerialEntry
+    Public Shared CO_tnPopSerialWindow As PopSerialEntryForm.PopSerialEntryWindow = CO_tn_frmPopSerial.PopSerialEntry
+    Public Shared CO_tn_frmPopLot As PopLotEntryForm = Dynamics.Forms.PopLotEntry
+    Public Shared CO_tnPOPLotWindow As PopLotEntryForm.PopLotEntryWindow = CO_tn_frmPopLot.PopLotEntry
     Public Shared CO_tn_frmPOItemDetailInq As PopInquiryPoItemDetailForm
     Public Shared CO_tnPOPItemDetailInqWindow As PopInquiryPoItemDetailForm.PopInquiryPurchasingItemDetailWindow
     Public Shared CO_tn_frmReceivingsTranInquiry As PopInquiryReceivingsEntryForm
     Public Shared CO_tnReceivingsTranInquiry As PopInquiryReceivingsEntryForm.PopInquiryReceivingsEntryWindow
     Public Shared CO_tn_frmReceivingsItemDetailInq As PopInquiryRecItemDetailForm
     Public Shared CO_tnReceivingsItemDetailInqWindow As PopInquiryRecItemDetailForm.PopInquiryReceivingsItemDetailWindow
-    Public Shared CO_tn_frmPOInquirySerialLot As PopInquirySerialLotForm
-    Public Shared CO_tnPOInquirySerialLotWindow As PopInquirySerialLotForm.PopInquirySerialLotWindow
+    Public Shared CO_tn_frmPOInquirySerialLot As PopInquirySerialLotForm = Dynamics.Forms.PopInquirySerialLot
+    Public Shared CO_tnPOInquirySerialLotWindow As PopInquirySerialLotForm.PopInquirySerialLotWindow = CO_tn_frmPOInquirySerialLot.PopInquirySerialLot
     Public Shared CO_tn_frmPurchasingInvoiceInq As PopInquiryInvoiceEntryForm
     Public Shared CO_tnPurchasingInvoiceInqWindow As PopInquiryInvoiceEntryForm.PopInquiryInvoiceEntryWindow
     Public Shared CO_tn_frmPODistributionInquiry As PopInquiryDistributionForm
@@ -705,17 +705,17 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     Private Shared CO_tnPayablesDist_ExtHandler As EventHandler
     Private Shared CO_tnEditPayablesCheckBatch_ExtHandler As EventHandler
     Private Shared CO_tnPayInq_ExtHandler As EventHandler
-    Public Shared CO_tn_frmReceivables As RmSalesEntryForm
-    Public Shared CO_tnReceivablesWindow As RmSalesEntryForm.RmSalesEntryWindow
-    Public Shared CO_tn_frmReceivablesInquiry As RmSalesInquiryForm
-    Public Shared CO_tnReceivablesInquiryWindow As RmSalesInquiryForm.RmSalesInquiryWindow
-    Public Shared CO_tn_frmRMCashApply As RmCashApplyForm
-    Public Shared CO_tnRMCashApplyWindow As RmCashApplyForm.RmApplyDocumentWindow
+    Public Shared CO_tn_frmReceivables As RmSalesEntryForm = Dynamics.Forms.RmSalesEntry
+    Public Shared CO_tnReceivablesWindow As RmSalesEntryForm.RmSalesEntryWindow = CO_tn_frmReceivables.RmSalesEntry
+    Public Shared CO_tn_frmReceivablesInquiry As RmSalesInquiryForm = Dynamics.Forms.RmSalesInquiry
+    Public Shared CO_tnReceivablesInquiryWindow As RmSalesInquiryForm.RmSalesInquiryWindow = CO_tn_frmReceivablesInquiry.RmSalesInquiry
+    Public Shared CO_tn_frmRMCashApply As RmCashApplyForm = Dynamics.Forms.RmCashApply
+    Public Shared CO_tnRMCashApplyWindow As RmCashApplyForm.RmApplyDocumentWindow = CO_tn_frmRMCashApply.RmApplyDocument
     Public Shared CO_tnRMApplyDetailWindow As RmCashApplyForm.RmAppliedDocumentScrollScrollingWindow
-    Public Shared CO_tn_frmRMBatch As RmBatchEntryForm
-    Public Shared CO_tnRMBatchWindow As RmBatchEntryForm.RmBatchEntryWindow
-    Public Shared CO_tn_frmRMCashReceipts As RmCashReceiptsForm
-    Public Shared CO_tnRMCashReceiptsWindow As RmCashReceiptsForm.RmCashReceiptsWindow
+    Public Shared CO_tn_frmRMBatch As RmBatchEntryForm = Dynamics.Forms.RmBatchEntry
+    Public Shared CO_tnRMBatchWindow As RmBatchEntryForm.RmBatchEntryWindow = CO_tn_frmRMBatch.RmBatchEntry
+    Public Shared CO_tn_frmRMCashReceipts As RmCashReceiptsForm = Dynamics.Forms.RmCashReceipts
+    Public Shared CO_tnRMCashReceiptsWindow As RmCashReceiptsForm.RmCashReceiptsWindow = CO_tn_frmRMCashReceipts.RmCashReceipts
     Private Shared CO_tnItem_ExtHandler As EventHandler
     Private Shared CO_tnNextItemID_ExtHandler As EventHandler
 
@@ -749,8 +749,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     Private Shared CO_tnAATrxDimCodeMnt_ExtHandler As EventHandler
     Public Shared CO_tn_frmAATrxDimCodeMnt As AaTrxDimensionCodeMntForm
     Public Shared CO_tnAATrxDimCodeMntWindow As AaTrxDimensionCodeMntForm.MainWindow
-    Public Shared CO_tn_frmEmployee As UprEmployeeMntForm
-    Public Shared CO_tnEmployeeWindow As UprEmployeeMntForm.UprEmployeeMntWindow
+    Public Shared CO_tn_frmEmployee As UprEmployeeMntForm = Dynamics.Forms.UprEmployeeMnt
+    Public Shared CO_tnEmployeeWindow As UprEmployeeMntForm.UprEmployeeMntWindow = CO_tn_frmEmployee.UprEmployeeMnt
     Public Shared CO_tnEmployeeAddressWindow As UprEmployeeMntForm.UprEmployeeMntAddressWindow
 
     Public Shared CO_tn_frmPAExpense As PaEmployeeExpenseEntryForm
