@@ -660,8 +660,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     Public Shared CO_tn_frmPOEntry As PopPoEntryForm = Dynamics.Forms.PopPoEntry
     Public Shared CO_tnPOEntryWindow As PopPoEntryForm.PopPoEntryWindow = CO_tn_frmPOEntry.PopPoEntry
 
-    Public Shared CO_tn_frmPOPBatch As PopBatchEntryForm
-    Public Shared CO_tnPOPBatchWindow As PopBatchEntryForm.PopBatchEntryWindow
+    Public Shared CO_tn_frmPOPBatch As PopBatchEntryForm = Dynamics.Forms.PopBatchEntry
+    Public Shared CO_tnPOPBatchWindow As PopBatchEntryForm.PopBatchEntryWindow = CO_tn_frmPOPBatch.PopBatchEntry
     Public Shared CO_tn_frmPOItemDetailEntry As PopPoItemDetailEntryForm
     Public Shared CO_tnPOItemDetailEntryWindow As PopPoItemDetailEntryForm.PopPoItemDetailEntryWindow
 
