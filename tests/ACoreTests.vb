@@ -3,18 +3,18 @@ Imports Microsoft.Dexterity.Bridge
 ''' <summary>
 ''' The A add-in's core: its start from the host stand-in and the rules its shared functions hold.
 ''' </summary>
+<Collection("A add-in on the host's database")>
 Public Class ACoreTests
-    Implements IClassFixture(Of AFormsDatabaseFixture)
 
     Public Sub New(ByVal db As AFormsDatabaseFixture)
     End Sub
 
     ''' <summary>
     ''' The host runs the registered menu item: with the licence refused, a user who is no power user
-    ''' reaches the Control Desk and a power user the Registration form. The messages the add-in shows
-    ''' on the way (the SQL objects check reports its failure) are answered as a person would.
+    ''' reaches the Control Desk and a power user the Registration form, which closes. The messages the
+    ''' add-in shows on the way (the SQL objects check reports its failure) are answered as a person would.
     ''' </summary>
-    <Fact(Skip:="Flaky under Mono here: it passes alone and fails now and then in the full run (a shared connection or a modal box in As shared state); to be made reliable")>
+    <Fact>
     Public Sub ConfigurationMenuOpensTheControlDeskOrWhileTheLicenceIsRefusedThePowerUsersRegistration()
         A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = False
         AFormsTests.OnWindowThread(Sub()
@@ -39,7 +39,8 @@ Public Class ACoreTests
                                        config.Run()
                                        Assert.True(A.CO_advTitaniumGP_TitaniumGP.CO_fRegistration.Visible)
                                        Assert.True(A.CO_advTitaniumGP_TitaniumGP.CO_fTitaniumGPConfig.IsDisposed)
-                                       A.CO_advTitaniumGP_TitaniumGP.CO_fRegistration.Hide()
+                                       A.CO_advTitaniumGP_TitaniumGP.CO_fRegistration.Close()
+                                       Assert.True(A.CO_advTitaniumGP_TitaniumGP.CO_fRegistration.IsDisposed)
                                        Microsoft.Dexterity.Applications.Dynamics.Globals.PowerUser.Value = False
                                        answer.Stop()
                                    End Sub)
@@ -49,7 +50,7 @@ Public Class ACoreTests
     ''' A preference saved through CO_tgpSaveConfig is what CO_tgpCheckConfig reads back, from the
     ''' database after the connections were closed; a user who saved none gets the default.
     ''' </summary>
-    <Fact(Skip:="Flaky under Mono here: it passes alone and fails now and then in the full run (a shared connection or a modal box in As shared state); to be made reliable")>
+    <Fact>
     Public Sub SavedPreferenceIsReadBackAfterTheConnectionsAreReopened()
         AFormsTests.OnWindowThread(Sub()
                                        A.CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("CO_TGPSQLTimeout", "", "USER1", "45", True)

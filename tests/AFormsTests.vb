@@ -7,7 +7,8 @@ Imports System.Windows.Forms
 ''' <summary>
 ''' The company database the A add-in connects to through the host's settings (HostSettings.xml:
 ''' SqlServer, SqlPort): the database server stand-in is started on that port unless one already
-''' listens there.
+''' listens there. One server serves every class of the collection below: a server stopped and started
+''' again between classes would leave the add-in's shared connections (and their pool) on the stopped one.
 ''' </summary>
 Public Class AFormsDatabaseFixture
     Implements IDisposable
@@ -17,7 +18,21 @@ Public Class AFormsDatabaseFixture
     Public Sub New()
         Dim port As Integer = CInt(Microsoft.Dexterity.Bridge.HostSettings.Value("SqlPort"))
         If Not Listening(port) Then _server = StartServer(port)
-        ' The add-in starts as the host starts it, before any of its forms opens.
+        ' A connection tried while no server listened (an earlier test of the add-in) leaves its pool
+        ' failing every open on that connection string for a while: the pools start afresh.
+        SqlClient.SqlConnection.ClearAllPools()
+        ' The add-in starts as the host starts it, before any of its forms opens (in a method of its own, as
+        ' below). If it fails, no fixture is made and nothing disposes it: the server is stopped here, so
+        ' that no later run finds it orphaned.
+        Try
+            StartAddIn()
+        Catch
+            Dispose()
+            Throw
+        End Try
+    End Sub
+
+    Private Shared Sub StartAddIn()
         Dim addIn As Microsoft.Dexterity.Bridge.IDexterityAddIn = New A.CO_advTitaniumGP_TitaniumGP()
         addIn.Initialize()
     End Sub
@@ -56,20 +71,39 @@ Public Class AFormsDatabaseFixture
         End Try
     End Function
 
+    ''' <summary>Stops the server it started; the add-in's connections to it are closed and not pooled for a later user.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If _server IsNot Nothing AndAlso Not _server.HasExited Then
             _server.Kill()
             _server.WaitForExit()
         End If
+        CloseAddInConnections()
     End Sub
+
+    ''' <summary>
+    ''' A method of its own: Mono initialises the add-in's class (and fails to, without a display) when a
+    ''' method that names it is compiled, so Dispose stops the server before that.
+    ''' </summary>
+    Private Shared Sub CloseAddInConnections()
+        For Each c As SqlClient.SqlConnection In {A.CO_advTitaniumGP_TitaniumGP.CO_sConn, A.CO_advTitaniumGP_TitaniumGP.CO_sCon1, A.CO_advTitaniumGP_TitaniumGP.CO_sCon2}
+            If c IsNot Nothing Then c.Close()
+        Next
+        SqlClient.SqlConnection.ClearAllPools()
+    End Sub
+End Class
+
+''' <summary>The tests that run the add-in on the host's company database, with one server for all of them.</summary>
+<CollectionDefinition("A add-in on the host's database")>
+Public Class AFormsDatabaseCollection
+    Implements ICollectionFixture(Of AFormsDatabaseFixture)
 End Class
 
 ''' <summary>
 ''' A's Control Desk: its load fills the switch list and the trees from the saved configuration, and
 ''' its Start button for the password reset stays behind the licensed feature.
 ''' </summary>
+<Collection("A add-in on the host's database")>
 Public Class AFormsTests
-    Implements IClassFixture(Of AFormsDatabaseFixture)
 
     Public Sub New(ByVal db As AFormsDatabaseFixture)
     End Sub
@@ -94,7 +128,7 @@ Public Class AFormsTests
         If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
-    <Fact(Skip:="Flaky under Mono here: it passes alone and fails now and then in the full run (a shared connection or a modal box in As shared state); to be made reliable")>
+    <Fact>
     Public Sub ControlDeskLoadFillsItsSwitchesAndTreesFromTheSavedConfiguration()
         A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
         OnWindowThread(Sub()

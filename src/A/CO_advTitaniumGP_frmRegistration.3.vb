@@ -91,7 +91,7 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
 
 
             ' The answer is ignored, because the window closes either way.
-            If CO_advMessage("Error when trying to save the record: " & ex.Message, "Save Error", "OK", "", "", Color.Red, "System Error") Then
+            If CO_advMessage("Error when trying to save the record: " & ex.Message, "Save Error", vbOKOnly, , "", Color.Red, "System Error") Then
 
             End If
 
