@@ -21,9 +21,8 @@ Public Class AFormsDatabaseFixture
         ' A connection tried while no server listened (an earlier test of the add-in) leaves its pool
         ' failing every open on that connection string for a while: the pools start afresh.
         SqlClient.SqlConnection.ClearAllPools()
-        ' The add-in starts as the host starts it, before any of its forms opens (in a method of its own, as
-        ' below). If it fails, no fixture is made and nothing disposes it: the server is stopped here, so
-        ' that no later run finds it orphaned.
+        ' The add-in starts as the host starts it, before any of its forms opens. If it fails, no fixture is
+        ' made and nothing disposes it: the server is stopped here, so that no later run finds it orphaned.
         Try
             StartAddIn()
         Catch
@@ -32,6 +31,10 @@ Public Class AFormsDatabaseFixture
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A method of its own: Mono initialises the add-in's class (which fails without a display) when a
+    ''' method that names it is compiled, before that method's Try.
+    ''' </summary>
     Private Shared Sub StartAddIn()
         Dim addIn As Microsoft.Dexterity.Bridge.IDexterityAddIn = New A.CO_advTitaniumGP_TitaniumGP()
         addIn.Initialize()
@@ -71,24 +74,11 @@ Public Class AFormsDatabaseFixture
         End Try
     End Function
 
-    ''' <summary>Stops the server it started; the add-in's connections to it are closed and not pooled for a later user.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         If _server IsNot Nothing AndAlso Not _server.HasExited Then
             _server.Kill()
             _server.WaitForExit()
         End If
-        CloseAddInConnections()
-    End Sub
-
-    ''' <summary>
-    ''' A method of its own: Mono initialises the add-in's class (and fails to, without a display) when a
-    ''' method that names it is compiled, so Dispose stops the server before that.
-    ''' </summary>
-    Private Shared Sub CloseAddInConnections()
-        For Each c As SqlClient.SqlConnection In {A.CO_advTitaniumGP_TitaniumGP.CO_sConn, A.CO_advTitaniumGP_TitaniumGP.CO_sCon1, A.CO_advTitaniumGP_TitaniumGP.CO_sCon2}
-            If c IsNot Nothing Then c.Close()
-        Next
-        SqlClient.SqlConnection.ClearAllPools()
     End Sub
 End Class
 
