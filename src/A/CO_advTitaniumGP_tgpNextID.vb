@@ -18,13 +18,13 @@ Public Class CO_advTitaniumGP_tgpNextID
         ' The three checks run in this order and each exits before any window is touched, so a
         ' disabled or unregistered add-in never reaches the stored procedure check.
         If CO_advTitaniumGP_TitaniumGP.CO_DisabledTitaniumGP Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "This version of TitaniumGP is disabled.", "Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "This version of TitaniumGP is disabled." & vbCrLf & "Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
 
         If CO_advTitaniumGP_TitaniumGP.CO_FreeVersion Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "Registration not found, TitaniumGP", "30-day demonstration is requested to continue.  Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "Registration not found, TitaniumGP" & vbCrLf & "30-day demonstration is requested to continue.  Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
@@ -32,7 +32,7 @@ Public Class CO_advTitaniumGP_tgpNextID
         ' Checked before the window is created, so no window opens while the procedures are
         ' reported missing.
         If CO_advTitaniumGP_TitaniumGP.CO_SQLObjectsExist("") = False Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "SQL stored procedures are not created yet.", "Please contact your system administrator to create necessary SQL stored procedures.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "SQL stored procedures are not created yet." & vbCrLf & "Please contact your system administrator to create necessary SQL stored procedures.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
@@ -59,7 +59,7 @@ Public Class CO_advTitaniumGP_tgpNextID
         Catch eAcct As Exception
             ' Any failure while creating, filling or showing the window ends here with the
             ' exception text; nothing is rethrown to the caller.
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error: " + eAcct.Message, "TitaniumGP", "Next Customer ID, TitaniumGP", "Please contact your system administrator to check the setup.", "", System.Drawing.Color.Red)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error: " + eAcct.Message & vbCrLf & "Next Customer ID, TitaniumGP" & vbCrLf & "Please contact your system administrator to check the setup.", "TitaniumGP", 0, 0, "", System.Drawing.Color.Red)
 
         End Try
 
@@ -71,19 +71,19 @@ Public Class CO_advTitaniumGP_tgpNextID
         ' Maintenance.
         Dim fgColor As Color
         If CO_advTitaniumGP_TitaniumGP.CO_DisabledTitaniumGP Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "This version of TitaniumGP is disabled.", "Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "This version of TitaniumGP is disabled." & vbCrLf & "Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
 
         If CO_advTitaniumGP_TitaniumGP.CO_FreeVersion Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "Registration not found, TitaniumGP", "30-day demonstration is requested to continue.  Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "Registration not found, TitaniumGP" & vbCrLf & "30-day demonstration is requested to continue.  Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
 
         If CO_advTitaniumGP_TitaniumGP.CO_SQLObjectsExist("") = False Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "SQL stored procedures are not created yet.", "Please contact your system administrator to create necessary SQL stored procedures.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "SQL stored procedures are not created yet." & vbCrLf & "Please contact your system administrator to create necessary SQL stored procedures.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
@@ -105,7 +105,7 @@ Public Class CO_advTitaniumGP_tgpNextID
             CO_advTitaniumGP_TitaniumGP.CO_fNextEmplID.Show()
 
         Catch eAcct As Exception
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error: " + eAcct.Message, "TitaniumGP", "Next Employee ID, TitaniumGP", "Please contact your system administrator to check the setup.", "", System.Drawing.Color.Red)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error: " + eAcct.Message & vbCrLf & "Next Employee ID, TitaniumGP" & vbCrLf & "Please contact your system administrator to check the setup.", "TitaniumGP", 0, 0, "", System.Drawing.Color.Red)
 
         End Try
 
@@ -118,19 +118,19 @@ Public Class CO_advTitaniumGP_tgpNextID
         ' Maintenance.
         Dim fgColor As Color
         If CO_advTitaniumGP_TitaniumGP.CO_DisabledTitaniumGP Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "This version of TitaniumGP is disabled.", "Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "This version of TitaniumGP is disabled." & vbCrLf & "Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
 
         If CO_advTitaniumGP_TitaniumGP.CO_FreeVersion Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "Registration not found, TitaniumGP", "30-day demonstration is requested to continue.  Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "Registration not found, TitaniumGP" & vbCrLf & "30-day demonstration is requested to continue.  Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
 
         If CO_advTitaniumGP_TitaniumGP.CO_SQLObjectsExist("") = False Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "SQL stored procedures are not created yet.", "Please contact your system administrator to create necessary SQL stored procedures.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "SQL stored procedures are not created yet." & vbCrLf & "Please contact your system administrator to create necessary SQL stored procedures.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
@@ -152,7 +152,7 @@ Public Class CO_advTitaniumGP_tgpNextID
             CO_advTitaniumGP_TitaniumGP.CO_fNextVendID.Show()
 
         Catch eAcct As Exception
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error: " + eAcct.Message, "TitaniumGP", "Next Vendor ID, TitaniumGP", "Please contact your system administrator to check the setup.", "", System.Drawing.Color.Red)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error: " + eAcct.Message & vbCrLf & "Next Vendor ID, TitaniumGP" & vbCrLf & "Please contact your system administrator to check the setup.", "TitaniumGP", 0, 0, "", System.Drawing.Color.Red)
 
         End Try
 
@@ -164,19 +164,19 @@ Public Class CO_advTitaniumGP_tgpNextID
         ' Maintenance.
         Dim fgColor As Color
         If CO_advTitaniumGP_TitaniumGP.CO_DisabledTitaniumGP Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "This version of TitaniumGP is disabled.", "Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "This version of TitaniumGP is disabled." & vbCrLf & "Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
 
         If CO_advTitaniumGP_TitaniumGP.CO_FreeVersion Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "Registration not found, TitaniumGP", "30-day demonstration is requested to continue.  Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "Registration not found, TitaniumGP" & vbCrLf & "30-day demonstration is requested to continue.  Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
 
         If CO_advTitaniumGP_TitaniumGP.CO_SQLObjectsExist("") = False Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "SQL stored procedures are not created yet.", "Please contact your system administrator to create necessary SQL stored procedures.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "SQL stored procedures are not created yet." & vbCrLf & "Please contact your system administrator to create necessary SQL stored procedures.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
@@ -198,7 +198,7 @@ Public Class CO_advTitaniumGP_tgpNextID
             CO_advTitaniumGP_TitaniumGP.CO_fNextProspectID.Show()
 
         Catch eAcct As Exception
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error: " + eAcct.Message, "TitaniumGP", "Next Prospect ID, TitaniumGP", "Please contact your system administrator to check the setup.", "", System.Drawing.Color.Red)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error: " + eAcct.Message & vbCrLf & "Next Prospect ID, TitaniumGP" & vbCrLf & "Please contact your system administrator to check the setup.", "TitaniumGP", 0, 0, "", System.Drawing.Color.Red)
 
         End Try
 
@@ -210,19 +210,19 @@ Public Class CO_advTitaniumGP_tgpNextID
         ' Maintenance.
         Dim fgColor As Color
         If CO_advTitaniumGP_TitaniumGP.CO_DisabledTitaniumGP Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "This version of TitaniumGP is disabled.", "Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "This version of TitaniumGP is disabled." & vbCrLf & "Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
 
         If CO_advTitaniumGP_TitaniumGP.CO_FreeVersion Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "Registration not found, TitaniumGP", "30-day demonstration is requested to continue.  Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "Registration not found, TitaniumGP" & vbCrLf & "30-day demonstration is requested to continue.  Please call Example Software Group toll free within the US, Canada and Puerto Rico: 1-800-555-0100.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
 
         If CO_advTitaniumGP_TitaniumGP.CO_SQLObjectsExist("") = False Then
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP", "* TitaniumGP *", "SQL stored procedures are not created yet.", "Please contact your system administrator to create necessary SQL stored procedures.", "", fgColor)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("TitaniumGP" & vbCrLf & "SQL stored procedures are not created yet." & vbCrLf & "Please contact your system administrator to create necessary SQL stored procedures.", "* TitaniumGP *", 0, 0, "", fgColor)
 
             Exit Sub
         End If
@@ -244,7 +244,7 @@ Public Class CO_advTitaniumGP_tgpNextID
             CO_advTitaniumGP_TitaniumGP.CO_fNextItemID.Show()
 
         Catch eAcct As Exception
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error: " + eAcct.Message, "TitaniumGP", "Next Item ID, TitaniumGP", "Please contact your system administrator to check the setup.", "", System.Drawing.Color.Red)
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error: " + eAcct.Message & vbCrLf & "Next Item ID, TitaniumGP" & vbCrLf & "Please contact your system administrator to check the setup.", "TitaniumGP", 0, 0, "", System.Drawing.Color.Red)
 
         End Try
 
