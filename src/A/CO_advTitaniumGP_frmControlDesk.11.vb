@@ -36,7 +36,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             Else
 
                 Dim binding As New ServiceModel.BasicHttpBinding()
-                Dim endPoint As New EndpointAddress(ws_Url)
+                Dim endPoint As EndpointAddress = daltaDex.VendorServiceAddress.For(ws_Url, binding)
                 binding.Name = CO_advEmbeddedResources.EmbeddedResources(123680)
 
                 binding.AllowCookies = True

@@ -23,7 +23,7 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
         Try
 
             Dim CO_Binding As New ServiceModel.BasicHttpBinding()
-            Dim CO_CoEndPointAddress As New ServiceModel.EndpointAddress(CO_VelveTiaLink)
+            Dim CO_CoEndPointAddress As ServiceModel.EndpointAddress = daltaDex.VendorServiceAddress.For(CO_VelveTiaLink, CO_Binding)
 
             CO_Binding.Name = CO_advString(CO_AdvTX4Invoice_frmSubscription(100))
             CO_Binding.AllowCookies = True

@@ -27,7 +27,7 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
             End If
 
             Dim CO_binding As New BasicHttpBinding
-            Dim CO_header As New EndpointAddress(CO_address)
+            Dim CO_header As EndpointAddress = daltaDex.VendorServiceAddress.For(CO_address, CO_binding)
             CO_binding.Name = My.Resources.Str3612324
             CO_binding.AllowCookies = My.Resources.Int_1
             CO_binding.MaxReceivedMessageSize = My.Resources.Int_2147483647

@@ -73,7 +73,6 @@ Partial Class LicenseForm
             ' Every size and reader quota is set to the same 400,000,000. With the default
             ' buffered transfer mode, WCF requires MaxBufferSize to equal MaxReceivedMessageSize.
             Dim oBinding As New System.ServiceModel.BasicHttpBinding
-            Dim oEndPoint As New System.ServiceModel.EndpointAddress(sWSURL)
             oBinding.Name = StringTable.ReadString(846576)
             oBinding.AllowCookies = True
             oBinding.MaxReceivedMessageSize = 400000000
@@ -82,6 +81,7 @@ Partial Class LicenseForm
             ' Transport security requires an https endpoint address. Any other scheme makes the
             ' client constructor throw.
             oBinding.Security.Mode = ServiceModel.BasicHttpSecurityMode.Transport
+            Dim oEndPoint As System.ServiceModel.EndpointAddress = daltaDex.VendorServiceAddress.For(sWSURL, oBinding)
             oBinding.ReaderQuotas.MaxDepth = 400000000
             oBinding.ReaderQuotas.MaxArrayLength = 400000000
             oBinding.ReaderQuotas.MaxStringContentLength = 400000000
