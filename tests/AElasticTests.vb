@@ -23,7 +23,7 @@ Public Class AElasticTests
     ''' </summary>
     <Fact>
     Public Sub ExtensionsMenuItemOpensTheExtensionWindowForTheHostRecord()
-        OnWindowThread(Sub()
+        AFormsTests.OnWindowThread(Sub()
                            Dim answer As New Timer With {.Interval = 250}
                            AddHandler answer.Tick, Sub()
                                                        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
@@ -50,23 +50,6 @@ Public Class AElasticTests
                        End Sub)
     End Sub
 
-    ''' <summary>Runs window code on a thread of its own, as the host runs its windows.</summary>
-    Private Shared Sub OnWindowThread(ByVal body As Action)
-        Dim failure As Exception = Nothing
-        Dim t As New Threading.Thread(Sub()
-                                          Try
-                                              body()
-                                          Catch ex As Exception
-                                              failure = ex
-                                          End Try
-                                      End Sub)
-        t.SetApartmentState(Threading.ApartmentState.STA)
-        t.IsBackground = True
-        t.Start()
-        If Not t.Join(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("the window waited on a dialog")
-        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
-    End Sub
-
     ''' <summary>Clicks a control of a form the way a person does: its Click event and the handlers joined to it run.</summary>
     Private Shared Sub ClickOn(ByVal form As Form, ByVal name As String)
         Dim c As Control = form.Controls.Find(name, True)(0)
@@ -83,7 +66,7 @@ Public Class AElasticTests
     ''' </summary>
     <Fact>
     Public Sub DesignerPlacesADroppedTextBoxAndTheGridRenamesIt()
-        OnWindowThread(Sub()
+        AFormsTests.OnWindowThread(Sub()
                            Using designer As New A.CO_advTitaniumGP_frmElasticDesigner
                                designer.Show()
                                designer.CO_tsbEdit.PerformClick()
@@ -110,7 +93,7 @@ Public Class AElasticTests
             create.ExecuteNonQuery()
         End Using
         Try
-            OnWindowThread(Sub()
+            AFormsTests.OnWindowThread(Sub()
                                ' The add-in's three company connections, open on the company database.
                                A.CO_advTitaniumGP_TitaniumGP.CO_sConn = _db.Open(company)
                                A.CO_advTitaniumGP_TitaniumGP.CO_sCon1 = _db.Open(company)
@@ -157,7 +140,7 @@ Public Class AElasticTests
 
     <Fact>
     Public Sub ScanWindowPagesThroughItsScansAndZooms()
-        OnWindowThread(Sub()
+        AFormsTests.OnWindowThread(Sub()
                            Using scan As New A.CO_advTitaniumGP_frmScan
                                scan.Show()
                                Dim twain = CType(Find(scan, "CO_DynamicDotNetTwain1"), Dynamsoft.DotNet.TWAIN.DynamicDotNetTwain)

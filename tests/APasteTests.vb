@@ -15,32 +15,12 @@ Public Class APasteTests
         _db = db
     End Sub
 
-    ''' <summary>
-    ''' Runs the handler on a window thread of its own, as the host runs its menu handlers; a dialog
-    ''' that nobody answers fails the test instead of holding it.
-    ''' </summary>
-    Private Shared Sub OnWindowThread(ByVal body As Action)
-        Dim failure As Exception = Nothing
-        Dim t As New Threading.Thread(Sub()
-                                          Try
-                                              body()
-                                          Catch ex As Exception
-                                              failure = ex
-                                          End Try
-                                      End Sub)
-        t.SetApartmentState(Threading.ApartmentState.STA)
-        t.IsBackground = True
-        t.Start()
-        If Not t.Join(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("the paste waited on a dialog")
-        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
-    End Sub
-
     <Fact>
     Public Sub ItemClassPasteCreatesAClassForEachRowCopiedFromASpreadsheet()
         Dim company As String = Microsoft.Dexterity.Bridge.HostSettings.Value("IntercompanyId")
         Dim messages As New List(Of String)
         Try
-            OnWindowThread(Sub()
+            AFormsTests.OnWindowThread(Sub()
                                A.CO_advTitaniumGP_TitaniumGP.CO_sConn = _db.Open(company)
                                A.CO_advTitaniumGP_TitaniumGP.CO_sCon1 = _db.Open(company)
                                A.CO_advTitaniumGP_TitaniumGP.CO_sCon2 = _db.Open(company)
@@ -90,7 +70,7 @@ Public Class APasteTests
 
     <Fact>
     Public Sub JournalEntryPasteWithAnEmptyClipboardOffersTheTemplateAndPutsItOnTheClipboard()
-        OnWindowThread(Sub()
+        AFormsTests.OnWindowThread(Sub()
                            A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = False
                            A.CO_advTitaniumGP_TitaniumGP.CO_tgpPasteBuffer = ""
                            Clipboard.Clear()
@@ -131,7 +111,7 @@ Public Class APasteTests
 
     <Fact>
     Public Sub ClipboardRowsBecomeATableWithTheHeaderAsItsFirstRow()
-        OnWindowThread(Sub()
+        AFormsTests.OnWindowThread(Sub()
                            A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = False
                            A.CO_advTitaniumGP_TitaniumGP.CO_tgpPasteBuffer = ""
                            Clipboard.SetText("CLASSID" & vbTab & "DESCRIPTN" & vbCrLf & "FINISHED" & vbTab & "Finished goods" & vbCrLf & vbTab)
@@ -153,7 +133,7 @@ Public Class APasteTests
         ' Run as the host runs the menu item, with its form as sender. The insert itself goes to the
         ' database; the part of the path before it runs here: the rows are read from the clipboard
         ' (no template offer) and the host window is consulted.
-        OnWindowThread(Sub()
+        AFormsTests.OnWindowThread(Sub()
                            A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = False
                            A.CO_advTitaniumGP_TitaniumGP.CO_tgpPasteBuffer = ""
                            A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = True

@@ -28,23 +28,6 @@ Public Class SqlExecuteTests
         A.CO_advTitaniumGP_TitaniumGP.CO_sCon2 = New SqlConnection
     End Sub
 
-    ''' <summary>Runs a form's code on a thread of its own; a dialog that waits for a person fails the test instead of holding it.</summary>
-    Private Shared Sub OnWindowThread(ByVal body As Action)
-        Dim failure As Exception = Nothing
-        Dim t As New Threading.Thread(Sub()
-                                          Try
-                                              body()
-                                          Catch ex As Exception
-                                              failure = ex
-                                          End Try
-                                      End Sub)
-        t.SetApartmentState(Threading.ApartmentState.STA)
-        t.IsBackground = True
-        t.Start()
-        If Not t.Join(TimeSpan.FromSeconds(90)) Then Throw New TimeoutException("the form waited on a dialog")
-        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
-    End Sub
-
     ''' <summary>Creates a table of two items and a procedure with the given body ({t} names the table), on the add-in's company connection.</summary>
     Private Shared Function CreateProcedure(ByVal body As String) As String
         A.CO_advTitaniumGP_TitaniumGP.CO_sConnOpen()
@@ -86,7 +69,7 @@ Public Class SqlExecuteTests
     <Fact>
     Public Sub ExecuteShowsTheProceduresSelectInAGrid()
         A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
-        OnWindowThread(Sub()
+        AFormsTests.OnWindowThread(Sub()
                            Dim name As String = CreateProcedure("SELECT ITEMNMBR, QTY FROM {t} ORDER BY ITEMNMBR")
                            Using form As New A.CO_advTitaniumGP_frmSQLExecute
                                ShowForm(form)
@@ -106,7 +89,7 @@ Public Class SqlExecuteTests
     <Fact>
     Public Sub AStatementWithASyntaxErrorShowsTheServersMessageInTheResults()
         A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
-        OnWindowThread(Sub()
+        AFormsTests.OnWindowThread(Sub()
                            Dim name As String = CreateProcedure("SELEC ITEMNMBR FROM {t}")
                            Using form As New A.CO_advTitaniumGP_frmSQLExecute
                                ShowForm(form)
@@ -125,7 +108,7 @@ Public Class SqlExecuteTests
         A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
         Dim folder As String = Path.Combine(Path.GetTempPath(), "Excel")
         Dim started As DateTime = DateTime.Now.AddSeconds(-1)
-        OnWindowThread(Sub()
+        AFormsTests.OnWindowThread(Sub()
                            Dim name As String = CreateProcedure("SELECT ITEMNMBR, QTY FROM {t} ORDER BY ITEMNMBR")
                            Using form As New A.CO_advTitaniumGP_frmSQLExecute
                                ShowForm(form)
