@@ -69,6 +69,75 @@ Public Class APasteTests
     End Sub
 
     <Fact>
+    Public Sub ReceivingsPasteAddsTheRowsToTheWindowsReceiptAndShowsItAgain()
+        Dim company As String = Microsoft.Dexterity.Bridge.HostSettings.Value("IntercompanyId")
+        Dim window = A.CO_advTitaniumGP_TitaniumGP.CO_tnReceivingsWindow
+        Dim messages As New List(Of String)
+        ' as the host does, saving clears the window
+        Dim save As EventHandler = Sub()
+                                       window.PopType.Clear()
+                                       window.PopReceiptNumber.Clear()
+                                   End Sub
+        AddHandler window.SaveButton.ClickAfterOriginal, save
+        Try
+            AFormsTests.OnWindowThread(Sub()
+                               A.CO_advTitaniumGP_TitaniumGP.CO_sConn = _db.Open(company)
+                               A.CO_advTitaniumGP_TitaniumGP.CO_sCon1 = _db.Open(company)
+                               A.CO_advTitaniumGP_TitaniumGP.CO_sCon2 = _db.Open(company)
+                               A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = False
+                               A.CO_advTitaniumGP_TitaniumGP.CO_tgpPasteBuffer = ""
+                               A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = True
+                               window.PopType.Value = 1
+                               window.PopReceiptNumber.Value = "RCT1001"
+                               window.VendorId.Value = "ACETRAVE0001"
+                               Clipboard.SetText("Item" & vbTab & "Quantity" & vbTab & "Unit Cost" & vbCrLf &
+                                                 "100XLG" & vbTab & "2" & vbTab & "12.50" & vbCrLf &
+                                                 "128 SDRAM" & vbTab & "5" & vbTab & "40" & vbCrLf)
+                               Dim answer As New Timer With {.Interval = 100}
+                               AddHandler answer.Tick, Sub()
+                                                           Dim shown = A.CO_advTitaniumGP_TitaniumGP.CO_advMessageFrm
+                                                           If shown IsNot Nothing AndAlso shown.Visible Then
+                                                               messages.Add(shown.CO_Header & " | " & shown.CO_Message)
+                                                               shown.Close()
+                                                           End If
+                                                       End Sub
+                               answer.Start()
+                               Try
+                                   A.CO_advTitaniumGP_tgpPaste.CO_ReceivingsEntryPaste(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmReceivings, EventArgs.Empty)
+                               Finally
+                                   answer.Stop()
+                                   A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = False
+                               End Try
+                           End Sub)
+
+            Assert.True(messages.Count = 0, String.Join(" ~ ", messages))
+            Assert.Equal(1S, window.PopType.Value)
+            Assert.Equal("RCT1001", window.PopReceiptNumber.Value)
+            Using c = _db.Open(company), cmd As New SqlCommand("SELECT ITEMNMBR, UNITCOST FROM POP10310 WHERE POPRCTNM = @Receipt ORDER BY RCPTLNNM", c)
+                cmd.Parameters.AddWithValue("@Receipt", "RCT1001")
+                Dim rows As New List(Of String)
+                Using r = cmd.ExecuteReader()
+                    While r.Read()
+                        rows.Add(r(0).ToString() & "/" & CDec(r(1)).ToString("0.##", Globalization.CultureInfo.InvariantCulture))
+                    End While
+                End Using
+                Assert.Equal({"100XLG/12.5", "128 SDRAM/40"}, rows)
+            End Using
+        Finally
+            RemoveHandler window.SaveButton.ClickAfterOriginal, save
+            window.PopType.Clear()
+            window.PopReceiptNumber.Clear()
+            window.VendorId.Clear()
+            For Each c As SqlConnection In {A.CO_advTitaniumGP_TitaniumGP.CO_sConn, A.CO_advTitaniumGP_TitaniumGP.CO_sCon1, A.CO_advTitaniumGP_TitaniumGP.CO_sCon2}
+                If c IsNot Nothing Then c.Close()
+            Next
+            A.CO_advTitaniumGP_TitaniumGP.CO_sConn = New SqlConnection
+            A.CO_advTitaniumGP_TitaniumGP.CO_sCon1 = New SqlConnection
+            A.CO_advTitaniumGP_TitaniumGP.CO_sCon2 = New SqlConnection
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub JournalEntryPasteWithAnEmptyClipboardOffersTheTemplateAndPutsItOnTheClipboard()
         AFormsTests.OnWindowThread(Sub()
                            A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = False
