@@ -315,7 +315,7 @@ Public Class SqlEngine
                         goesOn = (kind = "UPDATE" AndAlso Not sawSet) OrElse kind = "ALTER"
                         sawSet = True
                     ElseIf x.IsWord("EXEC", "EXECUTE") Then
-                        goesOn = kind = "INSERT"
+                        goesOn = kind = "INSERT" AndAlso Not sawValues
                     ElseIf x.IsWord("DROP") Then
                         goesOn = kind = "ALTER"
                     ElseIf x.IsWord("DELETE", "UPDATE") Then
