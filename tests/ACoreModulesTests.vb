@@ -49,6 +49,8 @@ Public Class ACoreModulesTests
                                            TGP.CO_TurnOnTitanium()
                                            Assert.Contains("CO_ApplySalesDocumentOperations", ItemsOn(Dynamics.Forms.RmCashApply, "Extension Maintenance"))
                                            Assert.Contains("CO_PMVoidOpenOperations", ItemsOn(Dynamics.Forms.PmVoidVouchers, "Extension Maintenance"))
+                                           Assert.Contains("CO_AccountLookupOperations", ItemsOn(SmartList.Forms.AccountLookup, "Extension Maintenance"))
+                                           Assert.Contains("CO_ActMaintOperations", ItemsOn(Dynamics.Forms.GlAccountMaintenance, "Extension Maintenance"))
                                            Assert.Contains("CO_NextVendorID", ItemsOn(Dynamics.Forms.PmVendorMaintenance, "Next ID"))
                                            Assert.True(TGP.CO_tmrTGPCheckUpdates.Enabled)
                                        Finally

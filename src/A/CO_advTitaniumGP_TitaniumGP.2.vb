@@ -553,6 +553,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     ''' these three lines must keep their order.
     ''' </summary>
     Public Shared CO_tnStockCountEntryScroll As IvStockCountEntryForm.IvStockCountEntryWindow.LineScrollScroll = CO_tnStockCountEntryWindow.LineScroll
+    Public Shared CO_tn_frmIvBinToBinTransfer As IvBinToBinTransferEntryForm = Dynamics.Forms.IvBinToBinTransferEntry
 
     Public Shared CO_tn_frmBillofMaterials As BmBillMaintenanceForm = Dynamics.Forms.BmBillMaintenance
     Public Shared CO_tnBillOfMaterialsWindow As BmBillMaintenanceForm.BmBillMaintenanceWindow = CO_tn_frmBillofMaterials.BmBillMaintenance

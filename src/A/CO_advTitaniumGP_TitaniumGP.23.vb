@@ -466,6 +466,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 CO_tn_frmItemQuantities.AddMenuHandler(CO_tnItemQuantities_PasteHandler, "Paste", "Edit")
                 CO_tnItemVendor_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_ItemVendorPaste)
                 CO_tn_frmItemVendor.AddMenuHandler(CO_tnItemVendor_PasteHandler, "Paste", "Edit")
+                CO_tnIvBinToBinTransfer_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_InvBinToBinTransferPaste)
+                CO_tn_frmIvBinToBinTransfer.AddMenuHandler(CO_tnIvBinToBinTransfer_PasteHandler, "Paste", "Edit")
                 CO_tnJE_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_JEntryPaste)
                 CO_tn_frmJE.AddMenuHandler(CO_tnJE_PasteHandler, "Paste", "Edit")
                 CO_tnPOPInvoices_PasteHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpPaste.CO_POPInvoicesPaste)
@@ -534,6 +536,10 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             End If
 
             If CO_EnabledElastic Then
+                CO_tnAccountLookup_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_AccountLookupOperations)
+                CO_AccountLookupForm.AddMenuHandler(CO_tnAccountLookup_ExtHandler, "Extension Maintenance", "Utilities")
+                CO_tnAM_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ActMaintOperations)
+                CO_tn_frmActMaint.AddMenuHandler(CO_tnAM_ExtHandler, "Extension Maintenance", "Utilities")
                 CO_tnApplySalesDoc_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ApplySalesDocumentOperations)
                 CO_tn_frmRMCashApply.AddMenuHandler(CO_tnApplySalesDoc_ExtHandler, "Extension Maintenance", "Utilities")
                 CO_tnAssemblyEntry_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_AssemblyEntryOperations)
