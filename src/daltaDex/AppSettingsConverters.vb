@@ -140,21 +140,11 @@ Namespace App
     End Class
 
     Public Class ControlCasingType
-        Inherits ChoiceConverter
-        Protected Overrides ReadOnly Property Choices As String()
-            Get
-                Return {"Normal", "Upper Case", "Lower Case"}
-            End Get
-        End Property
+        Inherits CaseConverter
     End Class
 
     Public Class CharacterCasing
-        Inherits ChoiceConverter
-        Protected Overrides ReadOnly Property Choices As String()
-            Get
-                Return {"Normal", "Upper Case", "Lower Case"}
-            End Get
-        End Property
+        Inherits CaseConverter
     End Class
 
 End Namespace
