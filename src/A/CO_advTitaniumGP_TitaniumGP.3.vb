@@ -52,6 +52,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             End Try
 
             CO_NewFeaturesOn = CBool(IIf(Environment.GetEnvironmentVariable("CO_TGPNew") = "NewFeaturesOn", True, False))
+            CO_SetWindowNames()
 
             CO_LCryptoLoad()
 
