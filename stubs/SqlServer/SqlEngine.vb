@@ -23,6 +23,7 @@ Public Class SqlEngine
     Private _stringVars As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase)
 
     Private Shared ReadOnly StartWords As New HashSet(Of String)({"SELECT", "INSERT", "UPDATE", "DELETE", "IF", "ELSE", "BEGIN", "END", "DECLARE", "SET", "EXEC", "EXECUTE", "CREATE", "DROP", "ALTER", "TRUNCATE", "USE", "PRINT", "RETURN", "COMMIT", "ROLLBACK", "RAISERROR", "WHILE", "GRANT", "DENY", "REVOKE", "SAVE"}, StringComparer.OrdinalIgnoreCase)
+    Private Shared ReadOnly OtherStartWords As New HashSet(Of String)({"WITH", "MERGE", "DBCC", "BACKUP", "RESTORE", "KILL", "WAITFOR", "GOTO", "OPEN", "FETCH", "CLOSE", "DEALLOCATE", "CHECKPOINT", "BREAK", "CONTINUE", "THROW", "BULK", "RECONFIGURE", "SHUTDOWN", "PRAGMA", "REPLACE", "VACUUM", "ANALYZE", "EXPLAIN"}, StringComparer.OrdinalIgnoreCase)
     Private Shared ReadOnly TextTypes As String() = {"char", "varchar", "nchar", "nvarchar", "text", "ntext", "sysname"}
 
     Public Sub New(store As DatabaseStore, login As String, program As String)
@@ -212,6 +213,7 @@ Public Class SqlEngine
         Try
             For Each part In SplitGo(sql)
                 Dim tokens As List(Of Token) = Tokenize(part)
+                If StartsWithProcedureName(tokens) Then tokens.Insert(0, New Token(TokenKind.Word, "EXEC"))
                 Dim i As Integer = 0
                 While i < tokens.Count
                     Dim st As Statement = ParseOne(tokens, i)
@@ -224,6 +226,16 @@ Public Class SqlEngine
             _stringVars = savedTypes
         End Try
     End Sub
+
+    ''' <summary>A batch that starts with a procedure's name, alone or before its arguments, runs it as EXEC does.</summary>
+    Private Shared Function StartsWithProcedureName(t As List(Of Token)) As Boolean
+        If t.Count = 0 OrElse Not t(0).IsName OrElse StartWords.Contains(t(0).Text) OrElse OtherStartWords.Contains(t(0).Text) Then Return False
+        Dim k As Integer = 1
+        While k < t.Count AndAlso t(k).IsSym(".")
+            k += If(k + 1 < t.Count AndAlso t(k + 1).IsName, 2, 1)
+        End While
+        Return k >= t.Count OrElse t(k).IsSym(";") OrElse t(k).IsSym("-") OrElse t(k).Kind = TokenKind.Str OrElse t(k).Kind = TokenKind.Num OrElse t(k).Kind = TokenKind.Var
+    End Function
 
     Private Function ParseOne(t As List(Of Token), ByRef i As Integer) As Statement
         While i < t.Count AndAlso t(i).IsSym(";")
