@@ -99,8 +99,8 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
         Dim cmd As SqlCommand
         Dim dtrGPSReader As SqlDataReader
 
-        ' When the add-in is disabled and ReturnOnNull is set, no query runs. Select mode gets "",
-        ' query mode gets CC0015.
+        ' When the add-in is disabled and ReturnOnNull is set, no query runs: "" with bSelect set,
+        ' else CC0015.
         If CO_advTitaniumGP_TitaniumGP.CO_DisabledTitaniumGP And ReturnOnNull Then
             If bSelect Then
                 Return ""
@@ -153,10 +153,10 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             End If
 
             'OP0000247:attachmentpath not filling in notepad
-            If bSelect = True And cResult.StartsWith(CC0018) Then
+            If cResult.StartsWith(CC0018) Then
                 ' The setting as CO_tgpSaveConfig stores it, read as the Control Desk reads it.
                 cSelect = CO_advTitaniumGP_frmControlDesk.CO_ReadConfig(sKey.Trim, RTrim(sText1), sText2, sResult.Trim)
-            ElseIf bSelect = True Then
+            Else
                 cmd = New SqlCommand
                 CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(CO_Reopen)
                 ' If the reopen leaves the connection closed, CC0015 is returned without querying.
@@ -195,9 +195,6 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 dtrGPSReader.Close()
                 cmd.Dispose()
                 cmd = Nothing
-            Else
-                ' Outside select mode the caller gets the query text, not a value.
-                cSelect = cResult
             End If
 
         Catch sqlexp As SqlException
