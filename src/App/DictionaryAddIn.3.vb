@@ -306,6 +306,16 @@ Public Shared Function RunLoginCheck() As Boolean
                         HasErrors = True
                     End If
 
+                    ' The module switches of the settings list (ConfigForm's lvConfig saves each under
+                    ' its item key for this user); a module counts as installed only when stored on.
+                    ManufacturingEnabled = LookupHandlers.LookupValue2(StringTable.ReadString(88143), StringTable.ReadString(9819), ClientName, "", False, False) = StringTable.ReadString(39355)
+                    ProjectAccountingInstalled = LookupHandlers.LookupValue2(StringTable.ReadString(87990), StringTable.ReadString(9819), ClientName, "", False, False) = StringTable.ReadString(39355)
+                    FieldServiceEnabled = LookupHandlers.LookupValue2(StringTable.ReadString(88118), StringTable.ReadString(9819), ClientName, "", False, False) = StringTable.ReadString(39355)
+                    PrePaymentEnabled = LookupHandlers.LookupValue2(StringTable.ReadString(88170), StringTable.ReadString(9819), ClientName, "", False, False) = StringTable.ReadString(39355)
+                    CustomerNotesEnabled = LookupHandlers.LookupValue2(StringTable.ReadString(3827542), StringTable.ReadString(9819), ClientName, "", False, False) = StringTable.ReadString(39355)
+                    FixedAssetsEnabled = LookupHandlers.LookupValue2(StringTable.ReadString(87967), StringTable.ReadString(9819), ClientName, "", False, False) = StringTable.ReadString(39355)
+                    AnalyticalAccountingEnabled = LookupHandlers.LookupValue2(StringTable.ReadString(88077), StringTable.ReadString(9819), ClientName, "", False, False) = StringTable.ReadString(39355)
+
                     ' Settings are applied only when the run is free of errors or by a power user,
                     ' and only once initialised or with the form suppressed.
                     If HasErrors = False Or IsDebugMode = True Then
