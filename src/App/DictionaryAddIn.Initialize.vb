@@ -49,6 +49,7 @@ Partial Friend Class DictionaryAddIn
         HookCustomerNotes()
         HookFixedAssets()
         HookAnalyticalAccounting()
+        InitializeCoreToolHandlers()
     End Sub
 
 End Class

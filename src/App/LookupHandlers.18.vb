@@ -218,7 +218,7 @@ Partial Friend Class LookupHandlers
         If DictionaryAddIn.ClassPending Then
             Try
                 Dim lookupValue As String = DictionaryAddIn.CustomerClassLookup.ClassLookup.ClassLookupScroll.ClassId.Value
-                DictionaryAddIn.CustomerClassForm.tClass.Text = lookupValue
+                DictionaryAddIn.CustomerIdGenerator.tClass.Text = lookupValue
                 DictionaryAddIn.ClassPending = False
             Catch ex As Exception
                 MessageBox.Show(StringTable.ReadString(862351) & ex.Message, StringTable.ReadString(862533), MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -231,7 +231,7 @@ Partial Friend Class LookupHandlers
         If DictionaryAddIn.EmployeeClassPending Then
             Try
                 Dim lookupValue As String = DictionaryAddIn.EmployeeClassLookup.EmployeeClassLookup.EmployeeClassLookupScroll.EmployeeClass.Value
-                DictionaryAddIn.EmployeeClassForm.tClass.Text = lookupValue
+                DictionaryAddIn.EmployeeIdGenerator.tClass.Text = lookupValue
                 DictionaryAddIn.EmployeeClassPending = False
             Catch ex As Exception
                 MessageBox.Show(StringTable.ReadString(862351) & ex.Message, StringTable.ReadString(862576), MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -244,7 +244,7 @@ Partial Friend Class LookupHandlers
         If DictionaryAddIn.VendorClassPending Then
             Try
                 Dim lookupValue As String = DictionaryAddIn.VendorClassLookup.VendorClassLookup.VendorClassLookupScroll.VendorClassId.Value
-                DictionaryAddIn.VendorClassForm.tClass.Text = lookupValue
+                DictionaryAddIn.VendorIdGenerator.tClass.Text = lookupValue
                 DictionaryAddIn.VendorClassPending = False
             Catch ex As Exception
                 MessageBox.Show(StringTable.ReadString(862351) & ex.Message, StringTable.ReadString(862619), MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -256,7 +256,7 @@ Partial Friend Class LookupHandlers
         If DictionaryAddIn.ItemClassPending Then
             Try
                 Dim lookupValue As String = DictionaryAddIn.IvItemClassLookup.IvItemClassLookup.ItemClassScroll.ItemClassCode.Value
-                DictionaryAddIn.ItemClassForm.tClass.Text = lookupValue
+                DictionaryAddIn.ItemIdGenerator.tClass.Text = lookupValue
                 DictionaryAddIn.ItemClassPending = False
             Catch ex As Exception
                 Dim result As System.Windows.Forms.DialogResult = MessageBox.Show(StringTable.ReadString(862351) & ex.Message, StringTable.ReadString(862658), MessageBoxButtons.OK, MessageBoxIcon.Error)

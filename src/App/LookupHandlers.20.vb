@@ -53,10 +53,10 @@ Partial Friend Class LookupHandlers
 
     Friend Shared Sub OpenCustomerClassLookup(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
-            Dim tmpField As String = DictionaryAddIn.frmARClass.tClass.Text
+            Dim tmpField As String = DictionaryAddIn.CustomerIdGenerator.tClass.Text
             DictionaryAddIn.ClassPending = True
-            DictionaryAddIn.frmARCLASSBROWSELookup.Open()
-            DictionaryAddIn.frmARCLASSBROWSELookup.Procedures.Initialize.Invoke(1, 0, tmpField, "")
+            DictionaryAddIn.CustomerClassLookup.Open()
+            DictionaryAddIn.CustomerClassLookup.Procedures.Initialize.Invoke(1, 0, tmpField, "")
         Catch ex As Exception
             Dim result As DialogResult = MessageBox.Show("Exception occured: " + ex.Message, "User Custom Folder Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -65,7 +65,7 @@ Partial Friend Class LookupHandlers
     Friend Shared Sub OpenLinkedForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             DictionaryAddIn.EmployeeClassPending = True
-            DictionaryAddIn.frmEmployeeClass.Open()
+            DictionaryAddIn.EmployeeClassLookup.Open()
         Catch ex As Exception
             Dim result As DialogResult = MessageBox.Show("Exception occured: " + ex.Message, StringTable.ReadString(862576), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -74,7 +74,7 @@ Partial Friend Class LookupHandlers
     Friend Shared Sub OpenAuxiliaryForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             DictionaryAddIn.VendorClassPending = True
-            DictionaryAddIn.frmVendorClass.Open()
+            DictionaryAddIn.VendorClassLookup.Open()
         Catch ex As Exception
             Dim result As DialogResult = MessageBox.Show("Exception occured: " + ex.Message, StringTable.ReadString(862619), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -83,7 +83,7 @@ Partial Friend Class LookupHandlers
     Friend Shared Sub OpenReportForm(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
             DictionaryAddIn.ItemClassPending = True
-            DictionaryAddIn.frmItemClass.Open()
+            DictionaryAddIn.IvItemClassLookup.Open()
         Catch ex As Exception
             Dim result As DialogResult = MessageBox.Show("Exception occured: " + ex.Message, StringTable.ReadString(862658), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
