@@ -3,7 +3,7 @@ Namespace App
 Partial Class ConfigForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub OnFormConfigNodeSelected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub OnFormConfigNodeSelected(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles tvFormConfig.AfterSelect
         Dim x_Cmd As New SqlClient.SqlCommand
         ' Held True while the switches are filled from stored values. The Finally block sets it
         ' back to False on every path: the early Exit Sub for a non-screen node, a full load, or a

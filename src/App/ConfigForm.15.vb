@@ -252,7 +252,7 @@ Partial Friend Class ConfigForm
         End Try
     End Sub
 
-    Private Sub SaveNextIdSettings()
+    Private Sub SaveNextIdSettings(sender As Object, e As EventArgs) Handles btnNextIDSave.Click
         Dim NextTableName As String
         Dim sqlCmd As New SqlCommand
         NextTableName = btnNextIDSave.Tag

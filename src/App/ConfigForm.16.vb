@@ -28,7 +28,7 @@ Partial Friend Class ConfigForm
         Return result
     End Function
 
-    Private Sub HandleLoad(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub HandleLoad(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
     End Sub
 
 #Region "Test Email"

@@ -85,7 +85,7 @@ Partial Friend Class ConfigForm
         End Try
 
     End Sub
-    Private Sub ClearNodeHighlight(sender As Object, e As System.EventArgs)
+    Private Sub ClearNodeHighlight(sender As Object, e As System.EventArgs) Handles tvFormConfig.GotFocus
 
         Try
             If tvFormConfig.SelectedNode Is Nothing Then Exit Sub
@@ -95,7 +95,7 @@ Partial Friend Class ConfigForm
         End Try
 
     End Sub
-    Private Sub HighlightSelectedNode(sender As Object, e As System.EventArgs)
+    Private Sub HighlightSelectedNode(sender As Object, e As System.EventArgs) Handles tvFormConfig.LostFocus
 
         Try
             If tvFormConfig.SelectedNode Is Nothing Then Exit Sub

@@ -116,7 +116,7 @@ Partial Friend Class ConfigForm
         End Try
     End Sub
 
-    Private Sub MaskPasswordCells(sender As Object, e As DataGridViewCellFormattingEventArgs)
+    Private Sub MaskPasswordCells(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles DataGridView1.CellFormatting
         'Change the password to display as dots and save all values in .tag
         Try
 
@@ -162,7 +162,7 @@ Partial Friend Class ConfigForm
     End Sub
 
 
-    Private Sub ToggleSqlCredentials(sender As Object, e As EventArgs)
+    Private Sub ToggleSqlCredentials(sender As Object, e As EventArgs) Handles rbSQLIntegAuth.CheckedChanged
         If rbSQLIntegAuth.Checked Then
             lblSQLLogin.Enabled = False
             SqlPasswordLabel.Enabled = False

@@ -6,7 +6,7 @@ Namespace App
 Partial Friend Class ConfigForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub GenerateBridgeFiles(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GenerateBridgeFiles(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTGPBridgeActivate.Click
         '*************************************************************************
         ' Creates the folder structure for company if this is intented        *
         '*************************************************************************
@@ -109,7 +109,7 @@ Partial Friend Class ConfigForm
         End Try
     End Sub
 
-    Private Sub BrowseBridgeFolder(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BrowseBridgeFolder(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTGPBridgeFolder.Click
         Try
             ' The dialog opens on the current folder. If it is cancelled, SelectedPath keeps this
             ' value, so the text box does not change.

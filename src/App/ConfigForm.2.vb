@@ -4,7 +4,7 @@ Namespace App
 Partial Friend Class ConfigForm
     Inherits System.Windows.Forms.Form
 
-    Private Sub HandleFormClosed(sender As Object, e As FormClosedEventArgs)
+    Private Sub HandleFormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
 
     End Sub
 
@@ -12,7 +12,7 @@ Partial Friend Class ConfigForm
     ''' Writes each option through LookupHandlers.ExecuteWrite. Each checkbox is stored as one of
     ''' two strings, and both timeouts are read back from DictionaryAddIn after parsing.
     ''' </summary>
-    Private Sub SaveSettingsClick(sender As Object, e As EventArgs)
+    Private Sub SaveSettingsClick(sender As Object, e As EventArgs) Handles btnSaveUserPreferences.Click
         Dim Cmd = New SqlCommand
         ' The connection is ensured first so that FourthConnection is set when it is assigned to
         ' the command.

@@ -9,7 +9,7 @@ Namespace App
 Partial Friend Class ConfigForm
     Inherits System.Windows.Forms.Form
 
-    Private Shared _resetEncryptor As System.Security.Cryptography.TripleDESCryptoServiceProvider
+    Private Shared _resetEncryptor As New System.Security.Cryptography.TripleDESCryptoServiceProvider
 
     ''' <summary>
     ''' Order matters: every button is hidden first, the chosen page then shows its own set, and the

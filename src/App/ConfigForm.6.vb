@@ -34,6 +34,8 @@ Partial Class ConfigForm
             _treeView.Anchor = System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left Or System.Windows.Forms.AnchorStyles.Right Or System.Windows.Forms.AnchorStyles.Top
             _treeView.BorderStyle = BorderStyle.None
             _treeView.ItemHeight = 20
+            AddHandler _treeView.AfterCheck, AddressOf OnTreeNodeAfterCheck
+            AddHandler _treeView.BeforeCheck, AddressOf OnTreeNodeBeforeCheck
 
             ' The third argument of AddTreeNode matches the node's depth in this tree: 0 for the
             ' root, 1 for a section, 2 for a group and 3 for a leaf. New nodes should keep that

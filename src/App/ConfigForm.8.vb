@@ -135,7 +135,7 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ShowCloudPanel(sender As Object, e As EventArgs)
+    Private Sub ShowCloudPanel(sender As Object, e As EventArgs) Handles btn_P_Features.Click
         Try
             ShowSplashOnly()
             pnlCloud.Visible = True
