@@ -84,6 +84,8 @@ Partial Class DbSearchForm
             _sharedCache1 = New ClipboardHelper(IGridTGPResources)
 
             AddHandler IGridTGPResources.KeyDown, AddressOf OnGridKeyDown
+            _sharedCache2 = New ClipboardHelper(IGridResults)
+            AddHandler IGridResults.KeyDown, AddressOf OnCopyKeyDown
 
             txtSearchGrid.Enabled = True
             picSearch.Enabled = True

@@ -569,7 +569,7 @@ Partial Class PropertiesForm
     End Sub
 
 
-    Private Sub dgvFormData_RowPostPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs)
+    Private Sub dgvFormData_RowPostPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs) Handles dgvFormData.RowPostPaint
         Dim bColor = CType(sender.RowsDefaultCellStyle.ForeColor, Color)
         Using textColor As SolidBrush = New SolidBrush(bColor)
             e.Graphics.DrawString((e.RowIndex + 1).ToString(), e.InheritedRowStyle.Font, textColor, e.RowBounds.Location.X + 10, e.RowBounds.Location.Y + 4)

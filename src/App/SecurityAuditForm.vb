@@ -687,7 +687,7 @@ Partial Class SecurityAuditForm
     End Sub
 
 
-    Private Sub tdb_Print_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub tdb_Print_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tdb_Print.Click
         GetSQLValues()
     End Sub
 

@@ -137,7 +137,7 @@ Partial Friend Class SqlObjectForm
     End Sub
 
 
-    Private Sub ExecutePermissionsProc(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ExecutePermissionsProc(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnShowScript.Click
 
         Dim qryStr As String
         Dim cmd As New SqlCommand

@@ -40,7 +40,7 @@ Partial Class LockedItemsForm
     End Sub
 
 
-    Private Sub dgvLockedBatches_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub dgvLockedBatches_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles dgvLockedBatches.CellClick
         Try
             If DictionaryAddIn.IsProcessing Then
                 daltaDex.advMsgBox.Show(StringTable.ReadString(3848929), StringTable.ReadString(3808518), daltaDex.advMsgBox.Buttons.OK, daltaDex.advMsgBox.MsgIcon.Application, daltaDex.advMsgBox.AnimateStyle.FadeIn)
