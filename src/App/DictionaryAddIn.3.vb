@@ -209,8 +209,6 @@ Public Shared Function RunLoginCheck() As Boolean
                     Feature14Enabled = FlagBit14
                     FeaturesLoaded = True
 
-                    ' Forced off after the copy, so bit 11 never enables it at this point.
-                    FlagsRoleAllowed = False
                     ' Without the extended licence, features 6 and 10 stay off whatever their bits
                     ' say.
                     If Not ExtendedFeaturesLicensed Then
@@ -236,8 +234,8 @@ Public Shared Function RunLoginCheck() As Boolean
 
                     ' From here the check counts as passed. The settings below can only switch
                     ' features off. The exceptions are Feature14Enabled, which one setting
-                    ' switches on, and HasErrors, which is marked without changing the return
-                    ' value.
+                    ' switches on, FlagsMenuEnabled, which this user's remote-control setting
+                    ' sets, and HasErrors, which is marked without changing the return value.
                     RunLoginCheck = True
                     HasErrors = False
                     If LookupHandlers.LookupValue2(StringTable.ReadString(12739), StringTable.ReadString(9819), "", "", False, False) = StringTable.ReadString(89498) Then
@@ -271,6 +269,7 @@ Public Shared Function RunLoginCheck() As Boolean
                     If LookupHandlers.LookupValue2(StringTable.ReadString(92019), "", StringTable.ReadString(9819), "", False, False) = StringTable.ReadString(89498) Then
                         FlagsRoleAllowed = False
                     End If
+                    FlagsMenuEnabled = LookupHandlers.LookupValue2("TGPKey", "Settings", ClientName, "", False, False) = "True"
                     If LookupHandlers.LookupValue2(StringTable.ReadString(92052), StringTable.ReadString(9819), "", "", False, False) = StringTable.ReadString(89498) Then
                         DynamicTabEnabled = False
                     End If

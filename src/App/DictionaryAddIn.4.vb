@@ -345,6 +345,30 @@ Partial Friend Class DictionaryAddIn
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The remote-command timer: a received command that ends the session (the countdown's "Log
+    ''' out" and "Shutdown") first shows the countdown, CountdownForm, as A's command process shows
+    ''' daltaDex.frmRemoteCommand; the controller then runs the other received commands.
+    ''' </summary>
+    Public Shared Sub OnCommandTick(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            For Each command As daltaDex.TGPCommand In A.CO_advTitaniumGP_TitaniumGP.CO_TGPCommandList
+                If Not command.Processed AndAlso (command.Command = "Log out" OrElse command.Command = "Shutdown") Then
+                    command.Processed = True
+                    CurrentCommand = command
+                    If CountdownForm Is Nothing OrElse CountdownForm.IsDisposed Then CountdownForm = New CommandCountdownForm
+                    CountdownForm.Command = command.Command
+                    CountdownForm.Message = command.Message
+                    CountdownForm.Requestor = command.FromID
+                    CountdownForm.Show()
+                End If
+            Next
+            DisplayController.ProcessCommands()
+        Catch ex As Exception
+            WriteSessionLog(StringTable.ReadString(92019), StringTable.ReadString(95060), StringTable.ReadString(95093), ex.Message)
+        End Try
+    End Sub
+
     Public Shared Sub UpdateDayChangeTimer(ByVal sender As Object, ByVal e As EventArgs)
         Dim untilMidnight As TimeSpan
         Dim DBcom As New SqlCommand

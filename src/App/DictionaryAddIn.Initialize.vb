@@ -22,6 +22,7 @@ Partial Friend Class DictionaryAddIn
             AddHandler tmrDayClose.Tick, AddressOf CheckDayClose
             AddHandler tmrDayChange.Tick, AddressOf UpdateDayChangeTimer
             AddHandler tmrTGPCheckUpdates.Tick, AddressOf OnUpdateCheckTick
+            AddHandler tmrTGPCommand.Tick, AddressOf OnCommandTick
             AddHandler tmrTurnOn.Tick, AddressOf OnTurnOnTick
 
             Try
@@ -49,6 +50,12 @@ Partial Friend Class DictionaryAddIn
         HookCustomerNotes()
         HookFixedAssets()
         HookAnalyticalAccounting()
+        If FlagsRoleAllowed Then
+            tmrTGPCommand.Enabled = True
+            tmrDayClose.Enabled = True
+        End If
+        tmrDayChange.Enabled = True
+        tmrTGPCheckUpdates.Enabled = True
     End Sub
 
 End Class

@@ -39,6 +39,11 @@ Namespace App
             If closeHost Then Application.Exit()
         End Sub
 
+        ''' <summary>Runs the commands this session received (A's command list) and drops them once run.</summary>
+        Friend Shared Sub ProcessCommands()
+            A.CO_advTitaniumGP_TGPRemote.CO_TGPCommandProcess()
+        End Sub
+
         ''' <summary>The day close is due (idle past its limit): this session sends itself the close command.</summary>
         Friend Shared Sub StartDayClose()
             A.CO_advTitaniumGP_TGPRemote.CO_TGPRemote_Receive_Close_DynamicsGP()
