@@ -1,0 +1,61 @@
+''' <summary>
+''' App's own forms whose code runs without DictionaryAddIn (which can't load here: see AppCoreTests),
+''' each driven through its own button on a thread of its own, as the host runs its windows.
+''' </summary>
+<Collection("A add-in on the host's database")>
+Public Class AppFormsTests
+
+    ''' <summary>
+    ''' The configuration window's Features button shows the cloud panel, with the address validation
+    ''' settings' button.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfigurationFeaturesButtonShowsTheCloudPanel()
+        AFormsTests.OnWindowThread(Sub()
+                                       Using config As New App.ConfigForm
+                                           config.Show()
+                                           config.btn_P_Features.PerformClick()
+                                           Assert.True(config.pnlCloud.Visible)
+                                           Assert.False(config.pnlHome.Visible)
+                                           Assert.True(config.btnAddressValidation.Visible)
+                                       End Using
+                                   End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The remote command's countdown shows who asks for what, and its Cancel button closes it before
+    ''' the command runs.
+    ''' </summary>
+    <Fact>
+    Public Sub RemoteCommandCountdownCancelClosesItBeforeTheCommandRuns()
+        AFormsTests.OnWindowThread(Sub()
+                                       Dim countdown As New App.CommandCountdownForm With {.Command = "Log out", .Message = "Closing for the night", .Requestor = "sa"}
+                                       countdown.Show()
+                                       Assert.Equal("Log out", countdown.lblCommand.Text)
+                                       Assert.Contains("sa", countdown.lblRequestor.Text)
+                                       countdown.btnCancelCommand.PerformClick()
+                                       Assert.True(countdown.IsDisposed)
+                                   End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The extension window designer opens at its start page (its module images come from the form's
+    ''' resources) and its Text Box tool adds a field to the design.
+    ''' </summary>
+    <Fact>
+    Public Sub DesignerOpensAndItsTextBoxToolAddsAField()
+        AFormsTests.OnWindowThread(Sub()
+                                       Using designer As New App.ControlDesignerForm
+                                           designer.Show()
+                                           Assert.True(designer.pnl_ED_Start.Visible)
+                                           ' The designer's states are named by hidden strings, so the tool bar is shown here as the
+                                           ' Designer state shows it.
+                                           designer.pnl_ED_Designer.Visible = True
+                                           designer.btn_D_TextBox.Visible = True
+                                           designer.btn_D_TextBox.PerformClick()
+                                           Assert.Equal(1, designer.panelDesigner.Controls.Count)
+                                       End Using
+                                   End Sub)
+    End Sub
+
+End Class
