@@ -8,7 +8,7 @@ Partial Friend Class DictionaryAddIn
     ''' <summary>
     ''' Registers the add-in's tools on the core windows (sales, purchasing, inventory, receivables,
     ''' payables, general ledger, payroll): the paste items, the copy (capture) items, Save to Excel,
-    ''' Next ID, the configuration item, the lookup return buttons, the message capture and the
+    ''' Next ID, the lookup return buttons, the message capture and the
     ''' extension events of the vendor, address, account, segment and journal windows. Each block
     ''' tests its own feature flags, as the module routines do. Any exception stops the remaining
     ''' steps and shows a message box, but handlers added before the failure stay registered.
@@ -63,11 +63,6 @@ Partial Friend Class DictionaryAddIn
             AddressWindow = InternetAddressesWindow
             AccountMaintenanceWindow = GlAccountMaintenanceWindow
             SegmentWindow = GlSegmentMaintenanceWindow
-
-            'Configuration, on the company options and about windows as the other version has it
-            MenuHandler136 = New EventHandler(AddressOf ShowWindowOnClick)
-            SyCompanyOptions.AddMenuHandler(MenuHandler136, StringTable.ReadString(107672))
-            AboutBox.AddMenuHandler(MenuHandler136, StringTable.ReadString(107672))
 
             ' Paste (the same pair as the module routines' paste items): the handlers that read the
             ' clipboard, or open KeyEntryForm where the window has no such handler.

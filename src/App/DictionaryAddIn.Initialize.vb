@@ -25,6 +25,11 @@ Partial Friend Class DictionaryAddIn
             AddHandler tmrTGPCommand.Tick, AddressOf OnCommandTick
             AddHandler tmrTurnOn.Tick, AddressOf OnTurnOnTick
 
+            ' The configuration item, on the company options and about windows before the licence check, as the other version has it
+            MenuHandler136 = New EventHandler(AddressOf ShowWindowOnClick)
+            SyCompanyOptions.AddMenuHandler(MenuHandler136, StringTable.ReadString(107672))
+            AboutBox.AddMenuHandler(MenuHandler136, StringTable.ReadString(107672))
+
             Try
                 ResetConnections()
             Catch ex As Exception
