@@ -49,6 +49,7 @@ Partial Friend Class DictionaryAddIn
         HookCustomerNotes()
         HookFixedAssets()
         HookAnalyticalAccounting()
+        InitializeCoreWindowHandlers()
     End Sub
 
 End Class

@@ -1,0 +1,1191 @@
+Imports Microsoft.Dexterity.Bridge
+Imports Microsoft.Dexterity.Applications
+Imports Microsoft.Dexterity.Applications.DynamicsDictionary
+
+Namespace App
+Partial Friend Class DictionaryAddIn
+
+    ''' <summary>
+    ''' Registers the add-in on the core host windows, module by module (ApplyFeatureSettings calls
+    ''' it once the licence check has passed). Each routine below takes its forms and windows from the
+    ''' host, sets the window fields the FormEventHandlers handlers read, and then, under the same flag
+    ''' pair as the other modules' lookup blocks, adds the extension window's menu entry (107708 and
+    ''' 107747) and the window, field and scroll handlers that open, refresh, save, clear and close it.
+    ''' </summary>
+    Public Shared Sub InitializeCoreWindowHandlers()
+        HookFinancialWindows()
+        HookSalesWindows()
+        HookPurchasingWindows()
+        HookInventoryWindows()
+        HookPayrollWindows()
+        HookSystemWindows()
+        HookProjectAccountingWindows()
+        HookModuleWindows()
+    End Sub
+
+    Public Shared Sub HookFinancialWindows()
+        Try
+            HookedForm001 = GlAccountMaintenance
+            AccountWindow = GlAccountMaintenanceWindow
+            HookedForm002 = GlSegmentMaintenance
+            SegmentWindow = GlSegmentMaintenanceWindow
+            HookedForm003 = GlTransactionEntry
+            JournalEntryWindow = GlTransactionEntryWindow
+            JournalInquiryWindow = GlTransactionEntryWindow
+            HookedForm004 = GlBusinessFormEntry
+            AccountScrollWindow = GlBusinessFormEntryWindow
+            JournalAccountWindow = GlBusinessFormEntryWindow
+            HookedForm005 = CmTransactionEntry
+            CheckbookTransactionWindow = CmTransactionEntryWindow
+            CheckbookTrxWindow = CmTransactionEntryWindow
+            HookedForm006 = GlJournalEntryInquiry
+            TransactionSequenceWindow = GlJournalEntryInquiryWindow
+            HookedForm007 = GlZoomHistoryTransaction
+            TransactionLinesWindow = GlZoomHistoryTransactionsWindow
+            JournalHistoryWindow = GlZoomHistoryTransactionsWindow
+            HookedForm008 = CmTransferEntry
+            TransferWindow = CmTransferEntryWindow
+            HookedForm009 = AccountLookup
+
+            If CanAddMenuHandlers And FlagBit0 Then
+                'Account Maintenance
+                MenuHandler001 = New EventHandler(AddressOf FormEventHandlers.LoadAccountDistributions)
+                HookedForm001.AddMenuHandler(MenuHandler001, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler GlAccountMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.CaptureParentFormOne
+                AddHandler GlAccountMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeDialog
+                AddHandler GlAccountMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagCancelledAfterDialog
+                AddHandler GlAccountMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler01
+
+                'Segment Maintenance
+                MenuHandler002 = New EventHandler(AddressOf FormEventHandlers.LoadSegmentDistributions)
+                HookedForm002.AddMenuHandler(MenuHandler002, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler GlSegmentMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldSeven
+                AddHandler GlSegmentMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeSecondDialog
+                AddHandler GlSegmentMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagSkippedAfterSecondDialog
+                AddHandler GlSegmentMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler02
+
+                'Transaction Entry
+                MenuHandler003 = New EventHandler(AddressOf FormEventHandlers.LoadJournalEntryLines)
+                HookedForm003.AddMenuHandler(MenuHandler003, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler GlTransactionEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldTwo
+                AddHandler GlTransactionEntryWindow.TransactionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowTransactionDetail
+                AddHandler GlTransactionEntryWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OnJournalEntryChanged
+                AddHandler GlTransactionEntryWindow.TransactionScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.OnJournalLineChanged
+                AddHandler GlTransactionEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeThirdDialog
+                AddHandler GlTransactionEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagCancelledAfterThirdDialog
+                AddHandler GlTransactionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler03
+
+                'Quick Journal Entry
+                MenuHandler004 = New EventHandler(AddressOf FormEventHandlers.LoadAccountScrollLines)
+                HookedForm004.AddMenuHandler(MenuHandler004, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler GlBusinessFormEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldThree
+                AddHandler GlBusinessFormEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler04
+
+                'Checkbook Transaction Entry
+                MenuHandler005 = New EventHandler(AddressOf FormEventHandlers.LoadCheckbookDistributions)
+                HookedForm005.AddMenuHandler(MenuHandler005, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler CmTransactionEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldSix
+                AddHandler CmTransactionEntryWindow.CmTrxDistributions.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowCheckbookTransaction
+                AddHandler CmTransactionEntryWindow.CmTrxDistributions.LineDeleteAfterOriginal, AddressOf FormEventHandlers.SelectCheckbookTransaction
+                AddHandler CmTransactionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler07
+
+                'Journal Entry Inquiry
+                MenuHandler006 = New EventHandler(AddressOf FormEventHandlers.LoadTransactionSequence)
+                HookedForm006.AddMenuHandler(MenuHandler006, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler GlJournalEntryInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldFour
+                AddHandler GlJournalEntryInquiryWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseLookupWindow
+                AddHandler GlJournalEntryInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler08
+
+                'Transaction History Zoom
+                MenuHandler007 = New EventHandler(AddressOf FormEventHandlers.LoadTransactionLines)
+                HookedForm007.AddMenuHandler(MenuHandler007, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler GlZoomHistoryTransactionsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldFive
+                AddHandler GlZoomHistoryTransactionsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler09
+
+                'Bank Transfer Entry
+                MenuHandler008 = New EventHandler(AddressOf FormEventHandlers.OnTransferFormLoaded)
+                HookedForm008.AddMenuHandler(MenuHandler008, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler CmTransferEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnTransferWindowClosed
+
+                'Account Lookup
+                AddHandler HookedForm009.OpenAfterOriginal, AddressOf FormEventHandlers.OnSimpleFormLoaded
+                AddHandler AccountLookup.LocalAccountNumber.Change, AddressOf FormEventHandlers.TransferAccountLookup
+                AddHandler AccountLookupWindow.AccountScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferAccountScroll
+                AddHandler AccountLookupWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnLookupWindowClosed
+            End If
+        Catch ex As Exception
+            MessageBox.Show(StringTable.ReadString(108998) & ex.Message, StringTable.ReadString(108010))
+        End Try
+    End Sub
+
+    Public Shared Sub HookSalesWindows()
+        Try
+            Dim customerMaintenance As RmCustomerMaintenanceForm = Dynamics.Forms.RmCustomerMaintenance
+            Dim customerMaintenanceWindow As RmCustomerMaintenanceForm.RmCustomerMaintenanceWindow = customerMaintenance.RmCustomerMaintenance
+            Dim receivablesEntry As RmSalesEntryForm = Dynamics.Forms.RmSalesEntry
+            Dim receivablesEntryWindow As RmSalesEntryForm.RmSalesEntryWindow = receivablesEntry.RmSalesEntry
+            Dim receivablesInquiry As RmSalesInquiryForm = Dynamics.Forms.RmSalesInquiry
+            Dim receivablesInquiryWindow As RmSalesInquiryForm.RmSalesInquiryWindow = receivablesInquiry.RmSalesInquiry
+
+            HookedForm010 = customerMaintenance
+            CustomerWindow = customerMaintenanceWindow
+            CustomerMaintenanceWindow = customerMaintenanceWindow
+            HookedForm011 = RmCustomerInquiry
+            CustomerInquiryWindow = RmCustomerInquiryWindow
+            CustomerNumberWindow = RmCustomerInquiryWindow
+            CustomerAccountWindow = RmCustomerInquiryWindow
+            HookedForm012 = RmCustomerAddress
+            CustomerAddressWindow = RmCustomerAddressWindow
+            CustomerAddressMaintenanceWindow = RmCustomerAddressWindow
+            HookedForm013 = SopCustomerItemMnt
+            CustomerItemWindow = SopCustomerItemMntWindow
+            CustomerItemMaintenanceWindow = SopCustomerItemMntWindow
+            HookedForm014 = SopProspectMaintenance
+            ProspectWindow = SopProspectMaintenanceWindow
+            ProspectMaintenanceWindow = SopProspectMaintenanceWindow
+            HookedForm015 = RmSalesperson
+            SalespersonWindow = RmSalespersonWindow
+            SalespersonMaintenanceWindow = RmSalespersonWindow
+            HookedForm016 = RmSalesTerritory
+            SalesTerritoryWindow = RmSalesTerritoryWindow
+            TerritoryWindow = RmSalesTerritoryWindow
+            SalesTerritoryMaintenanceWindow = RmSalesTerritoryWindow
+            HookedForm017 = SopEntry
+            SopCustomerWindow = EntryWindow
+            HookedForm018 = SopLotEntry
+            SerialLotEntryWindow = SopLotEntryWindow
+            SerialLotWindow = SopLotEntryWindow
+            HookedForm019 = SopSerialEntry
+            HookedForm020 = SopInquiry
+            SopEntryWindow = SopInquiryWindow
+            SalesInquiryWindow = SopInquiryWindow
+            SopDocumentWindow = SopInquiryWindow
+            HookedForm021 = receivablesEntry
+            DocumentSearchWindow = receivablesEntryWindow
+            ReceivableDocumentWindow = receivablesEntryWindow
+            RmDocumentWindow = receivablesEntryWindow
+            ReceivablesTrxWindow = receivablesEntryWindow
+            ReceivablesEntryWindow = receivablesEntryWindow
+            HookedForm022 = receivablesInquiry
+            ReceivableEntryWindow = receivablesInquiryWindow
+            ReceivablesInquiryWindow = receivablesInquiryWindow
+
+            If CanAddMenuHandlers And FlagBit0 Then
+                'Customer Maintenance
+                MenuHandler009 = New EventHandler(AddressOf FormEventHandlers.OnCustomerInquiryFormLoaded)
+                HookedForm010.AddMenuHandler(MenuHandler009, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler customerMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageCodeValidating
+                AddHandler customerMaintenanceWindow.CustomerNumber.Change, AddressOf FormEventHandlers.ShowCustomer
+                AddHandler customerMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessCustomer
+                AddHandler customerMaintenanceWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.SelectCustomer
+                AddHandler customerMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.NoOpBeforeDialog
+                AddHandler customerMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.HandleAfterDialogWithReopen
+                AddHandler customerMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler10
+
+                'Customer Inquiry
+                MenuHandler010 = New EventHandler(AddressOf FormEventHandlers.OnCustomerNumberFormLoaded)
+                HookedForm011.AddMenuHandler(MenuHandler010, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler RmCustomerInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageNameValidating
+                AddHandler RmCustomerInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseMainWindow
+                AddHandler RmCustomerInquiryWindow.CustomerNumber.Change, AddressOf FormEventHandlers.ShowCustomerAccount
+                AddHandler RmCustomerInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeFourthDialog
+                AddHandler RmCustomerInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagCancelledAfterFourthDialog
+                AddHandler RmCustomerInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler11
+
+                'Customer Address Maintenance
+                MenuHandler011 = New EventHandler(AddressOf FormEventHandlers.OnCustomerAddressLookup)
+                HookedForm012.AddMenuHandler(MenuHandler011, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler RmCustomerAddressWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldEight
+                AddHandler RmCustomerAddressWindow.CustomerNumber.Change, AddressOf FormEventHandlers.TransferCustomerAddress
+                AddHandler RmCustomerAddressWindow.AddressCode.Change, AddressOf FormEventHandlers.TransferCustomerAddress
+                AddHandler RmCustomerAddressWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowCustomerAddressInquiry
+                AddHandler RmCustomerAddressWindow.BeforeModalDialog, AddressOf FormEventHandlers.BeforeDialogClearTopMostB
+                AddHandler RmCustomerAddressWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer01
+                AddHandler RmCustomerAddressWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler12
+
+                'Customer Item Maintenance
+                MenuHandler012 = New EventHandler(AddressOf FormEventHandlers.OnCustomerItemLookup)
+                HookedForm013.AddMenuHandler(MenuHandler012, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler SopCustomerItemMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldNine
+                AddHandler SopCustomerItemMntWindow.CustomerNumber.Change, AddressOf FormEventHandlers.TransferCustomerItem
+                AddHandler SopCustomerItemMntWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferCustomerItem
+                AddHandler SopCustomerItemMntWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowCustomerItemInquiry
+                AddHandler SopCustomerItemMntWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeFifthDialog
+                AddHandler SopCustomerItemMntWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagCancelledAfterFifthDialog
+                AddHandler SopCustomerItemMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler13
+
+                'Prospect Maintenance
+                MenuHandler013 = New EventHandler(AddressOf FormEventHandlers.OnProspectFormLoaded)
+                HookedForm014.AddMenuHandler(MenuHandler013, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler SopProspectMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent04
+                AddHandler SopProspectMaintenanceWindow.ProspectId.Change, AddressOf FormEventHandlers.ShowProspect
+                AddHandler SopProspectMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowProspectInquiry
+                AddHandler SopProspectMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeSixthDialog
+                AddHandler SopProspectMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagCancelledAfterSixthDialog
+                AddHandler SopProspectMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler14
+
+                'Salesperson Maintenance
+                MenuHandler014 = New EventHandler(AddressOf FormEventHandlers.OnSalespersonLookup)
+                HookedForm015.AddMenuHandler(MenuHandler014, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler RmSalespersonWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent14
+                AddHandler RmSalespersonWindow.SalespersonId.Change, AddressOf FormEventHandlers.TransferSalesperson
+                AddHandler RmSalespersonWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowSalespersonInquiry
+                AddHandler RmSalespersonWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer02
+                AddHandler RmSalespersonWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler15
+
+                'Sales Territory Maintenance
+                MenuHandler015 = New EventHandler(AddressOf FormEventHandlers.OnSalesTerritoryLookup)
+                HookedForm016.AddMenuHandler(MenuHandler015, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler RmSalesTerritoryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandlePopHeaderEntered
+                AddHandler RmSalesTerritoryWindow.SalesTerritory.Change, AddressOf FormEventHandlers.TransferSalesTerritory
+                AddHandler RmSalesTerritoryWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowSalesTerritoryInquiry
+                AddHandler RmSalesTerritoryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer03
+                AddHandler RmSalesTerritoryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler16
+
+                'Sales Transaction Entry
+                MenuHandler016 = New EventHandler(AddressOf FormEventHandlers.SaveSopHeaderDetails)
+                HookedForm017.AddMenuHandler(MenuHandler016, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler EntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnParentFormValidated
+                AddHandler EntryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.OnSopActivated
+                AddHandler EntryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseSopFocus
+                AddHandler EntryWindow.SaveButton.ClickBeforeOriginal, AddressOf FormEventHandlers.OnSopSave
+                AddHandler EntryWindow.SopNumber.Change, AddressOf FormEventHandlers.OnSopRefreshRequested
+                AddHandler EntryWindow.CustomerNumber.Change, AddressOf FormEventHandlers.OnSopReset
+                AddHandler EntryWindow.CustomerNumber.Change, AddressOf FormEventHandlers.RunSopCustomerLookup
+                AddHandler SopLineScroll.ItemNumber.Change, AddressOf FormEventHandlers.ReopenSopLookup
+                AddHandler SopLineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowSopLineGrid
+                AddHandler SopLineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.OpenSopLine
+                AddHandler SopLineScroll.LineLeaveAfterOriginal, AddressOf FormEventHandlers.OnSopConditionalSave
+                AddHandler EntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.BeforeDialogResetTopMostAndFlag
+                AddHandler EntryWindow.AfterModalDialog, AddressOf FormEventHandlers.OnAfterSopDialogResponse
+                AddHandler EntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer16
+                AddHandler EntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseWindowAndResetPending
+
+                'Sales Lot Entry
+                MenuHandler017 = New EventHandler(AddressOf FormEventHandlers.SaveLotNumberEntry)
+                HookedForm018.AddMenuHandler(MenuHandler017, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler SopLotEntryWindow.SelectedScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowSerialLotGrid
+                AddHandler SopLotEntryWindow.SelectedScroll.SerialLotNumber.Change, AddressOf FormEventHandlers.RunSerialLotLookup
+                AddHandler SopLotEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler17
+
+                'Sales Serial Entry
+                MenuHandler018 = New EventHandler(AddressOf FormEventHandlers.SaveSerialNumberEntry)
+                HookedForm019.AddMenuHandler(MenuHandler018, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler SopSerialEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler18
+
+                'Sales Transaction Inquiry
+                MenuHandler019 = New EventHandler(AddressOf FormEventHandlers.LoadSopLineGrid)
+                HookedForm020.AddMenuHandler(MenuHandler019, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler SopInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnTertiaryFormValidated
+                AddHandler SopInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnSopFormLoaded
+                AddHandler SopInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler19
+
+                'Receivables Transaction Entry
+                MenuHandler020 = New EventHandler(AddressOf FormEventHandlers.OnDocumentSearchFormLoaded)
+                HookedForm021.AddMenuHandler(MenuHandler020, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler receivablesEntryWindow.RmDocumentNumberWork.Change, AddressOf FormEventHandlers.ShowReceivableDocument
+                AddHandler receivablesEntryWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenDocumentLookup
+                AddHandler receivablesEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer04
+                AddHandler receivablesEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler20
+
+                'Receivables Transaction Inquiry
+                MenuHandler021 = New EventHandler(AddressOf FormEventHandlers.OnDocumentTypeFormLoaded)
+                HookedForm022.AddMenuHandler(MenuHandler021, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler receivablesInquiryWindow.DocumentNumber.Change, AddressOf FormEventHandlers.ShowReceivableDocumentEntry
+                AddHandler receivablesInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseTimerWindowHandler
+
+                SopDeleteDocument = Dynamics.Procedures.SopDeleteDocument
+                AddHandler SopDeleteDocument.InvokeBeforeOriginal, AddressOf FormEventHandlers.HandleSopDeleteDocument
+
+                SopDeleteLine = Dynamics.Procedures.SopDeleteLine
+                AddHandler SopDeleteLine.InvokeAfterOriginal, AddressOf FormEventHandlers.HandleSopDeleteLine
+            End If
+        Catch ex As Exception
+            MessageBox.Show(StringTable.ReadString(108998) & ex.Message, StringTable.ReadString(108010))
+        End Try
+    End Sub
+
+    Public Shared Sub HookPurchasingWindows()
+        Try
+            Dim vendorMaintenance As PmVendorMaintenanceForm = Dynamics.Forms.PmVendorMaintenance
+            Dim vendorMaintenanceWindow As PmVendorMaintenanceForm.PmVendorMaintenanceWindow = vendorMaintenance.PmVendorMaintenance
+            Dim poEntry As PopPoEntryForm = Dynamics.Forms.PopPoEntry
+            Dim poEntryWindow As PopPoEntryForm.PopPoEntryWindow = poEntry.PopPoEntry
+            Dim poInquiry As PopInquiryPoEntryForm = Dynamics.Forms.PopInquiryPoEntry
+            Dim poInquiryWindow As PopInquiryPoEntryForm.PopInquiryPoEntryWindow = poInquiry.PopInquiryPoEntry
+            Dim receivingsEntry As PopReceivingsEntryForm = Dynamics.Forms.PopReceivingsEntry
+            Dim receivingsEntryWindow As PopReceivingsEntryForm.PopReceivingsEntryWindow = receivingsEntry.PopReceivingsEntry
+            Dim receivingsInquiry As PopInquiryReceivingsEntryForm = Dynamics.Forms.PopInquiryReceivingsEntry
+            Dim receivingsInquiryWindow As PopInquiryReceivingsEntryForm.PopInquiryReceivingsEntryWindow = receivingsInquiry.PopInquiryReceivingsEntry
+            Dim returnsEntry As PorReturnsEntryForm = Dynamics.Forms.PorReturnsEntry
+            Dim returnsEntryWindow As PorReturnsEntryForm.PorReturnsEntryWindow = returnsEntry.PorReturnsEntry
+            Dim popLotEntry As PopLotEntryForm = Dynamics.Forms.PopLotEntry
+            Dim popLotEntryWindow As PopLotEntryForm.PopLotEntryWindow = popLotEntry.PopLotEntry
+            Dim popSerialEntry As PopSerialEntryForm = Dynamics.Forms.PopSerialEntry
+            Dim popSerialEntryWindow As PopSerialEntryForm.PopSerialEntryWindow = popSerialEntry.PopSerialEntry
+            Dim popSerialLotInquiry As PopInquirySerialLotForm = Dynamics.Forms.PopInquirySerialLot
+            Dim popSerialLotInquiryWindow As PopInquirySerialLotForm.PopInquirySerialLotWindow = popSerialLotInquiry.PopInquirySerialLot
+            Dim popDistributionEntry As PopDistributionEntryForm = Dynamics.Forms.PopDistributionEntry
+            Dim popDistributionEntryWindow As PopDistributionEntryForm.PopDistributionEntryWindow = popDistributionEntry.PopDistributionEntry
+            Dim popInvoiceEntry As PopInvoiceEntryForm = Dynamics.Forms.PopInvoiceEntry
+            Dim popInvoiceEntryWindow As PopInvoiceEntryForm.PopInvoiceEntryWindow = popInvoiceEntry.PopInvoiceEntry
+            Dim popInvoiceInquiry As PopInquiryInvoiceEntryForm = Dynamics.Forms.PopInquiryInvoiceEntry
+            Dim popInvoiceInquiryWindow As PopInquiryInvoiceEntryForm.PopInquiryInvoiceEntryWindow = popInvoiceInquiry.PopInquiryInvoiceEntry
+
+            VendorWindow = vendorMaintenanceWindow
+            VendorMaintenanceWindow = vendorMaintenanceWindow
+            VendorInquiryWindow = vendorMaintenanceWindow
+            HookedForm023 = PmVendorInquiry
+            HookedForm024 = PmVendorAddress
+            VendorAddressWindow = PmVendorAddressWindow
+            VendorAddressMaintenanceWindow = PmVendorAddressWindow
+            HookedForm025 = PmTransactionEntry
+            PmTransactionEntryWindow = VoucherScreen
+            DocumentTypeWindow = VoucherScreen
+            PayablesTrxWindow = VoucherScreen
+            VoucherWindow = VoucherScreen
+            PayablesEntryWindow = VoucherScreen
+            HookedForm026 = PmTransactionEntryDistribution
+            DistributionEntryWindow = DistributionScreen
+            PmDistributionWindow = DistributionScreen
+            DistributionAccountWindow = DistributionScreen
+            PmDistributionEntryForm = PmTransactionEntryDistribution
+            PmDistributionForm = PmTransactionEntryDistribution
+            DistributionAccountDexForm = PmTransactionEntryDistribution
+            HookedForm027 = PmDistributionZoom
+            VendorPaymApplHistQueue = PayablesScreen
+            DistributionSequenceWindow = PayablesScreen
+            PayablesDistributionWindow = PayablesScreen
+            PayablesInquiryDistributionWindow = PayablesScreen
+            DistributionSequenceDexForm = PmDistributionZoom
+            HookedForm028 = PmEditCheckBatch
+            PayablesPaymentsLookup = BatchScreen
+            PmBatchWindow = BatchScreen
+            CheckBatchWindow = BatchScreen
+            HookedForm029 = PmTransactionEntryZoom
+            VoucherDocumentWindow = PmTransactionEntryZoomWindow
+            VoucherInquiryWindow = PmTransactionEntryZoomWindow
+            HookedForm030 = PmManualPaymentsZoom
+            PopTransHistVendNum = VendorVoucherScreen
+            VendorVoucherWindow = VendorVoucherScreen
+            HookedForm031 = poEntry
+            PoEntryForm = poEntry
+            PoEntryWindow = poEntryWindow
+            PoLineWindow = poEntryWindow
+            PurchaseOrderWindow = poEntryWindow
+            PurchasingWindow = poEntryWindow
+            PurchaseOrderEntryWindow = poEntryWindow
+            PurchaseOrderLineWindow = poEntryWindow
+            HookedForm032 = poInquiry
+            PurchaseOrderInquiryWindow = poInquiryWindow
+            HookedForm033 = PopRequisitionEntry
+            PopRequisitionWindow = PopRequisitionEntryWindow
+            RequisitionWindow = PopRequisitionEntryWindow
+            RequisitionEntryWindow = PopRequisitionEntryWindow
+            RequisitionLineWindow = PopRequisitionEntryWindow
+            HookedForm034 = PopRequisitionInquiryZoom
+            PopRequisitionLineWindow = PopRequisitionInquiryZoomWindow
+            RequisitionInquiryWindow = PopRequisitionInquiryZoomWindow
+            SecondaryRequisitionWindow = PopRequisitionInquiryZoomWindow
+            HookedForm035 = receivingsEntry
+            ReceiptWindow = receivingsEntryWindow
+            ReceivingEntryWindow = receivingsEntryWindow
+            ReceiptLineWindow = receivingsEntryWindow
+            ReceiptEntryWindow = receivingsEntryWindow
+            HookedForm036 = receivingsInquiry
+            ReceiptInquiryWindow = receivingsInquiryWindow
+            ReceiptDistForm = receivingsInquiryWindow
+            HookedForm037 = returnsEntry
+            ReturnsForm = returnsEntryWindow
+            ReturnWindow = returnsEntryWindow
+            ReturnsEntryWindow = returnsEntryWindow
+            ReturnLineWindow = returnsEntryWindow
+            HookedForm038 = popLotEntry
+            ReceiptLotWindow = popLotEntryWindow
+            SerialLotSelectionForm = popLotEntryWindow
+            PopSerialLotWindow = popLotEntryWindow
+            PopReceiptLineDetailWindow = popLotEntryWindow
+            HookedForm039 = popSerialEntry
+            ReceiptSerialWindow = popSerialEntryWindow
+            SerialLotEntryForm = popSerialEntryWindow
+            PopReceiptItemSerialWindow = popSerialEntryWindow
+            HookedForm040 = popSerialLotInquiry
+            ReceiptLotInquiryWindow = popSerialLotInquiryWindow
+            PopLotReturn = popSerialLotInquiryWindow
+            HookedForm041 = popDistributionEntry
+            ReceiptDistributionWindow = popDistributionEntryWindow
+            HookedForm042 = popInvoiceEntry
+            ReceiptMatchForm = popInvoiceEntryWindow
+            PopReceiptWindow = popInvoiceEntryWindow
+            HookedForm043 = popInvoiceInquiry
+            MatchLineForm = popInvoiceInquiryWindow
+            PopReceiptVendorLineWindow = popInvoiceInquiryWindow
+
+            If CanAddMenuHandlers And FlagBit0 Then
+                'Vendor Maintenance
+                AddHandler vendorMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleDocumentEntered
+                AddHandler vendorMaintenanceWindow.VendorId.Change, AddressOf FormEventHandlers.ShowVendor
+                AddHandler vendorMaintenanceWindow.VendorId.Change, AddressOf FormEventHandlers.OpenVendorIfValid
+                AddHandler vendorMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowVendorInquiry
+                AddHandler vendorMaintenanceWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseTransactionWindow
+                AddHandler vendorMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen24
+                AddHandler vendorMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnVendorWindowClosed
+                AddHandler vendorMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer05
+
+                'Vendor Inquiry
+                MenuHandler022 = New EventHandler(AddressOf FormEventHandlers.OnVendorFormLoaded)
+                HookedForm023.AddMenuHandler(MenuHandler022, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler PmVendorInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageStatusValidating
+                AddHandler PmVendorInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseLookupWindow
+                AddHandler PmVendorInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen01
+                AddHandler PmVendorInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer06
+                AddHandler PmVendorInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler26
+
+                'Vendor Address Maintenance
+                MenuHandler023 = New EventHandler(AddressOf FormEventHandlers.LoadVendorAddressGrid)
+                HookedForm024.AddMenuHandler(MenuHandler023, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler PmVendorAddressWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleVendorEntered
+                AddHandler PmVendorAddressWindow.VendorId.Change, AddressOf FormEventHandlers.OpenVendorAddressLookup
+                AddHandler PmVendorAddressWindow.AddressCode.Change, AddressOf FormEventHandlers.OpenVendorAddressLookup
+                AddHandler PmVendorAddressWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowVendorAddressInquiry
+                AddHandler PmVendorAddressWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseAddressWindow
+                AddHandler PmVendorAddressWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen25
+                AddHandler PmVendorAddressWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer07
+                AddHandler PmVendorAddressWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler27
+
+                'Payables Transaction Entry
+                MenuHandler024 = New EventHandler(AddressOf FormEventHandlers.OnDocumentTypeWindowOpen)
+                HookedForm025.AddMenuHandler(MenuHandler024, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler VoucherScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldSixOpened
+                AddHandler VoucherScreen.VoucherNumberWork.Change, AddressOf FormEventHandlers.LaunchVoucherLookup
+                AddHandler VoucherScreen.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessVoucherLookup
+                AddHandler VoucherScreen.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.LaunchVoucherDistributionLookup
+                AddHandler VoucherScreen.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen02
+                AddHandler VoucherScreen.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer08
+                AddHandler VoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler29
+
+                'Payables Transaction Distribution Entry
+                MenuHandler025 = New EventHandler(AddressOf FormEventHandlers.OnDistributionAccountOpen)
+                HookedForm026.AddMenuHandler(MenuHandler025, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler DistributionScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldSevenOpened
+                AddHandler DistributionScreen.DistributionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPmDistributionLookup
+                AddHandler DistributionScreen.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.ResolveDistributionAccount
+                AddHandler DistributionScreen.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen05
+                AddHandler DistributionScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler30
+
+                'Payables Distribution Zoom
+                MenuHandler026 = New EventHandler(AddressOf FormEventHandlers.OnVoucherDistributionOpen)
+                HookedForm027.AddMenuHandler(MenuHandler026, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler PayablesScreen.DistributionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPayablesFileLookup
+                AddHandler PayablesScreen.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.LookupDistributionSequence
+                AddHandler PayablesScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler31
+
+                'Edit Payables Check Batch
+                MenuHandler027 = New EventHandler(AddressOf FormEventHandlers.OnBatchVendorOpen)
+                HookedForm028.AddMenuHandler(MenuHandler027, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler BatchScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldTwelveOpened
+                AddHandler BatchScreen.Debits.Change, AddressOf FormEventHandlers.LaunchBatchVendorLookup
+                AddHandler BatchScreen.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing01
+
+                'Payables Transaction Inquiry Zoom
+                MenuHandler028 = New EventHandler(AddressOf FormEventHandlers.OnVoucherDocumentOpen)
+                HookedForm029.AddMenuHandler(MenuHandler028, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler PmTransactionEntryZoomWindow.VoucherNumber.Change, AddressOf FormEventHandlers.LaunchVoucherInquiry
+                AddHandler PmTransactionEntryZoomWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing02
+
+                'Manual Payments Zoom
+                MenuHandler029 = New EventHandler(AddressOf FormEventHandlers.OnVendorVoucherOpen)
+                HookedForm030.AddMenuHandler(MenuHandler029, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler VendorVoucherScreen.VoucherNumber.Change, AddressOf FormEventHandlers.LaunchVendorVoucherInquiry
+                AddHandler VendorVoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing03
+
+                'Purchase Order Entry
+                MenuHandler030 = New EventHandler(AddressOf FormEventHandlers.LoadPoLineGrid)
+                HookedForm031.AddMenuHandler(MenuHandler030, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler poEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent02
+                AddHandler poEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidatePoLine
+                AddHandler poEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowPurchaseOrderLine
+                AddHandler poEntryWindow.LineScroll.ItemNumber.Change, AddressOf FormEventHandlers.ShowPurchaseOrderLineEntry
+                AddHandler poEntryWindow.LineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecutePoLine
+                AddHandler poEntryWindow.LineScroll.LineLeaveAfterOriginal, AddressOf FormEventHandlers.ExecutePoLineWithResult
+                AddHandler Dynamics.Forms.PopPoLine.Functions.DelForPo.InvokeBeforeOriginal, AddressOf FormEventHandlers.OnDeletePoLine
+                AddHandler poEntryWindow.DeleteButton.ClickBeforeOriginal, AddressOf FormEventHandlers.ValidatePoNumber
+                AddHandler poEntryWindow.LocalActionsButton.ClickAfterOriginal, AddressOf FormEventHandlers.OnLocalActionsClick
+                AddHandler poEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.OnAfterPoDialogResponse
+                AddHandler poEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.AfterDialogSetFlagAndRunPoAction
+                AddHandler poEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.AfterDialogLookupOrdinalItem
+                AddHandler poEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen06
+                AddHandler poEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing04
+
+                'Purchase Order Inquiry
+                MenuHandler031 = New EventHandler(AddressOf FormEventHandlers.OnPoLineScrollOpen)
+                HookedForm032.AddMenuHandler(MenuHandler031, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler poInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent03
+                AddHandler poInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing05
+
+                'Purchase Requisition Entry
+                MenuHandler032 = New EventHandler(AddressOf FormEventHandlers.LoadPopRequisitionGrid)
+                HookedForm033.AddMenuHandler(MenuHandler032, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler PopRequisitionEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldFifteenOpened
+                AddHandler PopRequisitionEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateRequisitionLine
+                AddHandler PopRequisitionEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowRequisitionLine
+                AddHandler PopRequisitionEntryWindow.LineScroll.ItemNumber.Change, AddressOf FormEventHandlers.ShowRequisitionLineEntry
+                AddHandler PopRequisitionEntryWindow.LineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteRequisitionLine
+                AddHandler PopRequisitionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing06
+
+                'Purchase Requisition Inquiry
+                MenuHandler033 = New EventHandler(AddressOf FormEventHandlers.LoadPopRequisitionLineGrid)
+                HookedForm034.AddMenuHandler(MenuHandler033, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler PopRequisitionInquiryZoomWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent01
+                AddHandler PopRequisitionInquiryZoomWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateSecondaryRequisitionLine
+                AddHandler PopRequisitionInquiryZoomWindow.LineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteSecondaryRequisitionLine
+                AddHandler PopRequisitionInquiryZoomWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing07
+
+                'Receivings Transaction Entry
+                MenuHandler034 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptLineScrollOpen)
+                HookedForm035.AddMenuHandler(MenuHandler034, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler receivingsEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent05
+                AddHandler receivingsEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReceiptLine
+                AddHandler receivingsEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateReceiptLine
+                AddHandler receivingsEntryWindow.LineScroll.ItemNumber.Change, AddressOf FormEventHandlers.ShowReceiptLineEntry
+                AddHandler receivingsEntryWindow.LineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptLineOnCheck
+                AddHandler receivingsEntryWindow.LineScroll.LineLeaveAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptLineCheck
+                AddHandler receivingsEntryWindow.LineScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.LookupReceiptLine
+                AddHandler receivingsEntryWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.SelectReceipt
+                AddHandler receivingsEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen07
+                AddHandler receivingsEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer09
+                AddHandler receivingsEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing08
+
+                'Receivings Transaction Inquiry
+                MenuHandler035 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptDistScrollOpen)
+                HookedForm036.AddMenuHandler(MenuHandler035, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler receivingsInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent06
+                AddHandler receivingsInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing09
+
+                'Returns Transaction Entry
+                MenuHandler036 = New EventHandler(AddressOf FormEventHandlers.OnPopReturnsScrollOpen)
+                HookedForm037.AddMenuHandler(MenuHandler036, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler returnsEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent07
+                AddHandler returnsEntryWindow.ReturnsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateReturnLine
+                AddHandler returnsEntryWindow.ReturnsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReturnLine
+                AddHandler returnsEntryWindow.ReturnsScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteReturnLine
+                AddHandler returnsEntryWindow.ReturnsScroll.LineLeaveAfterOriginal, AddressOf FormEventHandlers.ExecuteReturnLineOnCheck
+                AddHandler returnsEntryWindow.ReturnsScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.LookupReturnLine
+                AddHandler returnsEntryWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.SelectReturnKey
+                AddHandler returnsEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing10
+
+                'Purchasing Lot Entry
+                MenuHandler037 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotSelectionOpen)
+                HookedForm038.AddMenuHandler(MenuHandler037, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler popLotEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent09
+                AddHandler popLotEntryWindow.SelectedScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPopReceiptLineLookup
+                AddHandler popLotEntryWindow.SelectedScroll.SerialLotNumber.Change, AddressOf FormEventHandlers.OpenPopReceiptLineDetail
+                AddHandler popLotEntryWindow.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.LookupPopReceiptLine
+                AddHandler popLotEntryWindow.RemoveButton.ClickAfterOriginal, AddressOf FormEventHandlers.FindPopReceiptLine
+                AddHandler popLotEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing11
+
+                'Purchasing Serial Entry
+                MenuHandler038 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotEntryOpen)
+                HookedForm039.AddMenuHandler(MenuHandler038, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler popSerialEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent08
+                AddHandler popSerialEntryWindow.SelectedScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenPopReceiptItemSerial
+                AddHandler popSerialEntryWindow.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.LookupPopReceiptLineByItem
+                AddHandler popSerialEntryWindow.RemoveButton.ClickAfterOriginal, AddressOf FormEventHandlers.FindPopReceiptItemSerial
+                AddHandler popSerialEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing12
+
+                'Purchasing Serial/Lot Inquiry
+                MenuHandler039 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotScrollOpen)
+                HookedForm040.AddMenuHandler(MenuHandler039, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler popSerialLotInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent10
+                AddHandler popSerialLotInquiryWindow.SerialLotScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenSerialLotEntry
+                AddHandler popSerialLotInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing13
+
+                'Purchasing Distribution Entry
+                MenuHandler040 = New EventHandler(AddressOf FormEventHandlers.OnDistributionScrollOpen)
+                HookedForm041.AddMenuHandler(MenuHandler040, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler popDistributionEntryWindow.DistScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReceiptDistribution
+                AddHandler popDistributionEntryWindow.DistScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptDistribution
+                AddHandler popDistributionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing14
+
+                'Purchasing Invoice Entry
+                MenuHandler041 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptMatchScrollOpen)
+                HookedForm042.AddMenuHandler(MenuHandler041, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler popInvoiceEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPopReceiptLookup
+                AddHandler popInvoiceEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing15
+
+                'Purchasing Invoice Inquiry
+                MenuHandler042 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptMatchLineOpen)
+                HookedForm043.AddMenuHandler(MenuHandler042, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler popInvoiceInquiryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenPopReceiptVendorLine
+                AddHandler popInvoiceInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing16
+
+                PmTransactionEntryDelete = Dynamics.Procedures.PmTransactionEntryDelete
+                AddHandler PmTransactionEntryDelete.InvokeBeforeOriginal, AddressOf FormEventHandlers.OnTransactionEntryDelete
+            End If
+        Catch ex As Exception
+            MessageBox.Show(StringTable.ReadString(108998) & ex.Message, StringTable.ReadString(108010))
+        End Try
+    End Sub
+
+    Public Shared Sub HookInventoryWindows()
+        Try
+            HookedForm044 = IvItemMaintenance
+            ItemWindow = IvItemMaintenanceWindow
+            ItemMaintenanceWindow = IvItemMaintenanceWindow
+            ItemInquiryWindow = IvItemMaintenanceWindow
+            HookedForm045 = IvItemInquiry
+            HookedForm046 = IvLotNumberInquiry
+            LotInquiryWindow = IvLotNumberInquiryWindow
+            ItemLotWindow = IvLotNumberInquiryWindow
+            HookedForm047 = IvSerialNumberInquiry
+            SerialInquiryWindow = IvSerialNumberInquiryWindow
+            ItemSerialWindow = IvSerialNumberInquiryWindow
+            HookedForm048 = IvItemQtysLocs
+            ItemLocationWindow = IvItemQtysLocsWindow
+            HookedForm049 = IvLocationSetup
+            LocationWindow = IvLocationSetupWindow
+            SiteWindow = IvLocationSetupWindow
+            LocationMaintenanceWindow = IvLocationSetupWindow
+            HookedForm050 = IvSiteBinMnt
+            LocationBinWindow = IvSiteBinMntWindow
+            BinWindow = IvSiteBinMntWindow
+            HookedForm051 = IvRpItemSiteMnt
+            ItemBuyerWindow = IvRpItemSiteMntWindow
+            ItemSiteWindow = IvRpItemSiteMntWindow
+            HookedForm052 = IvItemVendors
+            VendorItemWindow = IvItemVendorsWindow
+            ItemVendorWindow = IvItemVendorsWindow
+            HookedForm053 = SopPriceSheetMaintenance
+            PriceSheetWindow = SopPriceSheetMaintenanceWindow
+            HookedForm054 = IvItemPriceListMnt
+            PriceListWindow = IvItemPriceListMntWindow
+            HookedForm055 = IvStockCountEntry
+            StockCountWindow = IvStockCountEntryWindow
+            HookedForm056 = BmBillMaintenance
+            BillOfMaterialsWindow = BmBillMaintenanceWindow
+            ItemQuantityWindow = BmBillMaintenanceWindow
+            HookedForm057 = BmTrxEntry
+            TrxEntryWindow = BmTrxEntryWindow
+            TransactionWindow = BmTrxEntryWindow
+            ItemTransactionWindow = BmTrxEntryWindow
+            HookedForm058 = BmTrxInquiry
+            TrxInquiryWindow = BmTrxInquiryWindow
+            TransactionInquiryWindow = BmTrxInquiryWindow
+            HookedForm059 = IvTransactionEntry
+            window_IvTransactionInquiry = InventoryVoucherScreen
+            IvTransactionEntryWindow = InventoryVoucherScreen
+            IvTransactionWindow = InventoryVoucherScreen
+            InventoryTrxWindow = InventoryVoucherScreen
+            IvReceiptWindow = InventoryVoucherScreen
+            IvTransactionDexForm = IvTransactionEntry
+            IvLocWithSerialsList_gcRow = LotSelectionScreen
+            IvLotEntryWindow = LotSelectionScreen
+            InventoryTrxLotWindow = LotSelectionScreen
+            SerialLotsSelect_gcRow = SerialSelectionScreen
+            IvSerialEntryWindow = SerialSelectionScreen
+            InventoryTrxSerialWindow = SerialSelectionScreen
+            HookedForm060 = IvTransactionInquiry
+            window_SopIvTransactionInquiry = InventoryDocumentScreen
+            IvTransactionInquiryWindow = InventoryDocumentScreen
+            InventoryInquiryWindow = InventoryDocumentScreen
+            IvTransactionInquirySerialsList_gcRow = LotInquiryScreen
+            IvLotInquiryWindow = LotInquiryScreen
+            InventoryLotInquiryWindow = LotInquiryScreen
+            IvTransactionSerialsListInquirySerial_gcRow = SerialInquiryScreen
+            IvSerialInquiryWindow = SerialInquiryScreen
+            InventorySerialInquiryWindow = SerialInquiryScreen
+            HookedForm061 = IvTransferEntry
+            window_IvTransfer = TransferScreen
+            IvTransferWindow = TransferScreen
+            IvTransferEntryWindow = TransferScreen
+            InventoryTransferWindow = TransferScreen
+            IvTransferLocationSelect_gcRow = IvTransferLotNumbersWindow
+            IvTransferSerialLotWindow = IvTransferLotNumbersWindow
+            InventoryTransferLotWindow = IvTransferLotNumbersWindow
+            IvTransferSerialsSelect_gcRow = IvTransferSerialNumbersWindow
+            SerialNumbersSelectedWindow = IvTransferSerialNumbersWindow
+            InventoryTransferSerialWindow = IvTransferSerialNumbersWindow
+            HookedForm062 = IvBinToBinTransferEntry
+            window_BinTransfer = IvBinToBinTransferEntryWindow
+            BinTransferWindow = IvBinToBinTransferEntryWindow
+            BinTransferLotSelect_gcRow = IvBinToBinLotEntryWindow
+            BinTransferLotWindow = IvBinToBinLotEntryWindow
+            LotSelectionWindow = IvBinToBinLotEntryWindow
+            BinTransferLotSelectFill_gcRow = IvBinToBinSerialEntryWindow
+            FillSelectionWindow = IvBinToBinSerialEntryWindow
+            LocalFillWindow = IvBinToBinSerialEntryWindow
+            HookedForm063 = IvBinToBinTransferInquiry
+            BinTransferPostedWindow = IvBinToBinTransferInquiryWindow
+            LotEntryWindow = IvBinToBinLotInquiryWindow
+            LotSelectionScrollWindow = IvBinToBinLotInquiryWindow
+            SerialNumberWindow = IvBinToBinSerialInquiryWindow
+            FillSelectionAltWindow = IvBinToBinSerialInquiryWindow
+
+            If CanAddMenuHandlers And FlagBit0 Then
+                'Item Maintenance
+                MenuHandler043 = New EventHandler(AddressOf FormEventHandlers.OnItemNumberLookup)
+                HookedForm044.AddMenuHandler(MenuHandler043, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler HookedForm044.OpenAfterOriginal, AddressOf FormEventHandlers.SetItemForm
+                AddHandler IvItemMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm17
+                AddHandler IvItemMaintenanceWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferItem
+                AddHandler IvItemMaintenanceWindow.ItemNumber.ValidateAfterOriginal, AddressOf FormEventHandlers.ShowItem
+                AddHandler IvItemMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowItemInquiry
+                AddHandler IvItemMaintenanceWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseItemWindow
+                AddHandler IvItemMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen14
+                AddHandler IvItemMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing22
+                AddHandler IvItemMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer10
+
+                'Item Inquiry
+                MenuHandler044 = New EventHandler(AddressOf FormEventHandlers.OnItemFormLoaded)
+                HookedForm045.AddMenuHandler(MenuHandler044, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler IvItemInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageTitleValidating
+                AddHandler IvItemInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseInquiryWindow
+                AddHandler IvItemInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen08
+                AddHandler IvItemInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer11
+                AddHandler IvItemInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing17
+
+                'Lot Number Inquiry
+                MenuHandler045 = New EventHandler(AddressOf FormEventHandlers.OnLotInquiryFormLoaded)
+                HookedForm046.AddMenuHandler(MenuHandler045, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler IvLotNumberInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageDateValidating
+                AddHandler IvLotNumberInquiryWindow.IvLotNumberInquiryScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowItemLot
+                AddHandler IvLotNumberInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing18
+
+                'Serial Number Inquiry
+                MenuHandler046 = New EventHandler(AddressOf FormEventHandlers.OnSerialInquiryFormLoaded)
+                HookedForm047.AddMenuHandler(MenuHandler046, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler IvSerialNumberInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageOwnerValidating
+                AddHandler IvSerialNumberInquiryWindow.IvSerialNumberInquiryScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowItemSerial
+                AddHandler IvSerialNumberInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing19
+
+                'Item Quantities Maintenance
+                MenuHandler047 = New EventHandler(AddressOf FormEventHandlers.ShowItemLocationReport)
+                HookedForm048.AddMenuHandler(MenuHandler047, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler IvItemQtysLocsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldTwoOpened
+                AddHandler IvItemQtysLocsWindow.ItemNumber.Change, AddressOf FormEventHandlers.RunItemLocationLookup
+                AddHandler IvItemQtysLocsWindow.LocationCode.Change, AddressOf FormEventHandlers.RunItemLocationLookup
+                AddHandler IvItemQtysLocsWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowItemLocationInquiry
+                AddHandler IvItemQtysLocsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing20
+
+                'Site Maintenance
+                MenuHandler048 = New EventHandler(AddressOf FormEventHandlers.OnLocationCodeLookup)
+                HookedForm049.AddMenuHandler(MenuHandler048, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler IvLocationSetupWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent15
+                AddHandler IvLocationSetupWindow.LocationCode.Change, AddressOf FormEventHandlers.RunLocationLookup
+                AddHandler IvLocationSetupWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowLocationInquiry
+                AddHandler IvLocationSetupWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer12
+                AddHandler IvLocationSetupWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing21
+
+                'Site Bin Maintenance
+                MenuHandler049 = New EventHandler(AddressOf FormEventHandlers.OnLocationBinLookup)
+                HookedForm050.AddMenuHandler(MenuHandler049, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler IvSiteBinMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm16
+                AddHandler IvSiteBinMntWindow.LocationCode.Change, AddressOf FormEventHandlers.RunLocationReview
+                AddHandler IvSiteBinMntWindow.LineScroll.Bin.Change, AddressOf FormEventHandlers.RunBinLookup
+                AddHandler IvSiteBinMntWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferLocationBin
+                AddHandler IvSiteBinMntWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessLocationBin
+                AddHandler IvSiteBinMntWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen09
+                AddHandler IvSiteBinMntWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer13
+                AddHandler IvSiteBinMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing23
+
+                'Item Resource Planning Maintenance
+                MenuHandler050 = New EventHandler(AddressOf FormEventHandlers.ShowItemBuyerReport)
+                HookedForm051.AddMenuHandler(MenuHandler050, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler IvRpItemSiteMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleSopDetailEntered
+                AddHandler IvRpItemSiteMntWindow.ItemNumber.Change, AddressOf FormEventHandlers.OpenItemBuyerLookup
+                AddHandler IvRpItemSiteMntWindow.LocationCode.Change, AddressOf FormEventHandlers.OpenItemBuyerLookup
+                AddHandler IvRpItemSiteMntWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer14
+                AddHandler IvRpItemSiteMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing24
+
+                'Item Vendors Maintenance
+                MenuHandler051 = New EventHandler(AddressOf FormEventHandlers.ShowVendorItemReport)
+                HookedForm052.AddMenuHandler(MenuHandler051, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler IvItemVendorsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldThreeOpened
+                AddHandler IvItemVendorsWindow.ItemNumber.Change, AddressOf FormEventHandlers.RunVendorItemLookup
+                AddHandler IvItemVendorsWindow.VendorId.Change, AddressOf FormEventHandlers.RunVendorItemLookup
+                AddHandler IvItemVendorsWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.GetVendorItemKey
+                AddHandler IvItemVendorsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing25
+
+                'Price Sheet Maintenance
+                MenuHandler052 = New EventHandler(AddressOf FormEventHandlers.ShowPriceSheetReport)
+                HookedForm053.AddMenuHandler(MenuHandler052, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler SopPriceSheetMaintenanceWindow.PriceSheetId.Change, AddressOf FormEventHandlers.RunPriceSheetLookup
+                AddHandler SopPriceSheetMaintenanceWindow.PriceSheetScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.RunPriceSheetLookup
+                AddHandler SopPriceSheetMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing26
+
+                'Item Price List Maintenance
+                MenuHandler053 = New EventHandler(AddressOf FormEventHandlers.ShowPriceListReport)
+                HookedForm054.AddMenuHandler(MenuHandler053, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler IvItemPriceListMntWindow.PriceListScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.RunPriceListLookup
+                AddHandler IvItemPriceListMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing27
+
+                'Stock Count Entry
+                MenuHandler054 = New EventHandler(AddressOf FormEventHandlers.OnStockCountLookup)
+                HookedForm055.AddMenuHandler(MenuHandler054, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler IvStockCountEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldOneOpened
+                AddHandler StockCountLineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferStockCountLine
+                AddHandler IvStockCountEntryWindow.StockCountId.Change, AddressOf FormEventHandlers.RefreshStockCountHeader
+                AddHandler StockCountLineScroll.ItemNumber.Change, AddressOf FormEventHandlers.RefreshStockCountLines
+                AddHandler StockCountLineScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.LookupStockCountLine
+                AddHandler IvStockCountEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing28
+
+                'Bill of Materials Maintenance
+                MenuHandler055 = New EventHandler(AddressOf FormEventHandlers.OnComponentItemLookup)
+                HookedForm056.AddMenuHandler(MenuHandler055, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler BmBillMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent16
+                AddHandler BmBillMaintenanceWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferBillComponent
+                AddHandler BmBillMaintenanceWindow.BmBillMaintenanceCompEntry.ComponentItemNumber.Change, AddressOf FormEventHandlers.TransferBillComponent
+                AddHandler BmBillMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing29
+
+                'Assembly Entry
+                MenuHandler056 = New EventHandler(AddressOf FormEventHandlers.OnTrxLineLookup)
+                HookedForm057.AddMenuHandler(MenuHandler056, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler BmTrxEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleSopHeaderEntered
+                AddHandler BmTrxEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenTrxItemLookup
+                AddHandler BmTrxEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing31
+
+                'Assembly Inquiry
+                MenuHandler057 = New EventHandler(AddressOf FormEventHandlers.OnTrxInquiryLookup)
+                HookedForm058.AddMenuHandler(MenuHandler057, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler BmTrxInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleSopLineEntered
+                AddHandler BmTrxInquiryWindow.BmTrxInquiryScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenTrxInquiry
+                AddHandler BmTrxInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing32
+
+                'Inventory Transaction Entry
+                MenuHandler058 = New EventHandler(AddressOf FormEventHandlers.InventoryTransactionFormLoaded)
+                HookedForm059.AddMenuHandler(MenuHandler058, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler InventoryVoucherScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm01
+                AddHandler InventoryVoucherScreen.IvTransactionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchIvDocumentInquiry
+                AddHandler InventoryVoucherScreen.IvTransactionScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.LookupIvTransaction
+                AddHandler InventoryVoucherScreen.IvDocumentNumber.Change, AddressOf FormEventHandlers.SaveIvTransactionIfChanged
+                AddHandler InventoryVoucherScreen.CloseBeforeOriginal, AddressOf FormEventHandlers.ProcessIvTransactionWhenChecked
+                AddHandler InventoryVoucherScreen.IvTransactionScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.OpenInventoryDocumentInquiry
+                AddHandler InventoryVoucherScreen.IvTransactionScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.FindIvTransaction
+                AddHandler InventoryVoucherScreen.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen10
+                AddHandler InventoryVoucherScreen.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer15
+                AddHandler InventoryVoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFirstForm
+
+                'Inventory Transaction Lots
+                AddHandler LotSelectionScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm02
+                AddHandler LotSelectionScreen.IvTransactionLotSelected.Change, AddressOf FormEventHandlers.LaunchIvLotSelection
+                AddHandler LotSelectionScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSecondForm
+
+                'Inventory Transaction Serials
+                AddHandler SerialSelectionScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm03
+                AddHandler SerialSelectionScreen.LocalSerialNumbersSelected.Change, AddressOf FormEventHandlers.LaunchIvSerialSelection
+                AddHandler SerialSelectionScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSettingsForm
+
+                'Inventory Transaction Inquiry
+                MenuHandler059 = New EventHandler(AddressOf FormEventHandlers.TransactionInquiryFormLoaded)
+                HookedForm060.AddMenuHandler(MenuHandler059, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler InventoryDocumentScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm04
+                AddHandler InventoryDocumentScreen.IvTransactionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchInventoryDocumentLines
+                AddHandler InventoryDocumentScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSearchForm
+
+                'Inventory Transaction Inquiry Lots
+                AddHandler LotInquiryScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm05
+                AddHandler LotInquiryScreen.IvTransactionInquiryLotsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchInventoryLotInquiry
+                AddHandler LotInquiryScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseReportForm
+
+                'Inventory Transaction Inquiry Serials
+                AddHandler SerialInquiryScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm06
+                AddHandler SerialInquiryScreen.IvTransactionInquirySerialsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchInventorySerialInquiry
+                AddHandler SerialInquiryScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseDialogForm
+
+                'Inventory Transfer Entry
+                MenuHandler060 = New EventHandler(AddressOf FormEventHandlers.TransferFormLoaded)
+                HookedForm061.AddMenuHandler(MenuHandler060, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler TransferScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm07
+                AddHandler TransferScreen.IvTransferScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenTransferDocumentQuery
+                AddHandler TransferScreen.IvTransferScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.OpenTransferScroll
+                AddHandler TransferScreen.IvTransferScroll.ItemNumber.Change, AddressOf FormEventHandlers.LaunchTransferLines
+                AddHandler TransferScreen.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessTransferScroll
+                AddHandler TransferScreen.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenTransferDetailInquiry
+                AddHandler TransferScreen.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenTransferHistory
+                AddHandler TransferScreen.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen11
+                AddHandler TransferScreen.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer17
+                AddHandler TransferScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseLogForm
+
+                'Inventory Transfer Lots
+                AddHandler IvTransferLotNumbersWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm08
+                AddHandler IvTransferLotNumbersWindow.IvTransferSelected.Change, AddressOf FormEventHandlers.TransferSerialLotDetail
+                AddHandler IvTransferLotNumbersWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseToolForm
+
+                'Inventory Transfer Serials
+                AddHandler IvTransferSerialNumbersWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm09
+                AddHandler IvTransferSerialNumbersWindow.LocalSerialNumbersSelected.Change, AddressOf FormEventHandlers.TransferSerialNumbersSelected
+                AddHandler IvTransferSerialNumbersWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseEditorForm
+
+                'Bin to Bin Transfer Entry
+                MenuHandler061 = New EventHandler(AddressOf FormEventHandlers.BinTransferFormLoaded)
+                HookedForm062.AddMenuHandler(MenuHandler061, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler IvBinToBinTransferEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm10
+                AddHandler IvBinToBinTransferEntryWindow.BinTransferDocumentNumber.Change, AddressOf FormEventHandlers.TransferBinDocument
+                AddHandler IvBinToBinTransferEntryWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferBinDetail
+                AddHandler IvBinToBinTransferEntryWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.SubmitBinTransferPair
+                AddHandler IvBinToBinTransferEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen12
+                AddHandler IvBinToBinTransferEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer18
+                AddHandler IvBinToBinTransferEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseViewerForm
+
+                'Bin to Bin Transfer Lots
+                AddHandler IvBinToBinLotEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm11
+                AddHandler IvBinToBinLotEntryWindow.SelLotScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferLotSelection
+                AddHandler IvBinToBinLotEntryWindow.RemoveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenSelectedLotInquiry
+                AddHandler IvBinToBinLotEntryWindow.RemoveAllButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenBinTransferItem
+                AddHandler IvBinToBinLotEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen13
+                AddHandler IvBinToBinLotEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer19
+                AddHandler IvBinToBinLotEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseHelpForm
+
+                'Bin to Bin Transfer Serials
+                AddHandler IvBinToBinSerialEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm12
+                AddHandler IvBinToBinSerialEntryWindow.LocalFillSelScroll.Change, AddressOf FormEventHandlers.TransferFillSelection
+                AddHandler IvBinToBinSerialEntryWindow.RemoveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenLocalFillSelection
+                AddHandler IvBinToBinSerialEntryWindow.RemoveAllButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenLocalFillItem
+                AddHandler IvBinToBinSerialEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen15
+                AddHandler IvBinToBinSerialEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer20
+                AddHandler IvBinToBinSerialEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.ClosePreviewForm
+
+                'Bin to Bin Transfer Inquiry
+                MenuHandler062 = New EventHandler(AddressOf FormEventHandlers.OnBinTransferLotLookup)
+                HookedForm063.AddMenuHandler(MenuHandler062, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler IvBinToBinTransferInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm13
+                AddHandler IvBinToBinTransferInquiryWindow.BinTransferDocumentNumber.Change, AddressOf FormEventHandlers.TransferBinDetailPosted
+                AddHandler IvBinToBinTransferInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen16
+                AddHandler IvBinToBinTransferInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer21
+                AddHandler IvBinToBinTransferInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFilterForm
+
+                'Bin to Bin Transfer Inquiry Lots
+                AddHandler IvBinToBinLotInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm14
+                AddHandler IvBinToBinLotInquiryWindow.SelLotScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferLotSelectionScroll
+                AddHandler IvBinToBinLotInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen17
+                AddHandler IvBinToBinLotInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer22
+                AddHandler IvBinToBinLotInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseOptionsForm
+
+                'Bin to Bin Transfer Inquiry Serials
+                AddHandler IvBinToBinSerialInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm15
+                AddHandler IvBinToBinSerialInquiryWindow.LocalFillSelScroll.Change, AddressOf FormEventHandlers.TransferFillSelectionAlt
+                AddHandler IvBinToBinSerialInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen18
+                AddHandler IvBinToBinSerialInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer23
+                AddHandler IvBinToBinSerialInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseStatusForm
+
+                IvDeleteDocument = Dynamics.Procedures.IvDeleteDocument
+                AddHandler IvDeleteDocument.InvokeBeforeOriginal, AddressOf FormEventHandlers.HandleIvDeleteDocument
+
+                IvDeleteLineItem = Dynamics.Procedures.IvDeleteLineItem
+                AddHandler IvDeleteLineItem.InvokeAfterOriginal, AddressOf FormEventHandlers.HandleIvDeleteLineItem
+            End If
+        Catch ex As Exception
+            MessageBox.Show(StringTable.ReadString(108998) & ex.Message, StringTable.ReadString(108010))
+        End Try
+    End Sub
+
+    Public Shared Sub HookPayrollWindows()
+        Try
+            HookedForm064 = UprInquiryEmployee
+            EmployeeWindow = UprInquiryEmployeeWindow
+            EmployeeMaintenanceWindow = UprInquiryEmployeeWindow
+            HookedForm065 = UprEmployeeMntDeduction
+            DeductionWindow = UprEmployeeMntDeductionWindow
+            EmployeeDeductionWindow = UprEmployeeMntDeductionWindow
+            HookedForm066 = UprEmployeeMntBenefit
+            BenefitWindow = UprEmployeeMntBenefitWindow
+            EmployeeBenefitWindow = UprEmployeeMntBenefitWindow
+
+            If CanAddMenuHandlers And FlagBit0 Then
+                'Employee Inquiry
+                MenuHandler063 = New EventHandler(AddressOf FormEventHandlers.OnEmployeeFormLoaded)
+                HookedForm064.AddMenuHandler(MenuHandler063, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler UprInquiryEmployeeWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageNotesValidating
+                AddHandler UprInquiryEmployeeWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseDetailWindow
+                AddHandler UprInquiryEmployeeWindow.EmployeeId.Change, AddressOf FormEventHandlers.ShowEmployee
+                AddHandler UprInquiryEmployeeWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen19
+                AddHandler UprInquiryEmployeeWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer24
+                AddHandler UprInquiryEmployeeWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseTreeForm
+
+                'Employee Deduction Maintenance
+                MenuHandler064 = New EventHandler(AddressOf FormEventHandlers.OnDeductionLookup)
+                HookedForm065.AddMenuHandler(MenuHandler064, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler UprEmployeeMntDeductionWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageTagValidating
+                AddHandler UprEmployeeMntDeductionWindow.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployeeDeduction
+                AddHandler UprEmployeeMntDeductionWindow.Deduction.Change, AddressOf FormEventHandlers.TransferEmployeeDeduction
+                AddHandler UprEmployeeMntDeductionWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessEmployeeDeduction
+                AddHandler UprEmployeeMntDeductionWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseChartForm
+
+                'Employee Benefit Maintenance
+                MenuHandler065 = New EventHandler(AddressOf FormEventHandlers.OnBenefitLookup)
+                HookedForm066.AddMenuHandler(MenuHandler065, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler UprEmployeeMntBenefitWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageCategoryValidating
+                AddHandler UprEmployeeMntBenefitWindow.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployeeBenefit
+                AddHandler UprEmployeeMntBenefitWindow.Benefit.Change, AddressOf FormEventHandlers.TransferEmployeeBenefit
+                AddHandler UprEmployeeMntBenefitWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessEmployeeBenefit
+                AddHandler UprEmployeeMntBenefitWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseGridForm
+            End If
+        Catch ex As Exception
+            MessageBox.Show(StringTable.ReadString(108998) & ex.Message, StringTable.ReadString(108010))
+        End Try
+    End Sub
+
+    Public Shared Sub HookSystemWindows()
+        Try
+            HookedForm067 = SyCompanyOptions
+            CompanyWindow = SyCompanyOptionsWindow
+            HookedForm068 = CoINetAddrsEntry
+            AddressWindow = InternetAddressesWindow
+            AddressMasterWindow = InternetAddressesWindow
+            InternetAddressWindow = InternetAddressesWindow
+            HookedForm069 = SyPaymentTerms
+            PaymentTermsWindow = SyPaymentTermsWindow
+            HookedForm070 = EnterUserNames
+            UserWindow = EnterUserNamesWindow
+
+            If CanAddMenuHandlers And FlagBit0 Then
+                'Company Setup
+                MenuHandler066 = New EventHandler(AddressOf FormEventHandlers.ShowCompanyReport)
+                HookedForm067.AddMenuHandler(MenuHandler066, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler SyCompanyOptionsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OpenCurrentWindow
+                AddHandler SyCompanyOptionsWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowDefaultInquiry
+                AddHandler SyCompanyOptionsWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenCheckedLookup
+                AddHandler SyCompanyOptionsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnCurrentWindowClosed
+                AddHandler SyCompanyOptionsWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer25
+
+                'Internet Addresses
+                MenuHandler067 = New EventHandler(AddressOf FormEventHandlers.ShowAddressReport)
+                HookedForm068.AddMenuHandler(MenuHandler067, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler InternetAddressesWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenMasterLookup
+                AddHandler InternetAddressesWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseImportForm
+
+                'Payment Terms Setup
+                MenuHandler068 = New EventHandler(AddressOf FormEventHandlers.OnPaymentTermsLookup)
+                HookedForm069.AddMenuHandler(MenuHandler068, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler SyPaymentTermsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageAuthorValidating
+                AddHandler SyPaymentTermsWindow.PaymentTermsId.Change, AddressOf FormEventHandlers.TransferPaymentTerms
+                AddHandler SyPaymentTermsWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessPaymentTerms
+                AddHandler SyPaymentTermsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseExportForm
+
+                'User Setup
+                MenuHandler069 = New EventHandler(AddressOf FormEventHandlers.OnUserLookup)
+                HookedForm070.AddMenuHandler(MenuHandler069, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler EnterUserNamesWindow.OpenAfterOriginal, AddressOf FormEventHandlers.CaptureWindowAndParent
+                AddHandler EnterUserNamesWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageVersionValidating
+                AddHandler EnterUserNamesWindow.UserId.Change, AddressOf FormEventHandlers.TransferUser
+                AddHandler EnterUserNamesWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessUser
+                AddHandler EnterUserNamesWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseAboutForm
+
+                AddRecordDeletedRecord = Dynamics.Procedures.AddRecordDeletedRecord
+                AddHandler AddRecordDeletedRecord.InvokeBeforeOriginal, AddressOf FormEventHandlers.HandleAddRecordDeleted
+            End If
+        Catch ex As Exception
+            MessageBox.Show(StringTable.ReadString(108998) & ex.Message, StringTable.ReadString(108010))
+        End Try
+    End Sub
+
+    Public Shared Sub HookProjectAccountingWindows()
+        Try
+            ' The Project Accounting forms and windows are set by InitializeProjectAccountingHandlers.
+            If ProjectAccountingInstalled Then
+                HookedForm071 = UprEmployeeMnt
+                HookedForm072 = RmCashApply
+                HookedForm073 = PmVoidPayments
+                window_PmVoucherPayment = PaymentScreen
+                PaymentDocumentWindow = PaymentScreen
+                PaymentInquiryWindow = PaymentScreen
+                HookedForm074 = PmVoidVouchers
+                window_PmVoucherTransactions = TransactionsScreen
+                VendorTransactionWindow = TransactionsScreen
+                TransactionsInquiryWindow = TransactionsScreen
+                PaProjectWindow = PaProjectMaintenanceWindow
+            End If
+
+            If ProjectAccountingInstalled And CanAddMenuHandlers And FlagBit0 Then
+                'Employee Maintenance
+                MenuHandler070 = New EventHandler(AddressOf FormEventHandlers.OnEmployeeLookup)
+                HookedForm071.AddMenuHandler(MenuHandler070, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler Window2.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageSourceValidating
+                AddHandler Window2.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployee
+                AddHandler Window2.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessEmployeeRecord
+                AddHandler Window2.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen20
+                AddHandler Window2.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer26
+                AddHandler Window2.CloseAfterOriginal, AddressOf FormEventHandlers.CloseLoginForm
+
+                'Cash Receipts Apply
+                MenuHandler071 = New EventHandler(AddressOf FormEventHandlers.OnAppliedDocumentFormLoaded)
+                HookedForm072.AddMenuHandler(MenuHandler071, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler Window5.RmAppliedDocumentScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowAppliedDocument
+                AddHandler Window5.CloseAfterOriginal, AddressOf FormEventHandlers.CloseMonitorForm
+
+                'Purchasing Invoice Entry
+                AddHandler Window4.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent12
+                AddHandler Window4.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReceiptMatch
+                AddHandler Window4.LineScroll.ItemNumber.Change, AddressOf FormEventHandlers.OpenPopReceiptLine
+                AddHandler Window4.LineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptMatch
+                AddHandler Window4.LineScroll.LineLeaveAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptMatchLine
+                AddHandler Window4.LineScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.LookupReceiptMatchLine
+                AddHandler Window4.CloseAfterOriginal, AddressOf FormEventHandlers.CloseNoticeForm
+
+                'Purchasing Invoice Inquiry
+                AddHandler PopReceiptScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent13
+                AddHandler PopReceiptScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseTaskForm
+
+                'Void Historical Payments
+                MenuHandler072 = New EventHandler(AddressOf FormEventHandlers.PaymentFormLoaded)
+                HookedForm073.AddMenuHandler(MenuHandler072, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler PaymentScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowPaymentDocument
+                AddHandler PaymentScroll.DocumentNumber.Change, AddressOf FormEventHandlers.LaunchPaymentInquiry
+
+                'Void Open Vouchers
+                MenuHandler073 = New EventHandler(AddressOf FormEventHandlers.TransactionsFormLoaded)
+                HookedForm074.AddMenuHandler(MenuHandler073, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler TransactionsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowVendorTransaction
+                AddHandler TransactionsScroll.DocumentNumber.Change, AddressOf FormEventHandlers.LaunchTransactionsInquiry
+
+                'Project Maintenance
+                AddHandler PaProjectMaintenanceWindow.PaProjectId.Change, AddressOf FormEventHandlers.OpenPaProjectLookup
+            End If
+        Catch ex As Exception
+            MessageBox.Show(StringTable.ReadString(108998) & ex.Message, StringTable.ReadString(108010))
+        End Try
+    End Sub
+
+    Public Shared Sub HookModuleWindows()
+        Try
+
+            If FieldServiceEnabled And CanAddMenuHandlers And FlagBit0 Then
+                'Field Service Equipment
+                AddHandler SerialMaintenanceForm.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateDirectFormThree
+
+                'Field Service Transfer
+                AddHandler TransferEntryWindow.DeleteButton.ClickBeforeOriginal, AddressOf FormEventHandlers.CopyOrderDocumentId
+                AddHandler TransferEntryWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.ApplyTransferDocument
+                AddHandler TransferEntryScrollWindow.LineDeleteAfterOriginal, AddressOf FormEventHandlers.QueryTransferEntry
+            End If
+
+            If CanAddMenuHandlers And FlagBit0 Then
+                'Human Resources Applicant
+                AddHandler HrApplicantTrackingWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessApplicant
+
+                'Human Resources Discipline
+                AddHandler HrDisciplineWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessEmployeeEntry
+            End If
+
+            If FixedAssetsEnabled And CanAddMenuHandlers Then
+                'Fixed Asset General
+                AddHandler GeneralMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OnAssetLookupChanged
+            End If
+
+            If AnalyticalAccountingEnabled And CanAddMenuHandlers Then
+                'Analytical Accounting Dimension Code
+                AddHandler DimensionCodeWindow.SaveRecord.ValidateAfterOriginal, AddressOf FormEventHandlers.OnDimensionCodeValidated
+                AddHandler DimensionCodeWindow.SaveButton.ClickBeforeOriginal, AddressOf FormEventHandlers.OnDimensionCodeSubmitted
+            End If
+
+            If CustomerNotesEnabled And CanAddMenuHandlers Then
+                'Collections Customer Notes
+                AddHandler CustomerNotesWindow.CustomerNumber.ValidateBeforeOriginal, AddressOf FormEventHandlers.PromptSaveCustomerChanges
+            End If
+        Catch ex As Exception
+            MessageBox.Show(StringTable.ReadString(108998) & ex.Message, StringTable.ReadString(108010))
+        End Try
+    End Sub
+
+End Class
+End Namespace
