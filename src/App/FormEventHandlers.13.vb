@@ -77,12 +77,12 @@ Namespace App
 
         Public Shared Sub OnApplicantLookup(sender As Object, e As EventArgs)
             ShowElasticWindow(DictionaryAddIn.Choice46, DictionaryAddIn.ApplicantGridForm)
-            OpenSpecs(DictionaryAddIn.ApplicantGridForm, False, DictionaryAddIn.ApplicantWindow.ApplicantNumber.Value.ToString(), "", "", "", "", "", "")
+            OpenSpecs(DictionaryAddIn.ApplicantGridForm, False, DictionaryAddIn.HrApplicantTrackingWindow.ApplicantNumber.Value.ToString(), "", "", "", "", "", "")
         End Sub
 
         Public Shared Sub OnEmpIdLookup(sender As Object, e As EventArgs)
             ShowElasticWindow(DictionaryAddIn.Choice47, DictionaryAddIn.EmpIdGridForm)
-            OpenSpecs(DictionaryAddIn.EmpIdGridForm, False, DictionaryAddIn.EmpIdWindow.EmpId.Value.ToString(), "", "", "", "", "", "")
+            OpenSpecs(DictionaryAddIn.EmpIdGridForm, False, DictionaryAddIn.HrDisciplineWindow.EmpId.Value.ToString(), "", "", "", "", "", "")
         End Sub
 
         Public Shared Sub OnPaymentTermsLookup(sender As Object, e As EventArgs)

@@ -87,11 +87,11 @@ Namespace App
         End Sub
 
         Public Shared Sub TransferApplicant(sender As Object, e As EventArgs)
-            OpenSpecs(DictionaryAddIn.ApplicantForm, False, DictionaryAddIn.ApplicantWindow.ApplicantNumber.Value.ToString(), "", "", "", "", "", "")
+            OpenSpecs(DictionaryAddIn.ApplicantForm, False, DictionaryAddIn.HrApplicantTrackingWindow.ApplicantNumber.Value.ToString(), "", "", "", "", "", "")
         End Sub
 
         Public Shared Sub TransferEmployeeEntry(sender As Object, e As EventArgs)
-            OpenSpecs(DictionaryAddIn.EmployeeEntryForm, False, DictionaryAddIn.EmployeeEntryWindow.EmpId.Value.ToString(), DictionaryAddIn.EmployeeEntryWindow.EntryNumber.Value.ToString(), "", "", "", "", "")
+            OpenSpecs(DictionaryAddIn.EmployeeEntryForm, False, DictionaryAddIn.HrDisciplineWindow.EmpId.Value.ToString(), DictionaryAddIn.HrDisciplineWindow.EntryNumber.Value.ToString(), "", "", "", "", "")
         End Sub
 
         Public Shared Sub TransferPaymentTerms(sender As Object, e As EventArgs)

@@ -24,10 +24,11 @@ Partial Friend Class FormEventHandlers
             ' check happens until the timer is enabled again. Because this runs before the Try,
             ' the timer stays off even when a branch below throws.
             DictionaryAddIn.tmrDelayExtend.Enabled = False
-            ' The window name is stored back with the text of string-table entry 110276 removed,
-            ' so every Case below, and every later reader of ActiveWindowName, sees only the
-            ' stripped form. A Case key that still contained that text would never match.
-            Dim windowKey As String = Replace(DictionaryAddIn.ActiveWindowName, StringTable.ReadString(110276), "")
+            ' The window name ScheduleDelayedExtend stored is kept as ActiveWindowName with the
+            ' text of string-table entry 110276 removed, so every Case below, and every later
+            ' reader of ActiveWindowName, sees only the stripped form. A Case key that still
+            ' contained that text would never match.
+            Dim windowKey As String = Replace(DictionaryAddIn.PendingExtendName, StringTable.ReadString(110276), "")
             DictionaryAddIn.ActiveWindowName = windowKey
 
             ' Every CType below is a direct cast of a window field to one field type. If a field
@@ -53,12 +54,12 @@ Partial Friend Class FormEventHandlers
                     Case DictionaryAddIn.Choice42
                         ShowElasticWindow(DictionaryAddIn.ActiveWindowName, DictionaryAddIn.AccountElastic)
 
-                        Dim accountText As String = CType(DictionaryAddIn.AccountMaintenanceWindow.AccountNumberCs, Microsoft.Dexterity.Applications.DynamicsDictionary.AccountNumberCsComposite).Value.ToString()
+                        Dim accountText As String = CType(DictionaryAddIn.GlAccountMaintenanceWindow.AccountNumberCs, Microsoft.Dexterity.Applications.DynamicsDictionary.AccountNumberCsComposite).Value.ToString()
                         If accountText.Trim() <> "" Then
                             ' The account composite is passed through FormatAccountNumber and then
                             ' ToString. The raw composite text is only used to decide whether the
                             ' field is blank.
-                            OpenSpecs(DictionaryAddIn.AccountElastic, False, LookupHandlers.FormatAccountNumber(CType(DictionaryAddIn.AccountMaintenanceWindow.AccountNumberCs, Microsoft.Dexterity.Applications.DynamicsDictionary.AccountNumberCsComposite).Value).ToString(), "", "", "", "", "", "")
+                            OpenSpecs(DictionaryAddIn.AccountElastic, False, LookupHandlers.FormatAccountNumber(CType(DictionaryAddIn.GlAccountMaintenanceWindow.AccountNumberCs, Microsoft.Dexterity.Applications.DynamicsDictionary.AccountNumberCsComposite).Value).ToString(), "", "", "", "", "", "")
                         End If
 
                     Case DictionaryAddIn.Choice44

@@ -127,8 +127,8 @@ Namespace App
             Select Case ScreenTitle
                 Case DictionaryAddIn.ScreenTitleSkipAm
                     ShowElasticWindow(DictionaryAddIn.ExportFormTitle, DictionaryAddIn.ManufactureOrderExportForm)
-                    If DictionaryAddIn.ManufactureOrderWindow.ManufactureOrder.Value.ToString.Trim <> "" Then
-                        OpenSpecs(DictionaryAddIn.ManufactureOrderExportForm, False, DictionaryAddIn.ManufactureOrderWindow.ManufactureOrder.Value.ToString, DictionaryAddIn.ManufactureOrderWindow.ItemNumber.Value.ToString, "", "", "", "", "")
+                    If DictionaryAddIn.WoEntryWindow.ManufactureOrder.Value.ToString.Trim <> "" Then
+                        OpenSpecs(DictionaryAddIn.ManufactureOrderExportForm, False, DictionaryAddIn.WoEntryWindow.ManufactureOrder.Value.ToString, DictionaryAddIn.WoEntryWindow.ItemNumber.Value.ToString, "", "", "", "", "")
                     End If
                 Case DictionaryAddIn.ScreenTitleSkipAn
                     ShowElasticWindow(DictionaryAddIn.ExportFormTitle, DictionaryAddIn.ItemAnExportForm)

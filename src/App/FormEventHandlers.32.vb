@@ -9,13 +9,13 @@ Namespace App
             Select Case pScreenTitle
                 Case DictionaryAddIn.Choice46
                     ShowElasticWindow(DictionaryAddIn.ElasticScreenTitle, DictionaryAddIn.ApplicantElasticForm)
-                    If DictionaryAddIn.ApplicantWindow.ApplicantNumber.Value.ToString().Trim() <> "" Then
-                        OpenSpecs(DictionaryAddIn.ApplicantElasticForm, False, DictionaryAddIn.ApplicantWindow.ApplicantNumber.Value.ToString(), "", "", "", "", "", "")
+                    If DictionaryAddIn.HrApplicantTrackingWindow.ApplicantNumber.Value.ToString().Trim() <> "" Then
+                        OpenSpecs(DictionaryAddIn.ApplicantElasticForm, False, DictionaryAddIn.HrApplicantTrackingWindow.ApplicantNumber.Value.ToString(), "", "", "", "", "", "")
                     End If
                 Case DictionaryAddIn.Choice47
                     ShowElasticWindow(DictionaryAddIn.ElasticScreenTitle, DictionaryAddIn.EmployeeElasticForm)
-                    If DictionaryAddIn.EmployeeWindow.EmpId.Value.ToString().Trim() <> "" Then
-                        OpenSpecs(DictionaryAddIn.EmployeeElasticForm, False, DictionaryAddIn.EmployeeWindow.EmpId.Value.ToString(), "", "", "", "", "", "")
+                    If DictionaryAddIn.HrDisciplineWindow.EmpId.Value.ToString().Trim() <> "" Then
+                        OpenSpecs(DictionaryAddIn.EmployeeElasticForm, False, DictionaryAddIn.HrDisciplineWindow.EmpId.Value.ToString(), "", "", "", "", "", "")
                     End If
             End Select
         End Sub

@@ -83,14 +83,14 @@ Partial Class FormEventHandlers
 
     Public Shared Sub ProcessApplicant(ByVal sender as object, ByVal e as System.EventArgs)
         If sender.Success = True Then
-            Dim result As Object = SaveFormData(DictionaryAddIn.ApplicantForm, DictionaryAddIn.ApplicantWindow.ApplicantNumber.Value.ToString, "", "", "", "", "")
+            Dim result As Object = SaveFormData(DictionaryAddIn.ApplicantForm, DictionaryAddIn.HrApplicantTrackingWindow.ApplicantNumber.Value.ToString, "", "", "", "", "")
             ClearForm(DictionaryAddIn.ApplicantForm)
         End If
     End Sub
 
     Public Shared Sub ProcessEmployeeEntry(ByVal sender as object, ByVal e as System.EventArgs)
         If sender.Success = True Then
-            SaveFormData(DictionaryAddIn.EmployeeEntryForm, DictionaryAddIn.EmployeeEntryWindow.EmpId.Value.ToString, DictionaryAddIn.EmployeeEntryWindow.EntryNumber.Value.ToString, "", "", "", "")
+            SaveFormData(DictionaryAddIn.EmployeeEntryForm, DictionaryAddIn.HrDisciplineWindow.EmpId.Value.ToString, DictionaryAddIn.HrDisciplineWindow.EntryNumber.Value.ToString, "", "", "", "")
             ClearForm(DictionaryAddIn.EmployeeEntryForm)
         End If
     End Sub

@@ -124,7 +124,7 @@ Namespace App
         Public Shared Sub ExportAccountNumber(ByVal sender As Object, ByVal e As System.EventArgs)
             ' The account number is passed as formatted by FormatAccountNumber, not as the raw
             ' window value.
-            OpenSpecs(DictionaryAddIn.AccountElasticForm, False, LookupHandlers.FormatAccountNumber(DictionaryAddIn.AccountMaintenanceWindow.AccountNumberCs.Value).ToString, "", "", "", "", "", "")
+            OpenSpecs(DictionaryAddIn.AccountElasticForm, False, LookupHandlers.FormatAccountNumber(DictionaryAddIn.GlAccountMaintenanceWindow.AccountNumberCs.Value).ToString, "", "", "", "", "", "")
         End Sub
         Public Shared Sub ExportSegment(ByVal sender As Object, ByVal e As System.EventArgs)
             OpenSpecs(DictionaryAddIn.SegmentElasticForm, False, DictionaryAddIn.SegmentWindow.SegmentId.Value.ToString, DictionaryAddIn.SegmentWindow.SegmentNumber.Value.ToString, "", "", "", "", "")
