@@ -11,6 +11,9 @@ Partial Friend Class DictionaryAddIn
     ''' host, sets the window fields the FormEventHandlers handlers read, and then, under the same flag
     ''' pair as the other modules' lookup blocks, adds the extension window's menu entry (107708 and
     ''' 107747) and the window, field and scroll handlers that open, refresh, save, clear and close it.
+    ''' Each extension window gets one of the numbered close handlers on its host window's close, and
+    ''' the windows that A gives dialog handlers get numbered BeforeModalDialog and AfterModalDialog
+    ''' handlers, one each, as InitializeHumanResourcesHandlers gives its two windows theirs.
     ''' </summary>
     Public Shared Sub InitializeCoreWindowHandlers()
         HookFinancialWindows()
@@ -23,6 +26,11 @@ Partial Friend Class DictionaryAddIn
         HookModuleWindows()
     End Sub
 
+    ''' <summary>
+    ''' General ledger and cash management: account and segment maintenance, transaction and quick
+    ''' journal entry, journal inquiry and history, checkbook transactions and bank transfers, and the
+    ''' SmartList account lookup.
+    ''' </summary>
     Public Shared Sub HookFinancialWindows()
         Try
             HookedForm001 = GlAccountMaintenance
@@ -118,6 +126,11 @@ Partial Friend Class DictionaryAddIn
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Sales and receivables: the customer cards, sales transaction entry with its lot and serial
+    ''' windows, sales inquiry, and receivables transaction entry and inquiry. The sales document delete
+    ''' procedures report deleted documents and lines.
+    ''' </summary>
     Public Shared Sub HookSalesWindows()
         Try
             Dim customerMaintenance As RmCustomerMaintenanceForm = Dynamics.Forms.RmCustomerMaintenance
@@ -305,6 +318,11 @@ Partial Friend Class DictionaryAddIn
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Purchasing and payables: the vendor cards, payables transaction entry with its distributions,
+    ''' the payables zoom windows, the check batch, and the purchase order, requisition, receivings,
+    ''' returns, invoice, lot, serial and distribution windows.
+    ''' </summary>
     Public Shared Sub HookPurchasingWindows()
         Try
             Dim vendorMaintenance As PmVendorMaintenanceForm = Dynamics.Forms.PmVendorMaintenance
@@ -627,6 +645,11 @@ Partial Friend Class DictionaryAddIn
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Inventory: the item, site, bin, vendor, price and resource planning cards, stock counts,
+    ''' assemblies, and inventory transactions, transfers and bin to bin transfers with their lot and
+    ''' serial windows. The inventory delete procedures report deleted documents and lines.
+    ''' </summary>
     Public Shared Sub HookInventoryWindows()
         Try
             HookedForm044 = IvItemMaintenance
@@ -979,6 +1002,9 @@ Partial Friend Class DictionaryAddIn
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Payroll: employee inquiry and the employee deduction and benefit windows.
+    ''' </summary>
     Public Shared Sub HookPayrollWindows()
         Try
             HookedForm064 = UprInquiryEmployee
@@ -1025,6 +1051,10 @@ Partial Friend Class DictionaryAddIn
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Company and system: company setup, internet addresses, payment terms and users. The deleted-
+    ''' record procedure reports the card records the host deletes.
+    ''' </summary>
     Public Shared Sub HookSystemWindows()
         Try
             HookedForm067 = SyCompanyOptions
@@ -1079,6 +1109,11 @@ Partial Friend Class DictionaryAddIn
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The Project Accounting versions of core windows. Their forms and windows are the ones
+    ''' InitializeProjectAccountingHandlers sets, so nothing here runs unless Project Accounting is
+    ''' installed.
+    ''' </summary>
     Public Shared Sub HookProjectAccountingWindows()
         Try
             ' The Project Accounting forms and windows are set by InitializeProjectAccountingHandlers.
@@ -1146,6 +1181,10 @@ Partial Friend Class DictionaryAddIn
         End Try
     End Sub
 
+    ''' <summary>
+    ''' The windows of the other modules that their own routines set up, each under the same module flag
+    ''' as that routine.
+    ''' </summary>
     Public Shared Sub HookModuleWindows()
         Try
 
