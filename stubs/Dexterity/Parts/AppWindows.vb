@@ -1,7 +1,7 @@
 ' Stand-in for the ERP host's .NET API (part of stubs/Dexterity): the forms, windows, scrolling windows, fields and
 ' buttons of the core host windows that App's core-window registrations (DictionaryAddIn.CoreWindows.vb) hook and
-' that their FormEventHandlers handlers read, in the generated shape of Applications/*.vb; the line-delete events of a
-' scrolling window, and a button's Success (its last click ran the host's own script).
+' that their FormEventHandlers handlers read, in the generated shape of Applications/*.vb, and the line-delete events of a
+' scrolling window.
 Imports Microsoft.Dexterity.Bridge
 
 Namespace Microsoft.Dexterity.Applications.AnalyticalAccountingDictionary
@@ -591,12 +591,6 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
         End Class
     End Class
 
-    Partial Public Class UprInquiryEmployeeForm
-        Partial Public Class UprInquiryEmployeeWindow
-            Public ReadOnly Property EmpId As New FieldReadWrite(Of String)(Me, "EmpId")
-        End Class
-    End Class
-
 End Namespace
 
 Namespace Microsoft.Dexterity.Applications.FieldServiceDictionary
@@ -653,26 +647,6 @@ Namespace Microsoft.Dexterity.Bridge
             RaiseEvent LineDeleteBeforeOriginal(Me, e)
             If Not e.Cancel Then RaiseEvent LineDeleteAfterOriginal(Me, EventArgs.Empty)
         End Sub
-    End Class
-
-    Partial Public Class ButtonField
-        ''' <summary>True when the button's last click ran the host's own script: no handler of
-        ''' ClickBeforeOriginal cancelled it.</summary>
-        Public ReadOnly Property Success As Boolean
-            Get
-                Return _success
-            End Get
-        End Property
-        Private _success As Boolean
-        Private ReadOnly _successTracked As Boolean = TrackSuccess()
-
-        ' Subscribes when the button is made, before any add-in, so the add-in's own click handlers
-        ' already see the outcome.
-        Private Function TrackSuccess() As Boolean
-            AddHandler ClickBeforeOriginal, Sub(s, e) _success = False
-            AddHandler ClickAfterOriginal, Sub(s, e) _success = True
-            Return True
-        End Function
     End Class
 
 End Namespace
