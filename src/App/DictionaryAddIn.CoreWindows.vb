@@ -11,9 +11,10 @@ Partial Friend Class DictionaryAddIn
     ''' host, sets the window fields the FormEventHandlers handlers read, and then, under the same flag
     ''' pair as the other modules' lookup blocks, adds the extension window's menu entry (107708 and
     ''' 107747) and the window, field and scroll handlers that open, refresh, save, clear and close it.
-    ''' Each extension window gets one of the numbered close handlers on its host window's close, and
-    ''' the windows that A gives dialog handlers get numbered BeforeModalDialog and AfterModalDialog
-    ''' handlers, one each, as InitializeHumanResourcesHandlers gives its two windows theirs.
+    ''' Each host window with an extension window of its own gets one of the numbered close handlers
+    ''' on its close, and the windows that A gives dialog handlers get numbered BeforeModalDialog and
+    ''' AfterModalDialog handlers, one each, as InitializeHumanResourcesHandlers gives its two windows
+    ''' theirs.
     ''' </summary>
     Public Shared Sub InitializeCoreWindowHandlers()
         HookFinancialWindows()
@@ -891,29 +892,25 @@ Partial Friend Class DictionaryAddIn
                 'Inventory Transaction Lots
                 AddHandler LotSelectionScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm02
                 AddHandler LotSelectionScreen.IvTransactionLotSelected.Change, AddressOf FormEventHandlers.LaunchIvLotSelection
-                AddHandler LotSelectionScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSecondForm
 
                 'Inventory Transaction Serials
                 AddHandler SerialSelectionScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm03
                 AddHandler SerialSelectionScreen.LocalSerialNumbersSelected.Change, AddressOf FormEventHandlers.LaunchIvSerialSelection
-                AddHandler SerialSelectionScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSettingsForm
 
                 'Inventory Transaction Inquiry
                 MenuHandler059 = New EventHandler(AddressOf FormEventHandlers.TransactionInquiryFormLoaded)
                 HookedForm060.AddMenuHandler(MenuHandler059, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler InventoryDocumentScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm04
                 AddHandler InventoryDocumentScreen.IvTransactionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchInventoryDocumentLines
-                AddHandler InventoryDocumentScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSearchForm
+                AddHandler InventoryDocumentScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSecondForm
 
                 'Inventory Transaction Inquiry Lots
                 AddHandler LotInquiryScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm05
                 AddHandler LotInquiryScreen.IvTransactionInquiryLotsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchInventoryLotInquiry
-                AddHandler LotInquiryScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseReportForm
 
                 'Inventory Transaction Inquiry Serials
                 AddHandler SerialInquiryScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm06
                 AddHandler SerialInquiryScreen.IvTransactionInquirySerialsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchInventorySerialInquiry
-                AddHandler SerialInquiryScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseDialogForm
 
                 'Inventory Transfer Entry
                 MenuHandler060 = New EventHandler(AddressOf FormEventHandlers.TransferFormLoaded)
@@ -927,17 +924,15 @@ Partial Friend Class DictionaryAddIn
                 AddHandler TransferScreen.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenTransferHistory
                 AddHandler TransferScreen.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen11
                 AddHandler TransferScreen.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer17
-                AddHandler TransferScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseLogForm
+                AddHandler TransferScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSettingsForm
 
                 'Inventory Transfer Lots
                 AddHandler IvTransferLotNumbersWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm08
                 AddHandler IvTransferLotNumbersWindow.IvTransferSelected.Change, AddressOf FormEventHandlers.TransferSerialLotDetail
-                AddHandler IvTransferLotNumbersWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseToolForm
 
                 'Inventory Transfer Serials
                 AddHandler IvTransferSerialNumbersWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm09
                 AddHandler IvTransferSerialNumbersWindow.LocalSerialNumbersSelected.Change, AddressOf FormEventHandlers.TransferSerialNumbersSelected
-                AddHandler IvTransferSerialNumbersWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseEditorForm
 
                 'Bin to Bin Transfer Entry
                 MenuHandler061 = New EventHandler(AddressOf FormEventHandlers.BinTransferFormLoaded)
@@ -948,7 +943,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvBinToBinTransferEntryWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.SubmitBinTransferPair
                 AddHandler IvBinToBinTransferEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen12
                 AddHandler IvBinToBinTransferEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer18
-                AddHandler IvBinToBinTransferEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseViewerForm
+                AddHandler IvBinToBinTransferEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSearchForm
 
                 'Bin to Bin Transfer Lots
                 AddHandler IvBinToBinLotEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm11
@@ -957,7 +952,6 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvBinToBinLotEntryWindow.RemoveAllButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenBinTransferItem
                 AddHandler IvBinToBinLotEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen13
                 AddHandler IvBinToBinLotEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer19
-                AddHandler IvBinToBinLotEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseHelpForm
 
                 'Bin to Bin Transfer Serials
                 AddHandler IvBinToBinSerialEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm12
@@ -966,7 +960,6 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvBinToBinSerialEntryWindow.RemoveAllButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenLocalFillItem
                 AddHandler IvBinToBinSerialEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen15
                 AddHandler IvBinToBinSerialEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer20
-                AddHandler IvBinToBinSerialEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.ClosePreviewForm
 
                 'Bin to Bin Transfer Inquiry
                 MenuHandler062 = New EventHandler(AddressOf FormEventHandlers.OnBinTransferLotLookup)
@@ -975,21 +968,19 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvBinToBinTransferInquiryWindow.BinTransferDocumentNumber.Change, AddressOf FormEventHandlers.TransferBinDetailPosted
                 AddHandler IvBinToBinTransferInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen16
                 AddHandler IvBinToBinTransferInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer21
-                AddHandler IvBinToBinTransferInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFilterForm
+                AddHandler IvBinToBinTransferInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseReportForm
 
                 'Bin to Bin Transfer Inquiry Lots
                 AddHandler IvBinToBinLotInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm14
                 AddHandler IvBinToBinLotInquiryWindow.SelLotScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferLotSelectionScroll
                 AddHandler IvBinToBinLotInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen17
                 AddHandler IvBinToBinLotInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer22
-                AddHandler IvBinToBinLotInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseOptionsForm
 
                 'Bin to Bin Transfer Inquiry Serials
                 AddHandler IvBinToBinSerialInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm15
                 AddHandler IvBinToBinSerialInquiryWindow.LocalFillSelScroll.Change, AddressOf FormEventHandlers.TransferFillSelectionAlt
                 AddHandler IvBinToBinSerialInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen18
                 AddHandler IvBinToBinSerialInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer23
-                AddHandler IvBinToBinSerialInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseStatusForm
 
                 IvDeleteDocument = Dynamics.Procedures.IvDeleteDocument
                 AddHandler IvDeleteDocument.InvokeBeforeOriginal, AddressOf FormEventHandlers.HandleIvDeleteDocument
@@ -1026,7 +1017,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler UprInquiryEmployeeWindow.EmployeeId.Change, AddressOf FormEventHandlers.ShowEmployee
                 AddHandler UprInquiryEmployeeWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen19
                 AddHandler UprInquiryEmployeeWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer24
-                AddHandler UprInquiryEmployeeWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseTreeForm
+                AddHandler UprInquiryEmployeeWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseDialogForm
 
                 'Employee Deduction Maintenance
                 MenuHandler064 = New EventHandler(AddressOf FormEventHandlers.OnDeductionLookup)
@@ -1035,7 +1026,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler UprEmployeeMntDeductionWindow.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployeeDeduction
                 AddHandler UprEmployeeMntDeductionWindow.Deduction.Change, AddressOf FormEventHandlers.TransferEmployeeDeduction
                 AddHandler UprEmployeeMntDeductionWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessEmployeeDeduction
-                AddHandler UprEmployeeMntDeductionWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseChartForm
+                AddHandler UprEmployeeMntDeductionWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseLogForm
 
                 'Employee Benefit Maintenance
                 MenuHandler065 = New EventHandler(AddressOf FormEventHandlers.OnBenefitLookup)
@@ -1044,7 +1035,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler UprEmployeeMntBenefitWindow.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployeeBenefit
                 AddHandler UprEmployeeMntBenefitWindow.Benefit.Change, AddressOf FormEventHandlers.TransferEmployeeBenefit
                 AddHandler UprEmployeeMntBenefitWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessEmployeeBenefit
-                AddHandler UprEmployeeMntBenefitWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseGridForm
+                AddHandler UprEmployeeMntBenefitWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseToolForm
             End If
         Catch ex As Exception
             MessageBox.Show(StringTable.ReadString(108998) & ex.Message, StringTable.ReadString(108010))
@@ -1082,7 +1073,7 @@ Partial Friend Class DictionaryAddIn
                 MenuHandler067 = New EventHandler(AddressOf FormEventHandlers.ShowAddressReport)
                 HookedForm068.AddMenuHandler(MenuHandler067, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler InternetAddressesWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenMasterLookup
-                AddHandler InternetAddressesWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseImportForm
+                AddHandler InternetAddressesWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseEditorForm
 
                 'Payment Terms Setup
                 MenuHandler068 = New EventHandler(AddressOf FormEventHandlers.OnPaymentTermsLookup)
@@ -1090,7 +1081,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler SyPaymentTermsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageAuthorValidating
                 AddHandler SyPaymentTermsWindow.PaymentTermsId.Change, AddressOf FormEventHandlers.TransferPaymentTerms
                 AddHandler SyPaymentTermsWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessPaymentTerms
-                AddHandler SyPaymentTermsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseExportForm
+                AddHandler SyPaymentTermsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseViewerForm
 
                 'User Setup
                 MenuHandler069 = New EventHandler(AddressOf FormEventHandlers.OnUserLookup)
@@ -1099,7 +1090,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler EnterUserNamesWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageVersionValidating
                 AddHandler EnterUserNamesWindow.UserId.Change, AddressOf FormEventHandlers.TransferUser
                 AddHandler EnterUserNamesWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessUser
-                AddHandler EnterUserNamesWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseAboutForm
+                AddHandler EnterUserNamesWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseHelpForm
 
                 AddRecordDeletedRecord = Dynamics.Procedures.AddRecordDeletedRecord
                 AddHandler AddRecordDeletedRecord.InvokeBeforeOriginal, AddressOf FormEventHandlers.HandleAddRecordDeleted
@@ -1140,13 +1131,13 @@ Partial Friend Class DictionaryAddIn
                 AddHandler Window2.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessEmployeeRecord
                 AddHandler Window2.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen20
                 AddHandler Window2.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer26
-                AddHandler Window2.CloseAfterOriginal, AddressOf FormEventHandlers.CloseLoginForm
+                AddHandler Window2.CloseAfterOriginal, AddressOf FormEventHandlers.ClosePreviewForm
 
                 'Cash Receipts Apply
                 MenuHandler071 = New EventHandler(AddressOf FormEventHandlers.OnAppliedDocumentFormLoaded)
                 HookedForm072.AddMenuHandler(MenuHandler071, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler Window5.RmAppliedDocumentScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowAppliedDocument
-                AddHandler Window5.CloseAfterOriginal, AddressOf FormEventHandlers.CloseMonitorForm
+                AddHandler Window5.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFilterForm
 
                 'Purchasing Invoice Entry
                 AddHandler Window4.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent12
@@ -1155,23 +1146,25 @@ Partial Friend Class DictionaryAddIn
                 AddHandler Window4.LineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptMatch
                 AddHandler Window4.LineScroll.LineLeaveAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptMatchLine
                 AddHandler Window4.LineScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.LookupReceiptMatchLine
-                AddHandler Window4.CloseAfterOriginal, AddressOf FormEventHandlers.CloseNoticeForm
+                AddHandler Window4.CloseAfterOriginal, AddressOf FormEventHandlers.CloseOptionsForm
 
                 'Purchasing Invoice Inquiry
                 AddHandler PopReceiptScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent13
-                AddHandler PopReceiptScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseTaskForm
+                AddHandler PopReceiptScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseStatusForm
 
                 'Void Historical Payments
                 MenuHandler072 = New EventHandler(AddressOf FormEventHandlers.PaymentFormLoaded)
                 HookedForm073.AddMenuHandler(MenuHandler072, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PaymentScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowPaymentDocument
                 AddHandler PaymentScroll.DocumentNumber.Change, AddressOf FormEventHandlers.LaunchPaymentInquiry
+                AddHandler PaymentScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseTreeForm
 
                 'Void Open Vouchers
                 MenuHandler073 = New EventHandler(AddressOf FormEventHandlers.TransactionsFormLoaded)
                 HookedForm074.AddMenuHandler(MenuHandler073, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler TransactionsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowVendorTransaction
                 AddHandler TransactionsScroll.DocumentNumber.Change, AddressOf FormEventHandlers.LaunchTransactionsInquiry
+                AddHandler TransactionsScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseChartForm
 
                 'Project Maintenance
                 AddHandler PaProjectMaintenanceWindow.PaProjectId.Change, AddressOf FormEventHandlers.OpenPaProjectLookup
