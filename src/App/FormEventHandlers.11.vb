@@ -15,7 +15,7 @@ Namespace App
             ShowElasticWindow(DictionaryAddIn.MessageKey34, DictionaryAddIn.PoLineElastic)
             DictionaryAddIn.PoLineElastic.GPTable1 = StringTable.ReadString(780703)
             DictionaryAddIn.PoLineElastic.GPTable2 = StringTable.ReadString(780720)
-            OpenSpecs(DictionaryAddIn.PoLineElastic, False, DictionaryAddIn.PoEntryForm.PoNumber.Value.ToString, DictionaryAddIn.PoEntryForm.VendorId.Value.ToString, DictionaryAddIn.PoEntryForm.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PoEntryForm.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PoEntryForm.Ord.Value.ToString, "", "")
+            OpenSpecs(DictionaryAddIn.PoLineElastic, False, DictionaryAddIn.PurchaseOrderInquiryWindow.PoNumber.Value.ToString, DictionaryAddIn.PurchaseOrderInquiryWindow.VendorId.Value.ToString, DictionaryAddIn.PurchaseOrderInquiryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PurchaseOrderInquiryWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PurchaseOrderInquiryWindow.Ord.Value.ToString, "", "")
 
         End Sub
 
@@ -27,7 +27,7 @@ Namespace App
             ' empty string explicitly. This keeps a value assigned in an earlier call from
             ' carrying over to this record.
             DictionaryAddIn.ReceiptLineElastic.GPTable2 = ""
-            OpenSpecs(DictionaryAddIn.ReceiptLineElastic, False, DictionaryAddIn.ReceiptLineForm.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReceiptLineForm.VendorId.Value.ToString, DictionaryAddIn.ReceiptLineForm.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReceiptLineForm.LineScroll.ReceiptLineNumber.Value.ToString, "", "", "")
+            OpenSpecs(DictionaryAddIn.ReceiptLineElastic, False, DictionaryAddIn.ReceiptLineWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReceiptLineWindow.VendorId.Value.ToString, DictionaryAddIn.ReceiptLineWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReceiptLineWindow.LineScroll.ReceiptLineNumber.Value.ToString, "", "", "")
 
         End Sub
 
@@ -54,7 +54,7 @@ Namespace App
             ShowElasticWindow(DictionaryAddIn.ReceiptDistributionKey, DictionaryAddIn.ReceiptDistributionElastic)
             ' The second key here is the formatted account number from the distribution line, not
             ' a vendor ID. The third key is the line's sequence number.
-            OpenSpecs(DictionaryAddIn.ReceiptDistributionElastic, False, DictionaryAddIn.ReceiptDistributionForm.ReceiptNumber.Value.ToString, LookupHandlers.FormatAccountNumber(DictionaryAddIn.ReceiptDistributionForm.DistScroll.AccountNumber.Value), DictionaryAddIn.ReceiptDistributionForm.DistScroll.SequenceNumber.Value.ToString, "", "", "", "")
+            OpenSpecs(DictionaryAddIn.ReceiptDistributionElastic, False, DictionaryAddIn.ReceiptDistributionWindow.ReceiptNumber.Value.ToString, LookupHandlers.FormatAccountNumber(DictionaryAddIn.ReceiptDistributionWindow.DistScroll.AccountNumber.Value), DictionaryAddIn.ReceiptDistributionWindow.DistScroll.SequenceNumber.Value.ToString, "", "", "", "")
 
         End Sub
 
