@@ -56,6 +56,7 @@ Partial Friend Class DictionaryAddIn
         HookFixedAssets()
         HookAnalyticalAccounting()
         InitializeCoreToolHandlers()
+        InitializeCoreWindowHandlers()
         If FlagsRoleAllowed Then
             tmrTGPCommand.Enabled = True
             tmrDayClose.Enabled = True

@@ -48,8 +48,6 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
         Partial Public Class CmTransactionEntryWindow
             Public ReadOnly Property LocalOption As New FieldReadWrite(Of Integer)(Me, "LocalOption")
             Public ReadOnly Property LocalType As New FieldReadWrite(Of Integer)(Me, "LocalType")
-            Public ReadOnly Property CheckbookId As New FieldReadWrite(Of String)(Me, "CheckbookId")
-            Public ReadOnly Property CmTrxNumber As New FieldReadWrite(Of String)(Me, "CmTrxNumber")
             Public ReadOnly Property TrxDate As New FieldReadWrite(Of DateTime)(Me, "TrxDate")
             Public ReadOnly Property PostingDate As New FieldReadWrite(Of DateTime)(Me, "PostingDate")
             Public ReadOnly Property CurrencyId As New FieldReadWrite(Of String)(Me, "CurrencyId")
