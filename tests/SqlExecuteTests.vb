@@ -1,6 +1,83 @@
 Imports System.Data.SqlClient
+Imports System.Diagnostics
 Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
 Imports System.Windows.Forms
+
+''' <summary>Starts the database server stand-in (stubs/SqlServer) as its own process on a free loopback port.</summary>
+Public Class SqlServerFixture
+    Implements IDisposable
+
+    Public ReadOnly Port As Integer
+    Public ReadOnly DataFolder As String
+    Private _server As Process
+
+    Public Sub New()
+        Dim probe As New TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        Port = CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
+        DataFolder = Path.Combine(Path.GetTempPath(), "sqlserver-tests-" & Guid.NewGuid().ToString("N"))
+        Start()
+    End Sub
+
+    Private Shared Function ServerExe() As String
+        Dim dir As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        While dir IsNot Nothing
+            Dim exe As String = Path.Combine(dir.FullName, "stubs", "SqlServer", "bin", "Debug", "net48", "SqlServer.exe")
+            If File.Exists(exe) Then Return exe
+            dir = dir.Parent
+        End While
+        Throw New FileNotFoundException("stubs/SqlServer/bin/Debug/net48/SqlServer.exe is not built")
+    End Function
+
+    Public Sub Start()
+        Dim info As New ProcessStartInfo("mono", """" & ServerExe() & """ " & Port & " """ & DataFolder & """")
+        info.UseShellExecute = False
+        info.RedirectStandardOutput = True
+        info.RedirectStandardError = True
+        _server = Process.Start(info)
+        ' The server's lines (its log of failed statements) are read and dropped, so its pipes never fill.
+        _server.BeginOutputReadLine()
+        _server.BeginErrorReadLine()
+        Dim deadline As DateTime = DateTime.Now.AddSeconds(30)
+        Do
+            Try
+                Using c As New TcpClient()
+                    c.Connect(IPAddress.Loopback, Port)
+                    Exit Do
+                End Using
+            Catch ex As SocketException
+                If DateTime.Now > deadline OrElse _server.HasExited Then Throw
+                Threading.Thread.Sleep(200)
+            End Try
+        Loop
+    End Sub
+
+    Public Sub [Stop]()
+        If _server IsNot Nothing AndAlso Not _server.HasExited Then
+            _server.Kill()
+            _server.WaitForExit()
+        End If
+        _server = Nothing
+    End Sub
+
+    Public Function Open(database As String) As SqlConnection
+        Dim c As New SqlConnection("Data Source=127.0.0.1," & Port & ";Initial Catalog=" & database & ";User ID=sa;Password=test;Pooling=false;Connect Timeout=15")
+        c.Open()
+        Return c
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        [Stop]()
+        Try
+            Directory.Delete(DataFolder, True)
+        Catch ex As IOException
+        End Try
+    End Sub
+End Class
+
 
 ''' <summary>
 ''' A's SQL execute window (job 5): its Execute button runs the named procedure on the company database through
@@ -29,7 +106,7 @@ Public Class SqlExecuteTests
     End Sub
 
     ''' <summary>Creates a table of two items and a procedure with the given body ({t} names the table), on the add-in's company connection.</summary>
-    Private Shared Function CreateProcedure(ByVal body As String) As String
+    Private Shared Function CreateProcedure(ByVal body As String, Optional ByVal parameters As String = "") As String
         A.CO_advTitaniumGP_TitaniumGP.CO_sConnOpen()
         Dim name As String = "tst_SqlExec_" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Using cmd As New SqlCommand("CREATE TABLE " & name & "_t (ITEMNMBR varchar(31), QTY int)", A.CO_advTitaniumGP_TitaniumGP.CO_sConn)
@@ -38,7 +115,7 @@ Public Class SqlExecuteTests
             cmd.ExecuteNonQuery()
             cmd.CommandText = "INSERT INTO " & name & "_t (ITEMNMBR, QTY) VALUES ('WIDGET-2', 9)"
             cmd.ExecuteNonQuery()
-            cmd.CommandText = "CREATE PROCEDURE dbo." & name & " AS" & vbCrLf & body.Replace("{t}", name & "_t")
+            cmd.CommandText = "CREATE PROCEDURE dbo." & name & " " & parameters & " AS" & vbCrLf & body.Replace("{t}", name & "_t")
             cmd.ExecuteNonQuery()
         End Using
         Return name
@@ -81,6 +158,42 @@ Public Class SqlExecuteTests
                                Assert.Equal("WIDGET-1", CStr(grids(0).Rows(0).Cells("ITEMNMBR").Value).Trim())
                                Assert.Equal(9, CInt(grids(0).Rows(1).Cells("QTY").Value))
                                Assert.True(form.CO_btnExcel.Enabled)
+                               form.Hide()
+                           End Using
+                       End Sub)
+    End Sub
+
+    Private Shared Function Quantity(ByVal name As String, ByVal item As String) As Object
+        Using cmd As New SqlCommand("SELECT QTY FROM " & name & "_t WHERE ITEMNMBR = @Item", A.CO_advTitaniumGP_TitaniumGP.CO_sConn)
+            cmd.Parameters.AddWithValue("@Item", item)
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' A procedure with two parameters: choosing it shows a field for each, Execute runs it with the values typed and
+    ''' commits its INSERT, and the status tells of no rollback and no error; with Rollback checked the INSERT is undone.
+    ''' </summary>
+    <Fact>
+    Public Sub AProceduresParametersAreShownAndItsInsertIsCommittedOrRolledBack()
+        A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
+        AFormsTests.OnWindowThread(Sub()
+                           Dim name As String = CreateProcedure("INSERT INTO {t} (ITEMNMBR, QTY) VALUES (@Item, @Qty)", "@Item varchar(31), @Qty int")
+                           Using form As New A.CO_advTitaniumGP_frmSQLExecute
+                               ShowForm(form)
+                               ChooseProcedure(form, name)
+                               Dim fields As List(Of daltaDex.advTextBox) = form.CO_Panel1.Controls.OfType(Of daltaDex.advTextBox)().ToList()
+                               Assert.Equal({"@Item", "@Qty"}, fields.Select(Function(f) f.FieldName).ToArray())
+                               fields(0).Text = "WIDGET-3"
+                               fields(1).Text = "5"
+                               form.CO_btnExecute.PerformClick()
+                               Assert.Equal(5, CInt(Quantity(name, "WIDGET-3")))
+                               Assert.Equal("On Completion    Rows Affected: 1", form.CO_ToolStripStatusLabel1.Text)
+                               fields(0).Text = "WIDGET-4"
+                               form.CO_chkRollback.Checked = True
+                               form.CO_btnExecute.PerformClick()
+                               Assert.Null(Quantity(name, "WIDGET-4"))
+                               Assert.StartsWith("On Completion You have elected to Rollback", form.CO_ToolStripStatusLabel1.Text)
                                form.Hide()
                            End Using
                        End Sub)

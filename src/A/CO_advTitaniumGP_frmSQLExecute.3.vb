@@ -16,8 +16,8 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         CO_sParamOutput = ""
         CO_cInfoMessage = ""
         CO_iResultSets = False
-        CO_iErrors = True
-        CO_iRollback = True
+        CO_iErrors = False
+        CO_iRollback = False
 
         ' Populate Output Parameters values at runtime 
         ' For Formating not preserve the paramters value.

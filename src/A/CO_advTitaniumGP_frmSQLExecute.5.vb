@@ -110,7 +110,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
             ' Names are compared in schema.name form (for example "dbo.MyProc"), so a name without
             ' its schema finds no row.
-            MyExecuteSQLStr = "select modified_date as [Modified Date],schema_name(schema_id) +'.'+name as Name" _
+            MyExecuteSQLStr = "select modify_date as [Modified Date],schema_name(schema_id) +'.'+name as Name" _
                               & " from [sys].[procedures]" _
                             & " where schema_name(schema_id) +'.'+name = @SPName"
 

@@ -115,15 +115,20 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                 oSqlCommand1.CommandText = s
 
                 oSqlCommand1.CommandType = CommandType.Text
-                oSqlDataReader1 = oSqlCommand1.ExecuteReader
+                ' A procedure is no object to select from: the server refuses the lookup, and the
+                ' field keeps its default rather than the whole panel failing.
+                Try
+                    oSqlDataReader1 = oSqlCommand1.ExecuteReader
 
-                If oSqlDataReader1.Read() Then
-                    sType = oSqlDataReader1.Item(0).ToString.Trim
-                End If
+                    If oSqlDataReader1.Read() Then
+                        sType = oSqlDataReader1.Item(0).ToString.Trim
+                    End If
 
-                ' Close before the next iteration, since ExecuteReader cannot open another reader
-                ' while this one is open on the same connection.
-                oSqlDataReader1.Close()
+                    ' Close before the next iteration, since ExecuteReader cannot open another reader
+                    ' while this one is open on the same connection.
+                    oSqlDataReader1.Close()
+                Catch exLookup As SqlException
+                End Try
 
                 ' Types not listed in the Select Case keep this bare Control, so every row still
                 ' gets a placeholder, and its Height is used for spacing.
@@ -186,7 +191,8 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
                         ' "DefaultValue" is syscolumns.collationid and "Defaults" is
                         ' sysprocedures.grantor, as aliased in the query; only a value of 1
-                        ' applies the default.
+                        ' applies the default. The server sends no collation (NULL) for the
+                        ' types below, which then keep no default.
                         If oSqlDataReader.Item("DefaultValue") = 1 Then
 
                             oSPTextBox.Text = oSqlDataReader.Item("Defaults")
@@ -232,7 +238,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                         oSPTextBox.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
 
 
-                        If oSqlDataReader.Item("DefaultValue") = 1 Then
+                        If Not IsDBNull(oSqlDataReader.Item("DefaultValue")) AndAlso oSqlDataReader.Item("DefaultValue") = 1 Then
 
                             oSPTextBox.Text = oSqlDataReader.Item("Defaults")
                             oSPTextBox.OrigValue = oSqlDataReader.Item("Defaults")
@@ -278,7 +284,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                         oDateTimePicker.BackColor = Color.Red
                         oSPDatePicker.BackColor = Color.Red
 
-                        If oSqlDataReader.Item("DefaultValue") = 1 Then
+                        If Not IsDBNull(oSqlDataReader.Item("DefaultValue")) AndAlso oSqlDataReader.Item("DefaultValue") = 1 Then
 
                             ' A value that is not a date throws here and ends the whole build in
                             ' the Catch.
@@ -312,7 +318,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                         oSPCheckBox.Top = CO_iTop
                         oSPCheckBox.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
 
-                        If oSqlDataReader.Item("DefaultValue") = 1 Then
+                        If Not IsDBNull(oSqlDataReader.Item("DefaultValue")) AndAlso oSqlDataReader.Item("DefaultValue") = 1 Then
 
                             oSPCheckBox.Checked = oSqlDataReader.Item("Defaults")
 

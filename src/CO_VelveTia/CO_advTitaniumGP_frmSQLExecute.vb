@@ -130,6 +130,8 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                 End If
 
             End While 'While CO_sReaderResults.HasRows OrElse CO_sReaderResults.NextResult()
+            ' A run with no result set leaves the reader open: it is closed so that the transaction can end.
+            CO_sReaderResults.Close()
 
             Dim aControl As Object
 
@@ -139,7 +141,8 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                 ' Check the control type
                 If (aControl.GetType Is GetType(System.Windows.Forms.Label) Or aControl.GetType Is GetType(System.Windows.Forms.DataGridView)) = False Then
 
-                    Select Case aControl.Tag.ToString.Trim
+                    ' The parameter fields carry no Tag (Nothing): they match no case below.
+                    Select Case Convert.ToString(aControl.Tag).Trim
                         Case "TextType01", "TextType02", "TextType03", "TextType04", "TextType05", "TextType06", "TextType07", "TextType08", _
                              "TextType09", "TextType10", "TextType11", "TextType12", "TextType13", "TextType14", "TextType15", "TextType16"
                             CO_aTextBox = aControl

@@ -10,6 +10,8 @@ Public Class DatabaseStore
     Private ReadOnly _schemaFolder As String
     Private ReadOnly _lock As New Object
     Private Shared ReadOnly ServerDatabases As String() = {"master", "tempdb", "model", "msdb"}
+    ' The table each database keeps its procedures in, with the time each was created or last altered.
+    Public Const ProceduresColumns As String = "(name TEXT COLLATE NOCASE PRIMARY KEY, params TEXT, body TEXT, modified TEXT DEFAULT (strftime('%Y-%m-%d %H:%M:%f', 'now', 'localtime')))"
     Private Shared ReadOnly GenericSchemas As String() = {"system", "company"}
 
     Public Sub New(folder As String, systemDatabase As String)
@@ -72,7 +74,7 @@ Public Class DatabaseStore
         Using conn As New SqliteConnection(ConnectionString(temp))
             conn.Open()
             Using cmd = conn.CreateCommand()
-                cmd.CommandText = "PRAGMA journal_mode=DELETE; CREATE TABLE IF NOT EXISTS __procedures (name TEXT COLLATE NOCASE PRIMARY KEY, params TEXT, body TEXT);"
+                cmd.CommandText = "PRAGMA journal_mode=DELETE; CREATE TABLE IF NOT EXISTS __procedures " & ProceduresColumns & ";"
                 cmd.ExecuteNonQuery()
                 Dim schema As String = SchemaFile(name)
                 If schema IsNot Nothing Then

@@ -101,7 +101,7 @@ Public Class SqlEngine
         _conn = conn
         _database = name
         _attached.Clear()
-        Exec("CREATE TABLE IF NOT EXISTS main.__procedures (name TEXT COLLATE NOCASE PRIMARY KEY, params TEXT, body TEXT)")
+        Exec("CREATE TABLE IF NOT EXISTS main.__procedures " & DatabaseStore.ProceduresColumns)
         CreateCatalogViews("main", "", name)
         CreateCatalogViews("temp", "tempdb$", "tempdb")
         ' The other databases are attached now, so that a statement inside a transaction can name them.
@@ -124,25 +124,32 @@ Public Class SqlEngine
             Throw New SqlError(SqlError.General, "Database '" & database & "' cannot be opened here: " & CleanMessage(ex))
         End Try
         _attached(database) = schemaAlias
-        Exec("CREATE TABLE IF NOT EXISTS """ & schemaAlias & """.__procedures (name TEXT COLLATE NOCASE PRIMARY KEY, params TEXT, body TEXT)")
+        Exec("CREATE TABLE IF NOT EXISTS """ & schemaAlias & """.__procedures " & DatabaseStore.ProceduresColumns)
         CreateCatalogViews(schemaAlias, schemaAlias & "$", database)
     End Sub
 
     ''' <summary>The catalog views the add-in reads (sysobjects, syscolumns, systypes, sysprocedures, sys.*, INFORMATION_SCHEMA.*), over SQLite's own.</summary>
     Private Sub CreateCatalogViews(schema As String, prefix As String, database As String)
-        Dim procedures As String = If(schema = "temp", "SELECT NULL AS name, NULL AS rowid, NULL AS body WHERE 0", "SELECT name, rowid, body FROM """ & schema & """.__procedures")
+        Dim procedures As String = If(schema = "temp", "SELECT NULL AS name, NULL AS rowid, NULL AS body, NULL AS params, NULL AS modified WHERE 0", "SELECT name, rowid, body, params, modified FROM """ & schema & """.__procedures")
         Dim s As String = """" & schema & """"
         Dim db As String = "'" & database.Replace("'", "''") & "'"
         Dim objects As String = "SELECT m.name AS name, m.rowid AS id, CASE m.type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' WHEN 'trigger' THEN 'TR' ELSE 'K' END AS xtype FROM " & s & ".sqlite_master m WHERE m.name NOT LIKE 'sqlite%' AND m.name <> '__procedures' UNION ALL SELECT p.name, 1000000 + p.rowid, 'P' FROM (" & procedures & ") p"
         Dim columns As String = "SELECT m.rowid AS id, m.name AS table_name, c.name AS name, c.type AS type, c.cid + 1 AS colid, c.""notnull"" AS nn, c.dflt_value AS dflt FROM " & s & ".sqlite_master m JOIN pragma_table_info(m.name, '" & schema & "') c WHERE m.type IN ('table','view') AND m.name NOT LIKE 'sqlite%' AND m.name <> '__procedures'"
+        ' A procedure's parameters are its columns in syscolumns (tsql_param reads them from its parameter list).
+        Dim parameters As String = "SELECT 1000000 + p.rowid AS id, p.name AS table_name, tsql_param(p.params, n.n, 'name') AS name, tsql_param(p.params, n.n, 'type') AS type, n.n AS colid, 0 AS nn, NULL AS dflt, tsql_param(p.params, n.n, 'output') AS isout FROM (" & procedures & ") p JOIN (WITH RECURSIVE k(n) AS (SELECT 1 UNION ALL SELECT n + 1 FROM k WHERE n < 256) SELECT n FROM k) n ON tsql_param(p.params, n.n, 'name') IS NOT NULL"
+        Dim typed As String = "SELECT c.*, t.xusertype, t.length AS typelength, CASE WHEN instr(c.type, '(') > 0 THEN CAST(substr(c.type, instr(c.type, '(') + 1) AS INTEGER) * CASE WHEN t.name IN ('nchar','nvarchar') THEN 2 ELSE 1 END END AS declared, t.name IN ('char','varchar','nchar','nvarchar','text','ntext','sysname') AS ischar FROM (SELECT *, 0 AS isout FROM (" & columns & ") UNION ALL " & parameters & ") c LEFT JOIN (" & SystemTypes & ") t ON t.name = lower(trim(CASE WHEN instr(c.type, '(') > 0 THEN substr(c.type, 1, instr(c.type, '(') - 1) ELSE c.type END))"
         Dim views As New Dictionary(Of String, String) From {
             {"sysobjects", "SELECT name, id, xtype, xtype AS type, 1 AS uid, 0 AS parent_obj FROM (" & objects & ")"},
-            {"syscolumns", "SELECT id, name, type AS xtype, lower(type) AS xusertype, 0 AS length, NULL AS collationid, 0 AS isoutparam, colid, CASE nn WHEN 1 THEN 0 ELSE 1 END AS isnullable FROM (" & columns & ")"},
-            {"systypes", "SELECT DISTINCT lower(type) AS name, lower(type) AS xusertype, 0 AS length FROM (" & columns & ")"},
+            {"syscolumns", "SELECT id, name, xusertype AS xtype, xusertype, COALESCE(declared, typelength, 0) AS length, CASE WHEN ischar THEN 872468488 END AS collationid, isout AS isoutparam, colid, CASE nn WHEN 1 THEN 0 ELSE 1 END AS isnullable FROM (" & typed & ")"},
+            {"systypes", SystemTypes},
             {"sysprocedures", "SELECT 1000000 + rowid AS id, NULL AS grantor, 1 AS sequence FROM (" & procedures & ")"},
             {"sys_objects", "SELECT name, id AS object_id, xtype AS type, CASE xtype WHEN 'U' THEN 'USER_TABLE' WHEN 'V' THEN 'VIEW' WHEN 'P' THEN 'SQL_STORED_PROCEDURE' WHEN 'TR' THEN 'SQL_TRIGGER' ELSE 'INDEX' END AS type_desc, 1 AS schema_id FROM (" & objects & ")"},
             {"sys_tables", "SELECT name, id AS object_id, 1 AS schema_id FROM (" & objects & ") WHERE xtype = 'U'"},
-            {"sys_procedures", "SELECT name, id AS object_id, 1 AS schema_id FROM (" & objects & ") WHERE xtype = 'P'"},
+            {"sys_procedures", "SELECT name, 1000000 + rowid AS object_id, 1 AS schema_id, 'P' AS type, 'SQL_STORED_PROCEDURE' AS type_desc, modified AS create_date, modified AS modify_date, 0 AS is_ms_shipped FROM (" & procedures & ")"},
+            {"sys_views", "SELECT name, id AS object_id, 1 AS schema_id, 'V' AS type, 'VIEW' AS type_desc, NULL AS create_date, NULL AS modify_date, 0 AS is_ms_shipped FROM (" & objects & ") WHERE xtype = 'V'"},
+            {"sys_sql_modules", "SELECT 1000000 + rowid AS object_id, 'CREATE PROCEDURE ' || name || ' ' || IFNULL(params, '') || ' AS ' || body AS definition FROM (" & procedures & ") UNION ALL SELECT rowid, sql FROM " & s & ".sqlite_master WHERE type = 'view'"},
+            {"sys_extended_properties", "SELECT 1 AS class, NULL AS major_id, 0 AS minor_id, NULL AS name, NULL AS value WHERE 0"},
+            {"sys_dm_exec_cached_plans", "SELECT NULL AS plan_handle, NULL AS objid WHERE 0"},
             {"sys_columns", "SELECT id AS object_id, name, colid AS column_id, CASE nn WHEN 1 THEN 0 ELSE 1 END AS is_nullable FROM (" & columns & ")"},
             {"INFORMATION_SCHEMA_TABLES", "SELECT " & db & " AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, name AS TABLE_NAME, CASE xtype WHEN 'V' THEN 'VIEW' ELSE 'BASE TABLE' END AS TABLE_TYPE FROM (" & objects & ") WHERE xtype IN ('U','V')"},
             {"INFORMATION_SCHEMA_COLUMNS", "SELECT " & db & " AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, table_name AS TABLE_NAME, name AS COLUMN_NAME, colid AS ORDINAL_POSITION, dflt AS COLUMN_DEFAULT, CASE nn WHEN 1 THEN 'NO' ELSE 'YES' END AS IS_NULLABLE, lower(CASE WHEN instr(type, '(') > 0 THEN trim(substr(type, 1, instr(type, '(') - 1)) ELSE type END) AS DATA_TYPE, CASE WHEN instr(type, '(') > 0 THEN CAST(substr(type, instr(type, '(') + 1) AS INTEGER) END AS CHARACTER_MAXIMUM_LENGTH FROM (" & columns & ")"},
@@ -152,6 +159,9 @@ Public Class SqlEngine
             Exec("CREATE TEMP VIEW IF NOT EXISTS """ & prefix & v.Key & """ AS " & v.Value)
         Next
     End Sub
+
+    ' The server's data types as systypes lists them: name, type number, largest length in bytes.
+    Private Const SystemTypes As String = "SELECT column1 AS name, column2 AS xusertype, column3 AS length FROM (VALUES ('bit', 104, 1), ('tinyint', 48, 1), ('smallint', 52, 2), ('int', 56, 4), ('bigint', 127, 8), ('decimal', 106, 17), ('numeric', 108, 17), ('money', 60, 8), ('smallmoney', 122, 4), ('float', 62, 8), ('real', 59, 4), ('datetime', 61, 8), ('smalldatetime', 58, 4), ('date', 40, 3), ('char', 175, 8000), ('varchar', 167, 8000), ('text', 35, 16), ('nchar', 239, 8000), ('nvarchar', 231, 8000), ('ntext', 99, 16), ('binary', 173, 8000), ('varbinary', 165, 8000), ('image', 34, 16), ('uniqueidentifier', 36, 16), ('sysname', 256, 256))"
 
     Private Sub Exec(sql As String)
         Using cmd = _conn.CreateCommand()

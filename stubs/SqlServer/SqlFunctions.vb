@@ -182,6 +182,31 @@ Public Module SqlFunctions
         End Function
     End Class
 
+    ''' <summary>tsql_param(parameter list, n, 'name' | 'type' | 'output'): the n-th parameter of a procedure's list, or NULL.</summary>
+    <SqliteFunction(Name:="tsql_param", Arguments:=3, FuncType:=FunctionType.Scalar)>
+    Public Class ParameterFunction
+        Inherits SqliteFunction
+        Public Overrides Function Invoke(args As Object()) As Object
+            If IsNull(args(0)) Then Return DBNull.Value
+            Dim tokens As List(Of Token) = Tokenize(Convert.ToString(args(0), Invariant))
+            Dim items = SplitCommas(tokens, 0, tokens.Count).Where(Function(x) x.Count > 0 AndAlso x(0).Kind = TokenKind.Var).ToList()
+            Dim n As Integer = Convert.ToInt32(args(1), Invariant)
+            If n < 1 OrElse n > items.Count Then Return DBNull.Value
+            Dim item As List(Of Token) = items(n - 1)
+            Select Case Convert.ToString(args(2), Invariant)
+                Case "name"
+                    Return item(0).Text
+                Case "output"
+                    Return If(item.Any(Function(x) x.IsWord("OUTPUT", "OUT")), 1L, 0L)
+                Case Else
+                    Dim typeAt As Integer = If(item.Count > 1 AndAlso item(1).IsWord("AS"), 2, 1)
+                    If typeAt >= item.Count Then Return DBNull.Value
+                    Dim typeEnd As Integer = If(typeAt + 1 < item.Count AndAlso item(typeAt + 1).IsSym("("), Closing(item, typeAt + 1), typeAt)
+                    Return item(typeAt).Name & Join(item.GetRange(typeAt + 1, typeEnd - typeAt)).Replace(" ", "")
+            End Select
+        End Function
+    End Class
+
     <SqliteFunction(Name:="schema_name", Arguments:=-1, FuncType:=FunctionType.Scalar)>
     Public Class SchemaNameFunction
         Inherits SqliteFunction

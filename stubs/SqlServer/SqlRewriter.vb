@@ -17,7 +17,7 @@ End Interface
 Public Module SqlRewriter
 
     ''' <summary>The system catalog views every connection gets (see SqlEngine.CreateCatalogViews).</summary>
-    Public ReadOnly CatalogViews As String() = {"sysobjects", "syscolumns", "systypes", "sysprocedures", "sys_objects", "sys_tables", "sys_columns", "sys_procedures", "INFORMATION_SCHEMA_TABLES", "INFORMATION_SCHEMA_COLUMNS", "INFORMATION_SCHEMA_ROUTINES"}
+    Public ReadOnly CatalogViews As String() = {"sysobjects", "syscolumns", "systypes", "sysprocedures", "sys_objects", "sys_tables", "sys_columns", "sys_procedures", "sys_views", "sys_sql_modules", "sys_extended_properties", "sys_dm_exec_cached_plans", "INFORMATION_SCHEMA_TABLES", "INFORMATION_SCHEMA_COLUMNS", "INFORMATION_SCHEMA_ROUTINES"}
 
     Private ReadOnly TableHints As New HashSet(Of String)({"NOLOCK", "READPAST", "ROWLOCK", "UPDLOCK", "HOLDLOCK", "NOWAIT", "READUNCOMMITTED", "READCOMMITTED", "TABLOCK", "TABLOCKX", "PAGLOCK", "XLOCK", "SERIALIZABLE", "REPEATABLEREAD"}, StringComparer.OrdinalIgnoreCase)
     Private ReadOnly DateParts As New HashSet(Of String)({"year", "yy", "yyyy", "quarter", "qq", "q", "month", "mm", "m", "dayofyear", "dy", "y", "day", "dd", "d", "week", "wk", "ww", "weekday", "dw", "hour", "hh", "minute", "mi", "n", "second", "ss", "s", "millisecond", "ms"}, StringComparer.OrdinalIgnoreCase)
@@ -32,6 +32,7 @@ Public Module SqlRewriter
         ResolveNames(t, ctx)
         ReplaceSystemValues(t, ctx)
         ReplaceObjectId(t, ctx)
+        ReplaceCatalogFunctions(t)
         RenameFunctions(t)
         QuoteDateParts(t)
         ConvertToCast(t)
@@ -112,8 +113,12 @@ Public Module SqlRewriter
                 For k As Integer = 2 To n - 1
                     repl.Add(New Token(TokenKind.Sym, ".", False)) : repl.Add(parts(k))
                 Next
-            ElseIf n = 2 AndAlso isCatalog(parts(0)) Then
+            ElseIf n >= 2 AndAlso isCatalog(parts(0)) Then
+                ' sys.view and sys.view.column
                 repl = New List(Of Token) From {Token.Quote(parts(0).Name & "_" & parts(1).Name)}
+                For k As Integer = 2 To n - 1
+                    repl.Add(New Token(TokenKind.Sym, ".", False)) : repl.Add(parts(k))
+                Next
             ElseIf n >= 3 AndAlso parts(0) IsNot Nothing AndAlso (isSchema(parts(1)) OrElse isCatalog(parts(1))) Then
                 Dim db As String = parts(0).Name
                 Dim table As String = If(isCatalog(parts(1)), parts(1).Name & "_" & parts(2).Name, parts(2).Name)
@@ -222,6 +227,28 @@ Public Module SqlRewriter
             End If
             Dim sql As String = "(SELECT id FROM """ & view & """ WHERE name = " & Token.Literal(name).Text & ")"
             Dim repl As List(Of Token) = Tokenize(sql)
+            repl(0).SpaceBefore = t(i).SpaceBefore
+            t.RemoveRange(i, close - i + 1)
+            t.InsertRange(i, repl)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' OBJECT_DEFINITION(id) reads the object's text from sys.sql_modules; fn_listextendedproperty(...) lists the
+    ''' extended properties, of which this server keeps none (sys.extended_properties is empty).
+    ''' </summary>
+    Private Sub ReplaceCatalogFunctions(t As List(Of Token))
+        For i As Integer = t.Count - 2 To 0 Step -1
+            If Not (t(i).IsWord("OBJECT_DEFINITION", "fn_listextendedproperty") AndAlso t(i + 1).IsSym("(")) Then Continue For
+            Dim close As Integer = Closing(t, i + 1)
+            Dim repl As List(Of Token)
+            If t(i).IsWord("OBJECT_DEFINITION") Then
+                repl = Tokenize("(SELECT definition FROM ""sys_sql_modules"" WHERE object_id = (")
+                repl.AddRange(t.GetRange(i + 2, close - i - 2))
+                repl.AddRange(Tokenize("))"))
+            Else
+                repl = Tokenize("(SELECT NULL AS objtype, NULL AS objname, name, value FROM ""sys_extended_properties"")")
+            End If
             repl(0).SpaceBefore = t(i).SpaceBefore
             t.RemoveRange(i, close - i + 1)
             t.InsertRange(i, repl)
