@@ -33,6 +33,7 @@ Public Class AElasticTests
                            answer.Start()
                            A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureElastic = True
                            A.CO_advTitaniumGP_TitaniumGP.CO_EnabledElastic = True
+                           A.CO_advTitaniumGP_TitaniumGP.CO_tgpManufacturing = True
                            A.CO_advTitaniumGP_TitaniumGP.CO_TurnOnManufacturing()
                            Dim mrp = A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmMRPItemInquiry
                            mrp.Open()
@@ -47,6 +48,7 @@ Public Class AElasticTests
                            ext.Close()
                            A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureElastic = False
                            A.CO_advTitaniumGP_TitaniumGP.CO_EnabledElastic = False
+                           A.CO_advTitaniumGP_TitaniumGP.CO_tgpManufacturing = False
                        End Sub)
     End Sub
 

@@ -61,19 +61,17 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         Dim dictForm As DictionaryForm
         Dim ex As Exception
         Try
-            ' Case 1 converts to True and can never match, so only False reaches the validation
-            ' branch.
+            ' Only an enabled validation reaches the validation branch.
             Select Case CO_EnabledValidate
-                Case True
-                Case 1
+                Case False
                 Case Else
                     ' Sender is late-bound and must expose ParentForm. The grandparent is checked
                     ' before the parent. A sender without these members throws and ends in the
                     ' message box below.
-                    If sender.ParentForm.ParentForm.[GetType]() Is GetType(DictionaryForm) Then
+                    If TypeOf sender.ParentForm.ParentForm Is DictionaryForm Then
                         dictForm = DirectCast(sender.ParentForm.ParentForm, DictionaryForm)
                     Else
-                        If sender.ParentForm.[GetType]() Is GetType(DictionaryForm) Then
+                        If TypeOf sender.ParentForm Is DictionaryForm Then
                             dictForm = DirectCast(sender.ParentForm, DictionaryForm)
                         Else
                             dictForm = Nothing
@@ -82,7 +80,6 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                     If dictForm Is Nothing Then
                     Else
                         Select Case dictForm.[GetType]() Is GetType(DictionaryForm)
-                            Case True
                             Case Else
                                 ' Any TextBox is identified by the shared constant instead of its
                                 ' own name.

@@ -216,7 +216,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
             Dim ds As String = "select secResourceDescription, LastActivityDate"
 
-            ds = ds & " from " & CO_TGPSystemDatabase & "dbo.sy70205 where USERID=@USERID and secResourceType=3 and secResourceDescription=@SP"
+            ds = ds & " from " & CO_TGPSystemDatabase & ".dbo.sy70205 where USERID=@USERID and secResourceType=3 and secResourceDescription=@SP"
             ds = ds & " order by LastActivityDate desc"
             Try
                 cmd.Connection = CO_sConn

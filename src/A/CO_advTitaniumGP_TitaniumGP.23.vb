@@ -696,7 +696,13 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             CO_TurnOnProjectAccounting()
             If CO_tgpHumanResources Then CO_TurnOnHumanResources()
             If CO_EnabledRemoteControl And CO_rFeatureTGPRemoteControl Then
-                CO_advTitaniumGP_TGPRemote.CO_TurnOnRemoteControl()
+                Try
+                    CO_advTitaniumGP_TGPRemote.CO_TurnOnRemoteControl()
+                Catch ex As TypeInitializationException
+                    ' Where the platform has no user32 the remote-control class can't load (its
+                    ' shared CO_hShellWindow reads the shell window); the turn-on goes on.
+                    ExceptionHandling.HandleException(ex, "CO_TurnOnRemoteControl")
+                End Try
                 AddHandler CO_tmrTGPCommand.Tick, AddressOf CO_tmrTGPCommand_Tick
                 AddHandler CO_tmrDayClose.Tick, AddressOf CO_tmrDayClose_Tick
                 CO_tmrTGPCommand.Enabled = True
@@ -706,6 +712,22 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             AddHandler CO_tmrTGPCheckUpdates.Tick, AddressOf CO_tmrTGPCheckUpdates_Tick
             CO_tmrDayChange.Enabled = True
             CO_tmrTGPCheckUpdates.Enabled = True
+            ' The session lock, the host's error messages and its closing, and the Select buttons of
+            ' the lookups the extension windows open.
+            AddHandler Microsoft.Win32.SystemEvents.SessionSwitch, AddressOf CO_checkLockUnlock
+            AddHandler CO_tnSyErrorMessage.OpenBeforeOriginal, AddressOf CO_advTitaniumGP_tgpFunctions.CO_tnSyErrorCapture
+            AddHandler Microsoft.Dexterity.Applications.Dynamics.Forms.MainMenu.CloseBeforeOriginal, AddressOf CO_ClearTGPBeforeClose
+            AddHandler CO_CustomerLookupForm.CustomerLookup.SelectButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpFunctions.CO_CustomerSelectButton_ClickBeforeOriginal
+            AddHandler Microsoft.Dexterity.Applications.SmartList.Forms.IvDocumentLookup.IvDocumentLookup.SelectButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpFunctions.CO_IVDocumentSelectButton_ClickBeforeOriginal
+            AddHandler Microsoft.Dexterity.Applications.SmartList.Forms.IvItemNumberLookup.IvItemNumberLookup.SelectButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpFunctions.CO_ItemSelectButton_ClickBeforeOriginal
+            AddHandler Microsoft.Dexterity.Applications.SmartList.Forms.VendorLookup.VendorLookup.SelectButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpFunctions.CO_VendorSelectButton_ClickBeforeOriginal
+            AddHandler Microsoft.Dexterity.Applications.SmartList.Forms.SopProspectLookup.SopProspectLookup.SelectButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpFunctions.CO_ProspectSelectButton_ClickBeforeOriginal
+            AddHandler CO_VoucherLookupForm.VoucherLookup.SelectButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpFunctions.CO_VoucherSelectButton_ClickBeforeOriginal
+            AddHandler Microsoft.Dexterity.Applications.SmartList.Forms.IvLocationLookup.IvLocationLookup.SelectButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpFunctions.CO_SiteSelectButton_ClickBeforeOriginal
+            AddHandler CO_CustomerClassLookupForm.ClassLookup.SelectButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpFunctions.CO_CustomerClassSelectButton_ClickBeforeOriginal
+            AddHandler CO_EmployeeClassLookupForm.EmployeeClassLookup.SelectButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpFunctions.CO_EmployeeClassSelectButton_ClickBeforeOriginal
+            AddHandler CO_VendorClassLookupForm.VendorClassLookup.SelectButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpFunctions.CO_VendorClassSelectButton_ClickBeforeOriginal
+            AddHandler CO_ItemClassLookupForm.IvItemClassLookup.SelectButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpFunctions.CO_ItemClassSelectButton_ClickBeforeOriginal
 
         Catch ex As Exception
             MessageBox.Show("TitaniumGP, turn on error: " + ex.Message, CO_tgpTGP)

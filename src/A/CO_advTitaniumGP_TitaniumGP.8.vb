@@ -34,7 +34,9 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 If CO_EnabledExecute = True Then
                     CO_NotificationMenu1.Items.Add("Execute", My.Resources.Resources.tab_page_dynamic, AddressOf CO_NotificationIcon1_Execute)
                 End If
+                CO_NotificationMenu1.Items.Add("Windows", CO_advTitaniumGP_My_Resources_Resources.tab_icon_extension, AddressOf CO_NotificationIcon1_Windows)
                 CO_NotificationMenu1.Items.Add("Feedback", My.Resources.Resources.tab_icon_favourites, AddressOf CO_NotificationIcon1_Feedback)
+                CO_NotificationMenu1.Items.Add("Messages", My.Resources.Resources.tab_icon_favourites, AddressOf CO_NotificationIcon1_Messages)
                 ' The remote-control entry needs the feature flag, new features and enabled all
                 ' set. Its flag image shows whether it is loaded.
                 If CO_rFeatureTGPRemoteControl = True And CO_NewFeaturesOn = True Then

@@ -24,9 +24,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
     Public Shared Sub CO_TurnOnManufacturing()
         Try
-            ' Skips all wiring when the flag is already set. Running the registration twice would
-            ' attach every handler again, so each event would then fire its handler twice.
-            If CO_tgpManufacturing = CO_tgpTrue Then GoTo CO_ExitInstruction
+            ' Skips all wiring while the module is off, as its sibling modules do.
+            If CO_tgpManufacturing = CO_tgpFalse Then GoTo CO_ExitInstruction
 
 #Region "CO_Manufacturing"
             CO_tn_frmManufacturingOrderEntry = Manufacturing.Forms.WoEntry
@@ -168,9 +167,15 @@ CO_ExitInstruction:
             CO_tn_MenuCode.Show(CO_nativeWindow)
             CO_tn_MenuCode.WindowState = FormWindowState.Normal
         End If
-        Dim CO_triptr As IntPtr = CO_GetWindowHandle(CO_tgpTGPCalendar)
-        Dim CO_r_GetWindowRect As Boolean = CO_GetWindowRect(CO_triptr, CO_r)
-        Dim CO_r_BringWindowToTop As Integer = CO_BringWindowToTop(CO_triptr)
+        Dim CO_r_GetWindowRect As Boolean
+        Try
+            Dim CO_triptr As IntPtr = CO_GetWindowHandle(CO_tgpTGPCalendar)
+            CO_r_GetWindowRect = CO_GetWindowRect(CO_triptr, CO_r)
+            Dim CO_r_BringWindowToTop As Integer = CO_BringWindowToTop(CO_triptr)
+        Catch ex As DllNotFoundException
+            ' Where the platform has no user32 the host window's place is not known.
+        Catch ex As EntryPointNotFoundException
+        End Try
         ' When GetWindowRect fails, the form keeps whatever position it already had.
         If CO_r_GetWindowRect Then
             ' The offsets depend on the host window height. For example, a window with top 100 and

@@ -178,7 +178,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
                 ' plus one more character is excluded, for example tgpX1 as well as tgp_X1.
                 ' Wildcards typed into the search box also act as patterns. GROUP BY removes
                 ' duplicate names.
-                sql = "SELECT Sys.procedures.name FROM Sys.procedures INNER JOIN master.sys.sql_modules ON Sys.procedures.object_id = master.sys.sql_modules.object_id" + vbCrLf _
+                sql = "SELECT Sys.procedures.name FROM Sys.procedures INNER JOIN sys.sql_modules ON Sys.procedures.object_id = sys.sql_modules.object_id" + vbCrLf _
                 + "WHERE (Sys.procedures.name Like '%' + @search + '%') and Sys.procedures.name not like 'tgp_%'" + vbCrLf _
                 + "GROUP BY Sys.procedures.Name" + vbCrLf _
                 + "ORDER BY Sys.procedures.Name "

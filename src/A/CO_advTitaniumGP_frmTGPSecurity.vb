@@ -67,8 +67,10 @@ Partial Public Class CO_advTitaniumGP_frmTGPSecurity
             ' connection.
             CO_dataTable.Load(CO_sqlReader)
 
-            CO_dgvExecSecurity.DataSource = CO_bindingAdapter
+            ' The source is filled before the grid takes it: Mono's grid makes no columns for a source
+            ' that is empty when it is given and filled afterwards.
             CO_bindingAdapter.DataSource = CO_dataTable
+            CO_dgvExecSecurity.DataSource = CO_bindingAdapter
 
             CO_sqlReader.Close()
 

@@ -38,6 +38,8 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
 
     Public Shared Function CO_GetMessages()
+        ' The messages to this company's sessions (TGP_Messages) are read where the remote commands read them.
+        CO_advTitaniumGP_TGPRemote.CO_ResetDayCloseConfigAllUsers()
         Return False
     End Function
 

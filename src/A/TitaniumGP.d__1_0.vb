@@ -139,21 +139,25 @@ Namespace A
                 CO_tmrDayChange.Interval = CO_Diff.TotalSeconds * 1000
             End If
 
-            CO_command.CommandType = CommandType.Text
-            CO_sqlString = "SELECT * FROM SY04000 where ITEMNMBR><'' and DSCRIPTN='GetServerDate'"
-            CO_command.CommandText = CO_sqlString
-            ' A timeout of zero means the command waits with no limit.
-            CO_command.CommandTimeout = 0
-            CO_command.Connection = CO_sConn
-            CO_reader = CO_command.ExecuteReader()
-            If CO_reader.Read Then
-                ' Only the first row is used. With no row, the previous server date is kept.
-                CO_ServerDate = CO_reader("ITEMDESC")
-            End If
-            ' The reader is closed before the next call so the shared connection is free again.
-            CO_reader.Close()
-            CO_command.Dispose()
-            Call CO_advTitaniumGP_TGPRemote.CO_SetDayClose(0)
+            Try
+                CO_command.CommandType = CommandType.Text
+                CO_sqlString = "SELECT * FROM SY04000 where ITEMNMBR<>'' and DSCRIPTN='GetServerDate'"
+                CO_command.CommandText = CO_sqlString
+                ' A timeout of zero means the command waits with no limit.
+                CO_command.CommandTimeout = 0
+                CO_command.Connection = CO_sConn
+                CO_reader = CO_command.ExecuteReader()
+                If CO_reader.Read Then
+                    ' Only the first row is used. With no row, the previous server date is kept.
+                    CO_ServerDate = CO_reader("ITEMDESC")
+                End If
+                ' The reader is closed before the next call so the shared connection is free again.
+                CO_reader.Close()
+                CO_command.Dispose()
+                Call CO_advTitaniumGP_TGPRemote.CO_SetDayClose(0)
+            Catch CO_Ex As Exception
+                CO_advLogging("TGP Error", "CO_tmrDayChange_Tick", "", CO_Ex.Message)
+            End Try
         End Sub
 
         ' To update Config of TGP

@@ -116,10 +116,9 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
             End If
             ' add a product tgp validation on the save button
-            If CO_EnabledValidate = True And CO_rFeatureTGPValidate = True Then
-                ' This uses the RMA window bound in the first field service block, so that block
-                ' must have run and assigned it before this line. ClickBeforeOriginal runs ahead
-                ' of the window's own save logic.
+            If CO_tgpFieldService = True And CO_EnabledValidate = True And CO_rFeatureTGPValidate = True Then
+                ' This uses the RMA window bound in the first field service block, under the same
+                ' module flag. ClickBeforeOriginal runs ahead of the window's own save logic.
                 AddHandler CO_tnRMAEntryUpdateWindow.SaveButton.ClickBeforeOriginal, AddressOf CO_TGPValidateCall
             End If
 

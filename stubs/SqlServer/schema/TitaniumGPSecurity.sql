@@ -67,3 +67,26 @@ CREATE TABLE tgp_FormTabs (                 -- extension window tabs of each hos
   Error varchar(255) COLLATE NOCASE,
   PopulateFields varchar(30) COLLATE NOCASE
 );
+
+-- A's SQL tools, security and remote commands (issue 18): the roles that may run the add-in's processes and the
+-- users' execute grants (frmTGPSecurity), the host's per-user procedure grants (CO_CheckSPSecurity), and the company
+-- a remote-command message is for (TGPRemote).
+CREATE TABLE CO_advTGPRolesProcs (
+  ROLEID int,
+  USERROLEDESC varchar(100) COLLATE NOCASE
+);
+
+CREATE TABLE CO_advTGPUserSecurity (
+  ROLEID int,
+  WINUSER_ID varchar(100) COLLATE NOCASE,
+  EXECUTE_AUTH varchar(255) COLLATE NOCASE
+);
+
+CREATE TABLE sy70205 (
+  USERID varchar(15) COLLATE NOCASE,
+  secResourceType smallint,
+  secResourceDescription varchar(255) COLLATE NOCASE,
+  LastActivityDate datetime
+);
+
+ALTER TABLE TGP_Messages ADD COLUMN CompanyId varchar(5) COLLATE NOCASE;

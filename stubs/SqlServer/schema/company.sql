@@ -385,3 +385,10 @@ CREATE TABLE POP10310 (                     -- receipt lines, as the receipt rep
 -- The receivings paste's import: the staged lines become lines of their receipt; no error comes back.
 INSERT INTO __procedures (name, params, body) VALUES ('CO_tgpReceivingsPasteImport', '@ERRORMSG nvarchar(255) OUTPUT',
   'INSERT INTO POP10310 (POPRCTNM, PONUMBER, ITEMNMBR, ITEMDESC, UOFM, UNITCOST, EXTDCOST, LOCNCODE) SELECT POPRCTNM, PONUMBER, ITEMNMBR, ITEMDESC, UOFM, UNITCOST, EXTDCOST, LOCNCODE FROM CO_tgpReceivingsPaste ORDER BY LINESEQ; SET @ERRORMSG = ''''');
+
+-- A's day-change tick (issue 18): the row whose description names the server date it reads.
+CREATE TABLE SY04000 (
+  ITEMNMBR varchar(31) COLLATE NOCASE,
+  DSCRIPTN varchar(51) COLLATE NOCASE,
+  ITEMDESC varchar(101) COLLATE NOCASE
+);
