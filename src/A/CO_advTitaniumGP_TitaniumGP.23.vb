@@ -698,15 +698,16 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             If CO_EnabledRemoteControl And CO_rFeatureTGPRemoteControl Then
                 Try
                     CO_advTitaniumGP_TGPRemote.CO_TurnOnRemoteControl()
+                    AddHandler CO_tmrTGPCommand.Tick, AddressOf CO_tmrTGPCommand_Tick
+                    AddHandler CO_tmrDayClose.Tick, AddressOf CO_tmrDayClose_Tick
+                    CO_tmrTGPCommand.Enabled = True
+                    CO_tmrDayClose.Enabled = True
                 Catch ex As TypeInitializationException
                     ' Where the platform has no user32 the remote-control class can't load (its
-                    ' shared CO_hShellWindow reads the shell window); the turn-on goes on.
+                    ' shared CO_hShellWindow reads the shell window): its timers stay off and the
+                    ' turn-on goes on.
                     ExceptionHandling.HandleException(ex, "CO_TurnOnRemoteControl")
                 End Try
-                AddHandler CO_tmrTGPCommand.Tick, AddressOf CO_tmrTGPCommand_Tick
-                AddHandler CO_tmrDayClose.Tick, AddressOf CO_tmrDayClose_Tick
-                CO_tmrTGPCommand.Enabled = True
-                CO_tmrDayClose.Enabled = True
             End If
             AddHandler CO_tmrDayChange.Tick, AddressOf CO_tmrDayChange_Tick
             AddHandler CO_tmrTGPCheckUpdates.Tick, AddressOf CO_tmrTGPCheckUpdates_Tick
