@@ -1,47 +1,8 @@
 ' Part of the host API stand-in (see Dexterity.vbproj): the members App's registrations of its tools on
 ' the core windows (DictionaryAddIn.CoreTools.vb) and the handlers they register use that the common
-' part lacks: the Select buttons of the host's lookup windows, whose click hands the chosen row back to
-' the add-in (the SmartList lookups that inherit the Dynamics ones get theirs there), and the fields
+' part lacks (the Select buttons of the lookup windows A uses too are in Parts/ACore.vb): the fields
 ' the paste and copy handlers read on the bank transaction, manual payment and quick journal windows.
 Imports Microsoft.Dexterity.Bridge
-
-Namespace Microsoft.Dexterity.Applications.SmartListDictionary
-    Partial Public Class IvItemNumberLookupForm
-        Partial Public Class IvItemNumberLookupWindow
-            Public ReadOnly Property SelectButton As New ButtonField(Me, "SelectButton")
-        End Class
-    End Class
-    Partial Public Class VoucherLookupForm
-        Partial Public Class VoucherLookupWindow
-            Public ReadOnly Property SelectButton As New ButtonField(Me, "SelectButton")
-        End Class
-    End Class
-    Partial Public Class IvLocationLookupForm
-        Partial Public Class IvLocationLookupWindow
-            Public ReadOnly Property SelectButton As New ButtonField(Me, "SelectButton")
-        End Class
-    End Class
-    Partial Public Class CustomerClassLookupForm
-        Partial Public Class ClassLookupWindow
-            Public ReadOnly Property SelectButton As New ButtonField(Me, "SelectButton")
-        End Class
-    End Class
-    Partial Public Class EmployeeClassLookupForm
-        Partial Public Class EmployeeClassLookupWindow
-            Public ReadOnly Property SelectButton As New ButtonField(Me, "SelectButton")
-        End Class
-    End Class
-    Partial Public Class VendorClassLookupForm
-        Partial Public Class VendorClassLookupWindow
-            Public ReadOnly Property SelectButton As New ButtonField(Me, "SelectButton")
-        End Class
-    End Class
-    Partial Public Class IvItemClassLookupForm
-        Partial Public Class IvItemClassLookupWindow
-            Public ReadOnly Property SelectButton As New ButtonField(Me, "SelectButton")
-        End Class
-    End Class
-End Namespace
 
 Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
     Partial Public Class CmTransactionEntryForm
@@ -71,26 +32,6 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
     Partial Public Class GlBusinessFormEntryForm
         Partial Public Class GlBusinessFormEntryWindow
             Public ReadOnly Property BusinessFormId As New FieldReadWrite(Of String)(Me, "BusinessFormId")
-        End Class
-    End Class
-    Partial Public Class CustomerLookupForm
-        Partial Public Class CustomerLookupWindow
-            Public ReadOnly Property SelectButton As New ButtonField(Me, "SelectButton")
-        End Class
-    End Class
-    Partial Public Class IvDocumentLookupForm
-        Partial Public Class IvDocumentLookupWindow
-            Public ReadOnly Property SelectButton As New ButtonField(Me, "SelectButton")
-        End Class
-    End Class
-    Partial Public Class VendorLookupForm
-        Partial Public Class VendorLookupWindow
-            Public ReadOnly Property SelectButton As New ButtonField(Me, "SelectButton")
-        End Class
-    End Class
-    Partial Public Class SopProspectLookupForm
-        Partial Public Class SopProspectLookupWindow
-            Public ReadOnly Property SelectButton As New ButtonField(Me, "SelectButton")
         End Class
     End Class
     Partial Public Class PopDocumentLookupForm
