@@ -1,6 +1,7 @@
 ' Part of the host API stand-in (see Dexterity.vbproj): the members App's registrations of its tools on
 ' the core windows (DictionaryAddIn.CoreTools.vb) and the handlers they register use that the common
-' part lacks (the Select buttons of the lookup windows A uses too are in Parts/ACore.vb): the fields
+' part lacks (the Select buttons of the lookup windows A uses too are in Parts/ACore.vb): the Select buttons of
+' the purchasing and sales document lookups, and the fields
 ' the paste and copy handlers read on the bank transaction, manual payment and quick journal windows.
 Imports Microsoft.Dexterity.Bridge
 
