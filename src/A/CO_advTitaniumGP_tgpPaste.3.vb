@@ -71,7 +71,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             If Not CO_advTitaniumGP_tgpFunctions.CO_Clipboard2DataTable(dt) Then
                 If CO_advTitaniumGP_tgpFunctions.CO_advTemplate("CO_advTemplates.CO_PasteIVReceiving_MENU_TEXT", _
                 "CO_advMessage.CO_TITANIUMGP_TEMPLATE_TEXT", _
-                0, 0, 0) = True Then
+                0, 0, 0) = 1 Then
                     CO_advTitaniumGP_tgpPasteTemplates.CO_GetReceivingsTemplate()
                 End If
                 GoTo ExitSub
@@ -104,7 +104,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 ' switches off window mode (iUseWindowDoc = 0). In that mode every row supplies
                 ' its own document. A clipboard holding only a header row makes Rows(1) throw, and
                 ' the first Catch reports it.
-                If "'RECEIPT NUMBER'VENDOR ID'DOCUMENT TYPE'POPRCTNM'VENDORID'POPTYPE'".Contains(CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(dt.Rows(0).Item(j).ToString())) And dt.Rows(1).Item(j).ToString.Trim.Length > 0 Then
+                If "'RECEIPTNUMBER'VENDORID'DOCUMENTTYPE'POPRCTNM'VENDORID'POPTYPE'".Contains(CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(dt.Rows(0).Item(j).ToString())) And dt.Rows(1).Item(j).ToString.Trim.Length > 0 Then
                     iUseWindowDoc = 0
                 End If
             Next
@@ -494,120 +494,121 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             'Now fix the column headings so they match here
             For j = 0 To (dt.Columns.Count - 1)
                 sHead = CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(dt.Rows(0).Item(j).ToString())
-                ' The Contains test matches any part of the quoted list, not whole entries. A
-                ' header "ITEM" therefore matches 'ITEM NUMBER'ITEM'ITEMNMBR'. The sHead.Length >
+                ' CO_FixColumnName drops spaces ("Item Number" gives ITEMNUMBER), so the lists hold
+                ' names without them. The Contains test matches any part of the quoted list, not
+                ' whole entries. A header "ITEM" therefore matches 'ITEMNUMBER'ITEM'ITEMNMBR'. The sHead.Length >
                 ' 0 guard is needed because an empty string is part of every string, so a blank
                 ' header would otherwise take the first branch. The first matching branch wins, so
                 ' the order of these branches decides where an ambiguous header lands.
-                If "'DOCUMENT TYPE'DOC TYPE'POPTYPE'".Contains(sHead) And sHead.Length > 0 Then
+                If "'DOCUMENTTYPE'DOCTYPE'POPTYPE'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "POPTYPE"
-                ElseIf "'VENDOR NAME'VENDNAME'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'VENDORNAME'VENDNAME'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "VENDNAME"
-                ElseIf "'DUE DATE'DUEDATE'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'DUEDATE'DUEDATE'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "DUEDATE"
-                ElseIf "'RECEIPT DATE'DOCUMENT DATE'DOCDATE'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'RECEIPTDATE'DOCUMENTDATE'DOCDATE'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "DOCDATE"
-                ElseIf "'PO LINE'PO LINE NUMBER'POLNENUM'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'POLINE'POLINENUMBER'POLNENUM'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "POLNENUM"
-                ElseIf "'VENDOR ID'VENDOR'VENDORID'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'VENDORID'VENDOR'VENDORID'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "VENDORID"
-                ElseIf "'TRACKING NUMBER'TRACKING'SHIPTRACKNO'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'TRACKINGNUMBER'TRACKING'SHIPTRACKNO'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "SHIPTRACKNO"
-                ElseIf "'EXPIRATION DATE'EXPNDATE'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'EXPIRATIONDATE'EXPNDATE'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "EXPNDATE"
-                ElseIf "'RATE TYPE'RATETPID'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'RATETYPE'RATETPID'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "RATETPID"
                 ElseIf "'NOTE'NOTEINDX'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "NOTEINDX"
-                ElseIf "'RECEIPT NUMBER'RECEIPT NO'POPRCTNM'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'RECEIPTNUMBER'RECEIPTNO'POPRCTNM'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "POPRCTNM"
-                ElseIf "'VENDOR DOC NUMBER'PACKING SLIP'VNDDOCNM'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'VENDORDOCNUMBER'PACKINGSLIP'VNDDOCNM'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "VNDDOCNM"
-                ElseIf "'ITEM NUMBER'ITEM'ITEMNMBR'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'ITEMNUMBER'ITEM'ITEMNMBR'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "ITEMNMBR"
-                ElseIf "'ITEM DESCRIPTION'DESCRIPTION'ITEMDESC'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'ITEMDESCRIPTION'DESCRIPTION'ITEMDESC'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "ITEMDESC"
-                ElseIf "'VENDOR ID'VENDOR'VENDORID'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'VENDORID'VENDOR'VENDORID'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "VENDORID"
-                ElseIf "'UNIT COST'COST'UNITCOST'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'UNITCOST'COST'UNITCOST'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "UNITCOST"
-                ElseIf "'SITE ID'WAREHOUSE'LOCATION'LOCNCODE'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'SITEID'WAREHOUSE'LOCATION'LOCNCODE'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "LOCNCODE"
-                ElseIf "'U OF M'UNIT OF MEASURE'UOFM'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'UOFM'UNITOFMEASURE'UOFM'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "UOFM"
                 ElseIf ("'COMMENT'COMMENTS'".Contains(sHead) And sHead.Length > 0) Or (sHead.Length = 2 And sHead = "CM" And bCommentCode = False) Then
                     dt.Columns(j).ColumnName = "COMMENT"
-                ElseIf "'PROMISED DATE'PRMDATE'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'PROMISEDDATE'PRMDATE'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "PRMDATE"
-                ElseIf "'RECEIPT DATE'DOCUMENT DATE'DOCDATE'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'RECEIPTDATE'DOCUMENTDATE'DOCDATE'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "DOCDATE"
-                ElseIf "'EXCHANGE RATE'RATE'XCHGRATE'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'EXCHANGERATE'RATE'XCHGRATE'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "XCHGRATE"
-                ElseIf "'CURRENCY ID'CURRENCY'CURNCYID'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'CURRENCYID'CURRENCY'CURNCYID'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "CURNCYID"
-                ElseIf "'PO NUMBER'PURCHASE ORDER'PONUMBER'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'PONUMBER'PURCHASEORDER'PONUMBER'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "PONUMBER"
-                ElseIf "'EXTENDED COST'EXTDCOST'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'EXTENDEDCOST'EXTDCOST'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "EXTDCOST"
-                ElseIf "'TRADE DISCOUNT'TRDISAMT'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'TRADEDISCOUNT'TRDISAMT'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "TRDISAMT"
-                ElseIf "'FREIGHT'FREIGHT AMOUNT'FRTAMNT'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'FREIGHT'FREIGHTAMOUNT'FRTAMNT'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "FRTAMNT"
-                ElseIf "'SHIPPING METHOD'SHIPMTHD'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'SHIPPINGMETHOD'SHIPMTHD'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "SHIPMTHD"
-                ElseIf "'TAX SCHEDULE'TAXSCHID'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'TAXSCHEDULE'TAXSCHID'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "TAXSCHID"
-                ElseIf "'QTY SHIPPED'QUANTITY'QTY'QTYSHPPD'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'QTYSHIPPED'QUANTITY'QTY'QTYSHPPD'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "QTYSHPPD"
-                ElseIf "'QTY INVOICED'QTYINVCD'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'QTYINVOICED'QTYINVCD'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "QTYINVCD"
-                ElseIf "'TAX'TAX AMOUNT'TAXAMNT'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'TAX'TAXAMOUNT'TAXAMNT'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "TAXAMNT"
-                ElseIf "'MISC CHARGE'MISCELLANEOUS'MSCCHAMT'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'MISCCHARGE'MISCELLANEOUS'MSCCHAMT'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "MSCCHAMT"
-                ElseIf "'VENDOR ITEM'VENDOR ITEM NUMBER'VNDITNUM'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'VENDORITEM'VENDORITEMNUMBER'VNDITNUM'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "VNDITNUM"
-                ElseIf "'VENDOR ITEM DESCRIPTION'VNDITDSC'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'VENDORITEMDESCRIPTION'VNDITDSC'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "VNDITDSC"
-                ElseIf "'ORIGINATING UNIT COST'ORUNTCST'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'ORIGINATINGUNITCOST'ORUNTCST'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "ORUNTCST"
-                ElseIf "'LINE'LINE SEQUENCE'ORD'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'LINE'LINESEQUENCE'ORD'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "ORD"
-                ElseIf "'ACCOUNT'PURCHASES ACCOUNT'PURCHACCT'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'ACCOUNT'PURCHASESACCOUNT'PURCHACCT'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "PURCHACCT"
-                ElseIf "'BATCH'BATCH ID'BACHNUMB'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'BATCH'BATCHID'BACHNUMB'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "BACHNUMB"
                 ElseIf "'SUBTOTAL'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "SUBTOTAL"
-                ElseIf "'DUE DATE'DUEDATE'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'DUEDATE'DUEDATE'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "DUEDATE"
-                ElseIf "'PAYMENT TERMS'PYMTRMID'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'PAYMENTTERMS'PYMTRMID'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "PYMTRMID"
                 ElseIf "'REFERENCE'REFRENCE'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "REFRENCE"
-                ElseIf "'COMMENT ID'COMMNTID'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'COMMENTID'COMMNTID'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "COMMNTID"
-                ElseIf "'DISCOUNT AVAILABLE'DISAVAMT'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'DISCOUNTAVAILABLE'DISAVAMT'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "DISAVAMT"
-                ElseIf "'BIN'BIN NUMBER'BINNMBR'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'BIN'BINNUMBER'BINNMBR'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "BINNMBR"
-                ElseIf "'SERIAL'LOT'SERIAL LOT'SERLTNUM'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'SERIAL'LOT'SERIALLOT'SERLTNUM'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "SERLTNUM"
-                ElseIf "'NON INVENTORY'NONINVEN'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'NONINVENTORY'NONINVEN'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "NONINVEN"
-                ElseIf "'PROJECT'PROJECT ID'PROJECTID'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'PROJECT'PROJECTID'PROJECTID'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "PROJECTID"
-                ElseIf "'COST CATEGORY'COSTCATID'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'COSTCATEGORY'COSTCATID'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "COSTCATID"
-                ElseIf "'BUDGET'BUDGET ID'BUDGETID'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'BUDGET'BUDGETID'BUDGETID'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "BUDGETID"
-                ElseIf "'ACTIVITY'ACTIVITY ID'ACTIVITYID'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'ACTIVITY'ACTIVITYID'ACTIVITYID'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "ACTIVITYID"
-                ElseIf "'CONTRACT'CONTRACT ID'CONTRACTID'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'CONTRACT'CONTRACTID'CONTRACTID'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "CONTRACTID"
-                ElseIf "'CHECKBOOK'CHECKBOOK ID'CHEKBKID'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'CHECKBOOK'CHECKBOOKID'CHEKBKID'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "CHEKBKID"
-                ElseIf "'SHIP TO'SHIP TO ADDRESS'PRSTADCD'".Contains(sHead) And sHead.Length > 0 Then
+                ElseIf "'SHIPTO'SHIPTOADDRESS'PRSTADCD'".Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "PRSTADCD"
                 ElseIf ("'USERDEF01'" & sLabel1.Replace("'", "").ToUpper() & "'").Contains(sHead) And sHead.Length > 0 Then
                     dt.Columns(j).ColumnName = "USERDEF01"

@@ -342,15 +342,15 @@ Namespace A
               dtPaste.Columns(i).ColumnName = "UOFM"
             End If
           Next i
+          If dtPaste.Columns.IndexOf("CLASSID") = -1 Or dtPaste.Columns.IndexOf("DESCRIPTN") = -1 Then
+            CO_advMessage("Required Columns", "Required Columns", 10, 6, "", Nothing, "")
+            Exit Sub
+          End If
           ' Known columns missing from the paste are added empty, so each insert always lists all
           ' 56 columns. Added cells are DBNull, which ToString turns into "".
           For i = 0 To Items.Length - 1
             If dtPaste.Columns.IndexOf(Items(i)) = -1 Then dtPaste.Columns.Add(Items(i))
           Next i
-          If dtPaste.Columns.IndexOf("CLASSID") = -1 Or dtPaste.Columns.IndexOf("DESCRIPTN") = -1 Then
-            CO_advMessage("Required Columns", "Required Columns", 10, 6, "", Nothing, "")
-            Exit Sub
-          End If
           ' With XACT_ABORT ON, an error in any insert aborts the batch and rolls back the whole
           ' transaction. Either every pasted row is added or none is.
           sSql = "SET XACT_ABORT ON "

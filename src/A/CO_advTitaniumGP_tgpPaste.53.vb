@@ -24,7 +24,7 @@ Namespace A
 
       NoHeader = False
       CO_advTitaniumGP_TitaniumGP.CO_TemplateExtended = True
-      If CO_advTitaniumGP_TitaniumGP.CO_EnabledCopyPaste = True And CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = True Then
+      If CO_advTitaniumGP_TitaniumGP.CO_EnabledCopyPaste = False Or CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = False Then
         Dim lLicense As Boolean = CO_advTitaniumGP_TitaniumGP.CO_advMessage("Copy and Paste License", "Contacte con su proveedor de TitaniumGP para obtener su clave.", 0, 0, CStr(0), Color.Red)
         GoTo EndOfSub
       End If

@@ -169,65 +169,65 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         vTypeCol(42) = 30
                         For vCol = 0 To vDataTable.Columns.Count - 1
                             vHeader = CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(vDataTable.Rows(0)(vCol).ToString)
-                            If "SlspersnID".Contains(vHeader) And vHeader.Length > 0 Then
+                            If "SLSPERSNID".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("SlspersnID")
-                            ElseIf "SprCompany".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "SPRCOMPANY".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("SprCompany")
-                            ElseIf "SlsPrson".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "SLSPRSON".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("SlsPrson")
-                            ElseIf "1Uno,CO_01".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "1UNO,CO_01".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_1Uno")
-                            ElseIf "2Dos,CO_02".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "2DOS,CO_02".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_2Dos")
-                            ElseIf "3Tres,CO_03".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "3TRES,CO_03".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_3Tres")
-                            ElseIf "4Cuatro,CO_04".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "4CUATRO,CO_04".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_4Cuatro")
-                            ElseIf "5Cinco,CO_05".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "5CINCO,CO_05".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_5Cinco")
-                            ElseIf "6Seis,CO_06".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "6SEIS,CO_06".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_6Seis")
-                            ElseIf "7Siete,CO_07".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "7SIETE,CO_07".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_7Siete")
-                            ElseIf "8Ocho,CO_08".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "8OCHO,CO_08".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_8Ocho")
-                            ElseIf "9Nueve,CO_09".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "9NUEVE,CO_09".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_9Nueve")
-                            ElseIf "10Diez,CO_10".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "10DIEZ,CO_10".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_10Diez")
-                            ElseIf "11Once,CO_11".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "11ONCE,CO_11".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_11Once")
-                            ElseIf "12Doce,CO_12".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "12DOCE,CO_12".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_12Doce")
-                            ElseIf "13Trece,CO_13".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "13TRECE,CO_13".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_13Trece")
-                            ElseIf "14Catorce,CO_14".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "14CATORCE,CO_14".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_14Catorce")
-                            ElseIf "15Quince,CO_15".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "15QUINCE,CO_15".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_15Quince")
-                            ElseIf "16Dieciseis,CO_16".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "16DIECISEIS,CO_16".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_CHREASIGN")
-                            ElseIf "17Diecisiete,CO_17".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "17DIECISIETE,CO_17".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_17Diecisiete")
-                            ElseIf "18Dieciocho,CO_18".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "18DIECIOCHO,CO_18".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_18Dieciocho")
-                            ElseIf "19Diecinueve,CO_19".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "19DIECINUEVE,CO_19".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_19Diecinueve")
-                            ElseIf "20Veinte,CO_20".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "20VEINTE,CO_20".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_20Veinte")
                             ElseIf "REGION".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("REGION")
                             ElseIf "CMMSNDSC".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CMMSNDSC")
-                            ElseIf "SbCode".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "SBCODE".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("SbCode")
-                            ElseIf "SbPrsCod".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "SBPRSCOD".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("SbPrsCod")
-                            ElseIf "SlsPrson,SprsnBnm".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "SLSPRSON,SPRSNBNM".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("SprsnBnm")
-                            ElseIf "Splsmns#".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "SPLSMNS#".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("Splsmns#")
-                            ElseIf "Space".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "SPACE".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("Space")
                             ElseIf "CMMSNAMT".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CMMSNAMT")
@@ -239,17 +239,17 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                                 vDataTable.Columns(vCol).ColumnName = ("CSMSNLRN")
                             ElseIf "LSTSRVCD".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("LSTSRVCD")
-                            ElseIf "CO_SrgeBSprsn".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "CO_SRGEBSPRSN".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_SrgeBSprsn")
-                            ElseIf "CO_SurgeMMSSI".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "CO_SURGEMMSSI".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_SurgeMMSSI")
-                            ElseIf "Field39".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "FIELD39".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_Field39")
-                            ElseIf "Field40".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "FIELD40".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_Field40")
-                            ElseIf "Field41".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "FIELD41".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_Field41")
-                            ElseIf "Field42".Contains(vHeader) And vHeader.Length > 0 Then
+                            ElseIf "FIELD42".Contains(vHeader) And vHeader.Length > 0 Then
                                 vDataTable.Columns(vCol).ColumnName = ("CO_BC_Field42")
                             End If
                         Next
@@ -263,7 +263,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             vSql += "DECLARE @OUTVALUE1 AS VARCHAR(21)" & vbCrLf
                             vSql += "EXEC CO_spSalesPersonInsert" & vbCrLf
                             For vRow = 1 To vDataTable.Rows.Count - 1
-                                vSql += "EXEC CO_spSalesPersonUpdate" & vbCrLf
+                                vSql += "EXEC CO_spSalesPersonUpdate" & vbCrLf & "-- "
                                 For vCol = 0 To vColumns.Length - 1
                                     vSql += vColumns(vCol).ToString.Trim & ", "
                                 Next

@@ -21,9 +21,8 @@ Namespace A
         Public Shared Function CO_UnmatchedColumns(ByVal dtTable As DataTable, _
                                                    ByVal strColumnsList() As String) As String
             Dim strTrimmedUC As String = ""
-            ' The last four columns are never checked. Row 0 must exist, because its values label
-            ' the columns.
-            For intCounter As Integer = 0 To dtTable.Columns.Count - 5 Step 1
+            ' Row 0 must exist, because its values label the columns.
+            For intCounter As Integer = 0 To dtTable.Columns.Count - 1 Step 1
                 ' Array.Find returns Nothing when there is no match, which equals "" here. Option
                 ' Compare Text makes the name match case-insensitive. Columns with a blank
                 ' first-row value are skipped.
