@@ -7,11 +7,11 @@ Imports System.Windows.Forms
 ''' puts the window's column table on the clipboard.
 ''' </summary>
 Public Class APasteTests
-    Implements IClassFixture(Of SqlServerFixture)
+    Implements IClassFixture(Of SqlServerFixture), IClassFixture(Of AFormsDatabaseFixture)
 
     Private ReadOnly _db As SqlServerFixture
 
-    Public Sub New(ByVal db As SqlServerFixture)
+    Public Sub New(ByVal db As SqlServerFixture, ByVal addInDb As AFormsDatabaseFixture)
         _db = db
     End Sub
 
@@ -68,11 +68,13 @@ Public Class APasteTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Headers as a person writes them ("Item Number", "Unit Cost") name the receipt line's columns; a header the paste
+    ''' does not know, even in the last column, is reported before the lines are added.
+    ''' </summary>
     <Fact>
     Public Sub ReceivingsPasteAddsTheRowsToTheWindowsReceiptAndShowsItAgain()
-        Dim company As String = Microsoft.Dexterity.Bridge.HostSettings.Value("IntercompanyId")
         Dim window = A.CO_advTitaniumGP_TitaniumGP.CO_tnReceivingsWindow
-        Dim messages As New List(Of String)
         ' as the host does, saving clears the window
         Dim save As EventHandler = Sub()
                                        window.PopType.Clear()
@@ -80,62 +82,100 @@ Public Class APasteTests
                                    End Sub
         AddHandler window.SaveButton.ClickAfterOriginal, save
         Try
-            AFormsTests.OnWindowThread(Sub()
-                               A.CO_advTitaniumGP_TitaniumGP.CO_sConn = _db.Open(company)
-                               A.CO_advTitaniumGP_TitaniumGP.CO_sCon1 = _db.Open(company)
-                               A.CO_advTitaniumGP_TitaniumGP.CO_sCon2 = _db.Open(company)
-                               A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = False
-                               A.CO_advTitaniumGP_TitaniumGP.CO_tgpPasteBuffer = ""
-                               A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = True
-                               window.PopType.Value = 1
-                               window.PopReceiptNumber.Value = "RCT1001"
-                               window.VendorId.Value = "ACETRAVE0001"
-                               Clipboard.SetText("Item" & vbTab & "Quantity" & vbTab & "Unit Cost" & vbCrLf &
-                                                 "100XLG" & vbTab & "2" & vbTab & "12.50" & vbCrLf &
-                                                 "128 SDRAM" & vbTab & "5" & vbTab & "40" & vbCrLf)
-                               Dim answer As New Timer With {.Interval = 100}
-                               AddHandler answer.Tick, Sub()
-                                                           Dim shown = A.CO_advTitaniumGP_TitaniumGP.CO_advMessageFrm
-                                                           If shown IsNot Nothing AndAlso shown.Visible Then
-                                                               messages.Add(shown.CO_Header & " | " & shown.CO_Message)
-                                                               shown.Close()
-                                                           End If
-                                                       End Sub
-                               answer.Start()
-                               Try
-                                   A.CO_advTitaniumGP_tgpPaste.CO_ReceivingsEntryPaste(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmReceivings, EventArgs.Empty)
-                               Finally
-                                   answer.Stop()
-                                   A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = False
-                               End Try
-                           End Sub)
+            window.PopType.Value = 1
+            window.PopReceiptNumber.Value = "RCT1001"
+            window.VendorId.Value = "ACETRAVE0001"
+            AFormsTests.OnWindowThread(Sub() Clipboard.SetText("Item Number" & vbTab & "Quantity" & vbTab & "Unit Cost" & vbTab & "Colour" & vbCrLf &
+                                                               "100XLG" & vbTab & "2" & vbTab & "12.50" & vbTab & "Green" & vbCrLf &
+                                                               "128 SDRAM" & vbTab & "5" & vbTab & "40" & vbTab & "" & vbCrLf))
+            Dim messages = AMenuItems.Run(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmReceivings, "Paste")
 
-            Assert.True(messages.Count = 0, String.Join(" ~ ", messages))
+            Assert.Equal(1, messages.Count)
+            Assert.StartsWith("These columns are not imported into Receivings Transaction Entry | Columns Column 4 COLOUR", messages(0))
             Assert.Equal(1S, window.PopType.Value)
             Assert.Equal("RCT1001", window.PopReceiptNumber.Value)
-            Using c = _db.Open(company), cmd As New SqlCommand("SELECT ITEMNMBR, UNITCOST FROM POP10310 WHERE POPRCTNM = @Receipt ORDER BY RCPTLNNM", c)
+            Using c = AMenuItems.Open(), cmd As New SqlCommand("SELECT ITEMNMBR, UNITCOST FROM POP10310 WHERE POPRCTNM = @Receipt ORDER BY RCPTLNNM", c)
                 cmd.Parameters.AddWithValue("@Receipt", "RCT1001")
-                Dim rows As New List(Of String)
-                Using r = cmd.ExecuteReader()
-                    While r.Read()
-                        rows.Add(r(0).ToString() & "/" & CDec(r(1)).ToString("0.##", Globalization.CultureInfo.InvariantCulture))
-                    End While
-                End Using
-                Assert.Equal({"100XLG/12.5", "128 SDRAM/40"}, rows)
+                Assert.Equal({"100XLG/12.5", "128 SDRAM/40"}, Rows(cmd))
             End Using
         Finally
             RemoveHandler window.SaveButton.ClickAfterOriginal, save
             window.PopType.Clear()
             window.PopReceiptNumber.Clear()
             window.VendorId.Clear()
-            For Each c As SqlConnection In {A.CO_advTitaniumGP_TitaniumGP.CO_sConn, A.CO_advTitaniumGP_TitaniumGP.CO_sCon1, A.CO_advTitaniumGP_TitaniumGP.CO_sCon2}
-                If c IsNot Nothing Then c.Close()
-            Next
-            A.CO_advTitaniumGP_TitaniumGP.CO_sConn = New SqlConnection
-            A.CO_advTitaniumGP_TitaniumGP.CO_sCon1 = New SqlConnection
-            A.CO_advTitaniumGP_TitaniumGP.CO_sCon2 = New SqlConnection
         End Try
     End Sub
+
+    ''' <summary>A paste without the item class ID column is refused before any class is written.</summary>
+    <Fact>
+    Public Sub ItemClassPasteWithoutTheClassIdColumnIsRefusedAndWritesNothing()
+        AFormsTests.OnWindowThread(Sub() Clipboard.SetText("DESCRIPTN" & vbTab & "U of M" & vbCrLf & "Metals" & vbTab & "Each" & vbCrLf & "Boxes" & vbTab & "Box" & vbCrLf))
+
+        Dim messages = AMenuItems.Run(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmItemClass, "Paste")
+
+        Assert.Equal({"Required Columns | Required Columns"}, messages)
+        Using c = AMenuItems.Open(), cmd As New SqlCommand("SELECT COUNT(*) FROM tglItemClass", c)
+            Assert.Equal(0, CInt(cmd.ExecuteScalar()))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SalespersonPasteWritesASalespersonForEachCopiedRow()
+        AFormsTests.OnWindowThread(Sub() Clipboard.SetText("SlspersnID" & vbTab & "SprCompany" & vbTab & "SlsPrson" & vbCrLf &
+                                                           "SP01" & vbTab & "North Co" & vbTab & "Ann" & vbCrLf &
+                                                           "SP02" & vbTab & "South Co" & vbTab & "Bob" & vbCrLf))
+
+        Dim messages = AMenuItems.Run(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmSalesPerson, "Paste")
+
+        Assert.Equal(1, messages.Count)
+        Assert.StartsWith("Saved Successful | ", messages(0))
+        Using c = AMenuItems.Open(), cmd As New SqlCommand("SELECT SLPRSNID, SPRCOMPANY FROM RM00301 ORDER BY SLPRSNID", c)
+            Assert.Equal({"SP01/North Co", "SP02/South Co"}, Rows(cmd))
+        End Using
+    End Sub
+
+    ''' <summary>Two copied lines become lines of the journal entry open in the window.</summary>
+    <Fact>
+    Public Sub JournalEntryPasteWritesTheCopiedLinesToTheWindowsEntry()
+        Dim window = A.CO_advTitaniumGP_TitaniumGP.CO_tnJEWindow
+        Try
+            window.Reference.Value = "Rent"
+            window.SourceDocument.Value = "GJ"
+            window.JournalEntry.Value = 5
+            ' the company's account format, as the host holds it
+            If Microsoft.Dexterity.Applications.Dynamics.Globals.AccountSegmentSeperator.Value = "" Then Microsoft.Dexterity.Applications.Dynamics.Globals.AccountSegmentSeperator.Value = "-"
+            AFormsTests.OnWindowThread(Sub() Clipboard.SetText("Account Number" & vbTab & "Debit" & vbTab & "Credit" & vbTab & "Description" & vbCrLf &
+                                                               "000-1100-00" & vbTab & "100" & vbTab & "0" & vbTab & "Rent" & vbCrLf &
+                                                               "000-1100-00" & vbTab & "0" & vbTab & "100" & vbTab & "Cash" & vbCrLf))
+            Dim messages = AMenuItems.Run(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmJE, "Paste")
+
+            ' the result of the import is shown when the server hands it back
+            Assert.True(messages.All(Function(m) m.StartsWith("Copy and Paste Tool - Journal Entry | 2 journal entry line(s) pasted")), String.Join(" ~ ", messages))
+            Assert.Equal(5, window.JournalEntry.Value)
+            Using c = AMenuItems.Open(), cmd As New SqlCommand("SELECT DSCRIPTN, DEBITAMT FROM GL10001 WHERE JRNENTRY = 5 ORDER BY SQNCLINE", c)
+                Assert.Equal({"Rent/100", "Cash/0"}, Rows(cmd))
+            End Using
+        Finally
+            window.Reference.Clear()
+            window.SourceDocument.Clear()
+            window.JournalEntry.Clear()
+        End Try
+    End Sub
+
+    ''' <summary>The rows a query gives, each as its values joined with "/" (numbers without trailing zeros).</summary>
+    Private Shared Function Rows(ByVal cmd As SqlCommand) As List(Of String)
+        Dim list As New List(Of String)
+        Using r = cmd.ExecuteReader()
+            While r.Read()
+                Dim values As New List(Of String)
+                For i As Integer = 0 To r.FieldCount - 1
+                    values.Add(If(TypeOf r(i) Is Decimal, CDec(r(i)).ToString("0.##", Globalization.CultureInfo.InvariantCulture), r(i).ToString()))
+                Next
+                list.Add(String.Join("/", values))
+            End While
+        End Using
+        Return list
+    End Function
 
     <Fact>
     Public Sub JournalEntryPasteWithAnEmptyClipboardOffersTheTemplateAndPutsItOnTheClipboard()
@@ -170,12 +210,12 @@ Public Class APasteTests
         For Each name As String In {"ITEMNMBR", "Column2", "QUANTITY", "Column4", "Column5", "Column6", "Column7"}
             pasted.Columns.Add(name)
         Next
-        pasted.Rows.Add("Item Number", "Colour", "Qty", "", "", "", "")
+        pasted.Rows.Add("Item Number", "Colour", "Qty", "", "", "", "Size")
 
         Dim report As String = A.CO_advTitaniumGP_tgpPaste.CO_UnmatchedColumns(pasted, {"ITEMNMBR", "QUANTITY"})
 
-        Assert.Equal("Columns Column 2 COLOUR,  not imported", report)
-        Assert.Equal("", A.CO_advTitaniumGP_tgpPaste.CO_UnmatchedColumns(pasted, {"ITEMNMBR", "Column2", "QUANTITY"}))
+        Assert.Equal("Columns Column 2 COLOUR, Column 7 SIZE,  not imported", report)
+        Assert.Equal("", A.CO_advTitaniumGP_tgpPaste.CO_UnmatchedColumns(pasted, {"ITEMNMBR", "Column2", "QUANTITY", "Column7"}))
     End Sub
 
     <Fact>

@@ -120,7 +120,7 @@ Partial Public Class CO_advTitaniumGP_frmGrid
         Dim sSQL As String
         Try
 
-            sSQL = "select PRCHSTRK 'Entry" & sCondition & IIf(CO_CurrencyCode = CO_TxtInt, ",ACTUALCOST + CRDTAMNT * -1 'Amount (Hours)" & vbCrLf, _
+            sSQL = "select PRCHSTRK 'Entry'" & IIf(CO_CurrencyCode = CO_TxtInt, ",ACTUALCOST + CRDTAMNT * -1 'Amount (Hours)" & vbCrLf, _
                             "," & CO_MoneyDBRI & " + " & CO_MoneyCRERI & " 'Amount'" & vbCrLf) & _
                             ", ORIGTYPE 'Type'" & vbCrLf & _
                             IIf(CO_CurrencyCode = CO_TxtInt, "", "") & _
@@ -137,10 +137,12 @@ Partial Public Class CO_advTitaniumGP_frmGrid
                             ", SERLTNUM 'Serial'" & vbCrLf & _
                             ", LOTNUMBR 'Lot'" & vbCrLf & _
                             "" & CO_DateInventroyRI & " 'Expires'" & vbCrLf & _
-                            sCondition
+                            "FROM POP10310 WHERE POPRCTNM = @Key"
 
+            ' The data comes first: Mono's grid makes its columns when it is bound, not when the
+            ' binding source it holds gets its data.
+            CO_ReceivingBind.DataSource = CO_GetData(sSQL, sCondition)
             CO_dGrid.DataSource = CO_ReceivingBind
-            CO_ReceivingBind.DataSource = CO_GetData(sSQL)
 
             CO_dGrid.Columns(CO_Dim_Rec_Grid_Total).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
             CO_dGrid.Columns(CO_Batch_Number_Col_Temp).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight

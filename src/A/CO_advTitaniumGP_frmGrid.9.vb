@@ -80,7 +80,7 @@ Partial Public Class CO_advTitaniumGP_frmGrid
 
 #Region "Subs"
 #Region "Grid"
-  Private Function CO_GetData(ByVal sql As String) As DataTable
+  Private Function CO_GetData(ByVal sql As String, Optional ByVal key As String = Nothing) As DataTable
     Dim CO_Command As New SqlCommand()
     Dim CO_dataAdapter As New SqlDataAdapter()
     Dim CO_table As New DataTable()
@@ -90,6 +90,7 @@ Partial Public Class CO_advTitaniumGP_frmGrid
       CO_Command.CommandType = CommandType.Text
       CO_Command.CommandText = sql
       CO_Command.Connection = CO_sConn
+      If key IsNot Nothing Then CO_Command.Parameters.AddWithValue("@Key", key)
       CO_dataAdapter.SelectCommand = CO_Command
       CO_table.Locale = System.Globalization.CultureInfo.InvariantCulture
       CO_dataAdapter.Fill(CO_table)

@@ -303,7 +303,7 @@ Public Class CO_advTitaniumGP_frmNextID
                 CO_sSQL = CO_sSQL & " SET FieldValue = @FieldValue" & ControlChars.CrLf
                 CO_sSQL = CO_sSQL & " WHERE Entity = @Entity AND NextIDField = @NextIDField" & ControlChars.CrLf
                 CO_SqlCommand.CommandText = CO_sSQL
-                CO_SqlCommand.Parameters.AddWithValue("@Entity", "CO_" & CO_Entity)
+                CO_SqlCommand.Parameters.AddWithValue("@Entity", CO_Entity)
 
                 Dim CO_Param2 As SqlParameter = CO_SqlCommand.Parameters.AddWithValue("@NextIDField", CO_Fields(CO_i))
                 Select Case CO_Fields(CO_i)

@@ -130,10 +130,18 @@ Public Class CO_advTitaniumGP_tgpCopy
 
         Try
             wholder2 = CO_GetWindowHandle(gridType)
-            repositionflag = CO_GetWindowRect(wholder2, CO_r)
-            ' The target window is raised before the capture so that the copied pixels are its own
-            ' and not those of an overlapping window.
-            sucessfully = CO_BringWindowToTop(wholder2)
+            Try
+                repositionflag = CO_GetWindowRect(wholder2, CO_r)
+                ' The target window is raised before the capture so that the copied pixels are its
+                ' own and not those of an overlapping window.
+                sucessfully = CO_BringWindowToTop(wholder2)
+            Catch ex As Exception When TypeOf ex Is DllNotFoundException OrElse TypeOf ex Is EntryPointNotFoundException
+                ' Where the platform has no user32 the host window's place is not known: the grid
+                ' opens over the screen's working area instead.
+                Dim area As Rectangle = Screen.PrimaryScreen.WorkingArea
+                CO_r = New CO_advTitaniumGP_TitaniumGP.CO_RECT(area.Left, area.Top, area.Right, area.Bottom)
+                repositionflag = True
+            End Try
             ' When the rectangle cannot be read, nothing is captured or shown, and no message
             ' appears.
             If repositionflag = True Then

@@ -48,7 +48,7 @@ Public Class CO_advTitaniumGP_tgpNextID
                 CO_advTitaniumGP_TitaniumGP.CO_fNextCustID = Nothing
                 CO_advTitaniumGP_TitaniumGP.CO_fNextCustID = New CO_advTitaniumGP_frmNextID
             End If
-            CO_advTitaniumGP_TitaniumGP.CO_fNextCustID.CO_Entity = "Customer"
+            CO_advTitaniumGP_TitaniumGP.CO_fNextCustID.CO_Entity = "CUSTOMER"
             ' The current customer number is passed on only while Customer Maintenance is open;
             ' Trim removes the spaces around the field value.
             If Dynamics.Forms.RmCustomerMaintenance.RmCustomerMaintenance.IsOpen Then
@@ -96,7 +96,7 @@ Public Class CO_advTitaniumGP_tgpNextID
             If CO_advTitaniumGP_TitaniumGP.CO_fNextEmplID.IsDisposed Then
                 CO_advTitaniumGP_TitaniumGP.CO_fNextEmplID = New CO_advTitaniumGP_frmNextID
             End If
-            CO_advTitaniumGP_TitaniumGP.CO_fNextEmplID.CO_Entity = "Employee"
+            CO_advTitaniumGP_TitaniumGP.CO_fNextEmplID.CO_Entity = "EMPLOYEE"
             ' The employee ID is passed on only while Employee Maintenance is open, trimmed of
             ' surrounding spaces.
             If Dynamics.Forms.UprEmployeeMnt.UprEmployeeMnt.IsOpen Then
@@ -142,7 +142,7 @@ Public Class CO_advTitaniumGP_tgpNextID
             If CO_advTitaniumGP_TitaniumGP.CO_fNextVendID.IsDisposed Then
                 CO_advTitaniumGP_TitaniumGP.CO_fNextVendID = New CO_advTitaniumGP_frmNextID
             End If
-            CO_advTitaniumGP_TitaniumGP.CO_fNextVendID.CO_Entity = "Vendor"
+            CO_advTitaniumGP_TitaniumGP.CO_fNextVendID.CO_Entity = "VENDOR"
             ' Cleared on every call, so a reused window does not keep a vendor ID from an earlier
             ' call when Vendor Maintenance is closed.
             CO_advTitaniumGP_TitaniumGP.CO_fNextVendID.CO_ProcessName = ""
@@ -189,7 +189,7 @@ Public Class CO_advTitaniumGP_tgpNextID
             If CO_advTitaniumGP_TitaniumGP.CO_fNextProspectID.IsDisposed Then
                 CO_advTitaniumGP_TitaniumGP.CO_fNextProspectID = New CO_advTitaniumGP_frmNextID
             End If
-            CO_advTitaniumGP_TitaniumGP.CO_fNextProspectID.CO_Entity = "Sales Prospect"
+            CO_advTitaniumGP_TitaniumGP.CO_fNextProspectID.CO_Entity = "PROSPECT"
             ' The prospect ID is passed on only while Prospect Maintenance is open, trimmed of
             ' surrounding spaces.
             If Dynamics.Forms.SopProspectMaintenance.SopProspectMaintenance.IsOpen Then
@@ -235,7 +235,7 @@ Public Class CO_advTitaniumGP_tgpNextID
             If CO_advTitaniumGP_TitaniumGP.CO_fNextItemID.IsDisposed Then
                 CO_advTitaniumGP_TitaniumGP.CO_fNextItemID = New CO_advTitaniumGP_frmNextID
             End If
-            CO_advTitaniumGP_TitaniumGP.CO_fNextItemID.CO_Entity = "Item"
+            CO_advTitaniumGP_TitaniumGP.CO_fNextItemID.CO_Entity = "ITEM"
             ' The item number is passed on only while Item Maintenance is open, trimmed of
             ' surrounding spaces.
             If Dynamics.Forms.IvItemMaintenance.IvItemMaintenance.IsOpen Then

@@ -65,7 +65,13 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_rForPastePosition.CO_right = 0
                     CO_advTitaniumGP_TitaniumGP.CO_rForPastePosition.CO_bottom = 0
                     Dim CO_pForm As IntPtr = CO_advTitaniumGP_TitaniumGP.CO_GetWindowHandle(CO_advTitaniumGP_TitaniumGP.CO_sWNTransactionEntry)
-                    Dim CO_retGetWindowPos As Boolean = CO_advTitaniumGP_TitaniumGP.CO_GetWindowRect(CO_pForm, CO_advTitaniumGP_TitaniumGP.CO_rForPastePosition)
+                    Dim CO_retGetWindowPos As Boolean
+                    Try
+                        CO_retGetWindowPos = CO_advTitaniumGP_TitaniumGP.CO_GetWindowRect(CO_pForm, CO_advTitaniumGP_TitaniumGP.CO_rForPastePosition)
+                    Catch ex As DllNotFoundException
+                        ' Where the platform has no user32 the window's place is not known.
+                    Catch ex As EntryPointNotFoundException
+                    End Try
 
                     '********** Start - Deciding Batch Source and Journal Entry Number...
                     Dim CO_BatchSourceID As String = CO_advTitaniumGP_TitaniumGP.CO_tnJEWindow.BatchNumber.Value.ToString.Trim

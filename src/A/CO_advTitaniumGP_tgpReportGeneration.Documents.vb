@@ -59,7 +59,7 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
                     cmd.Parameters.Add(p)
                 Next
 
-                cmd.CommandText = "SELECT * FROM " & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "tgpReportNames WHERE Company = @Company"
+                cmd.CommandText = "SELECT * FROM " & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & ".dbo.tgpReportNames WHERE Company = @Company"
                 cmd.Parameters.AddWithValue("@Company", Dynamics.Globals.CompanyId.Value)
                 Using dr As SqlDataReader = cmd.ExecuteReader
                     If dr.Read() Then
@@ -116,7 +116,11 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
             CO_ReleaseObject(xlBk)
             CO_ReleaseObject(xlApp)
         End Try
-        Diagnostics.Process.Start(sf.FileName)
+        Try
+            Diagnostics.Process.Start(sf.FileName)
+        Catch ex As System.ComponentModel.Win32Exception
+            ' No program here opens the saved file; the file stays saved.
+        End Try
     End Sub
 
 End Class

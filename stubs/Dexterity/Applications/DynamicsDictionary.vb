@@ -1506,7 +1506,7 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
             Public ReadOnly Property BatchNumber As New FieldReadWrite(Of String)(Me, "BatchNumber")
             Public ReadOnly Property CurrencyViewButton As New ButtonField(Me, "CurrencyViewButton")
             Public ReadOnly Property JournalEntry As New FieldReadWrite(Of Integer)(Me, "JournalEntry")
-            Public ReadOnly Property LocalIntercompany As New FieldReadWrite(Of String)(Me, "LocalIntercompany")
+            Public ReadOnly Property LocalIntercompany As New FieldReadWrite(Of Boolean)(Me, "LocalIntercompany")
             Public ReadOnly Property Reference As New FieldReadWrite(Of String)(Me, "Reference")
             Public ReadOnly Property SaveButton As New ButtonField(Me, "SaveButton")
             Public ReadOnly Property SourceDocument As New FieldReadWrite(Of String)(Me, "SourceDocument")

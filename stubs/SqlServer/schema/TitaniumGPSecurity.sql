@@ -67,3 +67,15 @@ CREATE TABLE tgp_FormTabs (                 -- extension window tabs of each hos
   Error varchar(255) COLLATE NOCASE,
   PopulateFields varchar(30) COLLATE NOCASE
 );
+
+-- Save to Excel (A's tgpReportGeneration): the company lines at the top of each saved document, one row a company.
+CREATE TABLE tgpReportNames (
+  Company smallint,
+  ID varchar(30) COLLATE NOCASE,
+  Name varchar(64) COLLATE NOCASE,
+  Description varchar(100) COLLATE NOCASE,
+  InitDate datetime,
+  IntID varchar(5) COLLATE NOCASE,
+  Notes varchar(255) COLLATE NOCASE
+);
+INSERT INTO tgpReportNames VALUES (1, 'TWO', 'Test Company', '', NULL, 'TWO', '');

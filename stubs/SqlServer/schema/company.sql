@@ -385,3 +385,188 @@ CREATE TABLE POP10310 (                     -- receipt lines, as the receipt rep
 -- The receivings paste's import: the staged lines become lines of their receipt; no error comes back.
 INSERT INTO __procedures (name, params, body) VALUES ('CO_tgpReceivingsPasteImport', '@ERRORMSG nvarchar(255) OUTPUT',
   'INSERT INTO POP10310 (POPRCTNM, PONUMBER, ITEMNMBR, ITEMDESC, UOFM, UNITCOST, EXTDCOST, LOCNCODE) SELECT POPRCTNM, PONUMBER, ITEMNMBR, ITEMDESC, UOFM, UNITCOST, EXTDCOST, LOCNCODE FROM CO_tgpReceivingsPaste ORDER BY LINESEQ; SET @ERRORMSG = ''''');
+
+-- Paste, copy, Save to Excel and Next ID (A's tgpPaste, tgpCopy/frmGrid, tgpSaveToExcel, tgpNextID/frmNextID): the host
+-- tables these jobs read and write and the add-in's procedures they call, written from their callers.
+
+CREATE TABLE GL10000 (                      -- journal entries (work): the journal entry paste writes them, Save to Excel reads them
+  JRNENTRY int,
+  RCTRXSQ numeric,
+  BACHNUMB varchar(15) COLLATE NOCASE,
+  REFRENCE varchar(31) COLLATE NOCASE,
+  TRXDATE datetime,
+  SOURCDOC varchar(11) COLLATE NOCASE
+);
+
+CREATE TABLE GL10001 (                      -- journal entry lines (work)
+  JRNENTRY int,
+  SQNCLINE numeric,
+  ACTINDX int,
+  DSCRIPTN varchar(31) COLLATE NOCASE,
+  DEBITAMT numeric,
+  CRDTAMNT numeric
+);
+
+CREATE TABLE GL20000 (                      -- journal entries (posted): the paste asks whether the number is posted
+  JRNENTRY int,
+  RCTRXSQ numeric
+);
+
+CREATE TABLE CO_tgpJEPaste (                -- the journal entry paste's lines (#tgpJE copies this layout): DOCID groups them by entry
+  DOCID varchar(5) COLLATE NOCASE,
+  BACHNUMB varchar(255) COLLATE NOCASE,
+  JRNENTRY numeric,
+  SQNCLINE numeric,
+  SERIES numeric,
+  DEBITAMT numeric,
+  CRDTAMNT numeric,
+  ACTNUMST varchar(255) COLLATE NOCASE,
+  DSCRIPTN varchar(255) COLLATE NOCASE,
+  REFRENCE varchar(255) COLLATE NOCASE,
+  SOURCDOC varchar(255) COLLATE NOCASE,
+  ORCTRNUM varchar(255) COLLATE NOCASE,
+  ORDOCNUM varchar(255) COLLATE NOCASE,
+  XCHGRATE numeric,
+  RTCLCMTD numeric,
+  CURNCYID varchar(255) COLLATE NOCASE,
+  RATETPID varchar(255) COLLATE NOCASE,
+  ORTRXTYP numeric,
+  ORMSTRID varchar(255) COLLATE NOCASE,
+  EXCHDATE datetime,
+  ORMSTRNM varchar(255) COLLATE NOCASE,
+  DENXRATE numeric,
+  EXGTBLID varchar(255) COLLATE NOCASE,
+  EXPNDATE datetime,
+  DOCDATE datetime,
+  CNTRLNUM varchar(255) COLLATE NOCASE,
+  CUSTVNDR varchar(255) COLLATE NOCASE,
+  STATQTY numeric,
+  STATAMNT numeric,
+  RATE numeric,
+  FACTOR numeric,
+  UNITCOST numeric,
+  PROJAMNT numeric,
+  TOLERANC numeric,
+  DUEDATE datetime,
+  HOLD numeric,
+  USRDEFND1 varchar(255) COLLATE NOCASE,
+  USRDEFND2 varchar(255) COLLATE NOCASE,
+  USRDEFND3 varchar(255) COLLATE NOCASE,
+  USRDEFND4 varchar(255) COLLATE NOCASE,
+  USRDEFND5 varchar(255) COLLATE NOCASE,
+  INTERID varchar(255) COLLATE NOCASE,
+  DOCNUMBR varchar(255) COLLATE NOCASE,
+  USERID varchar(255) COLLATE NOCASE,
+  TRXDATE datetime,
+  RVRSNGDT datetime,
+  TRXTYPE numeric,
+  HISTORY numeric,
+  LEDGERID varchar(255) COLLATE NOCASE,
+  NOTETEXT varchar(255) COLLATE NOCASE
+);
+
+CREATE TABLE CO_tgpAAPaste (                -- its analytical accounting lines (#tgpAA copies this layout, inserted without a column list)
+  DOCID varchar(5) COLLATE NOCASE,
+  AADEBIT numeric,
+  AACREDIT numeric,
+  AALINE numeric,
+  AATRXDIM varchar(31) COLLATE NOCASE,
+  AATRXDIMCODE varchar(31) COLLATE NOCASE,
+  AANOTE varchar(255) COLLATE NOCASE,
+  AAREFERENCE varchar(31) COLLATE NOCASE,
+  AAVALUE numeric,
+  AAOPTION numeric,
+  AADATE varchar(10) COLLATE NOCASE,
+  AAFLAG numeric,
+  AACOUNT numeric
+);
+
+-- The journal entry paste: the staged lines become journal entries, each entry numbered by the window (or, pasted with
+-- a batch column, after the last entry), with one header a number; the result says how many lines were pasted.
+INSERT INTO __procedures (name, params, body) VALUES ('CO_stpjePaste', '@TRXLOCATN nvarchar(4000) OUTPUT',
+  'DECLARE @LAST int
+   SELECT @LAST = COALESCE(MAX(JRNENTRY), 0) FROM GL10000
+   UPDATE #tgpJE SET JRNENTRY = @LAST + CAST(DOCID AS int) WHERE JRNENTRY = 0
+   INSERT INTO GL10000 (JRNENTRY, RCTRXSQ, BACHNUMB, REFRENCE, TRXDATE, SOURCDOC) SELECT JRNENTRY, JRNENTRY, MAX(BACHNUMB), MAX(REFRENCE), MAX(TRXDATE), MAX(SOURCDOC) FROM #tgpJE GROUP BY JRNENTRY
+   INSERT INTO GL10001 (JRNENTRY, SQNCLINE, ACTINDX, DSCRIPTN, DEBITAMT, CRDTAMNT) SELECT j.JRNENTRY, j.SQNCLINE, a.ACTINDX, j.DSCRIPTN, j.DEBITAMT, j.CRDTAMNT FROM #tgpJE j LEFT JOIN GL00105 a ON a.ACTNUMST = j.ACTNUMST
+   SELECT @TRXLOCATN = CAST(COUNT(*) AS varchar(10)) + '' journal entry line(s) pasted'' FROM #tgpJE');
+
+CREATE TABLE RM00301 (                      -- salespersons, as the salesperson paste writes them
+  SLPRSNID varchar(15) COLLATE NOCASE PRIMARY KEY,
+  SPRCOMPANY varchar(30) COLLATE NOCASE,
+  SLSPRSON varchar(30) COLLATE NOCASE
+);
+
+-- The salesperson paste: one update a pasted row, its 43 values in the order of the paste's column list; the row of
+-- the salesperson ID is written again. Its batch starts with the insert and turns the triggers off and on around it:
+-- there is nothing to prepare, and this server has no triggers.
+INSERT INTO __procedures (name, params, body) VALUES ('CO_spSalesPersonInsert', '', 'RETURN 0');
+INSERT INTO __procedures (name, params, body) VALUES ('CO_spDiableTriggers', '@Flag int', 'RETURN 0');
+INSERT INTO __procedures (name, params, body) VALUES ('CO_spSalesPersonUpdate',
+  '@SlspersnID varchar(30), @SprCompany varchar(30), @SlsPrson varchar(30), @CO_BC_1Uno varchar(30), @CO_BC_2Dos varchar(30), @CO_BC_3Tres varchar(30), @CO_BC_4Cuatro varchar(30), @CO_BC_5Cinco varchar(30), @CO_BC_6Seis varchar(30), @CO_BC_7Siete varchar(30), @CO_BC_8Ocho varchar(30), @CO_BC_9Nueve varchar(30), @CO_BC_10Diez varchar(30), @CO_BC_11Once varchar(30), @CO_BC_12Doce varchar(30), @CO_BC_13Trece varchar(30), @CO_BC_14Catorce varchar(30), @CO_BC_15Quince varchar(30), @CO_BC_CHREASIGN varchar(30), @CO_BC_17Diecisiete varchar(30), @CO_BC_18Dieciocho varchar(30), @CO_BC_19Diecinueve varchar(30), @CO_BC_20Veinte varchar(30), @REGION varchar(30), @CMMSNDSC varchar(30), @SbCode varchar(30), @SbPrsCod varchar(30), @SprsnBnm varchar(30), @Splsmns varchar(30), @Space varchar(30), @CMMSNAMT varchar(30), @CPRCNTLR varchar(30), @CPRCNTRR varchar(30), @CSLSOMRC varchar(30), @CSLSRIFT varchar(30), @CSMSNLRN varchar(30), @LSTSRVCD varchar(30), @CO_BC_SrgeBSprsn varchar(30), @CO_BC_SurgeMMSSI varchar(30), @CO_BC_Field39 varchar(30), @CO_BC_Field40 varchar(30), @CO_BC_Field41 varchar(30), @CO_BC_Field42 varchar(30)',
+  'DELETE FROM RM00301 WHERE SLPRSNID = @SlspersnID
+   INSERT INTO RM00301 (SLPRSNID, SPRCOMPANY, SLSPRSON) VALUES (@SlspersnID, @SprCompany, @SlsPrson)');
+
+CREATE TABLE POP10300 (                     -- receipts (work): Save to Excel reads a receipt's header
+  POPRCTNM varchar(17) COLLATE NOCASE,
+  VNDDOCNM varchar(21) COLLATE NOCASE,
+  receiptdate datetime,
+  VENDORID varchar(15) COLLATE NOCASE,
+  VENDNAME varchar(65) COLLATE NOCASE
+);
+
+-- The receipt lines' columns that Copy on Receivings Transaction Entry shows in its grid.
+ALTER TABLE POP10310 ADD COLUMN PRCHSTRK varchar(21) COLLATE NOCASE;
+ALTER TABLE POP10310 ADD COLUMN ACTUALCOST numeric DEFAULT 0;
+ALTER TABLE POP10310 ADD COLUMN CRDTAMNT numeric DEFAULT 0;
+ALTER TABLE POP10310 ADD COLUMN ORIGTYPE smallint;
+ALTER TABLE POP10310 ADD COLUMN DSCRIPTN varchar(31) COLLATE NOCASE;
+ALTER TABLE POP10310 ADD COLUMN DOCDATE datetime;
+ALTER TABLE POP10310 ADD COLUMN SOURCDOC varchar(11) COLLATE NOCASE;
+ALTER TABLE POP10310 ADD COLUMN DOCTNMBR varchar(21) COLLATE NOCASE;
+ALTER TABLE POP10310 ADD COLUMN RELTRXNO varchar(21) COLLATE NOCASE;
+ALTER TABLE POP10310 ADD COLUMN RELDOCNO varchar(21) COLLATE NOCASE;
+ALTER TABLE POP10310 ADD COLUMN PSTGDATE datetime;
+ALTER TABLE POP10310 ADD COLUMN BACHNUMB varchar(15) COLLATE NOCASE;
+ALTER TABLE POP10310 ADD COLUMN RCRDTYPE smallint;
+ALTER TABLE POP10310 ADD COLUMN SERLTNUM varchar(21) COLLATE NOCASE;
+ALTER TABLE POP10310 ADD COLUMN LOTNUMBR varchar(21) COLLATE NOCASE;
+ALTER TABLE POP10310 ADD COLUMN EXPNDATE datetime;
+
+-- Sales documents: the header columns and the lines Save to Excel writes; one order with two lines as an example.
+ALTER TABLE SOP10100 ADD COLUMN DOCDATE datetime;
+ALTER TABLE SOP10100 ADD COLUMN CUSTNMBR varchar(15) COLLATE NOCASE;
+ALTER TABLE SOP10100 ADD COLUMN CUSTNAME varchar(65) COLLATE NOCASE;
+ALTER TABLE SOP10100 ADD COLUMN DOCAMNT numeric;
+CREATE TABLE SOP10200 (                     -- sales document lines (work)
+  SOPTYPE smallint,
+  SOPNUMBE varchar(21) COLLATE NOCASE,
+  LNITMSEQ int,
+  ITEMNMBR varchar(31) COLLATE NOCASE,
+  ITEMDESC varchar(101) COLLATE NOCASE,
+  UOFM varchar(9) COLLATE NOCASE,
+  QUANTITY numeric,
+  UNITPRCE numeric,
+  XTNDPRCE numeric
+);
+INSERT INTO SOP10100 (SOPTYPE, SOPNUMBE, BACHNUMB, DOCDATE, CUSTNMBR, CUSTNAME, DOCAMNT) VALUES (2, 'ORDST2225', 'SALES', '2027-04-12', 'AARONFIT0001', 'Aaron Fitz Electrical', 349.85);
+INSERT INTO SOP10200 VALUES (2, 'ORDST2225', 16384, '100XLG', 'Green Phone', 'Each', 3, 99.95, 299.85);
+INSERT INTO SOP10200 VALUES (2, 'ORDST2225', 32768, '128 SDRAM', '128 meg SDRAM', 'Each', 1, 50, 50);
+
+-- Next ID: the settings frmNextID reads and saves, one row a field for each entity (its designer's values), and the
+-- last ID given out for each; the last-ID procedures read it, the generator counts it up and gives the new one.
+INSERT INTO CO_NextIDConfig (Entity, NextIDField, FieldValue)
+  SELECT e.Entity, f.NextIDField, f.FieldValue
+  FROM (SELECT 'CUSTOMER' AS Entity UNION ALL SELECT 'EMPLOYEE' UNION ALL SELECT 'VENDOR' UNION ALL SELECT 'ITEM' UNION ALL SELECT 'PROSPECT') e,
+       (SELECT 'NameBased' AS NextIDField, 'False' AS FieldValue UNION ALL SELECT 'NumberOfChars', '0' UNION ALL SELECT 'NumberOfDigits', '0'
+        UNION ALL SELECT 'ExcludeBefore', '' UNION ALL SELECT 'ExcludeAfter', '' UNION ALL SELECT 'ClassBased', 'False'
+        UNION ALL SELECT 'Class', '' UNION ALL SELECT 'LastID', '0') f;
+INSERT INTO __procedures (name, params, body) VALUES ('CO_spNextIDConfigCustomerGet', '', 'SELECT FieldValue AS LastID FROM CO_NextIDConfig WHERE Entity = ''CUSTOMER'' AND NextIDField = ''LastID''');
+INSERT INTO __procedures (name, params, body) VALUES ('CO_spNextIDConfigEmployeeGet', '', 'SELECT FieldValue AS LastID FROM CO_NextIDConfig WHERE Entity = ''EMPLOYEE'' AND NextIDField = ''LastID''');
+INSERT INTO __procedures (name, params, body) VALUES ('CO_spNextIDConfigVendorGet', '', 'SELECT FieldValue AS LastID FROM CO_NextIDConfig WHERE Entity = ''VENDOR'' AND NextIDField = ''LastID''');
+INSERT INTO __procedures (name, params, body) VALUES ('CO_spNextIDConfigItemGet', '', 'SELECT FieldValue AS LastID FROM CO_NextIDConfig WHERE Entity = ''ITEM'' AND NextIDField = ''LastID''');
+INSERT INTO __procedures (name, params, body) VALUES ('CO_spNextIDConfigProspectGet', '', 'SELECT FieldValue AS LastID FROM CO_NextIDConfig WHERE Entity = ''PROSPECT'' AND NextIDField = ''LastID''');
+INSERT INTO __procedures (name, params, body) VALUES ('CO_spGenerateNextID',
+  '@sEntity varchar(30), @bUseName bit, @nCharacters int, @nDigits int, @sName varchar(100), @xExclude1 varchar(100), @xExclude3 varchar(100), @bUseLeadZeros bit, @bUseClass bit, @sClass varchar(30), @bAgainst bit, @nNextID numeric(20) OUTPUT',
+  'UPDATE CO_NextIDConfig SET FieldValue = CAST(FieldValue AS int) + 1 WHERE Entity = @sEntity AND NextIDField = ''LastID''
+   SELECT @nNextID = CAST(FieldValue AS int) FROM CO_NextIDConfig WHERE Entity = @sEntity AND NextIDField = ''LastID''');
