@@ -108,11 +108,13 @@ Friend Module AMenuItems
     ''' its connections again, on the server the host settings name); the add-in is turned on first if the item is not registered yet (it turns on
     ''' once a session, and an earlier turn-on may have run with these features off). A timer answers the dialogs:
     ''' A's messages and the server's message boxes are noted and closed, an input message goes on, a save dialog gets
-    ''' the file name given; the add-in's own windows the item opens are handed to <paramref name="inWindow"/>.
+    ''' the file name given; the add-in's own windows the item opens are handed to <paramref name="inWindow"/>. Copy
+    ''' and paste can be left off the licence for the run itself.
     ''' Returns the messages shown.
     ''' </summary>
     Friend Function Run(ByVal form As DictionaryForm, ByVal caption As String,
-                        Optional ByVal inWindow As Action = Nothing, Optional ByVal saveAs As String = Nothing) As List(Of String)
+                        Optional ByVal inWindow As Action = Nothing, Optional ByVal saveAs As String = Nothing,
+                        Optional ByVal copyPasteLicensed As Boolean = True) As List(Of String)
         Dim messages As New List(Of String)
         AFormsTests.OnWindowThread(
             Sub()
@@ -138,6 +140,7 @@ Friend Module AMenuItems
                         TGP.CO_tmrDayChange.Enabled = False : TGP.CO_tmrTGPCheckUpdates.Enabled = False
                         item = HostRegistry.MenuItems.Last(Function(m) m.Form Is form AndAlso m.Caption = caption)
                     End If
+                    TGP.CO_EnabledCopyPaste = copyPasteLicensed : TGP.CO_rFeatureCopyPaste = copyPasteLicensed
                     answer.Start()
                     item.Run()
                     ' windows the item shows without waiting on them (the grid, Next ID) are answered here

@@ -134,6 +134,21 @@ Public Class APasteTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The customer address paste refuses where copy and paste is not licensed and enabled, and only there. (Past the
+    ''' check its statements are hidden strings, which the server can't run here.)
+    ''' </summary>
+    <Fact>
+    Public Sub CustomerAddressPasteIsRefusedOnlyWithoutTheCopyAndPasteLicence()
+        AFormsTests.OnWindowThread(Sub() Clipboard.SetText("ADRSCODE" & vbTab & "CUSTNMBR" & vbCrLf & "PRIMARY" & vbTab & "AARONFIT0001" & vbCrLf))
+
+        Dim licensed = AMenuItems.Run(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmCustAddr, "Paste")
+        Dim unlicensed = AMenuItems.Run(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmCustAddr, "Paste", copyPasteLicensed:=False)
+
+        Assert.DoesNotContain(licensed, Function(m) m.EndsWith("| Copy and Paste License"))
+        Assert.Contains(unlicensed, Function(m) m.EndsWith("| Copy and Paste License"))
+    End Sub
+
     ''' <summary>Two copied lines become lines of the journal entry open in the window.</summary>
     <Fact>
     Public Sub JournalEntryPasteWritesTheCopiedLinesToTheWindowsEntry()
