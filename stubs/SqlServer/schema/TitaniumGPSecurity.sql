@@ -90,6 +90,7 @@ CREATE TABLE sy70205 (
 );
 
 ALTER TABLE TGP_Messages ADD COLUMN CompanyId varchar(5) COLLATE NOCASE;
+
 -- Save to Excel (A's tgpReportGeneration): the company lines at the top of each saved document, one row a company.
 CREATE TABLE tgpReportNames (
   Company smallint,
