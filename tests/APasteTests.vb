@@ -164,7 +164,8 @@ Public Class APasteTests
                                                                "000-1100-00" & vbTab & "0" & vbTab & "100" & vbTab & "Cash" & vbCrLf))
             Dim messages = AMenuItems.Run(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmJE, "Paste")
 
-            ' the result of the import is shown when the server hands it back
+            ' the result of the import, handed back in the procedure's output parameter, is shown
+            Assert.NotEmpty(messages)
             Assert.True(messages.All(Function(m) m.StartsWith("Copy and Paste Tool - Journal Entry | 2 journal entry line(s) pasted")), String.Join(" ~ ", messages))
             Assert.Equal(5, window.JournalEntry.Value)
             Using c = AMenuItems.Open(), cmd As New SqlCommand("SELECT DSCRIPTN, DEBITAMT FROM GL10001 WHERE JRNENTRY = 5 ORDER BY SQNCLINE", c)

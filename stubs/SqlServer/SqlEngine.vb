@@ -652,6 +652,9 @@ Public Class SqlEngine
             _vars = saved
             _stringVars = savedTypes
         End Try
+        For k As Integer = 0 To declared.Count - 1
+            vars("#" & k) = vars(declared(k).Name)
+        Next
         outputs = vars
         Return result
     End Function
@@ -687,7 +690,8 @@ Public Class SqlEngine
             End If
             If valueTokens.Count > 0 AndAlso valueTokens(valueTokens.Count - 1).IsWord("OUTPUT", "OUT") Then
                 valueTokens = valueTokens.Take(valueTokens.Count - 1).ToList()
-                If key <> "" AndAlso valueTokens.Count = 1 AndAlso valueTokens(0).Kind = TokenKind.Var Then outputTargets(key) = valueTokens(0).Text
+                ' a positional output is written back by its place in the procedure's parameter list
+                If valueTokens.Count = 1 AndAlso valueTokens(0).Kind = TokenKind.Var Then outputTargets(If(key <> "", key, "#" & args.Count)) = valueTokens(0).Text
             End If
             Dim value As Object
             If valueTokens.Count = 1 AndAlso valueTokens(0).IsName AndAlso Not valueTokens(0).IsWord("NULL") Then
