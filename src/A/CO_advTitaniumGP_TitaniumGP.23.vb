@@ -656,6 +656,438 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 CO_tn_frmPMVoidHistoric.AddMenuHandler(CO_tnVoidHistoric_ExtHandler, "Extension Maintenance", "Utilities")
                 CO_tnVoidOpen_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_PMVoidOpenOperations)
                 CO_tn_frmPMVoidOpen.AddMenuHandler(CO_tnVoidOpen_ExtHandler, "Extension Maintenance", "Utilities")
+
+                ' The extension windows follow their host window: each opens and closes with it, shows the
+                ' custom fields of the record its key fields name, saves them with the record, and hears the
+                ' host's prompts, activations and deletes.
+                ' Account lookup
+                AddHandler CO_AccountLookupWindow.LocalAccountNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_AccountLookup_DisplayRecord
+                AddHandler CO_AccountLookupWindow.AccountScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_AccountLookup_DisplayLineRecord
+                AddHandler CO_AccountLookupWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseAccountLookupExtensionWindow
+                ' Account Maintenance
+                AddHandler CO_tnActMaintWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnActMaint_OpenElastic
+                AddHandler CO_tnActMaintWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseActMaintExtensionWindow
+                AddHandler CO_tnActMaintWindow.AccountNumberCs.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnActMaint_DisplayRecord
+                AddHandler CO_tnActMaintWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnActMaint_BeforeDialog
+                AddHandler CO_tnActMaintWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnActMaint_AfterDialog
+                ' Apply Sales Documents
+                AddHandler CO_tnRMCashApplyWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnApplySalesDoc_OpenElastic
+                AddHandler CO_tnRMCashApplyWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseApplySalesDocExtensionWindow
+                AddHandler CO_tnRMCashApplyWindow.CustomerNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnApplySalesDoc_DisplayRecord
+                AddHandler CO_tnRMCashApplyWindow.DocumentNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnApplySalesDoc_DisplayRecord
+                AddHandler CO_tnRMCashApplyWindow.RmAppliedDocumentScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnApplySalesDoc_DisplayRecord
+                ' Assembly Entry
+                AddHandler CO_tnAssemblyEntryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnAssemblyEntry_OpenElastic
+                AddHandler CO_tnAssemblyEntryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseAssemblyEntryExtensionWindow
+                AddHandler CO_tnAssemblyEntryWindow.TrxId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnAssemblyEntry_DisplayRecord
+                AddHandler CO_tnAssemblyEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnAssemblyEntry_DisplayRecord
+                ' Assembly Inquiry
+                AddHandler CO_tnAssemblyInquiryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnAssemblyInquiry_OpenElastic
+                AddHandler CO_tnAssemblyInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseAssemblyInquiryExtensionWindow
+                AddHandler CO_tnAssemblyInquiryWindow.TrxId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnAssemblyInquiry_DisplayRecord
+                AddHandler CO_tnAssemblyInquiryWindow.BmTrxInquiryScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnAssemblyInquiry_DisplayRecord
+                ' Bill of Materials
+                AddHandler CO_tnBillOfMaterialsWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnBillOfMaterials_OpenElastic
+                AddHandler CO_tnBillOfMaterialsWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseBillOfMaterialsExtensionWindow
+                AddHandler CO_tnBillOfMaterialsWindow.ItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnBillOfMaterials_DisplayRecord
+                AddHandler CO_tnBillOfMaterialsWindow.BmBillMaintenanceCompEntry.ComponentItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnBillOfMaterials_DisplayRecord
+                ' Company
+                AddHandler CO_tnCompanyWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCompany_DisplayRecord
+                AddHandler CO_tnCompanyWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseCompanyExtensionWindow
+                AddHandler CO_tnCompanyWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCompany_AfterDialog
+                ' Customer Address
+                AddHandler CO_tnCustAddrWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustAddr_OpenElastic
+                AddHandler CO_tnCustAddrWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseCustAddrExtensionWindow
+                AddHandler CO_tnCustAddrWindow.CustomerNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustAddr_DisplayRecord
+                AddHandler CO_tnCustAddrWindow.AddressCode.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustAddr_DisplayRecord
+                AddHandler CO_tnCustAddrWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustAddr_BeforeDialog
+                AddHandler CO_tnCustAddrWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustAddr_AfterDialog
+                ' Customer Inquiry
+                AddHandler CO_tnCustomerInquiryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerInquiry_OpenElastic
+                AddHandler CO_tnCustomerInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseCustomerInquiryExtensionWindow
+                AddHandler CO_tnCustomerInquiryWindow.ActivateAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerInquiry_Active
+                AddHandler CO_tnCustomerInquiryWindow.CustomerNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerInquiry_DisplayRecord
+                AddHandler CO_tnCustomerInquiryWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerInquiry_BeforeDialog
+                AddHandler CO_tnCustomerInquiryWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerInquiry_AfterDialog
+                ' Customer Items
+                AddHandler CO_tnCustomerItemWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerItem_OpenElastic
+                AddHandler CO_tnCustomerItemWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseCustomerItemExtensionWindow
+                AddHandler CO_tnCustomerItemWindow.CustomerNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerItem_DisplayRecord
+                AddHandler CO_tnCustomerItemWindow.ItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerItem_DisplayRecord
+                AddHandler CO_tnCustomerItemWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerItem_BeforeDialog
+                AddHandler CO_tnCustomerItemWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerItem_AfterDialog
+                ' Customer Maintenance
+                AddHandler CO_tnCustomerWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomer_OpenElastic
+                AddHandler CO_tnCustomerWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseCustomerExtensionWindow
+                AddHandler CO_tnCustomerWindow.CustomerNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomer_DisplayRecord
+                AddHandler CO_tnCustomerWindow.DeleteButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomer_DeleteRecord
+                AddHandler CO_tnCustomerWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomer_BeforeDialog
+                AddHandler CO_tnCustomerWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomer_AfterDialog
+                ' Payables Check Batch
+                AddHandler CO_tnEditPayablesCheckBatchWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEditPayablesCheckBatch_OpenElastic
+                AddHandler CO_tnEditPayablesCheckBatchWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseEditPayablesCheckBatchWindow
+                AddHandler CO_tnEditPayablesCheckBatchWindow.BatchNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEditPayablesCheckBatch_DisplayRecord
+                AddHandler CO_tnEditPayablesCheckBatchWindow.Vendors.VendorId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEditPayablesCheckBatch_DisplayRecord
+                AddHandler CO_tnEditPayablesCheckBatchWindow.Debits.VoucherNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEditPayablesCheckBatch_DisplayRecord
+                ' Employee Benefit
+                AddHandler CO_tnEmployeeBenefitWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeBenefit_OpenElastic
+                AddHandler CO_tnEmployeeBenefitWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseEmployeeBenefitExtensionWindow
+                AddHandler CO_tnEmployeeBenefitWindow.EmployeeId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeBenefit_DisplayRecord
+                AddHandler CO_tnEmployeeBenefitWindow.Benefit.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeBenefit_DisplayRecord
+                ' Employee Deduction
+                AddHandler CO_tnEmployeeDeductionWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeDeduction_OpenElastic
+                AddHandler CO_tnEmployeeDeductionWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseEmployeeDeductionExtensionWindow
+                AddHandler CO_tnEmployeeDeductionWindow.EmployeeId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeDeduction_DisplayRecord
+                AddHandler CO_tnEmployeeDeductionWindow.Deduction.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeDeduction_DisplayRecord
+                ' Employee Inquiry
+                AddHandler CO_tnEmployeeInquiryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeInquiry_OpenElastic
+                AddHandler CO_tnEmployeeInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseEmployeeInquiryExtensionWindow
+                AddHandler CO_tnEmployeeInquiryWindow.ActivateAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeInquiry_Active
+                AddHandler CO_tnEmployeeInquiryWindow.EmployeeId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeInquiry_DisplayRecord
+                AddHandler CO_tnEmployeeInquiryWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeInquiry_BeforeDialog
+                AddHandler CO_tnEmployeeInquiryWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeInquiry_AfterDialog
+                ' Employee Maintenance
+                AddHandler CO_tnEmployeeWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployee_OpenElastic
+                AddHandler CO_tnEmployeeWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseEmployeeExtensionWindow
+                AddHandler CO_tnEmployeeWindow.EmployeeId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployee_DisplayRecord
+                AddHandler CO_tnEmployeeWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployee_BeforeDialog
+                AddHandler CO_tnEmployeeWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployee_AfterDialog
+                ' Account Segment
+                AddHandler CO_tnGLSegmentWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnGLSegment_OpenElastic
+                AddHandler CO_tnGLSegmentWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseGLSegmentExtensionWindow
+                AddHandler CO_tnGLSegmentWindow.SegmentNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnGLSegment_DisplayRecord
+                AddHandler CO_tnGLSegmentWindow.SegmentId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnGLSegment_DisplayRecord
+                AddHandler CO_tnGLSegmentWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnGLSegment_BeforeDialog
+                AddHandler CO_tnGLSegmentWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnGLSegment_AfterDialog
+                ' Internet Information
+                AddHandler CO_tnInternetAddressWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseInternetAddressExtensionWindow
+                AddHandler CO_tnInternetAddressWindow.LocalMasterType.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInternetAddress_DisplayRecord
+                AddHandler CO_tnInternetAddressWindow.MasterId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInternetAddress_DisplayRecord
+                AddHandler CO_tnInternetAddressWindow.AddressCode.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInternetAddress_DisplayRecord
+                ' Inventory Batch
+                AddHandler CO_tnInvBatchWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvBatch_OpenElastic
+                AddHandler CO_tnInvBatchWindow.BatchNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvBatch_DisplayRecord
+                AddHandler CO_tnInvBatchWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvBatch_BeforeDialog
+                ' Item Transaction Entry
+                AddHandler CO_tnInvTransactionWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTran_OpenElastic
+                AddHandler CO_tnInvTransactionWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseInvTranExtensionWindow
+                AddHandler CO_tnInvTransactionWindow.ActivateAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvtran_Focus
+                AddHandler CO_tnInvTransactionWindow.IvDocumentNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTran_DisplayRecord
+                AddHandler CO_tnInvTransactionWindow.IvTransactionScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTran_DisplayRecord
+                AddHandler CO_tnInvTransactionWindow.IvTransactionScroll.LineChangeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTran_Line_Update
+                AddHandler CO_tnInvTransactionWindow.IvTransactionScroll.LineChangeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTran_Line_Change
+                AddHandler CO_tnInvTransactionWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTran_BeforeDialog
+                AddHandler CO_tnInvTransactionWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTran_AfterDialog
+                AddHandler CO_tnInvTransactionLotsWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransactionLots_OpenElastic
+                AddHandler CO_tnInvTransactionLotsWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseInvTransactionLotsWindow
+                AddHandler CO_tnInvTransactionLotsWindow.IvTransactionLotSelected.SerialLotNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransactionLots_DisplayRecord
+                AddHandler CO_tnInvTransactionLotsWindow.RemoveButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransactions_LotsRemoveOne
+                AddHandler CO_tnInvTransactionLotsWindow.RemoveAllButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransactions_LotsRemoveAll
+                AddHandler CO_tnInvTransactionSerialsWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransactionSerials_OpenElastic
+                AddHandler CO_tnInvTransactionSerialsWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseInvTransactionSerialsWindow
+                AddHandler CO_tnInvTransactionSerialsWindow.LocalSerialNumbersSelected.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransactionSerials_DisplayRecord
+                AddHandler CO_tnInvTransactionSerialsWindow.RemoveButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransactions_SerialsRemoveOne
+                AddHandler CO_tnInvTransactionSerialsWindow.RemoveAllButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransactions_SerialsRemoveAll
+                ' Item Transaction Inquiry
+                AddHandler CO_tnInvTransInquiryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTranInq_OpenElastic
+                AddHandler CO_tnInvTransInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseInvTranInquiryExtensionWindow
+                AddHandler CO_tnInvTransInquiryWindow.DocumentNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTranInq_DisplayRecord
+                AddHandler CO_tnInvTransInquiryWindow.IvTransactionScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTranInq_DisplayRecord
+                AddHandler CO_tnInvTransInquiryLotsWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransactionInqLots_OpenElastic
+                AddHandler CO_tnInvTransInquiryLotsWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseInvTransactionInquiryLotsWindow
+                AddHandler CO_tnInvTransInquiryLotsWindow.IvTransactionInquiryLotsScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransactionInqLots_DisplayRecord
+                AddHandler CO_tnInvTransInquirySerialsWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransactionInqSerials_OpenElastic
+                AddHandler CO_tnInvTransInquirySerialsWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseInvTransactionInquirySerialsWindow
+                AddHandler CO_tnInvTransInquirySerialsWindow.IvTransactionInquirySerialsScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransactionInqSerials_DisplayRecord
+                ' Item Transfer Entry
+                AddHandler CO_tnInvTransferWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_OpenElastic
+                AddHandler CO_tnInvTransferWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseInvTransferExtensionWindow
+                AddHandler CO_tnInvTransferWindow.ActivateAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_Focus
+                AddHandler CO_tnInvTransferWindow.IvDocumentNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_DisplayRecord
+                AddHandler CO_tnInvTransferWindow.IvTransferScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_DisplayRecord
+                AddHandler CO_tnInvTransferWindow.IvTransferScroll.LineChangeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTranfer_Line_Update
+                AddHandler CO_tnInvTransferWindow.IvTransferScroll.LineChangeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTranfer_Line_Change
+                AddHandler CO_tnInvTransferWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_BeforeDialog
+                AddHandler CO_tnInvTransferWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_AfterDialog
+                AddHandler CO_tnInvTransferLotsWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransferLots_OpenElastic
+                AddHandler CO_tnInvTransferLotsWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseInvTransferLotsWindow
+                AddHandler CO_tnInvTransferLotsWindow.IvTransferSelected.SerialLotNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransferLots_DisplayRecord
+                AddHandler CO_tnInvTransferLotsWindow.RemoveButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransfers_LotsRemoveOne
+                AddHandler CO_tnInvTransferLotsWindow.RemoveAllButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransfers_LotsRemoveAll
+                AddHandler CO_tnInvTransferSerialsWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransferSerials_OpenElastic
+                AddHandler CO_tnInvTransferSerialsWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseInvTransferSerialsWindow
+                AddHandler CO_tnInvTransferSerialsWindow.LocalSerialNumbersSelected.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransferSerials_DisplayRecord
+                AddHandler CO_tnInvTransferSerialsWindow.RemoveButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransfers_SerialsRemoveOne
+                AddHandler CO_tnInvTransferSerialsWindow.RemoveAllButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransfers_SerialsRemoveAll
+                AddHandler Microsoft.Dexterity.Applications.Dynamics.Procedures.IvDeleteLineItem.InvokeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPDeleteElasticRecord_IvLineDelete
+                ' Bin Transfer
+                AddHandler CO_tn_frmIvBinToBinTransfer.IvBinToBinTransferEntry.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_IvBinToBin_OpenElastic
+                AddHandler CO_tn_frmIvBinToBinTransfer.IvBinToBinTransferEntry.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIvBinToBin_BeforeDialog
+                AddHandler CO_tn_frmIvBinToBinTransfer.IvBinToBinTransferEntry.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIvBinToBin_AfterDialog
+                AddHandler CO_tn_frmIvBinToBinTransfer.IvBinToBinLotEntry.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_IvBinToBinLots_OpenElastic
+                AddHandler CO_tn_frmIvBinToBinTransfer.IvBinToBinLotEntry.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIvBinToBinLot_BeforeDialog
+                AddHandler CO_tn_frmIvBinToBinTransfer.IvBinToBinLotEntry.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIvBinToBinLot_AfterDialog
+                AddHandler CO_tn_frmIvBinToBinTransfer.IvBinToBinSerialEntry.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_IvBinToBinSerials_OpenElastic
+                AddHandler CO_tn_frmIvBinToBinTransfer.IvBinToBinSerialEntry.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIvBinToBinSerial_BeforeDialog
+                AddHandler CO_tn_frmIvBinToBinTransfer.IvBinToBinSerialEntry.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIvBinToBinSerial_AfterDialog
+                AddHandler Microsoft.Dexterity.Applications.Dynamics.Forms.IvBinToBinTransferInquiry.IvBinToBinTransferInquiry.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_IvBinToBinInquiry_OpenElastic
+                AddHandler Microsoft.Dexterity.Applications.Dynamics.Forms.IvBinToBinTransferInquiry.IvBinToBinTransferInquiry.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIvBinToBinInquiry_BeforeDialog
+                AddHandler Microsoft.Dexterity.Applications.Dynamics.Forms.IvBinToBinTransferInquiry.IvBinToBinTransferInquiry.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIvBinToBinInquiry_AfterDialog
+                AddHandler Microsoft.Dexterity.Applications.Dynamics.Forms.IvBinToBinTransferInquiry.IvBinToBinLotInquiry.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIvBinToBinLotInquiry_BeforeDialog
+                AddHandler Microsoft.Dexterity.Applications.Dynamics.Forms.IvBinToBinTransferInquiry.IvBinToBinLotInquiry.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIvBinToBinLotInquiry_AfterDialog
+                AddHandler Microsoft.Dexterity.Applications.Dynamics.Forms.IvBinToBinTransferInquiry.IvBinToBinSerialInquiry.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIvBinToBinSerialInquiry_BeforeDialog
+                AddHandler Microsoft.Dexterity.Applications.Dynamics.Forms.IvBinToBinTransferInquiry.IvBinToBinSerialInquiry.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIvBinToBinSerialInquiry_AfterDialog
+                ' Item Maintenance
+                AddHandler CO_tnItemWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseItemExtensionWindow
+                AddHandler CO_tnItemWindow.ItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItem_DisplayRecord
+                AddHandler CO_tnItemWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItem_Save
+                AddHandler CO_tnItemWindow.ClearButton.ClickAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItem_Clear
+                AddHandler CO_tnItemWindow.DeleteButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItem_DeleteRecord
+                AddHandler CO_tnItemWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItem_BeforeDialog
+                AddHandler CO_tnItemWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItem_AfterDialog
+                ' Item Currency
+                AddHandler CO_tnItemCurrencyWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseItemCurrencyExtensionWindow
+                ' Item Inquiry
+                AddHandler CO_tnItemInquiryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemInquiry_OpenElastic
+                AddHandler CO_tnItemInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseItemInquiryExtensionWindow
+                AddHandler CO_tnItemInquiryWindow.ActivateAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemInquiry_Active
+                AddHandler CO_tnItemInquiryWindow.ItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemInquiry_DisplayRecord
+                AddHandler CO_tnItemInquiryWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemInquiry_BeforeDialog
+                AddHandler CO_tnItemInquiryWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemInquiry_AfterDialog
+                ' Item Price List
+                AddHandler CO_tnItemPriceListWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseItemPriceListExtensionWindow
+                AddHandler CO_tnItemPriceListWindow.ItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPriceList_DisplayRecord
+                AddHandler CO_tnItemPriceListWindow.PriceListScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPriceList_DisplayRecord
+                ' Item Quantities
+                AddHandler CO_tnItemQuantitiesWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseItemQuantitiesExtensionWindow
+                AddHandler CO_tnItemQuantitiesWindow.ItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemQuantities_Itemnumber_Change
+                AddHandler CO_tnItemQuantitiesWindow.LocationCode.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemQuantities_LocationCode_Change
+                ' Item Resource Planning
+                AddHandler CO_tnItemResourcePlanningWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemResourcePlanning_OpenElastic
+                AddHandler CO_tnItemResourcePlanningWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseItemResourcePlanningExtensionWindow
+                AddHandler CO_tnItemResourcePlanningWindow.ItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemResourcePlanning_DisplayRecord
+                AddHandler CO_tnItemResourcePlanningWindow.LocationCode.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemResourcePlanning_DisplayRecord
+                AddHandler CO_tnItemResourcePlanningWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemResourcePlanning_BeforeDialog
+                AddHandler CO_tnItemResourcePlanningWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemResourcePlanning_AfterDialog
+                ' Item Vendors
+                AddHandler CO_tnItemVendorWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseItemVendorExtensionWindow
+                AddHandler CO_tnItemVendorWindow.ItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemVendor_Change
+                AddHandler CO_tnItemVendorWindow.VendorId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemVendor_Change
+                AddHandler CO_tnItemVendorWindow.DeleteButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemVendor_Delete
+                ' Transaction Entry
+                AddHandler CO_tnJEWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnJE_OpenElastic
+                AddHandler CO_tnJEWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseJEExtensionWindow
+                AddHandler CO_tnJEWindow.JournalEntry.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnJE_DisplayRecordHdr
+                AddHandler CO_tnJEWindow.TransactionScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnJE_DisplayRecord
+                AddHandler CO_tnJEWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnJE_SaveRecordHdr
+                AddHandler CO_tnJEWindow.TransactionScroll.LineChangeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnJE_SaveRecordDet
+                AddHandler CO_tnJEWindow.ClearButton.ClickAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnJE_ClearRecord
+                AddHandler CO_tnJEWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnJEWindow_BeforeDialog
+                AddHandler CO_tnJEWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnJEWindow_AfterDialog
+                ' Journal Entry Inquiry
+                AddHandler CO_tnJE_I_Window.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnJE_I_OpenElastic
+                AddHandler CO_tnJE_I_Window.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseJE_I_ExtensionWindow
+                AddHandler CO_tnJE_I_Window.JournalEntry.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnJE_I_DisplayRecordHdr
+                AddHandler CO_tnJE_I_Window.TransactionScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnJE_I_DisplayRecord
+                AddHandler CO_tnJE_I_Window.ClearButton.ClickAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnJE_I_ClearRecord
+                ' Lot Number Inquiry
+                AddHandler CO_tnLotNumberInquiryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnLotNumberInquiry_OpenElastic
+                AddHandler CO_tnLotNumberInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseLotNumberInquiryExtensionWindow
+                AddHandler CO_tnLotNumberInquiryWindow.ItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnLotNumberInquiry_DisplayRecord
+                AddHandler CO_tnLotNumberInquiryWindow.IvLotNumberInquiryScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnLotNumberInquiry_DisplayRecord
+                ' Void Historical Payables
+                AddHandler CO_tnPMVoidHistoricWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ClosePMVoidHistoricExtensionWindow
+                AddHandler CO_tnPMVoidHistoricWindow.PaymentScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPMVoidHistoric_DisplayRecord
+                AddHandler CO_tnPMVoidHistoricWindow.PaymentScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVoidHistoric_DisplayRecord
+                ' Void Open Payables
+                AddHandler CO_tnPMVoidOpenWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ClosePMVoidOpenExtensionWindow
+                AddHandler CO_tnPMVoidOpenWindow.TransactionsScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPMVoidOpen_DisplayRecord
+                AddHandler CO_tnPMVoidOpenWindow.TransactionsScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPMVoidOpen_DisplayRecord1
+                AddHandler CO_tnPMVoidOpenWindow.TransactionsScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVoidOpen_DisplayRecord
+                ' Purchase Order Entry
+                AddHandler CO_tnPOEntryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOEntry_OpenElastic
+                AddHandler CO_tnPOEntryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ClosePOEntryExtensionWindow
+                AddHandler CO_tnPOEntryWindow.PoNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOEntry_DisplayRecord
+                AddHandler CO_tnPOEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOEntry_DisplayRecord
+                AddHandler CO_tnPOEntryWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOEntry_Save
+                AddHandler CO_tnPOEntryWindow.LineScroll.LineChangeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOEntry_Line_Update
+                AddHandler CO_tnPOEntryWindow.LineScroll.LineChangeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOEntry_Line_Change
+                AddHandler CO_tnPOEntryWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOEntry_BeforeDialog
+                AddHandler CO_tnPOEntryWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOEntry_AfterDialog
+                AddHandler CO_tnPOEntryWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOLineEntry_AfterDialog
+                AddHandler CO_tnPOEntryWindow.DeleteButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPDeleteElasticRecord_PODelete
+                AddHandler CO_tnPOEntryWindow.LocalActionsButton.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPPODeleteElasticRecord_ActionButton
+                AddHandler Microsoft.Dexterity.Applications.Dynamics.Forms.PopPoLine.Functions.DelForPo.InvokeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPDeleteElasticRecord_POLineDelete
+                ' Purchase Order Inquiry
+                AddHandler CO_tnPOPInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ClosePOInquiryExtensionWindow
+                AddHandler CO_tnPOPInquiryWindow.PoNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOInquiry_DisplayRecord
+                AddHandler CO_tnPOPInquiryWindow.LineScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOInquiry_DisplayRecord
+                AddHandler CO_tnPOInquirySerialLotWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOInquirySerialLotWindow_OpenElastic
+                AddHandler CO_tnPOInquirySerialLotWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ClosePOInquirySerialLotExtensionWindow
+                AddHandler CO_tnPOInquirySerialLotWindow.SerialLotScroll.LineChangeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOInquirySerialLot_Line_Change
+                ' Purchasing Distribution Entry
+                AddHandler CO_tnPOPDistributionEntryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPDistributionEntry_OpenElastic
+                AddHandler CO_tnPOPDistributionEntryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ClosePOPDistributionEntryExtensionWindow
+                AddHandler CO_tnPOPDistributionEntryWindow.ReceiptNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPDistributionEntry_DisplayRecord
+                AddHandler CO_tnPOPDistributionEntryWindow.DistScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPDistributionEntry_DisplayRecord
+                ' Purchasing Invoice Entry
+                AddHandler CO_tnPOPInvoiceWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPInvoices_OpenElastic
+                AddHandler CO_tnPOPInvoiceWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ClosePOPInvoiceExtensionWindow
+                AddHandler CO_tnPOPInvoiceWindow.PopReceiptNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPInvoices_DisplayRecord
+                AddHandler CO_tnPOPInvoiceWindow.LineScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPInvoices_DisplayRecord
+                AddHandler CO_tnPOPInvoiceWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPInvoices_Save
+                AddHandler CO_tnPOPInvoiceWindow.LineScroll.LineChangeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPInvoices_Line_Update
+                AddHandler CO_tnPOPInvoiceWindow.LineScroll.LineChangeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPInvoices_Line_Change
+                AddHandler CO_tnPOPInvoiceWindow.LineScroll.LineDeleteBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPInvoices_Line_Delete
+                ' Purchasing Lot and Serial Number Entry
+                AddHandler CO_tnPOPLotWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPLotWindow_OpenElastic
+                AddHandler CO_tnPOPLotWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseRecLotExtensionWindow
+                AddHandler CO_tnPOPLotWindow.SelectedScroll.LineChangeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnRecLot_Line_Update
+                AddHandler CO_tnPOPLotWindow.SelectedScroll.LineChangeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnRecLot_Line_Change
+                AddHandler CO_tnPOPLotWindow.RemoveButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPLotWindows_LotsRemoveOne
+                AddHandler CO_tnPOPLotWindow.RemoveAllButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPLotWindow_LotsRemoveAll
+                AddHandler CO_tnPopSerialWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPSerialWindow_OpenElastic
+                AddHandler CO_tnPopSerialWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseRecSerialExtensionWindow
+                AddHandler CO_tnPopSerialWindow.SelectedScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnRecSerial_DisplayRecord
+                AddHandler CO_tnPopSerialWindow.SelectedScroll.LineChangeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnRecSerial_Line_Update
+                AddHandler CO_tnPopSerialWindow.SelectedScroll.LineChangeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnRecSerial_Line_Change
+                AddHandler CO_tnPopSerialWindow.RemoveButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPopSerialWindow_LotsRemoveOne
+                AddHandler CO_tnPopSerialWindow.RemoveAllButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPopSerialWindow_LotsRemoveAll
+                ' Payables Transaction Entry
+                AddHandler CO_tnPayablesWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ClosePayablesExtensionWindow
+                AddHandler CO_tnPayablesWindow.ActivateAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPayables_PullFocus
+                AddHandler CO_tnPayablesWindow.VoucherNumberWork.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPayables_DisplayRecord
+                AddHandler CO_tnPayablesWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPayables_Save
+                AddHandler CO_tnPayablesWindow.DeleteButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPayables_DeleteRecord
+                AddHandler CO_tnPayablesWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPayables_BeforeDialog
+                AddHandler CO_tnPayablesWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPayables_AfterDialog
+                AddHandler CO_tnPayablesDistWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ClosePayablesDistExtensionWindow
+                AddHandler CO_tnPayablesDistWindow.VoucherNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPayablesDist_DisplayRecord
+                AddHandler CO_tnPayablesDistWindow.DistributionScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPayablesDist_DisplayRecord
+                AddHandler CO_tnPayablesDistWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPayablesDist_SaveRecord
+                AddHandler CO_tnPayablesDistWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPayablesDist_BeforeDialog
+                ' Payables Transaction Inquiry
+                AddHandler CO_tnPayInqWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPayInq_OpenElastic
+                AddHandler CO_tnPayInqWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ClosePayablesInqExtensionWindow
+                AddHandler CO_tnPayInqWindow.VoucherNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPayInq_DisplayRecord
+                ' Price Sheet
+                AddHandler CO_tnPriceSheetWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_ClosePriceSheetExtensionWindow
+                AddHandler CO_tnPriceSheetWindow.PriceSheetId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPriceSheet_DisplayRecord
+                AddHandler CO_tnPriceSheetWindow.PriceSheetScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPriceSheet_DisplayRecord
+                ' Prospect Maintenance
+                AddHandler CO_tnProspectsWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnProspects_OpenElastic
+                AddHandler CO_tnProspectsWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseProspectsExtensionWindow
+                AddHandler CO_tnProspectsWindow.ProspectId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnProspects_DisplayRecord
+                AddHandler CO_tnProspectsWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnProspects_BeforeDialog
+                AddHandler CO_tnProspectsWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnProspects_AfterDialog
+                ' Receivables Transaction Entry
+                AddHandler CO_tnReceivablesWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseReceivablesExtensionWindow
+                AddHandler CO_tnReceivablesWindow.RmDocumentNumberWork.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivables_DisplayRecord
+                AddHandler CO_tnReceivablesWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivables_AfterDialog
+                AddHandler CO_tnReceivablesInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseReceivablesInquiryExtensionWindow
+                ' Receivings Transaction Entry
+                AddHandler CO_tnReceivingsWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivings_OpenElastic
+                AddHandler CO_tnReceivingsWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseReceivingsExtensionWindow
+                AddHandler CO_tnReceivingsWindow.PopReceiptNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivings_DisplayRecord
+                AddHandler CO_tnReceivingsWindow.LineScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivings_DisplayRecord
+                AddHandler CO_tnReceivingsWindow.DeleteButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivings_DeleteRecord
+                AddHandler CO_tnReceivingsWindow.LineScroll.LineChangeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivings_Line_Update
+                AddHandler CO_tnReceivingsWindow.LineScroll.LineChangeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivings_Line_Change
+                AddHandler CO_tnReceivingsWindow.LineScroll.LineDeleteBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivings_Line_Delete
+                AddHandler CO_tnReceivingsWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivings_BeforeDialog
+                AddHandler CO_tnReceivingsWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivings_AfterDialog
+                ' Sales Transaction Entry
+                AddHandler CO_tnSOPEntryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_OpenElastic
+                AddHandler CO_tnSOPEntryWindow.CloseBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_CancelClose
+                AddHandler CO_tnSOPEntryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseSOPEntryExtensionWindow
+                AddHandler CO_tnSOPEntryWindow.ActivateAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_Active
+                AddHandler CO_tnSOPEntryWindow.SopNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_SopNumber_Change
+                AddHandler CO_tnSOPEntryWindow.CustomerNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_CustomerNumber_Change
+                AddHandler CO_tnSOPEntryWindow.LineScroll.ItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_ItemNumber_Change
+                AddHandler CO_tnSOPEntryWindow.LineScroll.LineChangeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_Line_Update
+                AddHandler CO_tnSOPEntryWindow.LineScroll.LineChangeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_Line_Change
+                AddHandler CO_tnSOPEntryWindow.LineScroll.LineLeaveAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_LineLeave
+                AddHandler CO_tnSOPEntryWindow.LineScroll.LineDeleteAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_LineDelete
+                AddHandler CO_tnSOPEntryWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_BeforeDialog
+                AddHandler CO_tnSOPEntryWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_AfterDialog
+                AddHandler CO_tnSOPEntryWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_AfterModalDialog
+                AddHandler Microsoft.Dexterity.Applications.Dynamics.Procedures.SopDeleteDocument.InvokeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPDeleteElasticRecord_SopDocDelete
+                AddHandler Microsoft.Dexterity.Applications.Dynamics.Procedures.SopDeleteLine.InvokeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPDeleteElasticRecord_SopLineDelete
+                AddHandler CO_tnSOPBatchWindow.CloseBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPBatch_Cancel
+                AddHandler CO_tnSOPSerialWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseSOPSerialExtensionWindow
+                ' Sales Transaction Inquiry
+                AddHandler CO_tnSOPInquiryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPInquiry_OpenElastic
+                AddHandler CO_tnSOPInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseSOPInquiryExtensionWindow
+                AddHandler CO_tnSOPInquiryWindow.SopNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPInquiry_SopNumber_Change
+                ' Salesperson
+                AddHandler CO_tnSalesPersonWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSalesPerson_OpenElastic
+                AddHandler CO_tnSalesPersonWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseSalesPersonExtensionWindow
+                AddHandler CO_tnSalesPersonWindow.SalespersonId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSalesPerson_DisplayRecord
+                AddHandler CO_tnSalesPersonWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSalesPerson_BeforeDialog
+                AddHandler CO_tnSalesPersonWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSalesPerson_AfterDialog
+                ' Serial Number Inquiry
+                AddHandler CO_tnSerialNumberInquiryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSerialNumberInquiry_OpenElastic
+                AddHandler CO_tnSerialNumberInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseSerialNumberInquiryExtensionWindow
+                AddHandler CO_tnSerialNumberInquiryWindow.ItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSerialNumberInquiry_DisplayRecord
+                AddHandler CO_tnSerialNumberInquiryWindow.IvSerialNumberInquiryScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSerialNumberInquiry_DisplayRecord
+                ' Site Maintenance
+                AddHandler CO_tnSiteWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSite_OpenElastic
+                AddHandler CO_tnSiteWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseSiteExtensionWindow
+                AddHandler CO_tnSiteWindow.LocationCode.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSite_Location_Change
+                AddHandler CO_tnSiteWindow.LocationCode.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSite_DisplayRecord
+                AddHandler CO_tnSiteWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSite_BeforeDialog
+                AddHandler CO_tnSiteWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSite_AfterDialog
+                ' Site Bin Maintenance
+                AddHandler CO_tnSiteBinMaintWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseSiteBinMaintExtensionWindow
+                AddHandler CO_tnSiteBinMaintWindow.ActivateAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSiteBinMaint_Focus
+                AddHandler CO_tnSiteBinMaintWindow.LocationCode.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSiteBinMaint_Location_Change
+                AddHandler CO_tnSiteBinMaintWindow.LineScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSiteBinMaint_DisplayRecord
+                AddHandler CO_tnSiteBinMaintWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSiteBinMaint_Save
+                AddHandler CO_tnSiteBinMaintWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSiteBinMaint_BeforeDialog
+                AddHandler CO_tnSiteBinMaintWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSiteBinMaint_AfterDialog
+                ' Payment Terms
+                AddHandler CO_tnSYPaymentTermsWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSyPaymentTerms_OpenElastic
+                AddHandler CO_tnSYPaymentTermsWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseSYPaymentTermsExtensionWindow
+                AddHandler CO_tnSYPaymentTermsWindow.PaymentTermsId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSyPaymentTerms_DisplayRecord
+                ' Sales Territory
+                AddHandler CO_tnTerritoryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnTerritory_OpenElastic
+                AddHandler CO_tnTerritoryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseTerritoryExtensionWindow
+                AddHandler CO_tnTerritoryWindow.SalesTerritory.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnTerritory_DisplayRecord
+                AddHandler CO_tnTerritoryWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnTerritory_BeforeDialog
+                AddHandler CO_tnTerritoryWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnTerritory_AfterDialog
+                ' User Setup
+                AddHandler CO_tnUserSetupWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnUserSetup_OpenElastic
+                AddHandler CO_tnUserSetupWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseUserSetupExtensionWindow
+                AddHandler CO_tnUserSetupWindow.UserId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnUserSetup_DisplayRecord
+                ' Vendor Address
+                AddHandler CO_tnVendAddrWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendAddr_OpenElastic
+                AddHandler CO_tnVendAddrWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseVendAddrExtensionWindow
+                AddHandler CO_tnVendAddrWindow.VendorId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendAddr_DisplayRecord
+                AddHandler CO_tnVendAddrWindow.AddressCode.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendAddr_DisplayRecord
+                AddHandler CO_tnVendAddrWindow.ClearButton.ClickAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendAddr_ClearRecord
+                AddHandler CO_tnVendAddrWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendAddr_BeforeDialog
+                AddHandler CO_tnVendAddrWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendAddr_AfterDialog
+                ' Vendor Inquiry
+                AddHandler CO_tnVendorInquiryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendorInquiry_OpenElastic
+                AddHandler CO_tnVendorInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseVendorInquiryExtensionWindow
+                AddHandler CO_tnVendorInquiryWindow.ActivateAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendorInquiry_Active
+                AddHandler CO_tnVendorInquiryWindow.VendorId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendorInquiry_DisplayRecord
+                AddHandler CO_tnVendorInquiryWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendorInquiry_BeforeDialog
+                AddHandler CO_tnVendorInquiryWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendorInquiry_AfterDialog
+                ' Vendor Maintenance
+                AddHandler CO_tnVendorWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendor_OpenElastic
+                AddHandler CO_tnVendorWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseVendorExtensionWindow
+                AddHandler CO_tnVendorWindow.VendorId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendor_DisplayRecord
+                AddHandler CO_tnVendorWindow.ClearButton.ClickAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendor_ClearRecord
+                AddHandler CO_tnVendorWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendor_BeforeDialog
+                AddHandler CO_tnVendorWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendor_AfterDialog
+                ' Series posting windows
+                AddHandler CO_tn_frmGLSeriesPost.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPGLSeriesPost_OpenAfterOriginal
+                AddHandler CO_tn_frmIvSeriesPost.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPIVSeriesPost_OpenAfterOriginal
+                AddHandler CO_tn_frmRmSeriesPost.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPRmSeriesPost_OpenAfterOriginal
+                AddHandler CO_tn_frmPmSeriesPost.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPPmSeriesPost_OpenAfterOriginal
+                ' A removed record
+                AddHandler Microsoft.Dexterity.Applications.Dynamics.Procedures.AddRecordDeletedRecord.InvokeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPDeleteElasticRecord
             End If
 
             If CO_EnabledSaveToExcel Then

@@ -122,6 +122,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnCollectMgtWindow.CustomerNumber.ValidateAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCollMgt_Change
                 AddHandler CO_tnCollectMgtWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCollMgt_OpenElastic
                 AddHandler CO_tnCollectMgtWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseCollMgtExtensionWindow
+                AddHandler CO_tnCollectMgtWindow.CustomerNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCollMgt_DisplayRecord
+                AddHandler CO_tnCollectMgtWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCollMgt_Save
 
             End If
         Catch ex As Exception
@@ -179,6 +181,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 ' This runs before the product's own validation of the save field, while the
                 ' Change handler above runs on the change itself.
                 AddHandler CO_tnAATrxDimCodeMntWindow.SaveRecord.ValidateBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnAATrxDimCodeWindow_Save_ValidateBeforeOriginal
+                AddHandler CO_tnAATrxDimCodeMntWindow.SaveRecord.EnterBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnAATrxDimCodeWindow_Save_EnterBeforeOriginal
+                AddHandler CO_tnAATrxDimCodeMntWindow.SaveRecord.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnAATrxDimCodeWindow_Save_ClickBeforeOriginal
 
                 AddHandler CO_tnAATrxDimCodeMntWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseAATrxDimCodeMntWindow
                 AddHandler CO_tnAATrxDimCodeMntWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnAATrxDim_OpenElastic

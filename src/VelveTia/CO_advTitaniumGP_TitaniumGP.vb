@@ -97,6 +97,9 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnInTransitEntryWindow.SvcTransferEntryScroll.ItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIntransitEntry_DisplayRecordDet
                 AddHandler CO_tnInTransitEntryWindow.SvcTransferEntryScroll.LineItemSequence.EnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIntransitEntry_DisplayRecordDet
                 AddHandler CO_tnInTransitEntryWindow.SvcTransferEntryScroll.LineItemSequence.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIntransitEntry_DisplayRecordDet
+                AddHandler CO_tnInTransitEntryWindow.DeleteButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIntransitEntry_DeleteRecordHdrPre
+                AddHandler CO_tnInTransitEntryWindow.DeleteButton.ClickAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIntransitEntry_DeleteRecordHdr
+                AddHandler CO_tnInTransitEntryWindow.SvcTransferEntryScroll.LineDeleteBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnIntransitEntry_DeleteRecordDet
                 AddHandler CO_tn_frmIntransitTransfer.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseInTransitExtensionWindow
                 ' Here both Open and Close are hooked on the form, unlike the service order, which
                 ' hooks Open on the window.
@@ -109,7 +112,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 CO_tnEquipmentMaint_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEquipmentMaintOperations)
                 CO_tn_frmEquipmentMaint.AddMenuHandler(CO_tnEquipmentMaint_ExtHandler, "Extension Maintenance", "Utilities")
 
-                ' Equipment gets no Open handler here, only field enter/change and form close.
+                AddHandler CO_tnEquipmentMaintWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEquipmentMaint_OpenElastic
                 AddHandler CO_tnEquipmentMaintWindow.EquipmentId.EnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEquipmentMaint_DisplayRecord
                 AddHandler CO_tnEquipmentMaintWindow.EquipmentId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEquipmentMaint_DisplayRecord
                 AddHandler CO_tn_frmEquipmentMaint.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseEquipmentMaintExtensionWindow
@@ -301,6 +304,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 ' These handlers run when the window is about to show a modal dialog.
                 AddHandler CO_tnHRApplicantWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnApplicant_BeforeDialog
                 AddHandler CO_tnHRDisciplineWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnDiscipline_BeforeDialog
+                AddHandler CO_tnHRApplicantWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseHRApplicationExtensionWindow
+                AddHandler CO_tnHRDisciplineWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseHRDisciplineExtensionWindow
 
             End If
 
