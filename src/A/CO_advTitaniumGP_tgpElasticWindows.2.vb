@@ -284,9 +284,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         Try
 
-            ' The sender is a control, so FindForm (late bound on Object) returns the form that
-            ' holds it.
-            CO_TGPGLBatch_Sender = CType(e.FindForm, DictionaryForm)
+            ' The menu sender is the host form the menu item was added to.
+            CO_TGPGLBatch_Sender = CType(e, DictionaryForm)
         Catch ex As Exception
 
         End Try
@@ -297,7 +296,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         Try
 
-            CO_TGPCustomerMaintenance_Sender = CType(e.FindForm, DictionaryForm)   'Primes the window "form".
+            CO_TGPCustomerMaintenance_Sender = CType(e, DictionaryForm)   'Primes the window "form".
             CO_ExtendWindow(CO_sWNCustomerMaintenance, CO_fExtCustomer)
             CO_fExtCustomer.CO_GPTable1 = "RM00101"
             CO_fExtCustomer.CO_GPTable2 = "RM00103"
@@ -316,7 +315,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         Try
 
-            CO_TGPItemInquiry_Sender = CType(e.FindForm, DictionaryForm)   'Primes the window "form".
+            CO_TGPItemInquiry_Sender = CType(e, DictionaryForm)   'Primes the window "form".
             CO_ExtendWindow(CO_sWNItemInquiry, CO_fExtItemInquiry)
             CO_fExtItemInquiry.CO_GPTable1 = "IV00101"
             ' Item inquiry uses a single table, so the second table name is empty.
@@ -335,7 +334,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         Try
 
-            CO_TGPLotNumberInquiry_Sender = CType(e.FindForm, DictionaryForm)
+            CO_TGPLotNumberInquiry_Sender = CType(e, DictionaryForm)
             CO_ExtendWindow(CO_sWNLotNumberInquiry, CO_fExtLotNumberInquiry)
             ' The lot number is trimmed but the item number is passed as it stands.
             CO_DisplayRecord(CO_fExtLotNumberInquiry, CBool(CO_ELASTIC_INQUIRY_ONLY), CO_tnLotNumberInquiryWindow.ItemNumber.Value.ToString, CO_tnLotNumberInquiryWindow.IvLotNumberInquiryScroll.LotNumber.Value.ToString.Trim)
