@@ -37,6 +37,8 @@ Partial Class CO_advTitaniumGP_frmElastic
         CO_ElasticMenu = New System.Windows.Forms.ContextMenuStrip
         CO_ilFileIcons = New System.Windows.Forms.ImageList
         CO_InitializeComponent()
+        ' Each tab names its picture by key (CO_ShowTabs); a key needs the tab control's image list.
+        CO_advTabControl.ImageList = New System.Windows.Forms.ImageList
     End Sub
 
     ''' <summary>The extension's data block is its tab control with the custom fields.</summary>

@@ -404,6 +404,9 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
                     End If
                 End If
             End While
+            ' CO_sConn takes the designer's next commands (selecting a window node) only once this
+            ' reader is closed.
+            CO_dr.Close()
 
             ' Runs after the tree is complete, so the count includes the saved customizations.
             CO_ShowTreeCount()

@@ -29,7 +29,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             SystemDatabase = True
         End If
 
-        tCmd.Connection = CO_sConn
+        ' The tab rows are read on CO_sCon1: the fields, notes and sizes built for each row run
+        ' their own commands on CO_sConn while this reader is still open.
+        tCmd.Connection = CO_sCon1
         Application.DoEvents()
 
         CO_ProcessLog = CO_ProcessLog & "Show Tabs - Connection Opened: " & Now.ToString
