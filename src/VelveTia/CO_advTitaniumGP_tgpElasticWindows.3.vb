@@ -270,9 +270,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 ' An image is set only when PostImage is not blank after trimming.
                 If dataReader(CSTR_PostImage).ToString.Trim <> "" Then TC.TabPages.Item(sTabname).ImageKey = dataReader(CSTR_PostImage).ToString.Trim
 
-                ' Master and master-detail rows get their extra fields built on the tab page. Rows
+                ' Master and master-detail rows get their extra fields built on the tab page, unless
+                ' their PostImage marks them as the notes or address verification tab below. Rows
                 ' of any other type keep only the caption, Tag and image.
-                If dataReader(CSTR_SQLType).ToString = TGPMaster Or dataReader(CSTR_SQLType).ToString = TGPMasterDetail Then
+                If (dataReader(CSTR_SQLType).ToString = TGPMaster Or dataReader(CSTR_SQLType).ToString = TGPMasterDetail) And dataReader(CSTR_PostImage).ToString <> TGPMaster Then
                     TC.TabPages.Item(sTabname).Tag = IIf(dataReader(CSTR_SQLType).ToString = TGPMaster, TGPMaster, dataReader(CSTR_SQLType).ToString).ToString & dataReader(CSTR_SQLFriendlyName).ToString
                     ' StatusInactive is always False at this point.
                     CO_ShowAdditionalFields(e, StatusInactive, dataReader(CSTR_SQLFriendlyName).ToString, dataReader(CSTR_SQLType).ToString, TC.TabPages.Item(sTabname), dataReader(CSTR_SQL_Table).ToString)
