@@ -83,13 +83,20 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Puts one input per custom column of the linked table on its tab page, in the page's
     ''' CO_Windows panel that CO_ClearExtensionForm clears: named and tagged after the column, beside
-    ''' its caption; a check box for a bit column, a text box for the others. The key columns are the
-    ''' host record's and get no input. A user edit marks the window changed.
+    ''' its caption on the page; a check box for a bit column, a text box for the others, and beside a
+    ''' date column's box the button that opens the date picker. The key columns are the host record's
+    ''' and get no input. A user edit marks the window changed. The page also holds what the window's
+    ''' other readers look for on it: the (empty) "notes" container the clearing reads and the table's
+    ''' name in "DFCO_txt0" for the data grid.
     ''' </summary>
     Public Shared Sub CO_ShowAdditionalFields(ByVal e As CO_advTitaniumGP_frmElastic, ByVal CO_bInactive As Boolean, ByVal CO_sFriendlyName As String, ByVal CO_sSQLType As String, ByVal CO_tpPage As TabPage, ByVal CO_sTable As String)
         Dim CO_sKeys() As String = CO_ElasticKeyColumns(e, CO_sTable)
         Dim CO_iTop As Integer = 8
-        If Not CO_tpPage.Controls.ContainsKey(CO_Windows) Then CO_tpPage.Controls.Add(New Panel With {.Name = CO_Windows, .Dock = DockStyle.Fill, .AutoScroll = True})
+        If Not CO_tpPage.Controls.ContainsKey(CO_Windows) Then
+            CO_tpPage.Controls.Add(New Panel With {.Name = CO_Windows, .Left = 124, .Width = Math.Max(100, CO_tpPage.ClientSize.Width - 124), .Height = CO_tpPage.ClientSize.Height, .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right, .AutoScroll = True})
+            CO_tpPage.Controls.Add(New Panel With {.Name = "notes", .Visible = False})
+            CO_tpPage.Controls.Add(New TextBox With {.Name = "DFCO_txt0", .Text = CO_sTable, .Visible = False})
+        End If
         Dim CO_pnl As Control = CO_tpPage.Controls(CO_Windows)
         CO_sConnOpen(False)
         Using CO_cmd As New SqlCommand("SELECT * FROM [" & CO_sTable.Replace("]", "]]") & "] WHERE 1 = 0", CO_sConn)
@@ -99,6 +106,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     If CO_sKeys.Contains(CO_sColumn, StringComparer.OrdinalIgnoreCase) OrElse CO_pnl.Controls.ContainsKey(CO_sColumn) Then Continue For
                     Dim CO_lbl As New Label With {.Name = CO_Label & CO_sColumn, .Text = CO_sColumn, .Left = 8, .Top = CO_iTop + 3, .Width = 110}
                     Dim CO_input As Control
+                    Dim CO_iWidth As Integer = Math.Max(80, CO_pnl.ClientSize.Width - 8)
                     If CO_rdr.GetFieldType(i) Is GetType(Boolean) Then
                         Dim CO_chk As New CheckBox
                         AddHandler CO_chk.CheckedChanged, Sub(s, a) CO_ElasticFieldChanged(e)
@@ -107,19 +115,37 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                         Dim CO_txt As New TextBox
                         AddHandler CO_txt.TextChanged, Sub(s, a) CO_ElasticFieldChanged(e)
                         CO_input = CO_txt
+                        If CO_rdr.GetFieldType(i) Is GetType(DateTime) Then
+                            CO_iWidth -= 28
+                            Dim CO_btn As New Button With {.Name = "btnCalendar" & CO_sColumn, .Image = Global.My.Resources.Resources.Field_Calendar, .Left = CO_iWidth + 2, .Top = CO_iTop, .Width = 24, .Height = CO_txt.Height}
+                            AddHandler CO_btn.Click, Sub(s, a) CO_PickDate(CO_txt)
+                            CO_pnl.Controls.Add(CO_btn)
+                        End If
                     End If
                     CO_input.Name = CO_sColumn
                     CO_input.Tag = CO_sColumn
-                    CO_input.Left = 124
+                    CO_input.Left = 0
                     CO_input.Top = CO_iTop
-                    CO_input.Width = Math.Max(80, CO_tpPage.ClientSize.Width - 132)
+                    CO_input.Width = CO_iWidth
                     CO_input.Enabled = Not CO_bInactive
-                    CO_pnl.Controls.Add(CO_lbl)
+                    CO_tpPage.Controls.Add(CO_lbl)
                     CO_pnl.Controls.Add(CO_input)
                     CO_iTop += 26
                 Next
             End Using
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' The date picker of a date input: frmCalendar opens on the input's date (CO_ReturnDate) and
+    ''' the date picked in it comes back into the input.
+    ''' </summary>
+    Private Shared Sub CO_PickDate(ByVal CO_txt As Control)
+        CO_ReturnDate = CO_txt.Text
+        Using CO_fCalendar As New CO_advTitaniumGP_frmCalendar
+            CO_fCalendar.ShowDialog()
+        End Using
+        CO_txt.Text = CO_ReturnDate
     End Sub
 
     Private Shared Sub CO_ElasticFieldChanged(ByVal e As CO_advTitaniumGP_frmElastic)
@@ -188,6 +214,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     End Using
                 End Using
                 If Not CO_bFound Then CO_DisplayRecord_GetAllDefaultValues(e, CO_tpPage.Name)
+                ' A cleared window (CO_ClearExtensionForm disables its inputs) takes input again
+                ' for the record shown.
+                If CO_tpPage.Controls.ContainsKey(CO_Windows) Then
+                    For Each CO_c As Control In CO_tpPage.Controls(CO_Windows).Controls
+                        CO_c.Enabled = True
+                    Next
+                End If
             Next
             e.CO_AmIChanged = False
             e.CO_lblChanged.Visible = False
@@ -206,6 +239,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                                            Optional ByVal CO_sKey3 As String = "", Optional ByVal CO_sKey4 As String = "", _
                                            Optional ByVal CO_sKey5 As String = "", Optional ByVal CO_sKey6 As String = "") As Object
         If e Is Nothing OrElse e.IsDisposed OrElse e.CO_SQLObjectName Is Nothing Then Return False
+        ' A cleared window (CO_ClearExtensionForm blanks its current keys) shows no record: its
+        ' empty inputs are not saved over the last record's (a save on Leave or Deactivate).
+        If String.Concat(e.CO_CurrentKey1, e.CO_CurrentKey2, e.CO_CurrentKey3, e.CO_CurrentKey4, e.CO_CurrentKey5, e.CO_CurrentKey6) = "" Then Return False
         Dim CO_sValues() As String = {CO_sKey1, CO_sKey2, CO_sKey3, CO_sKey4, CO_sKey5, CO_sKey6}
         CO_sConnOpen(False)
         For i As Integer = 0 To e.CO_SQLObjectName.Count - 1
