@@ -26,7 +26,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Clears every input on the extension panel of an elastic window and blanks its six record
     ''' keys. It returns early, leaving everything unchanged, when the form is Nothing, the window
-    ''' is already extended, or there is no "tc" tab control.
+    ''' is not shown (extended), or it has no tab control.
     ''' </summary>
     Public Shared Sub CO_ClearExtensionForm(ByVal e As CO_advTitaniumGP_frmElastic)
         Dim c As daltaDex.advMultiColumnComboBox
@@ -47,10 +47,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim sWindow As String = ""
 
         If e Is Nothing Then Exit Sub
-        If CO_IsWindowExtended(e) Then Exit Sub 'We are leaving this routine so we do not duplicate clearing.
+        If Not CO_IsWindowExtended(e) Then Exit Sub 'A window that is not shown has nothing to clear.
         CO_sConnOpen()
         Dim tc As New TabControl
-        tc = CType(e.Controls.Item("tc"), TabControl)
+        tc = CType(e.Controls.Item("CO_advTabControl"), TabControl)
         ' Strips the " - En Espera Principal" suffix so the caption matches the window-name
         ' constants below. For example, "Customer Maintenance - En Espera Principal" becomes
         ' "Customer Maintenance".
