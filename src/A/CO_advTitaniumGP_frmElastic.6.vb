@@ -59,8 +59,7 @@ ByVal g As System.EventArgs) _
             ' The record is deleted only when the dialog returns Yes; any other answer leaves it
             ' untouched.
             If CO_advTitaniumGP_TitaniumGP.CO_advInput("Are you sure you wish to delete this record in " & CO_advTabControl.SelectedTab.Name & " " & CO_ConditionArgument & "? Please double check it before to continue", "", "", CO_advTitaniumGP_TitaniumGP.CO_EnumInputType.DEXCL_TASK_ACTION_DECISION_BUTTON, CO_advTitaniumGP_TitaniumGP.CO_EnumInputDefaultButton.DEXCL_BUTTON_YES, "", System.Drawing.Color.Gold, "Delete") = CO_advTitaniumGP_TitaniumGP.CO_EnumMessageReturn.DEXCL_MSG_RETURN_YES Then
-                CO_advTitaniumGP_tgpElasticWindows.CO_DeleteRecord(Me, True, _
-            "Deleting record in" & CO_pScreenTitle.Replace("Please contact %%", "") & "from tab" & CO_advTabControl.SelectedTab.Name, _
+                CO_advTitaniumGP_tgpElasticWindows.CO_DeleteRecord(Me, False, "", _
             CO_Key1, CO_Key2, CO_Key3, CO_Key4, CO_Key5, CO_Key6)
             End If
         Catch Exception_Err As Exception

@@ -62,7 +62,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_ConnectionCommand.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
             CO_ConnectionCommand2.Connection = CO_advTitaniumGP_TitaniumGP.CO_sCon1
             Dim CO_tabDetail As New TabControl
-            CO_tabDetail = CO_sFORM.Controls("tabControl1")
+            CO_tabDetail = CO_sFORM.CO_advTabControl
 
             ' Asterisks are removed from the title before it is compared with the window name
             ' constants below.
@@ -537,7 +537,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 Else
                     ' The tab page name is the table name with the "ADV_TGP_<window>_" prefix
                     ' removed. For example, window "X - Elastic" and table "ADV_TGP_X_Detail" give
-                    ' page "Detail". It must match a page key in tabControl1 for that page to be
+                    ' page "Detail". It must match a page key in the tab control for that page to be
                     ' cleared after the delete.
                     CO_sTabPage = Replace(CStr(CO_ForAllReader("CO_sTable")), "ADV_TGP_" & RTrim(Replace(CO_sWindowName, " - Elastic", "")) & "_", "")
 

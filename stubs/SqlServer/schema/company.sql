@@ -385,3 +385,8 @@ CREATE TABLE POP10310 (                     -- receipt lines, as the receipt rep
 -- The receivings paste's import: the staged lines become lines of their receipt; no error comes back.
 INSERT INTO __procedures (name, params, body) VALUES ('CO_tgpReceivingsPasteImport', '@ERRORMSG nvarchar(255) OUTPUT',
   'INSERT INTO POP10310 (POPRCTNM, PONUMBER, ITEMNMBR, ITEMDESC, UOFM, UNITCOST, EXTDCOST, LOCNCODE) SELECT POPRCTNM, PONUMBER, ITEMNMBR, ITEMDESC, UOFM, UNITCOST, EXTDCOST, LOCNCODE FROM CO_tgpReceivingsPaste ORDER BY LINESEQ; SET @ERRORMSG = ''''');
+
+-- A's extension windows (issue 16): the extension tables of each window, as the extension window's Delete reads
+-- them (CO_DeleteRecord): the tables of the window's tabs.
+CREATE VIEW ADV_TGP_TgpElasticTables AS
+  SELECT rowid AS CO_ID, SQLWindow AS CO_sWindowName, '' AS CO_sModifyKeyNumber, SQLTable AS CO_sTable FROM tgp_FormTabs;
