@@ -119,9 +119,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
     Public Shared Sub CO_tnAATrxDimCodeWindow_Save(e As Object, g As EventArgs)
         ' Stores before clearing, because the form passed to the update is the one that gets
-        ' cleared. The code is trimmed, as in the other three handlers, so all of them key the
-        ' same record.
-        CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDimCode.Value.Trim, "", "", "", "", "")
+        ' cleared. The record is keyed by dimension and code, trimmed, as the window shows it
+        ' (CO_AATrxDimCodeMntOperations) and as in the other three handlers.
+        CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDim.Value.Trim, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDimCode.Value.Trim, "", "", "", "")
         CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode)
     End Sub
 
@@ -130,17 +130,17 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' one of these handlers that fires for one save writes the record again.
     ''' </summary>
     Public Shared Sub CO_tnAATrxDimCodeWindow_Save_EnterBeforeOriginal(e As Object, g As EventArgs)
-        CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDimCode.Value.Trim, "", "", "", "", "")
+        CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDim.Value.Trim, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDimCode.Value.Trim, "", "", "", "")
         CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode)
     End Sub
 
     Public Shared Sub CO_tnAATrxDimCodeWindow_Save_ValidateBeforeOriginal(e As Object, g As EventArgs)
-        CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDimCode.Value.Trim, "", "", "", "", "")
+        CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDim.Value.Trim, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDimCode.Value.Trim, "", "", "", "")
         CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode)
     End Sub
 
     Public Shared Sub CO_tnAATrxDimCodeWindow_Save_ClickBeforeOriginal(e As Object, g As EventArgs)
-        CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDimCode.Value.Trim, "", "", "", "", "")
+        CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDim.Value.Trim, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDimCode.Value.Trim, "", "", "", "")
         CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode)
     End Sub
 
