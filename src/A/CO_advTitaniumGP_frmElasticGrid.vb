@@ -127,8 +127,8 @@ Public Class CO_advTitaniumGP_frmElasticGrid
 
         Dim CO_sSel As String = "SELECT "
         CO_sSel = CO_sSel & " * "
-        CO_sSel = CO_sSel + " FROM " + IIf(CO_InSystemDB, CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "..", "") + "sysobjects "
-        CO_sSel = CO_sSel & " WHERE xtype = 'U' and name = @name "
+        CO_sSel = CO_sSel + " FROM " + IIf(CO_InSystemDB, CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "..", "") + "syscolumns "
+        CO_sSel = CO_sSel & " WHERE id = (SELECT id FROM " + IIf(CO_InSystemDB, CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "..", "") + "sysobjects WHERE xtype = 'U' and name = @name) "
         Try
             CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(False)
             CO_sqlCmdSelect.CommandText = CO_sSel
