@@ -32,19 +32,21 @@ Public Class CO_advTitaniumGP_frmListLookup
         Me.CO_txtFind.Text = CO_SelectedValue1
 
         Me.CO_lblCompanyDate.Text = Dynamics.Globals.UserId.Value.ToString.Trim & "   " & Dynamics.Globals.CompanyName.Value.ToString.Trim & "   " & Dynamics.Globals.UserDate.Value.ToString.Trim
-        Me.CO_DataGridView1.DataSource = CO_sBinding
         Me.CO_rbStartsWith.Checked = True
 
         CO_sConnOpen(True)
         ' Both SELECTs go to the server as one batch. Filling a single DataTable keeps only the
-        ' first result set, so column 0 holds <table>_JDE_Number. For example, CO_lmTable = "Cust"
-        ' gives "Select Cust_JDE_Number from Cust Order by Cust_JDE_Number Select * from Cust
-        ' Order by Cust_JDE_Number".
-        CO_sFieldName = "Select" & " " & CO_lmTable & "_JDE_Number" & " " & "from" & " " & CO_lmTable & " " & "Order by" & " " & CO_lmTable & "_JDE_Number"
-        CO_sFieldName = CO_sFieldName + " " + "Select * from" & " " & CO_lmTable & " " & "Order by" & " " & CO_lmTable & "_JDE_Number"
+        ' first result set, so column 0 holds the list's Code (the column list maintenance
+        ' writes). For example, CO_lmTable = "Cust" gives "Select Code from Cust Order by Code
+        ' Select * from Cust Order by Code".
+        CO_sFieldName = "Select" & " " & "Code" & " " & "from" & " " & CO_lmTable & " " & "Order by" & " " & "Code"
+        CO_sFieldName = CO_sFieldName + " " + "Select * from" & " " & CO_lmTable & " " & "Order by" & " " & "Code"
         CO_sAdapter = New SqlClient.SqlDataAdapter(CO_sFieldName, CO_sConn)
         CO_sAdapter.Fill(CO_sTable)
         CO_sBinding.DataSource = CO_sTable
+        ' The grid is bound once the binding holds the rows: a grid bound before does not show
+        ' rows its binding is given later.
+        Me.CO_DataGridView1.DataSource = CO_sBinding
         Me.CO_DataGridView1.RowHeadersVisible = False
         Me.CO_DataGridView1.SelectionMode = DataGridViewSelectionMode.FullRowSelect
         Me.CO_DataGridView1.AutoResizeColumns()
