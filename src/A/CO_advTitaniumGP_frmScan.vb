@@ -46,11 +46,12 @@ Namespace A
                 CO_cbxViewMode.Items.Insert(2, "Fit To Height")
                 CO_cbxViewMode.Items.Insert(3, "50%")
                 CO_cbxViewMode.Items.Insert(4, "Image's True Size")
+                ' Resolutions in dots per inch: the scan reads the chosen entry as a number.
                 CO_cbxResolution.Items.Clear()
-                CO_cbxResolution.Items.Insert(0, "IT8")
-                CO_cbxResolution.Items.Insert(1, "RANDOM")
-                CO_cbxResolution.Items.Insert(2, "USER")
-                CO_cbxResolution.Items.Insert(3, "Auto")
+                CO_cbxResolution.Items.Insert(0, "100")
+                CO_cbxResolution.Items.Insert(1, "150")
+                CO_cbxResolution.Items.Insert(2, "200")
+                CO_cbxResolution.Items.Insert(3, "300")
                 CO_DisableControls(CO_picBoxScan)
                 CO_DisableControls(CO_picBoxSave)
                 ' There is a single shared hint label for all toolbar icons. AutoSize lets it grow
