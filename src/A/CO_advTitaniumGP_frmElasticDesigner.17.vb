@@ -218,7 +218,7 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
             AddHandler aPanel.Paint, New System.Windows.Forms.PaintEventHandler(AddressOf CO_aPanelPaint)
 
             ' Here FieldName is generated before advName, the reverse of the other Add methods.
-            aPanel.ControlType = "Date Picker"
+            aPanel.ControlType = "DateBox"
             aPanel.FieldName = CO_GetNewPanelName(aPanel.ControlType)
             aPanel.DataType = "Date"
             aPanel.DefaultValue = ""
@@ -287,8 +287,8 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
             ' explicit width.
             aDatePicker.Width = aPanel.Width - 10
             aDatePicker.Enabled = True
-            ' With no default value, the picker starts at today's date in the short date format.
-            aDatePicker.Text = If(aPanel.DefaultValue.Trim = String.Empty, FormatDateTime(Today.Date, DateFormat.ShortDate), aPanel.DefaultValue)
+            ' With no default value, the picker starts at today's date.
+            aDatePicker.Value = CDate(If(aPanel.DefaultValue.Trim = String.Empty, FormatDateTime(Today.Date, DateFormat.ShortDate), aPanel.DefaultValue))
             aDatePicker.Anchor = AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right
             aDatePicker.Name = "fieldArea"
             aPanel.Controls.Add(aDatePicker)

@@ -26,10 +26,11 @@ Public Class advPanel
         Numeric
     End Enum
 
-    Public Enum ControlTypes
-        CheckBox
-        Numeric
-    End Enum
+    ''' <summary>The kinds of field ControlType holds, by the names the designer's properties box reads.</summary>
+    Public NotInheritable Class ControlTypes
+        Public Const CheckBox As String = "CheckBox"
+        Public Const Numeric As String = "NumericBox"
+    End Class
 
     Private _hover As Boolean
 
