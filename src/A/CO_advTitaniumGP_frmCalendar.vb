@@ -31,23 +31,24 @@ Public Class CO_advTitaniumGP_frmCalendar
     End Sub
 
     ''' <summary>
-    ''' Losing activation or focus by any route closes the pop-up.
+    ''' Losing activation or focus by any route closes the pop-up; the focus lost while it closes
+    ''' (its controls are disposed) closes nothing again.
     ''' </summary>
     Private Sub CO_frmCalendar_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
-        Me.Close()
+        If Not Me.Disposing Then Me.Close()
     End Sub
 
     Private Sub CO_frmCalendar_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Leave
-        Me.Close()
+        If Not Me.Disposing Then Me.Close()
     End Sub
 
 
     Private Sub CO_MonthCalendar1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_MonthCalendar1.LostFocus
-        Me.Close()
+        If Not Me.Disposing Then Me.Close()
     End Sub
 
     Private Sub CO_frmCalendar_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.LostFocus
-        Me.Close()
+        If Not Me.Disposing Then Me.Close()
     End Sub
 End Class
 End Namespace
