@@ -12,19 +12,19 @@ Partial Public Class CO_advTitaniumGP_frmElastic
     ''' The record is saved on Leave, Deactivate and LostFocus alike, so a single focus change can
     ''' save it more than once.
     ''' </summary>
-    Private Sub CO_frmElastic_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CO_frmElastic_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Leave
         CO_advTitaniumGP_tgpElasticWindows.CO_UpdateRecord(Me, CO_Key1, CO_Key2, CO_Key3, CO_Key4, CO_Key5, CO_Key6)
     End Sub
 
-    Private Sub CO_frmElastic_Deactivate(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CO_frmElastic_Deactivate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Deactivate
         CO_advTitaniumGP_tgpElasticWindows.CO_UpdateRecord(Me, CO_Key1, CO_Key2, CO_Key3, CO_Key4, CO_Key5, CO_Key6)
     End Sub
 
-    Private Sub CO_frmElastic_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CO_frmElastic_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.LostFocus
         CO_advTitaniumGP_tgpElasticWindows.CO_UpdateRecord(Me, CO_Key1, CO_Key2, CO_Key3, CO_Key4, CO_Key5, CO_Key6)
     End Sub
 
-    Private Sub CO_frmElastic_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CO_frmElastic_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Try
             ' While disconnected, minimize and maximize are undone and the list is not resized.
             If CO_ElasticDisconnected = True Then

@@ -6,7 +6,7 @@ Partial Public Class CO_advTitaniumGP_frmElastic
     ''' Handles the window's keyboard shortcuts: stretch, restore the saved position, or move or
     ''' resize in 5-pixel steps. Errors are reported to the user, never rethrown.
     ''' </summary>
-    Private Sub CO_frmElastic_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub CO_frmElastic_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         Dim tmpLeft As Integer = Me.CO_initLeftAdj
         Dim tmpTop As Integer = Me.CO_initTopAdj
         Try

@@ -287,7 +287,7 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
 
     End Sub
 
-    Private Sub CO_txtCode_Leave(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs)
+    Private Sub CO_txtCode_Leave(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs) Handles CO_txtCode.Leave
         CO_tgpCode = CO_txtCode.Text
 
         Call CO_DisplayListRecord()

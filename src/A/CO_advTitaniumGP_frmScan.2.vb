@@ -414,7 +414,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_picboxLine_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs)
+    Private Sub CO_picboxLine_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxLine.Click
         Try
             CO_DynamicDotNetTwain1.MouseShape = True
             ' A new Pen is created on every click.
@@ -425,7 +425,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_picboxEllipse_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs)
+    Private Sub CO_picboxEllipse_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxEllipse.Click
         Try
             CO_DynamicDotNetTwain1.MouseShape = True
             ' The ellipse gets a 2-pixel black outline and a blue fill.
