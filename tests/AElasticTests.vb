@@ -6,9 +6,9 @@ Imports System.Windows.Forms
 ''' A's extension windows: the custom fields beside a host window follow the host record's key and
 ''' keep what is saved for it; the scan window pages through and zooms its scanned pages.
 ''' </summary>
+<Collection("A add-in on the host's database")>
 Public Class AElasticTests
     Implements IClassFixture(Of SqlServerFixture)
-    Implements IClassFixture(Of AFormsDatabaseFixture)
 
     Private ReadOnly _db As SqlServerFixture
 
@@ -18,37 +18,197 @@ Public Class AElasticTests
 
     ''' <summary>
     ''' A person opens MRP Item Inquiry on an item and chooses its Extensions menu item: the
-    ''' extension window opens, keyed by the host record's item. The module is on as a good licence
-    ''' turns it on; a message box shown on the way is answered.
+    ''' extension window opens, keyed by the host record's item, with the custom field of its tab;
+    ''' the host window moving to another item shows that item's saved value, and the toolbar's data
+    ''' grid shows the tab's table. The module is on as a good licence turns it on; a message box
+    ''' shown on the way is answered.
     ''' </summary>
     <Fact>
     Public Sub ExtensionsMenuItemOpensTheExtensionWindowForTheHostRecord()
         AFormsTests.OnWindowThread(Sub()
-                           Dim answer As New Timer With {.Interval = 250}
-                           AddHandler answer.Tick, Sub()
-                                                       For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
-                                                           f.Close()
-                                                       Next
-                                                   End Sub
-                           answer.Start()
-                           A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureElastic = True
-                           A.CO_advTitaniumGP_TitaniumGP.CO_EnabledElastic = True
-                           A.CO_advTitaniumGP_TitaniumGP.CO_TurnOnManufacturing()
-                           Dim mrp = A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmMRPItemInquiry
-                           mrp.Open()
-                           A.CO_advTitaniumGP_TitaniumGP.CO_tnMRPItemInquiryWindow.ItemNumber.Value = "100XLG"
-                           Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is mrp AndAlso m.Caption = "Extensions").Run()
-                           answer.Stop()
+                           Company("CREATE TABLE TGPMRP01 (ITEMNMBR char(31) NOT NULL, BUYERNOTE nvarchar(60) NULL)",
+                                   "INSERT INTO TGPMRP01 VALUES ('ZZTOP', 'Order in pairs')",
+                                   "INSERT INTO tgp_FormTabs (SQLWindow, SQLTable, SQLType, PostImage, WindowCaption) VALUES ('MRP Item Inquiry', 'TGPMRP01', 'Master', '', 'Buyer')")
+                           Dim answer = Answering(Sub(f) If f.GetType().Name = "MessageBoxForm" Then f.Close())
+                           Try
+                               A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureElastic = True
+                               A.CO_advTitaniumGP_TitaniumGP.CO_EnabledElastic = True
+                               A.CO_advTitaniumGP_TitaniumGP.CO_TurnOnManufacturing()
+                               Dim mrp = A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmMRPItemInquiry
+                               mrp.Open()
+                               A.CO_advTitaniumGP_TitaniumGP.CO_tnMRPItemInquiryWindow.ItemNumber.Value = "100XLG"
+                               Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is mrp AndAlso m.Caption = "Extensions").Run()
 
-                           Dim ext = A.CO_advTitaniumGP_TitaniumGP.CO_fExtMRPItemInquiry
-                           Assert.True(ext.Visible)
-                           Assert.Equal("100XLG", ext.CO_Key1)
-                           mrp.Close()
-                           ext.Close()
-                           A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureElastic = False
-                           A.CO_advTitaniumGP_TitaniumGP.CO_EnabledElastic = False
+                               Dim ext = A.CO_advTitaniumGP_TitaniumGP.CO_fExtMRPItemInquiry
+                               Assert.True(ext.Visible)
+                               Assert.Equal("100XLG", ext.CO_Key1)
+                               Dim note As Control = Find(ext, "BUYERNOTE")
+                               Assert.Equal("", note.Text)
+                               A.CO_advTitaniumGP_TitaniumGP.CO_tnMRPItemInquiryWindow.ItemNumber.Value = "ZZTOP"
+                               Assert.Equal("ZZTOP", ext.CO_Key1)
+                               Assert.Equal("Order in pairs", note.Text)
+
+                               ClickOn(ext, "CO_btnGrid")
+                               Dim grid = Application.OpenForms.OfType(Of A.CO_advTitaniumGP_frmElasticGrid)().Single()
+                               Assert.Equal(1, CType(grid.CO_dgvEWView.DataSource, DataTable).Rows.Count)
+                               grid.Close()
+                               mrp.Close()
+                               ext.Close()
+                           Finally
+                               answer.Stop()
+                               A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureElastic = False
+                               A.CO_advTitaniumGP_TitaniumGP.CO_EnabledElastic = False
+                               Company("DROP TABLE TGPMRP01", "DELETE FROM tgp_FormTabs WHERE SQLWindow = 'MRP Item Inquiry'")
+                           End Try
                        End Sub)
     End Sub
+
+    ''' <summary>
+    ''' Customer Maintenance's Extension Maintenance item opens its window on the customer with its
+    ''' field tab and its notes tab, whose New opens a note; the toolbar's Delete, answered Yes,
+    ''' removes the customer's row and clears the field.
+    ''' </summary>
+    <Fact>
+    Public Sub CustomerExtensionShowsItsTabsAndItsDeleteRemovesTheRecord()
+        AFormsTests.OnWindowThread(Sub()
+                           Company("CREATE TABLE TGPCUST01 (CUSTNMBR char(15) NOT NULL, CREDITNOTE nvarchar(60) NULL)",
+                                   "INSERT INTO TGPCUST01 VALUES ('AARONFIT0001', 'Call before shipping')",
+                                   "INSERT INTO tgp_FormTabs (SQLWindow, SQLTable, SQLType, PostImage, WindowCaption, PopulateFields) VALUES ('Customer Maintenance', 'TGPCUST01', 'Master', '', 'Credit', 'Normal')",
+                                   "INSERT INTO tgp_FormTabs (SQLWindow, SQLTable, SQLType, PostImage, WindowCaption, PopulateFields) VALUES ('Customer Maintenance', 'CO_CUSTMNTS_Notes_Header', 'Master', 'Master', 'Notes', 'Normal')")
+                           Dim answer = Answering(Sub(f) If TypeOf f Is A.CO_advTitaniumGP_frmInputMessage Then CType(f, A.CO_advTitaniumGP_frmInputMessage).CO_btnYes.PerformClick())
+                           ' The add-in turns on once; another test turns it on again after this one.
+                           Dim turnedOn = GetType(A.CO_advTitaniumGP_TitaniumGP).GetField("CO_TitaniumTurnedOn", BindingFlags.NonPublic Or BindingFlags.Static)
+                           Dim wasOn As Object = turnedOn.GetValue(Nothing)
+                           Try
+                               A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureElastic = True
+                               A.CO_advTitaniumGP_TitaniumGP.CO_EnabledElastic = True
+                               A.CO_advTitaniumGP_TitaniumGP.CO_TurnOnTitanium()
+                               ' Its timers (the day change, the update check) are not this job's.
+                               A.CO_advTitaniumGP_TitaniumGP.CO_tmrDayChange.Enabled = False
+                               A.CO_advTitaniumGP_TitaniumGP.CO_tmrTGPCheckUpdates.Enabled = False
+                               Dim customer = A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmCustomer
+                               customer.Open()
+                               A.CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.CustomerNumber.Value = "AARONFIT0001"
+                               Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is customer AndAlso m.Caption = "Extension Maintenance").Run()
+
+                               Dim ext = A.CO_advTitaniumGP_TitaniumGP.CO_fExtCustomer
+                               Assert.True(ext.Visible)
+                               Dim note As Control = Find(ext, "CREDITNOTE")
+                               Assert.Equal("Call before shipping", note.Text)
+                               GetType(ToolStripItem).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(ext.Controls.Find("whNotes", True).OfType(Of daltaDex.advNotes)().Single().tsbNotes_New, New Object() {EventArgs.Empty})
+                               Assert.Single(Application.OpenForms.OfType(Of A.CO_advTitaniumGP_frmOneNote)()).Close()
+
+                               ext.CO_advTabControl.SelectedTab = ext.CO_advTabControl.TabPages("Credit")
+                               ClickOn(ext, "CO_btnDelete")
+                               Assert.Equal("", note.Text)
+                               Assert.Equal(0L, CLng(CompanyValue("SELECT COUNT(*) FROM TGPCUST01 WHERE CUSTNMBR = 'AARONFIT0001'")))
+                               customer.Close()
+                               ext.Close()
+                           Finally
+                               answer.Stop()
+                               A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureElastic = False
+                               A.CO_advTitaniumGP_TitaniumGP.CO_EnabledElastic = False
+                               turnedOn.SetValue(Nothing, wasOn)
+                               Company("DROP TABLE TGPCUST01", "DELETE FROM tgp_FormTabs WHERE SQLWindow = 'Customer Maintenance'")
+                           End Try
+                       End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A date field of an extension window: its button opens the date picker, and the date picked
+    ''' there comes back into the field.
+    ''' </summary>
+    <Fact>
+    Public Sub DateFieldTakesTheDatePickedInTheCalendar()
+        AFormsTests.OnWindowThread(Sub()
+                           Company("CREATE TABLE TGPDATE01 (ITEMNMBR char(31) NOT NULL, REORDERDATE datetime NULL)")
+                           Dim picked As New Date(2026, 3, 14)
+                           Dim answer = Answering(Sub(f)
+                                                      If TypeOf f Is A.CO_advTitaniumGP_frmCalendar Then
+                                                          Dim calendar = CType(f, A.CO_advTitaniumGP_frmCalendar).CO_MonthCalendar1
+                                                          calendar.SetDate(picked)
+                                                          GetType(MonthCalendar).GetMethod("OnDateSelected", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(calendar, New Object() {New DateRangeEventArgs(picked, picked)})
+                                                      End If
+                                                  End Sub)
+                           Try
+                               Using ext As New A.CO_advTitaniumGP_frmElastic
+                                   ext.CO_advTabControl.TabPages.Clear()
+                                   ext.CO_advTabControl.TabPages.Add("Dates", "Dates")
+                                   ext.CO_ElasticName.Add("Dates")
+                                   ext.CO_SQLObjectName.Add("TGPDATE01")
+                                   ext.CO_SQLObjectKeys.Add("ITEMNMBR")
+                                   A.CO_advTitaniumGP_tgpElasticWindows.CO_ShowAdditionalFields(ext, False, "Dates", "Master", ext.CO_advTabControl.TabPages("Dates"), "TGPDATE01")
+                                   ClickOn(ext, "btnCalendarREORDERDATE")
+                                   Assert.Equal(picked, CDate(Find(ext, "REORDERDATE").Text))
+                               End Using
+                           Finally
+                               answer.Stop()
+                               Company("DROP TABLE TGPDATE01")
+                           End Try
+                       End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' List maintenance saves a code with its description; its code lookup lists the saved code,
+    ''' and the code chosen there brings the record back into the window.
+    ''' </summary>
+    <Fact>
+    Public Sub ListLookupFindsTheCodeSavedInListMaintenance()
+        AFormsTests.OnWindowThread(Sub()
+                           Company("CREATE TABLE TGPLIST01 (Code char(20) NOT NULL, DESCRIPT nvarchar(60) NULL)")
+                           Dim answer = Answering(Sub(f)
+                                                      Dim lookup = TryCast(f, A.CO_advTitaniumGP_frmListLookup)
+                                                      If lookup Is Nothing OrElse lookup.CO_DataGridView1.RowCount = 0 Then Exit Sub
+                                                      lookup.CO_DataGridView1.Rows(0).Selected = True
+                                                      lookup.CO_btnSelect.PerformClick()
+                                                  End Sub)
+                           Try
+                               Using list As New A.CO_advTitaniumGP_frmListMaintGP With {.CO_lmtable = "TGPLIST01"}
+                                   list.Show()
+                                   list.CO_txtCode.Text = "GOLD"
+                                   list.CO_txtDescription.Text = "Gold customers"
+                                   list.CO_btnSave.PerformClick()
+                                   Assert.Equal("", list.CO_txtCode.Text)
+                                   list.CO_btnCodeLookup.PerformClick()
+                                   Assert.Equal("GOLD", list.CO_txtCode.Text)
+                                   Assert.Equal("Gold customers", list.CO_txtDescription.Text)
+                                   list.CO_IsChanged = False
+                               End Using
+                           Finally
+                               answer.Stop()
+                               Company("DROP TABLE TGPLIST01")
+                           End Try
+                       End Sub)
+    End Sub
+
+    ''' <summary>Runs statements on the company database through the add-in's own connection.</summary>
+    Private Shared Sub Company(ByVal ParamArray statements() As String)
+        A.CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(False)
+        For Each sql As String In statements
+            Using cmd As New SqlCommand(sql, A.CO_advTitaniumGP_TitaniumGP.CO_sConn)
+                cmd.ExecuteNonQuery()
+            End Using
+        Next
+    End Sub
+
+    Private Shared Function CompanyValue(ByVal sql As String) As Object
+        A.CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(False)
+        Using cmd As New SqlCommand(sql, A.CO_advTitaniumGP_TitaniumGP.CO_sConn)
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>A person answering the windows that come up: every quarter second, each open form is handed to the answer.</summary>
+    Private Shared Function Answering(ByVal answer As Action(Of Form)) As Timer
+        Dim t As New Timer With {.Interval = 250}
+        AddHandler t.Tick, Sub()
+                               For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                                   answer(f)
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
 
     ''' <summary>Clicks a control of a form the way a person does: its Click event and the handlers joined to it run.</summary>
     Private Shared Sub ClickOn(ByVal form As Form, ByVal name As String)
@@ -81,6 +241,25 @@ Public Class AElasticTests
                                GetType(PropertyGrid).GetMethod("OnPropertyValueChanged", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(designer.CO_propGrid, New Object() {New PropertyValueChangedEventArgs(designer.CO_propGrid.SelectedGridItem, before)})
                                Assert.Equal("CreditNote", placed.FieldName)
                                Assert.Equal("CreditNote", placed.Controls("label").Text)
+                           End Using
+                       End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The designer's toolbox places a check box and a date box on the tab, each with its own
+    ''' settings in the property grid.
+    ''' </summary>
+    <Fact>
+    Public Sub DesignerPlacesACheckBoxAndADateBoxWithTheirSettings()
+        AFormsTests.OnWindowThread(Sub()
+                           Using designer As New A.CO_advTitaniumGP_frmElasticDesigner
+                               designer.Show()
+                               designer.CO_tsbEdit.PerformClick()
+                               designer.CO_tsCheckBox.PerformClick()
+                               Assert.IsType(Of daltaDex.AppSettings_CheckBox)(designer.CO_propGrid.SelectedObject)
+                               designer.CO_tsDate.PerformClick()
+                               Assert.IsType(Of daltaDex.AppSettings_DateBox)(designer.CO_propGrid.SelectedObject)
+                               Assert.Equal(2, designer.CO_panelDesigner.Controls.OfType(Of daltaDex.advPanel)().Count())
                            End Using
                        End Sub)
     End Sub
@@ -144,7 +323,6 @@ Public Class AElasticTests
                            Using scan As New A.CO_advTitaniumGP_frmScan
                                scan.Show()
                                Dim twain = CType(Find(scan, "CO_DynamicDotNetTwain1"), Dynamsoft.DotNet.TWAIN.DynamicDotNetTwain)
-                               Find(scan, "CO_cbxResolution").Text = "100"
                                For i As Integer = 1 To 3
                                    ClickOn(scan, "CO_picBoxScan")
                                Next
