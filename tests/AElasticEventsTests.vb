@@ -4,7 +4,8 @@ Imports TGP = A.CO_advTitaniumGP_TitaniumGP
 
 ''' <summary>
 ''' A's extension windows as CO_TurnOnTitanium joins them to the host window's own events: the custom fields follow the
-''' host record, and a value saved with the record is shown again when the record comes back.
+''' host record, a value saved with the record is shown again when the record comes back, and the record's delete
+''' takes its custom fields with it.
 ''' </summary>
 <Collection("A add-in on the host's database")>
 Public Class AElasticEventsTests
@@ -22,52 +23,75 @@ Public Class AElasticEventsTests
     End Sub
 
     ''' <summary>
-    ''' Item Maintenance's Extension Maintenance item opens the window on 100XLG with its tab's field; a colour typed
-    ''' there is saved with the item, ZZTOP shows none, and 100XLG shows its colour again, all through the host
-    ''' window's item number and record save.
+    ''' Item Maintenance on 100XLG with its extension window opened from its Extension Maintenance item (one tab, a
+    ''' colour per item), as a good licence turns the add-in on; the window's messages are answered.
     ''' </summary>
-    <Fact>
-    Public Sub ItemMaintenanceShowsAValueSavedWithTheItemWhenTheItemComesBack()
+    Private Shared Sub OnItemExtension(ByVal rows As String, ByVal body As Action(Of A.CO_advTitaniumGP_frmElastic, Control))
         AFormsTests.OnWindowThread(Sub()
-                                       Company("CREATE TABLE TGPITEM01 (ITEMNMBR char(31) NOT NULL, COLOR nvarchar(30) NULL)",
+                                       Company("CREATE TABLE TGPITEM01 (ITEMNMBR char(31) NOT NULL, COLOR nvarchar(30) NULL)", rows,
                                                "INSERT INTO tgp_FormTabs (SQLWindow, SQLTable, SQLType, PostImage, WindowCaption, PopulateFields) VALUES ('Item Maintenance', 'TGPITEM01', 'Master', '', 'Extra', 'Normal')")
                                        Dim answer As New Timer With {.Interval = 250}
                                        AddHandler answer.Tick, Sub()
-                                                                   For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
-                                                                       f.Close()
+                                                                   For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                                                                       If f.GetType().Name = "MessageBoxForm" Then f.Close()
+                                                                       If TypeOf f Is A.CO_advTitaniumGP_frmInputMessage Then CType(f, A.CO_advTitaniumGP_frmInputMessage).CO_btnYes.PerformClick()
                                                                    Next
                                                                End Sub
                                        answer.Start()
                                        Try
-                                           ' What a good licence leaves on, then the add-in's turn-on; its timers are not this job's.
                                            TGP.CO_EnabledElastic = True : TGP.CO_rFeatureElastic = True
                                            TGP.CO_TurnOnTitanium()
+                                           ' Its timers (the day change, the update check) are not this job's.
                                            TGP.CO_tmrDayChange.Enabled = False : TGP.CO_tmrTGPCheckUpdates.Enabled = False
-
-                                           Dim item = TGP.CO_tnItemWindow
-                                           item.Open()
-                                           item.ItemNumber.Value = "100XLG"
+                                           TGP.CO_tnItemWindow.Open()
+                                           TGP.CO_tnItemWindow.ItemNumber.Value = "100XLG"
                                            Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is TGP.CO_tn_frmItem AndAlso m.Caption = "Extension Maintenance").Run()
-                                           Dim ext = TGP.CO_fExtItem
-                                           Dim color As Control = ext.Controls.Find("COLOR", True)(0)
-                                           Assert.Equal("", color.Text)
-                                           color.Text = "Green"
-                                           item.SaveRecord.Value = True
-
-                                           item.ItemNumber.Value = "ZZTOP"
-                                           Assert.Equal("ZZTOP", ext.CO_Key1)
-                                           Assert.Equal("", color.Text)
-                                           item.ItemNumber.Value = "100XLG"
-                                           Assert.Equal("Green", color.Text)
-                                           item.Close()
+                                           body(TGP.CO_fExtItem, TGP.CO_fExtItem.Controls.Find("COLOR", True)(0))
+                                           TGP.CO_tnItemWindow.Close()
                                            Assert.Null(TGP.CO_fExtItem)
                                        Finally
                                            answer.Stop()
+                                           TGP.CO_tnItemWindow.Close()
                                            TGP.CO_EnabledElastic = False : TGP.CO_rFeatureElastic = False
                                            If TGP.CO_fExtItem IsNot Nothing Then TGP.CO_fExtItem.Close()
                                            Company("DROP TABLE TGPITEM01", "DELETE FROM tgp_FormTabs WHERE SQLWindow = 'Item Maintenance'")
                                        End Try
                                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A colour typed for 100XLG is saved with the item; ZZTOP shows none, and 100XLG shows its colour again, all
+    ''' through the host window's item number and record save.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemMaintenanceShowsAValueSavedWithTheItemWhenTheItemComesBack()
+        OnItemExtension("DELETE FROM TGPITEM01", Sub(ext, color)
+                                                     Dim item = TGP.CO_tnItemWindow
+                                                     Assert.Equal("", color.Text)
+                                                     color.Text = "Green"
+                                                     item.SaveRecord.Value = True
+
+                                                     item.ItemNumber.Value = "ZZTOP"
+                                                     Assert.Equal("ZZTOP", ext.CO_Key1)
+                                                     Assert.Equal("", color.Text)
+                                                     item.ItemNumber.Value = "100XLG"
+                                                     Assert.Equal("Green", color.Text)
+                                                 End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The host window's Delete on 100XLG removes the item's extension record with it.
+    ''' </summary>
+    <Fact>
+    Public Sub DeletingTheItemInTheHostWindowRemovesItsExtensionRecord()
+        OnItemExtension("INSERT INTO TGPITEM01 VALUES ('100XLG', 'Green')",
+                        Sub(ext, color)
+                            Assert.Equal("Green", color.Text)
+                            TGP.CO_tnItemWindow.DeleteButton.RunValidate()
+                            Using cmd As New SqlCommand("SELECT COUNT(*) FROM TGPITEM01 WHERE ITEMNMBR = '100XLG'", TGP.CO_sConn)
+                                Assert.Equal(0L, CLng(cmd.ExecuteScalar()))
+                            End Using
+                        End Sub)
     End Sub
 
 End Class

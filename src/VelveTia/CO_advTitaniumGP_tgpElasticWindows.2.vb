@@ -171,7 +171,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' CO_DeleteRecord takes an extra empty argument before the keys, so the item number
             ' goes in the fourth position, not the third as in CO_DisplayRecord. The returned
             ' value is not used.
-            Dim RetVal As Object = CO_DeleteRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtItem, "fItemDeleteRecord", "", CO_advTitaniumGP_TitaniumGP.CO_tnItemWindow.ItemNumber.Value.ToString, "", "", "", "", "")
+            Dim RetVal As Object = CO_DeleteRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtItem, False, "", CO_advTitaniumGP_TitaniumGP.CO_tnItemWindow.ItemNumber.Value.ToString, "", "", "", "", "")
 
         Catch Exp As System.Exception
             CO_ThrowException(Exp, e, g)
@@ -379,7 +379,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             End If
             ' The header key is the stored document number, not the live window field. The two
             ' locations are still read from the window at this point.
-            Dim Result As Object = CO_DeleteRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtInTransit, "fInTransitDeleteRecordHdr", "", CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindowDocumentNo, CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.TransferFromLocation.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.LocationCode.Value.ToString, "", "", "")
+            Dim Result As Object = CO_DeleteRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtInTransit, False, "", CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindowDocumentNo, CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.TransferFromLocation.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.LocationCode.Value.ToString, "", "", "")
             ' Emptied after every header delete, so a later delete cannot pick up a number left
             ' over from an earlier document.
             CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindowDocumentNo = ""
@@ -396,7 +396,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             ' The detail delete reads the document number straight from the window, unlike the
             ' header delete. Its five keys match the insert and display calls for the same line.
-            Dim Result As Object = CO_DeleteRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtInTransit, "fInTransitDeleteRecordDet", "", CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.OrderDocumentId.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.TransferFromLocation.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.LocationCode.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.SvcTransferEntryScroll.ItemNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.SvcTransferEntryScroll.LineItemSequence.Value.ToString, "")
+            Dim Result As Object = CO_DeleteRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtInTransit, False, "", CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.OrderDocumentId.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.TransferFromLocation.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.LocationCode.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.SvcTransferEntryScroll.ItemNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.SvcTransferEntryScroll.LineItemSequence.Value.ToString, "")
 
         Catch Exp As System.Exception
             CO_ThrowException(Exp, e, g)
