@@ -1,7 +1,7 @@
 ' Stand-in for the ERP host's .NET API (part of stubs/Dexterity): the forms, windows, scrolling windows, fields and
 ' buttons of the core host windows that App's core-window registrations (DictionaryAddIn.CoreWindows.vb) hook and
-' that their FormEventHandlers handlers read, in the generated shape of Applications/*.vb, and the line-delete events of a
-' scrolling window.
+' that their FormEventHandlers handlers read, in the generated shape of Applications/*.vb (the Clear, Delete and Remove
+' buttons and the line-delete events A hooks too are in Parts/AElasticEvents.vb).
 Imports Microsoft.Dexterity.Bridge
 
 Namespace Microsoft.Dexterity.Applications.AnalyticalAccountingDictionary
@@ -83,9 +83,6 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
     End Class
 
     Partial Public Class GlJournalEntryInquiryForm
-        Partial Public Class GlJournalEntryInquiryWindow
-            Public ReadOnly Property ClearButton As New ButtonField(Me, "ClearButton")
-        End Class
         Partial Public Class TransactionScrollScrollingWindow
             Public ReadOnly Property SequenceNumber As New FieldReadWrite(Of Integer)(Me, "SequenceNumber")
         End Class
@@ -220,7 +217,6 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
     Partial Public Class IvItemVendorsForm
         Partial Public Class IvItemVendorsWindow
             Public ReadOnly Property VendorItemNumber As New FieldReadWrite(Of String)(Me, "VendorItemNumber")
-            Public ReadOnly Property DeleteButton As New ButtonField(Me, "DeleteButton")
         End Class
     End Class
 
@@ -302,7 +298,6 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
             Public ReadOnly Property DocumentNumber As New FieldReadWrite(Of String)(Me, "DocumentNumber")
             Public ReadOnly Property CustomerNumber As New FieldReadWrite(Of String)(Me, "CustomerNumber")
             Public ReadOnly Property SaveButton As New ButtonField(Me, "SaveButton")
-            Public ReadOnly Property DeleteButton As New ButtonField(Me, "DeleteButton")
         End Class
     End Class
 
@@ -310,14 +305,12 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
         Partial Public Class PmVendorAddressWindow
             Public ReadOnly Property Zip As New FieldReadWrite(Of String)(Me, "Zip")
             Public ReadOnly Property SaveButton As New ButtonField(Me, "SaveButton")
-            Public ReadOnly Property ClearButton As New ButtonField(Me, "ClearButton")
         End Class
     End Class
 
     Partial Public Class PmVendorMaintenanceForm
         Partial Public Class PmVendorMaintenanceWindow
             Public ReadOnly Property SaveButton As New ButtonField(Me, "SaveButton")
-            Public ReadOnly Property ClearButton As New ButtonField(Me, "ClearButton")
         End Class
     End Class
 
@@ -369,7 +362,6 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
     Partial Public Class PopLotEntryForm
         Partial Public Class PopLotEntryWindow
             Public ReadOnly Property OkButton As New ButtonField(Me, "OkButton")
-            Public ReadOnly Property RemoveButton As New ButtonField(Me, "RemoveButton")
         End Class
         Partial Public Class SelectedScrollScrollingWindow
             Public ReadOnly Property SerialLotSeqNumber As New FieldReadWrite(Of Integer)(Me, "SerialLotSeqNumber")
@@ -380,15 +372,9 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
         Partial Public Class PopPoEntryWindow
             Public ReadOnly Property LocalClearWindow As New FieldReadWrite(Of String)(Me, "LocalClearWindow")
             Public ReadOnly Property BuyerId As New FieldReadWrite(Of String)(Me, "BuyerId")
-            Public ReadOnly Property DeleteButton As New ButtonField(Me, "DeleteButton")
         End Class
     End Class
 
-    Partial Public Class PopReceivingsEntryForm
-        Partial Public Class PopReceivingsEntryWindow
-            Public ReadOnly Property DeleteButton As New ButtonField(Me, "DeleteButton")
-        End Class
-    End Class
 
     Partial Public Class PopRequisitionEntryForm
         Partial Public Class PopRequisitionEntryWindow
@@ -437,7 +423,6 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
     Partial Public Class PopSerialEntryForm
         Partial Public Class PopSerialEntryWindow
             Public ReadOnly Property OkButton As New ButtonField(Me, "OkButton")
-            Public ReadOnly Property RemoveButton As New ButtonField(Me, "RemoveButton")
         End Class
     End Class
 
@@ -477,7 +462,6 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
             Public ReadOnly Property ZipCode As New FieldReadWrite(Of String)(Me, "ZipCode")
             Public ReadOnly Property CustomerName As New FieldReadWrite(Of String)(Me, "CustomerName")
             Public ReadOnly Property SaveButton As New ButtonField(Me, "SaveButton")
-            Public ReadOnly Property DeleteButton As New ButtonField(Me, "DeleteButton")
         End Class
     End Class
 
@@ -594,11 +578,6 @@ Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
 End Namespace
 
 Namespace Microsoft.Dexterity.Applications.FieldServiceDictionary
-    Partial Public Class SvcTransferEntryForm
-        Partial Public Class SvcTransferEntryWindow
-            Public ReadOnly Property DeleteButton As New ButtonField(Me, "DeleteButton")
-        End Class
-    End Class
 
 End Namespace
 
@@ -631,22 +610,6 @@ Namespace Microsoft.Dexterity.Applications.ProjectAccountingDictionary
         Partial Public Class PaProjectMaintenanceWindow
             Public ReadOnly Property PaProjectId As New FieldReadWrite(Of String)(Me, "PaProjectId")
         End Class
-    End Class
-
-End Namespace
-
-Namespace Microsoft.Dexterity.Bridge
-
-    Partial Public Class ScrollingWindow
-        Public Event LineDeleteBeforeOriginal As CancelEventHandler
-        Public Event LineDeleteAfterOriginal As EventHandler
-
-        ''' <summary>The user deletes the current line.</summary>
-        Public Sub DeleteLine()
-            Dim e As New CancelEventArgs()
-            RaiseEvent LineDeleteBeforeOriginal(Me, e)
-            If Not e.Cancel Then RaiseEvent LineDeleteAfterOriginal(Me, EventArgs.Empty)
-        End Sub
     End Class
 
 End Namespace

@@ -576,3 +576,7 @@ INSERT INTO __procedures (name, params, body) VALUES ('CO_spGenerateNextID',
   '@sEntity varchar(30), @bUseName bit, @nCharacters int, @nDigits int, @sName varchar(100), @xExclude1 varchar(100), @xExclude3 varchar(100), @bUseLeadZeros bit, @bUseClass bit, @sClass varchar(30), @bAgainst bit, @nNextID numeric(20) OUTPUT',
   'UPDATE CO_NextIDConfig SET FieldValue = CAST(FieldValue AS int) + 1 WHERE Entity = @sEntity AND NextIDField = ''LastID''
    SELECT @nNextID = CAST(FieldValue AS int) FROM CO_NextIDConfig WHERE Entity = @sEntity AND NextIDField = ''LastID''');
+-- A's extension windows (issue 16): the extension tables of each window, as the extension window's Delete reads
+-- them (CO_DeleteRecord): the tables of the window's tabs.
+CREATE VIEW ADV_TGP_TgpElasticTables AS
+  SELECT rowid AS CO_ID, SQLWindow AS CO_sWindowName, '' AS CO_sModifyKeyNumber, SQLTable AS CO_sTable FROM tgp_FormTabs;
