@@ -42,10 +42,13 @@ Public Class ACoreModulesTests
     ''' </summary>
     <Fact>
     Public Sub TurningOnTitaniumRegistersTheExtensionAndNextIdItemsAndStartsItsTimers()
+        Dim turnedOn = GetType(TGP).GetField("CO_TitaniumTurnedOn", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static)
+        Dim was As Object = turnedOn.GetValue(Nothing)
         AFormsTests.OnWindowThread(Sub()
                                        Try
                                            TGP.CO_EnabledElastic = True : TGP.CO_rFeatureElastic = True
                                            TGP.CO_EnabledNextID = True
+                                           turnedOn.SetValue(Nothing, False)
                                            TGP.CO_TurnOnTitanium()
                                            Assert.Contains("CO_ApplySalesDocumentOperations", ItemsOn(Dynamics.Forms.RmCashApply, "Extension Maintenance"))
                                            Assert.Contains("CO_PMVoidOpenOperations", ItemsOn(Dynamics.Forms.PmVoidVouchers, "Extension Maintenance"))
@@ -54,6 +57,7 @@ Public Class ACoreModulesTests
                                            Assert.Contains("CO_NextVendorID", ItemsOn(Dynamics.Forms.PmVendorMaintenance, "Next ID"))
                                            Assert.True(TGP.CO_tmrTGPCheckUpdates.Enabled)
                                        Finally
+                                           turnedOn.SetValue(Nothing, was)
                                            TGP.CO_EnabledElastic = False : TGP.CO_rFeatureElastic = False
                                            TGP.CO_EnabledNextID = False
                                            TGP.CO_tmrDayChange.Enabled = False : TGP.CO_tmrTGPCheckUpdates.Enabled = False
