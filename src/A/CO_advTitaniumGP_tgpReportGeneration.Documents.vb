@@ -52,6 +52,8 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
         Dim iCol As Integer
         Try
             xlSheet.Name = strSheet
+            ' the shared connection, opened again where an earlier failure closed it
+            CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(False)
             Using cmd As New SqlCommand()
                 cmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
                 cmd.CommandType = CommandType.Text
