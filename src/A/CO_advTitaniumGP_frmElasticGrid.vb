@@ -113,9 +113,9 @@ Public Class CO_advTitaniumGP_frmElasticGrid
     Private Sub CO_dvgs_RowPostPaint(ByVal CO_sender As Object, ByVal e As DataGridViewRowPostPaintEventArgs)
 
         Using CO_useFont As SolidBrush = New SolidBrush(CO_sender.RowHeadersDefaultCellStyle.ForeColor)
-            ' Draw the row number on the RowHeader.
+            ' Draw the row number on the RowHeader, in the grid's font where the row style names none.
             e.Graphics.DrawString((e.RowIndex + 1).ToString, _
-                                  e.InheritedRowStyle.Font, _
+                                  If(e.InheritedRowStyle.Font, CO_sender.Font), _
                                   CO_useFont, _
                                   e.RowBounds.Location.X + 15, _
                                   e.RowBounds.Location.Y + 4)
