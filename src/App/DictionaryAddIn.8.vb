@@ -124,7 +124,8 @@ Partial Friend Class DictionaryAddIn
                     ' Adds the entry only when neither text was found, so repeated calls keep a
                     ' single flag entry.
                     If exists = False Then
-                        TrayMenu.Items.Add(StringTable.ReadString(108565), ImageResources.tab_flag_green, AddressOf OpenRemoteControlConfig)
+                        ' its tool tip tells the flag's state and the time left to the day close when the mouse comes over it
+                        AddHandler TrayMenu.Items.Add(StringTable.ReadString(108565), ImageResources.tab_flag_green, AddressOf OpenRemoteControlConfig).MouseEnter, AddressOf UpdateTrayToolTip
                     End If
                 End If
             End If
