@@ -165,4 +165,14 @@ Public Class AFormsTests
         A.CO_advTitaniumGP_TitaniumGP.CO_EnabledPasswordReset = False
     End Sub
 
+    <Fact>
+    Public Sub CheckConfigGivesTheStoredValueOrTheDefaultWhateverItsFifthArgument()
+        OnWindowThread(Sub()
+                           A.CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("CO_Setup", "SYS00500", "", "TRUE", True)
+                           Assert.Equal("TRUE", A.CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("CO_Setup", "SYS00500", "", "", False, False))
+                           Assert.Equal("TRUE", A.CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("CO_Setup", "SYS00500", "", "", True, False))
+                           Assert.Equal("30", A.CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("CO_NeverSaved", "SYS00500", "", "30", False, False))
+                       End Sub)
+    End Sub
+
 End Class

@@ -54,12 +54,12 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             CO_dgvLockedBatches.Columns.Clear()
 
             CO_sSQL = "SELECT [JET_CODE] as [DEX_SQL_SESSION_ID], [localjetcodenumber] as [LOCAL_IP_ADDRESS], " & _
-                    "[currentprocess] as [COMMAND], [remotejetcodenumber] as [SERVER_IP_ADDRESS], " & CO_TGPSystemDatabase & _
-                    "[TIME_OF_LOGIN], [USERNAME], [NAME] as [COMPUTER_NAME], [DATABASENAME] as [DATABASE], " & CO_TGPSystemDatabase & _
-                    "[processdescription] as [SITE], [Platform] as [PRODUCT], [PRODUCTLINE] as [USER_ID], " & CO_TGPSystemDatabase & _
-                    "[CO_Remote_IP] as [CLIENT_IP_ADDRESS], [USERNAME] as [COMMAND_ID], " & CO_TGPSystemDatabase & _
-                    "[CO_Remote_Command] as [INTER_ID], [CO_Remote_IP_Address] as [VERSION], " & CO_TGPSystemDatabase & _
-                    "[CO_Remote_SQL_Session_ID] as [PROCESSED], [CO_Remote_Login_Time] as [USER_PROFILE] " & CO_TGPSystemDatabase & _
+                    "[currentprocess] as [COMMAND], [remotejetcodenumber] as [SERVER_IP_ADDRESS], " & _
+                    "[TIME_OF_LOGIN], [USERNAME], [NAME] as [COMPUTER_NAME], [DATABASENAME] as [DATABASE], " & _
+                    "[processdescription] as [SITE], [Platform] as [PRODUCT], [PRODUCTLINE] as [USER_ID], " & _
+                    "[CO_Remote_IP] as [CLIENT_IP_ADDRESS], [USERNAME] as [COMMAND_ID], " & _
+                    "[CO_Remote_Command] as [INTER_ID], [CO_Remote_IP_Address] as [VERSION], " & _
+                    "[CO_Remote_SQL_Session_ID] as [PROCESSED], [CO_Remote_Login_Time] as [USER_PROFILE] " & _
                     "FROM  dbo.DEX_SESSION with (NOLOCK)"
 
             cmd.Connection = CO_sConn

@@ -553,8 +553,7 @@ Public Class CO_advTitaniumGP_TGPConfig
                     & "where id = object_id('[" & CO_TGPSystemDatabase & "].[dbo].[Companies]') " _
                     & "and name = 'LastChangeDateTime') " _
                     & "update a " _
-                    & "set a.LastChangeDateTime = '1900-01-01 00:00:00.000' from [" & CO_TGPSystemDatabase & "].[dbo].[Companies] a " _
-                    & "where id = object_id('[" & CO_TGPSystemDatabase & "].[dbo].[Companies]')"
+                    & "set a.LastChangeDateTime = '1900-01-01 00:00:00.000' from [" & CO_TGPSystemDatabase & "].[dbo].[Companies] a"
             Y = Y + 1
 
 
@@ -809,7 +808,7 @@ Public Class CO_advTitaniumGP_TGPConfig
             CO_ImageSaveCommand.Connection = CO_sConn
             ' Records the current company id in tblConfigOption after every other step has
             ' succeeded.
-            CO_ImageSaveCommand.CommandText = "INSERT INTO " & CO_TGPSystemDatabase & ".[dbo].[tblConfigOption] (Config_CompanyID) VALUES (" & Dynamics.Globals.IntercompanyId.Value.ToString.Trim & ")"
+            CO_ImageSaveCommand.CommandText = "INSERT INTO " & CO_TGPSystemDatabase & ".[dbo].[tblConfigOption] (Config_CompanyID) VALUES ('" & Dynamics.Globals.IntercompanyId.Value.ToString.Trim & "')"
             CO_ImageSaveCommand.ExecuteNonQuery()
 
             CO_CreateSQLObjects = True

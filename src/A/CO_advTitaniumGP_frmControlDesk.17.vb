@@ -207,7 +207,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 CO_cmd.CommandText = CO_sSQL
                 CO_cmd.ExecuteNonQuery()
 
-                CO_sSQL = "CREATE TABLE [dbo].[CO_TGPTreeViewClean](" & _
+                CO_sSQL = "CREATE TABLE [" & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "].[dbo].[CO_TGPTreeViewClean](" & _
                 "[CO_DBName] [varchar](100) COLLATE SQL_Latin1_General_CP1_CI_AS NOT NULL," & _
                 "[CO_lastrun] [datetime] NULL," & _
                 "[CO_CleanQty] [int] NULL," & _
@@ -220,7 +220,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 CO_cmd.ExecuteNonQuery()
 
                 ' This needs the table created just above. It allows one row per database name.
-                CO_sSQL = "ALTER TABLE [CO_TGPTreeViewClean] ADD CONSTRAINT [PK_CO_TGPTreeViewClean] PRIMARY KEY CLUSTERED " & _
+                CO_sSQL = "ALTER TABLE [" & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "].[dbo].[CO_TGPTreeViewClean] ADD CONSTRAINT [PK_CO_TGPTreeViewClean] PRIMARY KEY CLUSTERED " & _
                 "([CO_DBName] ASC)" & _
                 "WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, IGNORE_DUP_KEY = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY];"
 

@@ -66,7 +66,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         Return y
     End Function
 
-    Private Sub CO_chkEnableRemoteControl_CheckedChanged(ByVal e As Object, ByVal g As System.EventArgs)
+    Private Sub CO_chkEnableRemoteControl_CheckedChanged(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_chkEnableRemoteControl.CheckedChanged
         Dim cmdC As New SqlClient.SqlCommand
         Dim cError As Color
 

@@ -135,7 +135,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 
     End Sub
 
-    Private Sub CO_dgvs_CellFormating(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewCellFormattingEventArgs)
+    Private Sub CO_dgvs_CellFormating(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles CO_DataGridView1.CellFormatting
         Try
             If g.ColumnIndex = CO_C_Val_Option Then
                 If Not g.Value Is Nothing Then
@@ -148,7 +148,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         End Try
     End Sub
 
-    Private Sub CO_dgvs_EditingControlShowing(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs)
+    Private Sub CO_dgvs_EditingControlShowing(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles CO_DataGridView1.EditingControlShowing
 
     End Sub
 

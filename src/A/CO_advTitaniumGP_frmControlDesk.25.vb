@@ -170,8 +170,13 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     ' The remote command that closes a session from the dashboard (handled by TGPRemote).
     Private Const CO_TGPRemoteCommandDisconnect As String = "CloseGP"
 
-    ' The update service and the add-in's file it hands out.
-    Private Shared ReadOnly uLblTGPWebService As String = daltaDex.VendorServiceAddress.For("https://addon-services.example/services/TGPCheckUpdates.asmx")
+    ' The update service (where the setting VendorServicesUrl points when it is asked) and the
+    ' add-in's file it hands out.
+    Private Shared ReadOnly Property uLblTGPWebService As String
+        Get
+            Return daltaDex.VendorServiceAddress.For("https://addon-services.example/services/TGPCheckUpdates.asmx")
+        End Get
+    End Property
     Private Const uLblTitaniumGP As String = "TitaniumGP.dll"
 
     ' The company a feedback message is sent for.

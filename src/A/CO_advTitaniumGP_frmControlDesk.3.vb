@@ -21,9 +21,9 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 
             SqlCommand.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
 
-            ' When this check returns True, only a message is shown and no setting is saved.
+            ' When this check returns False, only a message is shown and no setting is saved.
             ' Nothing in this handler cancels the close, so the window closes either way.
-            If CO_advTitaniumGP_TitaniumGP.CO_SQLObjectsExist("") = True Then
+            If CO_advTitaniumGP_TitaniumGP.CO_SQLObjectsExist("") = False Then
 
                 CO_advTitaniumGP_TitaniumGP.CO_advMessage(mdl001_TitaniumGP.MsgTitle, mdl001_TitaniumGP.MsgResources018, CO_MessageIcon.mIconInformation, CO_MessageButtons.mOK) 'Your SQL database does not have relevant objects needed to run TitaniumGP.  Please setup your database using the database setup program.
 

@@ -64,7 +64,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     End Sub
 
 
-    Public Shared Sub CO_nDataGridView_RowPostPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs)
+    Public Shared Sub CO_nDataGridView_RowPostPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs) Handles CO_dgvLastBackup.RowPostPaint
         Dim CO_nBrush As SolidBrush
         Dim CO_er_Error As Exception
         Dim CO_cl_clrFore As System.Drawing.Color
@@ -86,7 +86,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         End Try
     End Sub
 
-    Public Shared Sub CO_nDataGridView_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Public Shared Sub CO_nDataGridView_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles CO_dgvLastBackup.DataError
         Dim CO_li_ColumnIndex As Integer
         Dim CO_er_Error As Exception
         Dim CO_cl_clr As System.Drawing.Color

@@ -114,7 +114,7 @@ Partial Public Class CO_advTitaniumGP_frmLog
                 SQLQuery &= "@CmpanyId"
                 SQLQuery &= ",'CS',"
                 SQLQuery &= Me.CO_oEventLog.CO_LimitTo.ToString + ","
-                SQLQuery &= "@Frequency"
+                SQLQuery &= "getdate(),@Frequency"
                 SQLQuery &= ", 'Systems',0)"
                 oSqlCommand.CommandText = SQLQuery
                 Dim i As Integer = oSqlCommand.ExecuteNonQuery

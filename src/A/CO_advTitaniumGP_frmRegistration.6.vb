@@ -242,18 +242,15 @@ Namespace A
                 ' If not, save the values in the DUOS table
 
                 If CO_SQLObjectsExist("TitaniumGP_Registration") = True Then
-                    If CO_SaveRegistration(CO_txtCompany.Text.Trim, _
-                                       CO_txtAddress1.Text.Trim, _
-                                       CO_txtAddress2.Text.Trim, _
-                                       CO_txtCity.Text.Trim, _
-                                       CO_txtState.Text.Trim, _
-                                       CO_txtPostalCode.Text.Trim, _
-                                       CO_txtCountry.Text.Trim, _
-                                       CO_txtPhone.Text.Trim, _
-                                       CO_txtFirstName.Text.Trim, _
-                                       CO_txtLastName.Text.Trim, _
-                                       CO_txtEmail.Text.Trim, _
-                                       CO_txtGPPartner.Text.Trim) = True Then
+                    If CO_SaveRegistration(CO_COMPANY:=CO_txtCompany.Text.Trim, _
+                                       CO_ADDRESS1:=CO_txtAddress1.Text.Trim, _
+                                       CO_CITY:=CO_txtCity.Text.Trim, _
+                                       CO_STATE:=CO_txtState.Text.Trim, _
+                                       CO_ZIP:=CO_txtPostalCode.Text.Trim, _
+                                       CO_PHONE:=CO_txtPhone.Text.Trim, _
+                                       CO_FIRSTNAME:=CO_txtFirstName.Text.Trim, _
+                                       CO_LASTNAME:=CO_txtLastName.Text.Trim, _
+                                       CO_SMTP:=CO_txtEmail.Text.Trim) = True Then
                     End If
 
                     ' This is set whatever CO_SaveRegistration returns, because its If block is

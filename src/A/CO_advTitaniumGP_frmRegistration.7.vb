@@ -46,8 +46,8 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
 
         CO_sConnOpen()
 
-        ' When the SQL objects exist, fields come from CO_tgpCheckConfig and the licence table
-        ' loads. Otherwise only contact fields come from CO_GetDUOSValue, billing fields keep
+        ' When the SQL objects exist, fields come from CO_tgpCheckConfig (the contact details under
+        ' the keys CO_SaveRegistration writes) and the licence table loads. Otherwise only contact fields come from CO_GetDUOSValue, billing fields keep
         ' their current text, and the licence table is not loaded.
         If CO_SQLObjectsExist() = True Then
 
@@ -58,18 +58,18 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
 
           CO_lblSQLServerVersion.Text = CO_SQLServerVersion()
 
-          CO_txtCompany.Text = CO_tgpCheckConfig("company", "Main")
+          CO_txtCompany.Text = CO_tgpCheckConfig("CO_Company", "TitaniumGP")
 
-          CO_txtFirstName.Text = CO_tgpCheckConfig("contact_fname", "Main")
-          CO_txtLastName.Text = CO_tgpCheckConfig("contact_lname", "Main")
-          CO_txtAddress1.Text = CO_tgpCheckConfig("address_1", "Main")
+          CO_txtFirstName.Text = CO_tgpCheckConfig("CO_FIRSTNAME", "TitaniumGP")
+          CO_txtLastName.Text = CO_tgpCheckConfig("CO_LASTNAME", "TitaniumGP")
+          CO_txtAddress1.Text = CO_tgpCheckConfig("CO_ADDRESS1", "TitaniumGP")
           CO_txtAddress2.Text = CO_tgpCheckConfig("address_2", "Main")
-          CO_txtCity.Text = CO_tgpCheckConfig("city", "Main")
-          CO_txtState.Text = CO_tgpCheckConfig("state", "Main")
-          CO_txtPostalCode.Text = CO_tgpCheckConfig("postal_code", "Main")
+          CO_txtCity.Text = CO_tgpCheckConfig("CO_CITY", "TitaniumGP")
+          CO_txtState.Text = CO_tgpCheckConfig("CO_STATE", "TitaniumGP")
+          CO_txtPostalCode.Text = CO_tgpCheckConfig("CO_ZIP", "TitaniumGP")
           CO_txtCountry.Text = CO_tgpCheckConfig("country", "Main")
-          CO_txtPhone.Text = CO_tgpCheckConfig("phone", "Main")
-          CO_txtEmail.Text = CO_tgpCheckConfig("email", "Main")
+          CO_txtPhone.Text = CO_tgpCheckConfig("CO_Phone", "TitaniumGP")
+          CO_txtEmail.Text = CO_tgpCheckConfig("asm", "TitaniumGP")
           CO_txtGPPartner.Text = CO_tgpCheckConfig("partner", "Main")
 
           CO_txt_Bill_Company.Text = CO_tgpCheckConfig("bill_company", "Billing")

@@ -39,7 +39,7 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
 
             CO_sqlCmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn   'connection to the database
             CO_sqlCmd.CommandType = CommandType.Text
-            CO_sqlCmd.CommandText = "SELECT CO_sLicName, CO_SN, CO_Expires, CO_nUsers FROM " + CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase + "CO00100 ORDER BY CO_SLRecordID ASC"
+            CO_sqlCmd.CommandText = "SELECT CO_sLicName, CO_SN, CO_Expires, CO_nUsers FROM " + CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase + "..CO00100 ORDER BY CO_SLRecordID ASC"
 
             CO_dr = CO_sqlCmd.ExecuteReader
 

@@ -24,7 +24,7 @@ Public Class CO_advTitaniumGP_frmSQLObjects
         CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(False)
         sSQL.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
         sSQL.CommandType = CommandType.Text
-        sSQL.CommandText = "SELECT * FROM [Company]..[SY01500] WHERE [INTERID] <> @SystemDatabase "
+        sSQL.CommandText = "SELECT * FROM [DYNAMICS]..[SY01500] WHERE [INTERID] <> @SystemDatabase "
         ' Concatenating with "" turns Nothing into an empty string, so the parameter always
         ' carries a value.
         sSQL.Parameters.AddWithValue("@SystemDatabase", CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "")
@@ -46,6 +46,7 @@ Public Class CO_advTitaniumGP_frmSQLObjects
             CO_dgvCompanies.Rows(I).Cells(2).Value = SQLReader.Item("CMPNYNAM")
 
         Loop
+        SQLReader.Close()
 
     End Sub
 

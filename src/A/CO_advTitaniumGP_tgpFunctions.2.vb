@@ -8,7 +8,7 @@ Namespace A
         ''' sets the field on both new and existing rows. Returns a status text, never the built
         ''' SQL.
         ''' </summary>
-        Public Shared Function CO_tgpSaveConfig(ByRef varArgConfigCode As String, ByRef varArgConfigModule As String, Optional ByVal varArgWindowCode As String = "", Optional ByVal varArgFieldCode As String = "", Optional ByVal booArgCSSQLExecute As Boolean = False) As String
+        Public Shared Function CO_tgpSaveConfig(ByRef varArgConfigCode As String, ByRef varArgConfigModule As String, Optional ByVal varArgWindowCode As String = "", Optional ByVal varArgFieldCode As String = "", Optional ByVal booArgCSSQLExecute As Boolean = True) As String
 
             Dim boolError As String
             Dim cmdSql As SqlCommand

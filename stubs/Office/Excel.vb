@@ -146,7 +146,7 @@ Namespace Microsoft.Office.Interop.Excel
             _app = app
         End Sub
 
-        ''' <summary>A new workbook with one empty sheet, "Sheet1"; it becomes the active workbook.</summary>
+        ''' <summary>A new workbook with three empty sheets, "Sheet1" to "Sheet3"; it becomes the active workbook.</summary>
         Public Function Add(Optional ByVal Template As Object = Nothing) As Workbook
             Dim book As New Workbook(_app, "Book" & NextBookNumber())
             Items.Add(book)
@@ -181,7 +181,11 @@ Namespace Microsoft.Office.Interop.Excel
             _app = app
             Me.Name = name
             _sheets = New Sheets(Me)
-            _sheets.Add()
+            ' A new workbook holds Excel's SheetsInNewWorkbook (3) sheets, the first one active.
+            For i As Integer = 1 To 3
+                _sheets.Add(After:=If(_sheets.Count = 0, Nothing, _sheets(_sheets.Count)))
+            Next
+            ActiveSheet = _sheets(1)
         End Sub
 
         Friend ReadOnly Property Application As Application

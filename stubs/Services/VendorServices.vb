@@ -10,7 +10,10 @@
 '   DebugInfo): accepted; each is written as a text file to the mail folder, so a person can read
 '   what was sent.
 ' A reply's body element is the operation's name with "Response" in the request element's
-' namespace, its result element ("...Result") in the namespace of the request's fields.
+' namespace, its result element ("...Result") in the namespace of the request's fields. Each reply
+' closes its connection: a connection kept open for the next request stalled the add-in's next call
+' under Mono when it came back to it after a few seconds (seen with the stand-in in the add-in's
+' own process: an update check after a feedback send timed out).
 
 Imports System.Net
 Imports System.Threading
@@ -148,6 +151,7 @@ Public Class VendorServices
     Private Shared Sub Send(ByVal context As HttpListenerContext, ByVal status As Integer, ByVal body As XElement)
         Dim envelope As New XElement(Soap + "Envelope", New XAttribute(XNamespace.Xmlns + "s", Soap.NamespaceName), New XElement(Soap + "Body", body))
         Dim bytes() As Byte = Text.Encoding.UTF8.GetBytes(envelope.ToString(SaveOptions.DisableFormatting))
+        context.Response.KeepAlive = False
         context.Response.StatusCode = status
         context.Response.ContentType = "text/xml; charset=utf-8"
         context.Response.ContentLength64 = bytes.Length

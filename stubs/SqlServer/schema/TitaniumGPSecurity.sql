@@ -67,3 +67,28 @@ CREATE TABLE tgp_FormTabs (                 -- extension window tabs of each hos
   Error varchar(255) COLLATE NOCASE,
   PopulateFields varchar(30) COLLATE NOCASE
 );
+
+-- A-forms (issue 19): registration and licences.
+CREATE TABLE ADV_SY_TGPR (                  -- registration state, read when the registration window closes
+  CO_Configured tinyint
+);
+
+CREATE TABLE CO00100 (                      -- licences downloaded for this site
+  CO_SLRecordID INTEGER PRIMARY KEY AUTOINCREMENT,
+  CO_sLicName varchar(100) COLLATE NOCASE,
+  CO_SN varchar(255) COLLATE NOCASE,
+  CO_Expires varchar(30) COLLATE NOCASE,
+  CO_nUsers int
+);
+
+CREATE TABLE tblConfigOption (              -- the companies the add-in's objects were created for (frmSQLObjects' Generate)
+  Config_CompanyID varchar(5) COLLATE NOCASE
+);
+
+CREATE TABLE CO_LICENSE (                   -- the installed licence the installation check reads (none here: the licence check stays in force)
+  VALIDFROM datetime,
+  VALIDUNTIL datetime,
+  LICENSETYPE varchar(30) COLLATE NOCASE,
+  USERLIMIT int,
+  clm_settings varchar(255) COLLATE NOCASE
+);

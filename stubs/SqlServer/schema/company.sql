@@ -385,3 +385,60 @@ CREATE TABLE POP10310 (                     -- receipt lines, as the receipt rep
 -- The receivings paste's import: the staged lines become lines of their receipt; no error comes back.
 INSERT INTO __procedures (name, params, body) VALUES ('CO_tgpReceivingsPasteImport', '@ERRORMSG nvarchar(255) OUTPUT',
   'INSERT INTO POP10310 (POPRCTNM, PONUMBER, ITEMNMBR, ITEMDESC, UOFM, UNITCOST, EXTDCOST, LOCNCODE) SELECT POPRCTNM, PONUMBER, ITEMNMBR, ITEMDESC, UOFM, UNITCOST, EXTDCOST, LOCNCODE FROM CO_tgpReceivingsPaste ORDER BY LINESEQ; SET @ERRORMSG = ''''');
+
+-- A-forms (issue 19): the Control Desk's dashboard, the event log's clean job, registration and change history.
+CREATE TABLE DEX_SESSION (                  -- the dashboard's sessions (OD Refresh)
+  JET_CODE int,
+  localjetcodenumber varchar(50) COLLATE NOCASE,
+  currentprocess varchar(100) COLLATE NOCASE,
+  remotejetcodenumber varchar(50) COLLATE NOCASE,
+  TIME_OF_LOGIN datetime,
+  USERNAME varchar(30) COLLATE NOCASE,
+  NAME varchar(100) COLLATE NOCASE,
+  DATABASENAME varchar(50) COLLATE NOCASE,
+  processdescription varchar(100) COLLATE NOCASE,
+  Platform varchar(50) COLLATE NOCASE,
+  PRODUCTLINE varchar(50) COLLATE NOCASE,
+  CO_Remote_IP varchar(50) COLLATE NOCASE,
+  CO_Remote_Command varchar(50) COLLATE NOCASE,
+  CO_Remote_IP_Address varchar(50) COLLATE NOCASE,
+  CO_Remote_SQL_Session_ID int,
+  CO_Remote_Login_Time datetime
+);
+
+CREATE TABLE GP30302 (                      -- scheduled jobs of the host (the event log's clean job zCO000001)
+  SMJOBNAM varchar(15) COLLATE NOCASE,
+  SMJOBSTR varchar(30) COLLATE NOCASE,
+  SMJOBNXT datetime
+);
+INSERT INTO GP30302 VALUES ('zCO000001', '', '1900-01-01');
+
+CREATE TABLE SY01500 (                      -- companies, as the registration window reads them beside the add-in's account row
+  CMPANYID smallint PRIMARY KEY,
+  CMPNYNAM varchar(64) COLLATE NOCASE,
+  CMPANYNAM varchar(64) COLLATE NOCASE,
+  INTERID varchar(5) COLLATE NOCASE
+);
+INSERT INTO SY01500 VALUES (1, 'Test Company', 'Test Company', 'TWO');
+
+CREATE TABLE SY22004 (                      -- the add-in's product settings (CO_TGPOldValue: which history store Remember reads)
+  TGPOldNVA varchar(30) COLLATE NOCASE,
+  CRM_Type varchar(10) COLLATE NOCASE,
+  DataType varchar(10) COLLATE NOCASE,
+  CRM_Key020 varchar(20) COLLATE NOCASE,
+  Custom_Flag_4 tinyint,
+  CHGDATE datetime,
+  Custom_Field_1 numeric
+);
+
+CREATE TABLE SY90000 (                      -- user object store: Remember's change history (table, record, field, previous value)
+  ObjectType varchar(100) COLLATE NOCASE,
+  ObjectId varchar(100) COLLATE NOCASE,
+  PropertyName varchar(100) COLLATE NOCASE,
+  PropertyValue varchar(255) COLLATE NOCASE,
+  DEX_ROW_TS datetime
+);
+
+-- Change history of a table (the history store CO_TGPOldValue names when no product setting says otherwise).
+INSERT INTO __procedures (name, params, body) VALUES ('None_Remember', '@Table nvarchar(128), @KeyFields nvarchar(255), @StartDate nvarchar(20), @EndDate nvarchar(20), @Mode int',
+  'SELECT ObjectId AS [Record], DEX_ROW_TS AS [Changed], PropertyName AS [Field], PropertyValue AS [Previous Value] FROM SY90000 WHERE ObjectType = @Table ORDER BY DEX_ROW_TS');

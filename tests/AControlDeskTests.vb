@@ -1,0 +1,260 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' A's Control Desk and the windows it opens (registration, SQL objects, event log, change
+''' history), run through their own buttons on the host's company database, and the vendor
+''' services' stand-in on a free loopback port where a job reaches it.
+''' </summary>
+<Collection("A add-in on the host's database")>
+Public Class AControlDeskTests
+
+    Public Sub New(ByVal db As AFormsDatabaseFixture)
+        A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
+    End Sub
+
+    ''' <summary>Runs body with the setting VendorServicesUrl pointing at a services stand-in of its own.</summary>
+    Private Shared Sub WithServices(ByVal body As Action(Of String))
+        Dim mail As String = IO.Path.Combine(IO.Path.GetTempPath(), "deskmail-" & Guid.NewGuid().ToString("N"))
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port
+        probe.Stop()
+        Dim services As VendorServices = VendorServices.Start("http://localhost:" & port & "/", mail)
+        Dim setting As Object = My.MySettings.Default("VendorServicesUrl")
+        My.MySettings.Default("VendorServicesUrl") = services.Prefix
+        Try
+            body(mail)
+        Finally
+            My.MySettings.Default("VendorServicesUrl") = setting
+            services.Stop()
+            If IO.Directory.Exists(mail) Then IO.Directory.Delete(mail, True)
+        End Try
+    End Sub
+
+    ''' <summary>The first column of the first row a query of the company database gives, on a connection of its own.</summary>
+    Friend Shared Function Scalar(ByVal sql As String) As Object
+        Using connection As New SqlConnection
+            Call New GPConnNet.GPConnection().Connect(connection, "", "", "")
+            Using cmd As New SqlCommand(sql, connection)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>The open window of a type, as a button of the desk opened it.</summary>
+    Private Shared Function Opened(Of T As Windows.Forms.Form)() As T
+        Return Windows.Forms.Application.OpenForms.OfType(Of T)().Last()
+    End Function
+
+    ''' <summary>Answers each message box as it shows (Yes where it asks, a timer on the window thread) and keeps its title.</summary>
+    Private Shared Function AnswerMessageBoxes(ByVal answers As List(Of String)) As Windows.Forms.Timer
+        Dim answer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler answer.Tick, Sub()
+                                    For Each box In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                                        answers.Add(box.Text)
+                                        Dim yes = box.Controls.OfType(Of Windows.Forms.Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+                                        If yes IsNot Nothing Then yes.PerformClick() Else box.Close()
+                                    Next
+                                End Sub
+        answer.Start()
+        Return answer
+    End Function
+
+    <Fact>
+    Public Sub PreferencesAndSwitchesChangedInTheDeskAreThereWhenItOpensAgain()
+        Dim timeout As Integer = A.CO_advTitaniumGP_TitaniumGP.CO_TGPSQLTimeout
+        Try
+            AFormsTests.OnWindowThread(Sub()
+                                           Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                               desk.Show()
+                                               desk.CO_txtSQLTimeout.Text = "25"
+                                               desk.CO_txtSQLPasteTimeout.Text = "six"
+                                               desk.CO_chkDisableGreetings.Checked = True
+                                               desk.CO_lvConfig.Items("TRACKING_NOTES_ON_ORDERS").Checked = True
+                                               desk.CO_txtCopyRecipients.Text = "copies@example.test"
+                                               desk.Close()
+                                           End Using
+                                           Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                               desk.Show()
+                                               Assert.Equal("25", desk.CO_txtSQLTimeout.Text)
+                                               Assert.Equal("60", desk.CO_txtSQLPasteTimeout.Text)
+                                               Assert.True(desk.CO_chkDisableGreetings.Checked)
+                                               Assert.True(desk.CO_lvConfig.Items("TRACKING_NOTES_ON_ORDERS").Checked)
+                                               Assert.Equal("copies@example.test", desk.CO_txtCopyRecipients.Text)
+                                               desk.Hide()
+                                           End Using
+                                       End Sub)
+        Finally
+            A.CO_advTitaniumGP_TitaniumGP.CO_TGPSQLTimeout = timeout
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UpdateCheckAnswersAfterFeedbackSends()
+        WithServices(Sub(mail)
+                         AFormsTests.OnWindowThread(Sub()
+                                                        Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                                            desk.Show()
+                                                            desk.CO_btnContactUs.PerformClick()
+                                                            desk.CO_txtFeedbackName.Text = "Pat"
+                                                            desk.CO_txtFeedbackEmail.Text = "pat@example.test"
+                                                            desk.CO_txtFeedbackComments.Text = "Works well"
+                                                            Dim answer = AnswerMessageBoxes(New List(Of String))
+                                                            desk.CO_btnSendFeedback.PerformClick()
+                                                            desk.CO_btnSendFeedback.PerformClick()
+                                                            desk.CO_btnTGPUpdate.PerformClick()
+                                                            ' A person reads the thanks first: the check comes back to the services after a while.
+                                                            Dim untilRead As DateTime = DateTime.Now.AddSeconds(5)
+                                                            While DateTime.Now < untilRead
+                                                                Windows.Forms.Application.DoEvents()
+                                                                Threading.Thread.Sleep(50)
+                                                            End While
+                                                            Dim started As DateTime = DateTime.Now
+                                                            desk.CO_btn_Upd_AtTitaniumGP.PerformClick()
+                                                            answer.Stop()
+                                                            Assert.Equal("0.0.0.0", desk.CO_lbl_Upd_AtTitaniumGP.Text)
+                                                            Assert.True(DateTime.Now - started < TimeSpan.FromSeconds(20))
+                                                            desk.Hide()
+                                                        End Using
+                                                    End Sub)
+                         Assert.Equal(2, IO.Directory.GetFiles(mail, "*SaveFeedback.txt").Length)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RegistrationDetailsSavedAreShownWhenTheWindowOpensAgain()
+        AFormsTests.OnWindowThread(Sub()
+                                       Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                           desk.Show()
+                                           desk.CO_btnRegistration.PerformClick()
+                                           Dim registration = Opened(Of A.CO_advTitaniumGP_frmRegistration)()
+                                           registration.CO_chkAgree.Checked = True
+                                           registration.CO_btn_t_Registration.PerformClick()
+                                           registration.CO_txtCompany.Text = "Contoso Ltd"
+                                           registration.CO_txtFirstName.Text = "Pat"
+                                           registration.CO_txtLastName.Text = "Lee"
+                                           registration.CO_txtCity.Text = "Springfield"
+                                           registration.CO_txtEmail.Text = "pat@example.test"
+                                           registration.CO_btn_p_SaveRegistration.PerformClick()
+                                           registration.Close()
+                                           desk.CO_btnRegistration.PerformClick()
+                                           registration = Opened(Of A.CO_advTitaniumGP_frmRegistration)()
+                                           Assert.Equal("Contoso Ltd", registration.CO_txtCompany.Text)
+                                           Assert.Equal("Pat", registration.CO_txtFirstName.Text)
+                                           Assert.Equal("Lee", registration.CO_txtLastName.Text)
+                                           Assert.Equal("Springfield", registration.CO_txtCity.Text)
+                                           Assert.Equal("pat@example.test", registration.CO_txtEmail.Text)
+                                           registration.Close()
+                                           desk.Hide()
+                                       End Using
+                                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LicenceDownloadIsRefusedByTheServices()
+        WithServices(Sub(mail)
+                         AFormsTests.OnWindowThread(Sub()
+                                                        Dim registration As New A.CO_advTitaniumGP_frmRegistration
+                                                        registration.Show()
+                                                        registration.CO_btn_t_License.PerformClick()
+                                                        registration.CO_btn_p_DownloadLicenses.PerformClick()
+                                                        Assert.False(A.CO_advTitaniumGP_TitaniumGP.CO_GoodLicense)
+                                                        Assert.Equal(0, registration.CO_dgvLicenses.Rows.Count)
+                                                        registration.Close()
+                                                    End Sub)
+                     End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SqlObjectsWindowListsTheCompaniesAndCreatesTheObjectsInOne()
+        Dim sysAdmin As Boolean = A.CO_advTitaniumGP_TitaniumGP.CO_IsSysAdmin
+        A.CO_advTitaniumGP_TitaniumGP.CO_IsSysAdmin = True
+        Try
+            AFormsTests.OnWindowThread(Sub()
+                                           Dim answers As New List(Of String)
+                                           Dim answer = AnswerMessageBoxes(answers)
+                                           Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                               desk.Show()
+                                               desk.CO_btnSystemConfig.PerformClick()
+                                               desk.CO_btnReloadSQLObjects.PerformClick()
+                                               Dim objects = Opened(Of A.CO_advTitaniumGP_frmSQLObjects)()
+                                               Assert.Equal("TWO", CStr(objects.CO_dgvCompanies.Rows(0).Cells(1).Value).Trim)
+                                               objects.CO_dgvCompanies.Rows(0).Cells(0).Value = True
+                                               objects.CO_btnGenerate.PerformClick()
+                                               desk.Hide()
+                                           End Using
+                                           answer.Stop()
+                                       End Sub)
+            Assert.Equal("TWO", CStr(Scalar("SELECT Config_CompanyID FROM TitaniumGPSecurity.dbo.tblConfigOption")).Trim)
+        Finally
+            A.CO_advTitaniumGP_TitaniumGP.CO_IsSysAdmin = sysAdmin
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EventLogExportsItsRowsAndCreatesItsCleanJob()
+        A.CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("CO_Setup", "SYS00500", "", "TRUE", True)
+        A.CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("CO_LimitTo", "SYS00500", "", "24", True)
+        AFormsTests.OnWindowThread(Sub()
+                                       Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                           desk.Show()
+                                           desk.CO_btnTGPRemember.PerformClick()
+                                           desk.CO_BtnEventLog.PerformClick()
+                                           Dim log = Opened(Of A.CO_advTitaniumGP_frmLog)()
+                                           log.CO_btnCleanSQLJob.PerformClick()
+                                           Dim rows As New DataTable("advEventLog")
+                                           rows.Columns.Add("Field")
+                                           rows.Columns.Add("Value")
+                                           For Each r In {"CUSTNMBR|AARONFIT0001", "CUSTNAME|Aaron Fitz", "CITY|Chicago"}
+                                               rows.Rows.Add(r.Split("|"c))
+                                           Next
+                                           log.CO_dgvInputLog.DataSource = rows
+                                           log.CO_btnExcel_I.PerformClick()
+                                           log.Close()
+                                           desk.Hide()
+                                       End Using
+                                   End Sub)
+        Assert.Equal(24L, CLng(Scalar("SELECT JobCode FROM CO00302 WHERE JobType = 'CS'")))
+        Dim text As String = IO.Directory.GetFiles(IO.Path.Combine(IO.Path.GetTempPath(), "Excel"), "*.csv").Select(Function(f) IO.File.ReadAllText(f)).Last(Function(t) t.Contains("Log: CO_Input Log"))
+        Assert.Contains("AARONFIT0001", text)
+        Assert.Contains("Chicago", text)
+    End Sub
+
+    <Fact>
+    Public Sub ChangeHistoryShowsTheHistoryOfTheChosenTable()
+        Scalar("INSERT INTO SY90000 (ObjectType, ObjectId, PropertyName, PropertyValue, DEX_ROW_TS) VALUES ('RM00101', 'AARONFIT0001', 'CUSTNAME', 'Aaron Fitz Electric', '2024-05-01')")
+        AFormsTests.OnWindowThread(Sub()
+                                       Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                           desk.Show()
+                                           desk.CO_btnTGPRemember.PerformClick()
+                                           desk.CO_btn_Remember_Query.PerformClick()
+                                           Dim history = Opened(Of A.CO_advTitaniumGP_frmTGPRemember)()
+                                           history.CO_cmbTables.Text = "RM00101"
+                                           history.CO_btnExecute.PerformClick()
+                                           Assert.Equal("Aaron Fitz Electric", CStr(history.CO_dgvRemember.Rows(0).Cells("Previous Value").Value))
+                                           history.Close()
+                                           desk.Hide()
+                                       End Using
+                                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TestEmailReachesTheServicesMailFolder()
+        WithServices(Sub(mail)
+                         Dim answers As New List(Of String)
+                         AFormsTests.OnWindowThread(Sub()
+                                                        Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                                            desk.Show()
+                                                            desk.CO_btnPasswordReset.PerformClick()
+                                                            desk.CO_txtTGPPwdResetEmailTest.Text = "reset@example.test"
+                                                            Dim answer = AnswerMessageBoxes(answers)
+                                                            desk.CO_btnTestEmail1.PerformClick()
+                                                            answer.Stop()
+                                                            desk.Hide()
+                                                        End Using
+                                                    End Sub)
+                         Assert.Single(IO.Directory.GetFiles(mail, "*TestEmail.txt"))
+                     End Sub)
+    End Sub
+
+End Class
