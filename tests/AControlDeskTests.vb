@@ -193,8 +193,6 @@ Public Class AControlDeskTests
 
     <Fact>
     Public Sub EventLogExportsItsRowsAndCreatesItsCleanJob()
-        A.CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("CO_Setup", "SYS00500", "", "TRUE", True)
-        A.CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("CO_LimitTo", "SYS00500", "", "24", True)
         AFormsTests.OnWindowThread(Sub()
                                        Using desk As New A.CO_advTitaniumGP_frmControlDesk
                                            desk.Show()

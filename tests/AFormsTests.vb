@@ -168,9 +168,9 @@ Public Class AFormsTests
     <Fact>
     Public Sub CheckConfigGivesTheStoredValueOrTheDefaultWhateverItsFifthArgument()
         OnWindowThread(Sub()
-                           A.CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("CO_Setup", "SYS00500", "", "TRUE", True)
-                           Assert.Equal("TRUE", A.CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("CO_Setup", "SYS00500", "", "", False, False))
-                           Assert.Equal("TRUE", A.CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("CO_Setup", "SYS00500", "", "", True, False))
+                           A.CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("CO_LimitTo", "SYS00500", "", "12", True)
+                           Assert.Equal("12", A.CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("CO_LimitTo", "SYS00500", "", "", False, False))
+                           Assert.Equal("12", A.CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("CO_LimitTo", "SYS00500", "", "", True, False))
                            Assert.Equal("30", A.CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("CO_NeverSaved", "SYS00500", "", "30", False, False))
                        End Sub)
     End Sub

@@ -234,12 +234,13 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 #End Region
 
 #Region "Dashboard"
-    ' The locked documents of the company ([CO_TGPDB], [CO_ITY], [CO_IncMICR] and [CO_IncApprovers]
-    ' are filled in by CO_ProcessUnlocks) and the locked batches.
-    Private Const CO_sLocks As String = "SELECT CAST(0 AS bit) AS [Mods], A.USERID AS [USER_ID], A.CMPNYNAM AS [WINDOWS_ID], A.SQLSESID AS [DEX_SQL_SESSION_ID], R.RSRCID AS [RESOURCE], '' AS [COMPUTERNAME], 'dbo' AS [DB_SCHEMA], [CO_ITY] AS [DATABASE], R.CMPANYID AS [DATABASE_LIST], A.LOGINDAT AS [LOGIN_TIME], '' AS [SERVER_TYPE], CAST(0 AS bit) AS [DISABLE], CAST(0 AS bit) AS [PRIVATESERVER], 0 AS [DEX_ROW_TS], 0 AS [CO_IncMICR], 0 AS [CO_IncApprovers] FROM [CO_TGPDB].dbo.SY00801 R JOIN [CO_TGPDB].dbo.ACTIVITY A ON A.USERID = R.USERID"
+    ' The locked documents of the company, from the host's activity tables in its system database
+    ' ([CO_ITY], [CO_IncMICR] and [CO_IncApprovers] are filled in by CO_ProcessUnlocks), and the
+    ' locked batches.
+    Private Const CO_sLocks As String = "SELECT CAST(0 AS bit) AS [Mods], A.USERID AS [USER_ID], A.CMPNYNAM AS [WINDOWS_ID], A.SQLSESID AS [DEX_SQL_SESSION_ID], R.RSRCID AS [RESOURCE], '' AS [COMPUTERNAME], 'dbo' AS [DB_SCHEMA], [CO_ITY] AS [DATABASE], R.CMPANYID AS [DATABASE_LIST], A.LOGINDAT AS [LOGIN_TIME], '' AS [SERVER_TYPE], CAST(0 AS bit) AS [DISABLE], CAST(0 AS bit) AS [PRIVATESERVER], 0 AS [DEX_ROW_TS], 0 AS [CO_IncMICR], 0 AS [CO_IncApprovers] FROM DYNAMICS.dbo.SY00801 R JOIN DYNAMICS.dbo.ACTIVITY A ON A.USERID = R.USERID"
     Private Shared ReadOnly Property CO_sSQL_DLB As String
         Get
-            Return "SELECT B.USERID AS [USER_ID], B.BACHNUMB AS [BatchID], B.BCHSOURC AS [SOURCE], B.CMPNYNAM AS [COMPUTERNAME] FROM [" & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase.Trim & "].dbo.SY00800 B"
+            Return "SELECT B.USERID AS [USER_ID], B.BACHNUMB AS [BatchID], B.BCHSOURC AS [SOURCE], B.CMPNYNAM AS [COMPUTERNAME] FROM DYNAMICS.dbo.SY00800 B"
         End Get
     End Property
 #End Region

@@ -442,3 +442,7 @@ CREATE TABLE SY90000 (                      -- user object store: Remember's cha
 -- Change history of a table (the history store CO_TGPOldValue names when no product setting says otherwise).
 INSERT INTO __procedures (name, params, body) VALUES ('None_Remember', '@Table nvarchar(128), @KeyFields nvarchar(255), @StartDate nvarchar(20), @EndDate nvarchar(20), @Mode int',
   'SELECT ObjectId AS [Record], DEX_ROW_TS AS [Changed], PropertyName AS [Field], PropertyValue AS [Previous Value] FROM SY90000 WHERE ObjectType = @Table ORDER BY DEX_ROW_TS');
+
+-- The event log's settings as its setup leaves them (frmLog reads them; its clean job keeps the log to LimitTo hours).
+INSERT INTO TGPsystemConfig (varTGPsystemConfigCode, varTGPsystemConfigModule, varTGPsystemConfigWindow, varTGPsystemConfigField) VALUES ('CO_Setup', 'SYS00500', '', 'TRUE');
+INSERT INTO TGPsystemConfig (varTGPsystemConfigCode, varTGPsystemConfigModule, varTGPsystemConfigWindow, varTGPsystemConfigField) VALUES ('CO_LimitTo', 'SYS00500', '', '24');
