@@ -46,12 +46,11 @@ Public Class AControlDeskTests
         Return Windows.Forms.Application.OpenForms.OfType(Of T)().Last()
     End Function
 
-    ''' <summary>Answers each message box as it shows (Yes where it asks, a timer on the window thread) and keeps its title.</summary>
-    Private Shared Function AnswerMessageBoxes(ByVal answers As List(Of String)) As Windows.Forms.Timer
+    ''' <summary>Answers each message box as it shows (Yes where it asks), by a timer on the window thread.</summary>
+    Private Shared Function AnswerMessageBoxes() As Windows.Forms.Timer
         Dim answer As New Windows.Forms.Timer With {.Interval = 100}
         AddHandler answer.Tick, Sub()
                                     For Each box In Windows.Forms.Application.OpenForms.Cast(Of Windows.Forms.Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
-                                        answers.Add(box.Text)
                                         Dim yes = box.Controls.OfType(Of Windows.Forms.Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
                                         If yes IsNot Nothing Then yes.PerformClick() Else box.Close()
                                     Next
@@ -99,7 +98,7 @@ Public Class AControlDeskTests
                                                             desk.CO_txtFeedbackName.Text = "Pat"
                                                             desk.CO_txtFeedbackEmail.Text = "pat@example.test"
                                                             desk.CO_txtFeedbackComments.Text = "Works well"
-                                                            Dim answer = AnswerMessageBoxes(New List(Of String))
+                                                            Dim answer = AnswerMessageBoxes()
                                                             desk.CO_btnSendFeedback.PerformClick()
                                                             desk.CO_btnSendFeedback.PerformClick()
                                                             desk.CO_btnTGPUpdate.PerformClick()
@@ -152,6 +151,7 @@ Public Class AControlDeskTests
 
     <Fact>
     Public Sub LicenceDownloadIsRefusedByTheServices()
+        Scalar("INSERT INTO TitaniumGPSecurity..CO00100 (CO_sLicName, CO_SN, CO_Expires, CO_nUsers) VALUES ('Site', 'KEY-ON-FILE', '', 1)")
         WithServices(Sub(mail)
                          AFormsTests.OnWindowThread(Sub()
                                                         Dim registration As New A.CO_advTitaniumGP_frmRegistration
@@ -159,7 +159,7 @@ Public Class AControlDeskTests
                                                         registration.CO_btn_t_License.PerformClick()
                                                         registration.CO_btn_p_DownloadLicenses.PerformClick()
                                                         Assert.False(A.CO_advTitaniumGP_TitaniumGP.CO_GoodLicense)
-                                                        Assert.Equal(0, registration.CO_dgvLicenses.Rows.Count)
+                                                        Assert.Equal("KEY-ON-FILE", CStr(registration.CO_dgvLicenses.Rows.Cast(Of Windows.Forms.DataGridViewRow)().Single().Cells("CO_sLicName").Value))
                                                         registration.Close()
                                                     End Sub)
                      End Sub)
@@ -171,8 +171,7 @@ Public Class AControlDeskTests
         A.CO_advTitaniumGP_TitaniumGP.CO_IsSysAdmin = True
         Try
             AFormsTests.OnWindowThread(Sub()
-                                           Dim answers As New List(Of String)
-                                           Dim answer = AnswerMessageBoxes(answers)
+                                           Dim answer = AnswerMessageBoxes()
                                            Using desk As New A.CO_advTitaniumGP_frmControlDesk
                                                desk.Show()
                                                desk.CO_btnSystemConfig.PerformClick()
@@ -239,13 +238,12 @@ Public Class AControlDeskTests
     <Fact>
     Public Sub TestEmailReachesTheServicesMailFolder()
         WithServices(Sub(mail)
-                         Dim answers As New List(Of String)
                          AFormsTests.OnWindowThread(Sub()
                                                         Using desk As New A.CO_advTitaniumGP_frmControlDesk
                                                             desk.Show()
                                                             desk.CO_btnPasswordReset.PerformClick()
                                                             desk.CO_txtTGPPwdResetEmailTest.Text = "reset@example.test"
-                                                            Dim answer = AnswerMessageBoxes(answers)
+                                                            Dim answer = AnswerMessageBoxes()
                                                             desk.CO_btnTestEmail1.PerformClick()
                                                             answer.Stop()
                                                             desk.Hide()
