@@ -165,4 +165,14 @@ Public Class AFormsTests
         A.CO_advTitaniumGP_TitaniumGP.CO_EnabledPasswordReset = False
     End Sub
 
+    <Fact>
+    Public Sub CheckConfigGivesTheStoredValueOrTheDefaultWhateverItsFifthArgument()
+        OnWindowThread(Sub()
+                           A.CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("CO_LimitTo", "SYS00500", "", "12", True)
+                           Assert.Equal("12", A.CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("CO_LimitTo", "SYS00500", "", "", False, False))
+                           Assert.Equal("12", A.CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("CO_LimitTo", "SYS00500", "", "", True, False))
+                           Assert.Equal("30", A.CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("CO_NeverSaved", "SYS00500", "", "30", False, False))
+                       End Sub)
+    End Sub
+
 End Class
