@@ -68,7 +68,7 @@ CREATE TABLE tgp_FormTabs (                 -- extension window tabs of each hos
   PopulateFields varchar(30) COLLATE NOCASE
 );
 
--- A's SQL tools, security and remote commands (issue 18): the roles that may run the add-in's processes and the
+-- A's SQL tools, security and remote commands: the roles that may run the add-in's processes and the
 -- users' execute grants (frmTGPSecurity), the host's per-user procedure grants (CO_CheckSPSecurity), and the company
 -- a remote-command message is for (TGPRemote).
 CREATE TABLE CO_advTGPRolesProcs (
@@ -102,7 +102,7 @@ CREATE TABLE tgpReportNames (
   Notes varchar(255) COLLATE NOCASE
 );
 INSERT INTO tgpReportNames VALUES (1, 'TWO', 'Test Company', '', NULL, 'TWO', '');
--- A-forms (issue 19): registration and licences.
+-- Registration and licences.
 CREATE TABLE ADV_SY_TGPR (                  -- registration state, read when the registration window closes
   CO_Configured tinyint
 );

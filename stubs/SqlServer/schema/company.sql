@@ -386,7 +386,7 @@ CREATE TABLE POP10310 (                     -- receipt lines, as the receipt rep
 INSERT INTO __procedures (name, params, body) VALUES ('CO_tgpReceivingsPasteImport', '@ERRORMSG nvarchar(255) OUTPUT',
   'INSERT INTO POP10310 (POPRCTNM, PONUMBER, ITEMNMBR, ITEMDESC, UOFM, UNITCOST, EXTDCOST, LOCNCODE) SELECT POPRCTNM, PONUMBER, ITEMNMBR, ITEMDESC, UOFM, UNITCOST, EXTDCOST, LOCNCODE FROM CO_tgpReceivingsPaste ORDER BY LINESEQ; SET @ERRORMSG = ''''');
 
--- A's day-change tick (issue 18): the row whose description names the server date it reads.
+-- A's day-change tick: the row whose description names the server date it reads.
 CREATE TABLE SY04000 (
   ITEMNMBR varchar(31) COLLATE NOCASE,
   DSCRIPTN varchar(51) COLLATE NOCASE,
@@ -576,11 +576,11 @@ INSERT INTO __procedures (name, params, body) VALUES ('CO_spGenerateNextID',
   '@sEntity varchar(30), @bUseName bit, @nCharacters int, @nDigits int, @sName varchar(100), @xExclude1 varchar(100), @xExclude3 varchar(100), @bUseLeadZeros bit, @bUseClass bit, @sClass varchar(30), @bAgainst bit, @nNextID numeric(20) OUTPUT',
   'UPDATE CO_NextIDConfig SET FieldValue = CAST(FieldValue AS int) + 1 WHERE Entity = @sEntity AND NextIDField = ''LastID''
    SELECT @nNextID = CAST(FieldValue AS int) FROM CO_NextIDConfig WHERE Entity = @sEntity AND NextIDField = ''LastID''');
--- A's extension windows (issue 16): the extension tables of each window, as the extension window's Delete reads
+-- A's extension windows: the extension tables of each window, as the extension window's Delete reads
 -- them (CO_DeleteRecord): the tables of the window's tabs.
 CREATE VIEW ADV_TGP_TgpElasticTables AS
   SELECT rowid AS CO_ID, SQLWindow AS CO_sWindowName, '' AS CO_sModifyKeyNumber, SQLTable AS CO_sTable FROM tgp_FormTabs;
--- A-forms (issue 19): the Control Desk's dashboard, the event log's clean job, registration and change history.
+-- The Control Desk's dashboard, the event log's clean job, registration and change history.
 CREATE TABLE DEX_SESSION (                  -- the dashboard's sessions (OD Refresh)
   JET_CODE int,
   localjetcodenumber varchar(50) COLLATE NOCASE,
