@@ -128,6 +128,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
                     AddHandler wh.NewNote, AddressOf CO_btnNewNote_CustomerInquiry
                     AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_CustomerInquiry
+                    AddHandler wh.RefreshNotes, AddressOf CO_nadvNotes_CustomerInquiry
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemInquiry
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
