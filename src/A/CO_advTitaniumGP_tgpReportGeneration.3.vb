@@ -108,7 +108,7 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
 
                 ' The database prefix is joined straight to the table name, so it must carry its
                 ' own trailing separator.
-                sExp = "SELECT * FROM " & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "tgpReportNames WHERE Company = " & Dynamics.Globals.CompanyId.Value.ToString
+                sExp = "SELECT * FROM " & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & ".dbo.tgpReportNames WHERE Company = " & Dynamics.Globals.CompanyId.Value.ToString
 
                 stmtExp.CommandType = CommandType.Text
                 stmtExp.CommandText = sExp
@@ -245,7 +245,7 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
                 xlCurrentWkSht.Range(strBeginningRange, strEndingRange).BorderAround(, Excel.XlBorderWeight.xlMedium, Excel.XlColorIndex.xlColorIndexAutomatic)
 
                 'Worksheet 2 - Header - Start -
-                sExp = "SELECT * FROM " & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "tgpReportNames WHERE Company = " & Dynamics.Globals.CompanyId.Value.ToString
+                sExp = "SELECT * FROM " & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & ".dbo.tgpReportNames WHERE Company = " & Dynamics.Globals.CompanyId.Value.ToString
                 stmtExp.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
                 stmtExp.CommandType = CommandType.Text
                 stmtExp.CommandText = sExp
