@@ -435,7 +435,6 @@ Partial Friend Class DictionaryAddIn
             ReceiptDistributionWindow = popDistributionEntryWindow
             HookedForm042 = popInvoiceEntry
             ReceiptMatchForm = popInvoiceEntryWindow
-            PopReceiptWindow = popInvoiceEntryWindow
             HookedForm043 = popInvoiceInquiry
             MatchLineForm = popInvoiceInquiryWindow
             PopReceiptVendorLineWindow = popInvoiceInquiryWindow
@@ -629,7 +628,6 @@ Partial Friend Class DictionaryAddIn
                 'Purchasing Invoice Entry
                 MenuHandler041 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptMatchScrollOpen)
                 HookedForm042.AddMenuHandler(MenuHandler041, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler popInvoiceEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPopReceiptLookup
                 AddHandler popInvoiceEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing15
 
                 'Purchasing Invoice Inquiry
