@@ -94,4 +94,39 @@ Public Class AElasticEventsTests
                         End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Receivings Transaction Entry on a receipt line with its extension window open (one tab keyed by receipt, vendor,
+    ''' item and line): the host window's Delete removes the receipt line's extension record with it.
+    ''' </summary>
+    <Fact>
+    Public Sub DeletingTheReceiptInTheHostWindowRemovesItsExtensionRecord()
+        AFormsTests.OnWindowThread(Sub()
+                                       Company("CREATE TABLE TGPRCV01 (POPRCTNM char(17) NOT NULL, VENDORID char(15) NOT NULL, ITEMNMBR char(31) NOT NULL, RCPTLNNM int NOT NULL, DOCKNOTE nvarchar(30) NULL)",
+                                               "INSERT INTO TGPRCV01 VALUES ('RCT1001', 'ACETRAVE0001', '100XLG', 16384, 'Door 4')",
+                                               "INSERT INTO tgp_FormTabs (SQLWindow, SQLTable, SQLType, PostImage, WindowCaption) VALUES ('Receivings Transaction Entry', 'TGPRCV01', 'Master', '', 'Dock')")
+                                       Dim receipt = TGP.CO_tnReceivingsWindow
+                                       Try
+                                           TGP.CO_EnabledElastic = True : TGP.CO_rFeatureElastic = True
+                                           TGP.CO_TurnOnTitanium()
+                                           TGP.CO_tmrDayChange.Enabled = False : TGP.CO_tmrTGPCheckUpdates.Enabled = False
+                                           receipt.Open()
+                                           receipt.VendorId.Value = "ACETRAVE0001"
+                                           receipt.LineScroll.ItemNumber.Value = "100XLG"
+                                           receipt.LineScroll.ReceiptLineNumber.Value = 16384
+                                           receipt.PopReceiptNumber.Value = "RCT1001"
+                                           Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is TGP.CO_tn_frmReceivings AndAlso m.Caption = "Extension Maintenance").Run()
+                                           Assert.Equal("Door 4", TGP.CO_fExtRecTran.Controls.Find("DOCKNOTE", True)(0).Text)
+                                           receipt.DeleteButton.RunValidate()
+                                           Using cmd As New SqlCommand("SELECT COUNT(*) FROM TGPRCV01", TGP.CO_sConn)
+                                               Assert.Equal(0L, CLng(cmd.ExecuteScalar()))
+                                           End Using
+                                       Finally
+                                           receipt.Close()
+                                           TGP.CO_EnabledElastic = False : TGP.CO_rFeatureElastic = False
+                                           If TGP.CO_fExtRecTran IsNot Nothing Then TGP.CO_fExtRecTran.Close()
+                                           Company("DROP TABLE TGPRCV01", "DELETE FROM tgp_FormTabs WHERE SQLWindow = 'Receivings Transaction Entry'")
+                                       End Try
+                                   End Sub)
+    End Sub
+
 End Class

@@ -406,12 +406,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End Try
     End Sub
     ''' <summary>
-    ''' Deletes using the same item and vendor keys as the display call above. This call has one
-    ''' more empty trailing argument than CO_DisplayRecord.
+    ''' Deletes using the same item and vendor keys as the display call above, after a blank modify
+    ''' key number.
     ''' </summary>
     Public Shared Sub CO_tnItemVendor_Delete(ByVal e As Object, ByVal g As System.EventArgs)
         Try
-            Dim lRecordDeleted As Object = CO_DeleteRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtItemVendor, True, CO_advTitaniumGP_TitaniumGP.CO_tnItemVendorWindow.ItemNumber.Value, CO_advTitaniumGP_TitaniumGP.CO_tnItemVendorWindow.VendorId.Value, "", "", "", "", "")
+            Dim lRecordDeleted As Object = CO_DeleteRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtItemVendor, True, "", CO_advTitaniumGP_TitaniumGP.CO_tnItemVendorWindow.ItemNumber.Value, CO_advTitaniumGP_TitaniumGP.CO_tnItemVendorWindow.VendorId.Value, "", "", "", "")
         Catch ex As Exception
             CO_advTitaniumGP_Common.handleError(ex, e, g)
             Throw

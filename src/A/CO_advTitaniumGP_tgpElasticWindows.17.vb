@@ -174,16 +174,16 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         ByVal e As Object, _
         ByVal g As EventArgs)
         Try
-            ' Delete takes one more key argument than update or display, hence three trailing
-            ' blanks here against two in the receivings update and display.
+            ' Delete takes the modify key number (blank) before the keys of update and display.
             CO_DeleteRecord( _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtRecTran, _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtRecTran.IsDataBlockVisible, _
+                "", _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnReceivingsWindow.PopReceiptNumber.value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnReceivingsWindow.VendorId.value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnReceivingsWindow.LineScroll.ItemNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnReceivingsWindow.LineScroll.ReceiptLineNumber.Value), _
-                 "", "", "")
+                 "", "")
         Catch ex As Exception
             Call CO_OnError(ex, e, g)
             Throw
@@ -219,13 +219,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DeleteRecord( _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtPOPInvoice, _
                 (1 = 1), _
+                "", _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPInvoiceWindow.PopReceiptNumber.value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPInvoiceWindow.VendorId.value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPInvoiceWindow.LineScroll.ItemNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPInvoiceWindow.LineScroll.PoNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPInvoiceWindow.LineScroll.MatchedToShipment.Value), _
-                CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPInvoiceWindow.LineScroll.ReceiptLineNumber.Value), _
-                 "")
+                CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPInvoiceWindow.LineScroll.ReceiptLineNumber.Value))
 
         Catch ex As Exception
             Call CO_OnError(ex, e, g)
@@ -283,12 +283,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DeleteRecord( _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtRecSerial, _
                 (1 = 1), _
+                "", _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPopSerialWindow.PopReceiptLineData.PopReceiptNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPopSerialWindow.PopReceiptLineData.ReceiptLineNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPopSerialWindow.ItemNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPopSerialWindow.SelectedScroll.SerialLotNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPopSerialWindow.SelectedScroll.SerialLotSeqNumber.Value), _
-                 "", "")
+                 "")
         Catch ex As Exception
             Call CO_OnError(ex, e, g)
             Throw
@@ -304,12 +305,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DeleteRecord( _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtRecSerial, _
                 CO_advTitaniumGP_TitaniumGP.CO_tnPopSerialWindow.IsColumnFormatVisible, _
+                "", _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPopSerialWindow.PopReceiptLineData.PopReceiptNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPopSerialWindow.PopReceiptLineData.ReceiptLineNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPopSerialWindow.ItemNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPopSerialWindow.SelectedScroll.SerialLotNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPopSerialWindow.SelectedScroll.SerialLotSeqNumber.Value), _
-                 "", "")
+                 "")
         Catch ex As Exception
             Call CO_OnError(ex, e, g)
             Throw
@@ -386,11 +388,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DeleteRecord( _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtRecLot, _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtRecLot.IsDataBlockVisible, _
+                "", _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPLotWindow.PopReceiptLineData.PopReceiptNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPLotWindow.PopReceiptLineData.ReceiptLineNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPLotWindow.ItemNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPLotWindow.SelectedScroll.SerialLotNumber.Value), _
-                "", "", "")
+                "", "")
         Catch ex As Exception
             Call CO_OnError(ex, e, g)
             Throw
@@ -406,11 +409,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DeleteRecord( _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtRecLot, _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtRecLot.IsDataBlockVisible, _
+                "", _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPLotWindow.PopReceiptLineData.PopReceiptNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPLotWindow.PopReceiptLineData.ReceiptLineNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPLotWindow.ItemNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPLotWindow.SelectedScroll.SerialLotNumber.Value), _
-                "", "", "")
+                "", "")
         Catch ex As Exception
             Call CO_OnError(ex, e, g)
             Throw

@@ -167,7 +167,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 			' The key is the current line: document number, item number and line sequence number.
 			' The trailing empty strings fill key slots this table does not use.
-			CO_DeleteRecord(CO_fExtInvTransactionLot, CBool(CO_tnInvTransactionWindow.IvDocumentType.Value.ToString), CO_tnInvTransactionWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.ItemNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.LineSeqNumber.Value.ToString, "", "", "", "")			
+			CO_DeleteRecord(CO_fExtInvTransactionLot, CBool(CO_tnInvTransactionWindow.IvDocumentType.Value.ToString), "", CO_tnInvTransactionWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.ItemNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.LineSeqNumber.Value.ToString, "", "", "")			
 			
 		Catch ex As Exception : Throw
 		End Try
@@ -185,7 +185,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 		Try			
 
 			' The delete uses the same table and key arguments as the Remove All handler above.
-			CO_DeleteRecord(CO_fExtInvTransactionLot, CBool(CO_tnInvTransactionWindow.IvDocumentType.Value.ToString), CO_tnInvTransactionWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.ItemNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.LineSeqNumber.Value.ToString, "", "", "", "")
+			CO_DeleteRecord(CO_fExtInvTransactionLot, CBool(CO_tnInvTransactionWindow.IvDocumentType.Value.ToString), "", CO_tnInvTransactionWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.ItemNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.LineSeqNumber.Value.ToString, "", "", "")
 			
 		Catch ex As Exception : Throw
 		End Try
@@ -203,7 +203,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 		Try			
 
 			' This deletes from the serial extension table, keyed the same way as the lot deletes.
-			CO_DeleteRecord(CO_fExtInvTransactionSerial, CBool(CO_tnInvTransactionWindow.IvDocumentType.Value.ToString), CO_tnInvTransactionWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.ItemNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.LineSeqNumber.Value.ToString, "", "", "", "")			
+			CO_DeleteRecord(CO_fExtInvTransactionSerial, CBool(CO_tnInvTransactionWindow.IvDocumentType.Value.ToString), "", CO_tnInvTransactionWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.ItemNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.LineSeqNumber.Value.ToString, "", "", "")			
 
 		Catch ex As Exception : Throw
 		End Try
@@ -219,7 +219,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 		Try			
 
-			CO_DeleteRecord(CO_fExtInvTransactionSerial, CBool(CO_tnInvTransactionWindow.IvDocumentType.Value.ToString), CO_tnInvTransactionWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.ItemNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.LineSeqNumber.Value.ToString, "", "", "", "")
+			CO_DeleteRecord(CO_fExtInvTransactionSerial, CBool(CO_tnInvTransactionWindow.IvDocumentType.Value.ToString), "", CO_tnInvTransactionWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.ItemNumber.Value.ToString, CO_tnInvTransactionWindow.IvTransactionScroll.LineSeqNumber.Value.ToString, "", "", "")
 			
 		Catch ex As Exception : Throw
 		End Try
@@ -345,7 +345,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 			' This is the transfer counterpart of the transaction lot delete. It targets
 			' CO_fExtInvTransferLot, with keys taken from the transfer window and its scroll.
-			CO_DeleteRecord(CO_fExtInvTransferLot, CBool(CO_tnInvTransferWindow.IvDocumentType.Value.ToString), CO_tnInvTransferWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.ItemNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.LineSeqNumber.Value.ToString, "", "", "", "")
+			CO_DeleteRecord(CO_fExtInvTransferLot, CBool(CO_tnInvTransferWindow.IvDocumentType.Value.ToString), "", CO_tnInvTransferWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.ItemNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.LineSeqNumber.Value.ToString, "", "", "")
 
 		Catch ex As Exception : Throw
 		End Try
@@ -362,7 +362,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 		Try			
 
 			Dim vDeleteOK As Object
-			vDeleteOK	=	CO_DeleteRecord(CO_fExtInvTransferLot, CBool(CO_tnInvTransferWindow.IvDocumentType.Value.ToString), CO_tnInvTransferWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.ItemNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.LineSeqNumber.Value.ToString, "", "", "", "")
+			vDeleteOK	=	CO_DeleteRecord(CO_fExtInvTransferLot, CBool(CO_tnInvTransferWindow.IvDocumentType.Value.ToString), "", CO_tnInvTransferWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.ItemNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.LineSeqNumber.Value.ToString, "", "", "")
 
 		Catch ex As Exception : Throw
 		End Try
@@ -380,7 +380,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 			' Serial extension rows for the current transfer line are removed, using the same key
 			' layout as the transfer lot delete.
-			CO_DeleteRecord(CO_fExtInvTransferSerial, CBool(CO_tnInvTransferWindow.IvDocumentType.Value.ToString), CO_tnInvTransferWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.ItemNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.LineSeqNumber.Value.ToString, "", "", "", "")
+			CO_DeleteRecord(CO_fExtInvTransferSerial, CBool(CO_tnInvTransferWindow.IvDocumentType.Value.ToString), "", CO_tnInvTransferWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.ItemNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.LineSeqNumber.Value.ToString, "", "", "")
 
 		Catch ex As Exception : Throw
 		End Try
@@ -399,7 +399,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 			Dim vDeleteOK As Object
 
-			vDeleteOK	= CO_DeleteRecord(CO_fExtInvTransferSerial, CBool(CO_tnInvTransferWindow.IvDocumentType.Value.ToString), CO_tnInvTransferWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.ItemNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.LineSeqNumber.Value.ToString, "", "", "", "")
+			vDeleteOK	= CO_DeleteRecord(CO_fExtInvTransferSerial, CBool(CO_tnInvTransferWindow.IvDocumentType.Value.ToString), "", CO_tnInvTransferWindow.IvDocumentNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.ItemNumber.Value.ToString, CO_tnInvTransferWindow.IvTransferScroll.LineSeqNumber.Value.ToString, "", "", "")
 			
 
 		Catch ex As Exception : Throw

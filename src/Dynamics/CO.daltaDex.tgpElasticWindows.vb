@@ -616,12 +616,11 @@ Partial Class CO_advTitaniumGP_tgpElasticWindows
                 CO_DeleteRecord( _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtRecTran, _
                 CO_advTitaniumGP_TitaniumGP.CO_SplitWindow <> _
-                0, _
+                0, "", _
                 CO_advTitaniumGP_TitaniumGP.CO_tnReceivingsWindow.PopReceiptNumber.Value.ToString, _
                 CO_advTitaniumGP_TitaniumGP.CO_tnReceivingsWindow.VendorId.Value.ToString, _
                 CO_advTitaniumGP_TitaniumGP.CO_tnReceivingsWindow.LineScroll.ItemNumber.Value.ToString, _
                 CO_advTitaniumGP_TitaniumGP.CO_tnReceivingsWindow.LineScroll.ReceiptLineNumber.Value.ToString, _
-                "", _
                 "", _
                 "" _
             )
