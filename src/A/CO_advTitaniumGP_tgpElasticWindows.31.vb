@@ -18,8 +18,9 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     ''' <summary>
-    ''' Fills the notes grid of whichever window raised the event, chosen by matching e.ItemId to a
-    ''' form name. With no match, the key and panel keep their initial values.
+    ''' Fills the notes grid of whichever window raised the event, chosen by the window name the
+    ''' sender (the notes panel's Refresh button) carries in its Tag. With no match, the key and panel
+    ''' keep their initial values.
     ''' </summary>
     Public Shared Sub CO_nadvNotes_Refresh(ByVal e As Object, ByVal g As System.EventArgs)
 
@@ -38,44 +39,44 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         ' Any failure here ends the refresh silently, with no message to the user.
         Try
 
-            Select Case e.ItemId
-                Case CO_advTitaniumGP_TitaniumGP.CO_fExtItem.Name
+            Select Case e.Tag
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemMaintenance
                     CO_notesPanel = CO_advTitaniumGP_TitaniumGP.CO_fExtItem.ACT_Notes.ACT_Template.CO_Notes
                     CO_sKey = "Itemnmbr = @NoteKey"
                     CO_sKeyValue = CO_advTitaniumGP_TitaniumGP.CO_tnItemWindow.ItemNumber.Value.Trim
-                Case CO_advTitaniumGP_TitaniumGP.CO_fExtPOEntry.Name
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNPurchaseOrderEntry
                     CO_notesPanel = CO_advTitaniumGP_TitaniumGP.CO_fExtPOEntry.ACT_Notes.ACT_Template.CO_Notes
                     CO_sKey = "Ponumber = @NoteKey"
                     ' Purchase order notes use number and type joined by a hyphen. For example,
                     ' PO100 with type 1 gives "PO100-1".
                     CO_sKeyValue = CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.PoNumber.Value.Trim & "-" & CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.PoType.Value.ToString.Trim
-                Case CO_advTitaniumGP_TitaniumGP.CO_fExtCustomer.Name
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerMaintenance
                     CO_notesPanel = CO_advTitaniumGP_TitaniumGP.CO_fExtCustomer.ACT_Notes.ACT_Template.CO_Notes
                     CO_sKey = "Custnmbr = @NoteKey"
                     CO_sKeyValue = CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.CustomerNumber.Value.Trim
-                Case CO_advTitaniumGP_TitaniumGP.CO_fExtCustAddr.Name
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerAddressMaintenance
                     CO_notesPanel = CO_advTitaniumGP_TitaniumGP.CO_fExtCustAddr.ACT_Notes.ACT_Template.CO_Notes
                     CO_sKey = "Custnmbr = @NoteKey"
                     ' Address notes share the Custnmbr column with customer notes but add "-" and
                     ' the address code. For example, "C100-MAIN" stays apart from "C100".
                     CO_sKeyValue = CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.CustomerNumber.Value.Trim & "-" & CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.AddressCode.Value.Trim
-                Case CO_advTitaniumGP_TitaniumGP.CO_fExtCustomerInquiry.Name
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerInquiry
                     CO_notesPanel = CO_advTitaniumGP_TitaniumGP.CO_fExtCustomerInquiry.ACT_Notes.ACT_Template.CO_Notes
                     CO_sKey = "Custnmbr = @NoteKey"
                     CO_sKeyValue = CO_advTitaniumGP_TitaniumGP.CO_tnCustomerInquiryWindow.CustomerNumber.Value.Trim
-                Case CO_advTitaniumGP_TitaniumGP.CO_fExtVendAddr.Name
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNVendorAddressMaintenance
                     CO_notesPanel = CO_advTitaniumGP_TitaniumGP.CO_fExtVendAddr.ACT_Notes.ACT_Template.CO_Notes
                     CO_sKey = "Vendorid = @NoteKey"
                     CO_sKeyValue = CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.VendorId.Value.Trim & "-" & CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.AddressCode.Value.Trim
-                Case CO_advTitaniumGP_TitaniumGP.CO_fExtVendor.Name
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNVendorMaintenance
                     CO_notesPanel = CO_advTitaniumGP_TitaniumGP.CO_fExtVendor.ACT_Notes.ACT_Template.CO_Notes
                     CO_sKey = "Vendorid = @NoteKey"
                     CO_sKeyValue = CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.VendorId.Value.Trim
-                Case CO_advTitaniumGP_TitaniumGP.CO_fExtVendorInquiry.Name
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNVendorInquiry
                     CO_notesPanel = CO_advTitaniumGP_TitaniumGP.CO_fExtVendorInquiry.ACT_Notes.ACT_Template.CO_Notes
                     CO_sKey = "Vendorid = @NoteKey"
                     CO_sKeyValue = CO_advTitaniumGP_TitaniumGP.CO_tnVendorInquiryWindow.VendorId.Value.Trim
-                Case CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry.Name
+                Case CO_advTitaniumGP_TitaniumGP.CO_sWNSalesTransactionEntry
                     With CO_oSql
                         .CommandType = CommandType.Text
                         .Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
