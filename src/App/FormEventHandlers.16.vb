@@ -15,7 +15,7 @@ Partial Friend Class FormEventHandlers
     Public Shared Sub ShowTransactionDetail(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Account and sequence number are read from the transaction scroll's current row, so the
         ' keys depend on which line is selected when the event fires.
-        OpenSpecs(DictionaryAddIn.JournalEntryForm, False, DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString, LookupHandlers.GetSqlColumnText(LookupHandlers.FormatAccountNumber(DictionaryAddIn.JournalEntryWindow.TransactionScroll.AccountNumber.Value)), DictionaryAddIn.JournalEntryWindow.TransactionScroll.SequenceNumber.Value.ToString, "", "", "", "")
+        OpenSpecs(DictionaryAddIn.JournalEntryElastic, False, DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString, LookupHandlers.GetSqlColumnText(LookupHandlers.FormatAccountNumber(DictionaryAddIn.JournalEntryWindow.TransactionScroll.AccountNumber.Value)), DictionaryAddIn.JournalEntryWindow.TransactionScroll.SequenceNumber.Value.ToString, "", "", "", "")
     End Sub
 
     Public Shared Sub ShowCheckbookTransaction(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -165,13 +165,13 @@ Namespace App
         Public Shared Sub OnJournalEntryChanged(ByVal sender As Object, ByVal e As System.EventArgs)
             ' Journal data is keyed by the entry alone here, but by entry, account index and
             ' sequence line in the line handler below.
-            Dim result As Object = SaveFormData(DictionaryAddIn.JournalGridForm, DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString(), "", "", "", "", "")
-            ClearForm(DictionaryAddIn.JournalGridForm)
+            Dim result As Object = SaveFormData(DictionaryAddIn.JournalEntryElastic, DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString(), "", "", "", "", "")
+            ClearForm(DictionaryAddIn.JournalEntryElastic)
         End Sub
 
         Public Shared Sub OnJournalLineChanged(ByVal sender As Object, ByVal e As System.EventArgs)
-            Dim result As Object = SaveFormData(DictionaryAddIn.JournalGridForm, DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString(), DictionaryAddIn.JournalEntryWindow.TransactionScroll.AccountIndex.Value.ToString(), DictionaryAddIn.JournalEntryWindow.TransactionScroll.SequenceLine.Value.ToString(), "", "", "")
-            ClearForm(DictionaryAddIn.JournalGridForm)
+            Dim result As Object = SaveFormData(DictionaryAddIn.JournalEntryElastic, DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString(), DictionaryAddIn.JournalEntryWindow.TransactionScroll.AccountIndex.Value.ToString(), DictionaryAddIn.JournalEntryWindow.TransactionScroll.SequenceLine.Value.ToString(), "", "", "")
+            ClearForm(DictionaryAddIn.JournalEntryElastic)
         End Sub
 
     End Class

@@ -111,7 +111,7 @@ Namespace App
             OpenSpecs(DictionaryAddIn.ThirdGridForm, False, DictionaryAddIn.VendorWindow.VendorId.Value.ToString, "", "", "", "", "", "")
         End Sub
         Public Shared Sub ExportAddress(ByVal sender As Object, ByVal e As System.EventArgs)
-            OpenSpecs(DictionaryAddIn.AddressElasticForm, False, DictionaryAddIn.AddressWindow.LocalMasterType.Value.ToString, DictionaryAddIn.AddressWindow.MasterId.Value.ToString, DictionaryAddIn.AddressWindow.AddressCode.Value.ToString, "", "", "", "")
+            OpenSpecs(DictionaryAddIn.AddressElastic, False, DictionaryAddIn.AddressWindow.LocalMasterType.Value.ToString, DictionaryAddIn.AddressWindow.MasterId.Value.ToString, DictionaryAddIn.AddressWindow.AddressCode.Value.ToString, "", "", "", "")
         End Sub
         Public Shared Sub ExportDimension(ByVal sender As Object, ByVal e As System.EventArgs)
             ' The dimension keys are trimmed. Most other handlers pass ToString values untrimmed.
@@ -124,10 +124,10 @@ Namespace App
         Public Shared Sub ExportAccountNumber(ByVal sender As Object, ByVal e As System.EventArgs)
             ' The account number is passed as formatted by FormatAccountNumber, not as the raw
             ' window value.
-            OpenSpecs(DictionaryAddIn.AccountElasticForm, False, LookupHandlers.FormatAccountNumber(DictionaryAddIn.GlAccountMaintenanceWindow.AccountNumberCs.Value).ToString, "", "", "", "", "", "")
+            OpenSpecs(DictionaryAddIn.AccountDistributionsElastic, False, LookupHandlers.FormatAccountNumber(DictionaryAddIn.GlAccountMaintenanceWindow.AccountNumberCs.Value).ToString, "", "", "", "", "", "")
         End Sub
         Public Shared Sub ExportSegment(ByVal sender As Object, ByVal e As System.EventArgs)
-            OpenSpecs(DictionaryAddIn.SegmentElasticForm, False, DictionaryAddIn.SegmentWindow.SegmentId.Value.ToString, DictionaryAddIn.SegmentWindow.SegmentNumber.Value.ToString, "", "", "", "", "")
+            OpenSpecs(DictionaryAddIn.SegmentDistributionsElastic, False, DictionaryAddIn.SegmentWindow.SegmentId.Value.ToString, DictionaryAddIn.SegmentWindow.SegmentNumber.Value.ToString, "", "", "", "", "")
         End Sub
         Public Shared Sub ExportJournalEntry(ByVal sender As Object, ByVal e As System.EventArgs)
             OpenSpecs(DictionaryAddIn.JournalElasticForm, False, DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString, "", "", "", "", "", "")
@@ -135,7 +135,7 @@ Namespace App
         Public Shared Sub ExportJournalTransaction(ByVal sender As Object, ByVal e As System.EventArgs)
             ' The account index and sequence line come from the current row of the transaction
             ' scroll.
-            OpenSpecs(DictionaryAddIn.JournalElasticForm, False, DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.AccountIndex.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.SequenceLine.Value.ToString, "", "", "", "")
+            OpenSpecs(DictionaryAddIn.JournalEntryElastic, False, DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.AccountIndex.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.SequenceLine.Value.ToString, "", "", "", "")
         End Sub
         Public Shared Sub ExportAccountLine(ByVal sender As Object, ByVal e As System.EventArgs)
             OpenSpecs(DictionaryAddIn.AccountLineElasticForm, False, DictionaryAddIn.AccountLineWindow.JournalEntry.Value.ToString, DictionaryAddIn.AccountLineWindow.AccountScroll.AccountIndex.Value.ToString, DictionaryAddIn.AccountLineWindow.AccountScroll.SequenceLine.Value.ToString, "", "", "", "")
@@ -143,7 +143,7 @@ Namespace App
         Public Shared Sub ExportJournalLineValue(ByVal sender As Object, ByVal e As System.EventArgs)
             ' SaveForm takes an extra empty argument before the keys, so each key sits one
             ' position later than it does in OpenSpecs.
-            Dim lq As Object = SaveForm(DictionaryAddIn.JournalElasticForm, False, "", DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.AccountIndex.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.SequenceLine.Value.ToString, "", "", "")
+            Dim lq As Object = SaveForm(DictionaryAddIn.JournalEntryElastic, False, "", DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.AccountIndex.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.SequenceLine.Value.ToString, "", "", "")
         End Sub
         Public Shared Sub ValidateJournalLine(ByVal sender As Object, ByVal e As System.EventArgs)
             ' Sends the same SaveForm call and keys as ExportJournalLineValue.
