@@ -89,6 +89,33 @@ Public Class AControlDeskTests
     End Sub
 
     <Fact>
+    Public Sub PreferencesAreReadAfterTheInstallationCheckOfEachCompanySwitch()
+        Dim company = Microsoft.Dexterity.Applications.Dynamics.Globals.IntercompanyId
+        Dim switchCompany = Microsoft.Dexterity.Applications.Dynamics.Forms.SwitchCompany
+        Try
+            AFormsTests.OnWindowThread(Sub()
+                                           Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                               desk.Show()
+                                               desk.CO_txtCopyRecipients.Text = "switch@example.test"
+                                               desk.Close()
+                                           End Using
+                                           For Each id In {"THREE", "TWO"}
+                                               switchCompany.Open()
+                                               company.Value = id
+                                               switchCompany.Close()
+                                           Next
+                                           Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                               desk.Show()
+                                               Assert.Equal("switch@example.test", desk.CO_txtCopyRecipients.Text)
+                                               desk.Hide()
+                                           End Using
+                                       End Sub)
+        Finally
+            company.Value = Microsoft.Dexterity.Bridge.HostSettings.Value("IntercompanyId")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub UpdateCheckAnswersAfterFeedbackSends()
         WithServices(Sub(mail)
                          AFormsTests.OnWindowThread(Sub()

@@ -94,7 +94,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
             CO_sSQLCmd.CommandType = CommandType.Text
 
-            CO_strSQLCmd = "SELECT GETDATE() AS SERVERDATE"
+            CO_strSQLCmd = "SELECT GETDATE() AS SERVERDATE, IS_SRVROLEMEMBER('sysadmin') AS SYSADMIN"
             CO_sSQLCmd.CommandText = CO_strSQLCmd
             ' A timeout of 0 means the command waits without limit.
             CO_sSQLCmd.CommandTimeout = 0
@@ -396,6 +396,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         Finally
             ' This runs on every exit from the Try, including each GoTo Finished taken inside it.
             CO_License.CO_DisposeLicenseObject()
+            If CO_sSQLReader IsNot Nothing Then CO_sSQLReader.Close()
         End Try
 
 Finished:

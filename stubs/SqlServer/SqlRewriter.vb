@@ -157,7 +157,7 @@ Public Module SqlRewriter
         Return New Token(p.Kind, p.Text, False)
     End Function
 
-    ''' <summary>@@IDENTITY, SCOPE_IDENTITY(), @@ROWCOUNT, @@VERSION, DB_NAME(), USER_NAME() ... become SQLite calls or literals.</summary>
+    ''' <summary>@@IDENTITY, SCOPE_IDENTITY(), @@ROWCOUNT, @@VERSION, DB_NAME(), USER_NAME(), IS_SRVROLEMEMBER('role') ... become SQLite calls or literals.</summary>
     Private Sub ReplaceSystemValues(t As List(Of Token), ctx As IRewriteContext)
         For i As Integer = t.Count - 1 To 0 Step -1
             Dim tk = t(i)
@@ -178,6 +178,10 @@ Public Module SqlRewriter
                 repl = Token.Literal(ctx.LoginName)
             ElseIf tk.IsWord("CURRENT_TIMESTAMP") Then
                 repl = New Token(TokenKind.Word, "getdate()")
+            ElseIf tk.IsWord("IS_SRVROLEMEMBER") AndAlso i + 3 < t.Count AndAlso t(i + 1).IsSym("(") AndAlso t(i + 2).Kind = TokenKind.Str AndAlso t(i + 3).IsSym(")") Then
+                ' The login sa is the one member of the server role sysadmin.
+                width = 4
+                repl = New Token(TokenKind.Num, If(t(i + 2).StringValue.Equals("sysadmin", StringComparison.OrdinalIgnoreCase) AndAlso ctx.LoginName.Equals("sa", StringComparison.OrdinalIgnoreCase), "1", "0"))
             ElseIf isCall Then
                 width = 3
                 If tk.IsWord("SCOPE_IDENTITY") Then
