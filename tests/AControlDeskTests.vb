@@ -212,6 +212,7 @@ Public Class AControlDeskTests
                                            answer.Stop()
                                        End Sub)
             Assert.Equal("TWO", CStr(Scalar("SELECT Config_CompanyID FROM TitaniumGPSecurity.dbo.tblConfigOption")).Trim)
+            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM sysobjects WHERE name = 'adv_Test Company_Cleanup_TWO' AND xtype = 'P'")))
         Finally
             A.CO_advTitaniumGP_TitaniumGP.CO_IsSysAdmin = sysAdmin
         End Try

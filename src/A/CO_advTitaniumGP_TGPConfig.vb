@@ -92,6 +92,7 @@ Public Class CO_advTitaniumGP_TGPConfig
                 If CO_ModuleName.Contains(CO_SQLDataReader.Item(0).ToString.Trim & "|") And CO_SQLDataReader.Item(1).ToString.Trim <> "" Then
                     ReDim Preserve CO_SQLObjects2(Y + 1)
                     CO_SQLObjects2(Y) = CO_SQLDataReader.Item(1)
+                    CO_SQLObjects2(Y + 1) = ""
                     Y = Y + 1
                 End If
             Loop
@@ -247,7 +248,7 @@ Public Class CO_advTitaniumGP_TGPConfig
 & "END"
 
                 CO_SQLObjects(Y + 3) = "" _
-& "CREATE PROCEDURE [adv_" & CO_BMId & "_Count_AUD]" _
+& "ALTER PROCEDURE [adv_" & CO_BMId & "_Count_AUD]" _
 & "@O_Count int output " _
 & "AS " _
 & "SET LOCK_TIMEOUT 0 " _
@@ -276,7 +277,7 @@ Public Class CO_advTitaniumGP_TGPConfig
                 CO_SQLObjects(Y + 5) = "" _
 & "declare @Count int " _
 & "exec @count=[adv_" & CO_BMId & "_Count] @O_Count = @Count output " _
-& "select CMPANYNAME , [" & CO_BMId & "] = @Count" _
+& "select CMPANYNAME , [" & CO_BMId & "] = @Count " _
 & "from [" & CO_TGPSystemDatabase & "].[dbo].[CompanySample] " _
 & "where companyid = '0' "
 
@@ -307,7 +308,7 @@ Public Class CO_advTitaniumGP_TGPConfig
 & "WHERE ERRORMESSAGE = '' and CMPANYID = '0' " _
 & "END"
                 CO_SQLObjects(Y + 2) = "" _
-& "CREATE PROCEDURE [dbo].[adv_" & CO_BMId & "AUD_Cleanup] " _
+& "ALTER PROCEDURE [dbo].[adv_" & CO_BMId & "AUD_Cleanup] " _
 & "AS " _
 & "SET LOCK_TIMEOUT 0 " _
 & "BEGIN " _

@@ -110,8 +110,8 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
                         With CO_dgvCompanies
                             For CO_iRow = 0 To .RowCount - 1
                                 ' Builds a list of the checked company names, each followed by
-                                ' CRLF, e.g. "TWO\r\nABC\r\n".
-                                If .Rows(CO_iRow).Cells("SelectBox").Value Then CO_sDBs &= .Rows(CO_iRow).Cells("CO_sCmp_Name").Value.ToString.Trim & vbCrLf
+                                ' "|", e.g. "TWO|ABC|".
+                                If .Rows(CO_iRow).Cells("SelectBox").Value Then CO_sDBs &= .Rows(CO_iRow).Cells("CO_sCmp_Name").Value.ToString.Trim & "|"
                             Next
                         End With
                         If Not CO_cfgTitaniumGPObj.CO_CreateSQLObjects(CO_sDBs) Then

@@ -276,16 +276,15 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
                     ' never-touched rows are both skipped.
                     If CBool(CO_dgvCompanies.Rows(CO_Loop).Cells("SelectBox").Value) = True Then
 
-                        ' Column 0 holds the company value. Entries are joined with CR, e.g. "TWO"
-                        ' and "FAB" give "TWO" CR "FAB" CR.
-                        CO_SelectedCompanies = CO_SelectedCompanies & CO_dgvCompanies.Rows(CO_Loop).Cells(0).Value.ToString().Trim() & Chr(13)
+                        ' Column 0 holds the company value. Each entry is followed by "|", e.g. "TWO"
+                        ' and "FAB" give "TWO|FAB|".
+                        CO_SelectedCompanies = CO_SelectedCompanies & CO_dgvCompanies.Rows(CO_Loop).Cells(0).Value.ToString().Trim() & "|"
 
                     End If
 
                 Next
 
-                ' Trim also strips CR, so rows whose company value was blank count as no
-                ' selection.
+                ' Nothing ticked: no selection.
                 If CO_SelectedCompanies.Trim = "" Then
 
                     If CO_advTitaniumGP_TitaniumGP.CO_advMessage("If there is an error in running SQL scripts, it can be run manually using Tools>Customize>TitaniumGP>Create SQL scripts.", "Creating SQL Objects in Dynamics.", CO_OKCANCEL, CO_INFO, "", CO_ScreenColor, "") Then

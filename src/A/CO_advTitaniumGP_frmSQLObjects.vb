@@ -92,9 +92,9 @@ Public Class CO_advTitaniumGP_frmSQLObjects
 
                 ' CBool of an empty cell gives False, so unset rows are skipped.
                 If CBool(CO_dgvCompanies.Rows(I).Cells(0).Value) Then
-                    ' Builds a comma list with a trailing comma, e.g. "TWO,ABC,"; it stays empty
-                    ' when nothing is ticked.
-                    CO_Databases &= CO_dgvCompanies.Rows(I).Cells(1).Value.ToString.Trim & ","
+                    ' Builds a list with each company followed by "|", e.g. "TWO|ABC|"; it stays
+                    ' empty when nothing is ticked.
+                    CO_Databases &= CO_dgvCompanies.Rows(I).Cells(1).Value.ToString.Trim & "|"
 
                 End If
 

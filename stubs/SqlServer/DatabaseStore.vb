@@ -12,6 +12,8 @@ Public Class DatabaseStore
     Private Shared ReadOnly ServerDatabases As String() = {"master", "tempdb", "model", "msdb"}
     ' The table each database keeps its procedures in, with the time each was created or last altered.
     Public Const ProceduresColumns As String = "(name TEXT COLLATE NOCASE PRIMARY KEY, params TEXT, body TEXT, modified TEXT DEFAULT (strftime('%Y-%m-%d %H:%M:%f', 'now', 'localtime')))"
+    ' The table each database keeps its triggers in: the table each is on, its events and its body.
+    Public Const TriggersColumns As String = "(name TEXT COLLATE NOCASE PRIMARY KEY, tbl TEXT COLLATE NOCASE, events TEXT, body TEXT)"
     Private Shared ReadOnly GenericSchemas As String() = {"system", "company"}
 
     Public Sub New(folder As String, systemDatabase As String)
@@ -74,7 +76,7 @@ Public Class DatabaseStore
         Using conn As New SqliteConnection(ConnectionString(temp))
             conn.Open()
             Using cmd = conn.CreateCommand()
-                cmd.CommandText = "PRAGMA journal_mode=DELETE; CREATE TABLE IF NOT EXISTS __procedures " & ProceduresColumns & ";"
+                cmd.CommandText = "PRAGMA journal_mode=DELETE; CREATE TABLE IF NOT EXISTS __procedures " & ProceduresColumns & "; CREATE TABLE IF NOT EXISTS __triggers " & TriggersColumns & ";"
                 cmd.ExecuteNonQuery()
                 Dim schema As String = SchemaFile(name)
                 If schema IsNot Nothing Then

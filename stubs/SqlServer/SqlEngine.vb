@@ -1,6 +1,6 @@
 ' Stand-in for the company database server: one session's state (current database, transaction, variables) and the
 ' small T-SQL interpreter around SQLite: statements are split, IF/ELSE, BEGIN/END, BEGIN TRY/CATCH, DECLARE/SET
-' variables, USE, transactions, EXEC and CREATE PROCEDURE run here; every other statement is rewritten
+' variables, USE, transactions, EXEC, CREATE PROCEDURE and CREATE TRIGGER run here; every other statement is rewritten
 ' (SqlRewriter) and run on SQLite. What SQLite cannot run comes back as the server's error.
 Imports System.Data
 Imports Mono.Data.Sqlite
@@ -102,6 +102,7 @@ Public Class SqlEngine
         _database = name
         _attached.Clear()
         Exec("CREATE TABLE IF NOT EXISTS main.__procedures " & DatabaseStore.ProceduresColumns)
+        Exec("CREATE TABLE IF NOT EXISTS main.__triggers " & DatabaseStore.TriggersColumns)
         CreateCatalogViews("main", "", name)
         CreateCatalogViews("temp", "tempdb$", "tempdb")
         ' The other databases are attached now, so that a statement inside a transaction can name them.
@@ -125,6 +126,7 @@ Public Class SqlEngine
         End Try
         _attached(database) = schemaAlias
         Exec("CREATE TABLE IF NOT EXISTS """ & schemaAlias & """.__procedures " & DatabaseStore.ProceduresColumns)
+        Exec("CREATE TABLE IF NOT EXISTS """ & schemaAlias & """.__triggers " & DatabaseStore.TriggersColumns)
         CreateCatalogViews(schemaAlias, schemaAlias & "$", database)
     End Sub
 
@@ -132,9 +134,10 @@ Public Class SqlEngine
     Private Sub CreateCatalogViews(schema As String, prefix As String, database As String)
         Dim procedures As String = If(schema = "temp", "SELECT NULL AS name, NULL AS rowid, NULL AS body, NULL AS params, NULL AS modified WHERE 0", "SELECT name, rowid, body, params, modified FROM """ & schema & """.__procedures")
         Dim s As String = """" & schema & """"
+        Dim triggers As String = If(schema = "temp", "SELECT NULL AS name, NULL AS rowid WHERE 0", "SELECT name, rowid FROM " & s & ".__triggers")
         Dim db As String = "'" & database.Replace("'", "''") & "'"
-        Dim objects As String = "SELECT m.name AS name, m.rowid AS id, CASE m.type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' WHEN 'trigger' THEN 'TR' ELSE 'K' END AS xtype FROM " & s & ".sqlite_master m WHERE m.name NOT LIKE 'sqlite%' AND m.name <> '__procedures' UNION ALL SELECT p.name, 1000000 + p.rowid, 'P' FROM (" & procedures & ") p"
-        Dim columns As String = "SELECT m.rowid AS id, m.name AS table_name, c.name AS name, c.type AS type, c.cid + 1 AS colid, c.""notnull"" AS nn, c.dflt_value AS dflt FROM " & s & ".sqlite_master m JOIN pragma_table_info(m.name, '" & schema & "') c WHERE m.type IN ('table','view') AND m.name NOT LIKE 'sqlite%' AND m.name <> '__procedures'"
+        Dim objects As String = "SELECT m.name AS name, m.rowid AS id, CASE m.type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' WHEN 'trigger' THEN 'TR' ELSE 'K' END AS xtype FROM " & s & ".sqlite_master m WHERE m.name NOT LIKE 'sqlite%' AND m.name NOT IN ('__procedures', '__triggers') UNION ALL SELECT p.name, 1000000 + p.rowid, 'P' FROM (" & procedures & ") p UNION ALL SELECT g.name, 2000000 + g.rowid, 'TR' FROM (" & triggers & ") g"
+        Dim columns As String = "SELECT m.rowid AS id, m.name AS table_name, c.name AS name, c.type AS type, c.cid + 1 AS colid, c.""notnull"" AS nn, c.dflt_value AS dflt FROM " & s & ".sqlite_master m JOIN pragma_table_info(m.name, '" & schema & "') c WHERE m.type IN ('table','view') AND m.name NOT LIKE 'sqlite%' AND m.name NOT IN ('__procedures', '__triggers')"
         ' A procedure's parameters are its columns in syscolumns (tsql_param reads them from its parameter list).
         Dim parameters As String = "SELECT 1000000 + p.rowid AS id, p.name AS table_name, tsql_param(p.params, n.n, 'name') AS name, tsql_param(p.params, n.n, 'type') AS type, n.n AS colid, 0 AS nn, NULL AS dflt, tsql_param(p.params, n.n, 'output') AS isout FROM (" & procedures & ") p JOIN (WITH RECURSIVE k(n) AS (SELECT 1 UNION ALL SELECT n + 1 FROM k WHERE n < 256) SELECT n FROM k) n ON tsql_param(p.params, n.n, 'name') IS NOT NULL"
         Dim typed As String = "SELECT c.*, t.xusertype, t.length AS typelength, CASE WHEN instr(c.type, '(') > 0 THEN CAST(substr(c.type, instr(c.type, '(') + 1) AS INTEGER) * CASE WHEN t.name IN ('nchar','nvarchar') THEN 2 ELSE 1 END END AS declared, t.name IN ('char','varchar','nchar','nvarchar','text','ntext','sysname') AS ischar FROM (SELECT *, 0 AS isout FROM (" & columns & ") UNION ALL " & parameters & ") c LEFT JOIN (" & SystemTypes & ") t ON t.name = lower(trim(CASE WHEN instr(c.type, '(') > 0 THEN substr(c.type, 1, instr(c.type, '(') - 1) ELSE c.type END))"
@@ -435,6 +438,8 @@ Public Class SqlEngine
             ExecStatement(t, sink)
         ElseIf first.IsWord("CREATE", "ALTER") AndAlso second IsNot Nothing AndAlso second.IsWord("PROCEDURE", "PROC") Then
             CreateProcedure(t, first.IsWord("ALTER"))
+        ElseIf first.IsWord("CREATE") AndAlso second IsNot Nothing AndAlso second.IsWord("TRIGGER") Then
+            CreateTrigger(t)
         ElseIf first.IsWord("CREATE", "ALTER") AndAlso second IsNot Nothing AndAlso second.IsWord("FUNCTION", "TRIGGER") Then
             Throw New SqlError(SqlError.General, "CREATE " & second.Text.ToUpperInvariant() & " with a T-SQL body cannot run on this server (SQLite).")
         ElseIf first.IsWord("DROP") AndAlso second IsNot Nothing AndAlso second.IsWord("PROCEDURE", "PROC") Then
@@ -538,6 +543,23 @@ Public Class SqlEngine
         Public IsText As Boolean
         Public DefaultValue As List(Of Token)
     End Class
+
+    ''' <summary>
+    ''' CREATE TRIGGER name ON table FOR|AFTER events AS body keeps the trigger in the __triggers table of the table's
+    ''' database, where sysobjects lists it. It is not fired: no job here changes a table that has one.
+    ''' </summary>
+    Private Sub CreateTrigger(t As List(Of Token))
+        Dim onAt As Integer = t.FindIndex(Function(x) x.IsWord("ON"))
+        Dim forAt As Integer = t.FindIndex(Function(x) x.IsWord("FOR", "AFTER"))
+        Dim asAt As Integer = t.FindIndex(Function(x) x.IsWord("AS"))
+        If onAt < 3 OrElse forAt < onAt OrElse asAt < forAt Then Throw New SqlError(156, "Incorrect syntax near the keyword 'TRIGGER'.")
+        Dim name As String = t(onAt - 1).Name
+        Dim table As List(Of Token) = t.GetRange(onAt + 1, forAt - onAt - 1).Where(Function(x) Not x.IsSym(".")).ToList()
+        Dim schema As String = If(table.Count >= 3, SchemaOf(table(0).Name), "")
+        Dim triggers As String = If(schema = "", "__triggers", """" & schema & """.__triggers")
+        Query(Tokenize("INSERT INTO " & triggers & " (name, tbl, events, body) VALUES (" & Token.Literal(name).Text & ", " & Token.Literal(table.Last().Name).Text & ", " &
+                       Token.Literal(Join(t.GetRange(forAt + 1, asAt - forAt - 1))).Text & ", " & Token.Literal(Join(t.Skip(asAt + 1))).Text & ")"), False)
+    End Sub
 
     ''' <summary>CREATE PROCEDURE keeps the procedure's parameters and body in the database's __procedures table.</summary>
     Private Sub CreateProcedure(t As List(Of Token), replace As Boolean)

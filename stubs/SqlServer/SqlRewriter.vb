@@ -239,14 +239,21 @@ Public Module SqlRewriter
 
     ''' <summary>
     ''' OBJECT_DEFINITION(id) reads the object's text from sys.sql_modules; fn_listextendedproperty(...) lists the
-    ''' extended properties, of which this server keeps none (sys.extended_properties is empty).
+    ''' extended properties, of which this server keeps none (sys.extended_properties is empty); OBJECTPROPERTY(id,
+    ''' 'IsTrigger'|'IsProcedure') is 1 when the current database's object of that id is of that kind, else 0.
     ''' </summary>
     Private Sub ReplaceCatalogFunctions(t As List(Of Token))
+        Dim kinds As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {{"IsTrigger", "TR"}, {"IsProcedure", "P"}}
         For i As Integer = t.Count - 2 To 0 Step -1
-            If Not (t(i).IsWord("OBJECT_DEFINITION", "fn_listextendedproperty") AndAlso t(i + 1).IsSym("(")) Then Continue For
+            If Not (t(i).IsWord("OBJECT_DEFINITION", "fn_listextendedproperty", "OBJECTPROPERTY") AndAlso t(i + 1).IsSym("(")) Then Continue For
             Dim close As Integer = Closing(t, i + 1)
             Dim repl As List(Of Token)
-            If t(i).IsWord("OBJECT_DEFINITION") Then
+            If t(i).IsWord("OBJECTPROPERTY") Then
+                If Not (t(close - 1).Kind = TokenKind.Str AndAlso t(close - 2).IsSym(",") AndAlso kinds.ContainsKey(t(close - 1).StringValue)) Then Continue For
+                repl = Tokenize("(SELECT COUNT(*) FROM ""sysobjects"" WHERE xtype = " & Token.Literal(kinds(t(close - 1).StringValue)).Text & " AND id = (")
+                repl.AddRange(t.GetRange(i + 2, close - i - 4))
+                repl.AddRange(Tokenize("))"))
+            ElseIf t(i).IsWord("OBJECT_DEFINITION") Then
                 repl = Tokenize("(SELECT definition FROM ""sys_sql_modules"" WHERE object_id = (")
                 repl.AddRange(t.GetRange(i + 2, close - i - 2))
                 repl.AddRange(Tokenize("))"))

@@ -126,3 +126,9 @@ CREATE TABLE CO_LICENSE (                   -- the installed licence the install
   USERLIMIT int,
   clm_settings varchar(255) COLLATE NOCASE
 );
+
+-- frmSQLObjects' Generate: the companies it may create the add-in's objects for, and the columns its counts read from
+-- the module sample.
+INSERT INTO Companies (INTERID, CMPNYNAM) VALUES ('TWO', 'Test Company');
+ALTER TABLE CompanySample ADD COLUMN CMPANYNAME varchar(64) COLLATE NOCASE;
+ALTER TABLE CompanySample ADD COLUMN companyid varchar(5) COLLATE NOCASE;
