@@ -193,7 +193,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 ' Adding a NOT NULL column with a default fills existing rows with new GUIDs. If
                 ' any statement in this block fails, for example because the column or table
                 ' already exists, every later step is skipped and the tree stays disabled.
-                CO_sSQL = String.Concat("USE [", CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase, "]; ALTER TABLE [", CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase, "].dbo.smOptions add [ID] [uniqueidentifier] NOT NULL DEFAULT (newid())")
+                CO_sSQL = String.Concat("ALTER TABLE [", CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase, "].dbo.smOptions add [ID] [uniqueidentifier] NOT NULL DEFAULT (newid())")
 
                 CO_cmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
                 CO_cmd.CommandType = CommandType.Text
@@ -230,12 +230,12 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 CO_cmd.ExecuteNonQuery()
 
                 'Installing insert into TGPTreeView
-                CO_sSQL = "Insert into <DYNAMICSGP>.dbo.smoptions (CO_ID, options_owner, options_name, options_value) " & _
-                          "Values (ID, @CO_Owner,'TGPRememberNode',''); " & _
-                          "Insert into <DYNAMICSGP>.dbo.smoptions(CO_ID, options_owner, options_name, options_value) " & _
-                          "Values (ID,@CO_Owner,'TGPRememberTables',''); " & _
-                          "Insert into <DYNAMICSGP>.dbo.smoptions(CO_ID, options_owner, options_name, options_value) " & _
-                          "Values (ID,@CO_Owner,'THEMATCHSTRING',@CO_InterId); "
+                CO_sSQL = "Insert into [" & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "].dbo.smoptions (CO_ID, options_owner, options_name, options_value) " & _
+                          "Values (NEWID(), @CO_Owner,'TGPRememberNode',''); " & _
+                          "Insert into [" & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "].dbo.smoptions(CO_ID, options_owner, options_name, options_value) " & _
+                          "Values (NEWID(),@CO_Owner,'TGPRememberTables',''); " & _
+                          "Insert into [" & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "].dbo.smoptions(CO_ID, options_owner, options_name, options_value) " & _
+                          "Values (NEWID(),@CO_Owner,'THEMATCHSTRING',@CO_InterId); "
                 CO_cmd.Parameters.AddWithValue("@CO_Owner", CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase)
                 CO_cmd.Parameters.AddWithValue("@CO_InterId", Dynamics.Globals.IntercompanyId.Value.ToString)
 
@@ -254,7 +254,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                             "Select " & _
                             "ID as 'CO_ID' , 'TGPSYSTEMDB' , " & _
                             "replace(convert(varchar(50),ID),'-','') as name, 0 as 'value' " & _
-                            "from <DYNAMICSGP>.dbo.SMUSERTABLE " & _
+                            "from [" & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "].dbo.SMUSERTABLE " & _
                             "where [user] not in (select [options_name] " & _
                             "FROM [", CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase, "].dbo.smOptions WHERE options_owner like 'TGPSYSTEMDB')")
 

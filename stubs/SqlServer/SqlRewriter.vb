@@ -513,6 +513,8 @@ Public Module SqlRewriter
             If c < 0 OrElse open < 0 OrElse add < 3 Then Return
             Dim table As List(Of Token) = t.GetRange(2, add - 2)
             Dim rebuilt As New List(Of Token)(Tokenize("CREATE UNIQUE INDEX"))
+            ' A table of another database: SQLite names the index by that database, and the table without it.
+            If table.Count = 3 AndAlso table(1).IsSym(".") Then rebuilt.AddRange(table.GetRange(0, 2)) : table.RemoveRange(0, 2)
             rebuilt.Add(New Token(t(c + 1).Kind, t(c + 1).Text))
             rebuilt.Add(New Token(TokenKind.Word, "ON"))
             table(0).SpaceBefore = True

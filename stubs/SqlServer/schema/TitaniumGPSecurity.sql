@@ -127,6 +127,20 @@ CREATE TABLE CO_LICENSE (                   -- the installed licence the install
   clm_settings varchar(255) COLLATE NOCASE
 );
 
+-- Remember (the Control Desk's Enable Remember): its options and the users it writes an option for; Enable Remember
+-- adds smOptions' ID column itself.
+CREATE TABLE smOptions (
+  CO_ID uniqueidentifier,
+  options_owner varchar(100) COLLATE NOCASE,
+  options_name varchar(100) COLLATE NOCASE,
+  options_value varchar(255) COLLATE NOCASE
+);
+
+CREATE TABLE SMUSERTABLE (
+  ID uniqueidentifier,
+  "user" varchar(100) COLLATE NOCASE
+);
+
 -- frmSQLObjects' Generate: the companies it may create the add-in's objects for, and the columns its counts read from
 -- the module sample.
 INSERT INTO Companies (INTERID, CMPNYNAM) VALUES ('TWO', 'Test Company');
