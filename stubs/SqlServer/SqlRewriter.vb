@@ -157,7 +157,7 @@ Public Module SqlRewriter
         Return New Token(p.Kind, p.Text, False)
     End Function
 
-    ''' <summary>@@IDENTITY, SCOPE_IDENTITY(), @@ROWCOUNT, @@VERSION, DB_NAME(), USER_NAME() ... become SQLite calls or literals.</summary>
+    ''' <summary>@@IDENTITY, SCOPE_IDENTITY(), @@ROWCOUNT, @@VERSION, DB_NAME(), USER_NAME(), IS_SRVROLEMEMBER('role') ... become SQLite calls or literals.</summary>
     Private Sub ReplaceSystemValues(t As List(Of Token), ctx As IRewriteContext)
         For i As Integer = t.Count - 1 To 0 Step -1
             Dim tk = t(i)
@@ -178,6 +178,10 @@ Public Module SqlRewriter
                 repl = Token.Literal(ctx.LoginName)
             ElseIf tk.IsWord("CURRENT_TIMESTAMP") Then
                 repl = New Token(TokenKind.Word, "getdate()")
+            ElseIf tk.IsWord("IS_SRVROLEMEMBER") AndAlso i + 3 < t.Count AndAlso t(i + 1).IsSym("(") AndAlso t(i + 2).Kind = TokenKind.Str AndAlso t(i + 3).IsSym(")") Then
+                ' The login sa is the one member of the server role sysadmin.
+                width = 4
+                repl = New Token(TokenKind.Num, If(t(i + 2).StringValue.Equals("sysadmin", StringComparison.OrdinalIgnoreCase) AndAlso ctx.LoginName.Equals("sa", StringComparison.OrdinalIgnoreCase), "1", "0"))
             ElseIf isCall Then
                 width = 3
                 If tk.IsWord("SCOPE_IDENTITY") Then
@@ -235,14 +239,21 @@ Public Module SqlRewriter
 
     ''' <summary>
     ''' OBJECT_DEFINITION(id) reads the object's text from sys.sql_modules; fn_listextendedproperty(...) lists the
-    ''' extended properties, of which this server keeps none (sys.extended_properties is empty).
+    ''' extended properties, of which this server keeps none (sys.extended_properties is empty); OBJECTPROPERTY(id,
+    ''' 'IsTrigger'|'IsProcedure') is 1 when the current database's object of that id is of that kind, else 0.
     ''' </summary>
     Private Sub ReplaceCatalogFunctions(t As List(Of Token))
+        Dim kinds As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {{"IsTrigger", "TR"}, {"IsProcedure", "P"}}
         For i As Integer = t.Count - 2 To 0 Step -1
-            If Not (t(i).IsWord("OBJECT_DEFINITION", "fn_listextendedproperty") AndAlso t(i + 1).IsSym("(")) Then Continue For
+            If Not (t(i).IsWord("OBJECT_DEFINITION", "fn_listextendedproperty", "OBJECTPROPERTY") AndAlso t(i + 1).IsSym("(")) Then Continue For
             Dim close As Integer = Closing(t, i + 1)
             Dim repl As List(Of Token)
-            If t(i).IsWord("OBJECT_DEFINITION") Then
+            If t(i).IsWord("OBJECTPROPERTY") Then
+                If Not (t(close - 1).Kind = TokenKind.Str AndAlso t(close - 2).IsSym(",") AndAlso kinds.ContainsKey(t(close - 1).StringValue)) Then Continue For
+                repl = Tokenize("(SELECT COUNT(*) FROM ""sysobjects"" WHERE xtype = " & Token.Literal(kinds(t(close - 1).StringValue)).Text & " AND id = (")
+                repl.AddRange(t.GetRange(i + 2, close - i - 4))
+                repl.AddRange(Tokenize("))"))
+            ElseIf t(i).IsWord("OBJECT_DEFINITION") Then
                 repl = Tokenize("(SELECT definition FROM ""sys_sql_modules"" WHERE object_id = (")
                 repl.AddRange(t.GetRange(i + 2, close - i - 2))
                 repl.AddRange(Tokenize("))"))
@@ -502,6 +513,8 @@ Public Module SqlRewriter
             If c < 0 OrElse open < 0 OrElse add < 3 Then Return
             Dim table As List(Of Token) = t.GetRange(2, add - 2)
             Dim rebuilt As New List(Of Token)(Tokenize("CREATE UNIQUE INDEX"))
+            ' A table of another database: SQLite names the index by that database, and the table without it.
+            If table.Count = 3 AndAlso table(1).IsSym(".") Then rebuilt.AddRange(table.GetRange(0, 2)) : table.RemoveRange(0, 2)
             rebuilt.Add(New Token(t(c + 1).Kind, t(c + 1).Text))
             rebuilt.Add(New Token(TokenKind.Word, "ON"))
             table(0).SpaceBefore = True
