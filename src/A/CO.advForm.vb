@@ -34,9 +34,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             Dim myTabControl As New Windows.Forms.TabControl
             If myTabControl Is Nothing Then Exit Sub
             Dim eControl As Windows.Forms.Control
-            ' Status changes stay blocked while the fields are cleared; the Finally below turns
-            ' them back on even if a control throws.
-            CO_AllowChangeWindowStatus = False
+            ' Status changes stay blocked while the fields are cleared; the Finally below puts
+            ' back the flag it found even if a control throws.
+            Dim CO_bAllow As Boolean = CO_AllowChangeWindowStatus
+            CO_AllowChangeWindowStatus = True
             Try
                 ' Only direct children of the CO_Windows container on the tab page are visited;
                 ' nested controls are not walked.
@@ -153,7 +154,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 ' One failing control stops the loop; the rest stay as they were.
                 CO_advLogging("CO_ClearExtensionForm", "", "", ex.Message)
             Finally
-                CO_AllowChangeWindowStatus = True
+                CO_AllowChangeWindowStatus = CO_bAllow
             End Try
         End If
     End Sub

@@ -65,8 +65,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         e.CO_CurrentKey5 = ""
         e.CO_CurrentKey6 = ""
         ' Blocks window status changes while fields are reset. The Finally block restores the flag
-        ' even when clearing fails.
-        CO_AllowChangeWindowStatus = False
+        ' it found even when clearing fails.
+        Dim CO_bAllow As Boolean = CO_AllowChangeWindowStatus
+        CO_AllowChangeWindowStatus = True
 
         Try
             ' Every tab page is expected to hold a "SaxPanel" control, and every page other than
@@ -215,7 +216,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 CO_advLogging("CO_ClearExtensionForm", sWindow, "", ex.Message)
             End If
         Finally
-            CO_AllowChangeWindowStatus = True
+            CO_AllowChangeWindowStatus = CO_bAllow
         End Try
 
     End Sub
