@@ -97,7 +97,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry, 1, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopTypeDatabase.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.CustomerNumber.Value.ToString, "", "", "")
     End Sub
     Public Shared Sub CO_tnSOPEntry_Active(e As Object, g As EventArgs)
-        CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry.CO_ReleaseFocus()
+        If CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry Is Nothing = False Then CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry.CO_ReleaseFocus()
     End Sub
     Public Shared Sub CO_tnSOPInquiry_SopNumber_Change(e As Object, g As EventArgs)
         Dim win As Window
