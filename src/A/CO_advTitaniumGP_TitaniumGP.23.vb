@@ -695,6 +695,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnCompanyWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCompany_DisplayRecord
                 AddHandler CO_tnCompanyWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseCompanyExtensionWindow
                 AddHandler CO_tnCompanyWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCompany_AfterDialog
+                AddHandler CO_tnCompanyWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCompany_Save
+                AddHandler CO_tnCompanyWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCompanySetup_Save
                 ' Customer Address
                 AddHandler CO_tnCustAddrWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustAddr_OpenElastic
                 AddHandler CO_tnCustAddrWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseCustAddrExtensionWindow
@@ -702,6 +704,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnCustAddrWindow.AddressCode.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustAddr_DisplayRecord
                 AddHandler CO_tnCustAddrWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustAddr_BeforeDialog
                 AddHandler CO_tnCustAddrWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustAddr_AfterDialog
+                AddHandler CO_tnCustAddrWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustAddr_Save
                 ' Customer Inquiry
                 AddHandler CO_tnCustomerInquiryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerInquiry_OpenElastic
                 AddHandler CO_tnCustomerInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseCustomerInquiryExtensionWindow
@@ -716,6 +719,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnCustomerItemWindow.ItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerItem_DisplayRecord
                 AddHandler CO_tnCustomerItemWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerItem_BeforeDialog
                 AddHandler CO_tnCustomerItemWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerItem_AfterDialog
+                AddHandler CO_tnCustomerItemWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomerItem_Save
                 ' Customer Maintenance
                 AddHandler CO_tnCustomerWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomer_OpenElastic
                 AddHandler CO_tnCustomerWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseCustomerExtensionWindow
@@ -723,6 +727,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnCustomerWindow.DeleteButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomer_DeleteRecord
                 AddHandler CO_tnCustomerWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomer_BeforeDialog
                 AddHandler CO_tnCustomerWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomer_AfterDialog
+                AddHandler CO_tnCustomerWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnCustomer_Save
                 ' Payables Check Batch
                 AddHandler CO_tnEditPayablesCheckBatchWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEditPayablesCheckBatch_OpenElastic
                 AddHandler CO_tnEditPayablesCheckBatchWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseEditPayablesCheckBatchWindow
@@ -734,11 +739,13 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnEmployeeBenefitWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseEmployeeBenefitExtensionWindow
                 AddHandler CO_tnEmployeeBenefitWindow.EmployeeId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeBenefit_DisplayRecord
                 AddHandler CO_tnEmployeeBenefitWindow.Benefit.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeBenefit_DisplayRecord
+                AddHandler CO_tnEmployeeBenefitWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeBenefit_Save
                 ' Employee Deduction
                 AddHandler CO_tnEmployeeDeductionWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeDeduction_OpenElastic
                 AddHandler CO_tnEmployeeDeductionWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseEmployeeDeductionExtensionWindow
                 AddHandler CO_tnEmployeeDeductionWindow.EmployeeId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeDeduction_DisplayRecord
                 AddHandler CO_tnEmployeeDeductionWindow.Deduction.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeDeduction_DisplayRecord
+                AddHandler CO_tnEmployeeDeductionWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeDeduction_Save
                 ' Employee Inquiry
                 AddHandler CO_tnEmployeeInquiryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployeeInquiry_OpenElastic
                 AddHandler CO_tnEmployeeInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseEmployeeInquiryExtensionWindow
@@ -752,6 +759,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnEmployeeWindow.EmployeeId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployee_DisplayRecord
                 AddHandler CO_tnEmployeeWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployee_BeforeDialog
                 AddHandler CO_tnEmployeeWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployee_AfterDialog
+                AddHandler CO_tnEmployeeWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnEmployee_Save
                 ' Account Segment
                 AddHandler CO_tnGLSegmentWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnGLSegment_OpenElastic
                 AddHandler CO_tnGLSegmentWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseGLSegmentExtensionWindow
@@ -764,6 +772,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnInternetAddressWindow.LocalMasterType.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInternetAddress_DisplayRecord
                 AddHandler CO_tnInternetAddressWindow.MasterId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInternetAddress_DisplayRecord
                 AddHandler CO_tnInternetAddressWindow.AddressCode.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInternetAddress_DisplayRecord
+                AddHandler CO_tnInternetAddressWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInternetAddress_Save
                 ' Inventory Batch
                 AddHandler CO_tnInvBatchWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvBatch_OpenElastic
                 AddHandler CO_tnInvBatchWindow.BatchNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvBatch_DisplayRecord
@@ -778,6 +787,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnInvTransactionWindow.IvTransactionScroll.LineChangeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTran_Line_Change
                 AddHandler CO_tnInvTransactionWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTran_BeforeDialog
                 AddHandler CO_tnInvTransactionWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTran_AfterDialog
+                AddHandler CO_tnInvTransactionWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTran_Save
                 AddHandler CO_tnInvTransactionLotsWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransactionLots_OpenElastic
                 AddHandler CO_tnInvTransactionLotsWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseInvTransactionLotsWindow
                 AddHandler CO_tnInvTransactionLotsWindow.IvTransactionLotSelected.SerialLotNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransactionLots_DisplayRecord
@@ -809,6 +819,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnInvTransferWindow.IvTransferScroll.LineChangeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTranfer_Line_Change
                 AddHandler CO_tnInvTransferWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_BeforeDialog
                 AddHandler CO_tnInvTransferWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_AfterDialog
+                AddHandler CO_tnInvTransferWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_Save
                 AddHandler CO_tnInvTransferLotsWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransferLots_OpenElastic
                 AddHandler CO_tnInvTransferLotsWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseInvTransferLotsWindow
                 AddHandler CO_tnInvTransferLotsWindow.IvTransferSelected.SerialLotNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransferLots_DisplayRecord
@@ -862,6 +873,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnItemQuantitiesWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseItemQuantitiesExtensionWindow
                 AddHandler CO_tnItemQuantitiesWindow.ItemNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemQuantities_Itemnumber_Change
                 AddHandler CO_tnItemQuantitiesWindow.LocationCode.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemQuantities_LocationCode_Change
+                AddHandler CO_tnItemQuantitiesWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemQuantities_Save
                 ' Item Resource Planning
                 AddHandler CO_tnItemResourcePlanningWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnItemResourcePlanning_OpenElastic
                 AddHandler CO_tnItemResourcePlanningWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseItemResourcePlanningExtensionWindow
@@ -980,10 +992,12 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnProspectsWindow.ProspectId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnProspects_DisplayRecord
                 AddHandler CO_tnProspectsWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnProspects_BeforeDialog
                 AddHandler CO_tnProspectsWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnProspects_AfterDialog
+                AddHandler CO_tnProspectsWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnProspects_Save
                 ' Receivables Transaction Entry
                 AddHandler CO_tnReceivablesWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseReceivablesExtensionWindow
                 AddHandler CO_tnReceivablesWindow.RmDocumentNumberWork.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivables_DisplayRecord
                 AddHandler CO_tnReceivablesWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivables_AfterDialog
+                AddHandler CO_tnReceivablesWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivables_Save
                 AddHandler CO_tnReceivablesInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseReceivablesInquiryExtensionWindow
                 ' Receivings Transaction Entry
                 AddHandler CO_tnReceivingsWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnReceivings_OpenElastic
@@ -1011,6 +1025,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnSOPEntryWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_BeforeDialog
                 AddHandler CO_tnSOPEntryWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_AfterDialog
                 AddHandler CO_tnSOPEntryWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_AfterModalDialog
+                AddHandler CO_tnSOPEntryWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPEntry_Save
                 AddHandler Microsoft.Dexterity.Applications.Dynamics.Procedures.SopDeleteDocument.InvokeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPDeleteElasticRecord_SopDocDelete
                 AddHandler Microsoft.Dexterity.Applications.Dynamics.Procedures.SopDeleteLine.InvokeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPDeleteElasticRecord_SopLineDelete
                 AddHandler CO_tnSOPBatchWindow.CloseBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSOPBatch_Cancel
@@ -1025,6 +1040,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnSalesPersonWindow.SalespersonId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSalesPerson_DisplayRecord
                 AddHandler CO_tnSalesPersonWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSalesPerson_BeforeDialog
                 AddHandler CO_tnSalesPersonWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSalesPerson_AfterDialog
+                AddHandler CO_tnSalesPersonWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSalesPerson_Save
                 ' Serial Number Inquiry
                 AddHandler CO_tnSerialNumberInquiryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSerialNumberInquiry_OpenElastic
                 AddHandler CO_tnSerialNumberInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseSerialNumberInquiryExtensionWindow
@@ -1037,6 +1053,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnSiteWindow.LocationCode.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSite_DisplayRecord
                 AddHandler CO_tnSiteWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSite_BeforeDialog
                 AddHandler CO_tnSiteWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSite_AfterDialog
+                AddHandler CO_tnSiteWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSite_Save
                 ' Site Bin Maintenance
                 AddHandler CO_tnSiteBinMaintWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseSiteBinMaintExtensionWindow
                 AddHandler CO_tnSiteBinMaintWindow.ActivateAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSiteBinMaint_Focus
@@ -1049,16 +1066,19 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnSYPaymentTermsWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSyPaymentTerms_OpenElastic
                 AddHandler CO_tnSYPaymentTermsWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseSYPaymentTermsExtensionWindow
                 AddHandler CO_tnSYPaymentTermsWindow.PaymentTermsId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSyPaymentTerms_DisplayRecord
+                AddHandler CO_tnSYPaymentTermsWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnSyPaymentTerms_Save
                 ' Sales Territory
                 AddHandler CO_tnTerritoryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnTerritory_OpenElastic
                 AddHandler CO_tnTerritoryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseTerritoryExtensionWindow
                 AddHandler CO_tnTerritoryWindow.SalesTerritory.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnTerritory_DisplayRecord
                 AddHandler CO_tnTerritoryWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnTerritory_BeforeDialog
                 AddHandler CO_tnTerritoryWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnTerritory_AfterDialog
+                AddHandler CO_tnTerritoryWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnTerritory_Save
                 ' User Setup
                 AddHandler CO_tnUserSetupWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnUserSetup_OpenElastic
                 AddHandler CO_tnUserSetupWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseUserSetupExtensionWindow
                 AddHandler CO_tnUserSetupWindow.UserId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnUserSetup_DisplayRecord
+                AddHandler CO_tnUserSetupWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnUserSetup_Save
                 ' Vendor Address
                 AddHandler CO_tnVendAddrWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendAddr_OpenElastic
                 AddHandler CO_tnVendAddrWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseVendAddrExtensionWindow
@@ -1067,6 +1087,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnVendAddrWindow.ClearButton.ClickAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendAddr_ClearRecord
                 AddHandler CO_tnVendAddrWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendAddr_BeforeDialog
                 AddHandler CO_tnVendAddrWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendAddr_AfterDialog
+                AddHandler CO_tnVendAddrWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendAddr_Save
                 ' Vendor Inquiry
                 AddHandler CO_tnVendorInquiryWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendorInquiry_OpenElastic
                 AddHandler CO_tnVendorInquiryWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseVendorInquiryExtensionWindow
@@ -1081,6 +1102,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnVendorWindow.ClearButton.ClickAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendor_ClearRecord
                 AddHandler CO_tnVendorWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendor_BeforeDialog
                 AddHandler CO_tnVendorWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendor_AfterDialog
+                AddHandler CO_tnVendorWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnVendor_Save
                 ' Series posting windows
                 AddHandler CO_tn_frmGLSeriesPost.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPGLSeriesPost_OpenAfterOriginal
                 AddHandler CO_tn_frmIvSeriesPost.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_TGPIVSeriesPost_OpenAfterOriginal

@@ -292,6 +292,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 ' window below follows both the employee ID and the entry number.
                 AddHandler CO_tnHRApplicantWindow.ApplicantNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnApplicant_DisplayRecord
                 AddHandler CO_tnHRApplicantWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnApplicant_OpenElastic
+                AddHandler CO_tnHRApplicantWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnApplicant_Save
 
                 CO_tnHRDiscipline_ExtHandler = New EventHandler(AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_DisciplineOperations)
                 CO_tn_frmHRDiscipline.AddMenuHandler(CO_tnHRDiscipline_ExtHandler, "Extension Maintenance", "Utilities")
@@ -299,6 +300,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnHRDisciplineWindow.EmpId.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnDiscipline_DisplayRecord
                 AddHandler CO_tnHRDisciplineWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnDiscipline_OpenElastic
                 AddHandler CO_tnHRDisciplineWindow.EntryNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnDiscipline_DisplayRecord
+                AddHandler CO_tnHRDisciplineWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnDiscipline_Save
 
                 ' These handlers run when the window is about to show a modal dialog.
                 AddHandler CO_tnHRApplicantWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnApplicant_BeforeDialog
