@@ -23,13 +23,16 @@ Public Class AElasticEventsTests
     End Sub
 
     ''' <summary>
-    ''' Item Maintenance on 100XLG with its extension window opened from its Extension Maintenance item (one tab, a
-    ''' colour per item), as a good licence turns the add-in on; the window's messages are answered.
+    ''' Item Maintenance on 100XLG (or Customer Maintenance on AARONFIT0001) with its extension window opened from its
+    ''' Extension Maintenance item (one tab, a colour per record), as a good licence turns the add-in on; the window's
+    ''' messages are answered. The body gets the extension window, its colour input, the host window's key field and
+    ''' its Save Record field (the host sets it when it saves the record).
     ''' </summary>
-    Private Shared Sub OnItemExtension(ByVal rows As String, ByVal body As Action(Of A.CO_advTitaniumGP_frmElastic, Control))
+    Private Shared Sub OnExtension(ByVal window As String, ByVal rows As String, ByVal body As Action(Of A.CO_advTitaniumGP_frmElastic, Control, Microsoft.Dexterity.Bridge.Field, Microsoft.Dexterity.Bridge.Field))
         AFormsTests.OnWindowThread(Sub()
-                                       Company("CREATE TABLE TGPITEM01 (ITEMNMBR char(31) NOT NULL, COLOR nvarchar(30) NULL)", rows,
-                                               "INSERT INTO tgp_FormTabs (SQLWindow, SQLTable, SQLType, PostImage, WindowCaption, PopulateFields) VALUES ('Item Maintenance', 'TGPITEM01', 'Master', '', 'Extra', 'Normal')")
+                                       Dim customer As Boolean = window = "Customer Maintenance"
+                                       Company("CREATE TABLE TGPEXT01 (" & If(customer, "CUSTNMBR char(15)", "ITEMNMBR char(31)") & " NOT NULL, COLOR nvarchar(30) NULL)", rows,
+                                               "INSERT INTO tgp_FormTabs (SQLWindow, SQLTable, SQLType, PostImage, WindowCaption, PopulateFields) VALUES ('" & window & "', 'TGPEXT01', 'Master', '', 'Extra', 'Normal')")
                                        Dim answer As New Timer With {.Interval = 250}
                                        AddHandler answer.Tick, Sub()
                                                                    For Each f In Application.OpenForms.Cast(Of Form)().ToList()
@@ -38,45 +41,59 @@ Public Class AElasticEventsTests
                                                                    Next
                                                                End Sub
                                        answer.Start()
+                                       Dim host As Microsoft.Dexterity.Bridge.Window = If(customer, CType(TGP.CO_tnCustomerWindow, Microsoft.Dexterity.Bridge.Window), TGP.CO_tnItemWindow)
                                        Try
                                            TGP.CO_EnabledElastic = True : TGP.CO_rFeatureElastic = True
                                            TGP.CO_TurnOnTitanium()
                                            ' Its timers (the day change, the update check) are not this job's.
                                            TGP.CO_tmrDayChange.Enabled = False : TGP.CO_tmrTGPCheckUpdates.Enabled = False
-                                           TGP.CO_tnItemWindow.Open()
-                                           TGP.CO_tnItemWindow.ItemNumber.Value = "100XLG"
-                                           Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is TGP.CO_tn_frmItem AndAlso m.Caption = "Extension Maintenance").Run()
-                                           body(TGP.CO_fExtItem, TGP.CO_fExtItem.Controls.Find("COLOR", True)(0))
-                                           TGP.CO_tnItemWindow.Close()
-                                           Assert.Null(TGP.CO_fExtItem)
+                                           Dim key As Microsoft.Dexterity.Bridge.Field = If(customer, CType(TGP.CO_tnCustomerWindow.CustomerNumber, Microsoft.Dexterity.Bridge.Field), TGP.CO_tnItemWindow.ItemNumber)
+                                           host.Open()
+                                           key.Value = If(customer, "AARONFIT0001", "100XLG")
+                                           Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is host.Form AndAlso m.Caption = "Extension Maintenance").Run()
+                                           Dim ext = If(customer, TGP.CO_fExtCustomer, TGP.CO_fExtItem)
+                                           body(ext, ext.Controls.Find("COLOR", True)(0), key, host.Fields("SaveRecord"))
+                                           host.Close()
+                                           Assert.Null(If(customer, TGP.CO_fExtCustomer, TGP.CO_fExtItem))
                                        Finally
                                            answer.Stop()
-                                           TGP.CO_tnItemWindow.Close()
+                                           host.Close()
                                            TGP.CO_EnabledElastic = False : TGP.CO_rFeatureElastic = False
                                            If TGP.CO_fExtItem IsNot Nothing Then TGP.CO_fExtItem.Close()
-                                           Company("DROP TABLE TGPITEM01", "DELETE FROM tgp_FormTabs WHERE SQLWindow = 'Item Maintenance'")
+                                           If TGP.CO_fExtCustomer IsNot Nothing Then TGP.CO_fExtCustomer.Close()
+                                           Company("DROP TABLE TGPEXT01", "DELETE FROM tgp_FormTabs WHERE SQLWindow = '" & window & "'")
                                        End Try
                                    End Sub)
     End Sub
 
     ''' <summary>
-    ''' A colour typed for 100XLG is saved with the item; ZZTOP shows none, and 100XLG shows its colour again, all
-    ''' through the host window's item number and record save.
+    ''' A colour typed for the record is saved with the host window's record save (Item Maintenance's, Customer
+    ''' Maintenance's); ZZTOP shows none, and the record shows its colour again, all through the host window's key
+    ''' field and record save. That save clears the window: a colour typed when the record is shown again is saved by
+    ''' the window's own save (its changed label) and comes back too.
     ''' </summary>
-    <Fact>
-    Public Sub ItemMaintenanceShowsAValueSavedWithTheItemWhenTheItemComesBack()
-        OnItemExtension("DELETE FROM TGPITEM01", Sub(ext, color)
-                                                     Dim item = TGP.CO_tnItemWindow
-                                                     Assert.Equal("", color.Text)
-                                                     color.Text = "Green"
-                                                     item.SaveRecord.Value = True
+    <Theory>
+    <InlineData("Item Maintenance")>
+    <InlineData("Customer Maintenance")>
+    Public Sub AValueSavedWithTheRecordIsShownWhenTheRecordComesBack(ByVal window As String)
+        OnExtension(window, "DELETE FROM TGPEXT01", Sub(ext, color, key, save)
+                                                        Dim record As Object = key.Value
+                                                        Assert.Equal("", color.Text)
+                                                        color.Text = "Green"
+                                                        save.Value = True
 
-                                                     item.ItemNumber.Value = "ZZTOP"
-                                                     Assert.Equal("ZZTOP", ext.CO_Key1)
-                                                     Assert.Equal("", color.Text)
-                                                     item.ItemNumber.Value = "100XLG"
-                                                     Assert.Equal("Green", color.Text)
-                                                 End Sub)
+                                                        key.Value = "ZZTOP"
+                                                        Assert.Equal("ZZTOP", ext.CO_Key1)
+                                                        Assert.Equal("", color.Text)
+                                                        key.Value = record
+                                                        Assert.Equal("Green", color.Text)
+
+                                                        color.Text = "Blue"
+                                                        GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ext.CO_lblChanged, New Object() {EventArgs.Empty})
+                                                        key.Value = "ZZTOP"
+                                                        key.Value = record
+                                                        Assert.Equal("Blue", color.Text)
+                                                    End Sub)
     End Sub
 
     ''' <summary>
@@ -84,11 +101,11 @@ Public Class AElasticEventsTests
     ''' </summary>
     <Fact>
     Public Sub DeletingTheItemInTheHostWindowRemovesItsExtensionRecord()
-        OnItemExtension("INSERT INTO TGPITEM01 VALUES ('100XLG', 'Green')",
-                        Sub(ext, color)
+        OnExtension("Item Maintenance", "INSERT INTO TGPEXT01 VALUES ('100XLG', 'Green')",
+                        Sub(ext, color, key, save)
                             Assert.Equal("Green", color.Text)
                             TGP.CO_tnItemWindow.DeleteButton.RunValidate()
-                            Using cmd As New SqlCommand("SELECT COUNT(*) FROM TGPITEM01 WHERE ITEMNMBR = '100XLG'", TGP.CO_sConn)
+                            Using cmd As New SqlCommand("SELECT COUNT(*) FROM TGPEXT01 WHERE ITEMNMBR = '100XLG'", TGP.CO_sConn)
                                 Assert.Equal(0L, CLng(cmd.ExecuteScalar()))
                             End Using
                         End Sub)
