@@ -149,6 +149,21 @@ Public Class APasteTests
         Assert.Contains(unlicensed, Function(m) m.EndsWith("| Copy and Paste License"))
     End Sub
 
+    ''' <summary>
+    ''' The Receivables paste on Sales Transaction Entry refuses where copy and paste is not licensed and enabled, and
+    ''' only there. (Past the check its header names and statements are text the first commit left empty.)
+    ''' </summary>
+    <Fact>
+    Public Sub ReceivablesPasteIsRefusedOnlyWithoutTheCopyAndPasteLicence()
+        AFormsTests.OnWindowThread(Sub() Clipboard.SetText("Document Number" & vbTab & "Number of Invoices" & vbCrLf & "INV0001" & vbTab & "1" & vbCrLf & "INV0002" & vbTab & "1" & vbCrLf))
+
+        Dim licensed = AMenuItems.Run(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmReceivables, "Paste")
+        Dim unlicensed = AMenuItems.Run(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmReceivables, "Paste", copyPasteLicensed:=False)
+
+        Assert.DoesNotContain(licensed, Function(m) m.StartsWith("Notice | Sorry, Copy & Paste"))
+        Assert.Contains(unlicensed, Function(m) m.StartsWith("Notice | Sorry, Copy & Paste"))
+    End Sub
+
     ''' <summary>Two copied lines become lines of the journal entry open in the window.</summary>
     <Fact>
     Public Sub JournalEntryPasteWritesTheCopiedLinesToTheWindowsEntry()

@@ -46,7 +46,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Dim __strType2 As String
         Dim __strColSrc As String
 
-        If CO_advTitaniumGP_TitaniumGP.CO_EnabledCopyPaste = True And CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = True Then
+        If CO_advTitaniumGP_TitaniumGP.CO_EnabledCopyPaste = False Or CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = False Then
 
             CO_advTitaniumGP_TitaniumGP.CO_advMessage("Sorry, Copy & Paste is a Titanium Lubricant based on transactional history of 2 transactions and increasing. Please contact if you would like to extend to your system and Pricing for your company's examption to each feasture.", "Notice", 300, 300, 0, Color.Red, "")
 

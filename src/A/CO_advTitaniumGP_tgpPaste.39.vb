@@ -17,7 +17,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Dim eMsg As System.Exception
         rDt = New DataTable
         CO_advTitaniumGP_TitaniumGP.CO_TemplateExtended = True
-        If CO_advTitaniumGP_TitaniumGP.CO_EnabledCopyPaste = True And CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = True Then
+        If CO_advTitaniumGP_TitaniumGP.CO_EnabledCopyPaste = False Or CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = False Then
             CO_advTitaniumGP_TitaniumGP.CO_advMessage("Feature Disabled", "Copy / Paste", eMsgBoxStyle.OkCancel, eMsgBox.advinfo, CO_xAddonText, Color.Red)
             GoTo lExit
         End If
