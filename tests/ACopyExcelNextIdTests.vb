@@ -57,6 +57,31 @@ Public Class ACopyExcelNextIdTests
     End Sub
 
     ''' <summary>
+    ''' Save to Excel on Inventory Transaction Entry writes the adjustment's lines to the file, and the menu handler ends
+    ''' though no program here opens the saved file.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveToExcelOnAnInventoryAdjustmentWritesItsLinesToTheFile()
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "adjustment-" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Dim window = TGP.CO_tnInvTransactionWindow
+        Try
+            window.IvDocumentType.Value = 1
+            window.IvDocumentNumber.Value = "IADJ0001"
+            Dim messages = AMenuItems.Run(TGP.CO_tn_frmInvTran, "Save to Excel", saveAs:=file)
+
+            Assert.True(messages.Count = 0, String.Join(" ~ ", messages))
+            Dim saved As String = IO.File.ReadAllText(file)
+            Assert.Contains("IADJ0001", saved)
+            Assert.Contains("100XLG,Green Phone", saved)
+            Assert.Contains("128 SDRAM,128 meg SDRAM", saved)
+        Finally
+            window.IvDocumentType.Clear()
+            window.IvDocumentNumber.Clear()
+            If IO.File.Exists(file) Then IO.File.Delete(file)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Generate and Insert put the next ID into the host's customer number; the second run gives the one after it and
     ''' shows the setup the first run saved.
     ''' </summary>

@@ -81,6 +81,8 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
 
                 ' One command and one connection serve every query. Each reader is closed before
                 ' the next ExecuteReader, because a connection holds one open reader at a time.
+                ' the shared connection, opened again where an earlier failure closed it
+                CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(False)
                 stmtExp.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn ' DBConnection
                 stmtExp.CommandText = sExp
                 drExp = stmtExp.ExecuteReader
@@ -406,7 +408,11 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
             Dim psInfo As System.Diagnostics.Process
             ' This runs even when the inner Try failed. It opens whatever name the dialog holds
             ' with the program associated with its extension.
-            psInfo = Diagnostics.Process.Start(sf.FileName)
+            Try
+                psInfo = Diagnostics.Process.Start(sf.FileName)
+            Catch ex As System.ComponentModel.Win32Exception
+                ' No program here opens the saved file; the file stays saved.
+            End Try
 
         Catch exError As Exception
             ' A bare Throw rethrows with the original stack trace.

@@ -640,3 +640,35 @@ INSERT INTO __procedures (name, params, body) VALUES ('None_Remember', '@Table n
 -- The event log's settings as its setup leaves them (frmLog reads them; its clean job keeps the log to LimitTo hours).
 INSERT INTO TGPsystemConfig (varTGPsystemConfigCode, varTGPsystemConfigModule, varTGPsystemConfigWindow, varTGPsystemConfigField) VALUES ('CO_Setup', 'SYS00500', '', 'TRUE');
 INSERT INTO TGPsystemConfig (varTGPsystemConfigCode, varTGPsystemConfigModule, varTGPsystemConfigWindow, varTGPsystemConfigField) VALUES ('CO_LimitTo', 'SYS00500', '', '24');
+
+-- Save to Excel on the inventory windows: the company logo (none here), the document's header and lines (control
+-- number = the window's document type); an adjustment IADJ0001 with two lines as an example.
+CREATE TABLE tgpCompanyLogo (               -- the logo put on the workbook's first sheet
+  CompanyLogo image
+);
+CREATE TABLE tgpInvControlHeader (
+  ControlNumber int,
+  DocumentNumber varchar(21) COLLATE NOCASE,
+  DocumentDate datetime,
+  LocationCode varchar(11) COLLATE NOCASE,
+  DocumentDescription varchar(31) COLLATE NOCASE
+);
+CREATE TABLE tgpInvControlLines (
+  ControlNumber int,
+  DocumentNumber varchar(21) COLLATE NOCASE,
+  ItemIndex int,
+  ItemNumber varchar(31) COLLATE NOCASE,
+  Description varchar(101) COLLATE NOCASE,
+  ItemClass varchar(11) COLLATE NOCASE,
+  Location varchar(11) COLLATE NOCASE,
+  QtyOnHand numeric,
+  QtyCounted numeric,
+  Comments varchar(51) COLLATE NOCASE,
+  ItemStatus varchar(21) COLLATE NOCASE,
+  SerialLot varchar(21) COLLATE NOCASE,
+  Bin varchar(15) COLLATE NOCASE,
+  ExtendedCost numeric
+);
+INSERT INTO tgpInvControlHeader VALUES (1, 'IADJ0001', '2027-04-12', 'WAREHOUSE', 'Stock count adjustment');
+INSERT INTO tgpInvControlLines VALUES (1, 'IADJ0001', 1, '100XLG', 'Green Phone', 'PHONES', 'WAREHOUSE', 10, 12, '', 'Counted', '', '', 199.9);
+INSERT INTO tgpInvControlLines VALUES (1, 'IADJ0001', 2, '128 SDRAM', '128 meg SDRAM', 'MEMORY', 'WAREHOUSE', 5, 4, '', 'Counted', '', '', -50);
