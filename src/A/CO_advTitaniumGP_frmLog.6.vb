@@ -89,7 +89,7 @@ Partial Public Class CO_advTitaniumGP_frmLog
                 oSqlCommand.CommandType = CommandType.Text
                 ' Each parameter is added once and shared by every statement on this command. A
                 ' statement that does not name a parameter ignores it.
-                oSqlCommand.Parameters.AddWithValue("@CmpanyId", Globals.IntercompanyId.Value.Trim)
+                oSqlCommand.Parameters.AddWithValue("@CmpanyId", Globals.CompanyId.Value)
                 ' A parameter holding Nothing is sent with no value and the command fails, so
                 ' empty text is sent instead.
                 oSqlCommand.Parameters.AddWithValue("@Frequency", If(CO_oEventLog.CO_Frequency, ""))
@@ -120,9 +120,9 @@ Partial Public Class CO_advTitaniumGP_frmLog
                 Dim i As Integer = oSqlCommand.ExecuteNonQuery
                 SQLQuery = "Update CO00302 "
                 SQLQuery &= "Set Category = @Frequency" + ", "
-                ' Enabled is 1 only when CO_Enabled is exactly "Yes". Any other value, including
+                ' Enabled is 1 only when CO_Enabled is "True", as Load sets it. Any other value, including
                 ' Nothing, gives 0.
-                SQLQuery &= " Enabled = " + IIf(CO_oEventLog.CO_Enabled = "Yes", "1", "0")
+                SQLQuery &= " Enabled = " + IIf(CO_oEventLog.CO_Enabled = "True", "1", "0")
                 SQLQuery &= " Where JobType = 'CS'"
                 SQLQuery &= " And CmpanyId=@CmpanyId"
                 oSqlCommand.CommandType = CommandType.Text
@@ -143,7 +143,7 @@ Partial Public Class CO_advTitaniumGP_frmLog
                 SQLQuery &= "dateadd(hh,-1,getdate()),'Hourly','1900-01-01',"
                 SQLQuery &= "getdate(),@Frequency,"
                 SQLQuery &= "'Systems',"
-                SQLQuery &= IIf(CO_oEventLog.CO_Enabled = "Yes", "1", "0")
+                SQLQuery &= IIf(CO_oEventLog.CO_Enabled = "True", "1", "0")
                 SQLQuery &= " from CO00301"
                 SQLQuery &= " Where CmpanyId=@CmpanyId"
                 SQLQuery &= " And codeId Not In ("
