@@ -71,7 +71,7 @@ Namespace A
                         xlSheet = xlBook.Worksheets.Item(xlLastRow)
                     End If
 
-                    xlR = xlSheet.Cells(CO_TRUE_INT, CO_TRUE_INT)
+                    xlR = xlSheet.Cells(CO_FIX_INT_03, CO_TRUE_INT)
                     xlR.Select()
                     xlSheet.PasteSpecial(xlR, Type.Missing, Type.Missing, Type.Missing, Type.Missing, Type.Missing, CBool(CO_TRUE_INT))
                     ' Right after the paste the selection is the pasted block; its row count sizes
