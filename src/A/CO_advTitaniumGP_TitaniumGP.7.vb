@@ -23,7 +23,10 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                             Optional ByVal CO_COMPANY As String = "", _
                             Optional ByVal CO_SERIALNBR As String = "", _
                             Optional ByVal CO_CUSTOMERID As String = "", _
-                            Optional ByVal CO_EMAILACTIVATED As String = "") As Boolean
+                            Optional ByVal CO_EMAILACTIVATED As String = "", _
+                            Optional ByVal CO_ADDRESS2 As String = "", _
+                            Optional ByVal CO_COUNTRY As String = "", _
+                            Optional ByVal CO_PARTNER As String = "") As Boolean
       Dim CO_SQL As New SqlClient.SqlCommand
       Dim CO_SQLErrorMsg As String = ""
       Try
@@ -80,6 +83,11 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
          CO_TGPSUBSECTION = "CO_EMAILACTIVATED"
          CO_TGPSECTION = "TitaniumGP"
          Dim CO_DUMMY8 As String = CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig(CO_TGPSUBSECTION, CO_TGPSECTION, "", CO_EMAILACTIVATED)
+
+         ' Read back by the registration window under the same keys.
+         CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("address_2", "Main", "", CO_ADDRESS2)
+         CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("country", "Main", "", CO_COUNTRY)
+         CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("partner", "Main", "", CO_PARTNER)
 
          CO_TGPSUBSECTION = "CO_DATESAVED"
          CO_TGPSECTION = "TitaniumGP"

@@ -317,7 +317,7 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
                 ' only if the objects now exist.
                 If CO_advTitaniumGP_TitaniumGP.CO_SQLObjectsExist("") Then
 
-                    CO_advTitaniumGP_TitaniumGP.CO_SaveRegistration(CO_COMPANY:=CO_txtCompany.Text.Trim, CO_ADDRESS1:=CO_txtAddress1.Text.Trim, CO_CITY:=CO_txtCity.Text.Trim, CO_STATE:=CO_txtState.Text.Trim, CO_ZIP:=CO_txtPostalCode.Text.Trim, CO_PHONE:=CO_txtPhone.Text.Trim, CO_FIRSTNAME:=CO_txtFirstName.Text.Trim, CO_LASTNAME:=CO_txtLastName.Text.Trim, CO_SMTP:=CO_txtEmail.Text.Trim)
+                    CO_advTitaniumGP_TitaniumGP.CO_SaveRegistration(CO_COMPANY:=CO_txtCompany.Text.Trim, CO_ADDRESS1:=CO_txtAddress1.Text.Trim, CO_CITY:=CO_txtCity.Text.Trim, CO_STATE:=CO_txtState.Text.Trim, CO_ZIP:=CO_txtPostalCode.Text.Trim, CO_PHONE:=CO_txtPhone.Text.Trim, CO_FIRSTNAME:=CO_txtFirstName.Text.Trim, CO_LASTNAME:=CO_txtLastName.Text.Trim, CO_SMTP:=CO_txtEmail.Text.Trim, CO_ADDRESS2:=CO_txtAddress2.Text.Trim, CO_COUNTRY:=CO_txtCountry.Text.Trim, CO_PARTNER:=CO_txtGPPartner.Text.Trim)
 
                 End If
 

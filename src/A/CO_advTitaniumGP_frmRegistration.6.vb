@@ -250,7 +250,7 @@ Namespace A
                                        CO_PHONE:=CO_txtPhone.Text.Trim, _
                                        CO_FIRSTNAME:=CO_txtFirstName.Text.Trim, _
                                        CO_LASTNAME:=CO_txtLastName.Text.Trim, _
-                                       CO_SMTP:=CO_txtEmail.Text.Trim) = True Then
+                                       CO_SMTP:=CO_txtEmail.Text.Trim, CO_ADDRESS2:=CO_txtAddress2.Text.Trim, CO_COUNTRY:=CO_txtCountry.Text.Trim, CO_PARTNER:=CO_txtGPPartner.Text.Trim) = True Then
                     End If
 
                     ' This is set whatever CO_SaveRegistration returns, because its If block is
