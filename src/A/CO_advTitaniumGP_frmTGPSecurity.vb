@@ -195,6 +195,7 @@ Partial Public Class CO_advTitaniumGP_frmTGPSecurity
                             CO_item = CO_advTitaniumGP_tgpFunctions.CO_EncData("#%{}" & CO_dgvExecSecurity.Rows(CO_e.RowIndex).Cells("USERROLEDESC").Value.ToString.Trim + _
                                                  IIf(CO_dgvExecSecurity.Rows(CO_e.RowIndex).Cells("CO_EXECUTE_AUTH").Value.ToString.Trim = "Y", "~|}", "*|}") + _
                                                  Microsoft.VisualBasic.Right("SCRTYDS" & CO_sqlReader.Item(0).ToString.Trim, 5))
+                            CO_sqlCmd.Parameters.AddWithValue("@ROLEID", CO_sqlReader.Item(0))
                         End If
 
                         ' Must close before the INSERT runs on the same connection.
@@ -202,9 +203,8 @@ Partial Public Class CO_advTitaniumGP_frmTGPSecurity
 
                         ' insert the records
                         CO_sqlString = "INSERT INTO " & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & ".dbo.[CO_advTGPUserSecurity] " & _
-                                       "VALUES ( @ITEM, @USERROLEDESC ) "
-                        ' @USERROLEDESC is still on the command from the lookup, so the INSERT
-                        ' reuses that value.
+                                       "( [EXECUTE_AUTH], [ROLEID] ) VALUES ( @ITEM, @ROLEID ) "
+                        ' @ROLEID holds the role id the lookup read.
                         CO_sqlCmd.Parameters.AddWithValue("@ITEM", CO_item)
 
                         CO_sqlCmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
