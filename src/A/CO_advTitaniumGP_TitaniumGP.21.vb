@@ -225,7 +225,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 cmd.Parameters.AddWithValue("@USERID", Microsoft.Dexterity.Applications.Dynamics.Globals.UserId.Value.Trim)
                 cmd.Parameters.AddWithValue("@SP", sp)
 
-                Dim dr As SqlClient.SqlDataReader = cmd.ExecuteReader
+                Using dr As SqlClient.SqlDataReader = cmd.ExecuteReader
                 If dr.Read = True Then
                     If dr("secResourceDescription") <> "" Then
                         Dim des As String = dr("secResourceDescription")
@@ -242,6 +242,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                         End If
                     End If
                 End If
+                End Using
             Catch ex As Exception
                 Dim xz = CO_advMessage("this stored procedure has an unknown license configuration: " & ex.Message, "stored procedure license", 0, 0, "")
             End Try

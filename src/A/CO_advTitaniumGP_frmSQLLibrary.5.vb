@@ -83,7 +83,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
     End Sub
 
     Private Sub CO_ReloadSPs()
-        Dim cmd, cmd2 As New SqlClient.SqlCommand : Dim reader As SqlClient.SqlDataReader
+        Dim cmd, cmd2 As New SqlClient.SqlCommand : Dim reader As IDataReader
         Dim sql As String : Dim schemaNode, scriptNode As TreeNode
         Try
             CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(True)
@@ -102,6 +102,8 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
             cmd.CommandType = CommandType.Text
             cmd.CommandText = sql
             reader = cmd.ExecuteReader
+            ' The rows are read first and the reader closed: CO_CheckSPSecurity below runs its own reader on the same connection.
+            Dim views As New DataTable : views.Load(reader) : reader.Close() : reader = views.CreateDataReader()
             CO_tvScripts.Nodes.Clear()
             CO_lbActiveSPs.Items.Clear()
             CO_lbStoredProcs.Items.Clear()
