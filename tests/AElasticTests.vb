@@ -82,6 +82,8 @@ Public Class AElasticTests
                            Dim turnedOn = GetType(A.CO_advTitaniumGP_TitaniumGP).GetField("CO_TitaniumTurnedOn", BindingFlags.NonPublic Or BindingFlags.Static)
                            Dim wasOn As Object = turnedOn.GetValue(Nothing)
                            Try
+                               ' The delete asks its question in a desktop window (other tests set the web client).
+                               A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = False
                                A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureElastic = True
                                A.CO_advTitaniumGP_TitaniumGP.CO_EnabledElastic = True
                                A.CO_advTitaniumGP_TitaniumGP.CO_TurnOnTitanium()

@@ -36,8 +36,9 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
          ' variables
          CO_TGPSECTION = "asm"
          CO_TGPSUBSECTION = "TitaniumGP"
-         ' Every call passes the entry name first and TitaniumGP second. After this call the two
-         ' variable names swap roles, but the argument order stays the same.
+         ' Each call passes the entry name first and its section second (TitaniumGP, or Main for the
+         ' entries the registration window reads there). After this call the two variable names swap
+         ' roles, but the argument order stays the same.
          CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig(CO_TGPSECTION, CO_TGPSUBSECTION, "", CO_SMTP)
 
          CO_TGPSUBSECTION = "CO_Company"
