@@ -58,7 +58,7 @@ Public Class ACopyExcelNextIdTests
 
     ''' <summary>
     ''' Save to Excel on Inventory Transaction Entry writes the adjustment's lines to the file, and the menu handler ends
-    ''' though no program here opens the saved file.
+    ''' though no program here opens the saved file, also after a missing document's failed export.
     ''' </summary>
     <Fact>
     Public Sub SaveToExcelOnAnInventoryAdjustmentWritesItsLinesToTheFile()
@@ -66,8 +66,11 @@ Public Class ACopyExcelNextIdTests
         Dim window = TGP.CO_tnInvTransactionWindow
         Try
             window.IvDocumentType.Value = 1
+            window.IvDocumentNumber.Value = "IADJ9999"
+            ' (the failed export ends as the first commit has it: its message, then no file name to open)
+            Assert.Throws(Of InvalidOperationException)(Function() AMenuItems.Run(TGP.CO_tn_frmInvTran, "Save to Excel", saveAs:=file))
             window.IvDocumentNumber.Value = "IADJ0001"
-            Dim messages = AMenuItems.Run(TGP.CO_tn_frmInvTran, "Save to Excel", saveAs:=file)
+            Dim messages = AMenuItems.Run(TGP.CO_tn_frmInvTran, "Save to Excel", saveAs:=file, reconnect:=False)
 
             Assert.True(messages.Count = 0, String.Join(" ~ ", messages))
             Dim saved As String = IO.File.ReadAllText(file)
@@ -134,17 +137,17 @@ Friend Module AMenuItems
     ''' once a session, and an earlier turn-on may have run with these features off). A timer answers the dialogs:
     ''' A's messages and the server's message boxes are noted and closed, an input message goes on, a save dialog gets
     ''' the file name given; the add-in's own windows the item opens are handed to <paramref name="inWindow"/>. Copy
-    ''' and paste can be left off the licence for the run itself.
+    ''' and paste can be left off the licence for the run itself, and a run after another can keep the connections it left.
     ''' Returns the messages shown.
     ''' </summary>
     Friend Function Run(ByVal form As DictionaryForm, ByVal caption As String,
                         Optional ByVal inWindow As Action = Nothing, Optional ByVal saveAs As String = Nothing,
-                        Optional ByVal copyPasteLicensed As Boolean = True) As List(Of String)
+                        Optional ByVal copyPasteLicensed As Boolean = True, Optional ByVal reconnect As Boolean = True) As List(Of String)
         Dim messages As New List(Of String)
         AFormsTests.OnWindowThread(
             Sub()
                 For Each c As SqlConnection In {TGP.CO_sConn, TGP.CO_sCon1, TGP.CO_sCon2}
-                    If c IsNot Nothing Then c.Close()
+                    If c IsNot Nothing AndAlso reconnect Then c.Close()
                 Next
                 TGP.CO_InWebClient = False
                 TGP.CO_tgpPasteBuffer = ""

@@ -36,6 +36,16 @@ Public Class ADeskRecordsTests
                                            Assert.Equal("Suite 400", registration.CO_txtAddress2.Text)
                                            Assert.Equal("Canada", registration.CO_txtCountry.Text)
                                            Assert.Equal("Fabrikam Partners", registration.CO_txtGPPartner.Text)
+                                           ' an emptied address 2 is saved empty
+                                           registration.CO_chkAgree.Checked = True
+                                           registration.CO_btn_t_Registration.PerformClick()
+                                           registration.CO_txtAddress2.Text = ""
+                                           registration.CO_btn_p_SaveRegistration.PerformClick()
+                                           registration.Close()
+                                           desk.CO_btnRegistration.PerformClick()
+                                           registration = Windows.Forms.Application.OpenForms.OfType(Of A.CO_advTitaniumGP_frmRegistration)().Last()
+                                           Assert.Equal("", registration.CO_txtAddress2.Text)
+                                           Assert.Equal("Canada", registration.CO_txtCountry.Text)
                                            registration.Close()
                                            desk.Hide()
                                        End Using

@@ -55,7 +55,7 @@ Namespace A
                 ' The system table in CO_TGPSystemDatabase is used only when the DYN flag is set
                 ' and the uppercased, trimmed code or module plus "ADVNULL" is in its list.
                 ' Otherwise the [dbo] table of the connection's current database is used.
-                Dim sqlFieldCode As String = Replace(varArgFieldCode, "'", "''")
+                Dim sqlFieldCode As String = If(Replace(varArgFieldCode, "'", "''"), "")
 
                 'BUILD SQL, DIFFERENT FOR GP FIELDS AND DYN FIELDS 
                 If ((CO_advTitaniumGP_TitaniumGP.CO_TGPadvSystemConfigCodes.Contains(varArgConfigCode.ToUpper.Trim & "ADVNULL") Or CO_advTitaniumGP_TitaniumGP.CO_TGPadvSystemConfigWindows.Contains(varArgConfigModule.ToUpper.Trim & "ADVNULL")) And CO_advTitaniumGP_TitaniumGP.CO_TGPADVConfigDYN) Then

@@ -394,6 +394,8 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
             Catch err As Exception
                 Dim myResponse As System.Windows.Forms.DialogResult
                 myResponse = MessageBox.Show(err.Message)
+                ' the failed query's reader is closed, so the next export finds the shared connection free
+                If drExp IsNot Nothing Then drExp.Close()
             End Try
 
             ' Releasing the COM references (sheet, then book, then application) lets the Excel
