@@ -1,8 +1,8 @@
 Imports System.Data.SqlClient
 
 ''' <summary>
-''' A's Control Desk and the windows it opens (registration, SQL objects, event log, change
-''' history), run through their own buttons on the host's company database, and the vendor
+''' A's Control Desk and the windows it opens (registration, security, SQL objects, event log,
+''' change history), run through their own buttons on the host's company database, and the vendor
 ''' services' stand-in on a free loopback port where a job reaches it.
 ''' </summary>
 <Collection("A add-in on the host's database")>
@@ -152,25 +152,68 @@ Public Class AControlDeskTests
         AFormsTests.OnWindowThread(Sub()
                                        Using desk As New A.CO_advTitaniumGP_frmControlDesk
                                            desk.Show()
-                                           desk.CO_btnRegistration.PerformClick()
-                                           Dim registration = Opened(Of A.CO_advTitaniumGP_frmRegistration)()
-                                           registration.CO_chkAgree.Checked = True
-                                           registration.CO_btn_t_Registration.PerformClick()
-                                           registration.CO_txtCompany.Text = "Contoso Ltd"
-                                           registration.CO_txtFirstName.Text = "Pat"
-                                           registration.CO_txtLastName.Text = "Lee"
-                                           registration.CO_txtCity.Text = "Springfield"
-                                           registration.CO_txtEmail.Text = "pat@example.test"
-                                           registration.CO_btn_p_SaveRegistration.PerformClick()
-                                           registration.Close()
-                                           desk.CO_btnRegistration.PerformClick()
-                                           registration = Opened(Of A.CO_advTitaniumGP_frmRegistration)()
+                                           Dim registration As A.CO_advTitaniumGP_frmRegistration = Nothing
+                                           ' a save on the registration tab of the window the desk opens, then that window opened again
+                                           Dim save = Sub(fill As Action)
+                                                          desk.CO_btnRegistration.PerformClick()
+                                                          registration = Opened(Of A.CO_advTitaniumGP_frmRegistration)()
+                                                          registration.CO_chkAgree.Checked = True
+                                                          registration.CO_btn_t_Registration.PerformClick()
+                                                          fill()
+                                                          registration.CO_btn_p_SaveRegistration.PerformClick()
+                                                          registration.Close()
+                                                          desk.CO_btnRegistration.PerformClick()
+                                                          registration = Opened(Of A.CO_advTitaniumGP_frmRegistration)()
+                                                      End Sub
+                                           save(Sub()
+                                                    registration.CO_txtCompany.Text = "Contoso Ltd"
+                                                    registration.CO_txtFirstName.Text = "Pat"
+                                                    registration.CO_txtLastName.Text = "Lee"
+                                                    registration.CO_txtCity.Text = "Springfield"
+                                                    registration.CO_txtEmail.Text = "pat@example.test"
+                                                    registration.CO_txtAddress2.Text = "Suite 400"
+                                                    registration.CO_txtCountry.Text = "Canada"
+                                                    registration.CO_txtGPPartner.Text = "Fabrikam Partners"
+                                                End Sub)
                                            Assert.Equal("Contoso Ltd", registration.CO_txtCompany.Text)
                                            Assert.Equal("Pat", registration.CO_txtFirstName.Text)
                                            Assert.Equal("Lee", registration.CO_txtLastName.Text)
                                            Assert.Equal("Springfield", registration.CO_txtCity.Text)
                                            Assert.Equal("pat@example.test", registration.CO_txtEmail.Text)
+                                           Assert.Equal("Suite 400", registration.CO_txtAddress2.Text)
+                                           Assert.Equal("Canada", registration.CO_txtCountry.Text)
+                                           Assert.Equal("Fabrikam Partners", registration.CO_txtGPPartner.Text)
                                            registration.Close()
+                                           ' an emptied address 2 is saved empty
+                                           save(Sub() registration.CO_txtAddress2.Text = "")
+                                           Assert.Equal("", registration.CO_txtAddress2.Text)
+                                           Assert.Equal("Canada", registration.CO_txtCountry.Text)
+                                           registration.Close()
+                                           desk.Hide()
+                                       End Using
+                                   End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SecurityMarksAreShownWhenTheWindowOpensAgain()
+        Dim db As String = A.CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase
+        Scalar("DELETE FROM " & db & ".dbo.CO_advTGPUserSecurity")
+        Scalar("DELETE FROM " & db & ".dbo.CO_advTGPRolesProcs")
+        Scalar("INSERT INTO " & db & ".dbo.CO_advTGPRolesProcs (ROLEID, USERROLEDESC) VALUES (7, 'PAYROLL')")
+        AFormsTests.OnWindowThread(Sub()
+                                       Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                           desk.Show()
+                                           desk.CO_btnDash.PerformClick()
+                                           desk.CO_btnDisableUsers.PerformClick()
+                                           Dim security = Opened(Of A.CO_advTitaniumGP_frmTGPSecurity)()
+                                           security.CO_btnMark.PerformClick()
+                                           security.Close()
+                                           desk.CO_btnDisableUsers.PerformClick()
+                                           security = Opened(Of A.CO_advTitaniumGP_frmTGPSecurity)()
+                                           Dim row = security.CO_dgvExecSecurity.Rows.Cast(Of Windows.Forms.DataGridViewRow)().Single(Function(r) Not r.IsNewRow)
+                                           Assert.Equal("PAYROLL", CStr(row.Cells("USERROLEDESC").Value))
+                                           Assert.Equal("Y", CStr(row.Cells("CO_EXECUTE_AUTH").Value))
+                                           security.Close()
                                            desk.Hide()
                                        End Using
                                    End Sub)
