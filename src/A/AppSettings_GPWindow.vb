@@ -67,7 +67,7 @@ Public Class CO_advTitaniumGP_AppSettings_GPWindow
 
     <CategoryAttribute("Global Settings")> _
     <DescriptionAttribute("Offset values to adjust the position of the Elastic Window")> _
-    <DefaultValueAttribute(False)> _
+    <DefaultValueAttribute(GetType(Point), "0, 0")> _
     Public Property CO_AdjustPosition() As Point
         Get
             Try
@@ -89,7 +89,7 @@ Public Class CO_advTitaniumGP_AppSettings_GPWindow
 
     <CategoryAttribute("Global Settings")> _
     <DescriptionAttribute("Offset values to adjust the size of the Elastic Window ")> _
-    <DefaultValueAttribute(False)> _
+    <DefaultValueAttribute(GetType(Size), "0, 0")> _
     Public Property CO_AdjustSize() As Size
         Get
             Try
@@ -271,7 +271,7 @@ End Class
 
 
 ''' <summary>
-''' Offers the empty string and DefaultText, plus the slot left unset below.
+''' Offers the empty string and DefaultText.
 ''' </summary>
 Public Class CO_advTitaniumGP_DataTypeBlobTextConverter
 
@@ -303,9 +303,9 @@ Public Class CO_advTitaniumGP_DataTypeBlobTextConverter
       ByVal context As ITypeDescriptorContext) _
       As System.ComponentModel.TypeConverter.StandardValuesCollection
         Try
-            ' A Visual Basic array bound is the last index, so LResult(2) has three slots; only
-            ' two are set, and the third stays Nothing and is still passed to the collection.
-            Dim LResult(2) As String
+            ' A Visual Basic array bound is the last index, so LResult(1) has two slots, and
+            ' both are set before the array is passed to the collection.
+            Dim LResult(1) As String
             LResult(0) = ""
             LResult(1) = ("DefaultText")
             Return New TypeConverter.StandardValuesCollection(LResult)
