@@ -56,17 +56,16 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                                 sComboBox = eControl
                                 sComboBox.Text = ""
                                 sComboBox.SelectedItem = Nothing
-                                ' Index 0 selects the first item. On an empty list this throws,
-                                ' and the outer Catch ends the loop, leaving later controls
-                                ' uncleared.
-                                sComboBox.SelectedIndex = 0
+                                ' Index 0 selects the first item; an empty list is left with
+                                ' no selection.
+                                If sComboBox.Items.Count > 0 Then sComboBox.SelectedIndex = 0
                             ElseIf eControl.GetType Is GetType(daltaDex.advMultiColumnComboBox) Then
                                 Dim sComboBox As daltaDex.advMultiColumnComboBox
                                 Dim oLabel As Windows.Forms.Label
                                 sComboBox = eControl
                                 sComboBox.Text = ""
                                 sComboBox.SelectedItem = Nothing
-                                sComboBox.SelectedIndex = 0
+                                If sComboBox.Items.Count > 0 Then sComboBox.SelectedIndex = 0
                                 ' The companion label is named CO_Label plus the tag without
                                 ' CO_AfterName. If no such label exists, Nothing comes back and it
                                 ' is skipped.
@@ -83,7 +82,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                                 spictureBox = eControl
                                 spictureBox.Image = Nothing
                                 spictureBox.BackgroundImage = Nothing
-                            ElseIf eControl.GetType Is GetType(Date) Then
+                            ElseIf eControl.GetType Is GetType(DateTimePicker) Then
                                 Dim sTemporal As DateTimePicker
                                 sTemporal = eControl
                                 sTemporal.Value = CO_FechaDelSistema
@@ -92,17 +91,20 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                                 sTemporal = eControl
                                 sTemporal.Text = ""
                             ElseIf eControl.GetType Is GetType(Windows.Forms.ListView) Then
-                                Dim sListView As daltaDex.advListView
+                                Dim sListView As Windows.Forms.ListView
                                 sListView = eControl
                                 sListView.Clear()
                             ElseIf eControl.GetType Is GetType(Windows.Forms.TreeView) Then
                                 Dim sTreeView As Windows.Forms.TreeView
                                 sTreeView = eControl
+                                sTreeView.SelectedNode = Nothing
                                 sTreeView.CollapseAll()
+                                sTreeView.BackColor = SystemColors.ButtonFace
                             ElseIf eControl.GetType Is GetType(daltaDex.advFiles) Then
                                 Dim sAdvFiles As daltaDex.advFiles
                                 sAdvFiles = eControl
                                 sAdvFiles.Clear()
+                                sAdvFiles.BackColor = SystemColors.ButtonFace
                             ElseIf eControl.GetType Is GetType(daltaDex.advDataGridView) Then
                                 Dim sdatagridview As Windows.Forms.DataGridView
                                 sdatagridview = eControl
@@ -167,7 +169,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     Private Shared Function CO_advGetElasticSize(ByVal ColumnsAdditionals As String) As Integer
         Dim sTable As New SqlCommand
         Dim mySQLQuery As String
-        Dim DtReader As SqlDataReader
+        Dim DtReader As SqlDataReader = Nothing
         CO_sConnOpen(False)
         Dim SizeZero As Integer = 0
         sTable.Connection = CO_sConn
@@ -190,6 +192,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             Dim MyDialog As DialogResult
             MyDialog = MessageBox.Show(ex.Message, "Error obteniendo tamaño de la columna", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            If DtReader IsNot Nothing AndAlso Not DtReader.IsClosed Then DtReader.Close()
             ' Set in Finally, so the function returns 0 on no rows or on any error, after the
             ' error has been shown in a message box.
             CO_advGetElasticSize = SizeZero
