@@ -48,8 +48,8 @@ Public Class CO_advTitaniumGP_frmInitialize
     Private Sub CO_btnEmailPassword_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btnEmailPassword.Click
         Dim sURI As String = "http://203.0.113.10/TitaniumGP/A_Advanced_Tools/CO_AdvTitaniumGP_EmailFunctions.asmx"
         Dim l_iRegister As Integer = 0
+        Dim l_cnx As New SqlClient.SqlConnection
         Try
-            Dim l_cnx As New SqlClient.SqlConnection
             Dim l_com As New SqlClient.SqlCommand
             Dim l_arDESECR As New ArrayList
             Dim s_sAddress As New ArrayList
@@ -162,7 +162,7 @@ Public Class CO_advTitaniumGP_frmInitialize
                     l_com.CommandType = CommandType.Text
                 End If
                 l_iRegister = 11
-                Dim l_iRandom As Integer = CInt(Math.Ceiling(Rnd() * 3)) + 0
+                Dim l_iRandom As Integer = CInt(Int(Rnd() * Math.Min(3, s_sAddress.Count)))
                 Dim s_Address As String 'Direccion de Correo
                 Dim s_Msg As String 'Texto que se tiene que enviar
                 Dim s_Sender As String
@@ -284,6 +284,8 @@ Public Class CO_advTitaniumGP_frmInitialize
             End While
         Catch ex As Exception
             MessageBox.Show("Problema en línea: " & l_iRegister.ToString & vbCrLf & vbCrLf & ex.Message, "Mensaje de Error")
+        Finally
+            l_cnx.Close()
         End Try
     End Sub
     Private Function CO_GetPassCode()
@@ -316,9 +318,10 @@ Public Class CO_advTitaniumGP_frmInitialize
 
             ' Keep shrinking font by 1 until font matches length of string
             Dim l_sizef As SizeF
-            Dim l_font As Font
+            Dim l_font As Font = Nothing
             Do
                 emSize -= 1
+                If l_font IsNot Nothing Then l_font.Dispose()
                 l_font = New Font(FontFam, emSize, FontStyle.Bold, GraphicsUnit.Pixel)
                 l_sizef = g.MeasureString(Code, l_font)
             Loop While (l_sizef.Width > Width OrElse l_sizef.Height > Height)
@@ -344,6 +347,7 @@ Public Class CO_advTitaniumGP_frmInitialize
             shapes.Warp(pts, rect, matrix, System.Drawing.Drawing2D.WarpMode.Perspective, 0.0F)
 
             ' Draw words
+            hatchBrush.Dispose()
             hatchBrush = New  _
               System.Drawing.Drawing2D.HatchBrush( _
                 System.Drawing.Drawing2D.HatchStyle.SmallConfetti, _
@@ -395,6 +399,7 @@ Public Class CO_advTitaniumGP_frmInitialize
         Try
             If CO_iTimesCaptcha > 2 Then
                 Me.Close()
+                Exit Sub
             End If
             CO_GetCaptcha()
             Dim l_bFocus As Boolean = Me.CO_txtCode.Focus()
