@@ -117,7 +117,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     sOptional(23) = CO_iPRCLEVEL_Length
                     sOptional(24) = TGPCustomer1.CO_iSUPRVSR_Length
                     sOptional(25) = TGPCustomer1.CO_iNOTETEXT_Length
-                    sOptional(26) = CO_iNoteIndex_Length
+                    sOptional(26) = CO_iIntegraID_Length
                     sOptional(27) = CO_iNoteIndex_Length
 
                     'Native Fields Mapping
@@ -164,7 +164,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             dt.Columns(I).ColumnName = CO_sTAXSCHID
                         ElseIf CO_sSALSPRSN_Headers.Contains(sTemp) And sTemp.Length > CO_iSALSPRSN_Length Then
                             dt.Columns(I).ColumnName = CO_sSALSPRSN
-                        ElseIf CO_sUPSZONE_Headers.Contains(sTemp) And sTemp.Length > CO_iSALSPRSN_Length Then
+                        ElseIf CO_sUPSZONE_Headers.Contains(sTemp) And sTemp.Length > TGPCustomer1.CO_iUPSZONE_Length Then
                             dt.Columns(I).ColumnName = CO_sUPSZONE
                         ElseIf CO_sCREATDDT_Headers.Contains(sTemp) And sTemp.Length > CO_iCREATDDT_Length Then
                             dt.Columns(I).ColumnName = CO_sCREATDDT
@@ -223,7 +223,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         J = xCmd.ExecuteNonQuery
                         'SP ADV_INS_UPD_ADV_PROSPECTS
                         xCmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
-                        xCmd.CommandType = CommandType.StoredProcedure
+                        xCmd.CommandType = CommandType.Text
                         xCmd.CommandText = sTemp
                         xCmd.Parameters.Add(CO_sAdvProspect, SqlDbType.VarChar, CO_MaxLen_Short)
                         xCmd.Parameters(CO_sAdvProspect).Direction = ParameterDirection.Output
