@@ -82,7 +82,7 @@ Public Class CO_advTitaniumGP_ExpandPic
 
             Dim CO_SaveFileDialog1 As New SaveFileDialog()
 
-            CO_SaveFileDialog1.InitialDirectory = "%USERPROFILE%"
+            CO_SaveFileDialog1.InitialDirectory = System.Environment.ExpandEnvironmentVariables("%USERPROFILE%")
 
             CO_SaveFileDialog1.Filter = "JPeg (*.Jpg)|*.Jpg|Bitmap (*.Bmp)|*.Bmp|Gif (*.Gif)|*.Gif"
             CO_SaveFileDialog1.FilterIndex = 1
