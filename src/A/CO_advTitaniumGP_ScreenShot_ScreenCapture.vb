@@ -174,6 +174,8 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
 
         Catch ex As Exception
             Throw
+        Finally
+            If img IsNot Nothing Then img.Dispose()
         End Try
     End Sub
     ''' <summary>
@@ -212,6 +214,8 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
 
         Catch ex As Exception
             Throw
+        Finally
+            If img IsNot Nothing Then img.Dispose()
         End Try
     End Sub
 
@@ -232,7 +236,9 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
         Try
 
             CO_tc_ScreenShot = New CO_advTitaniumGP_ScreenShot_ScreenCapture                        ' Instatiate 
-            CO_tgpc_OriginalScreenShot = New Bitmap(CO_tc_ScreenShot.CO_CaptureScreen)              ' The One Larger Full Screen 
+            Dim CO_tgpc_Capture As Image = CO_tc_ScreenShot.CO_CaptureScreen()
+            CO_tgpc_OriginalScreenShot = New Bitmap(CO_tgpc_Capture)                                ' The One Larger Full Screen 
+            CO_tgpc_Capture.Dispose()
 
             ' Keeps the result in the capture's pixel format.
             CO_tgpc_BitmapOnDesktop = New Bitmap(p1, p2, CO_tgpc_OriginalScreenShot.PixelFormat)    ' The smaller Bitmap 
@@ -243,6 +249,8 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
             ' Example: p0 at (50, 40) with p1 = 200 and p2 = 100 copies desktop pixels 50-249
             ' across and 40-139 down into the result at (0, 0).
             CO_tgpc_GraphicThing.DrawImage(CO_tgpc_OriginalScreenShot, CO_tgpc_Rectangle, CO_tgpc_SelectionRectangle.X, CO_tgpc_SelectionRectangle.Y, CO_tgpc_SelectionRectangle.Width, CO_tgpc_SelectionRectangle.Height, GraphicsUnit.Pixel)
+            CO_tgpc_GraphicThing.Dispose()
+            CO_tgpc_OriginalScreenShot.Dispose()
 
             Return CO_tgpc_BitmapOnDesktop
 
