@@ -17,7 +17,7 @@ Namespace A
 #Region "remote control"
 
         <DllImport("user32", EntryPoint:="GetWindow", CharSet:=CharSet.Auto, SetLastError:=True)>
-        Public Shared Function CO_GetWindow(ByVal hWnd As IntPtr, ByVal wCmd As Long) As IntPtr
+        Public Shared Function CO_GetWindow(ByVal hWnd As IntPtr, ByVal wCmd As Integer) As IntPtr
         End Function
 
         <DllImport("USER32.DLL", EntryPoint:="GetShellWindow")>
@@ -193,12 +193,12 @@ Namespace A
 
             Try
                 Dim tRHS As String = CO_advTitaniumGP_TitaniumGP.CO_sConn.ConnectionString
-                Dim CO_arrPWDStuff() As String = tRHS.Split("="c)
+                Dim CO_arrPWDStuff() As String = tRHS.Split(";"c)
                 CO_SConnMSGConnectionString = ""
                 For Each x As String In CO_arrPWDStuff
                     Dim tmpX As String = x
-                    If tmpX.Length > 21 Then
-                        If Mid(tmpX, 1, 16) = "user id" Then
+                    If tmpX.Trim.Length > 7 Then
+                        If Mid(tmpX.Trim, 1, 7).ToLower = "user id" Then
                             tmpX = "user id=" & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase
                         End If
                     End If
@@ -493,6 +493,7 @@ Namespace A
 
                     CO_UpdateTGPConnection(CO_srdr("SQLSessionID").ToString.Trim, "", "SetDayClose")
                 End While
+                CO_srdr.Close()
 
             Catch ex As Exception
                 CO_ex = ex
@@ -638,6 +639,11 @@ Namespace A
 
                 CO_sCmdString = "delete from " & "qryTimeSavers" & "..qrySession where qryComputer= " & "'" & My.Computer.Name.ToString & "'" & " and qryUserID = " & "'" & Microsoft.Dexterity.Applications.Dynamics.Globals.UserId.Value.ToString & "'" & " and sql_session_id= " & Microsoft.Dexterity.Applications.Dynamics.Globals.SqlSessionId.Value.ToString
                 Call CO_advTitaniumGP_TitaniumGP.CO_advLogging(CO_sCmdString, "TGP Debug", "", "")
+                CO_advTitaniumGP_TitaniumGP.CO_sConnOpen()
+                Dim CO_sCmd As New SqlClient.SqlCommand(CO_sCmdString, CO_advTitaniumGP_TitaniumGP.CO_sConn)
+                CO_sCmd.ExecuteNonQuery()
+                CO_sCmd.Dispose()
+                CO_advTitaniumGP_TitaniumGP.CO_TGPRemoteControlLoaded = False
 
             Catch ex As Exception
                 CO_ex = ex
@@ -1089,6 +1095,7 @@ Namespace A
                             CO_message = System.Text.Encoding.ASCII.GetBytes(CO_advTitaniumGP_tgpFunctions.CO_EncData("TGPCommand" & CO_stringWriter.ToString))
 
                             CO_udpClient.Send(CO_message, CO_message.Length)
+                            CO_udpClient.Close()
 
                             CO_TGPCommand.Processed = True
                         End If
@@ -1136,11 +1143,11 @@ Namespace A
                 CO_fTGPCommandIsGood = True
 
                 If CO_TGPCommand.ToIPAddress = CO_advTitaniumGP_tgpFunctions.CO_GetIPv4Address("") And CO_TGPCommand.ToSQLSessionID = Microsoft.Dexterity.Applications.Dynamics.Globals.SqlSessionId.Value.ToString.Trim Then
-                    CO_fTGPCommandIsGood = True
+                    CO_fTGPCommandIsGood = False
                 End If
 
                 If CO_TGPCommand.Processed Then
-                    CO_fTGPCommandIsGood = True
+                    CO_fTGPCommandIsGood = False
                 End If
 
                 CO_returnBool = CO_fTGPCommandIsGood
@@ -1217,7 +1224,7 @@ Namespace A
                 If hWnd = CO_hShellWindow Then
                 Else
                     ' is visible
-                    If CO_IsWindowVisible(hWnd) = True Then
+                    If CO_IsWindowVisible(hWnd) = False Then
                         Return True
                     End If
                     Dim CO_length As Integer = CO_GetWindowTextLength(hWnd)
@@ -1319,7 +1326,7 @@ Namespace A
                                 If bNoChecking Then
                                     CO_advTitaniumGP_TitaniumGP.CO_tmrDayClose.Interval = 30000 * 120
                                 Else
-                                    CO_advTitaniumGP_TitaniumGP.CO_tmrDayClose.Interval = CInt(CO_tsRemain.TotalSeconds * 2000)
+                                    CO_advTitaniumGP_TitaniumGP.CO_tmrDayClose.Interval = CInt(CO_tsRemain.TotalSeconds * 1000)
                                 End If
                                 CO_advTitaniumGP_TitaniumGP.CO_tmrDayClose.Enabled = True
                             End If
@@ -1353,7 +1360,7 @@ Namespace A
                     tmpDate = tmpDate1
                 End If
 
-                CO_result = Today.Day > tmpDate.Day And Today.Month = tmpDate.Month And Today.Year = tmpDate.Year
+                CO_result = Today.Day <= tmpDate.Day And Today.Month = tmpDate.Month And Today.Year = tmpDate.Year
 
             Catch ex As Exception
                 CO_ex = ex
@@ -1531,6 +1538,7 @@ Namespace A
                     End If
 
                     CO_strExtras = CStr(CO_srdr("Extra4"))
+                    CO_srdr.Close()
 
                     CO_aryString = CO_strExtras.Split(CChar(";"))
 
@@ -1538,7 +1546,7 @@ Namespace A
                     CO_listId.Clear()
 
                     For Each CO_val As String In CO_aryString
-                        If TYPE_Cmd.Trim <> "" Then
+                        If CO_val.Trim <> "" Then
                             If CO_val.Contains("=") Then
                                 CO_listId.Add(CO_val.Split(CChar("="))(0))
 
