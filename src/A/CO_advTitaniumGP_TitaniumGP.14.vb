@@ -227,7 +227,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
                 ' Each pass overwrites llRetVal, so the function returns the outcome of the last
                 ' procedure run.
-                If lnCount = 0 Then
+                If lnCount = 0 AndAlso (lcLastUser = "" OrElse llRetVal) Then
                     llRetVal = CBool(True)
                 Else
                     llRetVal = CBool(False)
@@ -250,6 +250,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         Catch loError As Exception
             ' Any other error is shown to the user, and the current llRetVal is returned.
             Dim result1 As DialogResult = MessageBox.Show(loError.Message, ProtectedStrings.GetString(161317))
+        Finally
+            If loDr IsNot Nothing Then loDr.Close()
         End Try
         Return llRetVal
     End Function
