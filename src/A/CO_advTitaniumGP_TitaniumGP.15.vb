@@ -149,6 +149,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             TGPFile = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.CodeBase).Trim()
             If String.IsNullOrEmpty(TGPFile) = True Then TGPFile = "C:\advTGP\"
             TGPFile = TGPFile.Replace("file:\", "")
+            If TGPFile.EndsWith("\") = False Then TGPFile = TGPFile & "\"
             TGPFile = CO_advTitaniumGP_tgpFunctions.CO_ReplaceCI(TGPFile, "TitaniumGP\", "", StringComparison.CurrentCultureIgnoreCase) & "TGPv2.tup"
             If CBool(CO_sConn.State = ConnectionState.Closed) = True Then Exit Sub
 
@@ -163,6 +164,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 Do While dr1.Read
                     SQL = SQL + dr1("User_Pass")
                 Loop
+                dr1.Close()
                 System.IO.File.WriteAllText(TGPFile, SQL)
             Else
                 If Microsoft.VisualBasic.FileIO.FileSystem.FileExists(TGPFile) = True Then
@@ -170,10 +172,13 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 End If
             End If
         Catch ex As Exception
-            If ex.Message.ToString.Contains("Invalid object name 'dbo.vrVelveTiaPasswords'") = True Then
+            If ex.Message.ToString.Contains("dbo.advTGP_Passwords'") = True Then
                 Dim result As DialogResult = MessageBox.Show("You must update the TitaniumGP System database." & ex.Message, "TitaniumGP", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
 
+        Finally
+            If dr1 IsNot Nothing AndAlso dr1.IsClosed = False Then dr1.Close()
+            If myCommand IsNot Nothing Then myCommand.Dispose()
         End Try
     End Sub
 
