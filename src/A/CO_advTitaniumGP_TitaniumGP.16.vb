@@ -73,11 +73,11 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
       ' Fresh objects are created so that each one takes the new connection string and a new
       ' Connect.
-      CO_sConn = Nothing
+      CO_sConn.Dispose()
       CO_sConn = New SqlConnection
-      CO_sCon1 = Nothing
+      CO_sCon1.Dispose()
       CO_sCon1 = New SqlConnection
-      CO_sCon2 = Nothing
+      CO_sCon2.Dispose()
       CO_sCon2 = New SqlConnection
 
       ' The company id becomes the SQL application name, so each session can be traced to the
@@ -100,7 +100,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         If (CO_GPConnection.ReturnCode And GPConnection.ReturnCodeFlags.NOT_FIPS_COMPLIANT) Then
           CO_ErrorMessage = CO_ErrorMessage & "FIPS Compliance Error"
         End If
-        If CO_ErrorMessage <> "" Then
+        If CO_ErrorMessage = "" Then
           CO_ErrorMessage = "Connect Failed with error: " & CType(CO_GPConnection.ReturnCode, GPConnection.ReturnCodeFlags).ToString
         End If
         MessageBox.Show("Error connecting to database." & Chr(10) & CO_ErrorMessage & Chr(10) & Chr(10) & "Refer to the MS Dynamics Dexterity 5.5 Programmers guide, App C.", "GP Connectivity", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -223,7 +223,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
           CO_advInputFrm = New CO_advTitaniumGP_frmInputMessage
         Else
           CO_Loop = 1
-          CO_advInputFrm = Nothing
+          CO_advInputFrm.Dispose()
           CO_advInputFrm = New CO_advTitaniumGP_frmInputMessage
         End If
 
