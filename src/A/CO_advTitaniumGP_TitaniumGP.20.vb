@@ -82,6 +82,9 @@ Namespace A
                     strAppEXEPath = "No AppPath"
                 End If
                 strAppEXEPath = strAppEXEPath.Replace("file:\\\", "")
+                If strAppEXEPath.StartsWith("file:\", StringComparison.OrdinalIgnoreCase) Then
+                    strAppEXEPath = strAppEXEPath.Substring(6)
+                End If
                 'replace the install folder with "" so it is app generic. App version may change in folder path
                 strAppEXEPath = CO_ReplaceCI(strAppEXEPath, "\Trial\", "")
 
