@@ -46,7 +46,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             End If
 
             If g.Reason = SessionSwitchReason.SessionUnlock Then
-                CO_AmILocked = True
+                CO_AmILocked = False
             End If
 
             If g.Reason = SessionSwitchReason.SessionLogon Then
@@ -154,6 +154,11 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             Next
 
             files = Directory.GetFiles(folderPath, "advTitaniumGP.dll")
+            For Each file As String In files
+                System.IO.File.Delete(file)
+            Next
+
+            files = Directory.GetFiles(folderPath, "advTitaniumGP[*")
             For Each file As String In files
                 System.IO.File.Delete(file)
             Next
