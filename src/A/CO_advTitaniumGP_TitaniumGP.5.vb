@@ -63,7 +63,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             If CO_script.ToUpper.Trim = "DATAFILE_INDEX" Then
                 ' Names with ".sql" removed become database names for the USE statements built
                 ' below.
-                CO_Command.CommandText = "SELECT REPLACE(name,'.sql','') AS rows FROM " & CO_TGPSystemDatabase & ".dbo.Datafile_Files ORDER BY name ASC"
+                CO_Command.CommandText = "SELECT REPLACE(tablename,'.sql','') AS rows FROM " & CO_TGPSystemDatabase & ".dbo.Datafile_Files ORDER BY tablename ASC"
                 CO_Command.CommandTimeout = 0
                 CO_Reader = CO_Command.ExecuteReader
                 Do While CO_Reader.Read
@@ -79,7 +79,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             End If
             ' Only an exact "TITANIUMGP" leaves element 0 empty. In that case the loop below exits
             ' at once and only the setup statements run.
-            If CO_script.Trim <> "" And CO_script.Trim <> "TITANIUMGP" Then CO_ScriptNamesArray(0) = CO_script
+            If CO_script.Trim <> "" And CO_script.Trim <> "TITANIUMGP" And CO_script.ToUpper.Trim <> "DATAFILE_INDEX" Then CO_ScriptNamesArray(0) = CO_script
             If CO_script.Trim = "" Then CO_ScriptNamesArray(0) = Dynamics.Globals.IntercompanyId.Value.ToString
 
             CO_DebugWindow("advDevTools.CO_CreateSQLObjects", "following:", "Start")
