@@ -124,11 +124,11 @@ CO_ExitInstruction:
     End Sub
     Public Shared Sub CO_NotificationIcon1_DoubleClick(ByVal e As Object, ByVal g As System.EventArgs)
         Try
-            If CO_tn_MenuCode.WindowState = FormWindowState.Minimized Then
-                CO_tn_MenuCode.WindowState = FormWindowState.Normal
-            End If
             If CO_tn_MenuCode Is Nothing Then
                 CO_tn_MenuCode = New CO_advTitaniumGP_frmMenuCode
+            End If
+            If CO_tn_MenuCode.WindowState = FormWindowState.Minimized Then
+                CO_tn_MenuCode.WindowState = FormWindowState.Normal
             End If
             CO_tn_MenuCode.Activate()
         Catch ex As Exception
