@@ -1111,7 +1111,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     ''' Windows 8 on, composition cannot be turned off, so there this call always reports it as
     ''' enabled.
     ''' </summary>
-    Public Declare Function CO_DwmIsCompositionEnabled Lib "dwmapi.dll" Alias "DwmIsCompositionEnabled" (ByRef pfEnabled As Long) As Long
+    Public Declare Function CO_DwmIsCompositionEnabled Lib "dwmapi.dll" Alias "DwmIsCompositionEnabled" (ByRef pfEnabled As Long) As Integer
     ''' <summary>
     ''' Only one window in the whole system can be locked at a time, and the call returns False if
     ''' another window is already locked. Passing IntPtr.Zero unlocks. A lock left in place keeps
