@@ -81,12 +81,15 @@ Public Class CO_advTitaniumGP_frmAbout
             info = "{\rtf1\ansi\deff0 Northwind Systems by Titanium GP\par\par "
             info = info & "     Version:: " & Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString() & "\par "
             info = info & "     Titanium GP for GP:: " & My.Resources.TGPforGP.ToString() & "\par\par "
-            While Sqlreader.Read()
-                ' CStr of a database NULL throws, which skips the rest of the text and goes to the
-                ' log.
-                info = info & "     Security data from SQL :: " & RTrim(CStr(Sqlreader("ENAME"))) & " : " & RTrim(CStr(Sqlreader("LASTWAIT"))) & "\par "
-            End While
-            Sqlreader.Close()
+            Try
+                While Sqlreader.Read()
+                    ' CStr of a database NULL throws, which skips the rest of the text and goes to the
+                    ' log.
+                    info = info & "     Security data from SQL :: " & RTrim(CStr(Sqlreader("ENAME"))) & " : " & RTrim(CStr(Sqlreader("LASTWAIT"))) & "\par "
+                End While
+            Finally
+                Sqlreader.Close()
+            End Try
 
             info = info & "     Culture:: " & Globalization.CultureInfo.CurrentCulture.ToString() & "\par "
             info = info & "     Number of user(s):: " & Microsoft.Dexterity.Applications.Dynamics.Globals.MaxNumberUserInSystem.Value.ToString().Trim() & "\par "
@@ -112,12 +115,12 @@ Public Class CO_advTitaniumGP_frmAbout
             info = info & "     User has 'validate' " & If(CO_advTitaniumGP_TitaniumGP.CO_rFeatureTGPValidate, "Authorization.", "'*NO*' Authorization.") & "     / is " & If(CO_advTitaniumGP_TitaniumGP.CO_EnabledValidate, "TRUE", "FALSE") & "\par "
             info = info & "     User has 'FREE Version' " & If(CO_advTitaniumGP_TitaniumGP.CO_rFeatureFreeVersion, "Authorization.", "'*NO*' Authorization.") & "     / is " & If(CO_advTitaniumGP_TitaniumGP.CO_EnabledFreeVersion, "TRUE", "FALSE") & "\par "
 
-            ' Interval is in milliseconds and is divided by 1200 and then by 60. For example,
-            ' 72000 gives 1 and 36000 gives 0.5, shown in general number format.
-            info = info & "     Command Keep_Alive Timer Ticking as Running ?::" & If(CO_advTitaniumGP_TitaniumGP.CO_tmrTGPCommand.Enabled, "TRUE", "NOT RUNNING") & " / Interval = " & (CO_advTitaniumGP_TitaniumGP.CO_tmrTGPCommand.Interval / 1200 / 60).ToString("") & " min\par "
-            info = info & "     CloseDay Notification Timer Ticking as Running ?::" & If(CO_advTitaniumGP_TitaniumGP.CO_tmrDayClose.Enabled, "TRUE", "NOT RUNNING") & " / Interval = " & (CO_advTitaniumGP_TitaniumGP.CO_tmrDayClose.Interval / 1200 / 60).ToString("") & " min\par "
-            info = info & "     Automatic UpdateDay Timer Ticking as Running ?::" & If(CO_advTitaniumGP_TitaniumGP.CO_tmrDayChange.Enabled, "TRUE", "NOT RUNNING") & " / Interval = " & (CO_advTitaniumGP_TitaniumGP.CO_tmrDayChange.Interval / 1200 / 60).ToString("") & " min\par "
-            info = info & "     Command Keep_Alive Timer Ticking as Running ?::" & If(CO_advTitaniumGP_TitaniumGP.CO_tmrTGPCommand.Enabled, "TRUE", "NOT RUNNING") & " / Interval = " & (CO_advTitaniumGP_TitaniumGP.CO_tmrTGPCommand.Interval / 1200 / 60).ToString("") & " min\par "
+            ' Interval is in milliseconds and is divided by 1000 and then by 60. For example,
+            ' 60000 gives 1 and 30000 gives 0.5, shown in general number format.
+            info = info & "     Command Keep_Alive Timer Ticking as Running ?::" & If(CO_advTitaniumGP_TitaniumGP.CO_tmrTGPCommand.Enabled, "TRUE", "NOT RUNNING") & " / Interval = " & (CO_advTitaniumGP_TitaniumGP.CO_tmrTGPCommand.Interval / 1000 / 60).ToString("") & " min\par "
+            info = info & "     CloseDay Notification Timer Ticking as Running ?::" & If(CO_advTitaniumGP_TitaniumGP.CO_tmrDayClose.Enabled, "TRUE", "NOT RUNNING") & " / Interval = " & (CO_advTitaniumGP_TitaniumGP.CO_tmrDayClose.Interval / 1000 / 60).ToString("") & " min\par "
+            info = info & "     Automatic UpdateDay Timer Ticking as Running ?::" & If(CO_advTitaniumGP_TitaniumGP.CO_tmrDayChange.Enabled, "TRUE", "NOT RUNNING") & " / Interval = " & (CO_advTitaniumGP_TitaniumGP.CO_tmrDayChange.Interval / 1000 / 60).ToString("") & " min\par "
+            info = info & "     Command Keep_Alive Timer Ticking as Running ?::" & If(CO_advTitaniumGP_TitaniumGP.CO_tmrTGPCommand.Enabled, "TRUE", "NOT RUNNING") & " / Interval = " & (CO_advTitaniumGP_TitaniumGP.CO_tmrTGPCommand.Interval / 1000 / 60).ToString("") & " min\par "
 
             info = info & "     Specific SQL Connection object for Titanium GP security:: " & Microsoft.Dexterity.Applications.Dynamics.Globals.UserId.Value.Trim() & "," & Microsoft.Dexterity.Applications.Dynamics.Globals.UserName.Value.Trim() & ",\par "
             info = info & "     User_is_authorized::" & If(CO_advTitaniumGP_TitaniumGP.CO_IsSysAdmin, "TRUE (sysadmin)", "FALSE (no sysadmin)") & "\par "
