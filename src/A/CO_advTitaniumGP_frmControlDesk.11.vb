@@ -28,6 +28,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         Dim TitaniumRunningthisDirectory As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().CodeBase).Replace(CO_advEmbeddedResources.EmbeddedResources(74224), "").Trim()
 
         Dim UpDialog As New CO_advTitaniumGP_frmProgressBar
+        Dim client As CO_advTitaniumGP_CheckUpdatesSoapClient = Nothing
 
         Try
 
@@ -49,12 +50,12 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 binding.ReaderQuotas.MaxStringContentLength = 1000000000
 
 
-                Dim client As New CO_advTitaniumGP_CheckUpdatesSoapClient(binding, endPoint)
+                client = New CO_advTitaniumGP_CheckUpdatesSoapClient(binding, endPoint)
 
                 messageLoc = CO_advTitaniumGP_tgpFunctions.CO_xmlTGPInstruction(CO_advEmbeddedResources.EmbeddedResources(3417664), "", "")
 
                 If client Is Nothing Then CO_advTitaniumGP_TitaniumGP.CO_advMessage(CO_advEmbeddedResources.EmbeddedResources(123831), CO_advEmbeddedResources.EmbeddedResources(123878), 0, 0, "", Nothing, CO_advEmbeddedResources.EmbeddedResources(16354))
-                If client.CO_CurrentVersion(messageLoc) Is Nothing Then CO_advTitaniumGP_TitaniumGP.CO_advMessage(CO_advEmbeddedResources.EmbeddedResources(123903) & messageLoc, CO_advEmbeddedResources.EmbeddedResources(123958), 0, 0, "", Nothing, CO_advEmbeddedResources.EmbeddedResources(16354))
+                If client.CO_CurrentVersion(messageLoc) Is Nothing Then CO_advTitaniumGP_TitaniumGP.CO_advMessage(CO_advEmbeddedResources.EmbeddedResources(123903) & messageLoc, CO_advEmbeddedResources.EmbeddedResources(123958), 0, 0, "", Nothing, CO_advEmbeddedResources.EmbeddedResources(16354)) : Exit Try
                 Dim currentVersion As String = client.CO_CurrentVersion(messageLoc)
 
                 CO_Label5.Text = currentVersion
@@ -78,7 +79,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 currentVersionSTR = New System.Version(CO_advEmbeddedResources.EmbeddedResources(124013))
 
                 If currentVersion.Trim <> "" Then
-                    currentVersionSTR = New System.Version(currentVersion)
+                    currentVersionSTR = New System.Version(currentVersion.Replace(CO_advEmbeddedResources.EmbeddedResources(124028), ""))
                 Else
                 End If
 
@@ -236,6 +237,10 @@ upDate:
             CO_advTitaniumGP_TitaniumGP.CO_advMessage(CO_advEmbeddedResources.EmbeddedResources(3418104) & ex.Message & CO_advEmbeddedResources.EmbeddedResources(102213) & rStep.ToString & CO_advEmbeddedResources.EmbeddedResources(107312), CO_advEmbeddedResources.EmbeddedResources(3419908), 0, 0, "", System.Drawing.Color.Red, CO_advEmbeddedResources.EmbeddedResources(16354))
         Catch ex As Exception
             CO_advTitaniumGP_TitaniumGP.CO_advMessage(CO_advEmbeddedResources.EmbeddedResources(3418221) & ex.Message & CO_advEmbeddedResources.EmbeddedResources(102213) & rStep.ToString & CO_advEmbeddedResources.EmbeddedResources(107312), CO_advEmbeddedResources.EmbeddedResources(3419908), 0, 0, "", System.Drawing.Color.Red, CO_advEmbeddedResources.EmbeddedResources(16354))
+        Finally
+            If outFile IsNot Nothing Then outFile.Close()
+            If System.IO.File.Exists(zipLocation) Then System.IO.File.Delete(zipLocation)
+            If client IsNot Nothing AndAlso client.State <> CommunicationState.Closed Then client.Abort()
         End Try
 
     End Sub
