@@ -32,6 +32,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         Dim bytBuffer() As Byte = Nothing
         Dim arrData() As Byte = Nothing
         Dim fs As System.IO.FileStream = Nothing
+        Dim oWSgetDLL As CO_advTitaniumGP_CheckUpdatesSoapClient = Nothing
         Dim myDLLtoReplace As String = ""
         Dim sSourceFolder As String = System.IO.Path.GetTempPath
         Dim myProgressString As Int32 = 276648
@@ -53,14 +54,14 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             oBHB.Name = "CO_advTitaniumGP_CheckUpdatesSoap"
             oBHB.AllowCookies = False
             oBHB.MaxReceivedMessageSize = 2147483647
-            oBHB.MaxBufferSize = 300000
+            oBHB.MaxBufferSize = 2147483647
             oBHB.MaxBufferPoolSize = 6000000
             oBHB.Security.Mode = BasicHttpSecurityMode.None
             oBHB.ReaderQuotas.MaxDepth = 128
             oBHB.ReaderQuotas.MaxArrayLength = 32768
             oBHB.ReaderQuotas.MaxStringContentLength = 32768
 
-            Dim oWSgetDLL As CO_advTitaniumGP_CheckUpdatesSoapClient = New CO_advTitaniumGP_CheckUpdatesSoapClient(oBHB, oEA)
+            oWSgetDLL = New CO_advTitaniumGP_CheckUpdatesSoapClient(oBHB, oEA)
             Dim myReturnString As String = CO_advTitaniumGP_tgpFunctions.CO_xmlTGPInstruction("", "", "")
             If oWSgetDLL Is Nothing Then
                 Dim myReturnValue As Boolean = CO_advTitaniumGP_TitaniumGP.CO_advMessage("You do not have internet connectivity. If this problem persists, call us.", "No Internet Connection at this time.", 276700, 276704, "", mycolor)
@@ -92,8 +93,9 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             fs.Close()
             fs = Nothing
 
+            System.IO.File.Copy(myTempfile, CO_txtNewDLLLocation.Text & "\CO_advTitaniumGP.DLL.new", True)
             If System.IO.File.Exists(CO_txtNewDLLLocation.Text & "\CO_advTitaniumGP.DLL") = True Then System.IO.File.Delete(CO_txtNewDLLLocation.Text & "\CO_advTitaniumGP.DLL")
-            System.IO.File.Copy(myTempfile, CO_txtNewDLLLocation.Text & "\CO_advTitaniumGP.DLL")
+            System.IO.File.Move(CO_txtNewDLLLocation.Text & "\CO_advTitaniumGP.DLL.new", CO_txtNewDLLLocation.Text & "\CO_advTitaniumGP.DLL")
 
             myProgressString = 276740
             System.IO.File.Delete(myTempfile)
@@ -157,6 +159,16 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         Catch ex As Exception
             myErrorList = New String() {"Ensure that the Windows or Application Log On has permissions to write to the new DLL Path. Exception: ", ex.Message, " Line Number: ", myProgressString.ToString, " WebException"}
             Dim myReturnValue As Boolean = CO_advTitaniumGP_TitaniumGP.CO_advMessage(String.Concat(myErrorList), "Error 3420959", 276876, 276880, "", Color.Red)
+        Finally
+            If oWSgetDLL IsNot Nothing Then oWSgetDLL.Abort()
+            Try
+                If fs IsNot Nothing Then fs.Close()
+            Catch ex As Exception
+            End Try
+            Try
+                If System.IO.File.Exists(myTempfile) Then System.IO.File.Delete(myTempfile)
+            Catch ex As Exception
+            End Try
         End Try
     End Sub
 
@@ -191,6 +203,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             myFrm.CO_CloudInfoURL = "https://cloudservices.example/addressvalidation-master/SOAP-help"
             myFrm.Show()
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "")
         End Try
     End Sub
 
@@ -203,6 +216,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             myFrm.CO_CloudServiceURL = "https://cloudservices.example/computervision-master/SOAP?wsdl" 'Web Service Description Language (WSDL)
             myFrm.Show()
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, "")
         End Try
     End Sub
 
