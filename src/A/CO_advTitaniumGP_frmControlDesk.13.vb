@@ -117,10 +117,10 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 .CommandTimeout = CO_advTitaniumGP_TitaniumGP.CO_TGPSQLTimeout
                 .CommandType = CommandType.Text
                 .CommandText = "select count(*) from " & If(blnUseIC, CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & ".dbo.", "") & "syscolumns where id = " & _
-                "(select id from sysobjects where name = @RememberTable)" & _
+                "object_id(@RememberTable)" & _
                 " and name = 'BRARIMEXRememberOn'"
-                ' The lookup matches sysobjects by bare name. A schema-qualified name matches no
-                ' object, so the count is 0 and the ALTER below is still attempted.
+                ' The lookup resolves the table through object_id, so a bare or schema-qualified
+                ' name both find the object.
                 .Parameters.Add("@RememberTable", SqlDbType.NVarChar, 128).Value = strTableName.Trim
                 dR = sCom.ExecuteReader
             End With
@@ -218,7 +218,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 .CommandType = CommandType.Text
                 .CommandText = "select count(*) from " + _
                 "syscolumns where id = " + _
-                "(select id from sysobjects where name = @RememberTable)" & _
+                "object_id(@RememberTable)" & _
                 " and name = 'BRARIMEXRememberOn'"
                 .Parameters.Add("@RememberTable", SqlDbType.NVarChar, 128).Value = strTableName.Trim
                 dR = sCom.ExecuteReader
