@@ -20,7 +20,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         Dim CO_binding As BasicHttpBinding
         Dim CO_endpoint As EndpointAddress
         Dim CO_R As String
-        Dim Client As CO_advTitaniumGP_EmailFunctionsSoapClient
+        Dim Client As CO_advTitaniumGP_EmailFunctionsSoapClient = Nothing
         Dim serverarg As String
 
         CO_strServiceURL = "http://www.feedback-service.example/TGPEMAIL/CO_advTitaniumGP_EmailFunctions.asmx"
@@ -31,7 +31,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 CO_endpoint = daltaDex.VendorServiceAddress.For(CO_strServiceURL, CO_binding)
                 CO_binding.Name = "BasicHttpBinding_ICO_advTitaniumGP_EmailFunctions"
                 CO_binding.AllowCookies = True
-                CO_binding.MaxReceivedMessageSize = 2147483647
+                CO_binding.MaxReceivedMessageSize = 65536
                 CO_binding.MaxBufferSize = 65536
                 CO_binding.MaxBufferPoolSize = 524288
                 CO_binding.Security.Mode = BasicHttpSecurityMode.None
@@ -63,12 +63,15 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 serverarg = Convert.ToBase64String(CO_ms3.ToArray())
                 ' ----- END Encrypt the data locally.
                 CO_R = Client.CO_SaveFeedback(CO_companyID, serverarg)
+                Client.Close()
                 CO_LI = 900
                 Dim result As DialogResult = MessageBox.Show("Thank you for sending us your feedback!" + vbNewLine + vbNewLine + CO_R, "Titanium", MessageBoxButtons.OK, MessageBoxIcon.None)
                 Exit Sub
             Catch ex As Exception
                 Dim result As DialogResult = MessageBox.Show(ex.Message, "Error occured")
                 Exit Sub
+            Finally
+                If Client IsNot Nothing AndAlso Client.State <> CommunicationState.Closed Then Client.Abort()
             End Try
         Catch ex As Exception
             MessageBox.Show("Error occured: " & ex.Message, "Titanium")
@@ -98,7 +101,9 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     End Sub
 
     Private Sub CO_btndgvActivityFontSmaller_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btndgvActivityFontSmaller.Click
-        Me.CO_dgvActivity.Font = New Font(Me.CO_dgvActivity.Font.FontFamily, Me.CO_dgvActivity.Font.Size - CO_CONSTANTLEADFONTSTEP1, FontStyle.Regular)
+        If Me.CO_dgvActivity.Font.Size - CO_CONSTANTLEADFONTSTEP1 > 0 Then
+            Me.CO_dgvActivity.Font = New Font(Me.CO_dgvActivity.Font.FontFamily, Me.CO_dgvActivity.Font.Size - CO_CONSTANTLEADFONTSTEP1, FontStyle.Regular)
+        End If
     End Sub
 
     Private Sub CO_btnBigBoxes_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btnBigBoxes.Click
