@@ -68,7 +68,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 
     Private Sub CO_chkEnableRemoteControl_CheckedChanged(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_chkEnableRemoteControl.CheckedChanged
         Dim cmdC As New SqlClient.SqlCommand
-        Dim cError As Color
+        Dim cError As Color = Color.Red
 
         ' Non-administrators are stopped here, before any connection attempt or setting change.
         If Dynamics.Globals.PowerUser.Value = False Then
@@ -91,8 +91,8 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 Else
                     ' The default button is No, so pressing Enter leaves the setting unchanged.
                     If MessageBox.Show("A dialog prompt will provide you a temporary password" & vbLf & "Click Yes to Proceed with your change", "Remote Control Request", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
-                        CO_chkEnableRemoteControl.Checked = False
-                        CO_grpRemoteControlConfig.Enabled = False
+                        CO_chkEnableRemoteControl.Checked = True
+                        CO_grpRemoteControlConfig.Enabled = True
                         Dim pword As String = CO_CreateTitaniumGPLogin()
                         CO_StartRemoteControl()
                         CO_tgpSaveConfig(CO_CurrentLoad, "", "", CO_cGlobalKey.chkEnableRemoteControl_Value2, CO_cGlobalKey.chkEnableRemoteControl_Enabled)  'We try to not save what we cannot load at next startup.
@@ -122,7 +122,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                             End If
 
 
-                            CO_advTitaniumGP_TitaniumGP.CO_advMessage("Remote Control Enabled - Temp Password set to: ",
+                            CO_advTitaniumGP_TitaniumGP.CO_advMessage("Remote Control Enabled - Temp Password set to: " & pword,
                                 "Remote Control", 0, 0, , Color.LimeGreen, "!")
                         Catch ex As Exception
                             ' Menu errors are only logged; the setting saved above is kept.
