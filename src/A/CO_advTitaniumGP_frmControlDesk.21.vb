@@ -239,7 +239,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 ' RowIndex is -1 for the header row, so header clicks are ignored. The column is
                 ' found by its resource name, not by position.
                 Case g.ColumnIndex = CO_dgvValidate.Columns(My.Resources.SelectStr).Index And g.RowIndex >= 0
-                    Debug.Print(CO_dgvValidate.Rows(g.RowIndex).Cells(My.Resources.FrmTitle).Value.ToString.Trim)
+                    Debug.Print(Convert.ToString(CO_dgvValidate.Rows(g.RowIndex).Cells(My.Resources.FrmTitle).Value).Trim)
                     fForm = Nothing
                     fPropForm = Nothing
 
