@@ -64,7 +64,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 
             Dgw.Cells(CO_dgv_cmb_Option).ErrorText = ""
             If Not Dgw.Cells(CO_C_System_Code).Value.ToString.Trim = "" Then
-                If Oper <> "" Then
+                If Oper = "" Then
                     sSql = CO_SQLstring_TGP_Val_Select + Dgw.Tag + CO_SQLstring_TGP_Val_Oper
                     CO_tmpCmd.CommandText = sSql
                     RowsAffeted = CO_tmpCmd.ExecuteNonQuery()
