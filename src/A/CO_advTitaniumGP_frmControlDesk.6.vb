@@ -143,7 +143,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                     ' A row counts as a target only when its address cell is non-blank after line
                     ' breaks and spaces are removed, so rows without an address ignore shortcut
                     ' clicks.
-                    If g.ColumnIndex = CO_dgvActivity.Columns("CO_ShortCut").Index And g.RowIndex >= CO_0 And CO_dgvActivity.Rows(g.RowIndex).Cells("CO_IPAddress").Value.ToString.Replace(vbCrLf, "").Trim <> "" Then
+                    If g.ColumnIndex = CO_dgvActivity.Columns("CO_ShortCut").Index AndAlso g.RowIndex >= CO_0 AndAlso Convert.ToString(CO_dgvActivity.Rows(g.RowIndex).Cells("CO_IPAddress").Value).Replace(vbCrLf, "").Trim <> "" Then
                         'shortcut clicked on a row with an address
                         If CO_dgvActivity.Rows(g.RowIndex).Cells("CO_IPAddress").Value.ToString.Replace(vbCrLf, "").Trim = CO_GetIPv4Address("") And CO_dgvActivity.Rows(g.RowIndex).Cells("CO_SQLSessionID").Value.ToString = Dynamics.Globals.SqlSessionId.Value.ToString.Trim Then
                             'DONT REMOTE CONTROL MYSELF
@@ -172,9 +172,9 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 ' A click matches at most one column index, so only one of these action blocks can
                 ' act on it.
                 If CO_dgvActivity.Columns.Contains("CO_Disconnect") Then
-                    If g.ColumnIndex = CO_dgvActivity.Columns("CO_Disconnect").Index And g.RowIndex >= CO_0 And CO_dgvActivity.Rows(g.RowIndex).Cells("CO_IPAddress").Value.ToString.Replace(vbCrLf, "").Trim <> "" Then
+                    If g.ColumnIndex = CO_dgvActivity.Columns("CO_Disconnect").Index AndAlso g.RowIndex >= CO_0 AndAlso Convert.ToString(CO_dgvActivity.Rows(g.RowIndex).Cells("CO_IPAddress").Value).Replace(vbCrLf, "").Trim <> "" Then
                         'disconnect clicked on a row with an address
-                        If CO_dgvActivity.Rows(g.RowIndex).Cells("CO_IPAddress").Value.ToString.Trim = CO_GetIPv4Address("") And CO_dgvActivity.Rows(g.RowIndex).Cells("CO_SQLSessionID").Value.ToString = Dynamics.Globals.SqlSessionId.Value.ToString.Trim Then
+                        If CO_dgvActivity.Rows(g.RowIndex).Cells("CO_IPAddress").Value.ToString.Replace(vbCrLf, "").Trim = CO_GetIPv4Address("") And CO_dgvActivity.Rows(g.RowIndex).Cells("CO_SQLSessionID").Value.ToString = Dynamics.Globals.SqlSessionId.Value.ToString.Trim Then
                             'DONT DISCONNECT MYSELF. HOW WOULD YOU COMMUNICATE WITH ME?
                             Dim CO_OK As Boolean = CO_advMessage("Alas, you may not disconnect yourself.", "Connection Successful", CO_0, CO_1sec, "", CO_MessageColor, CO_True)
                             Exit Sub
