@@ -28,7 +28,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             ' and Exit Try still runs Finally. Other selections never blank the fields first, so
             ' any control not set below keeps the previous window's value.
             If CO_tvFormConfig.SelectedNode.Level = 1 Then
-                CO_grpFormElastic.Enabled = True
+                CO_grpFormElastic.Enabled = (Dynamics.Globals.PowerUser.Value = True)
 
                 CO_cmbElasticSize.Text = ""
                 CO_txtTopPlus.Text = ""
@@ -50,9 +50,10 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 
             'lookup config for this user and window
             If Dynamics.Globals.PowerUser.Value = True Then
-                ' The group is enabled only for power users. For other users it keeps whatever
-                ' Enabled state it already had.
+                ' The group is enabled only for power users. For other users it is disabled.
                 CO_grpFormElastic.Enabled = True
+            Else
+                CO_grpFormElastic.Enabled = False
             End If
 
             ' The trimmed caption is compared exactly with the window-name constants and is also
@@ -147,14 +148,15 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             sValue = CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CO_GetPrefAddressValidationKey, sWindowName, Dynamics.Globals.UserId.Value.ToString.Trim, "")
 
             ' The indexes 0, 1 and 2 must match the order of the combo's items. A stored value
-            ' other than these three leaves the selection unchanged, which is the last window's
-            ' size or nothing after a level-1 selection.
+            ' other than these three clears the selection.
             If sValue = CO_sNA Then
                 CO_cmbElasticSize.SelectedIndex = 0
             ElseIf sValue = CO_sSmall Then
                 CO_cmbElasticSize.SelectedIndex = 1
             ElseIf sValue = CO_sMedium Then
                 CO_cmbElasticSize.SelectedIndex = 2
+            Else
+                CO_cmbElasticSize.SelectedIndex = -1
             End If
 
             If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(CO_GetPrefCO_EnableAddressValidationKey, _
