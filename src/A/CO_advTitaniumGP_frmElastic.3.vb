@@ -105,6 +105,7 @@ Partial Class CO_advTitaniumGP_frmElastic
             CO_pDisconnect.Visible = True
 
         Catch ex As Exception
+            CO_advTitaniumGP_TitaniumGP.CO_AllowChangeWindowStatus = False
             CO_ElasticErrorMessages += vbCrLf & "ERROR Disconnect: " & ex.Message & vbCrLf
             CO_ElasticMenu_Adjust()
         End Try
