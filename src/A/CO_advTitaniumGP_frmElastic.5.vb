@@ -124,7 +124,8 @@ Partial Public Class CO_advTitaniumGP_frmElastic
             End If
 
         Catch ex As Exception
-            Err.Clear()
+            Dim CO_Color1 As System.Drawing.Color
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("The position was not saved." & vbNewLine & ex.Message, "Configure", 100, 80, "", CO_Color1, "")
         End Try
     End Sub
 
@@ -133,11 +134,11 @@ Partial Public Class CO_advTitaniumGP_frmElastic
         Dim CO_TSMI1 As Object
 
         Try
-            ' The flag is flipped before saving, so the stored "ON" or "OFF" is the new state.
-            CO_AutoLoad = Not CO_AutoLoad
-
+            ' The stored "ON" or "OFF" is the new state; the flag is flipped only once it is saved.
             Dim CO_String1 As String
-            CO_String1 = CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("ELASTICLOAD", CO_pScreenTitle, Dynamics.Globals.UserId.Value.ToString, IIf(CO_AutoLoad = True, "ON", "OFF"), True)
+            CO_String1 = CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("ELASTICLOAD", CO_pScreenTitle, Dynamics.Globals.UserId.Value.ToString, IIf(CO_AutoLoad = True, "OFF", "ON"), True)
+
+            CO_AutoLoad = Not CO_AutoLoad
 
             For Each CO_TSMI1 In CO_ElasticMenu.Items
                 ' The check matches the exact type, so separators and other item types are
@@ -159,7 +160,8 @@ Partial Public Class CO_advTitaniumGP_frmElastic
             Next
 
         Catch ex As Exception
-            Err.Clear()
+            Dim CO_Color1 As System.Drawing.Color
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("The auto-load setting was not saved." & vbNewLine & ex.Message, "Configure", 100, 80, "", CO_Color1, "")
         End Try
     End Sub
 
