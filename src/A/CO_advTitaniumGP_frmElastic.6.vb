@@ -63,6 +63,7 @@ ByVal g As System.EventArgs) _
             CO_Key1, CO_Key2, CO_Key3, CO_Key4, CO_Key5, CO_Key6)
             End If
         Catch Exception_Err As Exception
+            CO_advTitaniumGP_TitaniumGP.CO_advLogging(New StackFrame().GetMethod.Name(), Trim(System.Reflection.Assembly.GetExecutingAssembly.GetName.Name) & "." & Trim("CO_advTitaniumGP_frmElastic"), CO_pScreenTitle, Exception_Err.Message)
         End Try
     End Sub
 
@@ -82,7 +83,7 @@ ByVal g As System.EventArgs) _
                 If CO_advTabControl.SelectedTab.Name Is Nothing = False Then
                     CO_CurrentTabName = CO_advTabControl.SelectedTab.Name
                 End If
-                CO_NewElasticWind.CO_ElasticWindow = "Deleting record in" & CO_pScreenTitle.Replace("Please contact %%", "") & "from tab" & CO_advTabControl.SelectedTab.Name
+                CO_NewElasticWind.CO_ElasticWindow = CO_CurrentTabName
             End If
             CO_NewElasticWind.Show()
         Catch Exception_Err As Exception
