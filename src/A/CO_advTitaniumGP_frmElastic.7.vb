@@ -84,12 +84,12 @@ Partial Public Class CO_advTitaniumGP_frmElastic
                 End If
 
                 If (e.KeyCode And &H800C) = &H800C AndAlso e.Modifiers = Keys.Alt Then
-                    CO_advTitaniumGP_TitaniumGP.CO_MoveWindow(Me.Handle, CO_rMe.CO_left, CO_rMe.CO_top - 5, CO_rMe.CO_Width(), CO_rMe.CO_Height() + 5, True)
+                    CO_advTitaniumGP_TitaniumGP.CO_MoveWindow(Me.Handle, CO_rMe.CO_left - tmpLeft, CO_rMe.CO_top - tmpTop - 5, CO_rMe.CO_Width(), CO_rMe.CO_Height() + 5, True)
                     CO_AdjHeight = CO_AdjHeight + 5
                 End If
 
                 If (e.KeyCode And &H800D) = &H800D AndAlso e.Modifiers = Keys.Alt Then
-                    CO_advTitaniumGP_TitaniumGP.CO_MoveWindow(Me.Handle, CO_rMe.CO_left, CO_rMe.CO_top + 5, CO_rMe.CO_Width(), CO_rMe.CO_Height() - 5, True)
+                    CO_advTitaniumGP_TitaniumGP.CO_MoveWindow(Me.Handle, CO_rMe.CO_left - tmpLeft, CO_rMe.CO_top - tmpTop + 5, CO_rMe.CO_Width(), CO_rMe.CO_Height() - 5, True)
                     CO_AdjHeight = CO_AdjHeight - 5
                 End If
 
