@@ -427,9 +427,9 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
 
                             If dateProp.DefaultValue Is Nothing Then dateProp.DefaultValue = ""
                             If dateProp.DefaultValue = "" Then
-                                ' CDate and FormatDateTime both follow the machine's culture, so
-                                ' the placeholder text depends on its date settings.
-                                .Controls("textcontrol").Text = FormatDateTime(CDate("3/30/1973"), DateFormat.ShortDate)
+                                ' FormatDateTime follows the machine's culture, so the
+                                ' placeholder text depends on its date settings.
+                                .Controls("textcontrol").Text = FormatDateTime(New DateTime(1973, 3, 30), DateFormat.ShortDate)
                             Else
                                 .Controls("textcontrol").Text = dateProp.DefaultValue
                             End If
