@@ -4,6 +4,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
     Inherits System.Windows.Forms.Form
 
     Private CO_iLastTop As Integer
+    Private CO_bmBackground As System.Drawing.Bitmap
 #Region " Subs "
     Private Sub CO_ComboItemText(ByVal eFld As daltaDex.advPanel)
         With Me.CO_cmbControlName
@@ -24,7 +25,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             Dim coltop As DataColumn = oTable.Columns.Add("Top", System.Type.GetType("System.Int32"))
             ' Each panel's name and Top are copied into a table so the panels can be visited in
             ' top-to-bottom order. Every collected panel is flagged LocationReset.
-            For i = 0 To Me.CO_panelDesigner.Controls.Count - 2  ' -2 so the eframe isn't caught by last point
+            For i = 0 To Me.CO_panelDesigner.Controls.Count - 1  ' the eframe is skipped by the type check below
                 If Me.CO_panelDesigner.Controls(i).GetType Is GetType(daltaDex.advPanel) Then
                     oPanel = CType(Me.CO_panelDesigner.Controls(i), daltaDex.advPanel)
                     oPanel.LocationReset = True
@@ -175,6 +176,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
 
         If e.Button = Windows.Forms.MouseButtons.Right Then
             oMenuStrip = New ContextMenuStrip()
+            AddHandler oMenuStrip.Closed, AddressOf CO_MenuStripClosed
             ' Add a menu item.
             removeItem = oMenuStrip.Items.Add("Delete Control")
             removeItem.Tag = 78224
@@ -185,6 +187,11 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             ' panel.
             oMenuStrip.Show(sender, e.Location)
         End If
+    End Sub
+
+    Private Sub CO_MenuStripClosed(ByVal sender As Object, ByVal e As ToolStripDropDownClosedEventArgs)
+        Dim oMenu As ContextMenuStrip = CType(sender, ContextMenuStrip)
+        Me.BeginInvoke(New MethodInvoker(AddressOf oMenu.Dispose))
     End Sub
 
     Private Sub CO_MakeDraggable(ByVal dragPanel As daltaDex.advPanel)
@@ -259,11 +266,15 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
                 ' GDI+ keeps the file open for as long as this Bitmap is alive.
                 bm = New Bitmap(OpenFileDialog1.FileName)
                 Me.CO_tabDesigner.BackgroundImage = bm
+                If Me.CO_bmBackground IsNot Nothing Then Me.CO_bmBackground.Dispose()
+                Me.CO_bmBackground = bm
             Catch ex As Exception
                 CO_advMessage("Error in File Locaction" & ex.Message, "Error", 0, 0, "", Color.Gold, "OK")
             Finally
             End Try
         End If
+        OpenFileDialog1.Dispose()
+        PictureBox1.Dispose()
     End Sub
 
 #End Region ' Background image
