@@ -109,7 +109,9 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
             ' The count is read once, when the loop starts. Each pass removes index 0 because the
             ' remaining controls shift down, so every panel is removed without skipping any.
             For i = 0 To CO_panelDesigner.Controls.Count - 1
+                Dim CO_ctlRemoved As Control = CO_panelDesigner.Controls(0)
                 CO_panelDesigner.Controls.RemoveAt(0)
+                CO_ctlRemoved.Dispose()
             Next
 
             CO_propGrid.SelectedObject = Nothing
