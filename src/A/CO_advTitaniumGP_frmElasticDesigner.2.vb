@@ -301,7 +301,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             If CO_KeyName5 <> "" = True Then CO_CheckBox5.Text = CO_KeyName5 : CO_CheckBox5.Visible = True Else CO_CheckBox5.Text = "" : CO_CheckBox5.Visible = False
             If CO_KeyName6 <> "" = True Then CO_CheckBox6.Text = CO_KeyName6 : CO_CheckBox6.Visible = True Else CO_CheckBox6.Text = "" : CO_CheckBox6.Visible = False
         Catch ex As Exception
-
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error in Key Fields " & ex.Message, "Error! - Key Fields", 24, 25, "", Color.Red, True)
         End Try
     End Sub
 #End Region
