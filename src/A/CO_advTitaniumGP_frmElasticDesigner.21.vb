@@ -238,7 +238,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
                     If drElasticControls(29) = "1" Then
                         oElasticControl.DisplayOnly = True
                     End If
-                    If drElasticControls(38) <> "" Then
+                    If IsDBNull(drElasticControls(38)) = False AndAlso drElasticControls(38) <> "" Then
                         oElasticControl.GPLink = drElasticControls(38)
                     End If
                     CO_sTableType = drElasticControls(7)
@@ -250,7 +250,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
                             oElasticControl.ToolTip = drElasticControls(37)
                         End If
                     End If
-                    oElasticControl.ToolTip = drElasticControls(37)
+                    oElasticControl.ToolTip = drElasticControls(37).ToString()
                     CO_cmbControlName.Items.Add(oElasticControl.FieldName.Trim & CO_Tilde & oElasticControl.ControlType.Trim & CO_Tilde & oElasticControl.DataType.Trim & CO_Tilde)
                     Me.CO_tabControlDemo.SelectTab(CO_tabControlDemo.TabPages(0))
                     With CO_tabControlDemo
@@ -287,6 +287,9 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error in Load Current Tab " & ex.Message, "Error! - Load CO_Tabs", 24, 25, "", Color.Red, True)
 
         Finally
+            If drElasticControls IsNot Nothing AndAlso Not drElasticControls.IsClosed Then
+                drElasticControls.Close()
+            End If
             Dim strParameters(10) As String
             strParameters(0) = "@0 Set ELASTICWN = '"
             strParameters(1) = sWindow.Replace("'", "''")
