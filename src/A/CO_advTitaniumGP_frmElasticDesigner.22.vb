@@ -4,6 +4,7 @@ Imports System.Data
 Imports System.Drawing
 Imports System.Drawing.Design
 Imports System.Data.SqlClient
+Imports System.Text.RegularExpressions
 Namespace A
 Partial Public Class CO_advTitaniumGP_frmElasticDesigner
     Inherits System.Windows.Forms.Form
@@ -73,8 +74,8 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
         Dim ex As Exception
         Try
 
-            ' Builds with False whatever CO_sTableType holds.
-            sSQL = CO_CreateSQL(False)
+            ' Builds with True only when CO_sTableType is "bChildList", as Show SQL and Create do.
+            sSQL = CO_CreateSQL(CO_sTableType = "bChildList")
 
             ' Blank or whitespace-only SQL means nothing to apply, so no prompt is shown. A
             ' Nothing result would throw here and be reported by the Catch.
@@ -130,16 +131,14 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
                 For Each node3 As TreeNode In node2.Nodes
                     node3.ForeColor = Color.Black
                     Dim iLocation As Integer = 0
-                    ' Text from the first "(" onward is cut, so a name containing "(" loses its
-                    ' tail. A "(" at position 0 gives length -1 and throws, and the empty Catch
-                    ' abandons the remaining nodes.
-                    iLocation = node2.Text.IndexOf("(")
+                    ' Only a trailing " (n)" count suffix is cut; other "(" in a name is kept.
+                    iLocation = If(Regex.IsMatch(node2.Text, " \(\d+\)$"), node2.Text.LastIndexOf(" ("), -1)
                     If iLocation <> -1 Then
-                        node2.Text = node2.Text.Substring(0, node2.Text.IndexOf("(") - 1).Trim
+                        node2.Text = node2.Text.Substring(0, iLocation).Trim
                     End If
-                    iLocation = node3.Text.IndexOf("(")
+                    iLocation = If(Regex.IsMatch(node3.Text, " \(\d+\)$"), node3.Text.LastIndexOf(" ("), -1)
                     If iLocation <> -1 Then
-                        node3.Text = node3.Text.Substring(0, node3.Text.IndexOf("(") - 1).Trim
+                        node3.Text = node3.Text.Substring(0, iLocation).Trim
                     End If
                     iCount = iCount + node3.Nodes.Count
                     If node3.Nodes.Count > 0 Then
@@ -196,6 +195,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             ' fresh item each time and never accumulates.
             If e.Button = System.Windows.Forms.MouseButtons.Right Then
                 Dim strip As New System.Windows.Forms.ContextMenuStrip
+                AddHandler strip.Closed, Sub(s, a) Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(AddressOf strip.Dispose))
 
                 Dim menuItem1 As System.Windows.Forms.ToolStripItem
                 menuItem1 = strip.Items.Add("Delete")
@@ -225,9 +225,8 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
 
             Me.CO_tsElasticControls.Enabled = True
 
-            ' With no node selected this throws after the panel and controls are already enabled,
-            ' and the remaining lines do not run.
-            Me.CO_tvElasticWindows.SelectedNode.BackColor = Color.Tomato
+            ' With no node selected only the highlight is skipped; the remaining lines still run.
+            If Me.CO_tvElasticWindows.SelectedNode IsNot Nothing Then Me.CO_tvElasticWindows.SelectedNode.BackColor = Color.Tomato
             Me.CO_tvElasticWindows.Enabled = True
             Me.CO_tsbCancel.Enabled = True
             Me.CO_propGrid.Enabled = True
