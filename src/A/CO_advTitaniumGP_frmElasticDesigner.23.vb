@@ -65,13 +65,14 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
 
       Call CO_advTitaniumGP_tgpFunctions.CO_tgpDeleteConfig("CONFIG", CO_GetSWName(CO_sGPWindow), "", "", True)
     Catch ex As Exception
+      MessageBox.Show(ex.Message, CO_sTitaniumServicesTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
     End Try
   End Sub
 
   Private Sub CO_btnPosScriptRibbon_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_btnPosScriptRibbon.Click
     Dim CO_sGPWindow As String
-    CO_sGPWindow = CO_GPWindowInProcess()("1")
+    CO_sGPWindow = CO_GPWindowInProcess()
 
     Try
       If CO_sGPWindow = "" Then Exit Try
@@ -117,7 +118,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
       If CO_dtrReader.Read Then CO_lCurrentTabCount = CO_dtrReader.Item(0)
       CO_dtrReader.Close()
 
-      If MessageBox.Show("CRITICAL!: YOU ARE ABOUT TO REMOVE ONLY ONE TAB FROM THE RIBBON BAR OR THIS ELASTIC WINDOW. ARE YOU SURE YOU WANT TO PROCEED WITH THIS?", CO_sTitaniumServicesTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) <> DialogResult.None Then Exit Try
+      If MessageBox.Show("CRITICAL!: YOU ARE ABOUT TO REMOVE ONLY ONE TAB FROM THE RIBBON BAR OR THIS ELASTIC WINDOW. ARE YOU SURE YOU WANT TO PROCEED WITH THIS?", CO_sTitaniumServicesTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) <> DialogResult.Yes Then Exit Try
 
       If MessageBox.Show("ARE YOU SURE YOU WANT TO REMOVE THE CURRENT PAGE/TAB " & CO_sWhereQuery & "?", CO_sTitaniumServicesTitle, MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2) <> MsgBoxResult.Yes Then
         Exit Try
