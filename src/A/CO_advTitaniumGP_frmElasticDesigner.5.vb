@@ -16,7 +16,7 @@ Namespace A
             CO_GetModulefromElasticObj = ""
             Try    'this is to trap the case where it is Power Builder
                 If e.IndexOf("£") = 0 Then
-                    e = e.Substring(1, e.IndexOf("£"))
+                    e = e.Substring(1).Split("£"c)(0)
                 End If
                 ' Or evaluates all three tests. A Nothing input has already thrown at the IndexOf
                 ' above and landed in the catch. The "Account" search is case-sensitive, while the
