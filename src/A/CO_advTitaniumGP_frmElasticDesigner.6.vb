@@ -25,12 +25,11 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
                 e = e.Substring(0, e.IndexOf("|"))
             End If
 
-            ' Or evaluates every operand, so an empty identifier still reaches IndexOf with start
-            ' index 1, which throws. That case ends in the Catch, where the message is shown and
-            ' "" is returned. A Nothing identifier already throws at the "|" check. The search
-            ' starts at 1, so a dot in the first position is ignored, and the last test only holds
-            ' when there is no dot after it.
-            If e.ToString.ToLower.StartsWith("frmdictionary") = True Or e.Length < 1 Or e.IndexOf(".", 1) < 1 Then
+            ' OrElse stops at the first true operand, so an empty identifier never reaches IndexOf
+            ' with start index 1 and simply gives no match. A Nothing identifier already throws at
+            ' the "|" check. The search starts at 1, so a dot in the first position is ignored, and
+            ' the last test only holds when there is no dot after it.
+            If e.ToString.ToLower.StartsWith("frmdictionary") = True OrElse e.Length < 1 OrElse e.IndexOf(".", 1) < 1 Then
                 ' This value is always replaced by the assignment after the Select.
                 sRet = ""
             Else
@@ -234,7 +233,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             sRet = sGPObj
 
         Catch ex As Exception
-            ' Any exception, including the ones from Nothing or empty input, gives "" after the
+            ' Any exception, including the one from Nothing input, gives "" after the
             ' message is shown, so callers only need to test for "".
             sRet = ""
             CO_advTitaniumGP_TitaniumGP.CO_advMessage(ex.Message, "", 0, 0, "", Color.Gold, "")
