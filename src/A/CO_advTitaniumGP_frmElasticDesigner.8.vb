@@ -127,7 +127,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             Dim oRow As DataRow
             Dim drV As DataRowView
             Dim dh As advPanel
-            Dim ctrl As advPanel
+            Dim ctrl As System.Windows.Forms.Control
             Dim i As Integer
             Dim b As Boolean
             ' The helper table holds only each panel's name and Top, which is just enough to sort
@@ -158,12 +158,11 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             ' square of the number of placed panels.
             For Each drV In dtFields.DefaultView
 
-                ' The loop variable is typed advPanel, so each control is converted as it is read,
-                ' before the type check below runs. A control of any other type in the designer
-                ' panel raises InvalidCastException, which the Catch turns into an empty result.
+                ' The loop variable is a plain control, so each control is converted to advPanel
+                ' only after the type check below has passed. Controls of other types are skipped.
                 For Each ctrl In Me.CO_panelDesigner.Controls
                     If ctrl.GetType Is GetType(advPanel) Then
-                        dh = ctrl
+                        dh = CType(ctrl, advPanel)
                         ' Rows are matched to panels by advName, and the search stops at the first
                         ' panel that matches and has a FieldName. If two panels share a name, both
                         ' rows resolve to that first panel: its column and properties are written
