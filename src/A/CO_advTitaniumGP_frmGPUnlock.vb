@@ -38,7 +38,7 @@ Class CO_advTitaniumGP_frmGPUnlock
 
             ' RowIndex is -1 for a header click, so this test keeps header clicks from indexing
             ' Rows.
-            If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
+            If e.ColumnIndex = Me.CO_dgvLockedDocs.Columns("btnCol1").Index AndAlso e.RowIndex >= 0 Then
 
                 CO_cmd = New SqlClient.SqlCommand
 
@@ -100,7 +100,7 @@ Class CO_advTitaniumGP_frmGPUnlock
                 Exit Sub
             End If
 
-            If e.ColumnIndex = 0 AndAlso e.RowIndex >= 0 Then
+            If e.ColumnIndex = Me.CO_dgvLockedBatches.Columns("btnCol1").Index AndAlso e.RowIndex >= 0 Then
 
                 CO_cmd = New SqlClient.SqlCommand
 
@@ -193,15 +193,15 @@ Class CO_advTitaniumGP_frmGPUnlock
             cobjBtnCol.Text = "Delete"
             cobjBtnCol.Name = "btnCol1"
             cobjBtnCol.UseColumnTextForButtonValue = True
-            Me.CO_dgvLockedDocs.Columns.Item("Empty").Width = 30
+            If Me.CO_dgvLockedDocs.Columns.Contains("Empty") Then Me.CO_dgvLockedDocs.Columns.Item("Empty").Width = 30
             Me.CO_dgvLockedDocs.Columns.Item("SOPType").Width = 50
             Me.CO_dgvLockedDocs.Columns.Item("SOPNUMBE").Width = 110
             Me.CO_dgvLockedDocs.Columns.Item("BACHNUMB").Width = 180
             Me.CO_dgvLockedDocs.Columns.Item("SERIAL").Width = 200
             Me.CO_dgvLockedDocs.Columns.Item("serial_assoc").Width = 40
-            Me.CO_dgvLockedDocs.Columns.Item("AdvFlow_Nbr").Width = 40
-            Me.CO_dgvLockedDocs.Columns.Item("ComponentDetail").Width = 240
-            Me.CO_dgvLockedDocs.Columns.Item("CompanyId").Visible = False
+            If Me.CO_dgvLockedDocs.Columns.Contains("AdvFlow_Nbr") Then Me.CO_dgvLockedDocs.Columns.Item("AdvFlow_Nbr").Width = 40
+            If Me.CO_dgvLockedDocs.Columns.Contains("ComponentDetail") Then Me.CO_dgvLockedDocs.Columns.Item("ComponentDetail").Width = 240
+            If Me.CO_dgvLockedDocs.Columns.Contains("CompanyId") Then Me.CO_dgvLockedDocs.Columns.Item("CompanyId").Visible = False
             Me.CO_dgvLockedDocs.Columns.Item("SERIAL").Visible = False
             Me.CO_dgvLockedDocs.Columns.Item("serial_assoc").Visible = False
 
