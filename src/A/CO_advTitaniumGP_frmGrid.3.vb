@@ -135,15 +135,16 @@ Partial Public Class CO_advTitaniumGP_frmGrid
                 CO_tn_frmJE_I.Tables.GlTrxLineWork.Key = 2
                 CO_tn_frmJE_I.Tables.GlTrxLineWork.JournalEntry.Value = CO_Key1
 
-                ' A failed GetFirst only shows its status. The five reads below still run.
+                ' A failed GetFirst only shows its status. The reads below are then skipped.
                 iStatus = CO_tn_frmJE_I.Tables.GlTrxLineWork.GetFirst()
                 If iStatus <> TableError.NoErrors Then
                     MessageBox.Show(iStatus.ToString)
                 End If
 
-                ' This reads a fixed five lines. When GetNext fails, its status is shown and the
-                ' loop still makes all five passes.
+                ' This reads at most five lines of this entry. The loop stops at the end of the
+                ' table, on a failed read, or when the current line belongs to another entry.
                 For iLoop = 1 To 5
+                    If iStatus <> TableError.NoErrors OrElse CO_tn_frmJE_I.Tables.GlTrxLineWork.JournalEntry.Value <> CO_Key1 Then Exit For
                     sRec = sRec & CO_tn_frmJE_I.Tables.GlAccountMstr.AccountNumber(1).Value.ToString & vbCrLf
                     sRec = sRec & "Entry: " & CO_tn_frmJE_I.Tables.GlTrxLineWork.JournalEntry.Value.ToString & vbCrLf
                     sRec = sRec & "Desc: " & CO_tn_frmJE_I.Tables.GlTrxLineWork.Description.Value.ToString & vbCrLf
@@ -152,7 +153,7 @@ Partial Public Class CO_advTitaniumGP_frmGrid
 
                     iStatus = CO_tn_frmJE_I.Tables.GlTrxLineWork.GetNext()
 
-                    If iStatus <> TableError.NoErrors Then
+                    If iStatus <> TableError.NoErrors AndAlso iStatus <> TableError.EndOfTable Then
                         MessageBox.Show(iStatus.ToString)
                     End If
                 Next
