@@ -30,8 +30,8 @@ Namespace A
           sMySQL = sMySQL & "CO_TransacAmountCR DB, CO_TransacAmountDB CR, CO_AtDate, CO_JournalEntry+'-2' as CO_JournalEntry, "
           ' A UNION takes its column names from the first SELECT, so these aliases rename nothing;
           ' only position matters.
-          sMySQL = sMySQL & "CO_Currency, " & IIf(CO_CurrencyCode = 2, "CO_CreditCardDB", IIf(CO_CurrencyCode = 3, "CO_CreditCardDB", "CO_CurrencyCR")) & " as 'CO_C/R_DB', "
-          sMySQL = sMySQL & IIf(CO_CurrencyCode = 2, "CO_CreditCardCR", IIf(CO_CurrencyCode = 3, "CO_CreditCardCR", "CO_CurrencyDB")) & " as 'CO_C/R_CR', "
+          sMySQL = sMySQL & "CO_Currency, " & IIf(CO_CurrencyCode = 2, "CO_CreditCardDB", IIf(CO_CurrencyCode = 3, "CO_CreditCardCR", "CO_CurrencyCR")) & " as 'CO_C/R_DB', "
+          sMySQL = sMySQL & IIf(CO_CurrencyCode = 2, "CO_CreditCardCR", IIf(CO_CurrencyCode = 3, "CO_CreditCardDB", "CO_CurrencyDB")) & " as 'CO_C/R_CR', "
           sMySQL = sMySQL & "CO_IDPKLine "
           sMySQL = sMySQL & "FROM dbo." & sTable
           sMySQL = sMySQL & " WHERE (ISNULL(CO_ReconciliationNumber, '') = '') "
