@@ -19,19 +19,18 @@ Partial Public Class CO_advTitaniumGP_frmGrid
         Dim CO_Dim_Rec_Grid_Temp, iColPaid, iColAmount, iColTotal, iColRemark, iColDate, iColSource As Int32
         Try
 
-            sSQL = "select HSTDCSNO 'Entry" & sCondition & IIf(CO_CurrencyCode = CO_TxtInt, _
-                    ",CSHSTDCT + CHSTDDBT 'Amount (Hours)" & vbCrLf, _
-                    "," & CO_MoneyDBOI & " + " & CO_MoneyCROI & " 'Amount" & vbCrLf) & _
+            sSQL = "select HSTDCSNO 'Entry'" & vbCrLf & IIf(CO_CurrencyCode = CO_TxtInt, _
+                    ",CSHSTDCT + CHSTDDBT 'Amount (Hours)'" & vbCrLf, _
+                    "," & CO_MoneyDBOI & " + " & CO_MoneyCROI & " 'Amount'" & vbCrLf) & _
                     "," & CO_DateDBO & " 'EntryDate'" & vbCrLf & _
                     IIf(CO_CurrencyCode = CO_TxtInt, "", "") & _
                     "," & CO_NumberDBOI & " 'Remark'" & vbCrLf & _
                     "," & CO_MemoDBOI & " 'Source Document'" & vbCrLf & _
-                    ", ROLLBACK FROM HC700160" & sCondition & vbCrLf
+                    ", [ROLLBACK] FROM HC700160 WHERE HSTDCSNO = @Key" & vbCrLf
 
-            sSQL = sSQL & CO_MemoDBOI
             iCol3 = MO_Grd_Pay_Amt_DBO
             CO_dGrid.DataSource = CO_JournalBind
-            CO_JournalBind.DataSource = CO_GetData(sSQL)
+            CO_JournalBind.DataSource = CO_GetData(sSQL, sCondition)
 
             CO_Dim_Rec_Grid_Temp = MO_Grd_Pay_Checked
             iColPaid = MO_Grd_Pay_Paid
@@ -120,7 +119,7 @@ Partial Public Class CO_advTitaniumGP_frmGrid
         Dim sSQL As String
         Try
 
-            sSQL = "select PRCHSTRK 'Entry'" & IIf(CO_CurrencyCode = CO_TxtInt, ",ACTUALCOST + CRDTAMNT * -1 'Amount (Hours)" & vbCrLf, _
+            sSQL = "select PRCHSTRK 'Entry'" & IIf(CO_CurrencyCode = CO_TxtInt, ",ACTUALCOST + CRDTAMNT * -1 'Amount (Hours)'" & vbCrLf, _
                             "," & CO_MoneyDBRI & " + " & CO_MoneyCRERI & " 'Amount'" & vbCrLf) & _
                             ", ORIGTYPE 'Type'" & vbCrLf & _
                             IIf(CO_CurrencyCode = CO_TxtInt, "", "") & _
