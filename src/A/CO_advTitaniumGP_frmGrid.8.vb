@@ -14,7 +14,7 @@ Namespace A
                     ' per item before one item is picked. The case-insensitive collation lets item
                     ' numbers match regardless of case. Quotes are doubled to keep the value
                     ' inside one literal. Available is always the text '0'.
-                    Dim sSql As String = "SELECT * FROM (SELECT GP_ProductCode.ItemDesc,GP_ORDR11000.ItemNmbr,GP_ORDR11000.StockOnHand,GP_ProductCode.UOMSCHDL,CONVERT(int,SUM(GP_ORDR11100.Quantity)) Quantity,'0' Available FROM GP_ORDR11000 LEFT JOIN GP_ORDR11100 ON GP_ORDR11100.SopNumber=GP_ORDR11000.Order_No AND GP_ORDR11000.Order_Status=GP_ORDR11100.SopType AND GP_ORDR11000.Customer=GP_ORDR11100.CustNmbr LEFT JOIN GP_ProductCode ON GP_ProductCode.ItemNmbr=GP_ORDR11000.ItemNmbr GROUP BY GP_ProductCode.ItemDesc,GP_ORDR11000.ItemNmbr,GP_ORDR11000.StockOnHand,GP_ProductCode.UOMSCHDL) T WHERE T.ItemNmbr COLLATE SQL_Latin1_General_CP1_CI_AS='" & Replace(itemNumber.Trim, "'", "''") & "'"
+                    Dim sSql As String = "SELECT * FROM (SELECT GP_ProductCode.ItemDesc,GP_ORDR11000.ItemNmbr,GP_ORDR11000.StockOnHand,GP_ProductCode.UOMSCHDL,CONVERT(int,SUM(GP_ORDR11100.Quantity)) Quantity,'0' Available FROM GP_ORDR11000 LEFT JOIN GP_ORDR11100 ON GP_ORDR11100.SopNumber=GP_ORDR11000.Order_No AND GP_ORDR11000.Order_Status=GP_ORDR11100.SopType AND GP_ORDR11000.Customer=GP_ORDR11100.CustNmbr AND GP_ORDR11100.ItemNmbr=GP_ORDR11000.ItemNmbr LEFT JOIN GP_ProductCode ON GP_ProductCode.ItemNmbr=GP_ORDR11000.ItemNmbr GROUP BY GP_ProductCode.ItemDesc,GP_ORDR11000.ItemNmbr,GP_ORDR11000.StockOnHand,GP_ProductCode.UOMSCHDL) T WHERE T.ItemNmbr COLLATE SQL_Latin1_General_CP1_CI_AS='" & Replace(itemNumber.Trim, "'", "''") & "'"
 
                     CO_dGrid.DataSource = bsStockCountSch
                     ' Columns are generated when the data arrives, so every lookup by name below
@@ -71,7 +71,7 @@ Namespace A
                     CO_dGrid.Columns("Customer_Code").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                     CO_dGrid.Columns("SopNumber").DefaultCellStyle.Format = "n0"
                     CO_dGrid.Columns("ItemNmbr").DefaultCellStyle.Format = "n0"
-                    CO_dGrid.Columns("DocDate").DefaultCellStyle.Format = "yyyy-MM-dd hh:mm:ss"
+                    CO_dGrid.Columns("DocDate").DefaultCellStyle.Format = "yyyy-MM-dd HH:mm:ss"
                     CO_dGrid.Columns("Customer_Name").DefaultCellStyle.Format = "n0"
                     If (CO_dGrid.RowCount > 0) Then
                         CO_dGrid.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
@@ -115,7 +115,7 @@ Namespace A
                     CO_dGrid.Columns("ItemDesc").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                     CO_dGrid.Columns("ITEMTYPE").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                     CO_dGrid.Columns("ITMTRKOP").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-                    CO_dGrid.Columns("CREATDDT").DefaultCellStyle.Format = "yyyy-MM-dd T hh:mm:ss"
+                    CO_dGrid.Columns("CREATDDT").DefaultCellStyle.Format = "yyyy-MM-dd T HH:mm:ss"
                     CO_dGrid.Columns("MODIFDT").DefaultCellStyle.Format = "yyyy-MM-dd"
                     CO_dGrid.Columns("ItemNmbr").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                     CO_dGrid.Columns("ItemDesc").HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
@@ -140,7 +140,7 @@ Namespace A
                     ' Unlike the item lookups, the description is not trimmed and has no explicit
                     ' collation, so trailing spaces count in the match. DEX_ROW_TS and DEX_ROW_ID
                     ' both repeat Int_Seq.
-                    Dim sSql As String = "SELECT PRCLEVEL,ITEMNMBR,DSCRIPTN,GPADJUST,PERCENT,ABSLT_DOL,Int_Seq,Int_Seq AS DEX_ROW_TS,Int_Seq AS DEX_ROW_ID FROM GP_IV00108 WHERE DSCRIPTN='" & Replace(description, "'", "''") & "' UNION SELECT PRCLEVEL,ITEMNMBR,DSCRIPTN,GPADJUST,PERCENT,ABSLT_DOL,Int_Seq,Int_Seq AS DEX_ROW_TS,Int_Seq AS DEX_ROW_ID FROM GP_IV00106 WHERE DSCRIPTN='" & Replace(description, "'", "''") & "'"
+                    Dim sSql As String = "SELECT PRCLEVEL,ITEMNMBR,DSCRIPTN,GPADJUST,[PERCENT],ABSLT_DOL,Int_Seq,Int_Seq AS DEX_ROW_TS,Int_Seq AS DEX_ROW_ID FROM GP_IV00108 WHERE DSCRIPTN='" & Replace(description, "'", "''") & "' UNION SELECT PRCLEVEL,ITEMNMBR,DSCRIPTN,GPADJUST,[PERCENT],ABSLT_DOL,Int_Seq,Int_Seq AS DEX_ROW_TS,Int_Seq AS DEX_ROW_ID FROM GP_IV00106 WHERE DSCRIPTN='" & Replace(description, "'", "''") & "'"
                     CO_dGrid.DataSource = bsPriceSheet
                     bsPriceSheet.DataSource = CO_GetData(sSql)
                     CO_dGrid.Columns("PRCLEVEL").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
