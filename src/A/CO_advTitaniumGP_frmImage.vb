@@ -32,9 +32,9 @@ Public Class CO_advTitaniumGP_frmImage
 
             ' The width comes from the NumericUpDown, which is limited to 1 to 20.
             Dim CO_p As New Pen(CO_MbColorPickerButton1.CO_PickedColor, CO_nudLineSize.Value)
-            ' If the drag ends above or left of where it started, width and height come out
-            ' negative, e.g. start (100,50) to end (40,80) gives X 100 and Width -60.
-            Dim CO_rectangle As Rectangle = Rectangle.FromLTRB(Me.CO_initialMousePos.X, Me.CO_initialMousePos.Y, CO_mousePos.X, CO_mousePos.Y)
+            ' The corners are ordered so that width and height stay positive when the drag ends
+            ' above or left of where it started, e.g. start (100,50) to end (40,80) gives X 40 and Width 60.
+            Dim CO_rectangle As Rectangle = Rectangle.FromLTRB(Math.Min(Me.CO_initialMousePos.X, CO_mousePos.X), Math.Min(Me.CO_initialMousePos.Y, CO_mousePos.Y), Math.Max(Me.CO_initialMousePos.X, CO_mousePos.X), Math.Max(Me.CO_initialMousePos.Y, CO_mousePos.Y))
             ' The shape is committed to a copy of the image; the outline drawn in Paint goes only
             ' to the screen and is not kept.
             Dim CO_bitmap As New Bitmap(CO_PictureBox1.Image)
@@ -49,6 +49,8 @@ Public Class CO_advTitaniumGP_frmImage
 
             End If
 
+            CO_graphics.Dispose()
+            CO_p.Dispose()
             CO_PictureBox1.Image = CO_bitmap
 
 
@@ -83,10 +85,15 @@ Public Class CO_advTitaniumGP_frmImage
                 p.StartCap = Drawing2D.LineCap.Round
                 p.EndCap = Drawing2D.LineCap.Round
 
+                If CO_PictureBox1.Image Is CO_OrigPic Then
+                    CO_PictureBox1.Image = New Bitmap(CO_OrigPic)
+                End If
+
                 Using CO_graphics As Graphics = Graphics.FromImage(CO_PictureBox1.Image)
                     CO_graphics.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
                     CO_graphics.DrawLine(p, CO__Previous.Value, New Point(CO_currentMousePos.X, CO_currentMousePos.Y))
                 End Using
+                p.Dispose()
 
                 ' Each repaint draws one segment permanently into the image, so the next segment
                 ' must start where this one ended.
@@ -100,7 +107,7 @@ Public Class CO_advTitaniumGP_frmImage
 
                 Using p As New Pen(Me.CO_MbColorPickerButton1.CO_PickedColor, CO_nudLineSize.Value)
 
-                    Dim CO_rectangle As Rectangle = Rectangle.FromLTRB(Me.CO_initialMousePos.X, Me.CO_initialMousePos.Y, Me.CO_currentMousePos.X, Me.CO_currentMousePos.Y)
+                    Dim CO_rectangle As Rectangle = Rectangle.FromLTRB(Math.Min(Me.CO_initialMousePos.X, Me.CO_currentMousePos.X), Math.Min(Me.CO_initialMousePos.Y, Me.CO_currentMousePos.Y), Math.Max(Me.CO_initialMousePos.X, Me.CO_currentMousePos.X), Math.Max(Me.CO_initialMousePos.Y, Me.CO_currentMousePos.Y))
 
                     If CO_rbEllipse.Checked Then
 
