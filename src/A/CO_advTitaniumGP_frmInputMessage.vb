@@ -43,15 +43,15 @@ Public Class CO_advTitaniumGP_frmInputMessage
         Try
             CO_lMessage.ReadOnly = False
 
-            ' CO_Message must be set and at least 9 characters long. Otherwise Substring throws,
+            ' CO_Message must be set and at least 8 characters long. Otherwise Substring throws,
             ' the Catch shows the error, and the rest of the setup is skipped.
-            If CO_Message.Substring(0, 9) = "{\rtf1{\" Then
+            If CO_Message.Substring(0, 8) = "{\rtf1{\" Then
                 CO_lMessage.Rtf = CO_Message
             Else
                 Dim lines As Array
-                ' This splits on CR only, so an LF from a CRLF pair stays at the start of the next
-                ' piece. Each piece then gets its own vbCrLf.
-                lines = CO_Message.Split(Chr(13))
+                ' A CRLF pair counts as one CR, so it gives no blank line. This then splits on CR
+                ' only, and each piece gets its own vbCrLf.
+                lines = CO_Message.Replace(vbCrLf, vbCr).Split(Chr(13))
                 If CO_mImgMessage.Trim <> "" Then
                     CO_lMessage.Text = vbCrLf   'implicit picture control
                 Else
