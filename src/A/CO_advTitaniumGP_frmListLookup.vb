@@ -86,9 +86,8 @@ Public Class CO_advTitaniumGP_frmListLookup
         End If
 
         If Me.CO_chkSearchAllGrid.Checked = True Then
-            ' Searching all columns starts at column 1. Column 0 is searched only when it is the
-            ' chosen Find By column.
-            CO_iFindBy = 1
+            ' Searching all columns starts at column 0.
+            CO_iFindBy = 0
             CO_iFindTo = Me.CO_DataGridView1.ColumnCount - 1
         Else
             CO_iFindBy = CO_cFindByID
@@ -98,13 +97,13 @@ Public Class CO_advTitaniumGP_frmListLookup
         CO_iStartRow = Me.CO_DataGridView1.CurrentCell.RowIndex
 
         ' When the current row is the last row, the current cell moves to row 0 first. With 5 rows
-        ' and row 4 current, the first pass checks rows 1 to 4 and the second pass checks rows 0
+        ' and row 4 current, the first pass checks rows 0 to 4 and the second pass checks rows 0
         ' to 4.
         If Me.CO_DataGridView1.CurrentCell.RowIndex + 1 > Me.CO_DataGridView1.Rows.Count - 1 Then
             Me.CO_DataGridView1.CurrentCell = Me.CO_DataGridView1.Rows(0).Cells(0)
         End If
 
-        For CO_i = (Me.CO_DataGridView1.CurrentCell.RowIndex + 1) To Me.CO_DataGridView1.Rows.Count - 1
+        For CO_i = (CO_iStartRow + 1) Mod Me.CO_DataGridView1.Rows.Count To Me.CO_DataGridView1.Rows.Count - 1
 
             For CO_k = CO_iFindBy To CO_iFindTo
 
@@ -167,6 +166,9 @@ Public Class CO_advTitaniumGP_frmListLookup
         ' Enter accepts the dialog and also runs a search. F4 only searches, and its key press is
         ' suppressed.
         If e.KeyCode = 13 Then
+            If Me.CO_DataGridView1.RowCount > 0 Then
+                Me.CO_SelectedValue1 = Me.CO_DataGridView1.SelectedRows(0).Cells(0).Value.ToString()
+            End If
             Me.DialogResult = DialogResult.OK
         End If
         If e.KeyCode = 13 Or e.KeyCode = 115 Then
