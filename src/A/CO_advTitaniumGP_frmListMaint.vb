@@ -12,13 +12,16 @@ Partial Public Class CO_advTitaniumGP_frmListMaint
     Private Sub CO_frmListMaint_FormClosing(ByVal CO_sender As Object, ByVal CO_e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
             If RTrim(CO_lmTable) <> "" Then
-                ' Only rows changed since the fill are written. A failure is shown, but the close
-                ' is not cancelled, so the form still closes.
+                ' Only rows changed since the fill are written. A failure is shown, and the user
+                ' may cancel the close to keep the edits.
                 CO_sAdapter.Update(CO_sTable)
             End If
         Catch CO_errors As Exception
             Dim CO_secondDialogResult As DialogResult
-            CO_secondDialogResult = MessageBox.Show(CO_errors.Message)
+            CO_secondDialogResult = MessageBox.Show(CO_errors.Message & vbCrLf & vbCrLf & "Close without saving changes?", Me.Text, MessageBoxButtons.YesNo)
+            If CO_secondDialogResult = DialogResult.No Then
+                CO_e.Cancel = True
+            End If
         End Try
     End Sub
 
