@@ -193,6 +193,7 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
             CO_IsChanged = False
             CO_tsLabel.Text = "Record Updated"
             CO_btnDelete.Enabled = True
+            Call CO_ClearListWindow()
 
         Catch sqlError
             Dim result As DialogResult = MessageBox.Show("List Window SQL Update Error: " + sqlError.Message, "Update List Record", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -200,9 +201,8 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
 
         Finally
             cmd = Nothing
-            ' This runs after both success and failure, so the window is always emptied and Delete
-            ' disabled, whatever was set just above.
-            Call CO_ClearListWindow()
+            ' The window is emptied and Delete disabled only after a successful save, so typed
+            ' values stay after an error.
 
         End Try
 
@@ -319,6 +319,10 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
     End Sub
 
     Private Sub CO_btnSave_Click(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs) Handles CO_btnSave.Click
+        If CO_tgpCode.Trim = "" Then
+            MessageBox.Show("Validation Error:  Code is required", "Update List Record", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         Call CO_UpdateListRecord()
 
     End Sub
