@@ -5,7 +5,7 @@ Partial Class CO_advTitaniumGP_frmLog
     Private CO_oEventLog As CO_advTitaniumGP_tgpEventLog
 
     Private Sub CO_frmLog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Any failure silently skips the remaining steps. If an earlier step fails, CO_oEventLog
+        ' Any failure skips the remaining steps and is reported. If an earlier step fails, CO_oEventLog
         ' stays Nothing.
         Try
             ' Start is the first of the current month moved back eleven months, so the range spans
@@ -49,6 +49,7 @@ Partial Class CO_advTitaniumGP_frmLog
                 CO_oEventLog.CO_LimitTo = 1000
             End If
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Sub
 End Class
