@@ -94,7 +94,7 @@ Partial Public Class CO_advTitaniumGP_frmLog
             ' Only the first row of the first result set fills the labels. With no row, the labels
             ' stay as CO_ClearLogWindow left them.
             If oDataReader.Read Then
-                CO_lblTool.Text = oDataReader("advLogEventIDlng")
+                CO_lblTool.Text = oDataReader("advLogEventIDint")
                 CO_lblProcess.Text = oDataReader("advLogProcessInt")
                 If oDataReader("advLogProgram").ToString().Contains("\") Then
                     ' Keeps only the part after the first backslash, so "A\B\C" shows "B" and
@@ -107,11 +107,11 @@ Partial Public Class CO_advTitaniumGP_frmLog
                 CO_lblUserID.Text = oDataReader("advLogCreUserIDStr")
                 CO_lblDate.Text = oDataReader("advLogCreDateDte")
                 CO_lblTime.Text = oDataReader("advLogCreTimeTme")
-                CO_lblEventID.Text = oDataReader("advLogEventID")
+                CO_lblEventID.Text = oDataReader("advLogEventIDint")
                 CO_tabC_Results.SelectedIndex = 0
 
                 sMsg = oDataReader("advLogMessage").ToString() & Space(5)
-                If sMsg.Substring(1, 20) = "<ADVEXCEPTIONERROR>" Or sMsg.Substring(1, 22) = "<ADVUNHANDLEDEXCEPTION>" Or sMsg.Substring(1, 16) = "<ADVEXCEPTIONSQL>" Then
+                If sMsg.StartsWith("<ADVEXCEPTIONERROR>", StringComparison.Ordinal) OrElse sMsg.StartsWith("<ADVUNHANDLEDEXCEPTION>", StringComparison.Ordinal) OrElse sMsg.StartsWith("<ADVEXCEPTIONSQL>", StringComparison.Ordinal) Then
                     Dim rdrSR As New System.IO.StringReader(oDataReader("advLogMessage"))
                     Dim ds As New DataSet
                     ' DTD processing is prohibited and there is no resolver, so parsing the
@@ -130,11 +130,11 @@ Partial Public Class CO_advTitaniumGP_frmLog
                         CO_tabC_Results.TabPages(0).Text = ds.Tables(0).TableName.ToString
 
 
-                        If ds.Tables(0).TableName.ToString.Trim = "advEventLog" Then
+                        If ds.Tables.Count > 1 AndAlso ds.Tables(0).TableName.ToString.Trim = "advEventLog" Then
                             CO_dgvUndoLog.DataSource = ds.Tables(1)
 
                             CO_cLabel_U.Font = New Font(FontFamily.GenericSansSerif, 10)
-                            CO_cLabel_U.Text = "InputLog rows:" & ds.Tables(0).Rows.Count.ToString & " | cols:" & ds.Tables(0).Columns.Count.ToString
+                            CO_cLabel_U.Text = "InputLog rows:" & ds.Tables(1).Rows.Count.ToString & " | cols:" & ds.Tables(1).Columns.Count.ToString
 
                             CO_cLabel_U.Height = 16
                             CO_cLabel_U.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
@@ -169,7 +169,7 @@ Partial Public Class CO_advTitaniumGP_frmLog
                             CO_dgvUndoLog.DataSource = ds.Tables("advEventLogUndo")
 
                             CO_cLabel_U.Font = New Font(FontFamily.GenericSansSerif, 12)
-                            CO_cLabel_U.Text = "InputLog rows:" & ds.Tables(0).Rows.Count.ToString & " | cols:" & ds.Tables(0).Columns.Count.ToString
+                            CO_cLabel_U.Text = "InputLog rows:" & ds.Tables("advEventLogUndo").Rows.Count.ToString & " | cols:" & ds.Tables("advEventLogUndo").Columns.Count.ToString
 
                             CO_cLabel_U.Height = 16
                             CO_cLabel_U.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
