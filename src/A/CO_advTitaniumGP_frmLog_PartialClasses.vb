@@ -13,7 +13,7 @@ Partial Public Class CO_advTitaniumGP_frmLog
     Private Sub CO_btnRefresh_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CO_btnRefresh.Click
         Dim cmd As SqlCommand
         Dim sText As String
-        Dim rdr As SqlDataReader
+        Dim rdr As SqlDataReader = Nothing
         Dim sSQL As String
         Dim nodeParent As TreeNode, nodeChild As TreeNode
 
@@ -126,6 +126,9 @@ Partial Public Class CO_advTitaniumGP_frmLog
             CO_propertyLog.SelectedObject = CO_oEventLog
         Catch ex As Exception
             CO_advTitaniumGP_TitaniumGP.CO_advMessage("" & ex.Message, "", 0, 0, "", Color.Red, "")
+        Finally
+            If rdr IsNot Nothing AndAlso Not rdr.IsClosed Then rdr.Close()
+            cmd.Dispose()
         End Try
     End Sub
 #End Region
