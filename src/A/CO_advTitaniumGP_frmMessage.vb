@@ -78,7 +78,7 @@ Partial Public Class CO_advTitaniumGP_frmMessage
             Else
                 ' Splits on LF only and appends a CR to each piece, so "a" & vbLf & "b" shows as
                 ' "a" and "b" on two lines.
-                CO_strArr = CO_Message.Split(ChrW(10))
+                CO_strArr = CO_Message.Replace(ChrW(13) & ChrW(10), ChrW(10)).Split(ChrW(10))
                 If CO_mImgMessage.Trim <> "" Then
                     CO_lMessage.Text = ChrW(13) & ChrW(10)
                 Else
