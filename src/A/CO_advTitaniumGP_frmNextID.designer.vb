@@ -313,6 +313,7 @@ Partial Class CO_advTitaniumGP_frmNextID
         Me.Controls.Add(Me.CO_lblMatch)
         Me.Controls.Add(Me.CO_lstSoundex)
         Me.Controls.Add(Me.CO_btnInsert)
+        Me.Controls.Add(Me.CO_chkLeadingZeros)
         Me.Controls.Add(Me.CO_tExcludeAfter)
         Me.Controls.Add(Me.CO_Label4)
         Me.Controls.Add(Me.CO_Label3)
