@@ -110,7 +110,7 @@ Partial Class CO_advTitaniumGP_frmOneNote
         '
         'CO_Label2
         '
-        Me.dexLabelProvider.SetLinkField(Me.CO_Label2, "CO_txtUser")
+        Me.dexLabelProvider.SetLinkField(Me.CO_Label2, "CO_dtNoteDate")
         Me.CO_Label2.Location = New System.Drawing.Point(12, 37)
         Me.CO_Label2.Name = "CO_Label2"
         Me.CO_Label2.Size = New System.Drawing.Size(100, 18)
