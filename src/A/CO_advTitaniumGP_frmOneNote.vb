@@ -6,8 +6,8 @@ Public Class CO_advTitaniumGP_frmOneNote
 
 
     ''' <summary>
-    ''' The caller must set CO_sConn before the form loads; CO_Record left at 0 is the only value
-    ''' for which Load queries the table.
+    ''' The caller must set CO_sConn before the form loads; Load queries the table only when
+    ''' CO_Record is nonzero.
     ''' </summary>
     Public CO_sConn As SqlConnection, CO_Record As Integer = 0
     Public CO_KeyID As String = "", CO_sUser As String = "", CO_Source As String = ""
@@ -25,8 +25,8 @@ Public Class CO_advTitaniumGP_frmOneNote
 
 
         Try
-            ' Only a zero record reads the table, so the query always looks up RECORD_ID = 0.
-            If CO_Record = 0 Then
+            ' Only a nonzero record reads the table, so the query looks up an existing RECORD_ID.
+            If CO_Record <> 0 Then
                 If CO_sConn.State = ConnectionState.Closed Then CO_sConn.Open()
                 ' If opening leaves the connection closed, the form keeps only the key and user
                 ' already shown.
@@ -37,10 +37,10 @@ Public Class CO_advTitaniumGP_frmOneNote
                 CO_sdr = CO_sCmd.ExecuteReader()
 
                 If CO_sdr.Read Then
-                    If IsDBNull(CO_sdr.Item("ID")) = False Then Me.CO_txtNotes.Text = CO_sdr.Item("ID")
-                    If IsDBNull(CO_sdr.Item("Initials")) = False Then Me.CO_txtNotes.Text = CO_sdr.Item("Initials")
+                    If IsDBNull(CO_sdr.Item("KEY_ID")) = False Then Me.CO_txtKey.Text = CO_sdr.Item("KEY_ID")
+                    If IsDBNull(CO_sdr.Item("Initials")) = False Then Me.CO_txtUser.Text = CO_sdr.Item("Initials")
                     If IsDBNull(CO_sdr.Item("Create_Date")) = False Then Me.CO_dtNoteDate.Value = CO_sdr.Item("Create_Date")
-                    ' A non-null Note overwrites the ID or Initials written to CO_txtNotes above.
+                    ' A non-null Note fills CO_txtNotes.
                     If IsDBNull(CO_sdr.Item("Note")) = False Then Me.CO_txtNotes.Text = CO_sdr.Item("Note")
                     If IsDBNull(CO_sdr.Item("Initials")) = False Then Me.CO_txtUser.Text = CO_sdr.Item("Initials")
                     If IsDBNull(CO_sdr.Item("ALERT_REMINDER")) = False Then Me.CO_dtReminder.Value = CO_sdr.Item("ALERT_REMINDER")
@@ -53,6 +53,7 @@ Public Class CO_advTitaniumGP_frmOneNote
             End If
         Catch ex As Exception
             CO_Ex = ex
+            MessageBox.Show(ex.Message)
         Finally
         End Try
 
@@ -69,16 +70,18 @@ Public Class CO_advTitaniumGP_frmOneNote
 
             CO_Sql = "Insert into CO_CUSTMNTS_Notes_Header (KEY_ID, Create_Date, INITIALS, ALERT_REMINDER,ALERT_REQUIRED,NOTE )" + vbCrLf + "Values" + vbCrLf + "("
             CO_Sql = CO_Sql + "@KeyID, "
-            CO_Sql = CO_Sql + "'" + Me.CO_dtNoteDate.Value.ToString + "', "
+            CO_Sql = CO_Sql + "@NoteDate, "
             CO_Sql = CO_Sql + "@User, "
             CO_Sql = CO_Sql + vbCrLf
-            CO_Sql = CO_Sql + "'" + Me.CO_dtReminder.Value.ToString + "', "
+            CO_Sql = CO_Sql + "@Reminder, "
             CO_Sql = CO_Sql + If(Me.CO_chkAlert.Checked = True, "1", "0") + ", @Label)"
 
             CO_sCmd.CommandText = CO_Sql
-            ' Parameter names must match the @KeyID, @User and @Label placeholders; @Label fills
-            ' the NOTE column.
+            ' Parameter names must match the @KeyID, @NoteDate, @User, @Reminder and @Label
+            ' placeholders; @Label fills the NOTE column.
             CO_sCmd.Parameters.AddWithValue("@KeyID", CO_KeyID.ToString.Trim)
+            CO_sCmd.Parameters.AddWithValue("@NoteDate", Me.CO_dtNoteDate.Value)
+            CO_sCmd.Parameters.AddWithValue("@Reminder", Me.CO_dtReminder.Value)
             CO_sCmd.Parameters.AddWithValue("@User", CO_sUser.Trim)
             CO_sCmd.Parameters.AddWithValue("@Label", CO_txtNotes.Text.ToString)
             CO_sCmd.CommandType = CommandType.Text
@@ -87,10 +90,11 @@ Public Class CO_advTitaniumGP_frmOneNote
 
         Catch ex As Exception
             CO_Ex = ex
-
+            MessageBox.Show(ex.Message)
+            Exit Sub
         End Try
 
-        ' This runs after the Try, so the window closes whether or not the insert succeeded.
+        ' This runs after the Try, so the window closes once the insert has succeeded.
         Me.Close()
     End Sub
 
