@@ -59,6 +59,7 @@ Partial Public Class CO_advTitaniumGP_frmProperties
                 If CO_currForm Is Nothing Then Exit Try
                 For Each win1 In CO_currForm.Windows
                     For Each control In win1.Controls
+                        ControlName = "" : ControlField = "" : ControlValue = ""
                         Try
                             For Each prp1 In control.GetType.GetProperties
                                 If prp1.GetType.ToString.ToLower.Contains("controlvalue") Then Descr = Descr
@@ -69,7 +70,7 @@ Partial Public Class CO_advTitaniumGP_frmProperties
                                 ElseIf prop = "ControlType" Then
                                     ControlField = control.GetType.ToString
 
-                                ElseIf prop = "Control Value" Then
+                                ElseIf prop = "ControlValue" Then
                                     ControlValue = ""
                                     Try
                                         ' Field and TextControl leave ControlValue empty, and the
@@ -109,7 +110,7 @@ Partial Public Class CO_advTitaniumGP_frmProperties
 
                             row.Item("Window") = Descr
                             row.Item("Control Name") = ControlName
-                            row.Item("Control Type") = ControlField.Substring(InStr(ControlField, ".") + 1).Replace(")", "")
+                            row.Item("Control Type") = ControlField.Substring(InStr(ControlField, ".")).Replace(")", "")
                             row.Item("Control Value") = ControlValue
 
                             ' Including all windows gives criteria of the form
@@ -119,7 +120,7 @@ Partial Public Class CO_advTitaniumGP_frmProperties
                             Else
                                 strValidatorCriteria = ControlName
                             End If
-                            strValidatorCondition = ControlField.Substring(InStr(ControlField, ".") + 1).Replace(")", "")
+                            strValidatorCondition = ControlField.Replace(")", "")
                             strWindowDescr = ""
 
                             'this is the Select case to allow you for specificity the elements you want to output for
@@ -162,6 +163,7 @@ Partial Public Class CO_advTitaniumGP_frmProperties
                         ' as list windows.
                         For Each childWin In win1.Windows
                             For Each childControl In childWin.Controls
+                                ControlName = "" : ControlField = "" : ControlValue = ""
                                 Try
                                     For Each childPrp In childControl.GetType.GetProperties
                                         childProp = childPrp.Name
@@ -171,7 +173,7 @@ Partial Public Class CO_advTitaniumGP_frmProperties
                                         ElseIf childProp = "ControlType" Then
                                             ControlField = childControl.GetType.ToString
 
-                                        ElseIf childProp = "Control Value" Then
+                                        ElseIf childProp = "ControlValue" Then
                                             ControlValue = ""
                                             Try
                                                 If (childControl.GetType.ToString = "Microsoft.Dexterity.Bridge.Field") = False _
@@ -200,7 +202,7 @@ Partial Public Class CO_advTitaniumGP_frmProperties
 
                                         childRow.Item("Window") = Descr
                                         childRow.Item("Control Name") = ControlName
-                                        childRow.Item("Control Type") = ControlField.Substring(InStr(ControlField, ".") + 1).Replace(")", "")
+                                        childRow.Item("Control Type") = ControlField.Substring(InStr(ControlField, ".")).Replace(")", "")
                                         childRow.Item("Control Value") = ControlValue
 
                                         'control criteria after each field label is set by includeallwindows checkbox value
@@ -209,7 +211,7 @@ Partial Public Class CO_advTitaniumGP_frmProperties
                                         Else
                                             strValidatorCriteria = ControlName
                                         End If
-                                        strValidatorCondition = ControlField.Substring(InStr(ControlField, ".") + 1).Replace(")", "")
+                                        strValidatorCondition = ControlField.Replace(")", "")
                                         strWindowDescr = ""
 
                                         Select Case strValidatorCondition
