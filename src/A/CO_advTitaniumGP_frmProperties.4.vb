@@ -64,7 +64,7 @@ Partial Public Class CO_advTitaniumGP_frmProperties
                                         CO_Con_FLD_VAL_LONG001 = CO_prop.GetValue(CO_Fld, Nothing).ToString & DBNewLineCaRiaGeReTuRn
                                     End If
                                 Catch ex2 As Exception
-
+                                    CO_advTitaniumGP_TitaniumGP.CO_advMessage(ErrMessageRegionSp & ex2.Message, CO_frmProperties_Title, KeyConstant.DexMB_ICON_ASTERISK, KeyConstant.DexMB_OK, "", CO_Err_Color, DBActionExit_Error)
                                 End Try
 
                         End Select
@@ -97,9 +97,9 @@ Partial Public Class CO_advTitaniumGP_frmProperties
                     row(CO_DBColLine) = CO_currentLine
                     row(CO_DBColICAL_FN) = CO_worktabletml_FLD_VAL
 
-                    ' Keeps the text starting two characters after the first dot. With no dot,
-                    ' InStr returns 0 and only the first character is dropped.
-                    row(CO_DBColICAL_Criteria1) = CO_worktabletml_FLD_VAL_Criteria1.Substring(InStr(CO_worktabletml_FLD_VAL_Criteria1, ".") + 1).Replace(DBCharE7, "")
+                    ' Keeps the text just after the first dot. With no dot,
+                    ' InStr returns 0 and the whole name is kept.
+                    row(CO_DBColICAL_Criteria1) = CO_worktabletml_FLD_VAL_Criteria1.Substring(InStr(CO_worktabletml_FLD_VAL_Criteria1, ".")).Replace(DBCharE7, "")
 
 
                     row(CO_DBColICAL_Date_Form_Rtn) = CO_Con_FLD_VAL_LONG001
@@ -115,7 +115,7 @@ Partial Public Class CO_advTitaniumGP_frmProperties
                         CO_currentLine_FullName = CO_worktabletml_FLD_VAL
                     End If
 
-                    CO_currentLine_ErrMessage = CO_worktabletml_FLD_VAL_Criteria1.Substring(InStr(CO_worktabletml_FLD_VAL_Criteria1, ".") + 1).Replace(DBCharE7, "")
+                    CO_currentLine_ErrMessage = CO_worktabletml_FLD_VAL_Criteria1.Substring(InStr(CO_worktabletml_FLD_VAL_Criteria1, ".")).Replace(DBCharE7, "")
 
                     ' Type names with no matching case are shown as they are.
                     Select Case CO_currentLine_ErrMessage
