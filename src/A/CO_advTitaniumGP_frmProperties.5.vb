@@ -146,9 +146,8 @@ Namespace A
                                 ' Only columns 2 and 3 are searched. The match is a
                                 ' case-insensitive substring test.
                                 For dgColIx = 2 To 3
-                                    ' A cell whose Value is Nothing throws here, and the inner
-                                    ' Catch shows the full exception.
-                                    currvalue = dgRow.Cells(dgColIx).Value.ToString.Trim.ToLower
+                                    ' A cell whose Value is Nothing is read as empty text.
+                                    currvalue = Convert.ToString(dgRow.Cells(dgColIx).Value).Trim.ToLower
 
                                     ' Empty search text matches every cell, because InStr returns
                                     ' 1 for an empty search string.
@@ -184,8 +183,8 @@ Namespace A
 
         Private Sub CO_propDynamics_Validating(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles CO_propDynamics.Validating
             Try
-                ' Cancelling Validating keeps the focus in the property grid.
-                e.Cancel = True
+                ' Validating is not cancelled, so the focus can leave the property grid.
+                e.Cancel = False
             Catch ex As Exception
                 CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error:  " + ex.Message, "Error Message")
             End Try
