@@ -40,6 +40,7 @@ Public Class CO_advTitaniumGP_frmRTFEdit
 
         ' The font is rebuilt with an explicit style that flips bold and keeps italic. Underline
         ' and strikeout on the selection are not carried over.
+        If Me.CO_RichTextBox1.SelectionFont Is Nothing Then Return
         If Me.CO_RichTextBox1.SelectionFont.Bold Then
             If Me.CO_RichTextBox1.SelectionFont.Italic Then
                 Me.CO_RichTextBox1.SelectionFont = _
@@ -79,6 +80,7 @@ Public Class CO_advTitaniumGP_frmRTFEdit
 
         ' The font is rebuilt with an explicit style that flips italic and keeps bold. Underline
         ' and strikeout are not carried over.
+        If Me.CO_RichTextBox1.SelectionFont Is Nothing Then Return
         If Me.CO_RichTextBox1.SelectionFont.Italic Then
             If Me.CO_RichTextBox1.SelectionFont.Bold Then
                 Me.CO_RichTextBox1.SelectionFont = _
