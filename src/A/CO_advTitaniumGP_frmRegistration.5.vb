@@ -262,7 +262,7 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
         CO_SelectedCompanies = ""
 
         Try
-            If CO_advTitaniumGP_TitaniumGP.CO_IsSysAdmin = True And Dynamics.Globals.PowerUser.Value = True Then
+            If Not (CO_advTitaniumGP_TitaniumGP.CO_IsSysAdmin = True And Dynamics.Globals.PowerUser.Value = True) Then
 
                 If CO_advTitaniumGP_TitaniumGP.CO_advMessage("Log into SQL Server and SmartList with a Contoso level user." & Chr(13) & Chr(10) & Chr(13) & Chr(10) & "For installing first time, this must be a " & Chr(34) & "SysAdmin" & Chr(34) & " member.", "Need Administrator rights to install.", CO_OKCANCEL, CO_INFO, "", CO_ScreenColor, "") Then
 
