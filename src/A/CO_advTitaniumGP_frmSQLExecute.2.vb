@@ -33,7 +33,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             ' Errors from the late-bound sender calls are caught here and kept in ex2 rather than
             ' raised.
             Try
-                If sender.tag Is Nothing Then
+                If sender.tag IsNot Nothing Then
                     If Not sender.Text = sender.tag Then
                         sender.font = New Font(Me.Font.FontFamily, 10, FontStyle.Underline)
                     Else
