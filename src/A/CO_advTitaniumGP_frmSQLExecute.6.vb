@@ -16,7 +16,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         Dim cmd As SqlCommand
         Dim cmd2 As SqlCommand
         Dim conn As SqlConnection
-        Dim reader As SqlDataReader
+        Dim reader As SqlDataReader = Nothing
         Dim sql As String
         Dim autoList As AutoCompleteStringCollection
         Dim msgColor As Color
@@ -70,6 +70,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             cmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
             ' A SqlConnection allows one open reader at a time, so this reader must be closed
             ' before the second query runs on the same connection.
+            CO_txtSPName.AutoCompleteCustomSource.Clear()
             reader = cmd.ExecuteReader()
             While reader.Read()
                 ' Checked per row: power users, sa and sysadmins see every procedure, and anyone
@@ -110,7 +111,6 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                 cmd.CommandText = sql
                 cmd.CommandType = CType(ConstantTable.Get(345536), CommandType)
                 reader = cmd.ExecuteReader()
-                CO_txtSPName.AutoCompleteCustomSource.Clear()
                 autoList.Clear()
                 ' ListView.Clear removes the columns as well as the items, so the columns are
                 ' added again below.
@@ -141,6 +141,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         Catch ex2 As Exception
             CO_advTitaniumGP_TitaniumGP.CO_advMessage(StringTable.Get(3605228) & ex2.Message, StringTable.Get(3630885), ConstantTable.Get(345576), ConstantTable.Get(345580), "", msgColor, StringTable.Get(16354))
         Finally
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
             CO_txtSPName.Select()
         End Try
     End Sub
