@@ -22,9 +22,9 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             oExcel = New Microsoft.Office.Interop.Excel.Application
             oExcel.Visible = True
             oBook = oExcel.Workbooks.Add(oMissing)
-            ' The counter is raised before each use, so the first grid targets sheet 10. A sheet
+            ' The counter is raised before each use, so the first grid targets sheet 1. A sheet
             ' is appended after the last one whenever the workbook holds fewer sheets than that.
-            iSheet = 9
+            iSheet = 0
             For Each oControl In CO_Panel2.Controls
                 If oControl.GetType Is (GetType(DataGridView)) Then
                     If oControl.RowCount > 1 Then
@@ -65,11 +65,11 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                             ElseIf oColumn.ValueType Is GetType(Integer) Then
                                 oSheet.Range(oSheet.Cells(5, iCol), oSheet.Cells(oSelection.Rows.Count + 4, iCol)).NumberFormat = "0"
                                 ' The index is relative to the selection's top-left cell A5, so
-                                ' this writes sheet row Rows.Count + 9. For 10 rows that is row
-                                ' 19.
-                                oSelection(oSelection.Rows.Count + 5, iCol).Formula = "=SUM(" & oSheet.Cells(5, iCol).AddressLocal + ":" + oSheet.Cells(oSelection.Rows.Count + 4, iCol).Address & ")"
+                                ' this writes sheet row Rows.Count + 5. For 10 rows that is row
+                                ' 15.
+                                oSelection(oSelection.Rows.Count + 1, iCol).Formula = "=SUM(" & oSheet.Cells(5, iCol).AddressLocal + ":" + oSheet.Cells(oSelection.Rows.Count + 4, iCol).Address & ")"
                             ElseIf oColumn.ValueType Is GetType(Decimal) Then
-                                oSelection(oSelection.Rows.Count + 5, iCol).Formula = "=SUM(" & oSheet.Cells(5, iCol).AddressLocal + ":" + oSheet.Cells(oSelection.Rows.Count + 4, iCol).Address & ")"
+                                oSelection(oSelection.Rows.Count + 1, iCol).Formula = "=SUM(" & oSheet.Cells(5, iCol).AddressLocal + ":" + oSheet.Cells(oSelection.Rows.Count + 4, iCol).Address & ")"
                                 oSheet.Range(oSheet.Cells(5, iCol), oSheet.Cells(oSelection.Rows.Count + 4, iCol)).NumberFormat = "0.00"
                                 With oSheet.Cells(oSelection.Rows.Count + 4, iCol).Borders(Microsoft.Office.Interop.Excel.XlBordersIndex.xlEdgeTop)
                                     .LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlContinuous
