@@ -18,7 +18,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             If Not (dataObj Is Nothing) Then Clipboard.SetDataObject(dataObj)
 
         Catch ex
-
+            Throw
         End Try
 
     End Sub
@@ -332,7 +332,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
             ' Setting Text raises TextChanged, which runs the search again. With no selected item,
             ' SelectedItems(0) throws and the empty Catch ignores it.
-            CO_txtSPName.Text = CO_ListView1.SelectedItems(0).SubItems(1).Text.ToString()
+            CO_txtSPName.Text = CO_ListView1.SelectedItems(0).SubItems(0).Text.ToString()
 
             CO_SPName_Selected()
 
@@ -359,7 +359,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             If g.KeyCode = Keys.Enter Then
 
                 ' Unlike the click handler, an Enter with no selected item rethrows.
-                CO_txtSPName.Text = CO_ListView1.SelectedItems(0).SubItems(1).Text.ToString()
+                CO_txtSPName.Text = CO_ListView1.SelectedItems(0).SubItems(0).Text.ToString()
 
                 CO_SPName_Selected()
                 CO_ListView1.Visible = False
