@@ -187,7 +187,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
 
     ''' <summary>
     ''' Each assignment raises CellValueChanged, so every row is saved one at a time; errors are
-    ''' swallowed.
+    ''' reported to the user.
     ''' </summary>
     Private Sub CO_btnMark_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btnMark.Click
         Dim securitycontrol As DataGridViewRow
@@ -196,7 +196,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
                 securitycontrol.Cells("CO_SY").Value = "True"
             Next
         Catch ex As Exception
-
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage(CO_ErrorMsg & ex.Message, "Screen: advTitaniumGP_frmSQLLibrary: Sub CO_btnMark_Click", CO_SQLMessageBox, CO_vbCriticalSqlMessageBox)
         End Try
     End Sub
 
@@ -207,7 +207,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
                 securitycontrol.Cells("CO_SY").Value = ""
             Next
         Catch ex As Exception
-
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage(CO_ErrorMsg & ex.Message, "Screen: advTitaniumGP_frmSQLLibrary: Sub CO_btnUnmark_Click", CO_SQLMessageBox, CO_vbCriticalSqlMessageBox)
         End Try
 
     End Sub
