@@ -132,7 +132,11 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
       CO_PropertyGrid1.Refresh()
 
     Catch ex As Exception
-
+      CO_PropertyGrid1.Refresh()
+      CO_advMessage("Error " & ex.Message & ". " & vbCrLf, _
+                    "Error in CO_Get Settings Function", _
+                    MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, _
+                    MsgBoxResult.Ok, "")
     End Try
   End Sub
 #End Region
@@ -229,7 +233,10 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
       CO_SQLLibAppSet.CO_SettingsChanged = False
 
     Catch ex As Exception
-
+      CO_advMessage("Error " & ex.Message & ". " & vbCrLf, _
+                    "Error in CO_Save Settings Function", _
+                    MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, _
+                    MsgBoxResult.Ok, "")
     End Try
   End Sub
 #End Region
