@@ -53,8 +53,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
                 cc.Enabled = False
             Catch ex
                 ' Any exception from this second cast is not caught here and goes to the caller.
-                cc = CType(CO_sender, Control)
-                cc.Enabled = False
+                CType(CO_sender, Control).Enabled = False
             End Try
         Catch
             Throw
@@ -69,8 +68,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
                 cc = CType(CO_sender, PictureBox)
                 cc.Enabled = True
             Catch ex
-                cc = CType(CO_sender, Control)
-                cc.Enabled = True
+                CType(CO_sender, Control).Enabled = True
             End Try
         Catch
             Throw
@@ -95,9 +93,8 @@ Partial Public Class CO_advTitaniumGP_frmScan
 
     Private Sub CO_picboxClose_MouseClick(ByVal CO_sender As Object, ByVal CO_e As System.Windows.Forms.MouseEventArgs)
         Try
-            ' Application.Exit closes every form of the application and ends its message loops,
-            ' not just this window.
-            Application.Exit()
+            ' Closes only this window and leaves the rest of the application running.
+            Me.Close()
         Catch
             Throw
         End Try
@@ -330,9 +327,9 @@ Partial Public Class CO_advTitaniumGP_frmScan
     End Sub
     Private Sub CO_picboxPoint_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxPoint.Click
         Try
-            ' Pointer and hand set the same state. Turning the annotation type off stops mouse
-            ' drags from drawing shapes.
-            CO_DynamicDotNetTwain1.MouseShape = True
+            ' Pointer turns hand mode off so a selection can be drawn. Turning the annotation type
+            ' off stops mouse drags from drawing shapes.
+            CO_DynamicDotNetTwain1.MouseShape = False
             CO_DynamicDotNetTwain1.AnnotationType = Dynamsoft.DotNet.TWAIN.Enums.DWTAnnotationType.TWAT_NONE
         Catch
             Throw
