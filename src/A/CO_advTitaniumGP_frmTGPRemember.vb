@@ -100,11 +100,11 @@ Partial Public Class CO_advTitaniumGP_frmTGPRemember
 
             cmd.Parameters.Add("@CO_advTitaniumGP_gsPreviousValue", SqlDbType.NVarChar).Direction = ParameterDirection.Input
             ' The dates are sent as text without a time. An end value of 23:59:59 becomes that
-            ' day's date alone. MMM follows the current culture's month abbreviations.
-            cmd.Parameters("@CO_advTitaniumGP_gsPreviousValue").Value = PreviousValue.ToString("dd-MMM-yyyy")
+            ' day's date alone. MMM uses the invariant culture's month abbreviations.
+            cmd.Parameters("@CO_advTitaniumGP_gsPreviousValue").Value = PreviousValue.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture)
 
             cmd.Parameters.Add("@CO_advTitaniumGP_gsEndDate", SqlDbType.NVarChar).Direction = ParameterDirection.Input
-            cmd.Parameters("@CO_advTitaniumGP_gsEndDate").Value = EndDate.ToString("dd-MMM-yyyy")
+            cmd.Parameters("@CO_advTitaniumGP_gsEndDate").Value = EndDate.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture)
 
             Dim prmValue As SqlClient.SqlParameter = cmd.Parameters.Add("@CO_advTitaniumGP_giValue", SqlDbType.Int)
             cmd.Parameters("@CO_advTitaniumGP_giValue").Direction = ParameterDirection.Input
@@ -139,6 +139,10 @@ Partial Public Class CO_advTitaniumGP_frmTGPRemember
             CO_dgvRemember.Rows(0).Height = 60
         Catch ex
             CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error: " & ex.Message, "Custom Code (Execute Button Event)", True, False, "", clrForeColor, "Component")
+        Finally
+            If drGP IsNot Nothing AndAlso Not drGP.IsClosed Then
+                drGP.Close()
+            End If
         End Try
     End Sub
 #End Region
