@@ -157,7 +157,7 @@ Public Class CO_advTitaniumGP_frmTemplate
 
         If e.Handled = False Then
             Dim match As Match
-            match = Regex.Match(e.MacroText, "([A-Za-z0-9\+\-\*/_]+)")
+            match = Regex.Match(e.MacroText, "([A-Za-z0-9\+\-\*/_]+)\s+([A-Za-z0-9\+\-\*/_]+)")
             If match.Success Then
 
                 If match.Groups.Count >= 3 Then
