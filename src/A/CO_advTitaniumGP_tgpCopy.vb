@@ -188,7 +188,11 @@ Public Class CO_advTitaniumGP_tgpCopy
                 'Transparent
                 frmattributes.SetColorMatrix(shade, Imaging.ColorMatrixFlag.[Default], Imaging.ColorAdjustType.Bitmap)
                 frmgraphics.DrawImage(bmap, threshold, 0, 0, bmap.Width, bmap.Height, GraphicsUnit.Pixel, frmattributes)
+                frmgraphics.Dispose()
+                frmattributes.Dispose()
+                Dim oldImage As Image = CO_fGrid.BackgroundImage
                 CO_fGrid.BackgroundImage = bmap
+                If oldImage IsNot Nothing AndAlso oldImage IsNot bmap Then oldImage.Dispose()
                 CO_fGrid.BackgroundImageLayout = ImageLayout.Stretch
             End If
         Catch ex As System.Exception
