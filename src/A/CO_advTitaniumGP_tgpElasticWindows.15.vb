@@ -316,8 +316,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             If e.SmartKey = True Then
                 'Update the current record.
                 Dim lRecordUpdated As Object = CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtInternetAddress, CO_advTitaniumGP_TitaniumGP.CO_tnInternetAddressWindow.LocalMasterType.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnInternetAddressWindow.MasterId.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnInternetAddressWindow.AddressCode.Value.ToString, "", "", "")
-                ' This clears CO_fExtCompany, not CO_fExtInternetAddress.
-                CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtCompany)
+                ' This clears CO_fExtInternetAddress after the save.
+                CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtInternetAddress)
             End If
         Catch ex As Exception
             CO_advTitaniumGP_Common.handleError(ex, e, g)
