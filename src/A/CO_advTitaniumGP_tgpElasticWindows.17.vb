@@ -56,6 +56,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtRecTran)
             End If
             Catch ex As Exception
+                Throw
             End Try
         Catch ex As Exception
             Call CO_OnError(ex, e, g)
