@@ -251,6 +251,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	Public Shared Sub CO_tnItem_Save(ByVal e As Object, ByVal g As System.EventArgs)
 		Try
 
+			If e.IsCurrent = True AndAlso e.IsIncomplete = False AndAlso _
+			e.IsChanged = True Then
 
 			Dim ReturnValue As Object = CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtItem _
 			, CO_advTitaniumGP_TitaniumGP.CO_tnItemWindow.ItemNumber.Value.ToString _
@@ -258,6 +260,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 			CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtItem)
 
+			End If
 
 		Catch
 			Throw
@@ -327,7 +330,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 				CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtCollMgt, False, CO_advTitaniumGP_TitaniumGP.CO_tnCollectMgtWindow.CustomerNumber.Value.ToString, "", "", "", "", "")
 
 			Catch ex As Exception
-
+				CO_advTitaniumGP_TitaniumGP.CO_TGPCanRepositionWindow = True
+				If CO_advTitaniumGP_TitaniumGP.CO_fExtCollMgt Is Nothing = False Then CO_advTitaniumGP_TitaniumGP.CO_fExtCollMgt.TopMost = True
+				Throw
 			End Try
 		Catch
 			Throw
