@@ -190,7 +190,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             CO_TGPGLSegment_Sender = CType(e, DictionaryForm)   'Primes the window "form".
             CO_ExtendWindow(CO_sWNGLSegment, CO_fExtGLSegment)
-            CO_fExtActMaint.CO_GPTable1 = "GL40000"
+            CO_fExtGLSegment.CO_GPTable1 = "GL40000"
             CO_DisplayRecord(CO_fExtGLSegment, CBool(CO_ELASTIC_INQUIRY_ONLY), CO_tnGLSegmentWindow.SegmentId.Value.ToString, CO_tnGLSegmentWindow.SegmentNumber.Value.ToString)
         Catch ex As Exception
 
