@@ -92,9 +92,9 @@ Namespace A
                 ' Same rule as the other after-dialog handlers: a Yes to a "words" prompt allows
                 ' the close, and anything else cancels it.
                 If (g.Message.Contains("words") And g.Response = vbYes) Then
-                    CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_GLSegment = False
+                    CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_ActMaint = False
                 Else
-                    CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_GLSegment = True
+                    CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_ActMaint = True
                 End If
             Catch ex As Exception
                 CO_HandleException(ex, e, g)
@@ -290,9 +290,9 @@ Namespace A
         Public Shared Sub CO_tnEmployeeInquiry_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
             Try
                 If (g.Message.Contains("words") And g.Response = vbYes) Then
-                    CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Employee = False
+                    CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_EmployeeInquiry = False
                 Else
-                    CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Employee = True
+                    CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_EmployeeInquiry = True
                 End If
             Catch ex As Exception
                 CO_HandleException(ex, e, g)
