@@ -105,6 +105,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                         lcmd.Parameters.AddWithValue("@CustName", strCustName)
 
                     End If
+                    ltlgDataReader.Close()
 
                     ' Get the value to be displayed in the smart list message.
                     lcmd.CommandType = CommandType.Text
@@ -116,7 +117,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     If lgDataReader.Read = True Then
 
                         PONbr = "The following Sales Orders have duplicate Customer Order No(s) :"
-                        strSalesTrxList = lgDataReader!SalesTrxList.ToString
+                        strSalesTrxList = lgDataReader!SOPNUMBE.ToString
 
                     Else
                         PONbr = "No Orders with Duplicate PO Nbr found."
@@ -134,6 +135,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 End If
             End If
         Catch ex As Exception
+            System.Diagnostics.Trace.TraceError("CO_tnInvBatch_BeforeDialog: " & ex.ToString)
         End Try
     End Sub
 
