@@ -198,11 +198,15 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         '-----------------  Include your code below  -----------------
         If g.Message.Contains("Do you want to void this batch?") Then
             ' Setting the response in the before event supplies the answer to the host void
-            ' prompt, answering Yes to the void.
-            g.Response = DialogResponse.Yes
-            ' This question is asked after the host answer has already been set, so its answer
-            ' does not change g.Response.
+            ' prompt, using the answer given to the question below.
+            ' This question is asked before the host answer is set, so its answer decides
+            ' g.Response.
             Dim result As DialogResult = MessageBox.Show("Do you want to void and delete this batch?", "Void and Delete", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+            If result = DialogResult.Yes Then
+                g.Response = DialogResponse.Yes
+            Else
+                g.Response = DialogResponse.No
+            End If
 
         End If
 
