@@ -71,14 +71,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     Case CO_sWNTransactionEntry
                         CO_ExtendWindow(CO_DelayedWindowTitle, CO_fExtJEntry)
                         Dim tmpJournal As Integer = CO_tnJEWindow.JournalEntry.Value
-                        If tmpJournal.ToString.Trim <> "" Then
+                        If tmpJournal <> 0 Then
                             CO_DisplayRecord(CO_fExtJEntry, False, CO_tnJEWindow.JournalEntry.Value.ToString, CO_tnJEWindow.TransactionScroll.AccountIndex.Value.ToString, CO_tnJEWindow.TransactionScroll.SequenceLine.Value.ToString, "", "", "")
                         End If
 
                     Case CO_sWNJEInquiry
                         CO_ExtendWindow(CO_DelayedWindowTitle, CO_fExtJEntry_I)
                         Dim tmpJournal As Integer = CO_tnJE_I_Window.JournalEntry.Value
-                        If tmpJournal.ToString.Trim <> "" Then
+                        If tmpJournal <> 0 Then
                             ' The inquiry scroll is read for an account number, not an index. It
                             ' is converted with CO_CompositeToAccount and then CO_GetAccountIndex,
                             ' so slot three carries an account index as in the entry case.
@@ -266,7 +266,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
                     Case CO_sWNRecSerialTransactionEntry
                         CO_ExtendWindow(CO_DelayedWindowTitle, CO_fExtRecSerial)
-                        If CO_tnPOPLotWindow.PopReceiptLineData.PopReceiptNumber.Value.ToString <> "" And CO_tnPOPLotWindow.PopReceiptLineData.ReceiptLineNumber.Value.ToString <> "" Then
+                        If CO_tnPopSerialWindow.PopReceiptLineData.PopReceiptNumber.Value.ToString <> "" And CO_tnPopSerialWindow.PopReceiptLineData.ReceiptLineNumber.Value.ToString <> "" Then
                             CO_DisplayRecord(CO_fExtRecSerial, False, CO_tnPopSerialWindow.PopReceiptLineData.PopReceiptNumber.Value.ToString, CO_tnPopSerialWindow.PopReceiptLineData.ReceiptLineNumber.Value.ToString, CO_tnPopSerialWindow.ItemNumber.Value.ToString, CO_tnPopSerialWindow.SelectedScroll.SerialLotNumber.Value.ToString, CO_tnPopSerialWindow.SelectedScroll.SerialLotSeqNumber.Value.ToString, "")
                         End If
 
