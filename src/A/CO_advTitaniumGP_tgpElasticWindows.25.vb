@@ -17,6 +17,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim CO_width As Integer
         Dim ra() As String
         Dim rb As String
+        Dim CO_OwnsFlag As Boolean = False
         CO_oMessage = New CO_advTitaniumGP_frmElasticMsg()
         vReturn = False
         CO_NewWidth = 0
@@ -40,11 +41,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     Exit Sub
                 End If
                 ' Guards against a second extension starting while one is running. Both Finally
-                ' blocks reset the flag to False, including on early exits.
+                ' blocks reset the flag to False once this call has set it.
                 If CO_advTitaniumGP_TitaniumGP.CO_EWExtending Then
                     Exit Sub
                 End If
                 CO_advTitaniumGP_TitaniumGP.CO_EWExtending = True
+                CO_OwnsFlag = True
                 CO_NewWidth = CO_advGetElasticSize(pScreenTitle)
                 CO_advTitaniumGP_TitaniumGP.CO_DebugWindow(CO_DBG_Start, "elastic width: " & CO_NewWidth.ToString, CO_DBG_ElasticWin)
                 mhwnd = CO_advTitaniumGP_TitaniumGP.CO_GetWindowHandle(pScreenTitle)
@@ -66,14 +68,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 CO_advTitaniumGP_TitaniumGP.CO_DebugWindow(CO_DBG_Start, "dock mode: " & vReturn.ToString, CO_DBG_ElasticWin)
                 CO_width = CO_r.CO_right - CO_r.CO_left
                 CO_height = CO_r.CO_bottom - CO_r.CO_top
+                If vReturn Then
+                    ' The host is widened by CO_NewWidth minus CO_DockSpaceSB.
+                    ' CO_RestoreWindow subtracts CO_ElasticWidth and adds CO_DockSpaceSB back,
+                    ' so both must stay equal to this width. For example, 800 + 300 - s
+                    ' becomes 800 again.
+                    CO_advTitaniumGP_TitaniumGP.CO_MoveWindow(mhwnd, CO_r.CO_left, CO_r.CO_top, (CO_r.CO_Width() + CO_NewWidth - CO_DockSpaceSB), CO_r.CO_Height(), 1)
+                End If
                 If CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True Then
-                    If vReturn Then
-                        ' The host is widened by CO_NewWidth minus CO_DockSpaceSB.
-                        ' CO_RestoreWindow subtracts CO_ElasticWidth and adds CO_DockSpaceSB back,
-                        ' so both must stay equal to this width. For example, 800 + 300 - s
-                        ' becomes 800 again.
-                        CO_advTitaniumGP_TitaniumGP.CO_MoveWindow(mhwnd, CO_r.CO_left, CO_r.CO_top, (CO_r.CO_Width() + CO_NewWidth - CO_DockSpaceSB), CO_r.CO_Height(), 1)
-                    End If
                     ' locate the dynmic's ad on the tgp window
                     CO_oMessage.Left = CO_r.CO_left + CO_r.CO_Width() + (CO_NewWidth / CO_oMessageWidthDiv) - (CO_oMessage.Width / CO_oMessageHorRight) - CO_oMessageAdjX
                     If CO_height > CO_r.CO_top + CO_oMessageAdjY + CO_oMessage.Height Then
@@ -171,6 +173,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     End If
 
                 Finally
+                    If CO_oMessage IsNot Nothing AndAlso Not CO_oMessage.IsDisposed Then
+                        CO_oMessage.Close()
+                    End If
                     CO_advTitaniumGP_TitaniumGP.CO_EWExtending = False
                 End Try
             End If
@@ -178,7 +183,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Catch ex1 As Exception
             CO_advTitaniumGP_TitaniumGP.CO_advLogging(CO_DBG_Error_Occured, pScreenTitle, "", ex1.Message)
         Finally
-            CO_advTitaniumGP_TitaniumGP.CO_EWExtending = False
+            If CO_OwnsFlag Then
+                CO_advTitaniumGP_TitaniumGP.CO_EWExtending = False
+            End If
         End Try
 
     End Sub
