@@ -72,10 +72,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
                     CO_iWindow.Show(CO_help)
 
+                    CO_help.ReleaseHandle()
 
                     CO_advTitaniumGP_TitaniumGP.CO_AllowChangeWindowStatus = False
 
                 Catch CO_superError1
+
+                    CO_advTitaniumGP_TitaniumGP.CO_AllowChangeWindowStatus = False
+                    If CO_help IsNot Nothing Then CO_help.ReleaseHandle()
 
                     MessageBox.Show(CO_superError1.Message, clsTitanium.CO_GetResourceString(80997), MessageBoxButtons.OK, MessageBoxIcon.Stop)
                 End Try
