@@ -10,15 +10,18 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 #Region "Delegates Files"
 
+    Private Declare Function CO_nFiles_DestroyIcon Lib "user32.dll" Alias "DestroyIcon" (ByVal hIcon As IntPtr) As Boolean
+
 
     Private Shared Sub CO_nFiles_AddFile(ByVal e As Object, ByVal g As System.EventArgs)
         Dim fileBytes As Byte()
         Dim iconBytes As Byte()
         Dim selectedFile As FileInfo
-        Dim fileIcon As Icon
-        Dim sourceImage As Image
+        Dim fileIcon As Icon = Nothing
+        Dim sourceImage As Image = Nothing
         Dim fileItem As ListViewItem
-        Dim thumbnail As Image
+        Dim thumbnail As Image = Nothing
+        Dim iconHandle As IntPtr = IntPtr.Zero
         Dim command As New SqlCommand
         Dim filePath As String = ""
         Try
@@ -35,9 +38,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 ' the stored preview.
                 thumbnail = sourceImage.GetThumbnailImage(32, 32, Nothing, Nothing)
                 Dim thumbnailBitmap As New Bitmap(thumbnail)
-                Dim iconHandle As IntPtr = thumbnailBitmap.GetHicon
+                iconHandle = thumbnailBitmap.GetHicon
                 Dim thumbnailIcon As Icon = System.Drawing.Icon.FromHandle(iconHandle)
+                fileIcon.Dispose()
                 fileIcon = thumbnailIcon
+                thumbnail.Dispose()
+                thumbnailBitmap.Dispose()
                 thumbnail = sourceImage.GetThumbnailImage(16, 16, Nothing, Nothing)
             End If
             Using iconStream As New System.IO.MemoryStream
@@ -97,7 +103,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 
             command.Parameters.Add("@advFileTable", SqlDbType.NVarChar, 20).Value = fileItem.SubItems(CO_sListCabTable).Text
-            command.Parameters.Add("@advFileExtNotUsed", SqlDbType.NVarChar, 20).Value = selectedFile.Name
+            command.Parameters.Add("@advFileExtNotUsed", SqlDbType.NVarChar, selectedFile.Name.Length).Value = selectedFile.Name
             command.Parameters.Add("@advFileExtension", SqlDbType.NVarChar, 20).Value = selectedFile.Extension
 
 
@@ -113,6 +119,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             reader.Close()
         Catch ex As Exception
             CO_advMessage("Can't open File " & filePath & " ,Error:" & ex.Message, "Add File", , , , Color.Red)
+        Finally
+            If thumbnail IsNot Nothing Then thumbnail.Dispose()
+            If sourceImage IsNot Nothing Then sourceImage.Dispose()
+            If fileIcon IsNot Nothing Then fileIcon.Dispose()
+            If iconHandle <> IntPtr.Zero Then CO_nFiles_DestroyIcon(iconHandle)
         End Try
     End Sub
 
@@ -122,6 +133,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim command As SqlCommand = New SqlCommand
         Dim tempPath As String = System.IO.Path.GetTempPath()
         Dim tempFileName As String = System.IO.Path.GetTempFileName()
+        System.IO.File.Delete(tempFileName)
         Dim filePath As String = ""
         Dim fileName As String = ""
         Dim deleteSql As String
@@ -157,9 +169,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim command As SqlCommand = New SqlCommand
         Dim tempPath As String = System.IO.Path.GetTempPath()
         Dim tempFileName As String = System.IO.Path.GetTempFileName()
+        System.IO.File.Delete(tempFileName)
         Dim fileName As String = ""
         Dim fileExt As String = ""
-        Dim reader As SqlDataReader
+        Dim reader As SqlDataReader = Nothing
         Dim selectSql As String
         Dim outputStream As FileStream
         Try
@@ -205,6 +218,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             reader.Close()
         Catch ex As Exception
             CO_advMessage("Can't open File " & ex.Message, "Open File")
+        Finally
+            If reader IsNot Nothing Then reader.Close()
         End Try
     End Sub
 #End Region
