@@ -37,7 +37,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 enQueueScanner.Parameters.AddWithValue("@RecordID", lItem.SubItems(0).Text)
                 enQueueScanner.CommandText = enQueueScanner_Sql
 
-                Dim rdScanQueue As SqlDataReader = enQueueScanner.ExecuteReader()
+                Using rdScanQueue As SqlDataReader = enQueueScanner.ExecuteReader()
 
                 ' With no matching RecordID, nothing is shown and nothing is saved.
                 If rdScanQueue.Read() Then
@@ -80,6 +80,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     End Using
 
                 End If
+                End Using
             End If
 
         Catch ex As Exception
@@ -228,7 +229,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             llbAddress.ForeColor = Drawing.Color.Blue
             llbAddress.Text = "Note: Enhanced Address verification is only in effect for the USA address"
             llbAddress.Width = pBanner.Width - 20
-            llbAddress.Height = llbAddress.Height - 20
+            llbAddress.Height = llbAddress.PreferredHeight
 
             llbAddress.TextAlign = ContentAlignment.MiddleLeft
             ' The note sits 20 pixels above the panel's bottom edge, and its Bottom anchor keeps
