@@ -116,8 +116,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerInquiry, CO_advTitaniumGP_TitaniumGP.CO_fExtCustomerInquiry)
             'Setup the file
-            CO_advTitaniumGP_TitaniumGP.CO_fExtItemInquiry.CO_GPTable1 = CO_advClassFactory.CO_TGPEmployeeMaster
-            CO_advTitaniumGP_TitaniumGP.CO_fExtItemInquiry.CO_GPTable2 = CO_cStr_Blank
+            CO_advTitaniumGP_TitaniumGP.CO_fExtCustomerInquiry.CO_GPTable1 = "RM00101"
+            CO_advTitaniumGP_TitaniumGP.CO_fExtCustomerInquiry.CO_GPTable2 = CO_cStr_Blank
             '   this function will display the record that is
             '   passed to it.
             CO_DisplayRecord( _
