@@ -30,13 +30,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim CO_sKey As String = ""
         Dim CO_SOP As String = ""
         Dim CO_sKeyValue As String = ""
-        Dim CO_dataReader As SqlClient.SqlDataReader
+        Dim CO_dataReader As SqlClient.SqlDataReader = Nothing
         Dim CO_KeyID As String
 
         Dim CO_noteDate As Date
         Dim CO_gridRow As Integer
 
-        ' Any failure here ends the refresh silently, with no message to the user.
+        ' Any failure here ends the refresh and shows its message to the user.
         Try
 
             Select Case e.Tag
@@ -115,11 +115,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 .CommandType = CommandType.Text
                 .Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
                 If CO_notesPanel.tsNoteLines.Text.Contains("Act_Custname") Then
-                    CO_SOP = "Act_Custname LIKE (%"
+                    CO_SOP = "(Act_Custname LIKE '%'"
                 ElseIf CO_notesPanel.tsNoteLines.Text.Contains("Act_Vendname") Then
-                    CO_SOP = "Act_Vendname LIKE (%"
+                    CO_SOP = "(Act_Vendname LIKE '%'"
                 Else
-                    CO_SOP = "Act_Itemdesc LIKE (%"
+                    CO_SOP = "(Act_Itemdesc LIKE '%'"
                 End If
                 .CommandText = "Select * From " & CO_advTitaniumGP_TitaniumGP.CO_IntegrationFactory.NotesTable.TableName & " Where " & CO_SOP & " AND " & CO_sKey & ")"
                 ' In the sales case this command still holds @SopType and @SopNumber from the
@@ -128,7 +128,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 CO_dataReader = .ExecuteReader
 
                 ' The grid is cleared only after ExecuteReader returns. If the query throws, the
-                ' old rows stay and the exception is swallowed below.
+                ' old rows stay and the exception is reported below.
                 CO_notesPanel.dgvNotes.Rows.Clear()
 
                 While CO_dataReader.Read()
@@ -147,7 +147,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             End With
 
         Catch ex As System.Exception
-
+            MsgBox(ex.Message)
+        Finally
+            If CO_dataReader IsNot Nothing AndAlso Not CO_dataReader.IsClosed Then
+                CO_dataReader.Close()
+            End If
         End Try
 
 
@@ -161,7 +165,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim CO_oSql As New SqlClient.SqlCommand
 
         Dim CO_KeyID As String
-        Dim CO_dataReader As SqlClient.SqlDataReader
+        Dim CO_dataReader As SqlClient.SqlDataReader = Nothing
 
         Dim CO_MemoForm As CO_advTitaniumGP_frmOneNote
 
@@ -198,7 +202,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             End With
 
         Catch ex As System.Exception
-
+            MsgBox(ex.Message)
+        Finally
+            If CO_dataReader IsNot Nothing AndAlso Not CO_dataReader.IsClosed Then
+                CO_dataReader.Close()
+            End If
         End Try
 
 
