@@ -58,6 +58,7 @@ Namespace A
                 CO_sWNNoteWindow.CO_Record = 0
                 CO_sWNNoteWindow.Show()
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         End Sub
 
@@ -111,12 +112,12 @@ Namespace A
                 CO_scNoteCommand.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
                 CO_scNoteCommand.CommandText = "SELECT CONVERT(datetime,SUBSTRING(NOTETEXT,"
                 CO_scNoteCommand.CommandText = CO_scNoteCommand.CommandText & "@NoteStart,20) as 'Created Date', NOTETEXT,CREATDDT FROM SY03900 WHERE NOTEINDX = "
-                CO_scNoteCommand.CommandText = CO_scNoteCommand.CommandText & "@CustomerNumber ORDER BY 'Created Date'"
-                ' Substring throws when the text holds fewer than 20 characters. The handler then
-                ' stops before the grid is cleared.
-                CO_scNoteCommand.Parameters.AddWithValue("@NoteStart", CO_nadvNotesNew.tsNoteLines.Text.Substring(0, 20))
+                CO_scNoteCommand.CommandText = CO_scNoteCommand.CommandText & "(SELECT NOTEINDX FROM RM00101 WHERE CUSTNMBR = @CustomerNumber) ORDER BY 'Created Date'"
+                ' The created date is read from the first 20 characters of the note text.
+                CO_scNoteCommand.Parameters.AddWithValue("@NoteStart", 1)
                 CO_scNoteCommand.Parameters.AddWithValue("@CustomerNumber", CO_advTitaniumGP_TitaniumGP.CO_tnCustomerInquiryWindow.CustomerNumber.Value.Trim)
                 CO_srNoteRead = CO_scNoteCommand.ExecuteReader
+                Try
                 ' The grid is cleared only after the query has run, so a failed query leaves the
                 ' old rows in place.
                 CO_nadvNotes_Clear(CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerInquiry)
@@ -130,7 +131,9 @@ Namespace A
                     CO_nadvNotesNew.dgvNotes.Rows(CO_iLineAdded).Cells(2).Value = CO_srNoteRead("NOTETEXT")
                     CO_nadvNotesNew.dgvNotes.Rows(CO_iLineAdded).Tag = CO_srNoteRead("Created Date")
                 Loop
+                Finally
                 CO_srNoteRead.Close()
+                End Try
             Catch ex As Exception
             End Try
         End Sub
@@ -148,6 +151,7 @@ Namespace A
                 CO_sWNNoteWindow.CO_Record = 0
                 CO_sWNNoteWindow.Show()
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         End Sub
 
@@ -193,6 +197,7 @@ Namespace A
                 CO_sWNNoteWindow.CO_Record = 0
                 CO_sWNNoteWindow.Show()
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         End Sub
 
@@ -239,6 +244,7 @@ Namespace A
                 CO_sWNNoteWindow.CO_Record = 0
                 CO_sWNNoteWindow.Show()
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         End Sub
 
@@ -285,6 +291,7 @@ Namespace A
                 CO_sWNNoteWindow.CO_Record = 0
                 CO_sWNNoteWindow.Show()
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         End Sub
 
@@ -331,6 +338,7 @@ Namespace A
                 CO_sWNNoteWindow.CO_Record = 0
                 CO_sWNNoteWindow.Show()
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
         End Sub
 
