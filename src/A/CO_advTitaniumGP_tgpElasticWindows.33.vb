@@ -68,7 +68,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note.CO_Record = 0
             CO_Note.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -115,7 +115,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note.CO_Record = 0
             CO_Note.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -164,7 +164,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note.CO_Record = 0
             CO_Note.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -213,7 +213,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note.CO_Record = 0
             CO_Note.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -259,7 +259,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note.CO_Record = 0
             CO_Note.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -276,7 +276,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note.CO_Record = 0
             CO_Note.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -294,7 +294,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note.CO_Record = 0
             CO_Note.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
@@ -370,7 +370,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note.CO_Record = 0
             CO_Note.Show()
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 
