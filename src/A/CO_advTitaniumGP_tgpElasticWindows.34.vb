@@ -9,8 +9,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     Public Shared Sub CO_btnNewNote_VendorAddressMaint(ByVal sender As Object, ByVal e As EventArgs)
         Dim CO_frm As CO_advTitaniumGP_frmOneNote
-        ' Any failure, such as reading a window field, is swallowed, so no editor opens and no
-        ' message is shown.
+        ' Any failure, such as reading a window field, is shown in a message, and no editor
+        ' opens.
         Try
 
 
@@ -25,7 +25,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             CO_frm.Show()
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -43,7 +43,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_frm.Show()
 
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -60,7 +60,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' no second one is created.
             For Each CO_form In Application.OpenForms
                 ' Editors are found by form Name and only then cast. Another form carrying this
-                ' name would make the cast fail, and the handler would silently do nothing.
+                ' name would make the cast fail, and the handler would only show the error.
                 If CO_form.Name <> "CO_advTitaniumGP_frmOneNote" Then
                     Continue For
                 End If
@@ -87,6 +87,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_frm.Show()
 
         Catch CO_exp
+            System.Windows.Forms.MessageBox.Show(CO_exp.Message)
         End Try
 
     End Sub
@@ -121,6 +122,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_frm.Show()
 
         Catch CO_exp
+            System.Windows.Forms.MessageBox.Show(CO_exp.Message)
         End Try
 
     End Sub
@@ -156,6 +158,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_frm.Show()
 
         Catch CO_exp
+            System.Windows.Forms.MessageBox.Show(CO_exp.Message)
         End Try
 
     End Sub
@@ -177,7 +180,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             CO_frm.Show()
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -214,6 +217,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_frm.Show()
 
         Catch CO_exp
+            System.Windows.Forms.MessageBox.Show(CO_exp.Message)
         End Try
 
     End Sub
