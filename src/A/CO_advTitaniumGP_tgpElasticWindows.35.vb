@@ -26,7 +26,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             xmlDoc.XmlResolver = Nothing
 
             ' A DBNull cell has no stored address, so nothing is asked or changed.
-            If ItemCheck.GetType() Is GetType(System.DBNull) Then
+            If ItemCheck Is Nothing OrElse ItemCheck.GetType() Is GetType(System.DBNull) Then
                 Exit Sub
             End If
             Dim root As XmlNode
@@ -52,25 +52,25 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             End If
 
-            ' Blank or whitespace parts keep the existing field. Values are written untrimmed, and
-            ' InnerXml keeps escaped markup such as "&amp;".
+            ' Blank or whitespace parts keep the existing field. Values are written untrimmed, as
+            ' unescaped text.
             If root.Item("ATC").InnerXml.Trim <> "" Then
-                CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.Address1.Value = root.Item("ATC").InnerXml
+                CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.Address1.Value = root.Item("ATC").InnerText
             End If
             If root.Item("AddressTwo").InnerXml.Trim <> "" Then
-                CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.Address2.Value = root.Item("AddressTwo").InnerXml
+                CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.Address2.Value = root.Item("AddressTwo").InnerText
             End If
             If root.Item("City").InnerXml.Trim <> "" Then
-                CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.City.Value = root.Item("City").InnerXml
+                CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.City.Value = root.Item("City").InnerText
             End If
             If root.Item("State").InnerXml.Trim <> "" Then
-                CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.State.Value = root.Item("State").InnerXml
+                CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.State.Value = root.Item("State").InnerText
             End If
             If root.Item("CountryCode").InnerXml.Trim <> "" Then
-                CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.Zip.Value = root.Item("CountryCode").InnerXml
+                CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.Zip.Value = root.Item("CountryCode").InnerText
             End If
             If root.Item("Country").InnerXml.Trim <> "" Then
-                CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.Country.Value = root.Item("Country").InnerXml
+                CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.Country.Value = root.Item("Country").InnerText
             End If
             ' Reached only after every field is written without an exception.
             CO_advTitaniumGP_TitaniumGP.CO_tnCustomerWindow.IsChanged = 1
