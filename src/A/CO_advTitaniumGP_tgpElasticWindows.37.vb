@@ -26,17 +26,17 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim rgbBkColor As Color
         Try
 
-            oTable = e.CurrentRow(g.RowIndex).Cells(g.ColumnIndex).Value
+            oTable = e.Rows(g.RowIndex).Cells(g.ColumnIndex).Value
 
             '''Table needs to be serialized into Xml
             xmlDoc = New System.Xml.XmlDocument
             ' An empty cell exits before any XML parsing or prompt.
-            If oTable.GetType Is GetType(DBNull) Then
+            If oTable Is Nothing OrElse oTable.GetType Is GetType(DBNull) Then
                 Exit Sub
             End If
             ' Malformed XML here, or a missing element under the root below, throws and is
             ' reported by the catch block.
-            xmlDoc.InnerXml = e.CurrentRow(g.RowIndex).Cells(g.ColumnIndex).OwningTable
+            xmlDoc.InnerXml = CStr(oTable)
 
             '''deserialize row data and place in TitaniumGP Address Maint fields
             oTableRow = xmlDoc.DocumentElement
@@ -54,15 +54,15 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                                 oTableRow("State").InnerXml.Trim & ", " & oTableRow("Zip").InnerXml.Trim,
                                 "Address Check", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                 ' A blank invoice value leaves that window field unchanged. The blank check trims,
-                ' but the stored value is the untrimmed InnerXml.
-                If oTableRow("Name").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Address1.Value = oTableRow("Name").InnerXml
-                If oTableRow("Address1").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Address2.Value = oTableRow("Address1").InnerXml
-                If oTableRow("Address2").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.City.Value = oTableRow("Address2").InnerXml
-                If oTableRow("City").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.State.Value = oTableRow("City").InnerXml
-                If oTableRow("State").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Zip.Value = oTableRow("State").InnerXml
-                If oTableRow("Zip").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Country.Value = oTableRow("Zip").InnerXml
+                ' but the stored value is the untrimmed InnerText.
+                If oTableRow("Name").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Address1.Value = oTableRow("Name").InnerText
+                If oTableRow("Address1").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Address2.Value = oTableRow("Address1").InnerText
+                If oTableRow("Address2").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.City.Value = oTableRow("Address2").InnerText
+                If oTableRow("City").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.State.Value = oTableRow("City").InnerText
+                If oTableRow("State").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Zip.Value = oTableRow("State").InnerText
+                If oTableRow("Zip").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Country.Value = oTableRow("Zip").InnerText
                 ' Runs only after the Yes branch has written the fields.
-                CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.IsChanged = False
+                CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.IsChanged = True
             End If
 
         Catch eX
