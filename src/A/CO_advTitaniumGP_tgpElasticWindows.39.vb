@@ -29,11 +29,11 @@ Public Shared Sub CO_nDataGridView_VendorMaint(ByVal e As Object, ByVal g As Sys
             Dim docData As New XmlDocument
             ' A DBNull cell exits the Try block, so no dialog appears and the vendor window is
             ' left unchanged.
-            If colVal.GetType Is GetType(DBNull) Then Exit Try
+            If colVal Is Nothing OrElse colVal.GetType Is GetType(DBNull) Then Exit Try
             ' The cell holds XML whose root must contain Address1, Address2, City, State, ZIP and
             ' Country. If one is missing, Item returns Nothing and the exception goes to the
             ' Catch.
-            docData.InnerXml = CStr(e.Rows(g.RowIndex).Cells(g.ColumnIndex).InnerXml)
+            docData.InnerXml = CStr(colVal)
             Dim root As XmlNode = docData.DocumentElement
             ' A blank Address2 is left out of both addresses rather than shown as an empty line.
             Dim result = MessageBox.Show("Select OK to overwrite current data with DataGrid values" & VB.vbNewLine & "We're in Edit Mode even though we are not in Edit Mode ... Address:" & CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.Address1.Value.Trim() & VB.vbNewLine & (If(CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.Address2.Value.Trim() = "", "", CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.Address2.Value.Trim() & VB.vbNewLine)) & CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.City.Value.Trim() & ", " & CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.State.Value.Trim() & ", " & CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.ZipCode.Value.Trim() & ", " & CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.Country.Value.Trim() & VB.vbNewLine & "New Address:" & root.Item("Address1").InnerXml.Trim() & VB.vbNewLine & (If(root.Item("Address2").InnerXml.Trim() = "", "", root.Item("Address2").InnerXml.Trim() & VB.vbNewLine)) & root.Item("City").InnerXml.Trim() & ", " & root.Item("State").InnerXml.Trim() & ", " & root.Item("ZIP").InnerXml.Trim() & ", " & root.Item("Country").InnerXml.Trim(), "WARNING", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
@@ -41,22 +41,22 @@ Public Shared Sub CO_nDataGridView_VendorMaint(ByVal e As Object, ByVal g As Sys
                 ' Blank parts are skipped so they never clear current values. The check is
                 ' trimmed, but the untrimmed text is assigned.
                 If root.Item("Address1").InnerXml.Trim() <> "" Then
-                    CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.Address1.Value = root.Item("Address1").InnerXml
+                    CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.Address1.Value = root.Item("Address1").InnerText
                 End If
                 If root.Item("Address2").InnerXml.Trim() <> "" Then
-                    CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.Address2.Value = root.Item("Address2").InnerXml
+                    CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.Address2.Value = root.Item("Address2").InnerText
                 End If
                 If root.Item("City").InnerXml.Trim() <> "" Then
-                    CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.City.Value = root.Item("City").InnerXml
+                    CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.City.Value = root.Item("City").InnerText
                 End If
                 If root.Item("State").InnerXml.Trim() <> "" Then
-                    CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.State.Value = root.Item("State").InnerXml
+                    CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.State.Value = root.Item("State").InnerText
                 End If
                 If root.Item("ZIP").InnerXml.Trim() <> "" Then
-                    CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.ZipCode.Value = root.Item("ZIP").InnerXml
+                    CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.ZipCode.Value = root.Item("ZIP").InnerText
                 End If
                 If root.Item("Country").InnerXml.Trim() <> "" Then
-                    CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.Country.Value = root.Item("Country").InnerXml
+                    CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.Country.Value = root.Item("Country").InnerText
                 End If
                 ' This is set on every Yes, even if all six parts were blank.
                 CO_advTitaniumGP_TitaniumGP.CO_tnVendorWindow.IsChanged = True
