@@ -80,34 +80,34 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 Dim irow As New DataGridViewRow
                 irow.CreateCells(dataGridView)
 
-                ' Plus4 is appended straight after ZipCode with no separator, so 12345 and 6789
-                ' give 123456789. An empty Plus4 yields a single space instead.
-                Dim sCIL As String = CStr((CONR.AddressLine.ToString.Trim + " " + CONR.City.ToString.Trim + " " + CONR.State.ToString.Trim + " " + CONR.ZipCode.ToString.Trim) + IIf(CONR.Plus4.ToString.Trim <> "", CONR.Plus4.ToString.Trim & "", " ") & " " & CONR.Country.ToString.Trim)
+                ' Plus4 follows ZipCode after a space, as in the Tag, so 12345 and 6789
+                ' give 12345 6789. An empty Plus4 yields a single space instead.
+                Dim sCIL As String = CStr(((CONR.AddressLine & "").Trim + " " + (CONR.City & "").Trim + " " + (CONR.State & "").Trim + " " + (CONR.ZipCode & "").Trim) + IIf((CONR.Plus4 & "").Trim <> "", " " & (CONR.Plus4 & "").Trim, " ") & " " & (CONR.Country & "").Trim)
 
                 irow.Cells(0).Value = sCIL
 
-                ' Calling ToString on a property that comes back Nothing throws, which ends the
-                ' loop and leaves only the rows already added.
-                Dim sVTP As String = CONR.CompanyName.ToString & " - " & CONR.Confidence.ToString.ToString & " - " & CONR.AddressKey.ToString & " " & _
+                ' Properties are joined with &, so one that comes back Nothing adds empty
+                ' text and the loop carries on.
+                Dim sVTP As String = CONR.CompanyName & " - " & CONR.Confidence & " - " & CONR.AddressKey & " " & _
                     vbCrLf & _
-                    vbCrLf + "Address:  " & CONR.AddressLine.ToString & " " & _
-                    vbCrLf + "Address 2:  " & CONR.AddressLine2.ToString & " " & _
-                    vbCrLf + "Address Type Code:  " & CONR.AddressTypeCode.ToString & " " & CONR.AddressTypeDescription.ToString & " " & _
-                    vbCrLf + "Carrier Route:  " & CONR.CarrierRoute.ToString & " " & _
-                    vbCrLf + "CBSA Code:  " & CONR.CBSACode.ToString & " " & _
-                    vbCrLf + "CBSA Division Code:  " & CONR.CBSADivisionCode.ToString & " " & CONR.CBSADivisionLevel.ToString & " " & _
-                    vbCrLf + "CBSA Division Title:  " & CONR.CBSADivisionTitle.ToString & " " & CONR.CBSALevel.ToString & " " & _
-                    vbCrLf + "Census Block:  " & CONR.CensusBlock.ToString & " " & _
-                    vbCrLf + "Census Tract:  " & CONR.CensusTract.ToString & " " & CONR.City.ToString & " " & _
-                    vbCrLf + "Congressional District:  " & CONR.CongressionalDistrict.ToString & " " & CONR.Country.ToString & " " & _
-                    vbCrLf + "County Fips:  " & CONR.CountyFips.ToString & " " & CONR.CountyName.ToString & " " & _
-                    vbCrLf + "Delivery Point Check Digit:  " & CONR.DeliveryPointCheckDigit.ToString & " " & CONR.DeliveryPointCode.ToString & " " & _
-                    vbCrLf + "Latitude:  " & CONR.Latitude.ToString & " " & CONR.Longitude.ToString & " " & _
-                    vbCrLf + "Place Code:  " & CONR.PlaceCode.ToString & " " & CONR.PlaceName.ToString & " " & CONR.Plus4.ToString & " " & _
-                    vbCrLf + "Private Mailbox:  " & CONR.PrivateMailbox.ToString & " " & CONR.Results.ToString & " " & _
-                    vbCrLf + "State:  " & CONR.State.ToString & " " & CONR.Suite.ToString & " " & _
-                    vbCrLf + "Time Zone Code:  " & CONR.TimeZoneCode.ToString & " " & CONR.TimeZoneName.ToString & " " & _
-                    vbCrLf + "Unrecognized:  " & CONR.Unrecognized.ToString & " " & CONR.Urbanization.ToString & " " & _
+                    vbCrLf + "Address:  " & CONR.AddressLine & " " & _
+                    vbCrLf + "Address 2:  " & CONR.AddressLine2 & " " & _
+                    vbCrLf + "Address Type Code:  " & CONR.AddressTypeCode & " " & CONR.AddressTypeDescription & " " & _
+                    vbCrLf + "Carrier Route:  " & CONR.CarrierRoute & " " & _
+                    vbCrLf + "CBSA Code:  " & CONR.CBSACode & " " & _
+                    vbCrLf + "CBSA Division Code:  " & CONR.CBSADivisionCode & " " & CONR.CBSADivisionLevel & " " & _
+                    vbCrLf + "CBSA Division Title:  " & CONR.CBSADivisionTitle & " " & CONR.CBSALevel & " " & _
+                    vbCrLf + "Census Block:  " & CONR.CensusBlock & " " & _
+                    vbCrLf + "Census Tract:  " & CONR.CensusTract & " " & CONR.City & " " & _
+                    vbCrLf + "Congressional District:  " & CONR.CongressionalDistrict & " " & CONR.Country & " " & _
+                    vbCrLf + "County Fips:  " & CONR.CountyFips & " " & CONR.CountyName & " " & _
+                    vbCrLf + "Delivery Point Check Digit:  " & CONR.DeliveryPointCheckDigit & " " & CONR.DeliveryPointCode & " " & _
+                    vbCrLf + "Latitude:  " & CONR.Latitude & " " & CONR.Longitude & " " & _
+                    vbCrLf + "Place Code:  " & CONR.PlaceCode & " " & CONR.PlaceName & " " & CONR.Plus4 & " " & _
+                    vbCrLf + "Private Mailbox:  " & CONR.PrivateMailbox & " " & CONR.Results & " " & _
+                    vbCrLf + "State:  " & CONR.State & " " & CONR.Suite & " " & _
+                    vbCrLf + "Time Zone Code:  " & CONR.TimeZoneCode & " " & CONR.TimeZoneName & " " & _
+                    vbCrLf + "Unrecognized:  " & CONR.Unrecognized & " " & CONR.Urbanization & " " & _
                     vbCrLf
                 ' ZipCode is added after the final line break, so it becomes the last tooltip
                 ' line.
@@ -119,7 +119,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 irow.Cells(0).ToolTipText = sVTP.Trim
                 ' The Tag keeps a fuller form than the shown text, including AddressLine2 and with
                 ' Plus4 as its own space-separated token.
-                irow.Cells(0).Tag = CONR.AddressLine.ToString.Trim + " " + CONR.AddressLine2.ToString().Trim + " " + CONR.City.ToString.Trim + " " + CONR.State.ToString.Trim + " " + CONR.ZipCode.ToString.Trim + " " + CONR.Plus4.ToString + " " + CONR.Country.ToString().Trim
+                irow.Cells(0).Tag = (CONR.AddressLine & "").Trim + " " + (CONR.AddressLine2 & "").Trim + " " + (CONR.City & "").Trim + " " + (CONR.State & "").Trim + " " + (CONR.ZipCode & "").Trim + " " + (CONR.Plus4 & "") + " " + (CONR.Country & "").Trim
 
                 irow.Cells(0).ReadOnly = True
                 ' This is set after CreateCells, so every suggestion row is 60 high rather than
