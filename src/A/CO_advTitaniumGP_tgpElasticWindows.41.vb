@@ -23,10 +23,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             xmlData = New XmlDocument
             ' A DBNull cell means there is no suggestion, so no prompt is shown and nothing
             ' changes.
-            If Not (oCellValue.GetType Is GetType(System.DBNull)) Then
+            If Not (oCellValue Is Nothing OrElse oCellValue.GetType Is GetType(System.DBNull)) Then
                 ' The cell's XML becomes the document, and its root element must hold ADDRESS1
                 ' through COUNTRY children.
-                xmlData.InnerXml = e.Rows(g.RowIndex).Cells(g.ColumnIndex).OuterXml
+                xmlData.InnerXml = oCellValue.ToString
                 xmlRow = xmlData.DocumentElement
                 ' Address 2 and its separator are left out when blank, so no empty line appears in
                 ' either address.
@@ -45,14 +45,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     xmlRow.Item("ZIP").InnerXml.Trim & ", " & _
                     xmlRow.Item("COUNTRY").InnerXml.Trim, _
                     advMessageHead, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
-                    ' Blank test uses the trimmed text but the untrimmed InnerXml is copied, so a
+                    ' Blank test uses the trimmed text but the untrimmed InnerText is copied, so a
                     ' blank suggested field keeps the current window value instead of clearing it.
-                    If xmlRow.Item("ADDRESS1").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.Address1.Value = xmlRow.Item("ADDRESS1").InnerXml
-                    If xmlRow.Item("ADDRESS2").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.Address2.Value = xmlRow.Item("ADDRESS2").InnerXml
-                    If xmlRow.Item("CITY").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.City.Value = xmlRow.Item("CITY").InnerXml
-                    If xmlRow.Item("STATE").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.State.Value = xmlRow.Item("STATE").InnerXml
-                    If xmlRow.Item("ZIP").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.ZipCode.Value = xmlRow.Item("ZIP").InnerXml
-                    If xmlRow.Item("COUNTRY").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.Country.Value = xmlRow.Item("COUNTRY").InnerXml
+                    If xmlRow.Item("ADDRESS1").InnerText.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.Address1.Value = xmlRow.Item("ADDRESS1").InnerText
+                    If xmlRow.Item("ADDRESS2").InnerText.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.Address2.Value = xmlRow.Item("ADDRESS2").InnerText
+                    If xmlRow.Item("CITY").InnerText.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.City.Value = xmlRow.Item("CITY").InnerText
+                    If xmlRow.Item("STATE").InnerText.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.State.Value = xmlRow.Item("STATE").InnerText
+                    If xmlRow.Item("ZIP").InnerText.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.ZipCode.Value = xmlRow.Item("ZIP").InnerText
+                    If xmlRow.Item("COUNTRY").InnerText.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.Country.Value = xmlRow.Item("COUNTRY").InnerText
 
                     ' Set after any Yes answer, even when every suggested field was blank and
                     ' nothing was copied.
