@@ -67,27 +67,27 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     ' Only non-blank XML fields are copied. A blank field leaves the window's
                     ' current value in place rather than clearing it.
                     If CType(xmlNodeY.Item("Address1").InnerXml.Trim, String) <> "" Then
-                        CType(CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.Address1, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value = xmlNodeY.Item("Address1").InnerXml
+                        CType(CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.Address1, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value = xmlNodeY.Item("Address1").InnerText
                     End If
 
                     If CType(xmlNodeY.Item("Address2").InnerXml.Trim, String) <> "" Then
-                        CType(CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.Address2, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value = xmlNodeY.Item("Address2").InnerXml
+                        CType(CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.Address2, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value = xmlNodeY.Item("Address2").InnerText
                     End If
 
                     If CType(xmlNodeY.Item("City").InnerXml.Trim, String) <> "" Then
-                        CType(CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.City, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value = xmlNodeY.Item("City").InnerXml
+                        CType(CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.City, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value = xmlNodeY.Item("City").InnerText
                     End If
 
                     If CType(xmlNodeY.Item("State").InnerXml.Trim, String) <> "" Then
-                        CType(CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.State, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value = xmlNodeY.Item("State").InnerXml
+                        CType(CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.State, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value = xmlNodeY.Item("State").InnerText
                     End If
 
                     If CType(xmlNodeY.Item("Zip").InnerXml.Trim, String) <> "" Then
-                        CType(CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.ZipCode, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value = xmlNodeY.Item("Zip").InnerXml
+                        CType(CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.ZipCode, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value = xmlNodeY.Item("Zip").InnerText
                     End If
 
                     If CType(xmlNodeY.Item("Country").InnerXml.Trim, String) <> "" Then
-                        CType(CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.Country, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value = xmlNodeY.Item("Country").InnerXml
+                        CType(CO_advTitaniumGP_TitaniumGP.CO_tnVendAddrWindow.Country, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value = xmlNodeY.Item("Country").InnerText
                     End If
                     ' This is set whenever the user answers Yes, even if every XML field was blank
                     ' and nothing was copied.
