@@ -105,8 +105,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             Do While oRec.Read()
 
-                ' The flag is true only when the name column holds an empty string. Besides the
-                ' ADDN test, it also disables the picture load and delete buttons for this row.
+                ' The flag is true only when the name column holds an empty string. It disables
+                ' the picture load and delete buttons for this row.
                 If oRec(iAdditionalFieldNameIndex) = "" Then
                     bFirstAdditionalFieldDone = True
                 Else
@@ -114,7 +114,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 End If
 
                 'Special case: ADDN fields are not put on the screen
-                If bFirstAdditionalFieldDone And Left(oRec(iAdditionalFieldNameIndex), 4) = "ADDN" Then
+                If Left(oRec(iAdditionalFieldNameIndex), 4) = "ADDN" Then
 
                 Else
 
@@ -465,6 +465,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             MessageBox.Show("Error during OP_ShowListFields " & vbCrLf & ex.Message, "Error",
             MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            If oRecItems IsNot Nothing AndAlso Not oRecItems.IsClosed Then oRecItems.Close()
+            If oRec IsNot Nothing AndAlso Not oRec.IsClosed Then oRec.Close()
             ' This is in Finally so the form gets the panel even after an error, showing the rows
             ' built up to that point. Each call adds a new panel at the same position.
             p_oForm.Controls.Add(pnlDetails)
