@@ -30,9 +30,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' the deeper level is tried first. If a fifth ancestor exists but is not the form,
             ' curObject stays Nothing and the GetType call below throws.
             If Not e.Parent.Parent.Parent.Parent.Parent Is Nothing Then
-                ' In a runtime type name, "+" separates a nested class from the class that
-                ' contains it.
-                If e.Parent.Parent.Parent.Parent.Parent.GetType().ToString().Contains("CO_advtitaniumgp_tgpelasticwindows+co_advtitaniumgp_frmelastic") Then
+                If TypeOf e.Parent.Parent.Parent.Parent.Parent Is CO_advTitaniumGP_frmElastic Then
                     curObject = e.Parent.Parent.Parent.Parent.Parent
                 End If
             Else
