@@ -4,8 +4,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     ''' <summary>
     ''' Handles a reset of a window's extra fields. It flags the matching window as changed, then
-    ''' hands the window name to each enabled add-on module. Any exception is caught and dropped, so
-    ''' a failure at any step silently skips every later step, including the module calls.
+    ''' hands the window name to each enabled add-on module. Any exception is caught and written to
+    ''' the trace log, and a failure at any step skips every later step, including the module calls.
     ''' </summary>
     Public Shared Sub CO_AdditionaField_Reset(ByVal e As Object, ByVal g As EventArgs)
         Dim l_sWindowName As String
@@ -97,6 +97,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 CO_AdditionalField_ResetHR(l_sWindowName)
             End If
         Catch vError As Exception
+            System.Diagnostics.Trace.WriteLine(vError.ToString())
         End Try
     End Sub
 
