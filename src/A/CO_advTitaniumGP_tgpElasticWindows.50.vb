@@ -202,6 +202,8 @@ Namespace A
 				End If
 			Catch ex As Exception
 				'Debug Info
+			Finally
+				OpenFileDialog1.Dispose()
 			End Try
 		End Sub
 
