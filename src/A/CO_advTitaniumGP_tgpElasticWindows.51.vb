@@ -20,6 +20,9 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 #Region "Variables and Constants"
+    <DllImport("user32.dll", EntryPoint:="DestroyIcon")>
+    Private Shared Function CO_DestroyIcon(ByVal hIcon As IntPtr) As Boolean
+    End Function
 #End Region
 
 
@@ -82,6 +85,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 frmRTFEdit.CO_RichTextBox1().Rtf = rtfbox2.Rtf
                 Dim dr2 As DialogResult = frmRTFEdit.ShowDialog()
                 rtfbox2.Rtf = frmRTFEdit.CO_RichTextBox1().Rtf
+            Finally
+                frmRTFEdit.Dispose()
             End Try
 
 
@@ -109,20 +114,20 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             ' RichTextBox returns Nothing for SelectionFont when the selection mixes fonts, so the
             ' Catch is hit and nothing changes. A new Font built from a style replaces the whole
-            ' style, so italic is kept explicitly while underline and strikeout are dropped.
+            ' style, so the existing style is carried over with only the bold flag changed.
             If rtfbox2.SelectionFont.Bold = True Then
                 Select Case rtfbox2.SelectionFont.Italic
                     Case True
-                        rtfbox2.SelectionFont = New System.Drawing.Font(rtfbox2.SelectionFont, FontStyle.Italic)
+                        rtfbox2.SelectionFont = New System.Drawing.Font(rtfbox2.SelectionFont, rtfbox2.SelectionFont.Style And Not FontStyle.Bold)
                     Case Else
-                        rtfbox2.SelectionFont = New System.Drawing.Font(rtfbox2.SelectionFont, FontStyle.Regular)
+                        rtfbox2.SelectionFont = New System.Drawing.Font(rtfbox2.SelectionFont, rtfbox2.SelectionFont.Style And Not FontStyle.Bold)
                 End Select
             ElseIf rtfbox2.SelectionFont.Bold = 0 Then
                 Select Case rtfbox2.SelectionFont.Italic
                     Case True
-                        rtfbox2.SelectionFont = New System.Drawing.Font(rtfbox2.SelectionFont, FontStyle.Bold Or FontStyle.Italic)
+                        rtfbox2.SelectionFont = New System.Drawing.Font(rtfbox2.SelectionFont, rtfbox2.SelectionFont.Style Or FontStyle.Bold)
                     Case Else
-                        rtfbox2.SelectionFont = New System.Drawing.Font(rtfbox2.SelectionFont, FontStyle.Bold)
+                        rtfbox2.SelectionFont = New System.Drawing.Font(rtfbox2.SelectionFont, rtfbox2.SelectionFont.Style Or FontStyle.Bold)
                 End Select
             End If
 
@@ -224,6 +229,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 IconRetVal = CO_advTitaniumGP_TitaniumGP.CO_SHGetFileInfo(PathofFile, CO_SHGFI_ICON, sfi, Marshal.SizeOf(sfi), CO_SHGFI_ICON)
                 iconHandle = Icon.FromHandle(sfi.CO_hIcon)
                 CO_TempListView.FileIcons.Images.Add(iconHandle)
+                CO_DestroyIcon(sfi.CO_hIcon)
                 ' The new icon is always last, so its index is Count - 1; with three images it is
                 ' 2.
                 CO_advTitaniumGP_TitaniumGP.CO_IconIndex = CO_TempListView.FileIcons.Images.Count() - 1
@@ -231,6 +237,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 ' The item shows only the file name; the full path is kept in Tag.
                 lvi.Tag = PathofFile
             End If
+            dlg.Dispose()
         Catch ex As Exception
 
         End Try
