@@ -70,6 +70,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
                     TempIcon = System.Drawing.Icon.FromHandle(TempFileInfo.CO_hIcon)
                     CO_TempListView.FileIcons.Images.Add(TempIcon)
+                    CO_DestroyIcon(TempFileInfo.CO_hIcon)
                     ' The icon was just appended, so its index is the last one; the new item
                     ' points at it.
                     CO_advTitaniumGP_TitaniumGP.CO_IconIndex = (CO_TempListView.FileIcons.Images.Count - 1)
@@ -88,11 +89,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     ReadIon = New Byte(511) {}
 
                     'Read the stream into array 
-                    st.Read(ReadIon, 76, 256)
+                    st.Read(ReadIon, 0, 512)
 
                     ret = New StringBuilder("")
 
-                    x = 0
+                    x = 76
                     While ReadIon(x) <> 0
                         ret.Append(Convert.ToChar(ReadIon(x)))
                         x = x + 1
@@ -143,6 +144,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                         TempHndl = CO_advTitaniumGP_TitaniumGP.CO_SHGetFileInfo(TempFileName, 0, TempFileInfo, Marshal.SizeOf(TempFileInfo), CO_advTitaniumGP_TitaniumGP.CO_SHGFI.CO_SHGFI_ICON)
                         TempIcon = System.Drawing.Icon.FromHandle(TempFileInfo.CO_hIcon)
                         CO_TempListView.FileIcons.Images.Add(TempIcon)
+                        CO_DestroyIcon(TempFileInfo.CO_hIcon)
                         CO_advTitaniumGP_TitaniumGP.CO_IconIndex = (CO_TempListView.FileIcons.Images.Count - 1)
                         TempListViewItem = CO_TempListView.Items.Add(IFile.Name, CO_advTitaniumGP_TitaniumGP.CO_IconIndex)
                         TempListViewItem.Tag = fullname
