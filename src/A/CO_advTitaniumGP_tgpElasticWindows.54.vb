@@ -47,7 +47,7 @@ Namespace A
                     Case CO_sWNSalesTransactionInquiry : inquirywin = CO_sWNSalesTransactionEntry
                     Case CO_sWNSalesSerialEntry
                     Case CO_sWNReceivablesTransactionEntry
-                    Case CO_sWNReceivablesTransactionInquiry : inquirywin = CO_sWNReceivablesTransactionInquiry
+                    Case CO_sWNReceivablesTransactionInquiry : inquirywin = CO_sWNReceivablesTransactionEntry
                     Case CO_sWNRMCashApply
                     Case CO_sWNPayablesTransactionEntry
                     Case CO_sWNVoidHistoric
@@ -59,7 +59,7 @@ Namespace A
                     Case CO_sWNVendorMaintenance : inquirywin = CO_sWNVendorInquiry
                     Case CO_sWNVendorAddressMaintenance
                     Case CO_sWNPORequisition
-                    Case CO_sWNPORequisitionInquiry : inquirywin = CO_sWNPORequisitionInquiry
+                    Case CO_sWNPORequisitionInquiry : inquirywin = CO_sWNPORequisition
                     Case CO_sWNPurchaseOrderEntry : inquirywin = CO_sWNPOInquiry
                     Case CO_sWNPOInquiry : inquirywin = CO_sWNPurchaseOrderEntry
                     Case CO_sWNReceivingsTransactionEntry
