@@ -39,7 +39,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim cSQLControl As New daltaDex.advTextBox
         Dim Returned As String
         Dim Command1 As SqlClient.SqlCommand
-        Dim DataRead As SqlClient.SqlDataReader
+        Dim DataRead As SqlClient.SqlDataReader = Nothing
         Dim SqlScript As String = ""
         Dim LoadValue As String = ""
         If FindControl.GetType Is GetType(daltaDex.advTextBox) Then
@@ -116,6 +116,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             End If
         Finally
             ' Whatever LoadValue holds when an error occurs is still returned after the message.
+            If DataRead IsNot Nothing AndAlso Not DataRead.IsClosed Then DataRead.Close()
             Returned = LoadValue
         End Try
         Return Returned
