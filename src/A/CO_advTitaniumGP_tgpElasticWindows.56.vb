@@ -66,6 +66,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 End If
 
                 Dim myReader As SqlClient.SqlDataReader = myCommand.ExecuteReader()
+                Try
                 If myReader.Read() Then
                     If myReader.HasRows = True Then
                         ' Only the first column of the first row is used. A NULL there cannot be
@@ -87,7 +88,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                         End If
                     End If
                 End If
-                myReader.Close()
+                Finally
+                    myReader.Close()
+                End Try
 
             End If
 
