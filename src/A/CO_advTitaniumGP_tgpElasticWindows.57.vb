@@ -790,6 +790,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' the failure happened.
             Call CO_advLogging(CO_sSystemError, CO_sWinSavedText, CO_sSQLString, Data_Exception.Message)
             CO_lElasticWin.TopMost = CO_sWinYes
+        Finally
+            If CO_btReader IsNot Nothing AndAlso Not CO_btReader.IsClosed Then CO_btReader.Close()
+            If CO_btReader2 IsNot Nothing AndAlso Not CO_btReader2.IsClosed Then CO_btReader2.Close()
         End Try
 
 
