@@ -119,8 +119,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                                 tx = CType(sp, TextBox)
                                 tx.Text = ""
                             ElseIf sp.GetType = GetType(ListView) = True Then
-                                lv = CType(sp, daltaDex.advListView)
-                                lv.Clear()
+                                CType(sp, ListView).Clear()
                             ElseIf sp.GetType = GetType(TreeView) = True Then
                                 tv = CType(sp, TreeView)
                                 tv.SelectedNode = Nothing
