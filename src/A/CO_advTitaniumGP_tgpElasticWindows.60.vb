@@ -9,7 +9,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim CO_sSQL As String
         Dim CO_WindowKeys As String
         Dim CO_Cmd As SqlClient.SqlCommand
-        Dim CO_dtReader As SqlClient.SqlDataReader
+        Dim CO_dtReader As SqlClient.SqlDataReader = Nothing
         Dim CO_NextReader As Boolean
         Dim CO_sReturn As String
 
@@ -48,6 +48,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 CO_advTitaniumGP_TitaniumGP.CO_advLogging("Co_GetKeysFromElasticWindow", "CO_GetKeysFromElasticWindow", CO_sSQL, "CO_Logging was started at " & CO_advTitaniumGP_TitaniumGP.CO_LogStartTime.ToString.Trim)
             End If
             CO_sReturn = ""
+        Finally
+            If CO_dtReader IsNot Nothing Then CO_dtReader.Close()
         End Try
         Return CO_sReturn
     End Function
