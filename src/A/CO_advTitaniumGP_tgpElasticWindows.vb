@@ -136,7 +136,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     CO_advTitaniumGP_TitaniumGP.CO_advLogging(CO_advTitaniumGP_GlobalConstants.STR_CATAGORY_MODULE_INFO, CO_advTitaniumGP_GlobalConstants.STR_RECORD_INFO, CO_advTitaniumGP_GlobalConstants.STR_TABLE_NOT_FOUND + "in the Elastic Screen List." + [alias], e.inParam2.ToString.ToUpper)
             End Select
         Catch ex As Exception
-
+            CO_advTitaniumGP_TitaniumGP.CO_advLogging(CO_advTitaniumGP_GlobalConstants.STR_CATAGORY_MODULE_INFO, CO_advTitaniumGP_GlobalConstants.STR_RECORD_INFO, ex.Message, ex.ToString)
         End Try
     End Sub
 
