@@ -49,7 +49,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
         Dim rtn As Integer
         Dim ReturnedSopNumber As Integer
         Dim cmd As SqlCommand
-        Dim SOPMasterReader As SqlDataReader
+        Dim SOPMasterReader As SqlDataReader = Nothing
         Dim ex As Exception = Nothing
         ' Any failure, such as a connection error or a non-numeric SOPNUMBE in CInt, still returns
         ' 0 because Finally copies the default.
@@ -83,6 +83,9 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
         Catch ex
         Finally
+            If SOPMasterReader IsNot Nothing AndAlso Not SOPMasterReader.IsClosed Then
+                SOPMasterReader.Close()
+            End If
             rtn = ReturnedSopNumber
         End Try
         Return rtn
