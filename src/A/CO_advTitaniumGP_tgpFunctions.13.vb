@@ -10,7 +10,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
         ' Declare Variables
         Dim sqlComm As New SqlClient.SqlCommand
         Dim sExit, sMsgTxt, sHeader, sConfigMsg As String
-        Dim sdr As SqlClient.SqlDataReader
+        Dim sdr As SqlClient.SqlDataReader = Nothing
         Dim sQuery As String
         ' Set by each branch that matches in this call. It is read only by the reconciliation and
         ' inventory batch guards, which skip when it is already True.
@@ -413,7 +413,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                     sdr = sqlComm.ExecuteReader
 
                     While sdr.Read
-                        sMsgTxt = ("<LINE>" & sMsgTxt & sdr.Item(My.Resources._14223).ToString.Trim & " " & sdr.Item(My.Resources._3294).ToString.Trim & ".")
+                        sMsgTxt = (sMsgTxt & "<LINE>" & sdr.Item(My.Resources._14223).ToString.Trim & " " & sdr.Item(My.Resources._3294).ToString.Trim & ".")
                         If CO_ShowLoginTimeInMessages = True Then sMsgTxt = sMsgTxt & My.Resources._788 & sdr.Item(My.Resources._4935).ToString.Trim
                         sMsgTxt = sMsgTxt & My.Resources._7996
                     End While
@@ -572,6 +572,9 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             ' The exception is logged and not rethrown, so the ERP carries on. Whatever g.Cancel
             ' was set to before the failure stays in effect, and no summary appears.
             Call CO_advLogging(My.Resources._9314, "", "", My.Resources._25656 & CO_tnSyErrorMessage.LocalContextId.Value.ToString.Trim & My.Resources._25655 & ex.Message)
+        Finally
+            If sdr IsNot Nothing AndAlso Not sdr.IsClosed Then sdr.Close()
+            sqlComm.Dispose()
         End Try
 
     End Sub
