@@ -50,13 +50,14 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
         CO_oTextBox = CO_oForm.Controls("panelAlternateRow").Controls(CO_sKeys(1)).Controls(0).Controls(CO_sKeys(2))
         CO_oTextBox.Text = CO_sKeyValue
 
-        ' The flag is cleared only after the text box is written. If any step throws, the flag
-        ' stays set while the tag is already empty, so the next Select in this lookup fails again.
+        ' The flag is cleared here after the text box is written. If any step throws, the handler
+        ' below clears it as well, since the tag is already empty.
         CO_advTitaniumGP_TitaniumGP.CO_ReturnToCustomerLookup = (0 <> 0)
 
       Catch ex As Exception
-        ' Only reports the error. The OK case does nothing, so control returns to the lookup's
-        ' normal processing.
+        ' Clears the return flag and reports the error. The OK case does nothing, so control
+        ' returns to the lookup's normal processing.
+        CO_advTitaniumGP_TitaniumGP.CO_ReturnToCustomerLookup = (0 <> 0)
         Select Case MessageBox.Show("Specific problem during selection: " & ex.Message, "Problem", MessageBoxButtons.OK, MessageBoxIcon.Error)
           Case Windows.Forms.DialogResult.OK
 
@@ -91,12 +92,11 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
       ReDim CO_sKeys(500)
       CO_sKeys = CO_advTitaniumGP_TitaniumGP.CO_ItemLookupTag.Split(CChar("*"))
       CO_advTitaniumGP_TitaniumGP.CO_ItemLookupTag = ""
+      CO_advTitaniumGP_TitaniumGP.CO_ReturnToItemLookup = (0 <> 0)
 
       CO_oForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(CO_sKeys(0))
       CO_oTextBox = CO_oForm.Controls("panelAlternateRow").Controls(CO_sKeys(1)).Controls(0).Controls(CO_sKeys(2))
       CO_oTextBox.Text = CO_sKeyValue
-
-      CO_advTitaniumGP_TitaniumGP.CO_ReturnToItemLookup = (0 <> 0)
     End If
   End Sub
 
@@ -116,12 +116,12 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
       ReDim CO_sKeys(500)
       CO_sKeys = CO_advTitaniumGP_TitaniumGP.CO_VendorLookupTag.Split(CChar("*"))
       CO_advTitaniumGP_TitaniumGP.CO_VendorLookupTag = ""
+      CO_advTitaniumGP_TitaniumGP.CO_ReturnToVendorLookup = (0 <> 0)
 
       CO_oForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(CO_sKeys(0))
       CO_oTextBox = CO_oForm.Controls("panelAlternateRow").Controls(CO_sKeys(1)).Controls(0).Controls(CO_sKeys(2))
       CO_oTextBox.Text = CO_sKeyValue
 
-      CO_advTitaniumGP_TitaniumGP.CO_ReturnToVendorLookup = (0 <> 0)
       ' Part 3 of the tag is required here, so a tag for this lookup needs four parts. The cast
       ' throws if the extension form is not a CO_advTitaniumGP_frmElastic.
       CO_advTitaniumGP_tgpElasticWindows.CO_DisplayRecord_GetAllDefaultValues(CType(CO_oForm, CO_advTitaniumGP_frmElastic), CO_sKeys(3))
@@ -140,12 +140,12 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
       ReDim CO_sKeys(500)
       CO_sKeys = CO_advTitaniumGP_TitaniumGP.CO_ProspectLookupTag.Split(CChar("*"))
       CO_advTitaniumGP_TitaniumGP.CO_ProspectLookupTag = ""
+      CO_advTitaniumGP_TitaniumGP.CO_ReturnToProspectLookup = (0 <> 0)
 
       CO_oForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(CO_sKeys(0))
       CO_oTextBox = CO_oForm.Controls("panelAlternateRow").Controls(CO_sKeys(1)).Controls(0).Controls(CO_sKeys(2))
       CO_oTextBox.Text = CO_sKeyValue
 
-      CO_advTitaniumGP_TitaniumGP.CO_ReturnToProspectLookup = (0 <> 0)
       ' Runs after the selected ID is in the text box and before the defaults are reloaded with
       ' part 3. It uses the six keys held by the form itself, not parts of the tag.
       CO_advTitaniumGP_tgpElasticWindows.CO_UpdateRecord(CO_oForm, CO_oForm.CO_Key1, CO_oForm.CO_Key2, CO_oForm.CO_Key3, CO_oForm.CO_Key4, CO_oForm.CO_Key5, CO_oForm.CO_Key6)
@@ -173,12 +173,11 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
       ReDim CO_sKeys(500)
       CO_sKeys = CO_advTitaniumGP_TitaniumGP.CO_FixedAssetLookupTag.Split(CChar("*"))
       CO_advTitaniumGP_TitaniumGP.CO_FixedAssetLookupTag = ""
+      CO_advTitaniumGP_TitaniumGP.CO_ReturnToFixedAssetLookup = (0 <> 0)
 
       CO_oForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(CO_sKeys(0))
       CO_oTextBox = CO_oForm.Controls("panelAlternateRow").Controls(CO_sKeys(1)).Controls(0).Controls(CO_sKeys(2))
       CO_oTextBox.Text = CO_sKeyValue
-
-      CO_advTitaniumGP_TitaniumGP.CO_ReturnToFixedAssetLookup = (0 <> 0)
     End If
   End Sub
   Public Shared Sub CO_SiteSelectButton_ClickBeforeOriginal(ByVal e As Object, ByVal g As System.EventArgs)
@@ -195,12 +194,11 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
       ReDim CO_sKeys(500)
       CO_sKeys = CO_advTitaniumGP_TitaniumGP.CO_SiteLookupTag.Split(CChar("*"))
       CO_advTitaniumGP_TitaniumGP.CO_SiteLookupTag = ""
+      CO_advTitaniumGP_TitaniumGP.CO_ReturnToSiteLookup = (0 <> 0)
 
       CO_oForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(CO_sKeys(0))
       CO_oTextBox = CO_oForm.Controls("panelAlternateRow").Controls(CO_sKeys(1)).Controls(0).Controls(CO_sKeys(2))
       CO_oTextBox.Text = CO_sKeyValue
-
-      CO_advTitaniumGP_TitaniumGP.CO_ReturnToSiteLookup = (0 <> 0)
     End If
   End Sub
 
@@ -215,13 +213,14 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
         ' The chosen class goes straight into the next-number dialog held in CO_fNextCustID. If
         ' that dialog or its class box is Nothing, the exception is caught and shown, and the flag
-        ' stays set.
+        ' is cleared.
         CO_sKeyValue = CO_advTitaniumGP_TitaniumGP.CO_CustomerClassLookupForm.ClassLookup.ClassLookupScroll.ClassId.Value
         CO_advTitaniumGP_TitaniumGP.CO_fNextCustID.CO_tClass.Text = CO_sKeyValue
 
         CO_advTitaniumGP_TitaniumGP.CO_ReturnToCustomerClassLookup = (0 <> 0)
 
       Catch CO_lException
+        CO_advTitaniumGP_TitaniumGP.CO_ReturnToCustomerClassLookup = (0 <> 0)
         MessageBox.Show("Specific problem during selection: " & CO_lException.Message, "Problem Selecting Class", MessageBoxButtons.OK, MessageBoxIcon.Error)
       End Try
     End If
@@ -243,6 +242,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
         CO_advTitaniumGP_TitaniumGP.CO_ReturnToEmployeeClassLookup = (0 <> 0)
 
       Catch CO_lException
+        CO_advTitaniumGP_TitaniumGP.CO_ReturnToEmployeeClassLookup = (0 <> 0)
         MessageBox.Show("Specific problem during selection: " & CO_lException.Message, "Problem Selecting Class", MessageBoxButtons.OK, MessageBoxIcon.Error)
       End Try
     End If
@@ -263,6 +263,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
         CO_advTitaniumGP_TitaniumGP.CO_ReturnToVendorClassLookup = (0 <> 0)
 
       Catch CO_lException
+        CO_advTitaniumGP_TitaniumGP.CO_ReturnToVendorClassLookup = (0 <> 0)
         MessageBox.Show("Specific problem during selection: " & CO_lException.Message, "Problem Selecting Class", MessageBoxButtons.OK, MessageBoxIcon.Error)
       End Try
     End If
@@ -279,6 +280,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
         CO_advTitaniumGP_TitaniumGP.CO_fNextItemID.CO_tClass.Text = CO_sKeyValue
         CO_advTitaniumGP_TitaniumGP.CO_ReturnToItemClassLookup = (0 <> 0)
       Catch CO_lException
+        CO_advTitaniumGP_TitaniumGP.CO_ReturnToItemClassLookup = (0 <> 0)
         Select Case MessageBox.Show("Specific problem during selection: " & CO_lException.Message, "Problem Selecting Class", MessageBoxButtons.OK, MessageBoxIcon.Error)
           Case Windows.Forms.DialogResult.OK
 
