@@ -13,7 +13,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             Try
                 s_ClientURL = CO_advTitaniumGP_Constant.CO_URLToClientWebservice
                 Dim _triDes As New TripleDESCryptoServiceProvider
-                Dim o_Client As CO_advTitaniumGP_EmailFunctionsSoapClient
+                Dim o_Client As CO_advTitaniumGP_EmailFunctionsSoapClient = Nothing
                 Dim ClientBind As BasicHttpBinding
                 Dim ClientEndpoint As EndpointAddress
                 Dim _CS_Message As String
@@ -63,6 +63,14 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
                 Catch Ex_General As Exception
                     Dim _CO_advMessage As Boolean = CO_advTitaniumGP_TitaniumGP.CO_advMessage(Ex_General.Message, "CO_SendDebugToTitaniumGP: Client called @ 1: STEP: " & i_Step.ToString.Trim & ".", 0, 0, "", System.Drawing.Color.Red, "TitaniumGP")
+                Finally
+                    If o_Client IsNot Nothing Then
+                        Try
+                            If o_Client.State = CommunicationState.Faulted Then o_Client.Abort() Else o_Client.Close()
+                        Catch
+                            o_Client.Abort()
+                        End Try
+                    End If
                 End Try
 
             Catch Ex_General As Exception
@@ -77,9 +85,9 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
         Dim st As StackTrace
         Try
 
-            st = New StackTrace(e)
-            line = st.GetFrame(st.FrameCount - 1)
-            lineNumber = "Line Number: " & line.GetFileLineNumber()
+            st = New StackTrace(e, True)
+            line = st.GetFrame(0)
+            lineNumber = "Line Number: " & If(line Is Nothing, 0, line.GetFileLineNumber())
             Return lineNumber
 
         Catch Exception As Exception
