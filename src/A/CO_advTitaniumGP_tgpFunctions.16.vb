@@ -59,7 +59,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                     CO_tn_frmCustAddr.Open()
                     CO_GetCurrentForm = CO_TGPCustomerAddressMaintenance_Sender
                 Case CO_sWNCustomerInquiry
-                    CO_tn_frmCustAddr.Open()
+                    CO_tn_frmCustomerInquiry.Open()
                     CO_GetCurrentForm = CO_TGPCustomerInquiry_Sender
                 Case CO_sWNCustomerInquiry
                     CO_tn_frmCustomerInquiry.Open()
