@@ -232,7 +232,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 CO_dr2 = CO_sCon2.ExecuteReader
                 If CO_dr2.Read Then
                     '----- There's a record in database so grab the first one
-                    CO_advTitaniumGP_TitaniumGP.CO_TGPOldValueName = CO_dr2.Item("MATCHCODE").ToString.Trim
+                    CO_advTitaniumGP_TitaniumGP.CO_TGPOldValueName = CO_dr2.Item("TGPOldNVA").ToString.Trim
                 End If
 
                 ' Anything other than the three accepted values, including an empty result when no
@@ -241,7 +241,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                     CO_advTitaniumGP_TitaniumGP.CO_TGPOldValueName = "None"
                 End If
 
-                ' The reader is only closed when no error occurs before this point.
+                ' The reader is closed here, or in Finally when an error occurs before this point.
                 CO_dr2.Close()
             Catch ex
                 ' A database failure warns the user and falls back to "None", so callers always
@@ -249,6 +249,9 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 CO_advTitaniumGP_TitaniumGP.CO_advMessage("â„¢ TitaniumGP: " + ex.Message, "Warning", 0, 0, "", Nothing, "")
                 CO_advTitaniumGP_TitaniumGP.CO_TGPOldValueName = "None"
             Finally
+                If CO_dr2 IsNot Nothing AndAlso Not CO_dr2.IsClosed Then
+                    CO_dr2.Close()
+                End If
                 CO_Ret_Val = CO_advTitaniumGP_TitaniumGP.CO_TGPOldValueName
             End Try
 
@@ -286,7 +289,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 CO_dr2 = CO_sCon2.ExecuteReader
                 If CO_dr2.Read Then
                     '----- There's a record in database so grab the first one
-                    CO_advTitaniumGP_TitaniumGP.CO_TGPOldTSName = CO_dr2.Item("MATCHCODE").ToString.Trim
+                    CO_advTitaniumGP_TitaniumGP.CO_TGPOldTSName = CO_dr2.Item("TGPOldNVA").ToString.Trim
                 End If
 
                 ' Only "Yes" and "No" are kept. Any other value, or no row, becomes "No".
@@ -301,6 +304,9 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 CO_advTitaniumGP_TitaniumGP.CO_advMessage("â„¢ TitaniumGP: " + ex.Message, "Warning", 0, 0, "", Nothing, "")
                 CO_advTitaniumGP_TitaniumGP.CO_TGPOldTSName = "No"
             Finally
+                If CO_dr2 IsNot Nothing AndAlso Not CO_dr2.IsClosed Then
+                    CO_dr2.Close()
+                End If
                 CO_Ret_Val = CO_advTitaniumGP_TitaniumGP.CO_TGPOldTSName
             End Try
 
