@@ -89,6 +89,7 @@ Namespace A
             Catch ex As Exception
                 boolError = CStr(True)
             Finally
+                cmdSql.Dispose()
             End Try
 
             CO_tgpSaveConfig = boolError
@@ -175,6 +176,7 @@ Namespace A
             Catch ex As Exception
                 boolError = "SALESORDERINV REMOVE AFTER IMPORT LINE NOT PERFORMED"
             Finally
+                cmdSql.Dispose()
             End Try
 
 ' The disabled and missing-argument paths jump here, skipping the rest of the Try.
