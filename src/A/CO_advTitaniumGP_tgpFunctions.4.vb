@@ -171,7 +171,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                     Dim r As DataRow
 
 
-                    If CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True Then
+                    If CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True Or strClipboard <> "" Then
                         dataOne = strClipboard
                     Else
                         dataOne = Clipboard.GetData(DataFormats.UnicodeText)
