@@ -46,8 +46,8 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 Doc += "<td>Currency</td>"
                 Doc += "<td>Item</td>"
                 sum = demo.Add(Doc, w)
-                ps.Close()
             End If
+            ps.Close()
         Catch
             Throw
         End Try
@@ -61,7 +61,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             Dim objHttpWebRequest As HttpWebRequest = DirectCast(HttpWebRequest.Create(strURL), HttpWebRequest)
 
             objHttpWebRequest.Method = "GET"
-            Dim objWebResponse As HttpWebResponse = DirectCast(objHttpWebRequest.GetResponse(), HttpWebResponse)
+            Using objWebResponse As HttpWebResponse = DirectCast(objHttpWebRequest.GetResponse(), HttpWebResponse)
 
             If objWebResponse.ContentType <> "application/zip" Then
                 MessageBox.Show("Your result is not formatted as expected")
@@ -80,7 +80,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                     Call CO_Decompress(fi)
                 Next
             End Using
-            objWebResponse.Close()
+            End Using
         Catch ex As Exception
         End Try
     End Sub
