@@ -133,7 +133,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             sNote = Replace(Replace(sNote.Trim, Chr(34), ""), Chr(39), "")
             sPropertyName = sPropertyName.Replace("'", "''")
             sColumnValue = sColumnValue.Replace("'", "''")
-            If sColumnName IsNot Nothing Then sColumnName = sColumnName.Replace("'", "''")
+            If sColumnName Is Nothing Then sColumnName = "" Else sColumnName = sColumnName.Replace("'", "''")
 
             CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(True)
             oCmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
@@ -144,7 +144,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 "CONVERT(VARCHAR(1000),[value]) = '" + sColumnName + "') " +
                 "EXEC sp_dropextendedproperty @name=N'" + sPropertyName.ToLower.Trim + "', @level0type = N'Schema', @level0name = 'dbo', @level1type = N'Table',  @level1name = '" + sTableName + "'"
             If (sNote.Trim <> "") = True And (sPropertyName.ToUpper.Trim = "NOTE_KEY_20230101" Or sPropertyName.ToUpper.Trim = "NOTE_DATA_20230101") Then
-                sSql = sSql + "; EXEC SP_ADDEXTENDEDPROPERTY @value=N'" + sNote + "', @level0type = N'Schema'"
+                sSql = sSql + "; EXEC SP_ADDEXTENDEDPROPERTY @name=N'" + sPropertyName.ToLower.Trim + "', @value=N'" + sNote + "', @level0type = N'Schema', @level0name = 'dbo', @level1type = N'Table',  @level1name = '" + sTableName + "'"
             Else
                 sSql = sSql + ";  "
             End If
@@ -210,7 +210,7 @@ CO_clearUp:
         oComposite = oAccountNumber
 
         sAccount = ""
-        For i = 0 To oComposite.Length - 3
+        For i = 0 To oComposite.Length - 1
             sAccount = sAccount + oComposite(i) + Convert.ToString(".")
         Next i
         sResult = sAccount.Trim.Replace(".", "")
@@ -229,7 +229,7 @@ CO_clearUp:
         oComposite = oAccountNumber
 
         sAccount = ""
-        For i = 0 To oComposite.Length - 3
+        For i = 0 To oComposite.Length - 1
             sAccount = sAccount + oComposite(i) + Convert.ToString(".")
         Next i
         sResult = sAccount.Trim.Replace(".", "")
