@@ -34,10 +34,9 @@ Public Class CO_advTitaniumGP_tgpInitialize
             CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(True)
             With CO_cmdHasIC
                 .CommandType = CommandType.Text
-                .CommandText = "select count(*) from " & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & ".dbo.DYNAMIC_COMPANY_SETUP where COMPANY_ID = @InterCompanyId and ENABLE_MULTICURRENCY = 1"
-                ' The id is trimmed before binding, so surrounding spaces in the global value do
-                ' not stop the match.
-                .Parameters.AddWithValue("@InterCompanyId", Dynamics.Globals.IntercompanyId.Value.ToString.Trim)
+                .CommandText = "select count(*) from " & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & ".dbo.DYNAMIC_COMPANY_SETUP where COMPANY_ID = @CompanyId and ENABLE_INTERCOMPANY = 1"
+                ' The numeric company id is bound as a parameter.
+                .Parameters.AddWithValue("@CompanyId", Dynamics.Globals.CompanyId.Value)
                 .Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
                 CO_drHasIC = .ExecuteReader
                 If CO_drHasIC.Read Then
