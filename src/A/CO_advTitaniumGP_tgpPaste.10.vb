@@ -235,7 +235,7 @@ Namespace A
                 'Make sure that we do not have an extra character at the end of the string
                 sDetails = Mid(sDetails, (1&), Len(sDetails) - (1&)) & scmTitaniumGP._076
                 '
-                For j As Integer = (0&) To dtAdv.Rows.Count - (1&)
+                For j As Integer = (1&) To dtAdv.Rows.Count - (1&)
                     sloop = sloop & sDetails
                     For i = (0&) To sTargetColumnNames.Length - (1&)
                         InPut = dtAdv.Rows.Item(j).Item(sTargetColumnNames(i)).ToString.Trim()
