@@ -41,7 +41,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         Dim ServerErrorConStr As String
         Dim bndBind As System.ServiceModel.BasicHttpBinding
         Dim epEndP As System.ServiceModel.EndpointAddress
-        Dim svcService As CO_advTitaniumGP_CheckUpdatesSoapClient
+        Dim svcService As CO_advTitaniumGP_CheckUpdatesSoapClient = Nothing
         Dim currentPrg As Integer
         Dim MessageBack As Drawing.Color
         Dim sUpdateWebService As String
@@ -91,6 +91,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             End If
             If svcService.CO_CurrentVersion(sVersions) Is Nothing Then
                 CO_advTitaniumGP_TitaniumGP.CO_advMessage("Failed to Connect to Server." & sVersions, "Version, Control Desk", , , "", MessageBack)
+                Exit Try
             End If
             ServerErrorConStr = svcService.CO_CurrentVersion(sVersions)
             currentPrg = 8
@@ -156,6 +157,9 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                                                       vbCrLf & "And also make sure your computer is connected to internet.", _
                                                       "Version, Control Desk", , , "", Drawing.Color.Red)
 
+        Finally
+            If svcService IsNot Nothing Then svcService.Abort()
+            If File.Exists(sFileToGet) Then File.Delete(sFileToGet)
         End Try
 
     End Sub
