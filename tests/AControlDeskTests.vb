@@ -324,4 +324,32 @@ Public Class AControlDeskTests
                      End Sub)
     End Sub
 
+    <Fact>
+    Public Sub RemoteControlStaysOnAfterItIsEnabled()
+        Dim powerUser = Microsoft.Dexterity.Applications.Dynamics.Globals.PowerUser
+        Dim power As Boolean = powerUser.Value
+        Dim feature As Boolean = A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureTGPRemoteControl
+        Dim enabled As Boolean = A.CO_advTitaniumGP_TitaniumGP.CO_EnabledRemoteControl
+        Try
+            AFormsTests.OnWindowThread(Sub()
+                                           Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                               desk.Show()
+                                               powerUser.Value = True
+                                               A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureTGPRemoteControl = True
+                                               Dim answer = AnswerMessageBoxes()
+                                               desk.CO_chkEnableRemoteControl.Checked = True
+                                               Dim shownOn As Boolean = desk.CO_chkEnableRemoteControl.Checked
+                                               desk.CO_chkEnableRemoteControl.Checked = False
+                                               answer.Stop()
+                                               Assert.True(shownOn)
+                                               desk.Hide()
+                                           End Using
+                                       End Sub)
+        Finally
+            powerUser.Value = power
+            A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureTGPRemoteControl = feature
+            A.CO_advTitaniumGP_TitaniumGP.CO_EnabledRemoteControl = enabled
+        End Try
+    End Sub
+
 End Class
