@@ -530,7 +530,7 @@ Partial Friend Class ControlDesignerForm
             ctlTextBox.ResetText()
             ' With an empty DefaultValue, a sample date is shown, formatted in the current
             ' culture's short date form.
-            ctlTextBox.Text = If(ctlDateTextBox.DefaultValue.Trim() = "", FormatDateTime(CDate("03/21/2017"), DateFormat.ShortDate), ctlDateTextBox.DefaultValue)
+            ctlTextBox.Text = If(ctlDateTextBox.DefaultValue.Trim() = "", FormatDateTime(New DateTime(2017, 3, 21), DateFormat.ShortDate), ctlDateTextBox.DefaultValue)
             ctlTextBox.Anchor = AnchorStyles.Left Or AnchorStyles.Right Or AnchorStyles.Top
             ctlTextBox.Name = "TextBox"
 
