@@ -360,4 +360,22 @@ Public Class AElasticTests
                        End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The designer's Arrange Icons stacks every placed field from the top, the last one placed too.
+    ''' </summary>
+    <Fact>
+    Public Sub DesignerArrangeStacksEveryField()
+        AFormsTests.OnWindowThread(Sub()
+                           Using designer As New A.CO_advTitaniumGP_frmElasticDesigner
+                               designer.Show()
+                               designer.CO_tsbEdit.PerformClick()
+                               designer.CO_tsCheckBox.PerformClick()
+                               designer.CO_tsDate.PerformClick()
+                               designer.CO_tsArrangeIcons.PerformClick()
+                               Dim fields = designer.CO_panelDesigner.Controls.OfType(Of daltaDex.advPanel)().OrderBy(Function(p) p.Top).ToList()
+                               Assert.Equal(1, fields(0).Top)
+                               Assert.Equal(fields(0).Bottom + 3, fields(1).Top)
+                           End Using
+                       End Sub)
+    End Sub
 End Class
