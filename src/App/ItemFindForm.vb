@@ -78,10 +78,10 @@ Partial Class ItemFindForm
         startRow = DataGridView1.CurrentCell.RowIndex
 
         ' When the current row is within two rows of the end, the current cell moves to the first
-        ' row, so the forward scan starts at row 1. With 10 rows (0 to 9) and row 8 current, 8 + 2
-        ' = 10 > 9, so the scan covers rows 1 to 9.
+        ' row. The forward scan starts at the row after the starting row, or at row 0 after the
+        ' last row. With 10 rows (0 to 9) and row 9 current, the scan covers rows 0 to 9.
         If DataGridView1.CurrentCell.RowIndex + 2 > DataGridView1.Rows.Count - 1 Then DataGridView1.CurrentCell = DataGridView1.Rows(0).Cells(0)
-        For rowIndex = DataGridView1.CurrentCell.RowIndex + 1 To DataGridView1.Rows.Count - 1
+        For rowIndex = (startRow + 1) Mod DataGridView1.Rows.Count To DataGridView1.Rows.Count - 1
             For colIndex = firstCol To lastCol
                 ' Both sides are upper-cased, and only the search text is trimmed. Empty search
                 ' text matches the first cell scanned in either mode.
