@@ -155,14 +155,14 @@ Partial Friend Class CodeCustomerForm
 
             ' The fields are cleared next, so nothing is left to delete.
             btnDelete.Enabled = False
+            ClearFields()
         Catch ex As Exception
             MessageBox.Show("Error saving record: " & ex.Message, "Save Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             tsLabel.Text = ""
         Finally
             cmd = Nothing
-            ' Runs after both success and failure, so the fields are always emptied and _isDirty
-            ' reset. After a failed save the typed values are gone too.
-            ClearFields()
+            ' The fields are emptied only after a successful save, so typed values stay after an
+            ' error.
         End Try
     End Sub
 
@@ -256,7 +256,10 @@ Partial Friend Class CodeCustomerForm
     End Sub
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
-
+        If _selectedCode.Trim = "" Then
+            MessageBox.Show("No code specified", "Save Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         SaveRecord()
         Exit Sub
 
