@@ -42,11 +42,16 @@ Friend Class AnnotationForm
             pen.StartCap = Drawing2D.LineCap.Round
             pen.EndCap = Drawing2D.LineCap.Round
 
+            If pictureEdit.Image Is _lastImage Then
+                pictureEdit.Image = New Bitmap(_lastImage)
+            End If
+
             Using gr = Graphics.FromImage(pictureEdit.Image)
                 gr.SmoothingMode = SmoothingMode.HighQuality
                 gr.DrawLine(pen, lineStart.Value, New Point(EndAt.X, EndAt.Y))
 
             End Using
+            pen.Dispose()
 
             lineStart = New Point(EndAt.X, EndAt.Y)
 
@@ -61,7 +66,7 @@ Friend Class AnnotationForm
             ' Rectangle and ellipse are only a preview on the paint surface, redrawn each repaint
             ' from the drag start until MouseUp clears lineStart.
             Using pen = New Pen(MbColorPickerButton1.picker_Color, Convert.ToSingle(nudLineSize.Value))
-                Dim rect = Rectangle.FromLTRB(BeginAt.X, BeginAt.Y, EndAt.X, EndAt.Y)
+                Dim rect = Rectangle.FromLTRB(Math.Min(BeginAt.X, EndAt.X), Math.Min(BeginAt.Y, EndAt.Y), Math.Max(BeginAt.X, EndAt.X), Math.Max(BeginAt.Y, EndAt.Y))
                 If rbEllipse.Checked Then
                     e.Graphics.DrawEllipse(pen, rect)
                 Else
@@ -122,7 +127,7 @@ Friend Class AnnotationForm
         ' preview was shown over is not drawn on.
         If rbRectangle.Checked Or rbEllipse.Checked Then
             Dim pen = New Pen(MbColorPickerButton1.picker_Color, Convert.ToSingle(nudLineSize.Value))
-            Dim rect = Rectangle.FromLTRB(BeginAt.X, BeginAt.Y, mouseUpAt.X, mouseUpAt.Y)
+            Dim rect = Rectangle.FromLTRB(Math.Min(BeginAt.X, mouseUpAt.X), Math.Min(BeginAt.Y, mouseUpAt.Y), Math.Max(BeginAt.X, mouseUpAt.X), Math.Max(BeginAt.Y, mouseUpAt.Y))
             Dim bmp = New Bitmap(pictureEdit.Image)
 
             Dim gr = Graphics.FromImage(bmp)
@@ -135,6 +140,8 @@ Friend Class AnnotationForm
                 pictureEdit.Image = bmp
 
             End If
+            gr.Dispose()
+            pen.Dispose()
 
         End If
         ' Clearing lineStart ends the drag, so MouseMove stops repainting and Paint draws nothing
