@@ -175,4 +175,51 @@ Public Class AFormsTests
                        End Sub)
     End Sub
 
+    ''' <summary>A note saved in its window shows again, with its key, when the window opens on its record.</summary>
+    <Fact>
+    Public Sub OneNoteShowsTheSavedNoteWhenOpenedOnItsRecord()
+        OnWindowThread(Sub()
+                           A.CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(False)
+                           Dim conn = A.CO_advTitaniumGP_TitaniumGP.CO_sConn
+                           Using note As New A.CO_advTitaniumGP_frmOneNote With {.CO_sConn = conn, .CO_KeyID = "CustomerNumber:AARONFIT0001", .CO_sUser = "sa"}
+                               note.Show()
+                               note.CO_txtNotes.Text = "Call before shipping"
+                               note.CO_tsSave.PerformClick()
+                           End Using
+                           Dim id As Integer
+                           Using cmd As New SqlClient.SqlCommand("SELECT MAX(RECORD_ID) FROM CO_CUSTMNTS_Notes_Header", conn)
+                               id = CInt(cmd.ExecuteScalar())
+                           End Using
+                           Using note As New A.CO_advTitaniumGP_frmOneNote With {.CO_sConn = conn, .CO_Record = id}
+                               note.Show()
+                               Assert.Equal("Call before shipping", note.CO_txtNotes.Text)
+                               Assert.Equal("CustomerNumber:AARONFIT0001", note.CO_txtKey.Text)
+                           End Using
+                       End Sub)
+    End Sub
+
+    ''' <summary>The list lookup's Search All Grid finds a listed code: Find moves to its row.</summary>
+    <Fact>
+    Public Sub ListLookupSearchAllGridFindsTheCode()
+        OnWindowThread(Sub()
+                           A.CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(False)
+                           Using cmd As New SqlClient.SqlCommand("CREATE TABLE TGPLIST02 (Code char(20) NOT NULL, DESCRIPT nvarchar(60) NULL); INSERT INTO TGPLIST02 VALUES ('BRONZE', 'Bronze'); INSERT INTO TGPLIST02 VALUES ('GOLD', 'Gold')", A.CO_advTitaniumGP_TitaniumGP.CO_sConn)
+                               cmd.ExecuteNonQuery()
+                           End Using
+                           Try
+                               Using lookup As New A.CO_advTitaniumGP_frmListLookup With {.CO_lmTable = "TGPLIST02", .CO_SelectedValue1 = ""}
+                                   lookup.Show()
+                                   lookup.CO_chkSearchAllGrid.Checked = True
+                                   lookup.CO_txtFind.Text = "GOLD"
+                                   lookup.CO_btnFind.PerformClick()
+                                   Assert.Equal(1, lookup.CO_DataGridView1.CurrentCell.RowIndex)
+                               End Using
+                           Finally
+                               Using cmd As New SqlClient.SqlCommand("DROP TABLE TGPLIST02", A.CO_advTitaniumGP_TitaniumGP.CO_sConn)
+                                   cmd.ExecuteNonQuery()
+                               End Using
+                           End Try
+                       End Sub)
+    End Sub
+
 End Class
