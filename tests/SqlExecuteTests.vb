@@ -216,6 +216,26 @@ Public Class SqlExecuteTests
                        End Sub)
     End Sub
 
+    ''' <summary>A procedure found by the name search and picked in the list with Enter is the one the name box gets and Execute runs.</summary>
+    <Fact>
+    Public Sub AProcedurePickedFromTheSearchListIsTheOneExecuted()
+        A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
+        AFormsTests.OnWindowThread(Sub()
+                           Dim name As String = CreateProcedure("SELECT ITEMNMBR, QTY FROM {t} ORDER BY ITEMNMBR")
+                           Using form As New A.CO_advTitaniumGP_frmSQLExecute
+                               ShowForm(form)
+                               form.CO_ListAll.Items.Add(New ListViewItem({name, "P"}))
+                               form.CO_txtSPName.Text = name
+                               form.CO_ListView1.Items(0).Selected = True
+                               GetType(Control).GetMethod("OnKeyUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.CO_ListView1, {New KeyEventArgs(Keys.Enter)})
+                               Assert.Equal(name, form.CO_txtSPName.Text)
+                               form.CO_btnExecute.PerformClick()
+                               Assert.Equal(2, ResultGrids(form).Single().RowCount)
+                               form.Hide()
+                           End Using
+                       End Sub)
+    End Sub
+
     <Fact>
     Public Sub ExcelExportWritesTheResultsValues()
         A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
