@@ -146,4 +146,36 @@ Public Class AElasticEventsTests
                                    End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Sales Transaction Entry's "void this batch" prompt: the add-in asks "void and delete?" in its place, and a No
+    ''' to that question answers the host's prompt No, so the batch is not voided.
+    ''' </summary>
+    <Fact>
+    Public Sub ANoToTheVoidQuestionAnswersTheHostsVoidPromptNo()
+        AFormsTests.OnWindowThread(Sub()
+                                       Dim answer As New Timer With {.Interval = 250}
+                                       AddHandler answer.Tick, Sub()
+                                                                   For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                                                                       If f.GetType().Name <> "MessageBoxForm" Then Continue For
+                                                                       For Each b In f.Controls.OfType(Of Button)().ToList()
+                                                                           If b.Text.Replace("&", "") = "No" Then b.PerformClick()
+                                                                       Next
+                                                                   Next
+                                                               End Sub
+                                       answer.Start()
+                                       Dim entry = TGP.CO_tnSOPEntryWindow
+                                       Try
+                                           TGP.CO_EnabledElastic = True : TGP.CO_rFeatureElastic = True
+                                           TGP.CO_TurnOnTitanium()
+                                           TGP.CO_tmrDayChange.Enabled = False : TGP.CO_tmrTGPCheckUpdates.Enabled = False
+                                           entry.Open()
+                                           Assert.Equal(Microsoft.Dexterity.Bridge.DialogResponse.No, entry.RunModalDialog("Do you want to void this batch?", Microsoft.Dexterity.Bridge.DialogResponse.None))
+                                       Finally
+                                           answer.Stop()
+                                           entry.Close()
+                                           TGP.CO_EnabledElastic = False : TGP.CO_rFeatureElastic = False
+                                       End Try
+                                   End Sub)
+    End Sub
+
 End Class
