@@ -117,117 +117,116 @@ Namespace A
 
                     sSrc = "CO_AddressLine"
                     ' The hyphen is added only when Plus4 is not blank. ZipCode "62701" with Plus4
-                    ' "1234" shows "62701-1234", and with a blank Plus4 it shows "62701". If any
-                    ' field here is Nothing, ToString throws and the loop stops. Rows already
-                    ' added stay in the grid.
-                    ThisAddressLine = objItem.AddressLine.ToString.Trim _
+                    ' "1234" shows "62701-1234", and with a blank Plus4 it shows "62701". A field
+                    ' that comes back Nothing gives empty text, and the loop carries on.
+                    ThisAddressLine = (objItem.AddressLine & "").Trim _
                         & ", " _
-                        & objItem.City.ToString.Trim _
+                        & (objItem.City & "").Trim _
                         & ", " _
-                        & objItem.State.ToString.Trim _
+                        & (objItem.State & "").Trim _
                         & ", " _
-                        & objItem.ZipCode.ToString.Trim _
-                        & IIf(objItem.Plus4.ToString.Trim = "" = True, "", "-") _
-                        & objItem.Plus4.ToString.Trim _
+                        & (objItem.ZipCode & "").Trim _
+                        & IIf((objItem.Plus4 & "").Trim = "" = True, "", "-") _
+                        & (objItem.Plus4 & "").Trim _
                         & ", " _
-                        & objItem.Country.ToString.Trim
+                        & (objItem.Country & "").Trim
                     dgvRow.Cells(0).Value = ThisAddressLine
 
                     'This section writes to the tooltip
-                    sAddressLine = objItem.CompanyName.ToString _
+                    sAddressLine = objItem.CompanyName _
                         & vbNewLine _
                         & objItem.Confidence.ToString() _
                         & vbNewLine _
                         & vbNewLine _
-                        & objItem.AddressKey.ToString _
+                        & objItem.AddressKey _
                         & " - "
                     sAddressLine = sAddressLine & vbNewLine & "  " _
-                        & objItem.AddressLine.ToString _
+                        & objItem.AddressLine _
                         & ", "
                     sAddressLine = sAddressLine & vbNewLine & "  " _
-                        & objItem.AddressLine2.ToString _
+                        & objItem.AddressLine2 _
                         & ", " _
                         & vbNewLine _
                         & "  " _
-                        & objItem.AddressTypeCode.ToString _
+                        & objItem.AddressTypeCode _
                         & " - " _
-                        & objItem.AddressTypeDescription.ToString _
+                        & objItem.AddressTypeDescription _
                         & ", "
                     sAddressLine = sAddressLine & vbNewLine & "  " _
-                        & objItem.CarrierRoute.ToString _
+                        & objItem.CarrierRoute _
                         & ", " _
                         & vbNewLine _
                         & "  " _
-                        & objItem.CBSACode.ToString _
+                        & objItem.CBSACode _
                         & ", "
                     sAddressLine = sAddressLine & vbNewLine & "  " _
-                        & objItem.CBSADivisionCode.ToString _
+                        & objItem.CBSADivisionCode _
                         & ", " _
                         & vbNewLine _
                         & "  " _
-                        & objItem.CBSADivisionLevel.ToString _
+                        & objItem.CBSADivisionLevel _
                         & " - "
                     sAddressLine = sAddressLine & vbNewLine & "  " _
-                        & objItem.CBSADivisionTitle.ToString _
+                        & objItem.CBSADivisionTitle _
                         & ", " _
                         & vbNewLine _
                         & "  " _
-                        & objItem.CBSALevel.ToString _
+                        & objItem.CBSALevel _
                         & " - "
                     sAddressLine = sAddressLine & vbNewLine & "  " _
-                        & objItem.CensusBlock.ToString _
+                        & objItem.CensusBlock _
                         & " - "
                     sAddressLine = sAddressLine & vbNewLine & "  " _
-                        & objItem.CensusTract.ToString _
+                        & objItem.CensusTract _
                         & " - " _
-                        & objItem.City.ToString _
+                        & objItem.City _
                         & " - "
                     sAddressLine = sAddressLine & ", " _
                         & vbNewLine _
                         & "  " _
-                        & objItem.CongressionalDistrict.ToString _
+                        & objItem.CongressionalDistrict _
                         & " - " _
-                        & objItem.Country.ToString _
+                        & objItem.Country _
                         & " - "
                     sAddressLine = sAddressLine & vbNewLine & "  " _
-                        & objItem.CountyFips.ToString _
+                        & objItem.CountyFips _
                         & " - " _
-                        & objItem.CountyName.ToString _
+                        & objItem.CountyName _
                         & " - "
                     sAddressLine = sAddressLine & vbNewLine & "  " _
-                        & objItem.DeliveryPointCheckDigit.ToString _
+                        & objItem.DeliveryPointCheckDigit _
                         & " - " _
-                        & objItem.DeliveryPointCode.ToString _
+                        & objItem.DeliveryPointCode _
                         & ", "
                     sAddressLine = sAddressLine & vbNewLine & "  " _
-                        & objItem.Latitude.ToString _
+                        & objItem.Latitude _
                         & " - " _
-                        & objItem.Longitude.ToString _
+                        & objItem.Longitude _
                         & " - "
                     sAddressLine = sAddressLine & vbNewLine & "  " _
-                        & objItem.PlaceCode.ToString _
+                        & objItem.PlaceCode _
                         & " - " _
-                        & objItem.PlaceName.ToString _
+                        & objItem.PlaceName _
                         & " - " _
-                        & objItem.Plus4.ToString _
+                        & objItem.Plus4 _
                         & " - "
                     sAddressLine = sAddressLine & vbNewLine & "  " _
-                        & objItem.PrivateMailbox.ToString _
+                        & objItem.PrivateMailbox _
                         & " - " _
-                        & objItem.Results.ToString _
+                        & objItem.Results _
                         & ", "
                     sAddressLine = sAddressLine & vbNewLine & "  " _
-                        & objItem.State.ToString _
+                        & objItem.State _
                         & " - " _
-                        & objItem.Suite.ToString _
+                        & objItem.Suite _
                         & " - " _
-                        & objItem.TimeZoneCode.ToString _
+                        & objItem.TimeZoneCode _
                         & " - " _
-                        & objItem.TimeZoneName.ToString _
+                        & objItem.TimeZoneName _
                         & " - " _
-                        & objItem.Unrecognized.ToString _
+                        & objItem.Unrecognized _
                         & " - " _
-                        & objItem.Urbanization.ToString _
+                        & objItem.Urbanization _
                         & " - " _
                         & objItem.ZipCode
                     ' Trim removes the leading line break and spaces from the first field and any
@@ -240,19 +239,19 @@ Namespace A
                     ' blank Plus4 gives "Full:1 Main St||Springfield|IL|62701-|US|". Code that
                     ' reads this must split on "|".
                     dgvRow.Cells(0).Tag = "Full:" _
-                        & objItem.AddressLine.ToString.Trim _
+                        & (objItem.AddressLine & "").Trim _
                         & "|" _
-                        & objItem.AddressLine2.ToString.Trim _
+                        & (objItem.AddressLine2 & "").Trim _
                         & "|" _
-                        & objItem.City.ToString.Trim _
+                        & (objItem.City & "").Trim _
                         & "|" _
-                        & objItem.State.ToString.Trim _
+                        & (objItem.State & "").Trim _
                         & "|" _
-                        & objItem.ZipCode.ToString.Trim _
+                        & (objItem.ZipCode & "").Trim _
                         & "-" _
-                        & objItem.Plus4.ToString _
+                        & objItem.Plus4 _
                         & "|" _
-                        & objItem.Country.ToString.Trim _
+                        & (objItem.Country & "").Trim _
                         & "|"
                     ' The cell is read-only, so a suggestion can be selected but not edited.
                     dgvRow.Cells(0).ReadOnly = True
