@@ -54,9 +54,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
       ' Cells stay on one line; the full detail is carried in the tooltip instead.
       prevLocation.DefaultCellStyle.WrapMode = DataGridViewTriState.False
 
-      ' The service call and the row loop both sit inside the Try, so a failed request or a null
-      ' property on a returned entity ends in the error message rather than an unhandled
-      ' exception.
+      ' The service call and the row loop both sit inside the Try, so a failed request ends in the
+      ' error message rather than an unhandled exception. A property that comes back Nothing
+      ' gives empty text.
       Dim suggestAddresses = From x In myService.SuggestAddresses(strToMelissa, 4, True)
 
       For Each addrs As AddressCheckEntity In suggestAddresses
@@ -65,36 +65,36 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         dataGridRow.CreateCells(prevLocation)
         ' The space before Plus4 is added only when Plus4 is non-empty, e.g. "12345" and "6789"
         ' give "12345 6789", while an empty Plus4 leaves "12345" followed by the country's space.
-        phoneStr = addrs.AddressLine.ToString.Trim & " " & addrs.City.ToString.Trim & " " & addrs.State.ToString.Trim & " " & addrs.ZipCode.ToString.Trim & IIf(addrs.Plus4.ToString.Trim = "", "", " ") & addrs.Plus4.ToString.Trim & " " & addrs.Country.ToString.Trim
+        phoneStr = (addrs.AddressLine & "").Trim & " " & (addrs.City & "").Trim & " " & (addrs.State & "").Trim & " " & (addrs.ZipCode & "").Trim & IIf((addrs.Plus4 & "").Trim = "", "", " ") & (addrs.Plus4 & "").Trim & " " & (addrs.Country & "").Trim
         dataGridRow.Cells(0).Value = phoneStr
-        phoneStr = addrs.CompanyName.ToString & vbCrLf & addrs.Confidence.ToString().ToString & vbCrLf & addrs.AddressKey.ToString & " "
+        phoneStr = addrs.CompanyName & vbCrLf & addrs.Confidence.ToString().ToString & vbCrLf & addrs.AddressKey & " "
         phoneStr &= vbCrLf
-        phoneStr &= vbCrLf & addrs.AddressLine.ToString() & " "
-        phoneStr &= vbCrLf & addrs.AddressLine2.ToString() & vbCrLf & addrs.AddressTypeCode.ToString() & " " & addrs.AddressTypeDescription.ToString & " "
-        phoneStr &= vbCrLf & addrs.CarrierRoute.ToString() & " " & vbCrLf & addrs.CBSACode.ToString() & " "
-        phoneStr &= vbCrLf & addrs.CBSADivisionCode.ToString() & " " & vbCrLf & addrs.CBSADivisionLevel.ToString() & " "
-        phoneStr &= vbCrLf & addrs.CBSADivisionTitle.ToString() & " " & vbCrLf & addrs.CBSALevel.ToString() & " "
-        phoneStr &= vbCrLf & addrs.CensusBlock.ToString() & " " & vbCrLf & addrs.CensusTract.ToString() & " "
-        phoneStr &= vbCrLf & addrs.City.ToString() & " "
-        phoneStr &= vbCrLf & addrs.CongressionalDistrict.ToString() & " " & vbCrLf & addrs.Country.ToString() & " "
-        phoneStr &= vbCrLf & addrs.CountyFips.ToString() & " " & vbCrLf & addrs.CountyName.ToString() & " "
-        phoneStr &= vbCrLf & addrs.DeliveryPointCheckDigit.ToString() & " " & vbCrLf & addrs.DeliveryPointCode.ToString() & " " & vbCrLf & addrs.Latitude.ToString() & " " & vbCrLf & addrs.Longitude.ToString() & " "
-        phoneStr &= vbCrLf & addrs.PlaceCode.ToString() & " " & vbCrLf & addrs.PlaceName.ToString() & " " & vbCrLf & addrs.Plus4.ToString() & " "
-        phoneStr &= vbCrLf & addrs.PrivateMailbox.ToString() & " " & vbCrLf & addrs.Results.ToString() & " "
-        phoneStr &= vbCrLf & addrs.State.ToString() & " " & vbCrLf & addrs.Suite.ToString() & " "
-        phoneStr &= vbCrLf & addrs.TimeZoneCode.ToString() & " " & vbCrLf & addrs.TimeZoneName.ToString() & " "
-        phoneStr &= vbCrLf & addrs.Unrecognized.ToString() & " " & vbCrLf & addrs.Urbanization.ToString() & " "
+        phoneStr &= vbCrLf & addrs.AddressLine & " "
+        phoneStr &= vbCrLf & addrs.AddressLine2 & vbCrLf & addrs.AddressTypeCode & " " & addrs.AddressTypeDescription & " "
+        phoneStr &= vbCrLf & addrs.CarrierRoute & " " & vbCrLf & addrs.CBSACode & " "
+        phoneStr &= vbCrLf & addrs.CBSADivisionCode & " " & vbCrLf & addrs.CBSADivisionLevel & " "
+        phoneStr &= vbCrLf & addrs.CBSADivisionTitle & " " & vbCrLf & addrs.CBSALevel & " "
+        phoneStr &= vbCrLf & addrs.CensusBlock & " " & vbCrLf & addrs.CensusTract & " "
+        phoneStr &= vbCrLf & addrs.City & " "
+        phoneStr &= vbCrLf & addrs.CongressionalDistrict & " " & vbCrLf & addrs.Country & " "
+        phoneStr &= vbCrLf & addrs.CountyFips & " " & vbCrLf & addrs.CountyName & " "
+        phoneStr &= vbCrLf & addrs.DeliveryPointCheckDigit & " " & vbCrLf & addrs.DeliveryPointCode & " " & vbCrLf & addrs.Latitude & " " & vbCrLf & addrs.Longitude & " "
+        phoneStr &= vbCrLf & addrs.PlaceCode & " " & vbCrLf & addrs.PlaceName & " " & vbCrLf & addrs.Plus4 & " "
+        phoneStr &= vbCrLf & addrs.PrivateMailbox & " " & vbCrLf & addrs.Results & " "
+        phoneStr &= vbCrLf & addrs.State & " " & vbCrLf & addrs.Suite & " "
+        phoneStr &= vbCrLf & addrs.TimeZoneCode & " " & vbCrLf & addrs.TimeZoneName & " "
+        phoneStr &= vbCrLf & addrs.Unrecognized & " " & vbCrLf & addrs.Urbanization & " "
         ' ZipCode follows Urbanization's trailing space on the same line, without a line break.
         phoneStr &= addrs.ZipCode
         ' Trim drops the trailing space and line breaks left by the concatenation above.
         dataGridRow.Cells(0).ToolTipText = phoneStr.Trim
-        dataGridRow.Cells(0).Tag = String.Concat("Address: ", addrs.AddressLine.ToString.Trim, " " _
-                                                  , addrs.AddressLine2.ToString.Trim, " " _
-                                                  , addrs.City.ToString.Trim, " " _
-                                                  , addrs.State.ToString.Trim, " " _
-                                                  , addrs.ZipCode.ToString.Trim, " " _
-                                                  , addrs.Plus4.ToString(), vbCrLf & vbCrLf & "Country: " _
-                                                  , addrs.Country.ToString().Trim, " ")
+        dataGridRow.Cells(0).Tag = String.Concat("Address: ", (addrs.AddressLine & "").Trim, " " _
+                                                  , (addrs.AddressLine2 & "").Trim, " " _
+                                                  , (addrs.City & "").Trim, " " _
+                                                  , (addrs.State & "").Trim, " " _
+                                                  , (addrs.ZipCode & "").Trim, " " _
+                                                  , addrs.Plus4, vbCrLf & vbCrLf & "Country: " _
+                                                  , (addrs.Country & "").Trim, " ")
         dataGridRow.Cells(0).ReadOnly = False
         ' Matches RowTemplate.Height so rows added here are the same height as the template.
         dataGridRow.Height = 60
