@@ -70,67 +70,67 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 ' "Line1" column.
                 newrow.CreateCells(FS_Suggest_Grid_Linked)
                 Dim Line1 As String
-                Line1 = person.AddressLine.ToString().Trim() & vbCrLf & _
-                                            person.City.ToString().Trim() & "" & _
-                                            person.State.ToString().Trim() & vbCrLf & _
-                                            person.ZipCode.ToString().Trim() & _
-                                            IIf(person.Plus4.ToString().Trim = "", "", "") & _
-                                            person.Plus4.ToString().Trim() & "" & _
-                                            person.Country.ToString().Trim()
+                Line1 = (person.AddressLine & "").Trim() & vbCrLf & _
+                                            (person.City & "").Trim() & "" & _
+                                            (person.State & "").Trim() & vbCrLf & _
+                                            (person.ZipCode & "").Trim() & _
+                                            IIf((person.Plus4 & "").Trim = "", "", "") & _
+                                            (person.Plus4 & "").Trim() & "" & _
+                                            (person.Country & "").Trim()
                 ' The visible text has three lines: street; city and state; then ZIP, Plus4 and
                 ' country.
                 newrow.Cells(0).Value = Line1
                 Dim ToolTipComponents As String = _
-                          CStr(person.CompanyName.ToString & vbCrLf & _
+                          CStr(person.CompanyName & vbCrLf & _
                           "Confidence Level " & _
                            person.Confidence.ToString.ToString() & vbCrLf & _
                           "Address Key " & _
-                           person.AddressKey.ToString + vbCrLf & "" & "" & _
-                           person.AddressLine.ToString + vbCrLf & vbCrLf & _
-                           "Address 2 : " & person.AddressLine2.ToString & vbCrLf & _
-                           "Line Type : " & person.AddressTypeCode.ToString & vbCrLf & _
-                           "Type Description : " & person.AddressTypeDescription.ToString & vbCrLf & _
-                           "Carrier Route : " & person.CarrierRoute.ToString & vbCrLf & _
-                           "Core Based Service : " & person.CBSACode.ToString & vbCrLf & _
-                           "CB Division Code: " & person.CBSADivisionCode.ToString & _
-                            "CB Division Level: " & person.CBSADivisionLevel.ToString + vbCrLf & _
-                             "CB Division Title : " & person.CBSADivisionTitle.ToString & _
-                            "CBS Level : " & person.CBSALevel.ToString + vbCrLf & _
-                             "Census Block : " & person.CensusBlock.ToString + vbCrLf & _
-                             "Census Tract : " & person.CensusTract.ToString & vbCrLf & _
-                             "City : " & person.City.ToString & vbCrLf & vbCrLf & _
-                             "Congressional District : " & person.CongressionalDistrict.ToString & vbCrLf & _
-                             "Country : " & person.Country.ToString & vbCrLf & _
-                             "County Fips : " & person.CountyFips.ToString & vbCrLf & _
-                             "County Name : " & person.CountyName.ToString & vbCrLf & _
-                             "DeliveryPointCheckDigit : " & person.DeliveryPointCheckDigit.ToString & vbCrLf & _
-                             "DeliveryPointCode : " & person.DeliveryPointCode.ToString + vbCrLf & _
-                             "Latitude : " & person.Latitude.ToString & vbCrLf & _
-                             "Longitute : " & person.Longitude.ToString + vbCrLf & _
-                             "PlaceCode : " & person.PlaceCode.ToString & vbCrLf & _
-                             "PlaceName : " & person.PlaceName.ToString & vbCrLf & _
-                             "Plus4 : " & person.Plus4.ToString & vbCrLf & _
-                             "PrivateMailbox : " & person.PrivateMailbox.ToString & vbCrLf & _
-                             "Results : " & person.Results.ToString + vbCrLf & _
-                             "State : " & person.State.ToString + vbCrLf & _
-                             "Suite : " & person.Suite.ToString & vbCrLf & _
-                             "TimeZoneCode : " & person.TimeZoneCode.ToString & vbCrLf & _
-                             "TimeZoneName : " & person.TimeZoneName.ToString + vbCrLf & _
-                             "Unrecognized : " & person.Unrecognized.ToString + vbCrLf & _
-                             "Urbanization : " & person.Urbanization.ToString + vbCrLf & _
+                           person.AddressKey + vbCrLf & "" & "" & _
+                           person.AddressLine + vbCrLf & vbCrLf & _
+                           "Address 2 : " & person.AddressLine2 & vbCrLf & _
+                           "Line Type : " & person.AddressTypeCode & vbCrLf & _
+                           "Type Description : " & person.AddressTypeDescription & vbCrLf & _
+                           "Carrier Route : " & person.CarrierRoute & vbCrLf & _
+                           "Core Based Service : " & person.CBSACode & vbCrLf & _
+                           "CB Division Code: " & person.CBSADivisionCode & _
+                            "CB Division Level: " & person.CBSADivisionLevel + vbCrLf & _
+                             "CB Division Title : " & person.CBSADivisionTitle & _
+                            "CBS Level : " & person.CBSALevel + vbCrLf & _
+                             "Census Block : " & person.CensusBlock + vbCrLf & _
+                             "Census Tract : " & person.CensusTract & vbCrLf & _
+                             "City : " & person.City & vbCrLf & vbCrLf & _
+                             "Congressional District : " & person.CongressionalDistrict & vbCrLf & _
+                             "Country : " & person.Country & vbCrLf & _
+                             "County Fips : " & person.CountyFips & vbCrLf & _
+                             "County Name : " & person.CountyName & vbCrLf & _
+                             "DeliveryPointCheckDigit : " & person.DeliveryPointCheckDigit & vbCrLf & _
+                             "DeliveryPointCode : " & person.DeliveryPointCode + vbCrLf & _
+                             "Latitude : " & person.Latitude & vbCrLf & _
+                             "Longitute : " & person.Longitude + vbCrLf & _
+                             "PlaceCode : " & person.PlaceCode & vbCrLf & _
+                             "PlaceName : " & person.PlaceName & vbCrLf & _
+                             "Plus4 : " & person.Plus4 & vbCrLf & _
+                             "PrivateMailbox : " & person.PrivateMailbox & vbCrLf & _
+                             "Results : " & person.Results + vbCrLf & _
+                             "State : " & person.State + vbCrLf & _
+                             "Suite : " & person.Suite & vbCrLf & _
+                             "TimeZoneCode : " & person.TimeZoneCode & vbCrLf & _
+                             "TimeZoneName : " & person.TimeZoneName + vbCrLf & _
+                             "Unrecognized : " & person.Unrecognized + vbCrLf & _
+                             "Urbanization : " & person.Urbanization + vbCrLf & _
                              "ZipCode : " & person.ZipCode)
                 ' The full set of service fields appears only as the hover tooltip, keeping rows
                 ' at a fixed height.
                 newrow.Cells(0).ToolTipText = ToolTipComponents.Trim()
                 ' Tag holds a labelled, trimmed summary, one field per line. It is stored with the
                 ' cell but not displayed.
-                newrow.Cells(0).Tag = "Address Line : " & person.AddressLine.ToString.Trim & vbCrLf & _
-                                      "Address Line 2 : " & person.AddressLine2.ToString.Trim & vbCrLf & _
-                                      "City : " & person.City.ToString.Trim & vbCrLf & _
-                                      "State : " & person.State.ToString.Trim & vbCrLf & _
-                                      "ZipCode : " & person.ZipCode.ToString.Trim & vbCrLf & _
-                                      "Plus4 : " & person.Plus4.ToString & vbCrLf & _
-                                      "Country " & person.Country.ToString.Trim & vbCrLf
+                newrow.Cells(0).Tag = "Address Line : " & (person.AddressLine & "").Trim & vbCrLf & _
+                                      "Address Line 2 : " & (person.AddressLine2 & "").Trim & vbCrLf & _
+                                      "City : " & (person.City & "").Trim & vbCrLf & _
+                                      "State : " & (person.State & "").Trim & vbCrLf & _
+                                      "ZipCode : " & (person.ZipCode & "").Trim & vbCrLf & _
+                                      "Plus4 : " & person.Plus4 & vbCrLf & _
+                                      "Country " & (person.Country & "").Trim & vbCrLf
                 newrow.Cells(0).ReadOnly = True
                 ' The height is set on each row because rows built with New DataGridViewRow do not
                 ' take it from RowTemplate. The template's 65 applies only to rows the grid
