@@ -1651,6 +1651,8 @@ Partial Friend Class DictionaryAddIn
     ''' </summary>
     Friend Declare Function SHGetFileInfo Lib "shell32.dll" Alias "SHGetFileInfo" (ByVal path As String, ByVal fileAttributes As Integer, ByRef info As FileEntry, ByVal infoSize As Integer, ByVal flags As Integer) As IntPtr
 
+    Friend Declare Function DestroyIcon Lib "user32.dll" Alias "DestroyIcon" (ByVal hIcon As IntPtr) As Boolean
+
 
 End Class
 End Namespace
