@@ -234,11 +234,13 @@ Partial Class FormEventHandlers
                 ' Both shell calls fill the same shellInfo, so the icon handle read below comes
                 ' from the second call, made with flags 256.
                 Dim hICONS As IntPtr = DictionaryAddIn.SHGetFileInfo(fileName, 0, shellInfo, Marshal.SizeOf(shellInfo), 257)
+                DictionaryAddIn.DestroyIcon(shellInfo.Handle)
                 Dim hICONS32 As IntPtr = DictionaryAddIn.SHGetFileInfo(fileName, 0, shellInfo, Marshal.SizeOf(shellInfo), 256)
 
                 Dim bmp As System.Drawing.Icon = Drawing.Icon.FromHandle(shellInfo.Handle)
                 '
                 FileList.FileIcons.Images.Add(bmp)
+                DictionaryAddIn.DestroyIcon(shellInfo.Handle)
                 ' This is the position of the icon just added. For example, after a third icon the
                 ' count is 3 and the index is 2.
                 DictionaryAddIn.FileIconIndex = FileList.FileIcons.Images.Count() - 1
