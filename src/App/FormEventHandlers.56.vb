@@ -43,9 +43,11 @@ Partial Friend Class FormEventHandlers
                     ' Both calls write into sh, and only the handle left by the second call
                     ' becomes the icon.
                     ret = DictionaryAddIn.SHGetFileInfo(ch, 0, sh, Marshal.SizeOf(sh), 257)
+                    DictionaryAddIn.DestroyIcon(sh.Handle)
                     ret = DictionaryAddIn.SHGetFileInfo(ch, 0, sh, Marshal.SizeOf(sh), 256)
                     Dim ic As System.Drawing.Icon = System.Drawing.Icon.FromHandle(sh.Handle)
                     FileList.FileIcons.Images.Add(ic)
+                    DictionaryAddIn.DestroyIcon(sh.Handle)
                     ' si is the index of the icon just added (2 when three icons are loaded), and
                     ' the new item shows that image.
                     DictionaryAddIn.si = FileList.FileIcons.Images.Count - 1
@@ -85,6 +87,7 @@ Partial Friend Class FormEventHandlers
                     ret = DictionaryAddIn.SHGetFileInfo(ch, 0, sh, Marshal.SizeOf(sh), 257)
                     Dim ic As System.Drawing.Icon = System.Drawing.Icon.FromHandle(sh.Handle)
                     FileList.FileIcons.Images.Add(ic)
+                    DictionaryAddIn.DestroyIcon(sh.Handle)
                     DictionaryAddIn.si = FileList.FileIcons.Images.Count - 1
                     Dim li As ListViewItem
                     li = FileList.Items.Add(fil.Name, DictionaryAddIn.si)
