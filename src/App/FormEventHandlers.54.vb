@@ -190,6 +190,8 @@ Namespace App
                 End If
             Catch ex As Exception
                 Exit Sub
+            Finally
+                selectImage.Dispose()
             End Try
         End Sub
         Public Shared Sub HandleNoOp(ByVal sender As Object, ByVal e As System.EventArgs)
