@@ -132,6 +132,8 @@ Partial Class FormEventHandlers
             fEditor.ShowDialog()
             richText.Rtf = fEditor.RichTextBox1.Rtf
         Catch ec As Exception
+        Finally
+            fEditor.Dispose()
         End Try
     End Sub
 
@@ -151,16 +153,16 @@ Partial Class FormEventHandlers
                 ' throws and nothing is changed.
                 Select Case richText.SelectionFont.Italic
                     Case True
-                        richText.SelectionFont = New Font(richText.SelectionFont, FontStyle.Italic)
+                        richText.SelectionFont = New Font(richText.SelectionFont, richText.SelectionFont.Style And Not FontStyle.Bold)
                     Case False
-                        richText.SelectionFont = New Font(richText.SelectionFont, FontStyle.Regular)
+                        richText.SelectionFont = New Font(richText.SelectionFont, richText.SelectionFont.Style And Not FontStyle.Bold)
                 End Select
             ElseIf Not richText.SelectionFont.Bold Then
                 Select Case richText.SelectionFont.Italic
                     Case True
-                        richText.SelectionFont = New Font(richText.SelectionFont, FontStyle.Bold Or FontStyle.Italic)
+                        richText.SelectionFont = New Font(richText.SelectionFont, richText.SelectionFont.Style Or FontStyle.Bold)
                     Case False
-                        richText.SelectionFont = New Font(richText.SelectionFont, FontStyle.Bold)
+                        richText.SelectionFont = New Font(richText.SelectionFont, richText.SelectionFont.Style Or FontStyle.Bold)
                 End Select
             End If
             richText.Focus()
@@ -248,6 +250,7 @@ Partial Class FormEventHandlers
                 FileList.Items.Add(file_info.Name(), DictionaryAddIn.FileIconIndex).Tag = fileName
                 '
             End If
+            openfile.Dispose()
         Catch ex As Exception
         End Try
     End Sub
