@@ -70,33 +70,33 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 row.CreateCells(addrGrid)
                 ' The dash is added only when Plus4 is non-empty: ZipCode "12345" with Plus4
                 ' "6789" gives "12345-6789", with no Plus4 it gives "12345".
-                rs = addr.AddressLine.ToString.Trim & " " & addr.City.ToString.Trim & " " & addr.State.ToString.Trim & " " & addr.ZipCode.ToString.Trim & IIf(addr.Plus4.ToString.Trim = "" = True, "", "-") & addr.Plus4.ToString.Trim & " " & addr.Country.ToString.Trim
+                rs = (addr.AddressLine & "").Trim & " " & (addr.City & "").Trim & " " & (addr.State & "").Trim & " " & (addr.ZipCode & "").Trim & IIf((addr.Plus4 & "").Trim = "" = True, "", "-") & (addr.Plus4 & "").Trim & " " & (addr.Country & "").Trim
                 row.Cells(0).Value = rs
-                Dim V = addr.CompanyName.ToString & "<Row>" & addr.Confidence.ToString.ToString & "</Row>" & addr.AddressKey.ToString & Chr(13)
+                Dim V = addr.CompanyName & "<Row>" & addr.Confidence.ToString.ToString & "</Row>" & addr.AddressKey & Chr(13)
                 V = V & "</Table>"
-                V = V & "<Table>" & addr.AddressLine.ToString & Chr(13)
-                V = V & "<Row>" & addr.AddressLine2.ToString & "<Row>" & addr.AddressTypeCode.ToString
-                V = V & "</Row></Row><Table>" & addr.AddressTypeDescription.ToString & "<Row>"
-                V = V & addr.CarrierRoute.ToString & "<Row>" & addr.CBSACode.ToString & "</Row></Row></Table>"
-                V = V & addr.CBSADivisionCode.ToString & "<Row>" & addr.CBSADivisionLevel.ToString & Chr(13)
-                V = V & "<Table>" & addr.CBSADivisionTitle.ToString & "<Row>" & addr.CBSALevel.ToString & Chr(13)
-                V = V & "<Table>" & addr.CensusBlock.ToString & Chr(13)
-                V = V & "<Row>" & addr.CensusTract.ToString & "<Row>" & addr.City.ToString & "</Row>"
+                V = V & "<Table>" & addr.AddressLine & Chr(13)
+                V = V & "<Row>" & addr.AddressLine2 & "<Row>" & addr.AddressTypeCode
+                V = V & "</Row></Row><Table>" & addr.AddressTypeDescription & "<Row>"
+                V = V & addr.CarrierRoute & "<Row>" & addr.CBSACode & "</Row></Row></Table>"
+                V = V & addr.CBSADivisionCode & "<Row>" & addr.CBSADivisionLevel & Chr(13)
+                V = V & "<Table>" & addr.CBSADivisionTitle & "<Row>" & addr.CBSALevel & Chr(13)
+                V = V & "<Table>" & addr.CensusBlock & Chr(13)
+                V = V & "<Row>" & addr.CensusTract & "<Row>" & addr.City & "</Row>"
                 V = V & "</Row></Table>"
-                V = V & addr.CongressionalDistrict.ToString & "<Row>" & addr.Country.ToString & "</Row></Table>"
-                V = V & addr.CountyFips.ToString & "<Row>" & addr.CountyName.ToString & "<Row>"
-                V = V & addr.DeliveryPointCheckDigit.ToString & "</Row></Row>" & addr.DeliveryPointCode.ToString & Chr(13)
-                V = V & "<Table>" & addr.Latitude.ToString & "<Row>" & addr.Longitude.ToString & "</Row></Row>"
-                V = V & addr.PlaceCode.ToString & "<Row>" & addr.PlaceName.ToString & "<Row>" & addr.Plus4.ToString
-                V = V & "</Row></Row>" & addr.PrivateMailbox.ToString & "<Row>" & addr.Results.ToString & Chr(13)
-                V = V & "<Table>" & addr.State.ToString & "<Row>" & addr.Suite.ToString & "</Row></Table>"
-                V = V & addr.TimeZoneCode.ToString & "<Row>" & addr.TimeZoneName.ToString & "</Row>"
-                V = V & addr.Unrecognized.ToString & "<Row>" & addr.Urbanization.ToString & "</Row>"
+                V = V & addr.CongressionalDistrict & "<Row>" & addr.Country & "</Row></Table>"
+                V = V & addr.CountyFips & "<Row>" & addr.CountyName & "<Row>"
+                V = V & addr.DeliveryPointCheckDigit & "</Row></Row>" & addr.DeliveryPointCode & Chr(13)
+                V = V & "<Table>" & addr.Latitude & "<Row>" & addr.Longitude & "</Row></Row>"
+                V = V & addr.PlaceCode & "<Row>" & addr.PlaceName & "<Row>" & addr.Plus4
+                V = V & "</Row></Row>" & addr.PrivateMailbox & "<Row>" & addr.Results & Chr(13)
+                V = V & "<Table>" & addr.State & "<Row>" & addr.Suite & "</Row></Table>"
+                V = V & addr.TimeZoneCode & "<Row>" & addr.TimeZoneName & "</Row>"
+                V = V & addr.Unrecognized & "<Row>" & addr.Urbanization & "</Row>"
                 V = V & addr.ZipCode
                 row.Cells(0).ToolTipText = V.Trim
                 ' Code that reads this tag must allow for a trailing dash, because Zip always gets
                 ' one, so an empty Plus4 yields "12345-".
-                row.Cells(0).Tag = "<AddressKey>" & addr.AddressLine.ToString.Trim & "</AddressKey><AddressLine1>" & addr.AddressLine2.ToString.Trim & "</AddressLine1><City>" & addr.City.ToString.Trim & "</City><State>" & addr.State.ToString.Trim & "</State><Zip>" & addr.ZipCode.ToString.Trim & "-" & addr.Plus4.ToString & "</Zip><Country>" & addr.Country.ToString.Trim & "</Country>"
+                row.Cells(0).Tag = "<AddressKey>" & (addr.AddressLine & "").Trim & "</AddressKey><AddressLine1>" & (addr.AddressLine2 & "").Trim & "</AddressLine1><City>" & (addr.City & "").Trim & "</City><State>" & (addr.State & "").Trim & "</State><Zip>" & (addr.ZipCode & "").Trim & "-" & addr.Plus4 & "</Zip><Country>" & (addr.Country & "").Trim & "</Country>"
                 row.Cells(0).ReadOnly = False
                 ' A row built with New DataGridViewRow does not take RowTemplate.Height, so the
                 ' height is set again here.
