@@ -22,21 +22,20 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim xmlNodeY As System.Xml.XmlNode 'Create new node
         Dim msgColor As System.Drawing.Color
         Try
-            rowval = e.CurrentRow(g.RowIndex).Cells(g.ColumnIndex).Value
+            rowval = e.Rows(g.RowIndex).Cells(g.ColumnIndex).Value
 
             doc = New System.Xml.XmlDocument()
 
             '*********** Load the recieved columns into a new xml file *************
-            If rowval.GetType Is GetType(DBNull) Then
-                ' An empty database cell is skipped silently. A cell value of Nothing makes
-                ' GetType throw instead.
+            If rowval Is Nothing OrElse rowval.GetType Is GetType(DBNull) Then
+                ' An empty database cell, or one holding Nothing, is skipped silently.
                 Exit Sub
             Else
 
 
                 ' Setting InnerXml parses the text. Malformed XML throws here, before any prompt
                 ' is shown.
-                doc.InnerXml = e.CurrentRow(g.RowIndex).Cells(g.ColumnIndex).Value
+                doc.InnerXml = e.Rows(g.RowIndex).Cells(g.ColumnIndex).Value
                 xmlNodeY = doc.DocumentElement
 
 
