@@ -38,30 +38,30 @@ Public Class CO_advTitaniumGP_frmRTFEdit
        ByVal e As System.EventArgs) Handles CO_btnBold.Click
 
 
-        ' The font is rebuilt with an explicit style that flips bold and keeps italic. Underline
-        ' and strikeout on the selection are not carried over.
+        ' The font is rebuilt with the selection's style with bold flipped, so italic, underline
+        ' and strikeout are kept.
         If Me.CO_RichTextBox1.SelectionFont Is Nothing Then Return
         If Me.CO_RichTextBox1.SelectionFont.Bold Then
             If Me.CO_RichTextBox1.SelectionFont.Italic Then
                 Me.CO_RichTextBox1.SelectionFont = _
                    New System.Drawing.Font(Me.CO_RichTextBox1.SelectionFont, _
-                                           System.Drawing.FontStyle.Italic)
+                                           Me.CO_RichTextBox1.SelectionFont.Style And Not System.Drawing.FontStyle.Bold)
             Else
                 Me.CO_RichTextBox1.SelectionFont = _
                    New System.Drawing.Font(Me.CO_RichTextBox1.SelectionFont, _
-                                           System.Drawing.FontStyle.Regular)
+                                           Me.CO_RichTextBox1.SelectionFont.Style And Not System.Drawing.FontStyle.Bold)
             End If
 
         ElseIf Me.CO_RichTextBox1.SelectionFont.Bold = False Then
             If Me.CO_RichTextBox1.SelectionFont.Italic Then
                 Me.CO_RichTextBox1.SelectionFont = _
                    New System.Drawing.Font(Me.CO_RichTextBox1.SelectionFont, _
-                                           System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic)
+                                           Me.CO_RichTextBox1.SelectionFont.Style Or System.Drawing.FontStyle.Bold)
 
             Else
                 Me.CO_RichTextBox1.SelectionFont = _
                    New System.Drawing.Font(Me.CO_RichTextBox1.SelectionFont, _
-                                           System.Drawing.FontStyle.Bold)
+                                           Me.CO_RichTextBox1.SelectionFont.Style Or System.Drawing.FontStyle.Bold)
             End If
         End If
         ' Focus goes back to the editor so typing continues at the selection after a toolbar
@@ -78,30 +78,30 @@ Public Class CO_advTitaniumGP_frmRTFEdit
        ByVal e As System.EventArgs) Handles CO_btnItalic.Click
 
 
-        ' The font is rebuilt with an explicit style that flips italic and keeps bold. Underline
-        ' and strikeout are not carried over.
+        ' The font is rebuilt with the selection's style with italic flipped, so bold, underline
+        ' and strikeout are kept.
         If Me.CO_RichTextBox1.SelectionFont Is Nothing Then Return
         If Me.CO_RichTextBox1.SelectionFont.Italic Then
             If Me.CO_RichTextBox1.SelectionFont.Bold Then
                 Me.CO_RichTextBox1.SelectionFont = _
                    New System.Drawing.Font(Me.CO_RichTextBox1.SelectionFont, _
-                                           System.Drawing.FontStyle.Bold)
+                                           Me.CO_RichTextBox1.SelectionFont.Style And Not System.Drawing.FontStyle.Italic)
             Else
                 Me.CO_RichTextBox1.SelectionFont = _
                    New System.Drawing.Font(Me.CO_RichTextBox1.SelectionFont, _
-                                           System.Drawing.FontStyle.Regular)
+                                           Me.CO_RichTextBox1.SelectionFont.Style And Not System.Drawing.FontStyle.Italic)
             End If
 
         ElseIf Me.CO_RichTextBox1.SelectionFont.Italic = False Then
             If Me.CO_RichTextBox1.SelectionFont.Bold Then
                 Me.CO_RichTextBox1.SelectionFont = _
                    New System.Drawing.Font(Me.CO_RichTextBox1.SelectionFont, _
-                                           System.Drawing.FontStyle.Bold Or System.Drawing.FontStyle.Italic)
+                                           Me.CO_RichTextBox1.SelectionFont.Style Or System.Drawing.FontStyle.Italic)
 
             Else
                 Me.CO_RichTextBox1.SelectionFont = _
                    New System.Drawing.Font(Me.CO_RichTextBox1.SelectionFont, _
-                                           System.Drawing.FontStyle.Italic)
+                                           Me.CO_RichTextBox1.SelectionFont.Style Or System.Drawing.FontStyle.Italic)
             End If
         End If
         Dim bNothing As Boolean = Me.CO_RichTextBox1.Focus()
