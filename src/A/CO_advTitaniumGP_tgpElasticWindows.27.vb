@@ -10,8 +10,6 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 #Region "Delegates Files"
 
-    Private Declare Function CO_nFiles_DestroyIcon Lib "user32.dll" Alias "DestroyIcon" (ByVal hIcon As IntPtr) As Boolean
-
 
     Private Shared Sub CO_nFiles_AddFile(ByVal e As Object, ByVal g As System.EventArgs)
         Dim fileBytes As Byte()
@@ -123,7 +121,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             If thumbnail IsNot Nothing Then thumbnail.Dispose()
             If sourceImage IsNot Nothing Then sourceImage.Dispose()
             If fileIcon IsNot Nothing Then fileIcon.Dispose()
-            If iconHandle <> IntPtr.Zero Then CO_nFiles_DestroyIcon(iconHandle)
+            If iconHandle <> IntPtr.Zero Then CO_DestroyIcon(iconHandle)
         End Try
     End Sub
 
