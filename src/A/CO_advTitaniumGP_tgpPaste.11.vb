@@ -279,8 +279,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         sbWork = sbWork & If(dtDT.Rows(iCnt)(arrHeadersColumnName(I)).ToString.Trim = "", "NULL", CO_PrepString(dtDT.Rows(iCnt)(arrHeadersColumnName(I)).ToString.Trim, arrHeadersColumnLen(I), "")) & ","
                     Else
                         ' Only Date columns with an empty cell reach this branch; they are written
-                        ' as ''.
-                        sbWork = sbWork & "'" & dtDT.Rows(iCnt)(arrHeadersColumnName(I)).ToString.Trim & "',"
+                        ' as NULL.
+                        sbWork = sbWork & "NULL,"
                     End If
                 Next
                 sbWork = Mid(sbWork, 1, Len(sbWork) - 1) & ") "
@@ -295,7 +295,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
             ' Only one message comes back. A missing employee is reported first, and the
             ' transaction date check runs only when every employee exists.
-            sbWork &= "SELECT TOP 1 @RESULT = 'Employee ' + RTRIM(P.TAAT_Employee) + ' does not exist.' "
+            sbWork &= "SELECT TOP 1 @RESULT = 'Employee ' + ISNULL(RTRIM(P.TAAT_Employee), '') + ' does not exist.' "
             sbWork &= "FROM #TGP_AttendancePaste P "
             sbWork &= "LEFT JOIN UPR00100 E ON E.EMPLOYID = P.TAAT_Employee "
             sbWork &= "WHERE E.EMPLOYID IS NULL "
@@ -351,9 +351,9 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     sCmdText &= "  MoveTo field 'Daily Hours' " & vbNewLine
                     If Not dtrDate("TAAT_Hours").ToString.Trim = "" Then
                         ' Val reads the leading number, and the value is typed without a decimal
-                        ' point: 7.5 hours becomes 750. Val("1,200") stops at the comma and gives
-                        ' 1.
-                        dWork = Val(dtrDate("TAAT_Hours")) * 100
+                        ' point: 7.5 hours becomes 750. Thousands separators are removed first, as
+                        ' in the check above.
+                        dWork = Val(dtrDate("TAAT_Hours").ToString.Replace(",", "")) * 100
                         sCmdText = sCmdText & "  TypeTo field 'Daily Hours' , '" & dWork.ToString & "'" & vbNewLine
                     End If
                 End If
@@ -380,24 +380,24 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     End If
                     sCmdText &= "  MoveTo field 'Hours' " & vbNewLine
                     If Not dtrDate("TAAT_Hours").ToString.Trim = "" Then
-                        dWork = Val(dtrDate("TAAT_Hours")) * 100
+                        dWork = Val(dtrDate("TAAT_Hours").ToString.Replace(",", "")) * 100
                         sCmdText = sCmdText & "  TypeTo field 'Hours' , '" & dWork.ToString & "'" & vbNewLine
                     End If
                     sCmdText &= "  MoveTo field 'Rate' " & vbNewLine
                     If Not dtrDate("TAAT_Transaction_Rate").ToString.Trim = "" Then
                         ' Rate and Total Incentive are typed unscaled (12.5 stays 12.5), while
                         ' Hours and Total Bonus are multiplied by 100.
-                        dWork = Val(dtrDate("TAAT_Transaction_Rate"))
+                        dWork = Val(dtrDate("TAAT_Transaction_Rate").ToString.Replace(",", ""))
                         sCmdText = sCmdText & "  TypeTo field 'Rate' , '" & dWork.ToString & "'" & vbNewLine
                     End If
                     sCmdText &= "  MoveTo field 'Total Incentive' " & vbNewLine
                     If Not dtrDate("TAAT_Total_Incentive").ToString.Trim = "" Then
-                        dWork = Val(dtrDate("TAAT_Total_Incentive"))
+                        dWork = Val(dtrDate("TAAT_Total_Incentive").ToString.Replace(",", ""))
                         sCmdText = sCmdText & "  TypeTo field 'Total Incentive' , '" & dWork.ToString & "'" & vbNewLine
                     End If
                     sCmdText &= "  MoveTo field 'Total Bonus' " & vbNewLine
                     If Not dtrDate("TAAT_Total_Bonus").ToString.Trim = "" Then
-                        dWork = Val(dtrDate("TAAT_Total_Bonus")) * 100
+                        dWork = Val(dtrDate("TAAT_Total_Bonus").ToString.Replace(",", "")) * 100
                         sCmdText = sCmdText & "  TypeTo field 'Total Bonus' , '" & dWork.ToString & "'" & vbNewLine
                     End If
                 End If
