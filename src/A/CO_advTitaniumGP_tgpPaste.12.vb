@@ -289,7 +289,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         End If
         '---
         If oRec(CO_sQLAmount).ToString.Trim <> "" Then
-          FCY = Val(oRec(CO_sQLAmount)) * 100
+          FCY = Val(oRec(CO_sQLAmount).ToString.Replace(CO_Comma, "")) * 100
           CO_SQL = CO_SQL + CO_MacroAmountFocus
           CO_SQL = CO_SQL & CO_MacroAmountSet & FCY.ToString & CO_MacroLineEnd
         End If
