@@ -284,7 +284,6 @@ Namespace A
 
 
                 For rowCounter = 1 To (strInvTransactionTable.Rows.Count - 1)
-                    strInvTransactionTable.Rows(rowCounter)(CO_RESOURCES.COMMON11882.ToString) = (16384 * iArrPos)
                     strFinalClip += CO_CM_InvTransactionEntrySUB
                     For Anscount = 0 To (strParams.Length - 1)
                         strFinalClip += strParams(Anscount).ToString.Trim
@@ -298,6 +297,7 @@ Namespace A
                         iArrPos = 1
                     End If
                     strFinalClip += Right(CO_CM_BatchPadding & LTrim(RTrim(Str(lBatchNum))), 10) & CO_CM_InvTransactionEntryBTCH
+                    strInvTransactionTable.Rows(rowCounter)(CO_RESOURCES.COMMON11882.ToString) = (16384 * iArrPos)
                     iArrPos = iArrPos + 1
 
 
