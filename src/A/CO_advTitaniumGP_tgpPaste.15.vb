@@ -161,7 +161,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         End If
                     Next K
                     '
-                    If oDT.Columns.IndexOf("Quantity") = -1 Or oDT.Columns.IndexOf("Comment 2") = -1 Or oDT.Columns.IndexOf("From Site") = -1 Or oDT.Columns.IndexOf("Comment 1") = -1 Or oDT.Columns.IndexOf("To Create") = -1 Then
+                    If oDT.Columns.IndexOf("Quantity") = -1 Or oDT.Columns.IndexOf("Item Number") = -1 Or oDT.Columns.IndexOf("From Site") = -1 Or oDT.Columns.IndexOf("To Fifo Date") = -1 Or oDT.Columns.IndexOf("To Site") = -1 Then
                         CO_advTitaniumGP_TitaniumGP.CO_advMessage("Missing column(s)", "Quantity, Item Number, To Fifo Date, To Site and From Site are mandatory columns.", 0, 0, "", Nothing, "CO_TitaniumGP_Paste")
                         Exit Sub
                     End If
@@ -182,7 +182,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     fld = fld & "EXEC @I = DYNAMICS.DBO.GETNEXTDOCNUMBERSP @VCODE, 1, @DOCID output"
                     Incr = 0
                     '
-                    For I = 0 To oDT.Rows.Count - 1
+                    For I = 1 To oDT.Rows.Count - 1
                         fld = fld & ""
                         For K = 0 To ColNames.Length - 1
                             fld = fld & ColNames(K).ToString.Trim & ","
