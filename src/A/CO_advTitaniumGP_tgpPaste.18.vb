@@ -45,6 +45,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Dim __strType As String
         Dim __strType2 As String
         Dim __strColSrc As String
+        Dim __nSqlLen As Integer
 
         If CO_advTitaniumGP_TitaniumGP.CO_EnabledCopyPaste = False Or CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = False Then
 
@@ -525,6 +526,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         If (__clipboardTable.Rows(__distRow).Item("Number of Invoices").ToString.Trim = "" And __clipboardTable.Rows(__distRow).Item("Posting Date").ToString.Trim = "") = False Then
                             __nCellRow = __distRow
                         End If
+                        __nSqlLen = Len(__strNewSql)
                         For __nColNum1 = 1 To 10
                             __strNextColNum = RTrim(LTrim(Str(__nColNum1)))
                             __bAccount = False
@@ -645,7 +647,9 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                                 __strNewSql = __strNewSql + __nDistType.ToString + "" + CO_advTitaniumGP_tgpFunctions.CO_PrepAccount(__strAccount.Trim, "") + "" + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(Str(__dblDebitAmount), "", 2) + "" + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(Str(__dblCreditAmount), "", 2) + "" + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(Str(__dblTotAmount), "", 2) + "" + CO_advTitaniumGP_tgpFunctions.CO_PrepSql(__strDescription.Trim, 30, "") + ""
                             End If
                         Next
-                        __strNewSql = Mid(__strNewSql, 1, Len(__strNewSql) - 1) & ""
+                        If Len(__strNewSql) > __nSqlLen Then
+                            __strNewSql = Mid(__strNewSql, 1, Len(__strNewSql) - 1) & ""
+                        End If
                     Next
                     __strNewSql = __strNewSql + ""
                     __strNewSql = __strNewSql + ""
