@@ -90,11 +90,11 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         'how the value of each column is written into the SQL
         sFieldFormats(0) = "Text"
         sFieldFormats(1) = "Text"
-        sFieldFormats(2) = "Date"
-        sFieldFormats(3) = "Amount"
-        sFieldFormats(4) = "Date"
+        sFieldFormats(2) = "Text"
+        sFieldFormats(3) = "Text"
+        sFieldFormats(4) = "Text"
         sFieldFormats(5) = "Text"
-        sFieldFormats(6) = "Amount"
+        sFieldFormats(6) = "Text"
         sFieldFormats(7) = "Text"
         sFieldFormats(8) = "Text"
         sFieldFormats(9) = "Text"
@@ -164,6 +164,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         'rename the clipboard columns to the names used by the paste
         For iCol = 0 To dtClipBoard.Columns.Count - 1
             sCol = CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(dtClipBoard.Rows(0)(iCol).ToString)
+            iField = Array.FindIndex(sFieldNames, Function(sName) CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(sName) = sCol)
+            If iField = -1 OrElse dtClipBoard.Columns.IndexOf(sFieldNames(iField)) <> -1 Then sCol = "" Else sCol = sFieldNames(iField)
             If "Cash Receipts Transaction Entry Window".Contains(sCol) = True And sCol.Length > 0 Then
                 dtClipBoard.Columns(iCol).ColumnName = "Cash Receipts Transaction Entry Window"
             ElseIf "Date".Contains(sCol) = True And sCol.Length > 0 Then
@@ -239,6 +241,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             End If
         Next
 
+        Dim bMissing As Boolean = dtClipBoard.Columns.IndexOf("Cash Receipts Transaction Entry Window") = -1 Or dtClipBoard.Columns.IndexOf("Date") = -1 Or dtClipBoard.Columns.IndexOf("Check Number") = -1 Or dtClipBoard.Columns.IndexOf("Batch") = -1 Or dtClipBoard.Columns.IndexOf("Description") = -1 Or dtClipBoard.Columns.IndexOf("Trx Type") = -1 Or dtClipBoard.Columns.IndexOf("Description") = -1
+
         'add the columns that are not in the clipboard
         For iField = 0 To sFieldNames.Length - 1
             If dtClipBoard.Columns.IndexOf(sFieldNames(iField)) = -1 Then
@@ -246,19 +250,19 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             End If
         Next
 
-        If dtClipBoard.Columns.IndexOf("Cash Receipts Transaction Entry Window") = -1 Or dtClipBoard.Columns.IndexOf("Date") = -1 Or dtClipBoard.Columns.IndexOf("Check Number") = -1 Or dtClipBoard.Columns.IndexOf("Batch") = -1 Or dtClipBoard.Columns.IndexOf("Description") = -1 Or dtClipBoard.Columns.IndexOf("Trx Type") = -1 Or dtClipBoard.Columns.IndexOf("Description") = -1 Then
+        If bMissing Then
             CO_advTitaniumGP_TitaniumGP.CO_advMessage("Unable to find Cash Account, Sales Dist Account or Sales Dist Amount in the clipboard to know mode to use to paste.", "Paste cannot find your data in the clipboard", 0, 0, "", Nothing, "[%setupPaste%]")
         Else
             Try
                 sSQL = " SET NOCOUNT ON;"
-                sSQL += " CREATE TABLE #TGPDC_01 (Counter tinyint Identity(1, 1), "
+                sSQL += " CREATE TABLE #TGPDC_01 (Counter int Identity(1, 1), "
                 sSQL += vbCrLf
                 sSQL += "LineNumber varchar(5), DistType int, DistAccount varchar(max), DistDebit numeric(19, 5), DistCredit numeric(19, 5), DistAmount numeric(19, 5), DistDescription varchar(max), "
                 sSQL += "HeaderData varchar(max));"
                 sFieldValue = ""
 
                 'For each row in the datatable write the header lines
-                For iRow = 0 To dtClipBoard.Rows.Count - 1
+                For iRow = 1 To dtClipBoard.Rows.Count - 1
                     If dtClipBoard.Rows(iRow)("Trx Type").ToString.Trim = "" And dtClipBoard.Rows(iRow)("Cash Receipts Transaction Entry Window").ToString.Trim = "" Then
                     Else
                         sFirstPaymentField = dtClipBoard.Rows(iRow)("Date").ToString.Trim
@@ -309,7 +313,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 dAmount = 0
                 sDescrip = ""
                 iFirstRow = 0
-                For iRows = 0 To dtClipBoard.Rows.Count - 1
+                For iRows = 1 To dtClipBoard.Rows.Count - 1
                     If (dtClipBoard.Rows(iRows)("Trx Type").ToString.Trim = "" And dtClipBoard.Rows(iRows)("Cash Receipts Transaction Entry Window").ToString.Trim = "") = False Then iFirstRow = iRows
                     For iDist = 1 To 10
                         sDistNumber = RTrim(LTrim(Str(iDist)))
@@ -323,7 +327,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         dAmount = 0
                         sDescrip = ""
                         For iColAcct = 0 To dtClipBoard.Columns.Count - 1
-                            If dtClipBoard.Rows(0)(iColAcct).ToString.ToUpper.Replace("'", "").Replace(" ", "").Contains("DISTACCOUNT" & sDistNumber) Then
+                            If CO_IsDistHeader(dtClipBoard.Rows(0)(iColAcct).ToString.ToUpper.Replace("'", "").Replace(" ", ""), "DISTACCOUNT" & sDistNumber) Then
                                 If (dtClipBoard.Rows(iRows)(iColAcct).ToString.ToUpper.Replace("'", "").Trim = "") = False Then
                                     bAccount = True
                                     sAccount = CO_advTitaniumGP_tgpFunctions.CO_PrepAccount(dtClipBoard.Rows(iRows)(iColAcct).ToString.ToUpper.Replace("'", ""), "")
@@ -331,7 +335,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             End If
                         Next
                         For iColType = 0 To dtClipBoard.Columns.Count - 1
-                            If dtClipBoard.Rows(0)(iColType).ToString.ToUpper.Replace("'", "").Replace(" ", "").Contains("DISTTYPE" & sDistNumber) Then
+                            If CO_IsDistHeader(dtClipBoard.Rows(0)(iColType).ToString.ToUpper.Replace("'", "").Replace(" ", ""), "DISTTYPE" & sDistNumber) Then
                                 If (dtClipBoard.Rows(iRows)(iColType).ToString.ToUpper.Replace("'", "").Trim = "") = False Then
                                     bType = True
                                     If IsNumeric(dtClipBoard.Rows(iRows)(iColType).ToString.ToUpper.Replace("'", "")) = False Then
@@ -394,19 +398,19 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             End If
                         Next
                         For iColAmt = 0 To dtClipBoard.Columns.Count - 1
-                            If dtClipBoard.Rows(0)(iColAmt).ToString.ToUpper.Replace("'", "").Replace(" ", "").Contains("DISTDEBIT" & sDistNumber) Then
+                            If CO_IsDistHeader(dtClipBoard.Rows(0)(iColAmt).ToString.ToUpper.Replace("'", "").Replace(" ", ""), "DISTDEBIT" & sDistNumber) Then
                                 If (dtClipBoard.Rows(iRows)(iColAmt).ToString.ToUpper.Replace("'", "").Trim = "") = False Then
                                     bAmount = True
                                     dDebit = Val(CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(dtClipBoard.Rows(iRows)(iColAmt).ToString, "0", 2))
                                 End If
                             End If
-                            If dtClipBoard.Rows(0)(iColAmt).ToString.ToUpper.Replace("'", "").Replace(" ", "").Contains("DISTCREDIT" & sDistNumber) Then
+                            If CO_IsDistHeader(dtClipBoard.Rows(0)(iColAmt).ToString.ToUpper.Replace("'", "").Replace(" ", ""), "DISTCREDIT" & sDistNumber) Then
                                 If (dtClipBoard.Rows(iRows)(iColAmt).ToString.ToUpper.Replace("'", "").Trim = "") = False Then
                                     bAmount = True
                                     dCredit = Val(CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(dtClipBoard.Rows(iRows)(iColAmt).ToString, "0", 2))
                                 End If
                             End If
-                            If dtClipBoard.Rows(0)(iColAmt).ToString.ToUpper.Replace("'", "").Replace(" ", "").Contains("DISTAMOUNT" & sDistNumber) Then
+                            If CO_IsDistHeader(dtClipBoard.Rows(0)(iColAmt).ToString.ToUpper.Replace("'", "").Replace(" ", ""), "DISTAMOUNT" & sDistNumber) Then
                                 If (dtClipBoard.Rows(iRows)(iColAmt).ToString.ToUpper.Replace("'", "").Trim = "") = False Then
                                     bAmount = True
                                     dAmount = Val(CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(dtClipBoard.Rows(iRows)(iColAmt).ToString, "0", 2))
@@ -414,7 +418,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             End If
                         Next
                         For iColDesc = 0 To dtClipBoard.Columns.Count - 1
-                            If dtClipBoard.Rows(0)(iColDesc).ToString.ToUpper.Replace("'", "").Replace(" ", "").Contains("DISTDESCRIPTION" & sDistNumber) Then
+                            If CO_IsDistHeader(dtClipBoard.Rows(0)(iColDesc).ToString.ToUpper.Replace("'", "").Replace(" ", ""), "DISTDESCRIPTION" & sDistNumber) Then
                                 If (dtClipBoard.Rows(iRows)(iColDesc).ToString.ToUpper.Replace("'", "").Trim = "") = False Then
                                     bDescr = True
                                     sDescrip = dtClipBoard.Rows(iRows)(iColDesc).ToString
@@ -426,29 +430,29 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             sSQL = sSQL + iDistType.ToString + ", '" + CO_advTitaniumGP_tgpFunctions.CO_PrepAccount(sAccount.Trim, "") + "', " + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(Str(dDebit), "0", 2) + ", " + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(Str(dCredit), "0", 2) + ", " + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(Str(dAmount), "0", 2) + ", '" + CO_advTitaniumGP_tgpFunctions.CO_PrepSql(sDescrip.Trim, 0, "") + "');"
                         End If
                     Next
-                    sSQL = Mid(sSQL, 1, Len(sSQL) - 1) & ");"
+                    sSQL = Mid(sSQL, 1, Len(sSQL) - 1) & ";"
                 Next
 
                 sSQL += " SELECT * INTO TGPDC_01 FROM #TGPDC_01;"
+                sSQL += " SET @kcDCnmbr = CONVERT(varchar(13), @@ROWCOUNT);"
                 sSQL += " DBCC CHECKIDENT ('TGPDC_01', RESEED, 1);"
                 sSQL += vbCrLf
-                sSQL += " SET @kcDCnmbr = CONVERT(varchar(13), @@ROWCOUNT);"
 
                 'set the connection for the SQL
                 CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(True)
                 sqlCommand.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
                 sqlCommand.CommandTimeout = CO_advTitaniumGP_TitaniumGP.CO_TGPSQLTimeout
                 sqlCommand.CommandType = CommandType.Text
-                sqlCommand.CommandText = "DROP TABLE #TGPDC_01"
+                sqlCommand.CommandText = "IF OBJECT_ID('tempdb..#TGPDC_01') IS NOT NULL DROP TABLE #TGPDC_01"
                 Dim ddf = sqlCommand.ExecuteNonQuery
-                sqlCommand.CommandText = "DROP TABLE TGPDC_01"
+                sqlCommand.CommandText = "IF OBJECT_ID('TGPDC_01') IS NOT NULL DROP TABLE TGPDC_01"
                 Dim ddcc = sqlCommand.ExecuteNonQuery
                 sqlCommand.CommandText = sSQL
                 sqlCommand.Parameters.Add("@kcDCnmbr", SqlDbType.VarChar, 13)
                 sqlCommand.Parameters("@kcDCnmbr").Direction = ParameterDirection.Output
                 Dim iqr = sqlCommand.ExecuteNonQuery()
                 sValue = sqlCommand.Parameters("@kcDCnmbr").Value.ToString
-                sqlCommand.CommandText = "DROP TABLE #TGPDC_01"
+                sqlCommand.CommandText = "IF OBJECT_ID('tempdb..#TGPDC_01') IS NOT NULL DROP TABLE #TGPDC_01"
                 Dim dcf = sqlCommand.ExecuteNonQuery
                 CO_advTitaniumGP_TitaniumGP.CO_advMessage("Accounts/Distribution lines copied into TGP as document " & sValue.Trim, "Sales Document Details", 0, 0, "", Color.LimeGreen, "[%setupPaste%]")
                 System.Windows.Forms.Clipboard.Clear()
@@ -458,6 +462,11 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         End If
 
     End Sub
+
+    Private Shared Function CO_IsDistHeader(ByVal sHeader As String, ByVal sKey As String) As Boolean
+        Dim iPos As Integer = sHeader.IndexOf(sKey, StringComparison.Ordinal)
+        Return iPos >= 0 AndAlso (iPos + sKey.Length = sHeader.Length OrElse Not Char.IsDigit(sHeader(iPos + sKey.Length)))
+    End Function
 
 #End Region
 
