@@ -415,12 +415,14 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     sSqlCmdString = sSqlCmdString & ""
                     sSqlCmdString = sSqlCmdString & ""
                     CurrentVal = ""
-                    For iRow = 0 To oDS.Rows.Count - 1
+                    For iRow = 1 To oDS.Rows.Count - 1
                         sSqlCmdString = sSqlCmdString & " ( "
-                        For iName = 0 To ArrayToReturn.Length - 1
-                            sSqlCmdString = sSqlCmdString & ArrayToReturn(iName).ToString.Trim & ","
-                        Next
-                        sSqlCmdString = Mid(sSqlCmdString, 1, Len(sSqlCmdString) - 1) & ""
+                        If iRow = 1 Then
+                            For iName = 0 To ArrayToReturn.Length - 1
+                                sSqlCmdString = sSqlCmdString & ArrayToReturn(iName).ToString.Trim & ","
+                            Next
+                            sSqlCmdString = Mid(sSqlCmdString, 1, Len(sSqlCmdString) - 1) & ""
+                        End If
                         For iField = 0 To ArrayToReturn.Length - 1
                             CurrentVal = oDS.Rows(iRow).Item(ArrayToReturn(iField)).ToString.Trim
 
@@ -489,6 +491,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                                     Case Else
                                         oDS.Rows(iRow).Item(ArrayToReturn(iField)) = ""
                                 End Select
+                                CurrentVal = oDS.Rows(iRow).Item(ArrayToReturn(iField)).ToString.Trim
                             End If
 
                             If ArrayToReturn(iField) = "SNumber" Then
@@ -544,7 +547,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     oSQLcommand.CommandTimeout = CO_TGPSQLTimeout
                     oSQLcommand.ExecuteNonQuery()
 
-                    sResRowCode = oSQLcommand.Parameters("@ResRowCode").Value.ToString
+                    sResRowCode = If(TypeOf oSQLcommand.Parameters("@ResRowCode").Value Is Byte(), BitConverter.ToString(DirectCast(oSQLcommand.Parameters("@ResRowCode").Value, Byte())).Replace("-", ""), oSQLcommand.Parameters("@ResRowCode").Value.ToString)
                     oSQLcommand.CommandText = CO_LockAtablesSQL
                     oSQLcommand.ExecuteNonQuery()
                     CO_advMessage(RES_ResRowCodeMessage & sResRowCode.Trim, RES_ResRowCodeTitle, MESSAGE_NOICON, MESSAGE_OK, , Drawing.Color.LimeGreen)
