@@ -150,8 +150,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             ColDataType(11) = SqlDbType.SmallInt    'Pay Medical Stop Qb
             ColDataType(12) = 135                   'Pay Dental Start Date
             ColDataType(13) = 135                   'Pay Dental Stop Date
-            ColDataType(14) = 135                   'Pay Dental Start Qb
-            ColDataType(15) = 135                   'Pay Dental Stop Qb
+            ColDataType(14) = SqlDbType.SmallInt    'Pay Dental Start Qb
+            ColDataType(15) = SqlDbType.SmallInt    'Pay Dental Stop Qb
             ColDataType(16) = SqlDbType.VarChar     'SSN
             ColDataType(17) = SqlDbType.DateTime    'Medical Start Date
             ColDataType(18) = SqlDbType.DateTime    'Medical Stop Date
@@ -288,7 +288,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             strSql = strSql & "@DentalStopQb, "
             strSql = strSql & "@Parm16"
 
-            For x = 0 To dt.Rows.Count - 1
+            For x = 1 To dt.Rows.Count - 1
                 strSql = strSql & ", "
                 For y = 0 To UBound(ColNames)
 
@@ -312,6 +312,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             res = Len(cParam)
                             If res <> 0 Then
                                 cParam = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(cParam, ColDataType(y), "")
+                            Else
+                                cParam = "''"
                             End If
 
                             NewFields = cParam
@@ -321,6 +323,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             res = Len(cParam)
                             If res <> 0 Then
                                 cParam = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(cParam, ColDataType(y), "")
+                            Else
+                                cParam = "''"
                             End If
 
                             NewFields = cParam
@@ -330,6 +334,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             res = Len(cParam)
                             If res <> 0 Then
                                 cParam = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(cParam, ColDataType(y), "")
+                            Else
+                                cParam = "''"
                             End If
 
                             NewFields = cParam
@@ -339,6 +345,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             res = Len(cParam)
                             If res <> 0 Then
                                 cParam = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(cParam, ColDataType(y), "")
+                            Else
+                                cParam = "''"
                             End If
 
                             NewFields = cParam
@@ -348,6 +356,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             res = Len(cParam)
                             If res <> 0 Then
                                 cParam = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(cParam, ColDataType(y), "")
+                            Else
+                                cParam = "''"
                             End If
 
                             NewFields = cParam
@@ -358,6 +368,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             res = Len(cParam)
                             If res <> 0 Then
                                 cParam = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(cParam, ColDataType(y), "")
+                            Else
+                                cParam = "''"
                             End If
 
                             NewFields = cParam
@@ -367,6 +379,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             res = Len(cParam)
                             If res <> 0 Then
                                 cParam = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(cParam, ColDataType(y), "")
+                            Else
+                                cParam = "''"
                             End If
 
                             NewFields = cParam
@@ -398,6 +412,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             res = Len(cParam)
                             If res <> 0 Then
                                 cParam = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(cParam, ColDataType(y), "")
+                            Else
+                                cParam = "''"
                             End If
 
                             NewFields = cParam
@@ -407,6 +423,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             res = Len(cParam)
                             If res <> 0 Then
                                 cParam = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(cParam, ColDataType(y), "")
+                            Else
+                                cParam = "''"
                             End If
 
                             NewFields = cParam
@@ -438,12 +456,14 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             res = Len(cParam)
                             If res <> 0 Then
                                 cParam = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(cParam, ColDataType(y), "")
+                            Else
+                                cParam = "''"
                             End If
 
                             NewFields = cParam
                             myFields = myFields & NewFields & ", "
                         Else
-                            cParam = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(cParam, ColDataType(y), "")
+                            cParam = If(cParam = "", "''", CO_advTitaniumGP_tgpFunctions.CO_PrepSql(cParam, ColDataType(y), ""))
                             FieldValue = cParam
 
                             myFields = myFields & FieldValue & ", "
