@@ -306,6 +306,10 @@ Namespace A
                         ds.Columns(iColumn).ColumnName = PayCodeHeader46
                     End If
                 Next
+                If ds.Columns.IndexOf(PayCodeHeader01) = -1 Or ds.Columns.IndexOf(PayCodeHeader02) = -1 Then
+                    CO_advTitaniumGP_TitaniumGP.CO_advMessage(wrongHeaders, wrongHeadersExcelTemplate, EmployeePayCodeForm, CopyAction, "", Nothing, messageConfig)
+                    Exit Sub
+                End If
                 ' Every field not present in the paste is added as an empty column. This lets the
                 ' row loop read all 46 fields by name. Cells in an added column are DBNull, and
                 ' ToString turns them into "".
@@ -314,10 +318,6 @@ Namespace A
                         ds.Columns.Add(Headers(iColumn))
                     End If
                 Next
-                If ds.Columns.IndexOf(PayCodeHeader01) = -1 Or ds.Columns.IndexOf(PayCodeHeader02) = -1 Then
-                    CO_advTitaniumGP_TitaniumGP.CO_advMessage(wrongHeaders, wrongHeadersExcelTemplate, EmployeePayCodeForm, CopyAction, "", Nothing, messageConfig)
-                    Exit Sub
-                End If
                 Dim message As String
                 Dim meString As String
                 ' The batch layout is three opening template pieces, then one column list plus
@@ -336,8 +336,8 @@ Namespace A
                 meString = Mid(meString, 1, (Len(meString) - 2)) & EmployeePayCodeInsertValues
                 Dim iRows As Int32
                 Dim sColumn As String
-                ' One value list is written for each row of ds, in the pasted order.
-                For iRows = 0 To ds.Rows.Count - 1
+                ' One value list is written for each row of ds after the title row, in the pasted order.
+                For iRows = 1 To ds.Rows.Count - 1
                     message = message & meString
                     For iColumn = 0 To (Headers.Length - 1)
                         sColumn = ds.Rows(iRows).Item(Headers(iColumn)).ToString.Trim
