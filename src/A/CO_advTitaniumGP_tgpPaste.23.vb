@@ -85,12 +85,12 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         _NewArrayType(1) = CO_emIntegerString
         _NewArrayType(2) = CO_emIntegerCurrency
         _NewArrayType(3) = CO_emIntegerCurrency
-        _NewArrayType(4) = CO_emIntegerString
-        _NewArrayType(5) = CO_emIntegerDate
+        _NewArrayType(4) = CO_emIntegerCurrency
+        _NewArrayType(5) = CO_emIntegerString
         _NewArrayType(6) = CO_emIntegerDate
         _NewArrayType(7) = CO_emIntegerCurrency
         _NewArrayType(8) = CO_emIntegerCurrency
-        _NewArrayType(9) = CO_emIntegerCurrency
+        _NewArrayType(9) = CO_emIntegerDate
         _NewArrayType(10) = CO_emIntegerCurrency
         _NewArrayType(11) = CO_emIntegerCurrency
         _NewArrayType(12) = CO_emIntegerCurrency
@@ -242,7 +242,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             Dim cTitle2 As String = ""
 
             'Insert the data
-            For nRow As Integer = 0 To rTable.Rows.Count - 1
+            For nRow As Integer = 1 To rTable.Rows.Count - 1
                 _SqlString &= cfMC_87
                 For nCell As Integer = 0 To _NewArray.Length - 1
                     _SqlString &= _NewArray(nCell).ToString.Trim & cfMC_88
