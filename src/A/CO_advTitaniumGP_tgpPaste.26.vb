@@ -310,7 +310,7 @@ Namespace A
                         FileLine += vbTab & "PaTrxType" & vbTab & "PaBatchTotal"
 
                         vLineCount = CO_G1FirstLine
-                        For row = 0 To .Rows.Count - CO_G1FirstLine
+                        For row = 1 To .Rows.Count - 1
                             If (.Rows(row)("PaMiscLogLineNo").ToString.Trim <> "" Or _
                                   .Rows(row)("Description").ToString.Trim <> "" Or _
                                   .Rows(row)("BACHNUMB").ToString.Trim <> "") Then
@@ -324,7 +324,7 @@ Namespace A
                                 '------
                                 For idx = 0 To PaSQLColumns.Length - 1
                                     Trx = ""
-                                    If PaSQLColumns(idx) = "PaMiscellaneousLogTrxType" Then
+                                    If PaSQLColumns(idx) = "PaMiscLogTrxType" Then
                                         Select Case UCase(Replace(Replace(.Rows(row)(PaSQLColumns(idx)).ToString.Trim, Chr(10), ""), Chr(13), ""))
                                             Case "IN", "MISC IN", "S", "1"
                                                 Trx = "1"
@@ -335,7 +335,7 @@ Namespace A
                                         End Select
                                     End If
 
-                                    If PaSQLColumns(idx) = "PaMiscellaneousLogNumber" Then
+                                    If PaSQLColumns(idx) = "PaMiscellaneousLogNo" Then
                                         Select Case UCase(Replace(Replace(.Rows(row)(PaSQLColumns(idx)).ToString.Trim, Chr(10), ""), Chr(13), ""))
                                             Case ""
                                                 Trx = CO_advTitaniumGP_TitaniumGP.CO_tnPAMiscLogWindow.PaMiscellaneousLogNo.Value.Trim 'PaMiscellaneousLogNo
@@ -369,7 +369,7 @@ Namespace A
                                         Select Case UCase(Replace(Replace(.Rows(row)(PaSQLColumns(idx)).ToString.Trim, Chr(10), ""), Chr(13), ""))
                                             Case "IN", "MISC IN", "S", "1"
                                                 Trx = "1"
-                                            Case "LABOR", "EQUIPMENT", "LAB", "2"
+                                            Case "LABOR", "LAB", "2"
                                                 Trx = "2"
                                             Case "EQUIP", "EQUIPMENT", "EQ", "3"
                                                 Trx = "3"
@@ -410,7 +410,6 @@ Namespace A
                                 Next idx
                                 FileLine = Mid(FileLine, 1, Len(FileLine) - 1) + vbCrLf
                                 '-----------
-                            End If
 
                             FileLine += Chr(10)
                             For idx = 0 To DtlSQLColumns.Length - 1
@@ -465,7 +464,7 @@ Namespace A
                                     Select Case UCase(Replace(Replace(.Rows(row)(DtlSQLColumns(idx)).ToString.Trim, Chr(10), ""), Chr(13), ""))
                                         Case "IN", "MISC IN", "S", "1"
                                             Trx = "1"
-                                        Case "LABOR", "EQUIPMENT", "LAB", "2"
+                                        Case "LABOR", "LAB", "2"
                                             Trx = "2"
                                         Case "EQUIP", "EQUIPMENT", "EQ", "3"
                                             Trx = "3"
@@ -506,6 +505,7 @@ Namespace A
                                 End If
                             Next idx
                             FileLine = Mid(FileLine, 1, Len(FileLine) - 1) + vbCrLf
+                            End If
                         Next row
 
                         FileLine += Chr(10) + "9999999"
