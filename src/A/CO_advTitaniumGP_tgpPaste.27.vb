@@ -319,7 +319,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 ElseIf "CUSTOMERNUMBER".Contains(myColName) And myColName.Length > 0 Then
                     myDT.Columns(T).ColumnName = "CustomerNumber"
                 ElseIf "TAXSCHEDULE".Contains(myColName) And myColName.Length > 0 Then
-                    myDT.Columns(T).ColumnName = "TaxSchedule"
+                    myDT.Columns(T).ColumnName = "TaxScheduleId"
                 ElseIf "TOTALCOST".Contains(myColName) And myColName.Length > 0 Then
                     myDT.Columns(T).ColumnName = "TotalCost"
                 ElseIf "BILLEDQUANTITY".Contains(myColName) And myColName.Length > 0 Then
@@ -447,7 +447,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                                     myWork = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaReferenceDocumentNo.Value.Trim
                             End Select
                         End If
-                        If UpdateColLst(T) = "DocumentDate" Then
+                        If UpdateColLst(T) = "ActDate" Then
                             Select Case UCase(Replace(Replace(myDT.Rows(rowIdx)(UpdateColLst(T)).ToString.Trim, Chr(34), ""), Chr(39), ""))
                                 Case ""
                                     myWork = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaDocumentDate.Value.ToShortDateString
@@ -585,7 +585,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.SaveButton.RunValidate()
             cmd.ExecuteNonQuery()
             myValue = cmd.Parameters("@MyDocNumber").Value.ToString
-            cmd.CommandText = "SET XACT_ABORT ON"
+            cmd.CommandText = "SET XACT_ABORT OFF"
             cmd.ExecuteNonQuery()
             ' This writes back the type and number captured before the paste and runs each field's
             ' validation so the window reflects them.
@@ -606,6 +606,13 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             ' Any exception ends up here, whether from a duplicate column name, data preparation
             ' or SQL. A SQL error under XACT_ABORT ON has already rolled back every row of the
             ' script.
+            If cmd.Connection IsNot Nothing AndAlso cmd.Connection.State = ConnectionState.Open Then
+                Try
+                    cmd.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION" & vbCrLf & "SET XACT_ABORT OFF"
+                    cmd.ExecuteNonQuery()
+                Catch
+                End Try
+            End If
             CO_advTitaniumGP_TitaniumGP.CO_advMessage(ex.Message, "Copy and Paste UI", 20000, 12, "", Drawing.Color.Red)
         End Try
 
