@@ -167,8 +167,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     iRet(_ThirtyNine) = _SVCLength40
                     iRet(_Forty) = _SVCLength41
 
-                    ' Row _Zero is read as the header row, and it stays in dt, so the row loop
-                    ' below also passes it through like the data rows. Each header, after
+                    ' Row _Zero is read as the header row, and it stays in dt, but the row loop
+                    ' below starts after it and reads only the data rows. Each header, after
                     ' CO_FixColumnName, is tested against _SVCHeader1 to _SVCHeader41 in order,
                     ' and only the first match renames the column. Empty headers and headers that
                     ' match nothing keep their own name, and the script never reads them because
@@ -284,7 +284,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     sLTdt = sLTdt & _tblSpaceAttention
                     sLTdt = sLTdt & _nOft_SpaceA
                     x = _Zero
-                    For iRow = _Zero To dt.Rows.Count - _One
+                    For iRow = _One To dt.Rows.Count - _One
                         sLTdt = sLTdt & _nOft_Space0
                         For o = _Zero To sRet.Length - _One
                             sLTdt = sLTdt & sRet(o).ToString.Trim & _nOft_Comma
