@@ -525,7 +525,7 @@ Namespace A
                             ' number column mapped; a DOCUMENT, DOCUMENTNO or DOCNO header is then
                             ' mapped to DOCNUMBR.
                             For CO_i = 1 To CO_t.Columns.Count - 1
-                                If "DOCUMENT,DOCUMENTNO,DOCNO".Contains(CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(CO_t.Rows(0)(CO_i).ToString)) Then
+                                If "DOCUMENT,DOCUMENTNO,DOCNO".Contains(CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(CO_t.Rows(0)(CO_i).ToString)) And CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(CO_t.Rows(0)(CO_i).ToString).Length > 0 Then
                                     CO_t.Columns(CO_i).ColumnName = "DOCNUMBR"
                                     CO_bDocNumber = True
                                 End If
