@@ -216,17 +216,17 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 End If
             Next
 
+            If oDT.Columns.IndexOf(oArray(0)) = -1 Then
+                CO_advTitaniumGP_TitaniumGP.CO_advMessage("", "record not added", 1, 40, "", oColor, "Copy and Paste")
+                Exit Sub
+            End If
+
             '/// Add the columns that were not pasted.
             For x = 0 To oArray.Length - 1
                 If oDT.Columns.IndexOf(oArray(x)) = -1 Then
                     oDT.Columns.Add(oArray(x))
                 End If
             Next
-
-            If oDT.Columns.IndexOf(oArray(0)) = -1 Then
-                CO_advTitaniumGP_TitaniumGP.CO_advMessage("", "record not added", 1, 40, "", oColor, "Copy and Paste")
-                Exit Sub
-            End If
 
             oConn.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
             oConn.CommandType = CommandType.Text
@@ -301,7 +301,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             Loop
             oReader.Close()
 
-            If oCount > 1 Then
+            If oCount > 0 Then
                 If CO_advTitaniumGP_TitaniumGP.CO_InWebClient = False Then
                     If MessageBox.Show("The following " & oCount.ToString & " account numbers were NOT added by SmartPaste." & vbCrLf & vbCrLf & oSql & vbCrLf & vbCrLf & "Is this correct?", "Warning", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1) = System.Windows.Forms.DialogResult.Yes Then
                         Exit Sub
