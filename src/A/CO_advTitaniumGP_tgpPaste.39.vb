@@ -62,12 +62,12 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 Ct(0) = "Text"
                 Ct(1) = "Text"
                 Ct(2) = "Numeric"
-                Ct(3) = "Numeric"
-                Ct(4) = "Numeric"
+                Ct(3) = "Text"
+                Ct(4) = "Text"
                 Ct(5) = "Numeric"
-                Ct(6) = "Text"
-                Ct(7) = "Text"
-                Ct(8) = "Text"
+                Ct(6) = "Numeric"
+                Ct(7) = "Numeric"
+                Ct(8) = "Numeric"
                 Ct(9) = "Text"
                 Ct(10) = "Text"
                 Tp(0) = 64
@@ -107,15 +107,15 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         rDt.Columns(Fld).ColumnName = "ITEMTYPE"
                     End If
                 Next
-                For Fld = 0 To Fx.Length - 1
-                    If rDt.Columns.IndexOf(Fx(Fld)) = -1 Then
-                        rDt.Columns.Add(Fx(Fld))
-                    End If
-                Next
                 If rDt.Columns.IndexOf("ITEMNMBR") = -1 Or rDt.Columns.IndexOf("ITEMDESC") = -1 Then
                     CO_advTitaniumGP_TitaniumGP.CO_advMessage("Please Use ITEMNMBR/ITEMDESC Column Headers", "Item Currency", eMsgBoxStyle.OkCancel, eMsgBox.advinfo, "")
                     GoTo lExit
                 Else
+                    For Fld = 0 To Fx.Length - 1
+                        If rDt.Columns.IndexOf(Fx(Fld)) = -1 Then
+                            rDt.Columns.Add(Fx(Fld))
+                        End If
+                    Next
                     cSQL = "Insert POP10300" & tcr
                     cSQL = cSQL & "("
                     cSQL = cSQL & "CURRNIDX"
@@ -123,8 +123,9 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     For Fld = 0 To Fx.Length - 1
                         cValues = cValues & Fx(Fld).ToString.Trim & ", "
                     Next
-                    cValues = Mid(cValues, 1, Len(cValues) - 2) & ")" & tcr & "Values ("
-                    For rCnt = 0 To rDt.Rows.Count - 1
+                    cValues = cSQL & Mid(cValues, 1, Len(cValues) - 2) & ")" & tcr & "Values ("
+                    cSQL = ""
+                    For rCnt = 1 To rDt.Rows.Count - 1
                         cSQL = cSQL & cValues
                         For Fld = 0 To Fx.Length - 1
                             If Ct(Fld) = "Numeric" Then
@@ -142,10 +143,6 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     cSQL = cSQL & "@O_iErrorState output, @oErrString OUTPUT"
                     With Sqlcmd
                         .Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
-                        .CommandText = "DELETE FROM POP10300"
-                        .ExecuteNonQuery()
-                        .CommandText = "DELETE FROM POP10100"
-                        .ExecuteNonQuery()
                         .Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
                         .CommandType = CommandType.Text
                         .CommandText = cSQL
@@ -154,10 +151,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         .CommandTimeout = CO_advTitaniumGP_TitaniumGP.CO_TGPSQLTimeout
                         .ExecuteNonQuery()
                         cName = .Parameters.Item("@O_iErrorState").Value.ToString
-                        .CommandText = "DELETE FROM POP10300"
-                        .ExecuteNonQuery()
                         CO_advTitaniumGP_TitaniumGP.CO_advMessage(cName.Trim, "Copy/Paste POP10300", eMsgBoxStyle.OkCancel, eMsgBox.advinfo, "",
-                                      Color.LimeGreen)
+                                      If(cName.Trim = "0", Color.LimeGreen, Color.Red))
                     End With
 
                     Clipboard.Clear()
