@@ -294,7 +294,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                                 sSql &= vbCrLf & "declare @RESULT char(45)"
                                 sSql &= vbCrLf & "-----"
                                 Dim tmpX As String = ""
-                                For i As Integer = 0 To imported.Rows.Count - 1
+                                For i As Integer = 1 To imported.Rows.Count - 1
                                     sSql &= vbCrLf & "insert into #POPInvoices ("
                                     For j As Integer = 0 To arrColumns.Length - 1
                                         sSql = sSql & arrColumns(j).ToString.Trim & ","
