@@ -202,19 +202,18 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         End If
                     Next
 
-                    For m = 0 To eFields.Length - 1
-                        If eDT.Columns.IndexOf(eFields(m)) = -1 Then
-                            eDT.Columns.Add(eFields(m))
-                        End If
-                    Next
-
                     If eDT.Columns.IndexOf(CO_advTitaniumGP_TitaniumGP.CO_flSiteID) = -1 Then
                         Call CO_advTitaniumGP_TitaniumGP.CO_advMessage(CO_advTitaniumGP_TitaniumGP.CO_MsgNotDeterminedColumn, CO_advTitaniumGP_TitaniumGP.CO_MsgCloseSitemaint & ":" & CO_advTitaniumGP_TitaniumGP.CO_sWNSiteMaintenance, ePaste_Template.CO_advTemplate_12_0_plus, ePaste_Template.CO_advTemplate_15_5_plus)
                     Else
+                        For m = 0 To eFields.Length - 1
+                            If eDT.Columns.IndexOf(eFields(m)) = -1 Then
+                                eDT.Columns.Add(eFields(m))
+                            End If
+                        Next
                         sqlstring = CO_advTitaniumGP_TitaniumGP.CO_sqlPasteBegin
                         sqlstring &= CO_advTitaniumGP_TitaniumGP.CO_sqlSiteTempTable
                         sqlstring &= CO_advTitaniumGP_TitaniumGP.CO_sqlSiteTempColumns
-                        For eRow = 0 To eDT.Rows.Count - 1
+                        For eRow = 1 To eDT.Rows.Count - 1
                             sqlstring &= CO_advTitaniumGP_TitaniumGP.CO_sqlSiteInsertInto
                             For m = 0 To eFields.Length - 1
                                 sqlstring &= eFields(m).ToString.Trim & ","
@@ -245,16 +244,19 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         eSQLCmd.ExecuteNonQuery()
                         eSQLCmd.CommandText = CO_advTitaniumGP_TitaniumGP.CO_sqlPasteSetup
                         eSQLCmd.ExecuteNonQuery()
-                        eSQLCmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
-                        eSQLCmd.CommandType = CommandType.Text
-                        eSQLCmd.CommandText = sqlstring
-                        eSQLCmd.Parameters.Add(CO_advTitaniumGP_TitaniumGP.CO_spParamMessage, SqlDbType.VarChar, 500)
-                        eSQLCmd.Parameters(CO_advTitaniumGP_TitaniumGP.CO_spParamMessage).Direction = ParameterDirection.Output
-                        eSQLCmd.CommandTimeout = CO_advTitaniumGP_TitaniumGP.CO_TGPSQLTimeout
-                        eSQLCmd.ExecuteNonQuery()
-                        eParam = eSQLCmd.Parameters(CO_advTitaniumGP_TitaniumGP.CO_spParamMessage).Value.ToString
-                        eSQLCmd.CommandText = CO_advTitaniumGP_TitaniumGP.CO_sqlPasteReset
-                        eSQLCmd.ExecuteNonQuery()
+                        Try
+                            eSQLCmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
+                            eSQLCmd.CommandType = CommandType.Text
+                            eSQLCmd.CommandText = sqlstring
+                            eSQLCmd.Parameters.Add(CO_advTitaniumGP_TitaniumGP.CO_spParamMessage, SqlDbType.VarChar, 500)
+                            eSQLCmd.Parameters(CO_advTitaniumGP_TitaniumGP.CO_spParamMessage).Direction = ParameterDirection.Output
+                            eSQLCmd.CommandTimeout = CO_advTitaniumGP_TitaniumGP.CO_TGPSQLTimeout
+                            eSQLCmd.ExecuteNonQuery()
+                            eParam = eSQLCmd.Parameters(CO_advTitaniumGP_TitaniumGP.CO_spParamMessage).Value.ToString
+                        Finally
+                            eSQLCmd.CommandText = CO_advTitaniumGP_TitaniumGP.CO_sqlPasteReset
+                            eSQLCmd.ExecuteNonQuery()
+                        End Try
                         Call CO_advTitaniumGP_TitaniumGP.CO_advMessage(eParam.Trim, CO_advTitaniumGP_TitaniumGP.CO_MsgSitePasted, ePaste_Template.CO_advTemplate_12_0_plus, ePaste_Template.CO_advTemplate_15_5_plus, "", Color.LimeGreen, CO_advTitaniumGP_TitaniumGP.CO_MsgTitaniumConnector)
                         Clipboard.Clear()
                     End If
