@@ -143,13 +143,6 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 End If
 
             Next
-            ' Any known field missing from the paste is added as an empty column, so the value
-            ' loop below can read every name in vSBMNames from every row.
-            For iColCount = CO_FIRST To vSBMNames.Length - CO_SINGLE
-                If dtPaste.Columns.IndexOf(vSBMNames(iColCount)) = CO_NOVALUEFOUND Then
-                    Dim vSBMColumn As DataColumn = dtPaste.Columns.Add(vSBMNames(iColCount))
-                End If
-            Next
             If dtPaste.Columns.IndexOf(vSBMNames(Paste_SBM_NameField)) = CO_NOVALUEFOUND _
             Or dtPaste.Columns.IndexOf(vSBMNames(Paste_SBM_BinField)) = CO_NOVALUEFOUND Then
                 CO_advTitaniumGP_TitaniumGP.CO_advMessage(Paste_Err_Msg9, _
@@ -157,6 +150,13 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 Paste_Err_Msg40, Paste_Err_Msg41)
                 Exit Sub
             End If
+            ' Any known field missing from the paste is added as an empty column, so the value
+            ' loop below can read every name in vSBMNames from every row.
+            For iColCount = CO_FIRST To vSBMNames.Length - CO_SINGLE
+                If dtPaste.Columns.IndexOf(vSBMNames(iColCount)) = CO_NOVALUEFOUND Then
+                    Dim vSBMColumn As DataColumn = dtPaste.Columns.Add(vSBMNames(iColCount))
+                End If
+            Next
             '***************************************************************************************
             'Creating the Insert script and the Data
             '***************************************************************************************
@@ -243,6 +243,12 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Catch ex As Exception
             ' Any failure while building or running the batch is shown here, and the clipboard
             ' keeps its data.
+            Try
+                Using cmdRollback As New SqlCommand("IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION", CO_advTitaniumGP_TitaniumGP.CO_sConn)
+                    cmdRollback.ExecuteNonQuery()
+                End Using
+            Catch
+            End Try
             CO_advTitaniumGP_TitaniumGP.CO_advMessage(ex.Message, DictMessage(114320), Paste_Err_Msg46, Paste_Err_Msg47, "", System.Drawing.Color.Red)
         End Try
 
