@@ -159,22 +159,21 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             End If
           Next
 
-          For i = 0 To incols.Length - 1
-            If resultsDB.Columns.IndexOf(incols(i)) = CO_tNotFound Then
-              'bad column may have made it past the template test
-              resultsDB.Columns.Add(incols(i))
-            End If
-          Next
-
-          For i = 0 To field.Length - 1
-            If resultsDB.Columns.IndexOf(field(i)) = CO_tNotFound Then
-              resultsDB.Columns.Add(field(i))
-            End If
-          Next
-
           If resultsDB.Columns.IndexOf(CO_tItemNumber) = CO_tNotFound Then
             CO_advMessage(CO_Message103, CO_Message104, CO_tMsgBoxInformation, CO_tMsgBoxOKOnly, "", x)
           Else
+            For i = 0 To incols.Length - 1
+              If resultsDB.Columns.IndexOf(incols(i)) = CO_tNotFound Then
+                'bad column may have made it past the template test
+                resultsDB.Columns.Add(incols(i))
+              End If
+            Next
+
+            For i = 0 To field.Length - 1
+              If resultsDB.Columns.IndexOf(field(i)) = CO_tNotFound Then
+                resultsDB.Columns.Add(field(i))
+              End If
+            Next
             Sql1 = CO_tStringNull
             Sql1 = Sql1 & CO_tDeclare
             Sql1 = Sql1 & CO_tDeclareBom
@@ -182,7 +181,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             Sql1 = Sql1 & CO_tDeclareBomLine
             Tab = CO_tFalse
             Header = CO_tBlankField
-            For r = 0 To resultsDB.Rows.Count - 1
+            For r = 1 To resultsDB.Rows.Count - 1
               If Header <> resultsDB.Rows(r).Item(CO_tItemNumber).ToString.ToUpper.Trim And resultsDB.Rows(r).Item(CO_tItemNumber).ToString.ToUpper.Trim <> "" Then
                 Header = resultsDB.Rows(r).Item(CO_tItemNumber).ToString.ToUpper.Trim
                 Tab = Tab + 1
