@@ -82,8 +82,8 @@ Namespace A
                                 arrInsertTypes(2) = "string"
                                 arrInsertTypes(3) = "string"
                                 arrInsertTypes(4) = "string"
-                                arrInsertTypes(5) = "decimal"
-                                arrInsertTypes(6) = "decimal"
+                                arrInsertTypes(5) = "date"
+                                arrInsertTypes(6) = "date"
                                 arrInsertTypes(7) = "string"
                                 arrInsertTypes(8) = "string"
                                 arrInsertTypes(9) = "string"
@@ -181,7 +181,7 @@ Namespace A
                                     sTitaniumSQL = (sTitaniumSQL & sEXECTitaniumGPFill)
                                     sTitaniumSQL = (sTitaniumSQL & sBeg)
 
-                                    For rowProcessing = 0 To dt.Rows.Count - 1
+                                    For rowProcessing = 1 To dt.Rows.Count - 1
                                         sTitaniumSQL = (sTitaniumSQL & sValues)
 
                                         For itemProcessing = 0 To arrColumns.Length - 1
