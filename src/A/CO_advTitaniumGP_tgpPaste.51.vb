@@ -92,19 +92,19 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         strDataTypeList(0) = "adDBl"
                         strDataTypeList(1) = "adDBl"
                         strDataTypeList(2) = "adDBl"
-                        strDataTypeList(3) = "adNum"
+                        strDataTypeList(3) = "adDBl"
                         strDataTypeList(4) = "adNum"
 
-                        strDataTypeList(5) = "adNum"
-                        strDataTypeList(6) = "adNum"
-                        strDataTypeList(7) = "adNum"
+                        strDataTypeList(5) = "adDBl"
+                        strDataTypeList(6) = "adDBl"
+                        strDataTypeList(7) = "adDBl"
 
                         strDataTypeList(8) = "adNum"
                         strDataTypeList(9) = "adDBl"
 
-                        strDataTypeList(10) = "adNum"
-                        strDataTypeList(11) = "adDBl"
-                        strDataTypeList(12) = "adNum"
+                        strDataTypeList(10) = "adDT"
+                        strDataTypeList(11) = "adDT"
+                        strDataTypeList(12) = "adDT"
 
                         strDataTypeList(13) = "adDBl"
                         strDataTypeList(14) = "adNum"
@@ -112,7 +112,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         strDataTypeList(16) = "adDBl"
                         strDataTypeList(17) = "adNum"
 
-                        strDataTypeList(18) = "adNum"
+                        strDataTypeList(18) = "adDBl"
                         strDataTypeList(19) = "adDBl"
                         strDataTypeList(20) = "adDBl"
                         strDataTypeList(21) = "adDBl"
@@ -229,7 +229,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             End If
                         Next
 
-                        If (tblClipboard.Columns.IndexOf("ITEMNMBR") = -1) And (tblClipboard.Columns.IndexOf("VENDORID") = -1) Then
+                        If (tblClipboard.Columns.IndexOf("ITEMNMBR") = -1) Or (tblClipboard.Columns.IndexOf("VENDORID") = -1) Then
                             CO_advTitaniumGP_TitaniumGP.CO_advMessage("Paste Missing ITEMNMBR or VENDORID", "Invalid Format", 5, 5, "", pdUserColor)
                             Exit Sub
                         End If
@@ -244,7 +244,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         strSqlInsert += vbNewLine & "Values("
                         strSqlInsert += vbNewLine
 
-                        For i = 0 To tblClipboard.Rows.Count - 1
+                        For i = 1 To tblClipboard.Rows.Count - 1
                             strSqlInsert += vbNewLine & vbTab
 
                             For ii = 0 To strColumnList.Length - 1
@@ -281,7 +281,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                         strSqlInsert += vbNewLine & vbTab & "Select * From SOP10100"
                         strSqlInsert += vbNewLine & vbTab & "Delete From SOP10100"
-                        strSqlInsert += vbNewLine & vbTab & "Select @tmpVar as ITEMNMBR"
+                        strSqlInsert += vbNewLine & vbTab & "Set @tmpVar = @tmpRows"
 
                         CO_advTitaniumGP_TitaniumGP.CO_sConnOpen()
 
@@ -299,6 +299,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         cmdSql.CommandText = strSqlInsert
                         Dim par As SqlParameter = cmdSql.Parameters.Add("@tmpVar", SqlDbType.VarChar, 15)
                         cmdSql.Parameters("@tmpVar").Direction = ParameterDirection.Output
+                        cmdSql.Parameters.AddWithValue("@tmpRows", tblClipboard.Rows.Count - 1)
                         Dim n As Integer = cmdSql.ExecuteNonQuery()
                         strSqlExe = cmdSql.Parameters("@tmpVar").Value.ToString
 
