@@ -336,7 +336,7 @@ Namespace A
         EmptyString = sComComCom
         EmptyString += "SET NOCOUNT ON "
         EmptyString += "SET XACT_ABORT ON "
-        For lI As Integer = 0 To DT.Rows.Count - 1
+        For lI As Integer = 1 To DT.Rows.Count - 1
           EmptyString += "INSERT INTO ##TempItem ("
           For X = 0 To Cols.Length - 1
             EmptyString = EmptyString & Cols(X).ToString.Trim & sComma
