@@ -160,7 +160,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                         vNDAddIdx2 = CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(dTable.Rows(0).Item(vNDAddIdx).ToString)
 
-                        If ("ADRSCODE|ADDRESS2|ADDRESS3|ADDRESS1|STATE|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|NAME|City|Zip|Country|BUYER|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|").Contains(vNDAddIdx2) And vNDAddIdx2.Length > 0 Then
+                        If ("ADRSCODE|").Contains(vNDAddIdx2) And vNDAddIdx2.Length > 0 Then
                             dTable.Columns(vNDAddIdx).ColumnName = "ADRSCODE"
                         ElseIf ("ADDRESS1|Street 1|Street Addr 1|Street Address1|Address 1|VADDCDPR|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|NAME|City|Zip|Country|BUYER|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|").Contains(vNDAddIdx2) And vNDAddIdx2.Length > 0 Then
                             dTable.Columns(vNDAddIdx).ColumnName = "ADDRESS1"
@@ -313,9 +313,11 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         sqlTGP.CommandText = "DBCC FREESESSIONCACHE"
                         Dim i3b As Integer = sqlTGP.ExecuteNonQuery
 
-                        sqlTGP.CommandText = SqlString
+                        Dim CallStart As Integer = SqlString.LastIndexOf("{ CALL ")
+                        sqlTGP.CommandText = SqlString.Substring(CallStart)
                         sqlTGP.Parameters.Add("@Str", SqlDbType.Text, 1073741823)
-                        sqlTGP.Parameters("@Str").Direction = ParameterDirection.Output
+                        sqlTGP.Parameters("@Str").Value = SqlString.Substring(0, CallStart)
+                        sqlTGP.Parameters("@Str").Direction = ParameterDirection.InputOutput
                         sqlTGP.ExecuteNonQuery()
 
                         VendId = sqlTGP.Parameters("@Str").Value.ToString
