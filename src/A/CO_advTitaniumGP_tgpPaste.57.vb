@@ -85,9 +85,9 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
           ColumnsType(7) = "Amount"
           ColumnsType(8) = "Amount"
           ColumnsType(9) = "Amount"
-          ColumnsType(10) = "Amount"
-          ColumnsType(11) = "Amount"
-          ColumnsType(12) = "Amount"
+          ColumnsType(10) = "String"
+          ColumnsType(11) = "String"
+          ColumnsType(12) = "String"
           ColumnsType(13) = "Amount"
           ColumnsType(14) = "Amount"
           ColumnsType(15) = "Amount"
@@ -125,7 +125,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
           ColumnsSize(22) = 101
           ColumnsSize(23) = 9
 
-          For NumberIndex = 0 To CO_dt.Columns.Count - 2 Step 1
+          For NumberIndex = 0 To CO_dt.Columns.Count - 1 Step 1
             SalesTerritoryID = CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(CO_dt.Rows(0)(NumberIndex).ToString)
             If CO_rBuyerAltTableCPY.Contains(SalesTerritoryID) And SalesTerritoryID.Length > 2 Then
               CO_dt.Columns(NumberIndex).ColumnName = "SalesTerritoryID" '#1
@@ -178,13 +178,14 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             End If
           Next
 
+          Dim HasTerritoryID As Boolean = CO_dt.Columns.IndexOf("SalesTerritoryID") <> -1
           For NumberIndex = 0 To ColumnsName.Length - 1 Step 1
             If CO_dt.Columns.IndexOf(ColumnsName(NumberIndex)) = -1 Then
               CO_dt.Columns.Add(ColumnsName(NumberIndex))
             End If
           Next
 
-          If CO_dt.Columns.IndexOf("SalesTerritoryID") = -1 Then
+          If Not HasTerritoryID Then
             CO_advTitaniumGP_TitaniumGP.CO_advMessage("There is no account segment in the table you are importing to do a paste by account," & Chr(13) & Chr(13) & _
              "You can paste using the SmartList", "Format Error!", CO_advmColorforeGround, CO_advmColorBackGround, "")
           Else
@@ -197,7 +198,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             Next
             SqlStatem = Mid(SqlStatem, 1, Len(SqlStatem) - 2) & ") Values ("
 
-            For RowIndex = 0 To CO_dt.Rows.Count - 2 Step 1
+            For RowIndex = 1 To CO_dt.Rows.Count - 1 Step 1
               SqlStatement &= SqlStatem
               For NumberIndex = 0 To ColumnsName.Length - 1 Step 1
 
@@ -213,7 +214,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     "" & CO_advTitaniumGP_tgpFunctions.CO_PrepSql(CO_dt.Rows(RowIndex)(ColumnsName(NumberIndex)).ToString.Trim, ColumnsSize(NumberIndex), "") & "") & ", "
                 End If
               Next
-              SqlStatement = Mid(SqlStatement, 1, Len(SqlStatement) - 2) & "END "
+              SqlStatement = Mid(SqlStatement, 1, Len(SqlStatement) - 2) & ") "
             Next
             SqlStatement &= ""
             SqlStatement &= ""
