@@ -133,6 +133,10 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                                         vDataTable.Columns(vIndex).ColumnName = "lngItemPriceListFld10"
                                     End If
 
+                                    If (("lngItemPriceListFld11").Contains(vCol) = True) And (vCol.Length > 0) Then
+                                        vDataTable.Columns(vIndex).ColumnName = "lngItemPriceListFld11"
+                                    End If
+
                                     If (("lngItemPriceListFld12").Contains(vCol) = True) And (vCol.Length > 0) Then
                                         vDataTable.Columns(vIndex).ColumnName = "lngItemPriceListFld12"
                                     End If
@@ -147,13 +151,15 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                                 Next vIndex
 
+                                Dim vHasItem As Boolean = (vDataTable.Columns.IndexOf("lngItem") <> -1)
+
                                 '' AGREGAMOS TODOS LOS ENCABEZADOS QUE TENEMOS EN LIST
                                 For vIndex = 0 To (vListCommand.Length - 1)
                                     If (vDataTable.Columns.IndexOf(vListCommand(vIndex)) = -1) Then vDataTable.Columns.Add(vListCommand(vIndex))
                                 Next vIndex
 
                                 '' NO PROCEDEMOS SI NO EXISTE ALGUN CAMPO REQUERIDO
-                                If (vDataTable.Columns.IndexOf("lngItem") = -1) Then
+                                If (Not vHasItem) Then
                                     CO_advMessage("lngItemMasterRequiredFieldsMissingTitle", "lngSomeActiveWindowNotRefreshed", CO_feCopyPaste, CO_soCopyPaste, "", Nothing, "lngOK")
                                 Else
                                     '' LLAMADA AL STORED PROCEDURE
@@ -165,7 +171,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                                     '' CONSTRUYE EL COMANDO SQL EN vSQLcommand
                                     Dim vRow As Integer
-                                    For vRow = 0 To (vDataTable.Rows.Count - 1)
+                                    For vRow = 1 To (vDataTable.Rows.Count - 1)
                                         vSQLcommand &= ", '"
                                         For vIndex = 0 To (vListCommand.Length - 1)
                                             vSQLcommand &= vListCommand(vIndex).ToString.Trim & "sqlSeparator"
