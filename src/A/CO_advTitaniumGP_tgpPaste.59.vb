@@ -142,7 +142,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     vFix = "UPDATE [tmpPriceSheets] "
                     vFix += "SET "
                     vFix += myGlobals.sFld_DateGPtried & " = GetDate() , " + myGlobals.sFld_GPstatus & " = " + myGlobals.sRX_TempFailed + ", " & myGlobals.sFld_RXmessage & " = 'WTF' "
-                    For oDist = 0 To tblPasteData.Rows.Count - 1
+                    For oDist = 1 To tblPasteData.Rows.Count - 1
 
                         vFix += myGlobals.sSQL_PasteRowStart
                         For i = 0 To flds.Length - 1
