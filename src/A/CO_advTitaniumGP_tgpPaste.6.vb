@@ -226,17 +226,17 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                     If CO_MessagesEng(3057).Contains(CO_ColumnName) And CO_ColumnName.Length > 0 Then
                         CO_CliboardDataTable.Columns(CO_Count).ColumnName = CO_MessagesEng(3039)
-                    ElseIf CO_MessagesEng(3058).Contains(CO_ColumnName) Then
+                    ElseIf CO_MessagesEng(3058).Contains(CO_ColumnName) And CO_ColumnName.Length > 0 Then
                         CO_CliboardDataTable.Columns(CO_Count).ColumnName = CO_MessagesEng(3007)
-                    ElseIf CO_MessagesEng(3059).Contains(CO_ColumnName) Then
+                    ElseIf CO_MessagesEng(3059).Contains(CO_ColumnName) And CO_ColumnName.Length > 0 Then
                         CO_CliboardDataTable.Columns(CO_Count).ColumnName = CO_MessagesEng(3040)
-                    ElseIf CO_MessagesEng(3060).Contains(CO_ColumnName) Then
+                    ElseIf CO_MessagesEng(3060).Contains(CO_ColumnName) And CO_ColumnName.Length > 0 Then
                         CO_CliboardDataTable.Columns(CO_Count).ColumnName = CO_MessagesEng(3041)
-                    ElseIf CO_MessagesEng(3061).Contains(CO_ColumnName) Then
+                    ElseIf CO_MessagesEng(3061).Contains(CO_ColumnName) And CO_ColumnName.Length > 0 Then
                         CO_CliboardDataTable.Columns(CO_Count).ColumnName = CO_MessagesEng(3043)
-                    ElseIf CO_MessagesEng(3062).Contains(CO_ColumnName) Then
+                    ElseIf CO_MessagesEng(3062).Contains(CO_ColumnName) And CO_ColumnName.Length > 0 Then
                         CO_CliboardDataTable.Columns(CO_Count).ColumnName = CO_MessagesEng(3042)
-                    ElseIf CO_MessagesEng(3063).Contains(CO_ColumnName) Then
+                    ElseIf CO_MessagesEng(3063).Contains(CO_ColumnName) And CO_ColumnName.Length > 0 Then
                         CO_CliboardDataTable.Columns(CO_Count).ColumnName = CO_MessagesEng(3044)
                     ElseIf CO_MessagesEng(3064).Contains(CO_ColumnName) And CO_ColumnName.Length > 0 Then
                         CO_CliboardDataTable.Columns(CO_Count).ColumnName = CO_MessagesEng(3045)
@@ -553,10 +553,10 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         CO_Sql.CommandText = CO_oSql
                         CO_oDataReader = CO_Sql.ExecuteReader
 
-                        ' CO_RslFound is not reset for each row. If the query returns no row, the
-                        ' value from the previous row is used, and Integer's default of 0 applies
-                        ' on the first row. The first column must convert to Integer. Only 0, 1
+                        ' CO_RslFound is reset to 0 for each row, so if the query returns no row,
+                        ' 0 applies. The first column must convert to Integer. Only 0, 1
                         ' and 2 add a bin block; any other value adds none.
+                        CO_RslFound = 0
                         If CO_oDataReader.Read = True Then CO_RslFound = CO_oDataReader(0)
                         CO_oDataReader.Close()
 
