@@ -246,7 +246,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     ElseIf cds2614016.Contains(X) And X.Length > 5 Then
                         tblTempPaste.Columns(cnt).ColumnName = cds224
                     ElseIf cds2614067.Contains(X) And X.Length > 5 Then
-                        tblTempPaste.Columns(cnt).ColumnName = cds2614122
+                        tblTempPaste.Columns(cnt).ColumnName = cds225
                     ElseIf cds2614147.Contains(X) And X.Length > 5 Then
                         tblTempPaste.Columns(cnt).ColumnName = cds226
                     ElseIf cds2614170.Contains(X) And X.Length > 5 Then
@@ -278,6 +278,10 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     End If
                 Next
 
+                If tblTempPaste.Columns.IndexOf(cds105) = -1 Then
+                    CO_advTitaniumGP_TitaniumGP.CO_advMessage(cds152857, cds152996, 0, 0, "", clrMessage, cds16354)
+                    Exit Sub
+                End If
                 ' Any field that was not pasted gets an empty column. This lets the row loop index
                 ' every stringDB name without throwing, and a missing field reads as an empty
                 ' string because DBNull.ToString returns "".
@@ -286,10 +290,6 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         Dim dcSt = tblTempPaste.Columns.Add(stringDB(cnt))
                     End If
                 Next
-                If tblTempPaste.Columns.IndexOf(cds105) = -1 Then
-                    CO_advTitaniumGP_TitaniumGP.CO_advMessage(cds152857, cds152996, 0, 0, "", clrMessage, cds16354)
-                    Exit Sub
-                End If
 
                 ' Elapsed time in the progress text is measured from here.
                 dtpStart = Now()
@@ -315,7 +315,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 ' it.
                 sHeader = cds153345 + cds153439 + cds574
 
-                For row = 0 To tblTempPaste.Rows.Count - 1
+                For row = 1 To tblTempPaste.Rows.Count - 1
                     tsTime = Now() - dtpStart
                     CO_advTitaniumGP_TitaniumGP.CO_tgpPasteRecords = row.ToString & cds88929 & tblTempPaste.Rows.Count.ToString & cds79168 _
                         & tsTime.Duration.ToString & cds89200
@@ -464,9 +464,9 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 ssCmd.CommandText = cds154747
                 ssCmd.ExecuteNonQuery()
 
-                ' The command object is reused. Its type switches to StoredProcedure and it now
+                ' The command object is reused. It stays a text command and it now
                 ' carries the built sValues text.
-                ssCmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn : ssCmd.CommandType = CommandType.StoredProcedure
+                ssCmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn : ssCmd.CommandType = CommandType.Text
 
                 ssCmd.CommandText = sValues
 
@@ -497,6 +497,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 ' Any failure during mapping, lookup or insert ends the paste, and the exception
                 ' message is shown.
                 CO_advTitaniumGP_TitaniumGP.CO_advMessage(exp.Message, cds155385, 0, 0, "", Color.Red, cds16354)
+            Finally
+                If thrProgress IsNot Nothing AndAlso thrProgress.IsAlive Then thrProgress.Abort()
             End Try
         End If
     End Sub
