@@ -217,12 +217,6 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     End If
                 Next
 
-                For iCol = 0 To sFields.Length - 1
-                    If dtPaste.Columns.IndexOf(sFields(iCol)) = -1 Then
-                        dtPaste.Columns.Add(sFields(iCol))
-                    End If
-                Next
-
                 If dtPaste.Columns.IndexOf(CO_NO_F) = -1 Then
                     CO_advTitaniumGP_TitaniumGP.CO_advMessage("Template data fields doses not reconized.", _
                     "Please change the template data.", _
@@ -230,11 +224,17 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     Exit Sub
                 End If
 
+                For iCol = 0 To sFields.Length - 1
+                    If dtPaste.Columns.IndexOf(sFields(iCol)) = -1 Then
+                        dtPaste.Columns.Add(sFields(iCol))
+                    End If
+                Next
+
                 sMessage = CO_sFABookPasteHeader1
                 sMessage += CO_sFABookPasteHeader2
                 sMessage += CO_sFABookPasteHeader3
 
-                For irow = 0 To dtPaste.Rows.Count - 1
+                For irow = 1 To dtPaste.Rows.Count - 1
 
                     sMessage += CO_sFABookInsertInto
                     For iCol = 0 To sFields.Length - 1
