@@ -31,9 +31,9 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             Dim strDoc As String
             ''Paste Begin 
 
-            strDoc = CO_tnStockCountEntryWindow.StockCountId.Value.ToString
+            strDoc = CO_tnManufacturingComponentWindow.PickNumber.Value.ToString
 
-            If CO_tnStockCountEntryWindow.StockCountId.Value.ToString.Trim = "" Then
+            If CO_tnManufacturingComponentWindow.PickNumber.Value.ToString.Trim = "" Then
                 Dim bBlank As Boolean = CO_advMessage(CO_tnManufacturingComponent & " number is blank. Please exit this window and open the " & CO_tnManufacturingComponent & " Window where you can save a new " & CO_tnManufacturingComponent & " number. Then paste the data.", "Right-Click menu for Template:  " & CO_sWNManufacturingComponent & "", CO_OKButtonNumber0)
             Else
 
@@ -69,7 +69,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 aLengths(5) = 40
                 aLengths(6) = 4
 
-                For j = 8 To Dt1.Columns.Count - 1
+                For j = 0 To Dt1.Columns.Count - 1
                     Dim st As String = CO_FixColumnName(Dt1.Rows(0)(j).ToString)
 
                     If CO_tFirstSerialLotFields.Contains(st) And st.Length > 4 Then
@@ -224,7 +224,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                                 For k = 1 To CO_aNumSegments
                                     sSQL = sSQL & "" & k.ToString.Trim & ")})"
-                                    sSQL = sSQL & "" & k.ToString.Trim & ", """ & sARRAYSEGMENT(k - 1).Trim & """})"
+                                    sSQL = sSQL & "" & k.ToString.Trim & ", """ & If(k <= sARRAYSEGMENT.Length, sARRAYSEGMENT(k - 1).Trim, "") & """})"
 
                                 Next
 
@@ -237,7 +237,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                                 For k = 1 To CO_aNumSegments
                                     sSQL = sSQL & "" & k.ToString.Trim & ")})"
-                                    sSQL = sSQL & "" & k.ToString.Trim & ", """ & sARRAYSEGMENT(k - 1).Trim & """})"
+                                    sSQL = sSQL & "" & k.ToString.Trim & ", """ & If(k <= sARRAYSEGMENT.Length, sARRAYSEGMENT(k - 1).Trim, "") & """})"
 
                                 Next
 
