@@ -206,7 +206,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 Or dt.Columns.IndexOf("TRXQTY") = -1 _
                 Or (dt.Columns.IndexOf("TRXLOCTN") = -1 And FromBin.ToString.Trim = "") _
                 Or (dt.Columns.IndexOf("TOLOCN") = -1 And TransToBin.ToString.Trim = "") _
-                Or (dt.Columns.IndexOf("TRXQTY") = -1 And TransToBin.ToString.Trim = "") Then
+                Or (dt.Columns.IndexOf("INTRANLO") = -1 And ToBin.ToString.Trim = "") Then
 
                 Call CO_advMessage("", "", 1, 1, "", Nothing, "error")
                 Exit Sub
@@ -393,6 +393,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     cmd1.CommandText = sSQL
 
                     sdr = cmd1.ExecuteReader
+                    iTrack = 0
                     If sdr.Read Then iTrack = CInt(sdr(0))
                     sdr.Close()
 
