@@ -156,7 +156,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
       "									[ITMTRKOP]" & _
       "									<br>" & _
       "								</div>" & _
-      "								<div nowrap style='display:inline;white-space:nowrap;color:black;font-size:8;font-family:verdana;position:static;width:100%;'></div>" & _
+      "								<div nowrap style='display:inline;white-space:nowrap;color:black;font-size:8;font-family:verdana;position:static;width:100%;'>" & _
       "									[FNDITMIDX]" & _
       "									<br>" & _
       "								</div>" & _
@@ -209,15 +209,15 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
       "						<fieldset>" & _
       "							<font face='Verdana' style='color: black; font-size: 8'>" & _
       "								<legend align='center' valign='middle'><b>ACCOUNT ASSIGNMENTS</b></legend>" & _
-      "								<div nowrap style='display:inline;white-space:nowrap;color:black;font-size:8;font-family:verdana;position:static;width:100%;'></div>" & _
+      "								<div nowrap style='display:inline;white-space:nowrap;color:black;font-size:8;font-family:verdana;position:static;width:100%;'>" & _
       "									[MDFLIFOF]" & _
       "									<br>" & _
       "								</div>" & _
-      "								<div nowrap style='display:inline;white-space:nowrap;color:black;font-size:8;font-family:verdana;position:static;width:100%;'></div>" & _
+      "								<div nowrap style='display:inline;white-space:nowrap;color:black;font-size:8;font-family:verdana;position:static;width:100%;'>" & _
       "									[CREATDDT]" & _
       "									<br>" & _
       "								</div>" & _
-      "								<div nowrap style='display:inline;white-space:nowrap;color:black;font-size:8;font-family:verdana;position:static;width:100%;'></div>" & _
+      "								<div nowrap style='display:inline;white-space:nowrap;color:black;font-size:8;font-family:verdana;position:static;width:100%;'>" & _
       "									[MODIFDT]" & _
       "									<br>" & _
       "								</div>" & _
@@ -381,7 +381,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
       " </td>" & _
       "  <td width='19%' valign='top' rowspan=1 style='width:20%;border-top:none;border-left:none;border-bottom:solid windowtext 1.5pt;border-right:solid windowtext 1.5pt;mso-border-alt:solid windowtext .5pt;padding:0in 5.4pt 0in 5.4pt;" & _
       "  height:14.2pt'>" & _
-      "  <p style='font-family:verdana;font-size:8;color:windowtext;'>>[DESCRIPTION]" & _
+      "  <p style='font-family:verdana;font-size:8;color:windowtext;'>[DESCRIPTION]" & _
       " </td>" & _
       "</tr>" & _
       "<tr style='mso-yfti-irow:13;mso-yfti-lastrow:yes;height:163.3pt'>" & _
@@ -570,7 +570,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
       " </td>" & _
       " </tr>" & _
       " <tr height='28'>" & _
-      " <td valign='top' align='center' rowspan='2' colspan='2' width='13.53%' style='width:21.53%;border-top:none;border-bottom:solid windowtext 1.0pt;border-left:solid windowt:ext .5pt;border-right:solid windowtext .5pt;background:silver;font-size:8;height:28' nowrap>" & _
+      " <td valign='top' align='center' rowspan='2' colspan='2' width='13.53%' style='width:21.53%;border-top:none;border-bottom:solid windowtext 1.0pt;border-left:solid windowtext .5pt;border-right:solid windowtext .5pt;background:silver;font-size:8;height:28' nowrap>" & _
       " <div align='center' style='display:inline;'>" & _
       " <table cellpadding='0' cellspacing='0'>" & _
       " <tr>" & _
