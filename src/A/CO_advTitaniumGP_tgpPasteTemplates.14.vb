@@ -56,6 +56,7 @@ Namespace A
                 ls = ls & hTD & hTdMainVar & hTdEnd
                 ls = ls & hTDEnd
                 ls = ls & hTrEnd
+                ls = ls & hTableMainEnd
                 ls = ls & hTableMainEnd + hBodyEnd
                 ' The markup goes to the clipboard only after it is fully built.
                 CO_HtmlToClipBoard(ls)
