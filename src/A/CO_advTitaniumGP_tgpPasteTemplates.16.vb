@@ -24,7 +24,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
             cmd = New SqlClient.SqlCommand
             ' Only the value 1 turns descriptions on; any other value leaves them off.
             bGetDescriptions = (CO_TemplatePopulateDescriptions = 1)
-            sSQLString = "SELECT "
+            sSQLString = "SELECT a.*, "
             sSQLString = sSQLString & " a.DEPRTMNT As [Department Code],b.DEPRTDSC As [Department Description], "
             sSQLString = sSQLString & " c.EmplType As [Employee Type Code],d.EmplTpDs As [Employee Type Description], "
             sSQLString = sSQLString & " e.POSNCODE As [Position Code],f.POSNDSCR as [Position Description], "
@@ -66,7 +66,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
             sSQLString = sSQLString & " LEFT OUTER JOIN " & CO_TGPSystemDatabase & ".[dbo].[PR00201] Withholding1 ON a.NTWRFCTA = Withholding1.WhCode "
             sSQLString = sSQLString & " LEFT OUTER JOIN " & CO_TGPSystemDatabase & ".[dbo].[PR40201] Earnings1 ON a.TMSHTPAY = Earnings1.EarnsCde "
 
-            sSQLString = sSQLString & " ORDER BY Mstrnmbr, address1"
+            sSQLString = sSQLString & " ORDER BY a.Mstrnmbr, address1"
 
             CO_sConnOpen(CO_iConnTGP)
             ' The command is bound to CO_sConn only after the open call, so it runs on whatever
@@ -107,10 +107,10 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
 
             ' The colspan values in this row and the next must line up with the field-name row
             ' below, or the group headings sit over the wrong columns.
-            sHtml = sHtml & "<th colspan=1></th><th colspan=1></th><th colspan=10 align=left bgcolor='#0000FF'><font color=white>Master</font></th><th colspan=18  align=left bgcolor='#4682B4'><font color=white>Address</font></th><th colspan=13  align=left bgcolor='#FFFF00'><font color=black>Employment</font></th>" & vbNewLine
+            sHtml = sHtml & "<th colspan=1></th><th colspan=1></th><th colspan=10 align=left bgcolor='#0000FF'><font color=white>Master</font></th><th colspan=15  align=left bgcolor='#4682B4'><font color=white>Address</font></th><th colspan=12  align=left bgcolor='#FFFF00'><font color=black>Employment</font></th>" & vbNewLine
             sHtml = sHtml & "<tr>" & vbNewLine
 
-            sHtml = sHtml & "<th colspan=1>Crud</th><th colspan=1>Struct</th><th colspan=10 align=left bgcolor='#0000FF'><font color=white>DECL-MSTC</font></th><th colspan=18 align=left  bgcolor='#4682B4'><font color=white>DECL-ADDR</font></th><th colspan=13  align=left bgcolor='#FFFF00'><font color=black>DECL-EMPL</font></th>" & vbNewLine
+            sHtml = sHtml & "<th colspan=1>Crud</th><th colspan=1>Struct</th><th colspan=10 align=left bgcolor='#0000FF'><font color=white>DECL-MSTC</font></th><th colspan=15 align=left  bgcolor='#4682B4'><font color=white>DECL-ADDR</font></th><th colspan=12  align=left bgcolor='#FFFF00'><font color=black>DECL-EMPL</font></th>" & vbNewLine
 
             sHtml = sHtml & "</tr>" & vbNewLine
 
