@@ -276,6 +276,10 @@ Namespace A
                 sHTML = sHTML & "<EMPRINC></EMPRINC>"
                 sHTML = sHTML & "<PPD_CNTRBTN></PPD_CNTRBTN>"
                 sHTML = sHTML & "<PPD_CNTRBTN_AMT></PPD_CNTRBTN_AMT>"
+                sHTML = sHTML & "</UI.Window.PayCodes.BE_Paycodes_DTL>"
+                sHTML = sHTML & "</UI_WINDOW_PayCodes>"
+                sHTML = sHTML & "<!--</UI.Window.PayCodes>-->"
+                sHTML = sHTML & "<!--</Table>-->"
                 ' The fragment must close with this marker, and nothing may be appended after it.
                 sHTML = sHTML & "<!--EndFragment-->"
 
