@@ -145,6 +145,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
                     System.Windows.Forms.Clipboard.SetData(System.Windows.Forms.DataFormats.UnicodeText, finalString)
                 End If
             Catch exception1
+                Throw
             End Try
         Catch ex As Exception
             CO_LogErrors(ex, New Object() {sHtml, header, headerTempString, iHeaderBytes, iHtmlBytes, iStartHtmlBytes, iEndHtmlBytes, utf8, startHtml, endHtml, finalString, exception1})
