@@ -16,7 +16,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
     ''' </summary>
     Public Shared Sub CO_GetSalesOrderItemUpdateTemplate()
 
-        Dim oCmd As New SqlCommand()
+        Using oCmd As New SqlCommand()
         ' Starts False because 2000 never equals 1. After this line the flag only records whether
         ' the reader returned a row.
         Dim bLimitHTMLwidth As Boolean = CInt(2000) = 1
@@ -45,7 +45,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
         oCmd.CommandType = CommandType.StoredProcedure
 
         oCmd.CommandText = sSQL
-        Dim oRs As SqlDataReader = oCmd.ExecuteReader()
+        Using oRs As SqlDataReader = oCmd.ExecuteReader()
         ' Only the first row is used; any further rows are ignored.
         If oRs.Read Then
             bLimitHTMLwidth = True
@@ -136,6 +136,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
             End If
 
         End If
+        End Using
 
         sHTML &= ""
         sHTML &= ""
@@ -349,6 +350,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
 
         CO_HtmlToClipBoard(sHTML)
 
+        End Using
     End Sub
 
 
