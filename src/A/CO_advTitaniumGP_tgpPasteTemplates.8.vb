@@ -21,6 +21,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
             ' The query runs before the clipboard is cleared, so a failing query leaves the user's
             ' clipboard as it was.
             dr = cmd.ExecuteReader
+            dr.Close()
             ' From here on, a failure leaves the clipboard empty rather than holding part of a
             ' template.
             Clipboard.Clear()
@@ -30,7 +31,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
             ' SKIP THE FIRST ROW
             sResults &= "<tr>" & vbLf
             sResults &= vbTab & vbLf
-            sResults &= "<th</th>" & vbLf
+            sResults &= "<th></th>" & vbLf
             sResults &= "</tr>" & vbLf
 
             'GENERATE THE FIELD NAME ROW
@@ -152,10 +153,12 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
                     sResults &= "<td>" & vbLf
                     sResults &= "<td>" & vbLf
                     sResults &= "<td>" & vbLf
+                    sResults &= "<td>" & vbLf
                 End If
             End If
 
             sResults &= "<td><%SY.USER_NAME%></td>" & vbLf
+            sResults &= "<td></td>" & vbLf
             sResults &= "<td><%pop_receipts_master.POPRCTNM%></td>" & vbLf
             sResults &= "<td><%pop_receipts_master.VNDDOCNM%></td>" & vbLf
             ' The inner PONUMBER placeholder is the argument of the link key, so each row links by
