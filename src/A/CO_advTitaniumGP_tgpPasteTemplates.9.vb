@@ -254,6 +254,9 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
             ' Plain Throw rethrows the same exception with its original stack trace, after the log
             ' entry is written.
             Throw
+        Finally
+            If rsp IsNot Nothing Then rsp.Close()
+            If oCmd IsNot Nothing Then oCmd.Dispose()
         End Try
     End Sub
 End Class
