@@ -141,7 +141,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
             s = s & "<Field>Account_Number_1</Field>"
             s = s & "</Cell>"
             s = s & "<Cell id=R10 Width=100>"
-            s = s & "<Field>Account_Numberr_2</Field>"
+            s = s & "<Field>Account_Number_2</Field>"
             s = s & "</Cell>"
             s = s & "<Cell id=R11 Width=100>"
             s = s & "<Field>Account_Number_3</Field>"
