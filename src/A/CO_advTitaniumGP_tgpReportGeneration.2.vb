@@ -22,7 +22,7 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
         Dim ignoreMe As Object = System.Reflection.Missing.Value
         Dim sConnDoc As String
         Dim sngCommand As New System.Data.SqlClient.SqlCommand
-        Dim sngReader As System.Data.SqlClient.SqlDataReader
+        Dim sngReader As System.Data.SqlClient.SqlDataReader = Nothing
 
         Dim sFill As String
         Dim sCurrencyID As String
@@ -82,8 +82,8 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
             If sngReader.HasRows Then
 
                 Dim imgData As Byte() = DirectCast(sngReader(CO_tgpResources.CO_View_Resource(3300503)), Byte())
-                Dim ms As New IO.MemoryStream(imgData)
-                Dim imgOrig As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
+                Using ms As New IO.MemoryStream(imgData)
+                Using imgOrig As System.Drawing.Image = System.Drawing.Image.FromStream(ms)
 
                 ' AddPicture takes a file path, so the logo bytes are written to a file in the
                 ' user data folder first. The file is deleted after Excel is released.
@@ -94,10 +94,12 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
                 ' SaveWithDocument is set, so the saved workbook keeps its own copy of the
                 ' picture. That lets the temporary file be deleted after the workbook is closed.
                 excelSheet.Shapes.AddPicture(logoFilename, Microsoft.Office.Core.MsoTriState.msoCTrue, Microsoft.Office.Core.MsoTriState.msoCTrue, 0, 0, 75.0#, 75.0#)
+                End Using
                 ' GDI+ needs the stream open for as long as the image is used. The stream is
                 ' therefore closed only after the image has been saved to disk and placed on the
                 ' sheet.
                 ms.Close()
+                End Using
             End If
             sngReader.Close()
 
@@ -281,14 +283,14 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
                 ' And does not short-circuit, so both the Nothing comparison and the ToString call
                 ' run for every field. A blank or whitespace-only value leaves the cell untouched
                 ' rather than writing an empty string.
-                If sngReader(CO_tgpResources.CO_View_Resource(3329520)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3329520)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 1) = sngReader(CO_tgpResources.CO_View_Resource(3329520)).ToString.Trim
-                If sngReader(CO_tgpResources.CO_View_Resource(3329541)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3329541)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 3) = sngReader(CO_tgpResources.CO_View_Resource(3329541)).ToString.Trim
+                If sngReader(CO_tgpResources.CO_View_Resource(3329520)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3329520)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 1) = sngReader(CO_tgpResources.CO_View_Resource(3329520)).ToString.Trim
+                If sngReader(CO_tgpResources.CO_View_Resource(3329541)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3329541)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 3) = sngReader(CO_tgpResources.CO_View_Resource(3329541)).ToString.Trim
                 ' The header's merges (columns 1 to 2 and 3 to 5) are repeated on every data row
                 ' so the text lines up under its heading.
                 excelSheet.Range(excelSheet.Cells(tempIndex, 1), excelSheet.Cells(tempIndex, 2)).Merge()
                 excelSheet.Range(excelSheet.Cells(tempIndex, 3), excelSheet.Cells(tempIndex, 5)).Merge()
-                If sngReader(CO_tgpResources.CO_View_Resource(3329566)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3329566)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 6) = sngReader(CO_tgpResources.CO_View_Resource(3329566)).ToString.Trim
-                If sngReader(CO_tgpResources.CO_View_Resource(3329601)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3329601)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 7) = sngReader(CO_tgpResources.CO_View_Resource(3329601)).ToString.Trim
+                If sngReader(CO_tgpResources.CO_View_Resource(3329566)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3329566)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 6) = sngReader(CO_tgpResources.CO_View_Resource(3329566)).ToString.Trim
+                If sngReader(CO_tgpResources.CO_View_Resource(3329601)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3329601)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 7) = sngReader(CO_tgpResources.CO_View_Resource(3329601)).ToString.Trim
                 tempIndex += 1
             End While
             sngReader.Close()
@@ -372,23 +374,23 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
                     excelSheet.Range(excelSheet.Cells(tempIndex, 8), excelSheet.Cells(tempIndex, 18)).Borders.Color = System.Drawing.ColorTranslator.ToOle(System.Drawing.Color.LightGray)
                 End If
 
-                If sngReader(CO_tgpResources.CO_View_Resource(158586)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(158586)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 1) = sngReader(CO_tgpResources.CO_View_Resource(158586)).ToString.Trim
-                If sngReader(CO_tgpResources.CO_View_Resource(3320100)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3320100)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 2) = sngReader(CO_tgpResources.CO_View_Resource(3320100)).ToString.Trim
-                If sngReader(CO_tgpResources.CO_View_Resource(87566)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(87566)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 3) = sngReader(CO_tgpResources.CO_View_Resource(87566)).ToString.Trim
-                If sngReader(CO_tgpResources.CO_View_Resource(204912)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(204912)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 4) = sngReader(CO_tgpResources.CO_View_Resource(204912)).ToString.Trim
-                If sngReader(CO_tgpResources.CO_View_Resource(3331364)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3331364)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 5) = sngReader(CO_tgpResources.CO_View_Resource(3331364)).ToString.Trim
+                If sngReader(CO_tgpResources.CO_View_Resource(158586)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(158586)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 1) = sngReader(CO_tgpResources.CO_View_Resource(158586)).ToString.Trim
+                If sngReader(CO_tgpResources.CO_View_Resource(3320100)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3320100)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 2) = sngReader(CO_tgpResources.CO_View_Resource(3320100)).ToString.Trim
+                If sngReader(CO_tgpResources.CO_View_Resource(87566)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(87566)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 3) = sngReader(CO_tgpResources.CO_View_Resource(87566)).ToString.Trim
+                If sngReader(CO_tgpResources.CO_View_Resource(204912)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(204912)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 4) = sngReader(CO_tgpResources.CO_View_Resource(204912)).ToString.Trim
+                If sngReader(CO_tgpResources.CO_View_Resource(3331364)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3331364)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 5) = sngReader(CO_tgpResources.CO_View_Resource(3331364)).ToString.Trim
                 ' Columns 6, 7, 10, 11 and 12 take the raw field rather than trimmed text. Numeric
                 ' fields therefore stay numbers, so the number format on column 7 can apply.
-                If sngReader(CO_tgpResources.CO_View_Resource(3320134)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3320134)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 6) = sngReader(CO_tgpResources.CO_View_Resource(3320134))
-                If sngReader(CO_tgpResources.CO_View_Resource(3331395)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3331395)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 7) = sngReader(CO_tgpResources.CO_View_Resource(3331395))
+                If sngReader(CO_tgpResources.CO_View_Resource(3320134)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3320134)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 6) = sngReader(CO_tgpResources.CO_View_Resource(3320134))
+                If sngReader(CO_tgpResources.CO_View_Resource(3331395)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3331395)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 7) = sngReader(CO_tgpResources.CO_View_Resource(3331395))
                 excelSheet.Range(excelSheet.Cells(tempIndex, 7), excelSheet.Cells(tempIndex, 7)).NumberFormat = CO_tgpResources.CO_View_Resource(3305570)
-                If sngReader(CO_tgpResources.CO_View_Resource(3329684)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3329684)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 8) = sngReader(CO_tgpResources.CO_View_Resource(3329684)).ToString.Trim
-                If sngReader(CO_tgpResources.CO_View_Resource(3331420)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3331420)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 9) = sngReader(CO_tgpResources.CO_View_Resource(3331420)).ToString.Trim
-                If sngReader(CO_tgpResources.CO_View_Resource(3331455)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3331455)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 10) = sngReader(CO_tgpResources.CO_View_Resource(3331455))
-                If sngReader(CO_tgpResources.CO_View_Resource(3331480)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3331480)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 11) = sngReader(CO_tgpResources.CO_View_Resource(3331480))
-                If sngReader(CO_tgpResources.CO_View_Resource(3331505)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3331505)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 12) = sngReader(CO_tgpResources.CO_View_Resource(3331505))
-                If sngReader(CO_tgpResources.CO_View_Resource(3329837)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3329837)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 13) = sngReader(CO_tgpResources.CO_View_Resource(3329837)).ToString.Trim
-                If sngReader(CO_tgpResources.CO_View_Resource(3331546)) <> Nothing And sngReader(CO_tgpResources.CO_View_Resource(3331546)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 14) = sngReader(CO_tgpResources.CO_View_Resource(3331546)).ToString.Trim
+                If sngReader(CO_tgpResources.CO_View_Resource(3329684)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3329684)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 8) = sngReader(CO_tgpResources.CO_View_Resource(3329684)).ToString.Trim
+                If sngReader(CO_tgpResources.CO_View_Resource(3331420)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3331420)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 9) = sngReader(CO_tgpResources.CO_View_Resource(3331420)).ToString.Trim
+                If sngReader(CO_tgpResources.CO_View_Resource(3331455)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3331455)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 10) = sngReader(CO_tgpResources.CO_View_Resource(3331455))
+                If sngReader(CO_tgpResources.CO_View_Resource(3331480)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3331480)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 11) = sngReader(CO_tgpResources.CO_View_Resource(3331480))
+                If sngReader(CO_tgpResources.CO_View_Resource(3331505)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3331505)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 12) = sngReader(CO_tgpResources.CO_View_Resource(3331505))
+                If sngReader(CO_tgpResources.CO_View_Resource(3329837)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3329837)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 13) = sngReader(CO_tgpResources.CO_View_Resource(3329837)).ToString.Trim
+                If sngReader(CO_tgpResources.CO_View_Resource(3331546)) IsNot Nothing And sngReader(CO_tgpResources.CO_View_Resource(3331546)).ToString.Trim <> "" Then excelSheet.Cells(tempIndex, 14) = sngReader(CO_tgpResources.CO_View_Resource(3331546)).ToString.Trim
                 ' Columns 15 to 18 are written without the empty check. A DBNull field gives an
                 ' empty string through ToString, so the cell still ends up blank.
                 excelSheet.Cells(tempIndex, 15) = sngReader(CO_tgpResources.CO_View_Resource(3331565)).ToString.Trim
@@ -611,6 +613,14 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
             dlgResult = dlg.ShowDialog
 
             If dlgResult = Windows.Forms.DialogResult.Cancel Or dlgResult = Windows.Forms.DialogResult.No Then
+                excelBook.Close(False, ignoreMe, ignoreMe)
+                excelApp.Quit()
+                CO_ReleaseObject(excelSheet)
+                CO_ReleaseObject(excelBook)
+                CO_ReleaseObject(excelApp)
+                If System.IO.File.Exists(logoFilename) Then
+                    System.IO.File.Delete(logoFilename)
+                End If
                 Exit Sub
             End If
 
@@ -636,6 +646,14 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
             ' A failure in any step above, whether a query, a missing row or an Excel call, ends
             ' in this message. The release and cleanup below still run.
             System.Windows.Forms.MessageBox.Show(ex.Message)
+            If sngReader IsNot Nothing AndAlso Not sngReader.IsClosed Then
+                sngReader.Close()
+            End If
+            Try
+                excelBook.Close(False, ignoreMe, ignoreMe)
+            Catch
+            End Try
+            excelApp.Quit()
         End Try
 
         ' COM references are released sheet first, then workbook, then application.
