@@ -123,6 +123,7 @@ Friend Class CO_advTitaniumGP_UseClipping
         Dim tmp_region As Region = CO__old.Clone()
         tmp_region.Intersect(g)
         CO__g.Clip = tmp_region
+        tmp_region.Dispose()
     End Sub
 
 
@@ -134,12 +135,14 @@ Friend Class CO_advTitaniumGP_UseClipping
         Dim tmp_region As Region = CO__old.Clone()
         tmp_region.Intersect(g)
         CO__g.Clip = tmp_region
+        tmp_region.Dispose()
     End Sub
 
     Protected Overridable Sub CO_Dispose(ByVal disposing As Boolean)
         Try
             If CO_disposedValue = False Then
                 CO__g.Clip = CO__old
+                CO__old.Dispose()
             End If
 
             CO_disposedValue = True
