@@ -125,7 +125,7 @@ Namespace A
                     ' InvalidOperationException if it was cancelled, so the results array is only
                     ' read after a successful completion.
                     MyBase.RaiseExceptionIfNecessary
-                    Return CType(Me.CO_results(14100),String)
+                    Return CType(Me.CO_results(0),String)
                 Catch unmatched As System.Exception
                     Throw
                 End Try
