@@ -134,17 +134,17 @@
                     ' This is the smallest channel value, e.g. S = 0.5 and V = 1 give 127.5, which
                     ' the Integer conversion rounds to 128.
                     CO_red = (255 * (1.0 - S) * V)
-                    Select Case CO__hc / 60.0F
+                    Select Case (CO__hc \ 60) Mod 6
                         Case 0
 
                             ' These assignments go through the channel properties, so any value
                             ' above 255 is stored as 255.
                             CO_RC = (255 * V)
-                            CO_GC = (((255 * V) - CO_red) * (CO_HC / 60.0F) + CO_red)
+                            CO_GC = (((255 * V) - CO_red) * ((CO_HC Mod 60.0F) / 60.0F) + CO_red)
                             CO_BC = CO_red
                         Case 1
 
-                            CO_RC = (((255 * V) - CO_red) * (60.0F - (CO_HC Mod 60.0F) / 60.0F) + CO_red)
+                            CO_RC = (((255 * V) - CO_red) * ((60.0F - (CO_HC Mod 60.0F)) / 60.0F) + CO_red)
                             CO_GC = (255 * V)
                             CO_BC = CO_red
                         Case 2
@@ -155,7 +155,7 @@
                         Case 3
 
                             CO_RC = CO_red
-                            CO_GC = (((255 * V) - CO_red) * (60.0F - (CO_HC Mod 60.0F) / 60.0F) + CO_red)
+                            CO_GC = (((255 * V) - CO_red) * ((60.0F - (CO_HC Mod 60.0F)) / 60.0F) + CO_red)
                             CO_BC = (255 * V)
                         Case 4
 
@@ -165,7 +165,7 @@
                         Case 5
                             CO_RC = (255 * V)
                             CO_GC = CO_red
-                            CO_BC = (((255 * V) - CO_red) * (60.0F - (CO_HC Mod 60.0F) / 60.0F) + CO_red)
+                            CO_BC = (((255 * V) - CO_red) * ((60.0F - (CO_HC Mod 60.0F)) / 60.0F) + CO_red)
                     End Select
                     Return System.Drawing.Color.FromArgb(CO__ac, CO__rc, CO__gc, CO__bc)
                 End If
@@ -241,19 +241,19 @@
             Public Sub CO_ColorMin()
                 If CO__rc < CO__gc Then
                     If CO__rc > CO__bc Then
-                        CO_maxval = CO__bc
-                        CO_CompMax = CO_advTitaniumGP_MBColor.k.CO_BLUE
+                        CO_minval = CO__bc
+                        CO_CompMain = CO_advTitaniumGP_MBColor.k.CO_BLUE
                     Else
-                        CO_maxval = CO__rc
-                        CO_CompMax = CO_advTitaniumGP_MBColor.k.CO_RED
+                        CO_minval = CO__rc
+                        CO_CompMain = CO_advTitaniumGP_MBColor.k.CO_RED
                     End If
                 Else
                     If CO__gc > CO__bc Then
-                        CO_maxval = CO__bc
-                        CO_CompMax = CO_advTitaniumGP_MBColor.k.CO_BLUE
+                        CO_minval = CO__bc
+                        CO_CompMain = CO_advTitaniumGP_MBColor.k.CO_BLUE
                     Else
-                        CO_maxval = CO__gc
-                        CO_CompMax = CO_advTitaniumGP_MBColor.k.CO_GREEN
+                        CO_minval = CO__gc
+                        CO_CompMain = CO_advTitaniumGP_MBColor.k.CO_GREEN
                     End If
                 End If
             End Sub
