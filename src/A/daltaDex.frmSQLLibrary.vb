@@ -16,8 +16,8 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
         Co_SqlCommand = New SqlCommand
         Try
             If CO_SQLLibAppSet.CO_SettingsChanged Then
-                Dim result As DialogResult = MessageBox.Show("The program settings have been changed for current object!  Select OK to abandon changes or CANCEL to return to form.")
-                Exit Sub
+                Dim result As DialogResult = MessageBox.Show("The program settings have been changed for current object!  Select OK to abandon changes or CANCEL to return to form.", "Settings Changed", MessageBoxButtons.OKCancel)
+                If result = DialogResult.Cancel Then Exit Sub
             End If
             If Me.CO_tvScripts.SelectedNode.nodes.count > 0 Then Exit Sub
 
@@ -113,13 +113,13 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
                 Co_ListItem = Me.CO_lbStoredProcs.SelectedIndex
                 Co_SpName = Me.CO_lbStoredProcs.SelectedItem.ToString
                 Co_SqlCommString = "BEGIN IF NOT EXISTS(SELECT 1 FROM sys.procedures" + _
-                        " WHERE Name = " + Me.CO_lbStoredProcs.SelectedItem.ToString + ")" + _
+                        " WHERE Name = @SpName)" + _
                     " BEGIN EXEC ('ALTER PROCEDURE " + Me.CO_lbStoredProcs.SelectedItem.ToString + " " + "AS"
-                Co_SqlCommString = Co_SqlCommString + " RETURN 1 ') END RETURN 1 ')" + " FROM sys.objects" + _
-                " WHERE object_id = OBJECT_ID(N" + Me.CO_lbStoredProcs.SelectedItem.ToString + ")"
+                Co_SqlCommString = Co_SqlCommString + " RETURN 1 ') END END"
                 Co_SqlCommand.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
                 Co_SqlCommand.CommandType = CommandType.Text
                 Co_SqlCommand.CommandText = Co_SqlCommString
+                Co_SqlCommand.Parameters.AddWithValue("@SpName", Co_SpName)
                 Co_SqlCommand.ExecuteNonQuery()
                 Me.CO_lbActiveSPs.Items.Add(Co_SpName)
                 Me.CO_lbStoredProcs.Items.RemoveAt(Co_ListItem)
@@ -141,13 +141,13 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
                 Co_ListItem = Me.CO_lbActiveSPs.SelectedIndex
                 Co_SpName = Me.CO_lbActiveSPs.SelectedItem.ToString
                 Co_SqlCommString = "BEGIN IF NOT EXISTS(SELECT 1 FROM sys.procedures" + _
-                        " WHERE Name = " + Me.CO_lbActiveSPs.SelectedItem.ToString + ")" + _
+                        " WHERE Name = @SpName)" + _
                     " BEGIN EXEC ('CREATE PROCEDURE " + Me.CO_lbActiveSPs.SelectedItem.ToString + " " + "AS"
-                Co_SqlCommString = Co_SqlCommString + " RETURN 1 ') END RETURN 1 ')" + " FROM sys.objects" + _
-                " WHERE object_id = OBJECT_ID(N" + Me.CO_lbActiveSPs.SelectedItem.ToString + ")"
+                Co_SqlCommString = Co_SqlCommString + " RETURN 1 ') END END"
                 Co_SqlCommand.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
                 Co_SqlCommand.CommandType = CommandType.Text
                 Co_SqlCommand.CommandText = Co_SqlCommString
+                Co_SqlCommand.Parameters.AddWithValue("@SpName", Co_SpName)
                 Dim Co_UpdateReturnValue As Integer
                 Co_UpdateReturnValue = Co_SqlCommand.ExecuteNonQuery()
                 Me.CO_lbStoredProcs.Items.Add(Co_SpName)
