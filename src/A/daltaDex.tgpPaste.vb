@@ -211,7 +211,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     dt.Columns(i).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_advresourceString(84234)
                 ElseIf CO_advTitaniumGP_TitaniumGP.CO_advresourceString(334082).Contains(ColName) And ColName.Length > 0 Then
                     dt.Columns(i).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_advresourceString(83541)
-                ElseIf CO_advTitaniumGP_TitaniumGP.CO_advresourceString(334151).Contains(ColName) Then
+                ElseIf CO_advTitaniumGP_TitaniumGP.CO_advresourceString(334151).Contains(ColName) And ColName.Length > 0 Then
                     dt.Columns(i).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_advresourceString(327730)
                 ElseIf CO_advTitaniumGP_TitaniumGP.CO_advresourceString(531058).Contains(ColName) And ColName.Length > 0 Then
                     dt.Columns(i).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_advresourceString(428428)
@@ -307,7 +307,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             Dim DocNmbr As Integer = 0
             Dim PostgNmbr As Integer = 0
             BatchNumb = ""
-            For ord_step As Integer = 0 To CInt(dt.Rows.Count - 1)
+            For ord_step As Integer = 1 To CInt(dt.Rows.Count - 1)
 
                 dt.Rows(ord_step)(CO_advTitaniumGP_TitaniumGP.CO_advresourceString(84234)) = 16384 * ord_step
 
@@ -320,7 +320,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 sSQL = Mid(sSQL, 1, Len(sSQL) - 18) & CO_advTitaniumGP_TitaniumGP.CO_advresourceString(217919)
 
 
-                If (dt.Rows(ord_step)(CO_advTitaniumGP_TitaniumGP.CO_advresourceString(84200)).ToString.Trim <> "") And (BatchNumb <> dt.Rows(ord_step)(CO_advTitaniumGP_TitaniumGP.CO_advresourceString(84200)).ToString.Trim) Or dt.Rows(ord_step)(CO_advTitaniumGP_TitaniumGP.CO_advresourceString(84200)).ToString.Trim = "" And (dt.Rows(ord_step)(CO_advTitaniumGP_TitaniumGP.CO_advresourceString(83892)).ToString.Trim <> "") Then
+                If (dt.Rows(ord_step)(CO_advTitaniumGP_TitaniumGP.CO_advresourceString(84200)).ToString.Trim <> "") And (BatchNumb <> dt.Rows(ord_step)(CO_advTitaniumGP_TitaniumGP.CO_advresourceString(84200)).ToString.ToUpper.Trim) Or dt.Rows(ord_step)(CO_advTitaniumGP_TitaniumGP.CO_advresourceString(84200)).ToString.Trim = "" And (dt.Rows(ord_step)(CO_advTitaniumGP_TitaniumGP.CO_advresourceString(83892)).ToString.Trim <> "") Then
                     DocNmbr += 1000
                     PostgNmbr = 8
                 End If
