@@ -45,6 +45,9 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         Try
 
             ' Clear first so repeated calls do not stack controls from the previous procedure.
+            Do While g.Controls.Count > 0
+                g.Controls(0).Dispose()
+            Loop
             g.Controls.Clear()
 
 
@@ -60,7 +63,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                 + " systypes.name AS DataType, " _
                 + " sysobjects.name AS StoredProcName," _
                 + " sysprocedures.grantor AS Defaults, " _
-                + " systypes.length AS length, " _
+                + " CASE WHEN syscolumns.length < 0 THEN systypes.length WHEN systypes.name IN ('nchar','nvarchar') THEN syscolumns.length / 2 ELSE syscolumns.length END AS length, " _
                 + " syscolumns.collationid AS DefaultValue, " _
                 + " sysprocedures.sequence AS Precision, " _
                 + " syscolumns.isoutparam AS IsOutputParameter " _
