@@ -81,20 +81,28 @@ Partial Friend Class AboutForm
                 rdrSta = .ExecuteReader
             End With
 
-            strWarningMsg = "Titanium Home" & ControlChars.CrLf
-            strWarningMsg &= "Version: " & Assembly.GetExecutingAssembly().GetName().Version.ToString & ControlChars.CrLf
+            Try
+                strWarningMsg = "Titanium Home" & ControlChars.CrLf
+                strWarningMsg &= "Version: " & Assembly.GetExecutingAssembly().GetName().Version.ToString & ControlChars.CrLf
 
-            strWarningMsg &= "Built by: " & ImageResources.TGPforGP.ToString & ControlChars.CrLf
+                strWarningMsg &= "Built by: " & ImageResources.TGPforGP.ToString & ControlChars.CrLf
 
-            strWarningMsg &= "Launch path is: " & Microsoft.Dexterity.Applications.Dynamics.Forms.SyVisualStudioHelper.Functions.DexPathGetForApp.Invoke(5S).ToString & ControlChars.CrLf
+                strWarningMsg &= "Launch path is: " & Microsoft.Dexterity.Applications.Dynamics.Forms.SyVisualStudioHelper.Functions.DexPathGetForApp.Invoke(5S).ToString & ControlChars.CrLf
 
-            While rdrSta.Read
-                ' CStr throws on a DBNull column, which ends the whole build in the Catch. RTrim
-                ' strips the padding of fixed-length character columns.
-                strWarningMsg &= " User: " & RTrim(CStr(rdrSta("USERID"))) & ", Status " & RTrim(CStr(rdrSta("STATUS2"))) & ControlChars.CrLf
-            End While
+                Do
+                    If HasColumn(rdrSta, "USERID") AndAlso HasColumn(rdrSta, "STATUS2") Then
+                        While rdrSta.Read
+                            ' CStr throws on a DBNull column, which ends the whole build in the Catch. RTrim
+                            ' strips the padding of fixed-length character columns.
+                            strWarningMsg &= " User: " & RTrim(CStr(rdrSta("USERID"))) & ", Status " & RTrim(CStr(rdrSta("STATUS2"))) & ControlChars.CrLf
+                        End While
+                    End If
+                Loop While rdrSta.NextResult
 
-            rdrSta.Close()
+            Finally
+                rdrSta.Close()
+                mySqlerCmdUpdates.Dispose()
+            End Try
 
             strWarningMsg &= "  Current Culture: " & System.Globalization.CultureInfo.CurrentCulture.ToString & ControlChars.CrLf
 
@@ -143,10 +151,8 @@ Partial Friend Class AboutForm
             strWarningMsg &= "  Is DEX_ROW_ID ADV_VOID_SPLITS1? " & intDpi.ToString & ControlChars.CrLf
             strWarningMsg &= StringTable.ReadString(3802494) & DictionaryAddIn.StatusValue.ToString & ControlChars.CrLf
             strWarningMsg &= StringTable.ReadString(3802577)
-            ' Setting Rtf needs valid RTF markup, so the leading and trailing table texts and
-            ' every piece between must together form it. Otherwise an ArgumentException goes to
-            ' the Catch and the box stays empty.
-            rtAboutMsg.Rtf = strWarningMsg
+            ' The lines are plain text joined with CrLf, so they are shown as plain text.
+            rtAboutMsg.Text = strWarningMsg
 
         Catch ex As Exception
             ' Failures are only logged; the form still opens with whatever the box held before.
@@ -156,6 +162,13 @@ Partial Friend Class AboutForm
         ' Err.Number is left at zero when the handler returns, whatever happened above.
         Err.Clear()
     End Sub
+
+    Private Shared Function HasColumn(ByVal rdr As SqlClient.SqlDataReader, ByVal strName As String) As Boolean
+        For i As Integer = 0 To rdr.FieldCount - 1
+            If String.Equals(rdr.GetName(i), strName, StringComparison.OrdinalIgnoreCase) Then Return True
+        Next
+        Return False
+    End Function
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Close disposes a form shown modelessly; a modal form is only hidden.
