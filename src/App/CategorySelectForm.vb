@@ -25,10 +25,10 @@ Friend Class CategorySelectForm
                                 Case DialogResult.Yes
                                     LookupHandlers.ExecuteGuardedWrite(SelectedItem.Text, BaseFolder & ".", "", SelectedItem.Text, False)
                                     LookupHandlers.ExecuteGuardedWrite(SelectedItem.Text, BaseFolder & "..", "", "", False)
+                                    ' This runs only after a delete, and it re-ticks from
+                                    ' SelectedCategories, so ticks changed since loading are replaced.
+                                    RefreshLV()
                             End Select
-                            ' This runs whatever the answer, and it re-ticks from
-                            ' SelectedCategories, so ticks changed since loading are replaced.
-                            RefreshLV()
                         End If
                     End If
                 End With
@@ -117,6 +117,7 @@ Friend Class CategorySelectForm
             While cmdReader.Read
                 lvCategories.Items.Add(cmdReader.Item(0)).SubItems.Add(cmdReader.Item(1))
             End While
+            cmdReader.Close()
             ' Turns the comma list into pipe form, e.g. "A, B ,C" becomes "A|B|C".
             SelectedCategories = SelectedCategories.Trim.Replace(",", "|").Replace("  ", " ").Replace(" |", "|").Replace("| ", "|").Replace("||", "|")
             If Not SelectedCategories.EndsWith("|") Then
@@ -126,9 +127,9 @@ Friend Class CategorySelectForm
             Dim CategoryArray() As String = SelectedCategories.Split("|"c)
             For Each xCat As String In CategoryArray
                 For Each LvwItem In Me.lvCategories.Items
-                    ' Ticks an item when the entry, ignoring case and spaces, ends with the item's
+                    ' Ticks an item when the entry, ignoring case and spaces, equals the item's
                     ' code.
-                    If xCat.Trim() <> "" And (xCat.ToUpper.Trim & "|").ToUpper.Contains(LvwItem.Text.ToUpper.Trim & "|") Then
+                    If xCat.Trim() <> "" And xCat.ToUpper.Trim = LvwItem.Text.ToUpper.Trim Then
                         LvwItem.Checked = True
                         found = True
                     End If
