@@ -402,7 +402,7 @@ Partial Friend Class ClickHandlers
 
             For i = 0 To columnNames.Length - 1
 
-                If table.Columns.IndexOf(columnNames(i)) = -1 Then
+                If table.Columns.IndexOf(columnNames(i)) = -1 AndAlso i <> 0 AndAlso i <> 1 AndAlso i <> 5 AndAlso i <> 6 Then
                     table.Columns.Add(columnNames(i))
                 End If
             Next
@@ -525,8 +525,16 @@ Partial Friend Class ClickHandlers
             cmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
 
             DictionaryAddIn.BypassTriggers = True
-            Dim rowsAffected As Integer = cmd.ExecuteNonQuery
-            DictionaryAddIn.BypassTriggers = False
+            Dim rowsAffected As Integer
+            Try
+                rowsAffected = cmd.ExecuteNonQuery
+            Catch
+                cmd.CommandText = StringTable.ReadString(910211)
+                cmd.ExecuteNonQuery()
+                Throw
+            Finally
+                DictionaryAddIn.BypassTriggers = False
+            End Try
 
             Dim resultMessage As String = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
 
