@@ -97,6 +97,9 @@ Partial Class ClickHandlers
 
                     dgPayments.Columns(iColumnCount).ColumnName = StringTable.ReadString(788034)
 
+                ElseIf cColumName.Length < 2 Then
+                    ' A blank or one-letter header maps to no column.
+
                 ElseIf StringTable.ReadString(1124542).Contains(cColumName) Then
 
                     dgPayments.Columns(iColumnCount).ColumnName = StringTable.ReadString(1124307)
@@ -310,7 +313,7 @@ Partial Class ClickHandlers
                     asoc += StringTable.ReadString(1140195)
 
                     If itr(StringTable.ReadString(1124360)).ToString.Trim <> "" Then
-                        dAmount = Val(CType(itr(StringTable.ReadString(1124360)), Object)) * 100
+                        dAmount = Val(itr(StringTable.ReadString(1124360)).ToString.Replace(",", "")) * 100
                         asoc += StringTable.ReadString(1140268) & dAmount.ToString & StringTable.ReadString(1056540)
                     End If
 
@@ -341,23 +344,23 @@ Partial Class ClickHandlers
                     End If
                     asoc += StringTable.ReadString(1140959)
                     If itr(StringTable.ReadString(1124360)).ToString.Trim <> "" Then
-                        dAmount = Val(CType(itr(StringTable.ReadString(1124360)), Object)) * 100
+                        dAmount = Val(itr(StringTable.ReadString(1124360)).ToString.Replace(",", "")) * 100
                         asoc += StringTable.ReadString(1141020) & dAmount.ToString & StringTable.ReadString(1056540)
                     End If
                     asoc += StringTable.ReadString(1141083)
                     If itr(StringTable.ReadString(1124375)).ToString.Trim <> "" Then
-                        dAmount = Val(CType(itr(StringTable.ReadString(1124375)), Object))
+                        dAmount = Val(itr(StringTable.ReadString(1124375)).ToString.Replace(",", ""))
                         asoc += StringTable.ReadString(1141148) & dAmount.ToString & StringTable.ReadString(1056540)
                     End If
 
                     asoc += StringTable.ReadString(1141215)
                     If itr(StringTable.ReadString(1124411)).ToString.Trim <> "" Then
-                        dAmount = Val(CType(itr(StringTable.ReadString(1124411)), Object))
+                        dAmount = Val(itr(StringTable.ReadString(1124411)).ToString.Replace(",", ""))
                         asoc += StringTable.ReadString(1141288) & dAmount.ToString & StringTable.ReadString(1056540)
                     End If
                     asoc += StringTable.ReadString(1141363)
                     If itr(StringTable.ReadString(1124394)).ToString.Trim <> "" Then
-                        dAmount = Val(CType(itr(StringTable.ReadString(1124394)), Object)) * 100
+                        dAmount = Val(itr(StringTable.ReadString(1124394)).ToString.Replace(",", "")) * 100
                         asoc += StringTable.ReadString(1141434) & dAmount.ToString & StringTable.ReadString(1056540)
                     End If
                 End If
@@ -383,6 +386,7 @@ Partial Class ClickHandlers
             End If
 
         Catch ex As Exception
+            DictionaryAddIn.IsExecutingSql = False
             Call DictionaryAddIn.ShowMessage(StringTable.ReadString(1142030) & DictionaryAddIn.AppTitle & StringTable.ReadString(1142065) & ex.Message, _
                                              DictionaryAddIn.AppTitle, 0, 0, "", Color.Red, StringTable.ReadString(12546))
         End Try
