@@ -50,7 +50,9 @@ Namespace App
                     For cntr = 0 To dt.Columns.Count - 1
                         'CHECKS THE HEADER ROW(ROW 1) ONLY OF THE FILE
                         OldColName = LookupHandlers.ExtractAlphanumericToken(dt.Rows(0)(cntr).ToString)
-                        If StringTable.ReadString(1124469).Contains(OldColName) And OldColName.Length > 2 Then
+                        If OldColName.Length <= 2 Then
+                            'too short to identify a column, keep its name
+                        ElseIf StringTable.ReadString(1124469).Contains(OldColName) Then
                             dt.Columns(cntr).ColumnName = StringTable.ReadString(788034)
                         ElseIf StringTable.ReadString(1124542).Contains(OldColName) Then
                             dt.Columns(cntr).ColumnName = StringTable.ReadString(1124307)
@@ -145,8 +147,11 @@ Namespace App
                     cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                     DictionaryAddIn.WriteSessionLog(StringTable.ReadString(1083769), StringTable.ReadString(1151891), "", "")
                     DictionaryAddIn.SkipTriggers = True
-                    cmd.ExecuteNonQuery()
-                    DictionaryAddIn.SkipTriggers = False
+                    Try
+                        cmd.ExecuteNonQuery()
+                    Finally
+                        DictionaryAddIn.SkipTriggers = False
+                    End Try
                     sMsg3 = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString.Trim
                     If sMsg3 <> "" Then
                         Dim A = DictionaryAddIn.ShowMessage(sMsg3, StringTable.ReadString(1139362) & DictionaryAddIn.ProductName, 0, 0, "", Color.Red, StringTable.ReadString(12546))
