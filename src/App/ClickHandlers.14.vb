@@ -53,7 +53,7 @@ Namespace App
             ' heading matches, the keys come from the paste instead of the open transaction
             ' window.
             For l As Integer = 0 To table.Columns.Count - 1
-                If StringTable.ReadString(913249).Contains(LookupHandlers.ExtractAlphanumericToken(table.Rows(0)(l).ToString())) And table.Rows(0)(l).ToString().Trim.Length > 2 Then
+                If StringTable.ReadString(913249).Contains(LookupHandlers.ExtractAlphanumericToken(table.Rows(0)(l).ToString())) And LookupHandlers.ExtractAlphanumericToken(table.Rows(0)(l).ToString()).Length > 2 Then
                     existsdoctype = 1
                 End If
             Next
@@ -330,7 +330,7 @@ Namespace App
                     ' differs from the previous row's stored value. It also opens one when the
                     ' number is blank but the column whose heading sets existsdoctype is filled. A
                     ' row with both blank stays in the current group.
-                    If (table.Rows(x)(StringTable.ReadString(787819)).ToString.Trim <> "" And Currclass <> table.Rows(x)(StringTable.ReadString(787819)).ToString.Trim) Or table.Rows(x)(StringTable.ReadString(787819)).ToString.Trim = "" And table.Rows(x)(StringTable.ReadString(787492)).ToString.Trim <> "" Then
+                    If (table.Rows(x)(StringTable.ReadString(787819)).ToString.Trim <> "" And Currclass <> table.Rows(x)(StringTable.ReadString(787819)).ToString.ToUpper.Trim) Or table.Rows(x)(StringTable.ReadString(787819)).ToString.Trim = "" And table.Rows(x)(StringTable.ReadString(787492)).ToString.Trim <> "" Then
                         plcount = plcount + 1
                         lvseq = 0
                     End If
@@ -504,6 +504,7 @@ Namespace App
                 End If
 
             Catch ex As Exception
+                DictionaryAddIn.BypassTriggers = False
                 If existsdoctype = 0 Then
                     DictionaryAddIn.IvTransactionWindow.IvDocumentType.Value = CShort(dtype)
                     DictionaryAddIn.IvTransactionWindow.IvDocumentType.RunValidate()
