@@ -103,6 +103,7 @@ Partial Friend Class ClickHandlers
 
         For iCol = 0 To dtResult.Columns.Count - 1
           strColumna = CStr(LookupHandlers.ExtractAlphanumericToken(dtResult.Rows(0).Item(iCol).ToString()))
+          If strColumna = "" Then Continue For
 
           If StringTable.ReadString(1206456).Contains(strColumna) And strColumna.Length > 2 Then
             dtResult.Columns(iCol).ColumnName = StringTable.ReadString(787699)
@@ -256,12 +257,19 @@ Partial Friend Class ClickHandlers
           DictionaryAddIn.WriteSessionLog(StringTable.ReadString(1083769), StringTable.ReadString(1227347), mensajeDeError, "")
 
           DictionaryAddIn.BypassTriggers = True
-          DataReader1 = .ExecuteReader()
-          DictionaryAddIn.BypassTriggers = False
+          Try
+            DataReader1 = .ExecuteReader()
+          Finally
+            DictionaryAddIn.BypassTriggers = False
+          End Try
         End With
 
         dtResult.Clear()
-        dtResult.Load(DataReader1)
+        Try
+          dtResult.Load(DataReader1)
+        Finally
+          DataReader1.Close()
+        End Try
 
         RetMessage = Comando.Parameters(StringTable.ReadString(912677)).Value.ToString().Trim()
 
