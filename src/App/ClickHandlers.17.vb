@@ -371,6 +371,7 @@ Namespace App
 
 
             Catch ex As Exception
+                DictionaryAddIn.BypassTriggers = False
                 DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(1256722), 0, 0, "", Color.Red, StringTable.ReadString(12546))
 
             End Try
