@@ -173,7 +173,7 @@ Partial Friend Class ClickHandlers
                         table.Columns(x).ColumnName = StringTable.ReadString(787853)
                     ElseIf StringTable.ReadString(1060179).Contains(headerText) And headerText.Length > 2 Then
                         table.Columns(x).ColumnName = StringTable.ReadString(787124)
-                    ElseIf StringTable.ReadString(1060248).Contains(headerText) Then
+                    ElseIf StringTable.ReadString(1060248).Contains(headerText) And headerText.Length > 2 Then
                         table.Columns(x).ColumnName = StringTable.ReadString(1053827)
                     ElseIf StringTable.ReadString(1257503).Contains(headerText) And headerText.Length > 2 Then
                         table.Columns(x).ColumnName = StringTable.ReadString(1154547)
@@ -273,7 +273,7 @@ Partial Friend Class ClickHandlers
                     Next
                     sql = Mid(sql, 1, Len(sql) - 2) & StringTable.ReadString(928945)
 
-                    If table.Rows(rowIndex)(StringTable.ReadString(787819)).ToString().Trim() <> "" And previousVendor <> table.Rows(rowIndex)(StringTable.ReadString(787819)).ToString().Trim() Or table.Rows(rowIndex)(StringTable.ReadString(787819)).ToString().Trim() = "" And table.Rows(rowIndex)(StringTable.ReadString(787492)).ToString().Trim() <> "" Then
+                    If table.Rows(rowIndex)(StringTable.ReadString(787819)).ToString().Trim() <> "" And previousVendor <> table.Rows(rowIndex)(StringTable.ReadString(787819)).ToString().ToUpper().Trim() Or table.Rows(rowIndex)(StringTable.ReadString(787819)).ToString().Trim() = "" And table.Rows(rowIndex)(StringTable.ReadString(787492)).ToString().Trim() <> "" Then
                         vendorCounter = vendorCounter + 1
                         lineCounter = 0
                     End If
@@ -357,6 +357,7 @@ Partial Friend Class ClickHandlers
                 End If
 
             Catch ex As Exception
+                DictionaryAddIn.BypassTriggers = False
                 Call DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(1061663), 0, 16, "", Color.Red, StringTable.ReadString(12546))
                 Err.Clear()
             End Try
