@@ -379,6 +379,7 @@ Namespace App
                     ElseIf StringTable.ReadString(919134).Contains(headerText) And headerText.Length > 1 Or headerText.Length = 1 And headerText = StringTable.ReadString(919316) And Not lineNumberMapped Then
                         ' LineNumber
                         dt.Columns(columnIndex).ColumnName = StringTable.ReadString(787341)
+                        lineNumberMapped = True
 
                     ElseIf StringTable.ReadString(919323).Contains(headerText) And headerText.Length > 1 Then
                         ' PORlineID
@@ -763,6 +764,7 @@ Namespace App
                 ' while the script runs.
                 DictionaryAddIn.ShowMessage(StringTable.ReadString(1020697) & ex.Message & StringTable.ReadString(1020754) & columnIndex.ToString, StringTable.ReadString(913210), 0, 16, "", Color.Red, StringTable.ReadString(12546))
 
+                DictionaryAddIn.BypassTriggers = False
                 ' restore the receipt values on the window
                 DictionaryAddIn.ReceivingsEntryWindow.PopType.Value = CShort(rbn)
                 ' This restore runs on both paths, including the package path and failures that
