@@ -379,14 +379,14 @@ Namespace App
             dtClipBoardMatriz.Columns(i).ColumnName = StringTable.ReadString(888796)
           End If
         Next
-        For i As Integer = 0 To acolumn.Length - 1
-          If dtClipBoardMatriz.Columns.IndexOf(acolumn(i)) = -1 Then
-            dtClipBoardMatriz.Columns.Add(acolumn(i))
-          End If
-        Next
         If dtClipBoardMatriz.Columns.IndexOf(StringTable.ReadString(787492)) = -1 Or dtClipBoardMatriz.Columns.IndexOf(StringTable.ReadString(787375)) = -1 Or dtClipBoardMatriz.Columns.IndexOf(StringTable.ReadString(1154591)) = -1 Then
           DictionaryAddIn.ShowMessage(StringTable.ReadString(1323380), StringTable.ReadString(1319155), 0, 16, "", Nothing, StringTable.ReadString(12546))
         Else
+          For i As Integer = 0 To acolumn.Length - 1
+            If dtClipBoardMatriz.Columns.IndexOf(acolumn(i)) = -1 Then
+              dtClipBoardMatriz.Columns.Add(acolumn(i))
+            End If
+          Next
           Try
             sSqlAdiciona = StringTable.ReadString(96495)
             sSqlAdiciona += StringTable.ReadString(1323620)
@@ -636,10 +636,17 @@ Namespace App
             DictionaryAddIn.ShowMessage(StringTable.ReadString(1391640) & sResultado.Trim(), StringTable.ReadString(1391745), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
             Clipboard.Clear()
           Catch ex As Exception
+            DictionaryAddIn.BypassTriggers = False
+            Try
+              comando2.CommandText = StringTable.ReadString(910211)
+              comando2.ExecuteNonQuery()
+            Catch
+            End Try
             DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(1391802), 0, 16, "", Color.Red, StringTable.ReadString(12546))
           End Try
         End If
       End If
+      comando2.Dispose()
     End Sub
 
     Private Shared Function EscapeSqlText(value As String) As String
