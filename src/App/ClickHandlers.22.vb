@@ -248,7 +248,7 @@ Namespace App
 
                 Next
 
-                For x As Integer = 0 To laArray.Length - 1
+                For x As Integer = 7 To laArray.Length - 1
                     If ldtExcel.Columns.IndexOf(laArray(x)) = -1 Then
                         Dim ldColumn As DataColumn = ldtExcel.Columns.Add(laArray(x))
                     End If
@@ -260,7 +260,7 @@ Namespace App
                    ldtExcel.Columns.IndexOf(StringTable.ReadString(1392274)) = -1 Or
                    ldtExcel.Columns.IndexOf(StringTable.ReadString(1392291)) = -1 Or
                    ldtExcel.Columns.IndexOf(StringTable.ReadString(787492)) = -1 Or
-                   ldtExcel.Columns.IndexOf(StringTable.ReadString(1392291)) = -1 Then
+                   ldtExcel.Columns.IndexOf(StringTable.ReadString(1392308)) = -1 Then
 
                     DictionaryAddIn.ShowMessage(StringTable.ReadString(1323380), StringTable.ReadString(1319155), 0, 16, "", Nothing, StringTable.ReadString(12546))
 
@@ -369,7 +369,7 @@ Namespace App
                                 lsReference = ""
 
                                 For lpCol As Integer = 0 To ldtExcel.Columns.Count - 1
-                                    If ldtExcel.Rows(0).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Replace(StringTable.ReadString(96365), "").Contains(StringTable.ReadString(1328904) & lsIndex) Then
+                                    If HeaderHasIndex(ldtExcel.Rows(0).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Replace(StringTable.ReadString(96365), ""), StringTable.ReadString(1328904) & lsIndex) Then
                                         If ldtExcel.Rows(lpRow).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Trim <> "" Then
                                             lbAccount = True
                                             lsAccount = LookupHandlers.LookupAccountNumber(ldtExcel.Rows(lpRow).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), ""), "")
@@ -378,7 +378,7 @@ Namespace App
                                 Next
 
                                 For lpCol As Integer = 0 To ldtExcel.Columns.Count - 1
-                                    If ldtExcel.Rows(0).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Replace(StringTable.ReadString(96365), "").Contains(StringTable.ReadString(1328966) & lsIndex) Then
+                                    If HeaderHasIndex(ldtExcel.Rows(0).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Replace(StringTable.ReadString(96365), ""), StringTable.ReadString(1328966) & lsIndex) Then
                                         If ldtExcel.Rows(lpRow).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Trim <> "" Then
                                             lbDistType = True
                                             If Not IsNumeric(ldtExcel.Rows(lpRow).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "")) Then
@@ -443,19 +443,19 @@ Namespace App
                                 Next
 
                                 For lpCol As Integer = 0 To ldtExcel.Columns.Count - 1
-                                    If ldtExcel.Rows(0).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Replace(StringTable.ReadString(96365), "").Contains(StringTable.ReadString(1329298) & lsIndex) Then
+                                    If HeaderHasIndex(ldtExcel.Rows(0).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Replace(StringTable.ReadString(96365), ""), StringTable.ReadString(1329298) & lsIndex) Then
                                         If ldtExcel.Rows(lpRow).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Trim <> "" Then
                                             lbAmount = True
                                             ldAmount1 = CDec(Val(LookupHandlers.FormatAmount2(ldtExcel.Rows(lpRow).Item(lpCol).ToString, StringTable.ReadString(13378), 2)))
                                         End If
                                     End If
-                                    If ldtExcel.Rows(0).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Replace(StringTable.ReadString(96365), "").Contains(StringTable.ReadString(1329338) & lsIndex) Then
+                                    If HeaderHasIndex(ldtExcel.Rows(0).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Replace(StringTable.ReadString(96365), ""), StringTable.ReadString(1329338) & lsIndex) Then
                                         If ldtExcel.Rows(lpRow).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Trim <> "" Then
                                             lbAmount = True
                                             ldAmount2 = CDec(Val(LookupHandlers.FormatAmount2(ldtExcel.Rows(lpRow).Item(lpCol).ToString, StringTable.ReadString(13378), 2)))
                                         End If
                                     End If
-                                    If ldtExcel.Rows(0).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Replace(StringTable.ReadString(96365), "").Contains(StringTable.ReadString(1329376) & lsIndex) Then
+                                    If HeaderHasIndex(ldtExcel.Rows(0).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Replace(StringTable.ReadString(96365), ""), StringTable.ReadString(1329376) & lsIndex) Then
                                         If ldtExcel.Rows(lpRow).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Trim <> "" Then
                                             lbAmount = True
                                             ldAmount3 = CDec(Val(LookupHandlers.FormatAmount2(ldtExcel.Rows(lpRow).Item(lpCol).ToString, StringTable.ReadString(13378), 2)))
@@ -464,7 +464,7 @@ Namespace App
                                 Next
 
                                 For lpCol As Integer = 0 To ldtExcel.Columns.Count - 1
-                                    If ldtExcel.Rows(0).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Replace(StringTable.ReadString(96365), "").Contains(StringTable.ReadString(1329418) & lsIndex) Then
+                                    If HeaderHasIndex(ldtExcel.Rows(0).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Replace(StringTable.ReadString(96365), ""), StringTable.ReadString(1329418) & lsIndex) Then
                                         If ldtExcel.Rows(lpRow).Item(lpCol).ToString.ToUpper.Replace(StringTable.ReadString(108849), "").Trim <> "" Then
                                             lsReference = ldtExcel.Rows(lpRow).Item(lpCol).ToString
                                         End If
@@ -504,8 +504,12 @@ Namespace App
                         cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
 
                         DictionaryAddIn.BypassTriggers = True
-                        Dim result As Integer = cmd.ExecuteNonQuery()
-                        DictionaryAddIn.BypassTriggers = False
+                        Dim result As Integer
+                        Try
+                            result = cmd.ExecuteNonQuery()
+                        Finally
+                            DictionaryAddIn.BypassTriggers = False
+                        End Try
 
                         lsResult = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
 
@@ -525,6 +529,16 @@ Namespace App
             End If
 
         End Sub
+
+        Private Shared Function HeaderHasIndex(header As String, token As String) As Boolean
+            Dim lpPos As Integer = header.IndexOf(token, StringComparison.Ordinal)
+            While lpPos >= 0
+                Dim lpNext As Integer = lpPos + token.Length
+                If lpNext >= header.Length OrElse Not Char.IsDigit(header(lpNext)) Then Return True
+                lpPos = header.IndexOf(token, lpPos + 1, StringComparison.Ordinal)
+            End While
+            Return False
+        End Function
 
     End Class
 End Namespace
