@@ -129,6 +129,8 @@ Namespace App
                 Return
             End If
 
+            Dim customerNumber As String = ""
+            Dim documentNumber As String = ""
             Try
 
                 sql = StringTable.ReadString(890561)
@@ -212,8 +214,6 @@ Namespace App
 
                     sql = Mid(sql, 1, Len(sql) - 2) + StringTable.ReadString(794957)
                 Next
-                Dim customerNumber As String = ""
-                Dim documentNumber As String = ""
                 sql = sql + StringTable.ReadString(1426717).Replace(StringTable.ReadString(806818), DictionaryAddIn.ServerName2) + StringTable.ReadString(87886)
                 sql = sql + StringTable.ReadString(1445503)
                 sql = sql + StringTable.ReadString(1052672)
@@ -243,8 +243,11 @@ Namespace App
 
                 DictionaryAddIn.BypassTriggers = True
 
-                Dim affectedRows As Integer = command.ExecuteNonQuery()
-                DictionaryAddIn.BypassTriggers = False
+                Try
+                    Dim affectedRows As Integer = command.ExecuteNonQuery()
+                Finally
+                    DictionaryAddIn.BypassTriggers = False
+                End Try
 
                 message = command.Parameters("@ProcessingMessage_RET").Value.ToString()
 
@@ -266,6 +269,15 @@ Namespace App
 
             Catch ex As Exception
                 DictionaryAddIn.ShowMessage(ex.Message, "Error", 0, 16, "", Color.Red, StringTable.ReadString(12546))
+                If Not customerNumber.Trim = "" AndAlso DictionaryAddIn.Window5.CustomerNumber.Value.Trim = "" Then
+                    DictionaryAddIn.Window5.CustomerNumber.Value = customerNumber
+                    DictionaryAddIn.Window5.CustomerNumber.RunValidate()
+
+                    If Not documentNumber.Trim = "" Then
+                        DictionaryAddIn.Window5.DocumentNumber.Value = documentNumber
+                        DictionaryAddIn.Window5.DocumentNumber.RunValidate()
+                    End If
+                End If
             End Try
 
         End Sub
