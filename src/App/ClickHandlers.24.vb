@@ -576,17 +576,17 @@ Partial Friend Class ClickHandlers
                         If fieldNames(f) = StringTable.ReadString(1547982) Then
                             Select Case importTable.Rows(x).Item(fieldNames(f)).ToString().ToUpper().Replace(StringTable.ReadString(108849), "").Trim()
                                 Case StringTable.ReadString(1557005), StringTable.ReadString(1557050), StringTable.ReadString(13381)
-                                    importTable.Rows(x).Item(fieldNames(f)) = StringTable.ReadString(13381)
+                                    fieldValue = StringTable.ReadString(13381)
                                 Case StringTable.ReadString(1557057), StringTable.ReadString(1557098), StringTable.ReadString(13384)
-                                    importTable.Rows(x).Item(fieldNames(f)) = StringTable.ReadString(13384)
+                                    fieldValue = StringTable.ReadString(13384)
                                 Case StringTable.ReadString(1557105), StringTable.ReadString(845139), StringTable.ReadString(13387)
-                                    importTable.Rows(x).Item(fieldNames(f)) = StringTable.ReadString(13387)
+                                    fieldValue = StringTable.ReadString(13387)
                                 Case StringTable.ReadString(1557128), StringTable.ReadString(1557155), StringTable.ReadString(13390)
-                                    importTable.Rows(x).Item(fieldNames(f)) = StringTable.ReadString(13390)
+                                    fieldValue = StringTable.ReadString(13390)
                                 Case StringTable.ReadString(1557162), StringTable.ReadString(1557211), StringTable.ReadString(13393)
-                                    importTable.Rows(x).Item(fieldNames(f)) = StringTable.ReadString(13393)
+                                    fieldValue = StringTable.ReadString(13393)
                                 Case Else
-                                    importTable.Rows(x).Item(fieldNames(f)) = ""
+                                    fieldValue = ""
 
                             End Select
                         End If
@@ -713,8 +713,11 @@ Partial Friend Class ClickHandlers
                 ' Raised only around the insert batch. The setup commands before it, and the
                 ' closing command after it, run with it cleared.
                 DictionaryAddIn.BypassTriggers = True
-                Dim insertResult As Integer = importCommand.ExecuteNonQuery()
-                DictionaryAddIn.BypassTriggers = False
+                Try
+                    Dim insertResult As Integer = importCommand.ExecuteNonQuery()
+                Finally
+                    DictionaryAddIn.BypassTriggers = False
+                End Try
                 resultMessage = importCommand.Parameters(StringTable.ReadString(912677)).Value.ToString()
 
                 ' Runs the same text as the first setup command once the batch has finished.
