@@ -435,6 +435,7 @@ Partial Friend Class ClickHandlers
                             Case Else
                                 newDt.Rows(rowIndex)(strColumnNames(INTColumn)) = ""
                         End Select
+                        strData = newDt.Rows(rowIndex)(strColumnNames(INTColumn)).ToString
 
                     End If
 
@@ -479,6 +480,7 @@ Partial Friend Class ClickHandlers
                             Case Else
                                 newDt.Rows(rowIndex)(strColumnNames(INTColumn)) = ""
                         End Select
+                        strData = newDt.Rows(rowIndex)(strColumnNames(INTColumn)).ToString
 
                     End If
 
@@ -549,12 +551,15 @@ Partial Friend Class ClickHandlers
             BulkSqlcmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
 
             DictionaryAddIn.BypassTriggers = True
-            Dim AFFECTEDR2 As Integer = BulkSqlcmd.ExecuteNonQuery()
-            DictionaryAddIn.BypassTriggers = False
-            Exp = BulkSqlcmd.Parameters(StringTable.ReadString(912677)).Value.ToString
+            Try
+                Dim AFFECTEDR2 As Integer = BulkSqlcmd.ExecuteNonQuery()
+                Exp = BulkSqlcmd.Parameters(StringTable.ReadString(912677)).Value.ToString
+            Finally
+                DictionaryAddIn.BypassTriggers = False
 
-            BulkSqlcmd.CommandText = StringTable.ReadString(910211)
-            Dim AFFECTEDnext As Integer = BulkSqlcmd.ExecuteNonQuery()
+                BulkSqlcmd.CommandText = StringTable.ReadString(910211)
+                Dim AFFECTEDnext As Integer = BulkSqlcmd.ExecuteNonQuery()
+            End Try
 
             DictionaryAddIn.ShowMessage(StringTable.ReadString(1643738) & Exp.Trim, StringTable.ReadString(1643845), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 
