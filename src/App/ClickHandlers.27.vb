@@ -269,7 +269,7 @@ Namespace App
                                     Case StringTable.ReadString(787935), StringTable.ReadString(1676487), StringTable.ReadString(107705), StringTable.ReadString(13384)
                                         sr2 = StringTable.ReadString(13384)
                                     Case StringTable.ReadString(787954), StringTable.ReadString(1676494), StringTable.ReadString(1461669), StringTable.ReadString(13387)
-                                        sr2 = StringTable.ReadString(13384)
+                                        sr2 = StringTable.ReadString(13387)
                                     Case Else
                                         sr2 = StringTable.ReadString(13381)
                                 End Select
@@ -358,8 +358,11 @@ Namespace App
 
                     ' BypassTriggers is True only while the script runs.
                     DictionaryAddIn.BypassTriggers = True
-                    Dim iResp2 As Integer = cmd.ExecuteNonQuery() ' run the sql command
-                    DictionaryAddIn.BypassTriggers = False
+                    Try
+                        Dim iResp2 As Integer = cmd.ExecuteNonQuery() ' run the sql command
+                    Finally
+                        DictionaryAddIn.BypassTriggers = False
+                    End Try
 
                     ' The output value is read after ExecuteNonQuery returns. A DBNull value gives
                     ' an empty string.
