@@ -576,7 +576,7 @@ Namespace App
                             If Not (importTable.Rows(rowIndex)(StringTable.ReadString(787492)).ToString.Trim = "" And
                                     importTable.Rows(rowIndex)(StringTable.ReadString(787192)).ToString.Trim = "" And
                                     importTable.Rows(rowIndex)(StringTable.ReadString(787392)).ToString.Trim = "" Or
-                                    importTable.Rows(rowIndex)(StringTable.ReadString(787192)).ToString.Trim = prevInvoice And importTable.Rows(rowIndex)(StringTable.ReadString(787392)).ToString.Trim = prevNumber) Then
+                                    importTable.Rows(rowIndex)(StringTable.ReadString(787192)).ToString.Trim.ToUpper = prevInvoice And importTable.Rows(rowIndex)(StringTable.ReadString(787392)).ToString.Trim.ToUpper = prevNumber) Then
                                 sql &= StringTable.ReadString(1713869)
                                 For col = 0 To fieldNames.Length - 1
                                     sql = sql & fieldNames(col).ToString.Trim & StringTable.ReadString(798982)
@@ -801,7 +801,7 @@ Namespace App
                             If Not (importTable.Rows(rowIndex)(StringTable.ReadString(787492)).ToString.Trim = "" And
                                     importTable.Rows(rowIndex)(StringTable.ReadString(787192)).ToString.Trim = "" And
                                     importTable.Rows(rowIndex)(StringTable.ReadString(787392)).ToString.Trim = "") Then
-                                If importTable.Rows(rowIndex)(StringTable.ReadString(787192)).ToString.Trim <> prevInvoice Or importTable.Rows(rowIndex)(StringTable.ReadString(787392)).ToString.Trim <> prevNumber Then
+                                If importTable.Rows(rowIndex)(StringTable.ReadString(787192)).ToString.Trim.ToUpper <> prevInvoice Or importTable.Rows(rowIndex)(StringTable.ReadString(787392)).ToString.Trim.ToUpper <> prevNumber Then
                                     groupRow = rowIndex
                                     groupSeq = 0
                                 End If
@@ -1082,10 +1082,14 @@ Namespace App
                             cmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                             cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                             Dim runStart As DateTime = Now
+                            RemoveHandler DictionaryAddIn.AuxConnection.InfoMessage, AddressOf HandleInfoMessage
                             AddHandler DictionaryAddIn.AuxConnection.InfoMessage, AddressOf HandleInfoMessage
                             DictionaryAddIn.BypassTriggers = True
-                            cmd.ExecuteNonQuery()
-                            DictionaryAddIn.BypassTriggers = False
+                            Try
+                                cmd.ExecuteNonQuery()
+                            Finally
+                                DictionaryAddIn.BypassTriggers = False
+                            End Try
                             Dim runEnd As DateTime = Now
                             Dim infoText As String = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
                             If Not DictionaryAddIn.UseDexWarnings Then
