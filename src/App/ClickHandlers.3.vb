@@ -275,11 +275,14 @@ Namespace App
                                 cmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                                 cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                                 DictionaryAddIn.BypassTriggers = True
-                                cmd.ExecuteNonQuery()
-                                DictionaryAddIn.BypassTriggers = False
-                                result = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
-                                cmd.CommandText = StringTable.ReadString(910211)
-                                cmd.ExecuteNonQuery()
+                                Try
+                                    cmd.ExecuteNonQuery()
+                                    result = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
+                                Finally
+                                    DictionaryAddIn.BypassTriggers = False
+                                    cmd.CommandText = StringTable.ReadString(910211)
+                                    cmd.ExecuteNonQuery()
+                                End Try
 
                                 DictionaryAddIn.Window4.PopReceiptNumber.Value = receiptNumber
                                 DictionaryAddIn.Window4.PopReceiptNumber.RunValidate()
