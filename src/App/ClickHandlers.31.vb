@@ -264,7 +264,7 @@ Namespace App
                         sSQL &= StringTable.ReadString(1712463)
 
                         For iRow As Integer = 1 To dt.Rows.Count - 1
-                            If Not (dt.Rows(iRow)(StringTable.ReadString(787492)).ToString().Trim() = "" And dt.Rows(iRow)(StringTable.ReadString(787192)).ToString().Trim() = "" And dt.Rows(iRow)(StringTable.ReadString(787392)).ToString().Trim() = "" Or dt.Rows(iRow)(StringTable.ReadString(787192)).ToString().Trim() = sLastKey1 And dt.Rows(iRow)(StringTable.ReadString(787392)).ToString().Trim() = sLastKey2) Then
+                            If Not (dt.Rows(iRow)(StringTable.ReadString(787492)).ToString().Trim() = "" And dt.Rows(iRow)(StringTable.ReadString(787192)).ToString().Trim() = "" And dt.Rows(iRow)(StringTable.ReadString(787392)).ToString().Trim() = "" Or dt.Rows(iRow)(StringTable.ReadString(787192)).ToString().Trim().ToUpper() = sLastKey1 And dt.Rows(iRow)(StringTable.ReadString(787392)).ToString().Trim().ToUpper() = sLastKey2) Then
                                 sSQL &= StringTable.ReadString(1827322)
                                 For iCol As Integer = 0 To aColumns.Length - 1
                                     sSQL = sSQL & aColumns(iCol).ToString().Trim() & StringTable.ReadString(798982)
@@ -451,7 +451,7 @@ Namespace App
 
                         For iRow As Integer = 1 To dt.Rows.Count - 1
                             If Not (dt.Rows(iRow)(StringTable.ReadString(787492)).ToString().Trim() = "" And dt.Rows(iRow)(StringTable.ReadString(787192)).ToString().Trim() = "" And dt.Rows(iRow)(StringTable.ReadString(787392)).ToString().Trim() = "") Then
-                                If dt.Rows(iRow)(StringTable.ReadString(787192)).ToString().Trim() <> sLastKey1 Or dt.Rows(iRow)(StringTable.ReadString(787392)).ToString().Trim() <> sLastKey2 Then
+                                If dt.Rows(iRow)(StringTable.ReadString(787192)).ToString().Trim().ToUpper() <> sLastKey1 Or dt.Rows(iRow)(StringTable.ReadString(787392)).ToString().Trim().ToUpper() <> sLastKey2 Then
                                     iHeaderRow = iRow
                                 End If
                             End If
@@ -664,6 +664,7 @@ Namespace App
                                 dtDoc = CDate(StringTable.ReadString(95327))
                                 iValue1 = 0
                                 iValue2 = 0
+                                iFlags = 0
                                 sIndex = RTrim(LTrim(Str(iLine)))
                                 If iLine = 0 Then
                                     sIndex = ""
@@ -673,7 +674,7 @@ Namespace App
                                     sColName = CStr(LookupHandlers.ExtractAlphanumericToken(dt.Rows(0)(iCol).ToString()))
                                     If sColName.Contains(StringTable.ReadString(1827763) & sIndex & StringTable.ReadString(108849)) Then
                                         If dt.Rows(iRow)(iCol).ToString().ToUpper().Replace(StringTable.ReadString(108849), "").Trim() <> "" Then
-                                            iFlags = iFlags + 16384
+                                            iFlags = iFlags Or 16384
                                         End If
                                     End If
                                 Next
@@ -810,8 +811,11 @@ Namespace App
                             cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                             Dim dtExecStart As Date = Now
                             DictionaryAddIn.BypassTriggers = True
-                            cmd.ExecuteNonQuery()
-                            DictionaryAddIn.BypassTriggers = False
+                            Try
+                                cmd.ExecuteNonQuery()
+                            Finally
+                                DictionaryAddIn.BypassTriggers = False
+                            End Try
                             Dim dtEnd As Date = Now
                             DictionaryAddIn.ShowMessage(cmd.Parameters(StringTable.ReadString(912677)).Value.ToString().Trim() & StringTable.ReadString(92492), StringTable.ReadString(1848692), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
                             Clipboard.Clear()
