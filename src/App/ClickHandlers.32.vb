@@ -452,7 +452,7 @@ Namespace App
                                 Temp_Val = If(Temp_Val = "", StringTable.ReadString(1025913), StringTable.ReadString(928979) & LookupHandlers.FormatDate(Temp_Val, StringTable.ReadString(95327)) & StringTable.ReadString(892273))
                             ElseIf C5_GP_Data_Type(itx_col) = StringTable.ReadString(5582) Then
                                 If Temp_Val <> "" Then
-                                    Temp_Val = If(Temp_Val = "", StringTable.ReadString(1855429), StringTable.ReadString(928979) & Temp_Val & StringTable.ReadString(1855416))
+                                    Temp_Val = If(Temp_Val = "", StringTable.ReadString(1855429), StringTable.ReadString(928979) & Temp_Val.Replace("'", "''") & StringTable.ReadString(1855416))
                                 Else
                                     Temp_Val = StringTable.ReadString(841538)
                                 End If
@@ -545,7 +545,7 @@ Namespace App
                             Temp_Val = If(Temp_Val = "", StringTable.ReadString(1025913), StringTable.ReadString(928979) & LookupHandlers.FormatDate(Temp_Val, StringTable.ReadString(95327)) & StringTable.ReadString(892273))
                         ElseIf C5_GP_Data_Type_Dates(itx_col) = StringTable.ReadString(5582) Then
                             If Temp_Val <> "" Then
-                                Temp_Val = If(Temp_Val = "", StringTable.ReadString(1855429), StringTable.ReadString(928979) & Temp_Val & StringTable.ReadString(1855416))
+                                Temp_Val = If(Temp_Val = "", StringTable.ReadString(1855429), StringTable.ReadString(928979) & Temp_Val.Replace("'", "''") & StringTable.ReadString(1855416))
                             Else
                                 Temp_Val = StringTable.ReadString(841538)
                             End If
@@ -589,8 +589,11 @@ Namespace App
                 SQLCommand.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                 SQLCommand.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                 DictionaryAddIn.BypassTriggers = True
-                SQLCommand.ExecuteNonQuery()
-                DictionaryAddIn.BypassTriggers = False
+                Try
+                    SQLCommand.ExecuteNonQuery()
+                Finally
+                    DictionaryAddIn.BypassTriggers = False
+                End Try
                 DocNumber = SQLCommand.Parameters(StringTable.ReadString(912677)).Value.ToString
                 SQLCommand.CommandText = StringTable.ReadString(910211)
                 Dim result1 = SQLCommand.ExecuteNonQuery()
