@@ -320,7 +320,7 @@ Namespace App
                                         recAdd = If(recAdd = "", StringTable.ReadString(1025913), StringTable.ReadString(928979) & LookupHandlers.FormatDate(recAdd, StringTable.ReadString(95327)) & StringTable.ReadString(892273))
                                     ElseIf recColType(i) = StringTable.ReadString(5582) Then
                                         If recAdd <> "" Then
-                                            recAdd = If(recAdd = "", StringTable.ReadString(1855429), StringTable.ReadString(928979) & recAdd & StringTable.ReadString(1855416))
+                                            recAdd = If(recAdd = "", StringTable.ReadString(1855429), StringTable.ReadString(928979) & recAdd.Replace("'", "''") & StringTable.ReadString(1855416))
                                         Else
                                             recAdd = StringTable.ReadString(841538)
                                         End If
@@ -380,6 +380,7 @@ Namespace App
 
                         System.Windows.Forms.Clipboard.Clear()
                     Catch ex As Exception
+                        DictionaryAddIn.BypassTriggers = False
                         Dim bocuase As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(1911310), 0, 16, "", Color.Red, StringTable.ReadString(12546))
                     End Try
                 End If
