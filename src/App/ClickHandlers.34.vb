@@ -336,6 +336,7 @@ Partial Friend Class ClickHandlers
                         Clipboard.Clear()
                     End If
                 Catch objEx As Exception
+                    DictionaryAddIn.BypassTriggers = False
                     DictionaryAddIn.ShowMessage(objEx.Message, StringTable.ReadString(1974340), 0, 16, "", Color.Red, StringTable.ReadString(12546))
                 End Try
             End If
