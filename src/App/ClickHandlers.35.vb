@@ -438,20 +438,23 @@ Namespace App
                         ' before the next row's query because the shared connection is used again
                         ' on each pass.
                         PADS0257DR = PADS0257CL.ExecuteReader()
-                        If PADS0257DR.Read() Then
-                            Dim PADS0257LocCode As String = PADS0257DR(StringTable.ReadString(787124))
-                            ' The stored value is reduced by one before it is used as a power of
-                            ' ten. For example, a stored 3 gives Seq 2, which scales by 100.
-                            PADS0257Seq = CInt(PADS0257DR(StringTable.ReadString(1053557)) - 1)
-                            PADS0257LengthDecimal = CInt(PADS0257DR(StringTable.ReadString(1053574)))
-                        Else
-                            ' If the lookup finds nothing, the scale factor is 10^0 = 1 and
-                            ' LengthDecimal is 0. That means neither decimal-specific block below
-                            ' is written for this row.
-                            PADS0257Seq = 0
-                            PADS0257LengthDecimal = 0
-                        End If
-                        PADS0257DR.Close()
+                        Try
+                            If PADS0257DR.Read() Then
+                                Dim PADS0257LocCode As String = PADS0257DR(StringTable.ReadString(787124))
+                                ' The stored value is reduced by one before it is used as a power of
+                                ' ten. For example, a stored 3 gives Seq 2, which scales by 100.
+                                PADS0257Seq = CInt(PADS0257DR(StringTable.ReadString(1053557)) - 1)
+                                PADS0257LengthDecimal = CInt(PADS0257DR(StringTable.ReadString(1053574)))
+                            Else
+                                ' If the lookup finds nothing, the scale factor is 10^0 = 1 and
+                                ' LengthDecimal is 0. That means neither decimal-specific block below
+                                ' is written for this row.
+                                PADS0257Seq = 0
+                                PADS0257LengthDecimal = 0
+                            End If
+                        Finally
+                            PADS0257DR.Close()
+                        End Try
 
                         ' The amount is scaled to a whole number of the smallest unit. For
                         ' example, a cell of "12.34" with Seq 2 gives 1234. A cell that cannot be
@@ -474,7 +477,7 @@ Namespace App
                         PADS0257SQLValues = PADS0257SQLValues + StringTable.ReadString(1056420) + PADS0257Line.ToString.Trim + StringTable.ReadString(1978189) + PADS0257DT.Rows(PADS0257Rn)(StringTable.ReadString(787124)).ToString.Trim + StringTable.ReadString(1056540)
                         PADS0257SQLValues = PADS0257SQLValues + StringTable.ReadString(1056302) + PADS0257Line.ToString.Trim + StringTable.ReadString(1978306)
 
-                        If PADS0257DT.Rows(PADS0257Rn)(StringTable.ReadString(1849380)).ToString.Trim <> "" Then
+                        If PADS0257DT.Rows(PADS0257Rn)(StringTable.ReadString(915880)).ToString.Trim <> "" Then
                             PADS0257SQLValues = PADS0257SQLValues + StringTable.ReadString(1056420) + PADS0257Line.ToString.Trim + StringTable.ReadString(1978411) + PADS0257DT.Rows(PADS0257Rn)(StringTable.ReadString(915880)).ToString.Trim + StringTable.ReadString(1056540)
                         End If
                         PADS0257SQLValues = PADS0257SQLValues + StringTable.ReadString(1056302) + PADS0257Line.ToString.Trim + StringTable.ReadString(1978518)
@@ -589,8 +592,6 @@ Namespace App
                         ' The counter advances only after the row's closing text is appended, so
                         ' every entry of a row carries that row's own number.
                         PADS0257Line = PADS0257Line + 1
-
-                        PADS0257SQLValues = PADS0257SQLValues + StringTable.ReadString(1056302) + PADS0257Line.ToString.Trim + StringTable.ReadString(1977551)
                     Next
 
                     ' When ShowErrorMessages is set, the script is only displayed and the
