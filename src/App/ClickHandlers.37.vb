@@ -293,8 +293,7 @@ Namespace App
 
                                             If Formula(Cuenta) = StringTable.ReadString(107892) Then
                                                 Resultado = CStr(LookupHandlers.FormatAmount2(dt.Rows(j)(campos(Cuenta)).ToString.Trim, StringTable.ReadString(841564), 2))
-                                            End If
-                                            If Formula(Cuenta) = StringTable.ReadString(107705) Then
+                                            ElseIf Formula(Cuenta) = StringTable.ReadString(107705) Then
                                                 If dt.Rows(j)(campos(Cuenta)).ToString.Trim = "" Then
                                                     Resultado = StringTable.ReadString(841564)
                                                 Else
@@ -426,6 +425,7 @@ Namespace App
                                     Clipboard.Clear()
                                 End If
                             Catch ex As Exception
+                                DictionaryAddIn.BypassTriggers = False
                                 DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(2013149) & ex.Message, 0, 16, "", Color.Red, StringTable.ReadString(12546))
                             End Try
                         End If
