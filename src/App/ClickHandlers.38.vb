@@ -76,6 +76,8 @@ Partial Friend Class ClickHandlers
                 DictionaryAddIn.ReleaseResources()
                 Exit Sub
             End If
+            DictionaryAddIn.ShowMessage(StringTable.ReadString(2013851) & dex.Message & StringTable.ReadString(2013886), StringTable.ReadString(9819), 0, 0, "", Nothing, StringTable.ReadString(12546))
+            Exit Sub
         Catch ex As Exception
             DictionaryAddIn.ShowMessage(StringTable.ReadString(2013851) & ex.Message & StringTable.ReadString(2013886), StringTable.ReadString(9819), 0, 0, "", Nothing, StringTable.ReadString(12546))
             Exit Sub
@@ -937,8 +939,11 @@ Partial Friend Class ClickHandlers
             oCom.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
 
             DictionaryAddIn.BypassTriggers = True
-            oCom.ExecuteNonQuery()
-            DictionaryAddIn.BypassTriggers = False
+            Try
+                oCom.ExecuteNonQuery()
+            Finally
+                DictionaryAddIn.BypassTriggers = False
+            End Try
 
             lcResult = oCom.Parameters(StringTable.ReadString(912677)).Value.ToString()
 
