@@ -68,6 +68,7 @@ Namespace App
 
                 If DictionaryAddIn.CmTransactionWindow.LocalOption.Value > 2 Or DictionaryAddIn.CmTransactionWindow.LocalOption.Value < 1 Then
                     Call DictionaryAddIn.ShowMessage(StringTable.ReadString(2976477), StringTable.ReadString(2976426), 0, 16, StringTable.ReadString(2976562), Nothing, StringTable.ReadString(12546))
+                    Exit Sub
                 End If
 
                 DictionaryAddIn.EnsureConnected(False)
@@ -433,6 +434,10 @@ Namespace App
                 sInsert += StringTable.ReadString(910160)
 
                 If Not HasDistributions Then
+                    If DictionaryAddIn.CmTransactionWindow.LocalTrxAmount.Value = 0D Then
+                        Call DictionaryAddIn.ShowMessage(StringTable.ReadString(3021848), StringTable.ReadString(2978874), 0, 0, "", Color.Red, StringTable.ReadString(12546))
+                        Exit Sub
+                    End If
                     DictionaryAddIn.EnsureConnected(False)
                     Cmd.Connection = DictionaryAddIn.Connection
                     Cmd.CommandType = CommandType.Text
@@ -453,11 +458,6 @@ Namespace App
 
                     Cmd = Nothing
                     Cmd = New SqlClient.SqlCommand()
-
-                    If DictionaryAddIn.CmTransactionWindow.LocalTrxAmount.Value = 0D Then
-                        Call DictionaryAddIn.ShowMessage(StringTable.ReadString(3021848), StringTable.ReadString(2978874), 0, 0, "", Color.Red, StringTable.ReadString(12546))
-                        Exit Sub
-                    End If
 
                     sSql = ""
                     sSql += StringTable.ReadString(3021931)
@@ -533,6 +533,7 @@ Namespace App
                     Call DictionaryAddIn.ShowMessage(StringTable.ReadString(3024169) + Header, StringTable.ReadString(2978874), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
                 End If
             Catch ex As Exception
+                DictionaryAddIn.BypassTriggers = False
                 Call DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(2976426), 0, 16, "", Color.Red, StringTable.ReadString(12546))
             End Try
 
