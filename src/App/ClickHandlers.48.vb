@@ -109,15 +109,15 @@ Partial Friend Class ClickHandlers
                     End If
                 Next
 
+                If Dt_LoadData.Columns.IndexOf(StringTable.ReadString(787124)) = -1 Or Dt_LoadData.Columns.IndexOf(StringTable.ReadString(787761)) = -1 Then
+                    Dim Ans As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3095523), StringTable.ReadString(3095721), 0, 16, "", Nothing, StringTable.ReadString(12546))
+                    Exit Sub
+                End If
                 For i = 0 To arr1.Length - 1
                     If Dt_LoadData.Columns.IndexOf(arr1(i)) = -1 Then
                         Dt_LoadData.Columns.Add(arr1(i))
                     End If
                 Next
-                If Dt_LoadData.Columns.IndexOf(StringTable.ReadString(787124)) = -1 Or Dt_LoadData.Columns.IndexOf(StringTable.ReadString(787761)) = -1 Then
-                    Dim Ans As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3095523), StringTable.ReadString(3095721), 0, 16, "", Nothing, StringTable.ReadString(12546))
-                    Exit Sub
-                End If
 
                 cmd1 = StringTable.ReadString(890561)
                 cmd1 = cmd1 & StringTable.ReadString(3095766)
@@ -189,7 +189,10 @@ Partial Friend Class ClickHandlers
 
                 System.Windows.Forms.Clipboard.Clear()
             Catch ex As Exception
+                DictionaryAddIn.BypassTriggers = False
                 Dim Ans As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3095721), 0, 16, "", Color.Red, StringTable.ReadString(12546))
+            Finally
+                SQLCmd.Dispose()
             End Try
         End If
 
