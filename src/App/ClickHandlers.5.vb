@@ -266,7 +266,7 @@ Namespace App
                                     End If
                                     col_val = col_val & StringTable.ReadString(1056302) & row_num.ToString() & StringTable.ReadString(1056547)
                                     If row_assetc(StringTable.ReadString(1053498)) <> 0 Then
-                                        val_call_str = FormatNumber(row_assetc(StringTable.ReadString(1053498)) * (1 ^ row_assetc(StringTable.ReadString(1053557))), 0).ToString()
+                                        val_call_str = FormatNumber(row_assetc(StringTable.ReadString(1053498)) * (10 ^ row_assetc(StringTable.ReadString(1053557))), 0).ToString()
                                         col_val = col_val & StringTable.ReadString(1056420) & row_num.ToString() & StringTable.ReadString(1056636) & val_call_str & StringTable.ReadString(1056540)
                                     End If
                                     col_val = col_val & StringTable.ReadString(1056302) & row_num.ToString() & StringTable.ReadString(1056727)
