@@ -249,16 +249,16 @@ Partial Friend Class ClickHandlers
             Next
 
 
+            If dt.Columns.IndexOf(StringTable.ReadString(787141)) = -1 Then
+                DictionaryAddIn.ShowMessage(StringTable.ReadString(3150364), StringTable.ReadString(1023725) & DictionaryAddIn.MessageKey44, 0, 16, "", Color.Empty, StringTable.ReadString(12546))
+                Exit Sub
+            End If
+
             For n = 0 To aColumnsTarget.Length - 1
                 If dt.Columns.IndexOf(aColumnsTarget(n)) = -1 Then
                     dt.Columns.Add(aColumnsTarget(n))
                 End If
             Next
-
-            If dt.Columns.IndexOf(StringTable.ReadString(787141)) = -1 Then
-                DictionaryAddIn.ShowMessage(StringTable.ReadString(3150364), StringTable.ReadString(1023725) & DictionaryAddIn.MessageKey44, 0, 16, "", Color.Empty, StringTable.ReadString(12546))
-                Exit Sub
-            End If
 
             SQLStr = StringTable.ReadString(890561)
             SQLStr &= StringTable.ReadString(3150516)
@@ -317,8 +317,11 @@ Partial Friend Class ClickHandlers
             oSqlCommand.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
 
             DictionaryAddIn.BypassTriggers = True
-            oSqlCommand.ExecuteNonQuery()
-            DictionaryAddIn.BypassTriggers = False
+            Try
+                oSqlCommand.ExecuteNonQuery()
+            Finally
+                DictionaryAddIn.BypassTriggers = False
+            End Try
 
             Dim _resp = oSqlCommand.Parameters(StringTable.ReadString(912677)).Value.ToString
 
