@@ -165,6 +165,11 @@ Partial Friend Class ClickHandlers
                 ' Every expected field must exist as a column, because rows are read by name
                 ' below. Added columns hold DBNull, which reads as "" and takes the empty-value
                 ' paths.
+                If dt.Columns.IndexOf(StringTable.ReadString(787124)) = -1 Then
+                    Dim smg As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3189440), StringTable.ReadString(3189618), 0, 16, "", Color.Empty, StringTable.ReadString(12546))
+                    Exit Sub
+                End If
+
                 For i = 0 To headercls.Length - 1
                     If dt.Columns.IndexOf(headercls(i)) = -1 Then
                         Dim dc As DataColumn = dt.Columns.Add(headercls(i))
@@ -176,11 +181,6 @@ Partial Friend Class ClickHandlers
                         dt.Columns.Add(header(i))
                     End If
                 Next
-
-                If dt.Columns.IndexOf(StringTable.ReadString(787124)) = -1 Then
-                    Dim smg As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3189440), StringTable.ReadString(3189618), 0, 16, "", Color.Empty, StringTable.ReadString(12546))
-                    Exit Sub
-                End If
 
                 ' Start of the batch; the per-bill and per-line statements are appended below.
                 SQLstr = StringTable.ReadString(890561)
@@ -511,6 +511,7 @@ Partial Friend Class ClickHandlers
                 End If
 
             Catch ex As Exception
+                DictionaryAddIn.BypassTriggers = False
                 Dim smg As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3187241), 0, 16, "", Color.Red, StringTable.ReadString(12546))
             End Try
         End If
