@@ -551,7 +551,15 @@ Partial Friend Class ClickHandlers
                 sci.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                 sci.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                 DictionaryAddIn.BypassTriggers = True
-                Dim vsci4 As Integer = sci.ExecuteNonQuery()
+                Dim vsci4 As Integer
+                Try
+                    vsci4 = sci.ExecuteNonQuery()
+                Catch
+                    DictionaryAddIn.BypassTriggers = False
+                    sci.CommandText = StringTable.ReadString(910211)
+                    sci.ExecuteNonQuery()
+                    Throw
+                End Try
                 DictionaryAddIn.BypassTriggers = False
                 Dim valert As String = sci.Parameters(StringTable.ReadString(912677)).Value.ToString
 
@@ -572,6 +580,8 @@ Partial Friend Class ClickHandlers
                                                                   0, 16, "", System.Drawing.Color.Red,
                                                                   StringTable.ReadString(12546))
 
+            Finally
+                sci.Dispose()
             End Try
 
         End If
