@@ -243,8 +243,11 @@ Partial Friend Class ClickHandlers
             Dim outputParameter As SqlParameter = command.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
             command.Parameters.Item(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
             DictionaryAddIn.BypassTriggers = True
-            Dim insertResult As Integer = command.ExecuteNonQuery
-            DictionaryAddIn.BypassTriggers = False
+            Try
+                Dim insertResult As Integer = command.ExecuteNonQuery
+            Finally
+                DictionaryAddIn.BypassTriggers = False
+            End Try
             resultMessage = command.Parameters.Item(StringTable.ReadString(912677)).Value.ToString
 
             command.CommandText = StringTable.ReadString(910211)
