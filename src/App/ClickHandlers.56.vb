@@ -733,12 +733,16 @@ Partial Friend Class ClickHandlers
             If b Then
                 cmd.CommandText = StringTable.ReadString(3368607)
                 rdr = cmd.ExecuteReader
-                If rdr.Read Then
-                    unmatchedcustnumbers = CStr(rdr(StringTable.ReadString(3368678)))
-                End If
-                rdr.Close()
+                Try
+                    If rdr.Read Then
+                        unmatchedcustnumbers = CStr(rdr(StringTable.ReadString(3368678)))
+                    End If
+                Finally
+                    rdr.Close()
+                End Try
                 If unmatchedcustnumbers.Trim <> "" Then
                     Dim answer As Integer = DictionaryAddIn.PromptLogin(StringTable.ReadString(3368695), StringTable.ReadString(3368837), unmatchedcustnumbers, 4, 16, "", Color.Gold, StringTable.ReadString(12546), "", "", "")
+                    If answer = MsgBoxResult.No Then Exit Sub
                 End If
             End If
             cmd.CommandText = StringTable.ReadString(910211)
@@ -750,8 +754,12 @@ Partial Friend Class ClickHandlers
             cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
             cmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
             DictionaryAddIn.BypassTriggers = True
-            Dim rowsAffected As Integer = cmd.ExecuteNonQuery()
-            DictionaryAddIn.BypassTriggers = False
+            Dim rowsAffected As Integer
+            Try
+                rowsAffected = cmd.ExecuteNonQuery()
+            Finally
+                DictionaryAddIn.BypassTriggers = False
+            End Try
             Dim returned As String = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString()
             cmd.CommandText = StringTable.ReadString(910211)
             Dim x1 As Integer = cmd.ExecuteNonQuery()
@@ -759,6 +767,8 @@ Partial Friend Class ClickHandlers
             Clipboard.Clear()
         Catch ex As Exception
             DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3317986), 0, 16, "", Color.Red, StringTable.ReadString(12546))
+        Finally
+            cmd.Dispose()
         End Try
     End Sub
 
