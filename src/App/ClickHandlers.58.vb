@@ -366,15 +366,20 @@ Partial Friend Class ClickHandlers
                 cmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                 cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                 DictionaryAddIn.BypassTriggers = True
-                cmd.ExecuteNonQuery()
-                DictionaryAddIn.BypassTriggers = False
-                sResult = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString()
-                cmd.CommandText = StringTable.ReadString(910211)
-                cmd.ExecuteNonQuery()
+                Try
+                    cmd.ExecuteNonQuery()
+                    sResult = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString()
+                Finally
+                    DictionaryAddIn.BypassTriggers = False
+                    cmd.CommandText = StringTable.ReadString(910211)
+                    cmd.ExecuteNonQuery()
+                End Try
 
                 DictionaryAddIn.ShowMessage(StringTable.ReadString(3406366) & sResult.Trim(), StringTable.ReadString(3406439), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
             Catch ex As Exception
                 DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3406506), 0, 16, "", Color.Red, StringTable.ReadString(12546))
+            Finally
+                cmd.Dispose()
             End Try
         End If
     End Sub
