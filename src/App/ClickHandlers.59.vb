@@ -204,8 +204,11 @@ Partial Friend Class ClickHandlers
 
             Catch x As Exception
 
+                DictionaryAddIn.BypassTriggers = False
                 Dim shownError As Boolean = DictionaryAddIn.ShowMessage(x.Message, StringTable.ReadString(3406852), 0, 16, "", System.Drawing.Color.Red, StringTable.ReadString(12546))
 
+            Finally
+                importCommand.Dispose()
             End Try
         End If
 
