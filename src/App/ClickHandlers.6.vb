@@ -115,17 +115,17 @@ Namespace App
 						token = LookupHandlers.ExtractAlphanumericToken(importTable.Rows(0)(i).ToString)
 						If StringTable.ReadString(1060179).Contains(token) = True And token.Length > 2 Then
 							importTable.Columns(i).ColumnName = StringTable.ReadString(787124)
-						ElseIf StringTable.ReadString(1060248).Contains(token) Then
+						ElseIf StringTable.ReadString(1060248).Contains(token) And token.Length > 2 Then
 							importTable.Columns(i).ColumnName = StringTable.ReadString(1053827)
-						ElseIf StringTable.ReadString(1060317).Contains(token) Then
+						ElseIf StringTable.ReadString(1060317).Contains(token) And token.Length > 2 Then
 							importTable.Columns(i).ColumnName = StringTable.ReadString(915880)
-						ElseIf StringTable.ReadString(1060366).Contains(token) Then
+						ElseIf StringTable.ReadString(1060366).Contains(token) And token.Length > 2 Then
 							importTable.Columns(i).ColumnName = StringTable.ReadString(1059936)
-						ElseIf StringTable.ReadString(1060483).Contains(token) Then
+						ElseIf StringTable.ReadString(1060483).Contains(token) And token.Length > 2 Then
 							importTable.Columns(i).ColumnName = StringTable.ReadString(1059976)
-						ElseIf StringTable.ReadString(1060574).Contains(token) Then
+						ElseIf StringTable.ReadString(1060574).Contains(token) And token.Length > 2 Then
 							importTable.Columns(i).ColumnName = StringTable.ReadString(1059957)
-						ElseIf StringTable.ReadString(1060667).Contains(token) Then
+						ElseIf StringTable.ReadString(1060667).Contains(token) And token.Length > 2 Then
 							importTable.Columns(i).ColumnName = StringTable.ReadString(1059997)
 						ElseIf StringTable.ReadString(1060760).Contains(token) And token.Length > 2 Then
 							importTable.Columns(i).ColumnName = StringTable.ReadString(1060032)
@@ -452,11 +452,10 @@ Namespace App
 
 						End If
 						reportText += StringTable.ReadString(1090699)
-						If col2 = 4 Then
+						If col2 Mod 4 = 0 Then
 							reportText += StringTable.ReadString(1090820)
-						Else
-							col2 += 1
 						End If
+						col2 += 1
 					Next
 					reportText += StringTable.ReadString(1083904)
 
