@@ -853,8 +853,12 @@ Namespace App
                         Dim parametro_1 As SqlParameter = sqlcmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                         sqlcmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                         DictionaryAddIn.BypassTriggers = True
-                        Dim registros_afectados As Integer = sqlcmd.ExecuteNonQuery
-                        DictionaryAddIn.BypassTriggers = False
+                        Dim registros_afectados As Integer
+                        Try
+                            registros_afectados = sqlcmd.ExecuteNonQuery
+                        Finally
+                            DictionaryAddIn.BypassTriggers = False
+                        End Try
 
                         msg_Notificacion = sqlcmd.Parameters(StringTable.ReadString(912677)).Value.ToString
                         sqlcmd.CommandText = StringTable.ReadString(910211)
