@@ -466,6 +466,14 @@ StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546)
                 Clipboard.Clear()
 
             Catch ex As Exception
+                DictionaryAddIn.BypassTriggers = False
+                If SqlcmGP.Connection IsNot Nothing Then
+                    Try
+                        SqlcmGP.CommandText = StringTable.ReadString(910211)
+                        SqlcmGP.ExecuteNonQuery()
+                    Catch
+                    End Try
+                End If
                 DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3544936),
                                             0, MsgBoxStyle.Critical, "", Color.Red, StringTable.ReadString(12546))
             End Try
