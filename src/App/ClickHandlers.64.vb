@@ -4,7 +4,7 @@ Namespace App
     Partial Friend Class ClickHandlers
 
         Public Shared Sub CopyReportToClipboard(sender As Object, e As EventArgs)
-            Dim sqlcmd As New SqlCommand
+            Dim sqlcmd As SqlCommand = Nothing
             Dim sqlstr, sqlfields As String
             Dim dtclipboard As New DataTable
             DictionaryAddIn.Importing = False
@@ -33,6 +33,7 @@ Namespace App
                 Exit Sub
             End If
             Try
+                sqlcmd = New SqlCommand
                 Dim dtoldcolumn As String
                 Dim colfound As Integer
                 Dim dtcolnamewant(23) As String
@@ -245,7 +246,10 @@ Namespace App
                 DictionaryAddIn.ShowMessage(SQLmessage.Trim, StringTable.ReadString(3597290), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
                 Clipboard.Clear()
             Catch err As Exception
+                DictionaryAddIn.BypassTriggers = False
                 DictionaryAddIn.ShowMessage(err.Message, StringTable.ReadString(3580886), 0, 16, "", Color.Red, StringTable.ReadString(12546))
+            Finally
+                If sqlcmd IsNot Nothing Then sqlcmd.Dispose()
             End Try
 
         End Sub
