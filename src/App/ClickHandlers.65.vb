@@ -301,8 +301,11 @@ Namespace App
                 Command.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
 
                 DictionaryAddIn.BypassTriggers = True
-                Command.ExecuteNonQuery()
-                DictionaryAddIn.BypassTriggers = False
+                Try
+                    Command.ExecuteNonQuery()
+                Finally
+                    DictionaryAddIn.BypassTriggers = False
+                End Try
 
                 DictionaryAddIn.PriceSheetWindow.PriceSheetId.Value = PriceSheetDefault
                 DictionaryAddIn.PriceSheetWindow.PriceSheetId.RunValidate()
