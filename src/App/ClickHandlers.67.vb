@@ -1,7 +1,7 @@
 Namespace App
     Partial Friend Class ClickHandlers
         Public Shared Sub RunImport(sender As Object, e As System.EventArgs)
-            Dim startTime As DateTime
+            Dim startTime As DateTime = Now()
 
             Dim command As New SqlClient.SqlCommand
             Dim reader As SqlClient.SqlDataReader
@@ -508,8 +508,12 @@ Namespace App
                     .Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                     .CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
                     DictionaryAddIn.BypassTriggers = True
-                    Dim importedRows As Integer = .ExecuteNonQuery()
-                    DictionaryAddIn.BypassTriggers = False
+                    Dim importedRows As Integer
+                    Try
+                        importedRows = .ExecuteNonQuery()
+                    Finally
+                        DictionaryAddIn.BypassTriggers = False
+                    End Try
                     Dim resultMessage As String = .Parameters(StringTable.ReadString(912677)).Value.ToString()
 
                     .CommandText = StringTable.ReadString(910211)
@@ -528,6 +532,10 @@ Namespace App
                 End With
             Catch ex As Exception
                 DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3681470), 0, 16, "", Drawing.Color.Red, StringTable.ReadString(12546))
+            Finally
+                If progressThread IsNot Nothing AndAlso progressThread.IsAlive Then
+                    progressThread.Abort()
+                End If
             End Try
         End Sub
     End Class
