@@ -428,8 +428,11 @@ Namespace App
 
                     sqlcmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
                     DictionaryAddIn.BypassTriggers = True
-                    sqlcmd.ExecuteNonQuery()
-                    DictionaryAddIn.BypassTriggers = False
+                    Try
+                        sqlcmd.ExecuteNonQuery()
+                    Finally
+                        DictionaryAddIn.BypassTriggers = False
+                    End Try
                     Dim strResultV As String
                     strResultV = sqlcmd.Parameters(StringTable.ReadString(912677)).Value.ToString
                     sqlcmd.CommandText = StringTable.ReadString(910211)
