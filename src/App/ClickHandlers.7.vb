@@ -39,9 +39,9 @@ Partial Friend Class ClickHandlers
         End If
 
 
-        Dim refnum = DictionaryAddIn.StockCountWindow.StockCountId.Value.ToString
+        Dim refnum = DictionaryAddIn.ComponentTrxEntryWindow.PickNumber.Value.ToString
 
-        If DictionaryAddIn.StockCountWindow.StockCountId.Value.ToString.Trim = "" Then
+        If refnum.Trim = "" Then
             Dim msgAddinWnd As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(1091339), StringTable.ReadString(1091320) & DictionaryAddIn.MessageSuffix, 0, 0, "", Nothing, StringTable.ReadString(12546))
             Exit Sub
         End If
@@ -111,7 +111,7 @@ Partial Friend Class ClickHandlers
                 Next
 
                 Dim DestTableSql As String
-                DestTableSql = StringTable.ReadString(1092032) & DictionaryAddIn.PickingWindow.PickNumber.Value.ToString.Trim & StringTable.ReadString(1092262)
+                DestTableSql = StringTable.ReadString(1092032) & refnum.Trim & StringTable.ReadString(1092262)
                 DictionaryAddIn.EnsureConnected(False)
                 command.Connection = DictionaryAddIn.Connection
 
@@ -150,7 +150,7 @@ Partial Friend Class ClickHandlers
 
                     strsql = strsql & StringTable.ReadString(1056302) & iRec.ToString & StringTable.ReadString(1056547)
                     If dRowdest(StringTable.ReadString(1053498)) <> 0 Then
-                        Dim Qty = FormatNumber(dRowdest(StringTable.ReadString(1053498)) * (1 ^ dRowdest(StringTable.ReadString(1053557))), 0).ToString
+                        Dim Qty = FormatNumber(dRowdest(StringTable.ReadString(1053498)) * (10 ^ dRowdest(StringTable.ReadString(1053557))), 0).ToString
                         strsql = strsql & StringTable.ReadString(1056420) & iRec.ToString & StringTable.ReadString(1056636) & Qty & StringTable.ReadString(1056540)
                     End If
 
