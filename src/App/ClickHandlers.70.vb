@@ -7,10 +7,10 @@ Namespace App
             Dim oCmd As New SqlCommand
             Dim dt As New DataTable
             LookupHandlers.PasteClipboardIntoTable(dt)
-            For Each dc As DataColumn In dt.Columns
-                dc.ColumnName = Replace(dt.Rows(0).Item(dc.Ordinal).ToString.TrimEnd, StringTable.ReadString(13808), "")
-            Next
             If dt.Rows.Count > 0 Then
+                For Each dc As DataColumn In dt.Columns
+                    dc.ColumnName = Replace(dt.Rows(0).Item(dc.Ordinal).ToString.TrimEnd, StringTable.ReadString(13808), "")
+                Next
                 dt.Rows(0).Delete()
             End If
 
@@ -33,7 +33,7 @@ Namespace App
             For Each dr As DataRow In dt.Rows
                 sAllValues = ""
                 For Each dc As DataColumn In dt.Columns
-                    sAllValues = sAllValues & StringTable.ReadString(18808) & dr(dc.Ordinal).ToString.Trim & StringTable.ReadString(794799)
+                    sAllValues = sAllValues & StringTable.ReadString(18808) & dr(dc.Ordinal).ToString.Trim.Replace("'", "''") & StringTable.ReadString(794799)
                 Next
                 sAllValues = sAllValues.Substring(0, Len(sAllValues) - 1)
                 sCMD += sFieldsDel & sAllValues & StringTable.ReadString(89048)
@@ -103,7 +103,7 @@ Namespace App
             Dim sKeyFld As String
             Dim oCmdKeyCol As New SqlCommand
             Dim oCmdKeyVal As New SqlCommand
-            Dim Rs As SqlDataReader
+            Dim Rs As SqlDataReader = Nothing
             Dim sItemDescValue As String = ""
             Dim sInventoryItemValue As String = ""
             Dim sValuationValue As String = ""
@@ -154,6 +154,7 @@ Namespace App
                                         bIsKeyCol_VCTNMTHD = True
                                     End If
                                 End While
+                                Rs.Close()
                                 If bIsKeyCol_INVIIDX = True Then
                                     oCmdKeyVal.Parameters.Add(StringTable.ReadString(113114), SqlDbType.Int).Direction = ParameterDirection.Output
                                 End If
@@ -253,7 +254,10 @@ Namespace App
                 End If
 
             Catch ex As Exception
+                RunProcedure = False
                 DictionaryAddIn.ShowMessage(StringTable.ReadString(3718394) & ex.Message, StringTable.ReadString(3718431), 0, 0, "", Color.Red, StringTable.ReadString(12546))
+            Finally
+                If Rs IsNot Nothing AndAlso Not Rs.IsClosed Then Rs.Close()
             End Try
 
         End Function
