@@ -111,17 +111,17 @@ Namespace App
                     Dim MyH As String = CStr(LookupHandlers.ExtractAlphanumericToken(MyDT.Rows(0)(i).ToString))
                     If StringTable.ReadString(1060179).Contains(MyH) And MyH.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "entiddocumentnumber"
-                    ElseIf StringTable.ReadString(1060248).Contains(MyH) Then
+                    ElseIf StringTable.ReadString(1060248).Contains(MyH) And MyH.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "stockcode"
-                    ElseIf StringTable.ReadString(1060317).Contains(MyH) Then
+                    ElseIf StringTable.ReadString(1060317).Contains(MyH) And MyH.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "Itemdesc"
-                    ElseIf StringTable.ReadString(1060366).Contains(MyH) Then
+                    ElseIf StringTable.ReadString(1060366).Contains(MyH) And MyH.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "Quantity"
-                    ElseIf StringTable.ReadString(1060483).Contains(MyH) Then
+                    ElseIf StringTable.ReadString(1060483).Contains(MyH) And MyH.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "location"
-                    ElseIf StringTable.ReadString(1060574).Contains(MyH) Then
+                    ElseIf StringTable.ReadString(1060574).Contains(MyH) And MyH.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "stkunitcost"
-                    ElseIf StringTable.ReadString(1060667).Contains(MyH) Then
+                    ElseIf StringTable.ReadString(1060667).Contains(MyH) And MyH.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "bin"
                     ElseIf StringTable.ReadString(1060760).Contains(MyH) And MyH.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "issuedoc"
@@ -256,8 +256,11 @@ Namespace App
 
                 DictionaryAddIn.WriteSessionLog(StringTable.ReadString(1083769), StringTable.ReadString(1083788), "", "")
                 DictionaryAddIn.BypassTriggers = True
-                Dim MyOK As Integer = MyCmd.ExecuteNonQuery
-                DictionaryAddIn.BypassTriggers = False
+                Try
+                    Dim MyOK As Integer = MyCmd.ExecuteNonQuery
+                Finally
+                    DictionaryAddIn.BypassTriggers = False
+                End Try
 
                 MyStatus = MyCmd.Parameters("@Status").Value.ToString.Trim
                 If StrComp(MyStatus, "") <> 0 Then
@@ -319,6 +322,8 @@ Namespace App
                         MyReader = MyCmd.ExecuteReader
                         If MyReader.Read() Then
                             MyTrackType = CInt(MyReader(0))
+                        Else
+                            MyTrackType = 0
                         End If
                         MyReader.Close()
 
@@ -391,11 +396,10 @@ Namespace App
                         End If
                     End If
                     MyReport &= StringTable.ReadString(1090699)
-                    If MyLineNo = 4 Then
+                    If MyLineNo Mod 4 = 0 Then
                         MyReport &= StringTable.ReadString(1090820)
-                    Else
-                        MyLineNo += 1
                     End If
+                    MyLineNo += 1
                 Next
                 MyReport &= StringTable.ReadString(1083904)
                 If DictionaryAddIn.ShowErrorMessages Then
