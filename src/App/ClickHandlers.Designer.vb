@@ -281,9 +281,9 @@ Partial Friend Class ClickHandlers
                         dtExcel.Columns(c).ColumnName = StringTable.ReadString(2094095)
                     ElseIf StringTable.ReadString(1822786).Contains(TempColumn) And TempColumn.Length > 2 Then
                         dtExcel.Columns(c).ColumnName = StringTable.ReadString(1154591)
-                    ElseIf StringTable.ReadString(2616250).Contains(TempColumn) And TempColumn.Length > 2 Then
+                    ElseIf StringTable.ReadString(2616250).Contains(TempColumn) And TempColumn.Length > 2 And dtExcel.Columns.IndexOf(StringTable.ReadString(2611255)) = -1 Then
                         dtExcel.Columns(c).ColumnName = StringTable.ReadString(2611255)
-                    ElseIf StringTable.ReadString(2786174).Contains(TempColumn) And TempColumn.Length > 2 Then
+                    ElseIf StringTable.ReadString(2786174).Contains(TempColumn) And TempColumn.Length > 2 And dtExcel.Columns.IndexOf(StringTable.ReadString(2611352)) = -1 Then
                         dtExcel.Columns(c).ColumnName = StringTable.ReadString(2611352)
                     ElseIf StringTable.ReadString(2786219).Contains(TempColumn) And TempColumn.Length > 2 Then
                         dtExcel.Columns(c).ColumnName = StringTable.ReadString(2094335)
