@@ -132,6 +132,14 @@ Namespace App
                                 Next
 
 
+                                If dt.Columns.IndexOf(StringTable.ReadString(787124)) = -1 Then  ' Validar que la columna existe actualmente en la tabla
+
+                                    Dim z As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3032373), StringTable.ReadString(3597634), 0, 16, "", Nothing, StringTable.ReadString(12546))
+                                    Exit Sub
+
+
+                                End If
+
                                 For x = 0 To fileColumnA.Length - 1
                                     If dt.Columns.IndexOf(fileColumnA(x)) = -1 Then
                                         Dim fileColumn As DataColumn = dt.Columns.Add(fileColumnA(x))
@@ -140,14 +148,6 @@ Namespace App
 
 
                                 Next
-
-                                If dt.Columns.IndexOf(StringTable.ReadString(787124)) = -1 Then  ' Validar que la columna existe actualmente en la tabla
-
-                                    Dim z As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3032373), StringTable.ReadString(3597634), 0, 16, "", Nothing, StringTable.ReadString(12546))
-                                    Exit Sub
-
-
-                                End If
 
                                 cmdCarga.Connection = DictionaryAddIn.Connection
                                 cmdCarga.CommandType = CommandType.Text
@@ -198,8 +198,11 @@ Namespace App
 
                                 cmdCarga.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                                 DictionaryAddIn.BypassTriggers = True
-                                rowCount = cmdCarga.ExecuteNonQuery()
-                                DictionaryAddIn.BypassTriggers = False
+                                Try
+                                    rowCount = cmdCarga.ExecuteNonQuery()
+                                Finally
+                                    DictionaryAddIn.BypassTriggers = False
+                                End Try
 
                                 outParamResultadosparamValue = cmdCarga.Parameters(StringTable.ReadString(912677)).Value.ToString()
 
