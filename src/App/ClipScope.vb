@@ -17,6 +17,7 @@ Namespace App
             Dim newClip As Region = _previousClip.Clone
             newClip.Intersect(path)
             Me._graphics.Clip = newClip
+            newClip.Dispose()
         End Sub
 
         Public Sub New(ByVal graphics As Graphics, ByVal area As Region)
@@ -25,6 +26,7 @@ Namespace App
             Dim newClip As Region = _previousClip.Clone
             newClip.Intersect(area)
             Me._graphics.Clip = newClip
+            newClip.Dispose()
         End Sub
 
         ''' <summary>
@@ -34,6 +36,7 @@ Namespace App
             If Not Me._disposed Then
                 If disposing Then
                     Me._graphics.Clip = Me._previousClip
+                    Me._previousClip.Dispose()
                 End If
             End If
             Me._disposed = True
