@@ -14,6 +14,7 @@ Partial Friend Class ClipboardReporter
         ' Declared outside the Try so it is still in scope when it is released after the reader
         ' closes.
         Dim cmd As New SqlClient.SqlCommand
+        Dim dr As SqlClient.SqlDataReader = Nothing
 
         Try
 
@@ -27,7 +28,6 @@ Partial Friend Class ClipboardReporter
             cmd.Connection = DictionaryAddIn.Connection
             cmd.CommandType = CommandType.Text
             cmd.CommandText = sql
-            Dim dr As SqlClient.SqlDataReader
             ' The reader is opened before any text is built and stays open until the end. Its row
             ' is read only inside the detail section, so when neither IncludeDetail nor
             ' IncludeExtended is on, the query runs but its result is never used.
@@ -523,8 +523,8 @@ Partial Friend Class ClipboardReporter
 
             End If
 
-            ' The reader is closed only on the success path. Setting the command to Nothing only
-            ' drops this reference.
+            ' The reader is closed here on the success path and again in the Finally block on any
+            ' path. Setting the command to Nothing only drops this reference.
             dr.Close()
             cmd = Nothing
             ' The closing text goes last, after every optional section, so it always ends the
@@ -537,6 +537,9 @@ Partial Friend Class ClipboardReporter
 
         Catch ex As Exception
 
+        Finally
+            If dr IsNot Nothing Then dr.Close()
+            If cmd IsNot Nothing Then cmd.Dispose()
         End Try
 
     End Sub
