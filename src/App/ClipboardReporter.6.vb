@@ -20,7 +20,9 @@ Partial Friend Class ClipboardReporter
         objSQLCmd.CommandText = strSQL
         ' An exception from the query ends the method here, before the clipboard is cleared or any
         ' script is built.
-        objSQLCmd.ExecuteReader()
+        Using objSQLCmd
+            objSQLCmd.ExecuteReader().Close()
+        End Using
 
         ' The clipboard is cleared before the long build. If building the script fails, the
         ' clipboard is left empty rather than holding earlier content. Windows Forms clipboard
