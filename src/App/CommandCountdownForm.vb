@@ -99,7 +99,16 @@ Partial Class CommandCountdownForm
 
         Catch x As Exception
             _CallError = False
+            If mnCounter < 1 Then
+                System.Windows.Forms.MessageBox.Show(x.Message, Me.Text)
+                Me.Close()
+            End If
         End Try
+    End Sub
+
+    Private Sub CommandCountdownForm_FormClosed(sender As Object, e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        tmrCommand.Stop()
+        tmrCommand.Dispose()
     End Sub
 
 End Class
