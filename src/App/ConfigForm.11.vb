@@ -5,6 +5,8 @@ Namespace App
 Partial Friend Class ConfigForm
     Inherits System.Windows.Forms.Form
 
+    Private dashboardChart As System.Windows.Forms.DataVisualization.Charting.Chart
+
 
     ''' <summary>
     ''' Three queries run in order on one reused SqlCommand: drive free space, then the latest
@@ -15,7 +17,7 @@ Partial Friend Class ConfigForm
         Dim strSelectSQL As String
         Dim strCmd As String
         Dim cmd As New SqlCommand
-        Dim dtReader As SqlDataReader
+        Dim dtReader As SqlDataReader = Nothing
         Dim bsLastBackup As New BindingSource
         Dim dtLastBackup As New DataTable
 
@@ -28,7 +30,9 @@ Partial Friend Class ConfigForm
         Dim sInfoText As String
         Try
             'create chart object 
+            If dashboardChart IsNot Nothing Then dashboardChart.Dispose()
             chartDiskSpace = New System.Windows.Forms.DataVisualization.Charting.Chart()
+            dashboardChart = chartDiskSpace
             chartDiskSpace.Dock = DockStyle.Fill
             chartDiskSpace.BackColor = Color.Transparent
 
@@ -89,8 +93,8 @@ Partial Friend Class ConfigForm
             strSelectSQL = ""
 
             strSelectSQL = strSelectSQL & "SELECT RTRIM(msdb.dbo.backupset.database_name) as DBName, DATEDIFF(mi, MAX(msdb.dbo.backupset.backup_finish_date), GETDATE()) AS LastBackup "
-            strSelectSQL = strSelectSQL & ",(SELECT MAX(backup_set_id) FROM msdb.dbo.backupset WHERE database_name = msdb.dbo.backupset.database_name AND type = 'D') as backup_set_id, "
-            strSelectSQL = strSelectSQL & "(SELECT MAX(backup_finish_date) FROM msdb.dbo.backupset WHERE database_name = msdb.dbo.backupset.database_name AND type = 'D') as LastFullBackup, '' as LastDifferentialBackup, '' as LastDifferentialBackupSize,  "
+            strSelectSQL = strSelectSQL & ",(SELECT MAX(bs.backup_set_id) FROM msdb.dbo.backupset bs WHERE bs.database_name = msdb.dbo.backupset.database_name AND bs.type = 'D') as backup_set_id, "
+            strSelectSQL = strSelectSQL & "(SELECT MAX(bs.backup_finish_date) FROM msdb.dbo.backupset bs WHERE bs.database_name = msdb.dbo.backupset.database_name AND bs.type = 'D') as LastFullBackup, '' as LastDifferentialBackup, '' as LastDifferentialBackupSize,  "
             ' Bytes are divided down to MB and truncated, so 1,572,864 bytes becomes 1. MAX runs
             ' over both full and log backups of each database.
             strSelectSQL = strSelectSQL & "CAST(MAX(msdb.dbo.backupset.backup_size) / 1024 / 1024  AS INT)  as LastBackupSizeMB, "
@@ -215,10 +219,12 @@ Partial Friend Class ConfigForm
             dgvLastBackup.EnableHeadersVisualStyles = False
             dgvLastBackup.ColumnHeadersDefaultCellStyle.BackColor = Color.LightBlue
             dgvLastBackup.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithAutoHeaderText
+            RemoveHandler dgvLastBackup.RowPostPaint, AddressOf PaintRowNumbers
             AddHandler dgvLastBackup.RowPostPaint, AddressOf PaintRowNumbers
             dgvLastBackup.AllowUserToOrderColumns = True
             dgvLastBackup.AllowUserToResizeColumns = True
             dgvLastBackup.AllowUserToResizeRows = True
+            RemoveHandler dgvLastBackup.DataError, AddressOf HandleGridDataError
             AddHandler dgvLastBackup.DataError, AddressOf HandleGridDataError
 
             ' These columns are removed from the grid only; the bound DataTable still holds them.
@@ -229,6 +235,8 @@ Partial Friend Class ConfigForm
             Dim msgresult As DialogResult = MessageBox.Show(sx.Message, "Refresh Dashboard (Trans)")
         Catch x As Exception
             Dim msgresult As DialogResult = MessageBox.Show(x.Message, "Refresh Dashboard")
+        Finally
+            If dtReader IsNot Nothing AndAlso Not dtReader.IsClosed Then dtReader.Close()
         End Try
     End Sub
 
