@@ -91,8 +91,8 @@ Partial Class ConfigForm
                 chkDocktoParent.Checked = False
             End If
 
-            ' Only three stored sizes are recognised. Any other value leaves the combo on the
-            ' selection from the previously picked screen.
+            ' Only three stored sizes are recognised. Any other value clears the combo
+            ' selection.
             Select Case LookupHandlers.LookupValue2(StringTable.ReadString(11077), FN, DictionaryAddIn.ClientName, "", False, False)
                 Case StringTable.ReadString(39348)
                     cmbElasticSize.SelectedIndex = 0
@@ -100,6 +100,8 @@ Partial Class ConfigForm
                     cmbElasticSize.SelectedIndex = 1
                 Case StringTable.ReadString(3891268)
                     cmbElasticSize.SelectedIndex = 2
+                Case Else
+                    cmbElasticSize.SelectedIndex = -1
             End Select
 
             If LookupHandlers.LookupValue2(StringTable.ReadString(785382), FN, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) Then
@@ -201,8 +203,8 @@ Partial Class ConfigForm
 
     ''' <summary>
     ''' Company generation opens only when the admin bypass is set; otherwise a message is shown and
-    ''' nothing opens. Show is modeless, so this handler returns at once. Any exception is discarded
-    ''' without a message.
+    ''' nothing opens. Show is modeless, so this handler returns at once. Any exception is shown
+    ''' in a message.
     ''' </summary>
     Private Sub OpenElasticDataForm(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnReloadSQLObjects.Click
         Try
@@ -214,6 +216,7 @@ Partial Class ConfigForm
                 objProgressBar.Show()
             End If
         Catch ex As System.Exception
+            DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3846469), 0, 0, "", Color.Red, StringTable.ReadString(12546))
         End Try
     End Sub
 
