@@ -16,7 +16,7 @@ Partial Friend Class ConfigForm
         Dim mydownloadPath = Path.GetTempPath()
 
         Dim requestBytes As New MemoryStream
-        Dim fileToDownload As String = IO.Path.GetTempFileName
+        Dim fileToDownload As String = IO.Path.Combine(IO.Path.GetTempPath, IO.Path.GetRandomFileName)
         Dim APP_PROGRAM_DIRECTORY As String
         APP_PROGRAM_DIRECTORY = Path.GetTempPath
         Dim getDataForRequest As String
@@ -27,6 +27,7 @@ Partial Friend Class ConfigForm
         Dim LocationStep As Integer = 0
         Dim strmFiles = System.IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.CodeBase)
         Dim LoadModulName As String = strmFiles.Replace(StringTable.ReadString(87939), "").Trim
+        Dim cf As UpdateServiceClient = Nothing
         Try
             ' Transport security means the endpoint address must use https; WCF rejects an http
             ' address with this mode.
@@ -44,7 +45,7 @@ Partial Friend Class ConfigForm
             basicBind.ReaderQuotas.MaxStringContentLength = 400000000
 
             Dim functionAddress As EndpointAddress = daltaDex.VendorServiceAddress.For(gg_upd_gptitaniumgp, basicBind)
-            Dim cf As New UpdateServiceClient(basicBind, functionAddress)
+            cf = New UpdateServiceClient(basicBind, functionAddress)
             LocationStep = 0
             LocationStep = 1
             getDataForRequest = CStr(LookupHandlers.GetVersion(StringTable.ReadString(3891473), "", ""))
@@ -150,6 +151,14 @@ Partial Friend Class ConfigForm
                                     0, 0, "", Color.Red,
                                     StringTable.ReadString(12546)
                                   )
+        Finally
+            If cf IsNot Nothing Then
+                Try
+                    cf.Close()
+                Catch
+                    cf.Abort()
+                End Try
+            End If
         End Try
 
     End Sub
