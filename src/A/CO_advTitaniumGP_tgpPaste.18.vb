@@ -46,6 +46,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Dim __strType2 As String
         Dim __strColSrc As String
         Dim __nSqlLen As Integer
+        Dim __bMissing As Boolean
 
         If CO_advTitaniumGP_TitaniumGP.CO_EnabledCopyPaste = False Or CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = False Then
 
@@ -422,13 +423,14 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
             Next
 
+            __bMissing = __clipboardTable.Columns.IndexOf("Number of Invoices") = -1 Or __clipboardTable.Columns.IndexOf("Document Number") = -1 Or __clipboardTable.Columns.IndexOf("Transaction Type") = -1
             For __addColumn = 0 To __clipboardColumns.Length - 1
                 If __clipboardTable.Columns.IndexOf(__clipboardColumns(__addColumn)) = -1 Then
                     __clipboardTable.Columns.Add(__clipboardColumns(__addColumn))
                 End If
             Next
 
-            If __clipboardTable.Columns.IndexOf("Number of Invoices") = -1 Or __clipboardTable.Columns.IndexOf("Document Number") = -1 Or __clipboardTable.Columns.IndexOf("Transaction Type") = -1 Then
+            If __bMissing Then
                 CO_advTitaniumGP_TitaniumGP.CO_advMessage("No Sales Invoice or Return Transactions Detected.", "Receivables", 100, 100, "", Nothing, "")
             Else
 
@@ -540,7 +542,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             __strDescription = ""
 
                             For __accountCol = 0 To __clipboardTable.Columns.Count - 1
-                                If __clipboardTable.Rows(0).Item(__accountCol).ToString.ToUpper.Replace(" ", "").Replace("=", "").Contains("" & __strNextColNum) Or __clipboardTable.Rows(0).Item(__accountCol).ToString.ToUpper.Replace(" ", "").Replace("=", "").Contains("" & __strNextColNum) Then
+                                If (__clipboardTable.Rows(0).Item(__accountCol).ToString.ToUpper.Replace(" ", "") & " ").Replace("=", "").Contains("" & __strNextColNum & " ") Or (__clipboardTable.Rows(0).Item(__accountCol).ToString.ToUpper.Replace(" ", "") & " ").Replace("=", "").Contains("" & __strNextColNum & " ") Then
                                     If (__clipboardTable.Rows(__distRow).Item(__accountCol).ToString.ToUpper.Replace(" ", "").Trim = "") = False Then
                                         __bAccount = True
                                         __strAccount = CO_advTitaniumGP_tgpFunctions.CO_PrepAccount(__clipboardTable.Rows(__distRow).Item(__accountCol).ToString.ToUpper.Replace(" ", ""), "")
@@ -549,7 +551,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             Next
 
                             For __typeCol = 0 To __clipboardTable.Columns.Count - 1
-                                If __clipboardTable.Rows(0).Item(__typeCol).ToString.ToUpper.Replace(" ", "").Replace("=", "").Contains("" & __strNextColNum) Or __clipboardTable.Rows(0).Item(__typeCol).ToString.ToUpper.Replace(" ", "").Replace("=", "").Contains("" & __strNextColNum) Then
+                                If (__clipboardTable.Rows(0).Item(__typeCol).ToString.ToUpper.Replace(" ", "") & " ").Replace("=", "").Contains("" & __strNextColNum & " ") Or (__clipboardTable.Rows(0).Item(__typeCol).ToString.ToUpper.Replace(" ", "") & " ").Replace("=", "").Contains("" & __strNextColNum & " ") Then
                                     If (__clipboardTable.Rows(__distRow).Item(__typeCol).ToString.ToUpper.Replace(" ", "").Trim = "") = False Then
                                         __bType = True
                                         If IsNumeric(__clipboardTable.Rows(__distRow).Item(__typeCol).ToString.ToUpper.Replace(" ", "")) = False Then
