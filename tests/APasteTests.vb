@@ -149,6 +149,17 @@ Public Class APasteTests
         Assert.Contains(unlicensed, Function(m) m.EndsWith("| Copy and Paste License"))
     End Sub
 
+    ''' <summary>The vendor address paste names the address code, address, city and zip columns each by its own header.</summary>
+    <Fact>
+    Public Sub VendorAddressPasteMapsEachAddressHeaderToItsOwnColumn()
+        AFormsTests.OnWindowThread(Sub() Clipboard.SetText("ADRSCODE" & vbTab & "ADDRESS1" & vbTab & "CITY" & vbTab & "ZIP" & vbCrLf &
+                                                           "PRIMARY" & vbTab & "1 Main St" & vbTab & "Fargo" & vbTab & "58102" & vbCrLf))
+
+        Dim messages = AMenuItems.Run(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmVendAddr, "Paste")
+
+        Assert.DoesNotContain(messages, Function(m) m.Contains("already belongs to this DataTable"))
+    End Sub
+
     ''' <summary>
     ''' The Receivables paste on Sales Transaction Entry refuses where copy and paste is not licensed and enabled, and
     ''' only there. (Past the check its header names and statements are text the first commit left empty.)
