@@ -264,6 +264,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
       ' After the reader is closed, cmd is Nothing. Throw rethrows the same exception with its
       ' stack intact.
       CO_DataError(ex, cmd, sRecord, rd, sQuery)
+      If rd IsNot Nothing Then rd.Close()
       Throw
     End Try
 
