@@ -239,6 +239,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
 
             CO_HtmlToClipBoard(sHtml)
         Catch
+            If rs IsNot Nothing Then rs.Close()
             Throw
         End Try
 
