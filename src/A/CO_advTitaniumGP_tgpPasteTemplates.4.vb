@@ -17,10 +17,10 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
     Public Shared Sub CO_GetSalesOrderTemplate()
 
 
+        Dim sqlReader As SqlDataReader
         Try
 
             Dim cmdLocal As New SqlCommand
-            Dim sqlReader As SqlDataReader
             Dim sHTMLbody As String
             Dim sSQL As String
             Dim x As Exception
@@ -307,6 +307,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
 
             CO_HtmlToClipBoard(sHTMLbody)
         Catch x As Exception
+            If sqlReader IsNot Nothing Then sqlReader.Close()
         End Try
     End Sub
 
