@@ -104,6 +104,7 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
                     ' size of 120 x 40 points.
                     xlCurrentWkSht.Shapes.AddPicture(sImageFile, CO.MsoTriState.msoFalse, CO.MsoTriState.msoCTrue, 0, 0, 120, 40)
 
+                    imag.Dispose()
                     msImg.Close()
                 End If
                 drExp.Close()
@@ -374,6 +375,7 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
                     CO_ReleaseObject(xlCurrentWkSht)
                     CO_ReleaseObject(xlBk)
                     CO_ReleaseObject(xlApp)
+                    If System.IO.File.Exists(sImageFile) Then System.IO.File.Delete(sImageFile)
                     Exit Sub
                 End If
 
@@ -396,6 +398,11 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
                 myResponse = MessageBox.Show(err.Message)
                 ' the failed query's reader is closed, so the next export finds the shared connection free
                 If drExp IsNot Nothing Then drExp.Close()
+                Try
+                    xlBk.Close(False, misValue, misValue)
+                Catch
+                End Try
+                xlApp.Quit()
             End Try
 
             ' Releasing the COM references (sheet, then book, then application) lets the Excel
