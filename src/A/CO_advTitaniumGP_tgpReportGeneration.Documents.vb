@@ -112,6 +112,11 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
             xlApp.Quit()
         Catch err As Exception
             MessageBox.Show(err.Message)
+            Try
+                xlBk.Close(False, misValue, misValue)
+            Catch
+            End Try
+            xlApp.Quit()
             Exit Sub
         Finally
             CO_ReleaseObject(xlSheet)
