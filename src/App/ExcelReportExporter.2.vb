@@ -96,6 +96,7 @@ Namespace App
 
                     ' Image.FromStream needs the stream kept open while the image is in use, so
                     ' the stream is closed only after returnImage.Save has written the file.
+                    returnImage.Dispose()
                     ms.Close()
 
                 End If
@@ -257,11 +258,11 @@ Namespace App
                         oWS.Range(oWS.Cells(row, 1), oWS.Cells(row, 7)).Borders.Color = System.Drawing.ColorTranslator.ToOle(Color.LightGray)
                     End If
 
-                    If dr(StringTable.ReadString(3784137)) <> Nothing And dr(StringTable.ReadString(3784137)).ToString.Trim <> "" Then
+                    If dr(StringTable.ReadString(3784137)) IsNot Nothing And dr(StringTable.ReadString(3784137)).ToString.Trim <> "" Then
                         oWS.Cells(row, 1) = dr(StringTable.ReadString(3784137)).ToString.Trim
                     End If
 
-                    If dr("Limit") <> Nothing And dr("Limit").ToString.Trim <> "" Then
+                    If dr("Limit") IsNot Nothing And dr("Limit").ToString.Trim <> "" Then
                         oWS.Cells(row, 2) = dr("Limit").ToString.Trim
                     End If
 
@@ -270,11 +271,11 @@ Namespace App
                     oWS.Range(oWS.Cells(row, 2), oWS.Cells(row, 3)).Merge()
                     oWS.Range(oWS.Cells(row, 4), oWS.Cells(row, 6)).Merge()
 
-                    If dr(StringTable.ReadString(3784183)) <> Nothing And dr(StringTable.ReadString(3784183)).ToString.Trim <> "" Then
+                    If dr(StringTable.ReadString(3784183)) IsNot Nothing And dr(StringTable.ReadString(3784183)).ToString.Trim <> "" Then
                         oWS.Cells(row, 4) = dr(StringTable.ReadString(3784183)).ToString.Trim
                     End If
 
-                    If dr("Proposed") <> Nothing And dr("Proposed").ToString.Trim <> "" Then
+                    If dr("Proposed") IsNot Nothing And dr("Proposed").ToString.Trim <> "" Then
                         oWS.Cells(row, 7) = dr("Proposed").ToString.Trim
                     End If
 
@@ -353,50 +354,50 @@ Namespace App
                         oWS.Range(oWS.Cells(row, 9), oWS.Cells(row, 19)).Borders.Color = System.Drawing.ColorTranslator.ToOle(Color.LightGray)
                     End If
 
-                    If dr(StringTable.ReadString(110608)) <> Nothing And dr(StringTable.ReadString(110608)).ToString.Trim <> "" Then
+                    If dr(StringTable.ReadString(110608)) IsNot Nothing And dr(StringTable.ReadString(110608)).ToString.Trim <> "" Then
                         oWS.Cells(row, 1) = dr(StringTable.ReadString(110608)).ToString.Trim
                     End If
 
-                    If dr("GTOVCHNM") <> Nothing And dr("GTOVCHNM").ToString.Trim <> "" Then
+                    If dr("GTOVCHNM") IsNot Nothing And dr("GTOVCHNM").ToString.Trim <> "" Then
                         oWS.Cells(row, 2) = dr("GTOVCHNM").ToString.Trim
                     End If
-                    If dr(StringTable.ReadString(10713)) <> Nothing And dr(StringTable.ReadString(10713)).ToString.Trim <> "" Then
+                    If dr(StringTable.ReadString(10713)) IsNot Nothing And dr(StringTable.ReadString(10713)).ToString.Trim <> "" Then
                         oWS.Cells(row, 3) = dr(StringTable.ReadString(10713)).ToString.Trim
                     End If
-                    If dr("Direction") <> Nothing And dr("Direction").ToString.Trim <> "" Then
+                    If dr("Direction") IsNot Nothing And dr("Direction").ToString.Trim <> "" Then
                         oWS.Cells(row, 4) = dr("Direction").ToString.Trim
                     End If
-                    If dr(StringTable.ReadString(3785981)) <> Nothing And dr(StringTable.ReadString(3785981)).ToString.Trim <> "" Then
+                    If dr(StringTable.ReadString(3785981)) IsNot Nothing And dr(StringTable.ReadString(3785981)).ToString.Trim <> "" Then
                         oWS.Cells(row, 5) = dr(StringTable.ReadString(3785981)).ToString.Trim
                     End If
-                    If dr("CURRNIDX") <> Nothing And dr("CURRNIDX").ToString.Trim <> "" Then
+                    If dr("CURRNIDX") IsNot Nothing And dr("CURRNIDX").ToString.Trim <> "" Then
                         oWS.Cells(row, 6) = dr("CURRNIDX")
                     End If
-                    If dr(StringTable.ReadString(3786012)) <> Nothing And dr(StringTable.ReadString(3786012)).ToString.Trim <> "" Then
+                    If dr(StringTable.ReadString(3786012)) IsNot Nothing And dr(StringTable.ReadString(3786012)).ToString.Trim <> "" Then
                         oWS.Cells(row, 7) = dr(StringTable.ReadString(3786012))
                     End If
                     ' The rate format is applied to F:G on every detail row, whether or not a
                     ' value was written.
                     oWS.Range(oWS.Cells(row, 6), oWS.Cells(row, 7)).NumberFormat = "0.0000"
-                    If dr(StringTable.ReadString(3784301)) <> Nothing And dr(StringTable.ReadString(3784301)).ToString.Trim <> "" Then
+                    If dr(StringTable.ReadString(3784301)) IsNot Nothing And dr(StringTable.ReadString(3784301)).ToString.Trim <> "" Then
                         oWS.Cells(row, 9) = dr(StringTable.ReadString(3784301)).ToString.Trim
                     End If
-                    If dr("doctdate") <> Nothing And dr("doctdate").ToString.Trim <> "" Then
+                    If dr("doctdate") IsNot Nothing And dr("doctdate").ToString.Trim <> "" Then
                         oWS.Cells(row, 10) = dr("doctdate").ToString.Trim
                     End If
-                    If dr("DueDate") <> Nothing And dr("DueDate").ToString.Trim <> "" Then
+                    If dr("DueDate") IsNot Nothing And dr("DueDate").ToString.Trim <> "" Then
                         oWS.Cells(row, 11) = dr("DueDate")
                     End If
-                    If dr("TAXSCHID") <> Nothing And dr("TAXSCHID").ToString.Trim <> "" Then
+                    If dr("TAXSCHID") IsNot Nothing And dr("TAXSCHID").ToString.Trim <> "" Then
                         oWS.Cells(row, 12) = dr("TAXSCHID")
                     End If
-                    If dr("PYMTRMID") <> Nothing And dr("PYMTRMID").ToString.Trim <> "" Then
+                    If dr("PYMTRMID") IsNot Nothing And dr("PYMTRMID").ToString.Trim <> "" Then
                         oWS.Cells(row, 13) = dr("PYMTRMID")
                     End If
-                    If dr(StringTable.ReadString(3784454)) <> Nothing And dr(StringTable.ReadString(3784454)).ToString.Trim <> "" Then
+                    If dr(StringTable.ReadString(3784454)) IsNot Nothing And dr(StringTable.ReadString(3784454)).ToString.Trim <> "" Then
                         oWS.Cells(row, 14) = dr(StringTable.ReadString(3784454)).ToString.Trim
                     End If
-                    If dr(StringTable.ReadString(3786163)) <> Nothing And dr(StringTable.ReadString(3786163)).ToString.Trim <> "" Then
+                    If dr(StringTable.ReadString(3786163)) IsNot Nothing And dr(StringTable.ReadString(3786163)).ToString.Trim <> "" Then
                         oWS.Cells(row, 15) = dr(StringTable.ReadString(3786163)).ToString.Trim
                     End If
 
@@ -616,7 +617,15 @@ Namespace App
 
                 ' ShowDialog returns DialogResult.Cancel (2) or DialogResult.No (7) when the user
                 ' does not pick a file, and in either case nothing is saved.
-                If result = 2 Or result = 7 Then Exit Sub
+                If result = 2 Or result = 7 Then
+                    oWorkBooks.Close(False, oMissing, oMissing)
+                    oWB.Quit()
+                    ReleaseCom(oWS)
+                    ReleaseCom(oWorkBooks)
+                    ReleaseCom(oWB)
+                    If System.IO.File.Exists(Logo) Then System.IO.File.Delete(Logo)
+                    Exit Sub
+                End If
 
                 ' Title, Subject and Company are set just before saving so they are stored in the
                 ' saved file.
@@ -639,6 +648,12 @@ Namespace App
                 ' Any failure inside the Try is shown as a message, and execution continues to the
                 ' cleanup and open steps below.
                 Dim answer As DialogResult = MessageBox.Show(ex.Message)
+                If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+                Try
+                    oWorkBooks.Close(False, oMissing, oMissing)
+                Catch
+                End Try
+                oWB.Quit()
             End Try
 
             '********************************************************
