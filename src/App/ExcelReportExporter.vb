@@ -100,6 +100,7 @@ Partial Friend Class ExcelReportExporter
 					' the logo is 116 by 34 points at 2,2, within the 30-point first row set
 					' above.
 					logoShape = worksheet.Shapes.AddPicture(logoPath, MsoTriState.msoTrue, MsoTriState.msoTrue, 2, 2, 116, 34)
+					logoImage.Dispose()
 					logoStream.Close()
 				End If
 			End If
@@ -920,9 +921,15 @@ Partial Friend Class ExcelReportExporter
 
 			dialogResultValue = saveDialog.ShowDialog
 			' ShowDialog returns a DialogResult, where 2 is Cancel and 7 is No. Leaving here means
-			' SaveAs never runs and no file is written. Because this Exit Sub sits inside the Try,
-			' the release, logo-delete and open steps after End Try do not run either.
+			' SaveAs never runs and no file is written. Excel is closed and released and the logo
+			' deleted here, because the steps after End Try do not run.
 			If dialogResultValue = 2 Or dialogResultValue = 7 Then
+				workbook.Close(False, missingValue, missingValue)
+				excelApp.Quit()
+				ReleaseCom(worksheet)
+				ReleaseCom(workbook)
+				ReleaseCom(excelApp)
+				If System.IO.File.Exists(logoPath) Then System.IO.File.Delete(logoPath)
 				Exit Sub
 			End If
 
@@ -955,6 +962,12 @@ Partial Friend Class ExcelReportExporter
 			' Only the message is shown. Execution continues below, so the Excel objects and the
 			' temporary logo are still handled.
 			Dim messageResult = MessageBox.Show(ex.Message)
+			If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
+			Try
+				workbook.Close(False, missingValue, missingValue)
+			Catch
+			End Try
+			excelApp.Quit()
 		End Try
 
 		'------------------------------------------------------
