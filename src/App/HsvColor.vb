@@ -111,13 +111,13 @@ ByVal saturation As Integer, ByVal brightness As Integer)
             Dim minLevel As Integer = CInt(255.0 * (1.0 - saturationFraction) * valueFraction)
             ' Each 60-degree sector fixes which channel sits at full brightness, which at
             ' minLevel, and which ramps between them by the hue's offset inside the sector.
-            Dim sector As Single = CSng(System.Math.Floor(hueValue / 60.0F))
+            Dim sector As Single = CSng(System.Math.Floor(hueValue / 60.0F) Mod 6)
 
             If sector = 0.0F Then
                 Red = CInt(255.0 * valueFraction)
-                ' In sector 0, Hue / 60 equals the offset the other sectors take with Mod. Hue 20
-                ' gives green CInt(148.9 / 3 + 50) = 100, so the example rebuilds as 199, 100, 50.
-                Green = CInt((255.0 * valueFraction - minLevel) * (Hue / 60.0F) + minLevel)
+                ' Hue 20 gives green CInt(148.9 / 3 + 50) = 100, so the example rebuilds as 199,
+                ' 100, 50. Hue 360 falls in this sector with offset 0, as hue 0.
+                Green = CInt((255.0 * valueFraction - minLevel) * ((Hue Mod 60) / 60.0F) + minLevel)
                 Blue = minLevel
             ElseIf sector = 1.0F Then
                 Red = CInt((255.0 * valueFraction - minLevel) * (1.0F - (Hue Mod 60) / 60.0F) + minLevel)
