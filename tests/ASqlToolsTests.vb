@@ -48,6 +48,26 @@ Public Class ASqlToolsTests
         End Try
     End Sub
 
+    ''' <summary>Deactivate moves the chosen procedure to the library's other list, and Activate moves it back.</summary>
+    <Fact>
+    Public Sub DeactivateAndActivateMoveAProcedureBetweenTheLists()
+        Dim name As String = "tst_LibAct_" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Run("CREATE PROCEDURE " & name & " AS SELECT 1")
+        Dim click As Reflection.MethodInfo = GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        AFormsTests.OnWindowThread(Sub()
+                                       Using form As New A.CO_advTitaniumGP_frmSQLLibrary
+                                           form.Show()
+                                           form.CO_lbActiveSPs.SelectedItem = name
+                                           click.Invoke(form.CO_btnDeactivate, {EventArgs.Empty})
+                                           Assert.Contains(name, form.CO_lbStoredProcs.Items.Cast(Of Object)().Select(Function(x) x.ToString()))
+                                           form.CO_lbStoredProcs.SelectedItem = name
+                                           click.Invoke(form.CO_btnActivate, {EventArgs.Empty})
+                                           Assert.Contains(name, form.CO_lbActiveSPs.Items.Cast(Of Object)().Select(Function(x) x.ToString()))
+                                           form.Hide()
+                                       End Using
+                                   End Sub)
+    End Sub
+
     ''' <summary>The security window lists the roles of the add-in's system database, a row each.</summary>
     <Fact>
     Public Sub TheSecurityWindowListsTheRoles()
