@@ -182,13 +182,13 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             dt.Columns(I).ColumnName = CO_sNoteIndex
                         End If
                     Next
-                    'Add Missing Native Fields
-                    For I = 0 To sHeader.Length - 1
-                        If dt.Columns.IndexOf(sHeader(I)) = -1 Then
-                            dt.Columns.Add(sHeader(I))
-                        End If
-                    Next
                     If dt.Columns.IndexOf(CO_sPRSPCTNO) <> -1 Then
+                        'Add Missing Native Fields
+                        For I = 0 To sHeader.Length - 1
+                            If dt.Columns.IndexOf(sHeader(I)) = -1 Then
+                                dt.Columns.Add(sHeader(I))
+                            End If
+                        Next
                         'Native Fields Values Recorded
                         sTemp = CO_sInsUpdAdvProspects
                         sTemp += CO_sInsUpdAdvProspectsFields
@@ -198,7 +198,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             sDB = sDB & sHeader(I).ToString.Trim & ", "
                         Next
                         sDB = Mid(sDB, 1, (Len(sDB) - 2)) & ")" & vbCrLf
-                        For J = 0 To dt.Rows.Count - 1
+                        For J = 1 To dt.Rows.Count - 1
                             sTemp = sTemp & sDB
                             For I = 0 To sHeader.Length - 1
                                 If sColumn(I) = CO_sPRSTADTI_Integer Then
