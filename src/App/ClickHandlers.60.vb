@@ -218,17 +218,17 @@ Partial Friend Class ClickHandlers
 					End If
 				Next
 
+				If table.Columns.IndexOf(StringTable.ReadString(787226)) = -1 Then
+					DictionaryAddIn.ShowMessage(StringTable.ReadString(3427109), StringTable.ReadString(3427279), 0, 16, "", Nothing, StringTable.ReadString(12546))
+					Exit Sub
+				End If
+
 				'Controleren of kolommen overeenkomen in het bestand, zo niet kolom aanmaken (zodat geen fout)
 				For colIndex = 0 To columnNames.Length - 1
 					If table.Columns.IndexOf(columnNames(colIndex)) = -1 Then
 						table.Columns.Add(columnNames(colIndex))
 					End If
 				Next
-
-				If table.Columns.IndexOf(StringTable.ReadString(787226)) = -1 Then
-					DictionaryAddIn.ShowMessage(StringTable.ReadString(3427109), StringTable.ReadString(3427279), 0, 16, "", Nothing, StringTable.ReadString(12546))
-					Exit Sub
-				End If
 
 
 				'Oorspronkelijk doel: Part 0- Delete table if exists
