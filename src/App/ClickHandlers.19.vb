@@ -37,7 +37,7 @@ Partial Friend Class ClickHandlers
 
             ' does header exist
             For x = 0 To table.Columns.Count - 1
-                If StringTable.ReadString(913249).Contains(CStr(LookupHandlers.ExtractAlphanumericToken(table.Rows(0)(x).ToString()))) And table.Rows(0)(x).ToString().Trim().Length > 2 Then
+                If StringTable.ReadString(913249).Contains(CStr(LookupHandlers.ExtractAlphanumericToken(table.Rows(0)(x).ToString()))) And CStr(LookupHandlers.ExtractAlphanumericToken(table.Rows(0)(x).ToString())).Length > 2 Then
                     hasHeader = 1
                 End If
             Next
