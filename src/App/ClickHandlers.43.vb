@@ -87,7 +87,7 @@ Namespace App
                 NumEntity = 0
 
                 For Quantity = 0 To ds.Columns.Count - 1
-                    If StringTable.ReadString(913249).Contains(CStr(LookupHandlers.ExtractAlphanumericToken(ds.Rows(0)(Quantity).ToString()))) And ds.Rows(0)(Quantity).ToString().Trim().Length > 2 Then
+                    If StringTable.ReadString(913249).Contains(CStr(LookupHandlers.ExtractAlphanumericToken(ds.Rows(0)(Quantity).ToString()))) And CStr(LookupHandlers.ExtractAlphanumericToken(ds.Rows(0)(Quantity).ToString())).Length > 2 Then
                         NumEntity = 1
                     End If
                 Next
@@ -810,6 +810,7 @@ Namespace App
                         System.Windows.Forms.Clipboard.Clear()
                     End If
                 Catch ex As Exception
+                    DictionaryAddIn.BypassTriggers = False
                     EplsedTime = Now - TimeNow
                     strMsg = StringTable.ReadString(2933015) & EplsedTime.ToString(StringTable.ReadString(2933040))
                     EplsedTime = Now - StopWatchTime
