@@ -237,7 +237,7 @@ Namespace App
                         End If
                         '-----------------------------------------------------------------------------------------------------------------------------------------
                         If drs(StringTable.ReadString(1126404)).ToString.Trim <> "" Then
-                            camount = CDec(Val(drs(StringTable.ReadString(1126404))) * 100)
+                            camount = CDec(Val(drs(StringTable.ReadString(1126404)).ToString.Replace(",", "")) * 100)
                             sMsg += StringTable.ReadString(1140195)
                             sMsg = sMsg & StringTable.ReadString(1140268) & camount.ToString & StringTable.ReadString(1056540)
                         End If
