@@ -117,17 +117,17 @@ Namespace App
 
             Next
 
+            If table.Columns.IndexOf(columnNames(0)) = -1 Or table.Columns.IndexOf(columnNames(1)) = -1 Or table.Columns.IndexOf(columnNames(2)) = -1 Or table.Columns.IndexOf(columnNames(3)) = -1 Or table.Columns.IndexOf(columnNames(4)) = -1 Then
+                DictionaryAddIn.ShowMessage("No records found in the batch.", "Batch Add Status", 0, 16, "", Color.Empty, StringTable.ReadString(12546))
+                Return
+            End If
+
             For i As Integer = 0 To columnNames.Length - 1 ' To add the extra column in DT which is missing in batch
                 If table.Columns.IndexOf(columnNames(i)) = -1 Then
                     table.Columns.Add(columnNames(i))
                 End If
 
             Next
-
-            If table.Columns.IndexOf(columnNames(0)) = -1 Or table.Columns.IndexOf(columnNames(1)) = -1 Or table.Columns.IndexOf(columnNames(2)) = -1 Or table.Columns.IndexOf(columnNames(3)) = -1 Or table.Columns.IndexOf(columnNames(4)) = -1 Then
-                DictionaryAddIn.ShowMessage("No records found in the batch.", "Batch Add Status", 0, 16, "", Color.Empty, StringTable.ReadString(12546))
-                Return
-            End If
 
             Dim customerNumber As String = ""
             Dim documentNumber As String = ""
