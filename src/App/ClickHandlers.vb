@@ -115,17 +115,17 @@ Partial Class ClickHandlers
                     End If
                 Next
 
-                For Insm = 0 To tablaxfactENC.Length - 1
-                    If Datos.Columns.IndexOf(tablaxfactENC(Insm)) = -1 Then
-                        Datos.Columns.Add(tablaxfactENC(Insm))
-                    End If
-                Next
-
                 If Datos.Columns.IndexOf(StringTable.ReadString(786916)) = -1 Or Datos.Columns.IndexOf(StringTable.ReadString(786939)) = -1 Then
                     Dim resul As Boolean
                     resul = DictionaryAddIn.ShowMessage(StringTable.ReadString(890058), StringTable.ReadString(890510), 0, 16, "", Nothing, StringTable.ReadString(12546))
                     Exit Sub
                 End If
+
+                For Insm = 0 To tablaxfactENC.Length - 1
+                    If Datos.Columns.IndexOf(tablaxfactENC(Insm)) = -1 Then
+                        Datos.Columns.Add(tablaxfactENC(Insm))
+                    End If
+                Next
 
                 prelimxml = StringTable.ReadString(890561)
                 prelimxml += StringTable.ReadString(890594)
@@ -182,6 +182,7 @@ Partial Class ClickHandlers
                 System.Windows.Forms.Clipboard.Clear()
 
             Catch ex As Exception
+                DictionaryAddIn.BypassTriggers = False
                 Dim msgbox As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(890510), 0, 16, "", Drawing.Color.Red, StringTable.ReadString(12546))
             End Try
         End If
