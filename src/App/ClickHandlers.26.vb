@@ -447,6 +447,11 @@ Partial Class ClickHandlers
 
                     Next
 
+                    If dt1.Columns.IndexOf(StringTable.ReadString(787209)) = -1 Or dt1.Columns.IndexOf(StringTable.ReadString(1644361)) = -1 Then
+                        DictionaryAddIn.ShowMessage(StringTable.ReadString(1645949), StringTable.ReadString(1646141), 0, 16, "", Color.Empty, StringTable.ReadString(12546))
+                        Exit Sub
+                    End If
+
                     For j = 0 To arrayfieds.Length - 1
 
                         If dt1.Columns.IndexOf(arrayfieds(j)) = -1 Then
@@ -456,11 +461,6 @@ Partial Class ClickHandlers
                         End If
 
                     Next
-
-                    If dt1.Columns.IndexOf(StringTable.ReadString(787209)) = -1 Or dt1.Columns.IndexOf(StringTable.ReadString(1644361)) = -1 Then
-                        DictionaryAddIn.ShowMessage(StringTable.ReadString(1645949), StringTable.ReadString(1646141), 0, 16, "", Color.Empty, StringTable.ReadString(12546))
-                        Exit Sub
-                    End If
 
                     sql2 = StringTable.ReadString(890561)
 
@@ -922,6 +922,7 @@ Partial Class ClickHandlers
                     DictionaryAddIn.ShowMessage(username.Trim, StringTable.ReadString(1672077), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 
                 Catch ex As Exception
+                    DictionaryAddIn.BypassTriggers = False
 
                     DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(1646141), 0, 16, "", Color.Red, StringTable.ReadString(12546))
 
