@@ -343,17 +343,17 @@ Namespace App
                         End If
                     Next
 
-                    For i = 0 To camposCola.Length - 1
-                        If dt.Columns.IndexOf(camposCola(i)) = -1 Then
-                            dt.Columns.Add(camposCola(i))
-                        End If
-                    Next
-
                     If dt.Columns.IndexOf(StringTable.ReadString(3024683)) = -1 Or dt.Columns.IndexOf(StringTable.ReadString(3108699)) = -1 Then
                         DictionaryAddIn.ShowMessage(StringTable.ReadString(3113039), StringTable.ReadString(3113263), 0, 16, "", Nothing, StringTable.ReadString(12546))
                         Exit Sub
 
                     End If
+
+                    For i = 0 To camposCola.Length - 1
+                        If dt.Columns.IndexOf(camposCola(i)) = -1 Then
+                            dt.Columns.Add(camposCola(i))
+                        End If
+                    Next
 
                     'CREAR LOS INSERT
                     Dim insertar2 As String
@@ -418,6 +418,7 @@ Namespace App
                     Clipboard.Clear()
 
                 Catch ex As Exception
+                    DictionaryAddIn.BypassTriggers = False
 
                     DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3113263), 0, 16, "", Color.Red, StringTable.ReadString(12546))
 
