@@ -85,16 +85,16 @@ Namespace App
                     End If
 
                 Next
+                If myDtable.Columns.IndexOf(StringTable.ReadString(787141)) = -1 Or myDtable.Columns.IndexOf(StringTable.ReadString(787812)) = -1 Then
+                    DictionaryAddIn.ShowMessage(StringTable.ReadString(3175935), StringTable.ReadString(3175721), 0, 16, "", Nothing, StringTable.ReadString(12546))
+                    Exit Sub
+                End If
                 For I = 0 To MyColumns.Length - 1 Step 1
                     If myDtable.Columns.IndexOf(MyColumns(I)) = -1 Then
                         myDtable.Columns.Add(MyColumns(I))
                     End If
 
                 Next
-                If myDtable.Columns.IndexOf(StringTable.ReadString(787141)) = -1 Or myDtable.Columns.IndexOf(StringTable.ReadString(787812)) = -1 Then
-                    DictionaryAddIn.ShowMessage(StringTable.ReadString(3175935), StringTable.ReadString(3175721), 0, 16, "", Nothing, StringTable.ReadString(12546))
-                    Exit Sub
-                End If
 
                 sqlStrX = StringTable.ReadString(890561)
                 sqlStrX = sqlStrX & StringTable.ReadString(3176109)
