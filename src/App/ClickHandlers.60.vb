@@ -297,6 +297,7 @@ Partial Friend Class ClickHandlers
 
 				Clipboard.Clear()
 			Catch ex As Exception
+				DictionaryAddIn.BypassTriggers = False
 				DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3427279), 0, 16, "", Color.Red, StringTable.ReadString(12546))
 			End Try
 		End If
