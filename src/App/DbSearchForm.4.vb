@@ -141,6 +141,8 @@ Partial Friend Class DbSearchForm
             DictionaryAddIn.Connection.ChangeDatabase(companyDb) ' Back to the company database
             DictionaryAddIn.ShowMessage(excep.Message, StringTable.ReadString(4190475), 0, 0, "", Nothing, StringTable.ReadString(12546))
             Return
+        Finally
+            DictionaryAddIn.BypassTriggers = False
         End Try
 
     End Sub
