@@ -210,12 +210,6 @@ Namespace A
                     End If
                 Next i
                 '
-                For i = (0&) To sTargetColumnNames.Length - (1&)
-                    If dtAdv.Columns.IndexOf(sTargetColumnNames(i)) = (-1&) Then
-                        Dim sReasons As DataColumn = dtAdv.Columns.Add(sTargetColumnNames(i))
-                    End If
-                Next i
-                '
                 If dtAdv.Columns.IndexOf(scmTitaniumGP._017) = (-1&) _
                 Or dtAdv.Columns.IndexOf(scmTitaniumGP._018) = (-1&) _
                 Or dtAdv.Columns.IndexOf(scmTitaniumGP._022) = (-1&) _
@@ -223,6 +217,12 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_advMessage(scmTitaniumGP._070, scmTitaniumGP._071, (69&), (29&), "", Nothing, scmTitaniumGP._016)
                     Exit Sub
                 End If
+                '
+                For i = (0&) To sTargetColumnNames.Length - (1&)
+                    If dtAdv.Columns.IndexOf(sTargetColumnNames(i)) = (-1&) Then
+                        Dim sReasons As DataColumn = dtAdv.Columns.Add(sTargetColumnNames(i))
+                    End If
+                Next i
                 '
                 Dim sHeader As String
                 Dim sDetails As String
