@@ -422,16 +422,16 @@ Partial Friend Class ClickHandlers
                         End If
                     Next
 
+                    If dt.Columns.IndexOf(StringTable.ReadString(787124)) = -1 Then
+                        Dim resultColumn As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3032373), StringTable.ReadString(3024621), 0, 16, "", Nothing, StringTable.ReadString(12546))
+                        Exit Sub
+                    End If
+
                     For i = 0 To ArrFieldUS.Length - 1
                         If dt.Columns.IndexOf(ArrFieldUS(i)) = -1 Then
                             dt.Columns.Add(ArrFieldUS(i))
                         End If
                     Next
-
-                    If dt.Columns.IndexOf(StringTable.ReadString(787124)) = -1 Then
-                        Dim resultColumn As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3032373), StringTable.ReadString(3024621), 0, 16, "", Nothing, StringTable.ReadString(12546))
-                        Exit Sub
-                    End If
 
                     strSQL = StringTable.ReadString(890561)
                     strSQL += StringTable.ReadString(3032565)
