@@ -168,7 +168,7 @@ Friend Class AnnotationForm
 
     Private Sub btnLoadImages_Click(sender As Object, e As EventArgs) Handles btnLoadImages.Click
 
-        Dim Reader As SqlDataReader
+        Dim Reader As SqlDataReader = Nothing
         Dim Cmd As New SqlClient.SqlCommand
 
         Try
@@ -218,6 +218,8 @@ Friend Class AnnotationForm
             Reader.Close()
 
         Catch ex As Exception
+        Finally
+            If Reader IsNot Nothing Then Reader.Close()
         End Try
 
     End Sub
@@ -225,9 +227,8 @@ Friend Class AnnotationForm
 
     Public Function LoadImage(ByVal byteArrayIn As Byte()) As Image
 
-        Using ms = New MemoryStream(byteArrayIn)
-            Return Image.FromStream(ms)
-        End Using
+        ' GDI+ reads the stream for as long as the image lives, so the stream is left open.
+        Return Image.FromStream(New MemoryStream(byteArrayIn))
     End Function
 
     Private Sub ChangeImage(sender As Object, e As EventArgs)
