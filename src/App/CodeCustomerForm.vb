@@ -39,6 +39,7 @@ Partial Friend Class CodeCustomerForm
         _selectedCode = txtCode.Text
 
         frmLookup.Close()
+        frmLookup.Dispose()
 
         FillInFields()
     End Sub
