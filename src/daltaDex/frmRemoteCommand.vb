@@ -78,5 +78,10 @@ Public Class frmRemoteCommand
 
     End Sub
 
+    Private Sub frmRemoteCommand_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        Me.tmrCommand.Stop()
+        Me.tmrCommand.Dispose()
+    End Sub
+
 End Class
 End Namespace
