@@ -29,7 +29,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
       CO_ServiceUrl = "https://updates.example/CheckUpdates.asmx"
       CO_TempPath = IO.Path.GetTempPath()
       CO_MemoryStream = New IO.MemoryStream()
-      CO_TempFile = IO.Path.GetTempFileName()
+      CO_TempFile = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
       CO_OutStream = Nothing
       CO_Bytes = Nothing
       CO_DataBytes = Nothing
@@ -97,6 +97,12 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             CO_Result = ""
          Catch CO_Ex As Exception
             CO_Result = ""
+         Finally
+            Try
+               CO_Client.Close()
+            Catch
+               CO_Client.Abort()
+            End Try
          End Try
       End If
 
