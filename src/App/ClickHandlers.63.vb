@@ -346,8 +346,12 @@ Partial Friend Class ClickHandlers
                 Dim varNumLines As SqlParameter = cmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                 cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                 DictionaryAddIn.BypassTriggers = True
-                Dim x3 As Integer = cmd.ExecuteNonQuery
-                DictionaryAddIn.BypassTriggers = False
+                Dim x3 As Integer
+                Try
+                    x3 = cmd.ExecuteNonQuery
+                Finally
+                    DictionaryAddIn.BypassTriggers = False
+                End Try
                 sError = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
 
                 cmd.CommandText = StringTable.ReadString(910211)
