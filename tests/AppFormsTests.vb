@@ -39,6 +39,25 @@ Public Class AppFormsTests
     End Sub
 
     ''' <summary>
+    ''' The remote command's countdown closed with its close box counts no further, so the command
+    ''' never runs after it.
+    ''' </summary>
+    <Fact>
+    Public Sub RemoteCommandCountdownClosedByItsCloseBoxCountsNoFurther()
+        AFormsTests.OnWindowThread(Sub()
+                                       Dim countdown As New App.CommandCountdownForm With {.Command = "Log out", .Message = "Closing for the night", .Requestor = "sa"}
+                                       countdown.Show()
+                                       countdown.Close()
+                                       Dim until As Date = Now.AddSeconds(1.5)
+                                       Do While Now < until
+                                           Windows.Forms.Application.DoEvents()
+                                           Threading.Thread.Sleep(20)
+                                       Loop
+                                       Assert.Equal("10", countdown.lblTimer.Text)
+                                   End Sub)
+    End Sub
+
+    ''' <summary>
     ''' The extension window designer opens at its start page (its module images come from the form's
     ''' resources) and its Text Box tool adds a field to the design.
     ''' </summary>
