@@ -90,7 +90,7 @@ Partial Friend Class AboutForm
                 strWarningMsg &= "Launch path is: " & Microsoft.Dexterity.Applications.Dynamics.Forms.SyVisualStudioHelper.Functions.DexPathGetForApp.Invoke(5S).ToString & ControlChars.CrLf
 
                 Do
-                    If HasColumn(rdrSta, "USERID") AndAlso HasColumn(rdrSta, "STATUS2") Then
+                    If DictionaryAddIn.HasColumn(rdrSta, "USERID") AndAlso DictionaryAddIn.HasColumn(rdrSta, "STATUS2") Then
                         While rdrSta.Read
                             ' CStr throws on a DBNull column, which ends the whole build in the Catch. RTrim
                             ' strips the padding of fixed-length character columns.
@@ -162,13 +162,6 @@ Partial Friend Class AboutForm
         ' Err.Number is left at zero when the handler returns, whatever happened above.
         Err.Clear()
     End Sub
-
-    Private Shared Function HasColumn(ByVal rdr As SqlClient.SqlDataReader, ByVal strName As String) As Boolean
-        For i As Integer = 0 To rdr.FieldCount - 1
-            If String.Equals(rdr.GetName(i), strName, StringComparison.OrdinalIgnoreCase) Then Return True
-        Next
-        Return False
-    End Function
 
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Button1.Click
         ' Close disposes a form shown modelessly; a modal form is only hidden.
