@@ -8,7 +8,7 @@ Partial Friend Class ConfigForm
     Private Sub RunUpdate(ByVal bForce As Boolean)
         Dim vTGPTempDir As String
         Dim vTGPurl As String = "https://updates.example/UpdateDLL.svc"
-        Dim client As UpdateServiceClient
+        Dim client As UpdateServiceClient = Nothing
         Dim strVersion_AtTitaniumGP As String
         Dim strTempDir As String = System.IO.Path.GetTempPath()
         Dim ms As New IO.MemoryStream
@@ -208,6 +208,21 @@ runDLLUpdate:
             Dim bShown As Boolean = DictionaryAddIn.ShowMessage("Web Exception Error Message: " + ex.Message + vbCrLf + lNumber.ToString + vbCrLf, "TGP Update Error", 0, 0, "", System.Drawing.Color.Red, "OK")
         Catch ex As Exception
             Dim bShown As Boolean = DictionaryAddIn.ShowMessage("Generic Exception Error: " + ex.Message + vbCrLf + lNumber.ToString + vbCrLf, "TGP Update Error", 0, 0, "", System.Drawing.Color.Red, "OK")
+        Finally
+            If client IsNot Nothing Then
+                If client.State = ServiceModel.CommunicationState.Faulted Then
+                    client.Abort()
+                Else
+                    Try
+                        client.Close()
+                    Catch
+                        client.Abort()
+                    End Try
+                End If
+            End If
+            If File.Exists(strTempFile) Then
+                File.Delete(strTempFile)
+            End If
         End Try
     End Sub
     Public Shared Sub StartUpdateThread()
