@@ -22,6 +22,7 @@ Partial Friend Class ConfigForm
 
 
         Dim step_number As Integer = 0
+        Dim x As UpdateServiceClient = Nothing
         Try
             ' The debug check comes before any network or file work, so outside debug mode nothing
             ' is downloaded and the shared copy is left as it is.
@@ -49,7 +50,7 @@ Partial Friend Class ConfigForm
             b.ReaderQuotas.MaxStringContentLength = 400000000
 
             Dim endp As EndpointAddress = daltaDex.VendorServiceAddress.For(url, b)
-            Dim x As New UpdateServiceClient(b, endp)
+            x = New UpdateServiceClient(b, endp)
 
             temp_oprep = LookupHandlers.GetSettingValueGlobal("TGP_DLL_FOLDER", "", "")
             If x Is Nothing Then
@@ -157,6 +158,13 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
 
             DictionaryAddIn.ShowMessage("General Exceptions ex" & ex.Message & "last step executed  " & step_number.ToString & " ", "Update", 0, 0, "", Color.Red, True)
+        Finally
+            If x IsNot Nothing AndAlso x.State <> CommunicationState.Closed Then
+                x.Abort()
+            End If
+            If IO.File.Exists(tempfileName) Then
+                IO.File.Delete(tempfileName)
+            End If
         End Try
 
 
@@ -193,6 +201,7 @@ Partial Friend Class ConfigForm
 
 
         Dim sqlCmd As New SqlCommand
+        Dim rsdata As SqlDataReader = Nothing
 
         Try
 
@@ -207,7 +216,6 @@ Partial Friend Class ConfigForm
             sqlCmd.CommandText = "select NEXT_SEGMENT , INCREMENT  , numbers_=convert(varchar(max),'')  from   " & NextTableName & " where   NEXT_SEGMENT_SEQ =0"
 
             sqlCmd.CommandTimeout = 60
-            Dim rsdata As SqlDataReader
             rsdata = sqlCmd.ExecuteReader()
 
             ' Controls are reset first, so any setting with no row keeps its default.
@@ -249,6 +257,10 @@ Partial Friend Class ConfigForm
         Catch ex As Exception
 
             DictionaryAddIn.ShowMessage("" & ex.Message, "Next ID", 0, 0, "", Color.Red, True)
+        Finally
+            If rsdata IsNot Nothing AndAlso Not rsdata.IsClosed Then
+                rsdata.Close()
+            End If
         End Try
     End Sub
 
@@ -284,12 +296,12 @@ Partial Friend Class ConfigForm
             For i As Integer = 0 To sqlFields.Length - 1
                 cmdText = "Update  " & NextTableName & " Set "
                 cmdText += "  INCREMENT = @INCREMENT , "
-                cmdText += "   LAST_NUMBER = isnull ( @numbers_  ,0) "
+                cmdText += "   LAST_NUMBER = coalesce ( @numbers_  ,LAST_NUMBER) "
                 cmdText += " where NEXT_SEGMENT_SEQ = 0  and NEXT_SEGMENT = @NEXT_SEGMENT"
                 sqlCmd.CommandText = cmdText
 
-                sqlCmd.Parameters.AddWithValue("@NEXT_SEGMENT", "" & NextTableName)
-                sqlCmd.Parameters.AddWithValue("@numbers_", sqlFields(i))
+                sqlCmd.Parameters.AddWithValue("@NEXT_SEGMENT", "" & sqlFields(i))
+                sqlCmd.Parameters.AddWithValue("@numbers_", DBNull.Value)
 
                 ColName = sqlFields(i)
 
