@@ -65,6 +65,7 @@ Partial Friend Class ConfigForm
 
             Dim vEndPointAddress As ServiceModel.EndpointAddress = daltaDex.VendorServiceAddress.For(varService, basicBinding)
             vService = New EmailServiceClient(basicBinding, vEndPointAddress)
+            Try
 
             Dim varWindowsUser As String = ""
 
@@ -94,6 +95,13 @@ Partial Friend Class ConfigForm
             varWindowsUser = System.Net.WebUtility.HtmlEncode(varWindowsUser)
             Dim vDialogResult As System.Windows.Forms.DialogResult
             vDialogResult = System.Windows.Forms.MessageBox.Show(vService.PasswordResetEmail(StringTable.ReadString(846648), varWindowsUser), "Password Reset Email Check")
+            Finally
+                Try
+                    vService.Close()
+                Catch
+                    vService.Abort()
+                End Try
+            End Try
 
         Catch ex As Exception
             Dim vDialogResult As System.Windows.Forms.DialogResult
