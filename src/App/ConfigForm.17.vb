@@ -5,7 +5,7 @@ Partial Friend Class ConfigForm
     Private Sub SaveTopPlusSetting(sender As Object, e As System.EventArgs) Handles txtTopPlus.TextChanged, cmbElasticSize.TextChanged
 
         Try
-            ' Or does not short-circuit, so a missing selection throws and the empty Catch turns
+            ' Or does not short-circuit, so a missing selection throws and the Catch turns
             ' it into no write. Only level-2 nodes are saved, and nothing is saved while _isDirty
             ' is True.
             If tvFormConfig.SelectedNode.Level <> 2 Or _isDirty Then Exit Sub
@@ -23,7 +23,7 @@ Partial Friend Class ConfigForm
                 Dim topPlusResult As String = LookupHandlers.ExecuteWrite(settingKey, formName, "", txtTopPlus.Text.Trim, False)
             End If
         Catch k As Exception
-
+            If tvFormConfig.SelectedNode IsNot Nothing Then System.Windows.Forms.MessageBox.Show(k.Message)
         End Try
 
     End Sub
@@ -37,8 +37,8 @@ Partial Friend Class ConfigForm
     chkAddressValidation.CheckedChanged, chkDocktoParent.CheckedChanged, chkAutoLoad.CheckedChanged, chkWindowProperties.CheckedChanged, _
     chkElasticDataForm.CheckedChanged, chkEnableNextId.CheckedChanged, chkEnableElastic.CheckedChanged, chkEnableSaveToExcel.CheckedChanged, _
     chkEnablePaste.CheckedChanged, chkEnableCopy.CheckedChanged, chkTGPFileAttachments.CheckedChanged, chkFormCreateViews.CheckedChanged
-        ' The writes run one after another. If one throws, the writes already done stay stored and
-        ' the rest are skipped without notice.
+        ' The writes run one after another. If one throws, the writes already done stay stored,
+        ' the rest are skipped and the error is shown.
         Try
             If tvFormConfig.SelectedNode.Level <> 2 Or _isDirty Then Exit Sub
             Dim formName As String = tvFormConfig.SelectedNode.Text.Trim
@@ -81,7 +81,7 @@ Partial Friend Class ConfigForm
                 Dim fileAttachmentsResult As String = LookupHandlers.ExecuteWrite(settingKey, formName, "", CStr(IIf(chkTGPFileAttachments.Checked, StringTable.ReadString(39355), StringTable.ReadString(89498))), False)
             End If
         Catch k As Exception
-
+            If tvFormConfig.SelectedNode IsNot Nothing Then System.Windows.Forms.MessageBox.Show(k.Message)
         End Try
 
     End Sub
@@ -150,8 +150,9 @@ Partial Friend Class ConfigForm
                 propertiesForm.Show()
 
             Catch k As Exception
-                ' Resets the Visual Basic Err object as well as swallowing the exception.
+                ' Resets the Visual Basic Err object as well as reporting the exception.
                 Err().Clear()
+                System.Windows.Forms.MessageBox.Show(k.Message)
             End Try
 
         End If
@@ -166,9 +167,8 @@ Partial Friend Class ConfigForm
 
         Try
             Dim row As System.Windows.Forms.DataGridViewRow
-            ' If a row cannot be hidden, for example the row holding the current cell, the
-            ' exception ends the loop. Rows before it keep their new visibility and rows after it
-            ' keep the old one.
+            ' The current cell is cleared first so that the row holding it can be hidden.
+            dgvValidate.CurrentCell = Nothing
             For Each row In dgvValidate.Rows
                 ' A row stays visible when its first cell matches the selected series, or when the
                 ' selected item equals ReadString(16940). The Object comparison is late-bound, so
