@@ -48,7 +48,7 @@ Partial Friend Class ConfigForm
 
                 dgr.Cells(StringTable.ReadString(3812120)).ErrorText = ""
 
-                If dgr.Cells(StringTable.ReadString(3811949)).Value.ToString.Trim <> "" Then
+                If Convert.ToString(dgr.Cells(StringTable.ReadString(3811949)).Value).Trim <> "" Then
 
                     If sEntityJSON = "" Then
                         sSQL = StringTable.ReadString(3917484) + dgr.Tag + StringTable.ReadString(121241)
@@ -61,7 +61,7 @@ Partial Friend Class ConfigForm
                             DictionaryAddIn.WriteSessionLog(StringTable.ReadString(3917770), StringTable.ReadString(3917805) + dgr.Tag, sSQL, StringTable.ReadString(3917820) & sEntityJSON & StringTable.ReadString(3917855) & iCommit.ToString())
                         End If
                     Else
-                        sSQL = StringTable.ReadString(3917886) & sEntityJSON & StringTable.ReadString(3917981)
+                        sSQL = StringTable.ReadString(3917886) & sEntityJSON.Replace("'", "''") & StringTable.ReadString(3917981)
                         cmd.CommandText = sSQL
                         iCommit = CInt(cmd.ExecuteScalar)
 
@@ -71,7 +71,7 @@ Partial Friend Class ConfigForm
 
                             sSQL = StringTable.ReadString(3918095) + dgr.Tag + StringTable.ReadString(3918206)
                             sSQL = sSQL + StringTable.ReadString(3918263) + dgr.Tag + StringTable.ReadString(3918403)
-                            sSQL = sSQL + StringTable.ReadString(3918418) + sEntityJSON + StringTable.ReadString(3918481) + dgr.Tag + StringTable.ReadString(3918518)
+                            sSQL = sSQL + StringTable.ReadString(3918418) + sEntityJSON.Replace("'", "''") + StringTable.ReadString(3918481) + dgr.Tag + StringTable.ReadString(3918518)
                             cmd.CommandText = sSQL
                             Dim Rows As Integer = cmd.ExecuteNonQuery()
 
@@ -113,6 +113,7 @@ Partial Friend Class ConfigForm
                 End If
             Next
         Catch ex As Exception
+            DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3820809), 0, 0, "", Nothing, StringTable.ReadString(12546))
         End Try
     End Sub
 
