@@ -43,7 +43,7 @@ Partial Friend Class ConfigForm
 
                 LookupHandlers.ExecuteWrite(StringTable.ReadString(3824914), StringTable.ReadString(9819), "", txtPartnerName.Text, False)
 
-                LookupHandlers.ExecuteWrite(StringTable.ReadString(3824937), StringTable.ReadString(9819), "", CStr(DictionaryAddIn.CommandTimeoutSeconds), False)
+                LookupHandlers.ExecuteWrite(StringTable.ReadString(3824937), StringTable.ReadString(9819), "", CStr(DictionaryAddIn.gpPasteTimeout), False)
 
                 LookupHandlers.ExecuteWrite(StringTable.ReadString(106909), StringTable.ReadString(9819), "", CStr(DictionaryAddIn.CommandTimeoutSeconds), False)
 
