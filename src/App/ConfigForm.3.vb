@@ -417,6 +417,7 @@ Partial Class ConfigForm
         Dim logged As Boolean = DictionaryAddIn.WriteTrace(test & Now.ToString, "Settings", "Info")
 
         Catch ex As Exception
+            ResumeLayout()
             Dim shown As Boolean = DictionaryAddIn.ShowMessage(ex.Message, "Form Load", 0, 0, "", Nothing, "Error")
         End Try
     End Sub
