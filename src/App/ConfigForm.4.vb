@@ -108,7 +108,7 @@ Partial Friend Class ConfigForm
 
     Private Sub InitializeSession()
 
-        ' Any exception ends the remaining steps silently. A throw from the update check, for
+        ' Any exception ends the remaining steps and is shown to the user. A throw from the update check, for
         ' instance, leaves the callback, key, IV and name boxes unset.
         Try
 
@@ -131,7 +131,7 @@ Partial Friend Class ConfigForm
             txtFeedbackSite.Text = Dynamics.Globals.SiteName.Value.Trim
 
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
 
     End Sub
