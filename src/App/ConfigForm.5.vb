@@ -380,7 +380,7 @@ Partial Friend Class ConfigForm
             End If
 
             txtSaveToExcelLoc.Text = LookupHandlers.LookupValue2(StringTable.ReadString(3760405), StringTable.ReadString(9819), DictionaryAddIn.ClientName, "", False, False)
-            LookupHandlers.ExecuteWrite(StringTable.ReadString(3825431), StringTable.ReadString(9819), "", txtCopyRecipients.Text.Trim(), False)
+            txtCopyRecipients.Text = LookupHandlers.LookupValue2(StringTable.ReadString(3825431), StringTable.ReadString(9819), "", txtCopyRecipients.Text, False, False)
             ' Set only after every item and field has been filled. An exception on any earlier
             ' line leaves it False.
             _configInitialized = True
