@@ -5,15 +5,15 @@ Partial Class ConfigForm
     ''' <summary>
     ''' Builds the favourites tree inside advPnlRemember. It then checks for a result row from
     ''' TTRC.sSQLCommand3115 to decide whether the tree or btnEnableRemember is enabled. The button
-    ''' caption includes the current database name. Any failure is swallowed by the empty Catch.
+    ''' caption includes the current database name. Any failure is reported to the user by the Catch.
     ''' </summary>
     Private Sub LoadRememberTree()
         Dim cmd As New SqlClient.SqlCommand
         Dim sSQL As String
         Try
             ' Layout stays suspended until the matching ResumeLayout below, so the tree's size,
-            ' position and anchoring are applied in one pass. The empty Catch does not resume
-            ' layout, so an exception before ResumeLayout leaves it suspended.
+            ' position and anchoring are applied in one pass. The Catch also resumes
+            ' layout, so an exception before ResumeLayout does not leave it suspended.
             Me.SuspendLayout()
             ' The state image list goes to the constructor. The ImageList set just below is a
             ' separate list used for the node images.
@@ -178,14 +178,13 @@ Partial Class ConfigForm
             _treeView.ExpandAll()
 
             For Each Item In _treeView.Nodes
-                If Item.Text = TTRC.txttrvrwtal Then
-                    Item.Remove()
-                End If
-                If Item.Text = StringTable.ReadString(3834674) Then
-                    Item.Remove()
-                End If
-                For Each SubItem In Item.Nodes
-                    SubItem.Remove()
+                For i As Integer = Item.Nodes.Count - 1 To 0 Step -1
+                    Dim SubItem = Item.Nodes(i)
+                    If SubItem.Text = TTRC.txttrvrwtal Then
+                        SubItem.Remove()
+                    ElseIf SubItem.Text = StringTable.ReadString(3834674) Then
+                        SubItem.Remove()
+                    End If
                 Next
             Next
 
@@ -224,7 +223,7 @@ Partial Class ConfigForm
             ' This runs only after the tree has been added to the panel and layout has resumed, so
             ' it sees the tree in its final place.
             AtualizaListaFavoritos()
-            ' Any exception here or above ends the method in the empty Catch without a message,
+            ' Any exception here or above ends the method in the Catch, which shows a message,
             ' and _isPendingRefresh is then not set.
             If _treeView.Nodes(0) IsNot Nothing Then
                 _treeView.SelectedNode = _treeView.Nodes(0)
@@ -232,6 +231,8 @@ Partial Class ConfigForm
             ' This is reached only when every earlier step has succeeded.
             _isPendingRefresh = True
         Catch ex As Exception
+            Me.ResumeLayout()
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
 End Class
