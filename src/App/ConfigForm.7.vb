@@ -196,7 +196,7 @@ Partial Friend Class ConfigForm
 
                 If vResult.Substring(8, 1) = StringTable.ReadString(3656141) Then RemoteControlSundayCheckBox.Checked = True
 
-                If vResult.Substring(9, 1) = StringTable.ReadString(95054) Then RemoteControlSundayCheckBox.Checked = True
+                If Len(vResult) >= 10 AndAlso vResult.Substring(9, 1) = StringTable.ReadString(95054) Then RemoteControlSundayCheckBox.Checked = True
             End If
 
             ' This is reached only if every lookup and conversion above succeeded, so True means
@@ -214,8 +214,8 @@ Partial Friend Class ConfigForm
     ''' </summary>
     Private Sub LoadUserProfile()
         Dim m_Command As SqlCommand = New SqlCommand
+        Dim m_SqlDataReader As SqlDataReader = Nothing
         Try
-            Dim m_SqlDataReader As SqlDataReader
 
             m_Command.CommandType = CommandType.Text
             Dim l_Command As String
@@ -280,6 +280,7 @@ Partial Friend Class ConfigForm
             cmb_UP_Department.Text = LookupHandlers.LookupValue2(StringTable.ReadString(3837046), StringTable.ReadString(3803999), DictionaryAddIn.ClientName, "", False, False)
 
         Catch ex As Exception
+            If m_SqlDataReader IsNot Nothing AndAlso Not m_SqlDataReader.IsClosed Then m_SqlDataReader.Close()
 
         End Try
     End Sub
