@@ -72,6 +72,7 @@ Partial Friend Class ConfigForm
             Me.Text = "Codeunit(s)"
             Me.ResumeLayout()
         Catch ex As Exception
+            Me.ResumeLayout()
         End Try
     End Sub
     Private Sub ShowConfigPanel2(sender As Object, e As EventArgs)
@@ -81,6 +82,7 @@ Partial Friend Class ConfigForm
             ' The config list is built only on the first visit. Later visits reuse it.
             If Not _configInitialized Then InitializeConfigList()
             pnlConfig.Visible = True
+            RemoveHandler lvConfig.ItemCheck, AddressOf lvConfig_ItemCheck
             AddHandler lvConfig.ItemCheck, AddressOf lvConfig_ItemCheck
             Me.Text = "TitaniumGP Settings"
         Catch ex As Exception
