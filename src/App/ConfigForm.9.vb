@@ -104,7 +104,7 @@ Partial Friend Class ConfigForm
                 If e.ColumnIndex = dgvActivity.Columns.Item(StringTable.ReadString(3751508)).Index And e.RowIndex >= 0 And dgvActivity.Rows(e.RowIndex).Cells(
                     StringTable.ReadString(3751313)).Value.ToString.Replace(StringTable.ReadString(
                                                         96689), "").Trim <> "" Then
-                    If dgvActivity.Rows(e.RowIndex).Cells(StringTable.ReadString(3751313)).Value.ToString.Trim = LookupHandlers.GetLocalIPv4Address("") And dgvActivity.Rows(e.RowIndex).Cells(
+                    If dgvActivity.Rows(e.RowIndex).Cells(StringTable.ReadString(3751313)).Value.ToString.Replace(StringTable.ReadString(96689), "").Trim = LookupHandlers.GetLocalIPv4Address("") And dgvActivity.Rows(e.RowIndex).Cells(
                             StringTable.ReadString(3752273)).Value.ToString = Globals.SqlSessionId.Value.ToString.Trim Then
                         DictionaryAddIn.ShowMessage(StringTable.ReadString(3847793),
                                                              StringTable.ReadString(3750180), 0, 0,
@@ -201,10 +201,10 @@ Partial Friend Class ConfigForm
                         SQLCMD.CommandText = StringTable.ReadString(3848690) & DictionaryAddIn.ServerName2 &
                                              StringTable.ReadString(3848715) &
                                              dgvLockedDocs.Rows(e.RowIndex).Cells(
-                                                 StringTable.ReadString(787986)).Value.ToString.Trim &
+                                                 StringTable.ReadString(787986)).Value.ToString.Trim.Replace("'", "''") &
                                              StringTable.ReadString(3848774) &
                                              dgvLockedDocs.Rows(e.RowIndex).Cells(
-                                                 StringTable.ReadString(3848813)).Value.ToString.Trim
+                                                 StringTable.ReadString(3848813)).Value.ToString.Trim.Replace("'", "''")
                         SQLCMD.ExecuteNonQuery()
                     End If
 
@@ -213,10 +213,10 @@ Partial Friend Class ConfigForm
                         SQLCMD.CommandText = StringTable.ReadString(3848690) & DictionaryAddIn.ServerName2 &
                                              StringTable.ReadString(3848849) &
                                              dgvLockedDocs.Rows(e.RowIndex).Cells(
-                                                 StringTable.ReadString(787986)).Value.ToString.Trim &
+                                                 StringTable.ReadString(787986)).Value.ToString.Trim.Replace("'", "''") &
                                              StringTable.ReadString(3848774) &
                                              dgvLockedDocs.Rows(e.RowIndex).Cells(
-                                                 StringTable.ReadString(3848908)).Value.ToString.Trim
+                                                 StringTable.ReadString(3848908)).Value.ToString.Trim.Replace("'", "''")
                         SQLCMD.ExecuteNonQuery()
                     End If
                     RefreshActivityGrids()
@@ -256,11 +256,11 @@ Partial Friend Class ConfigForm
                     SQLCMD.CommandType = CommandType.Text
                     SQLCMD.CommandText = StringTable.ReadString(3849171) & dgvLockedBatches.Rows(
                         e.RowIndex).Cells(StringTable.ReadString(
-                                                                               3849156)).Value.ToString.TrimEnd & StringTable.ReadString(
+                                                                               3849156)).Value.ToString.TrimEnd.Replace("'", "''") & StringTable.ReadString(
                                                                                                                       3848774) & dgvLockedBatches.Rows(
                                                                                                                       e.RowIndex).Cells(
                                                                                                                       StringTable.ReadString(
-                                                                                                                      11207)).Value.ToString.TrimEnd
+                                                                                                                      11207)).Value.ToString.TrimEnd.Replace("'", "''")
                     Dim RecCount As Integer = SQLCMD.ExecuteNonQuery()
                     RefreshActivityGrids()
                 End If
