@@ -439,7 +439,7 @@ Partial Friend Class ControlDesignerForm
 
                     If settings.DefaultValue Is Nothing Then settings.DefaultValue = ""
                     If settings.DefaultValue = "" Then
-                        panel.Controls("txtValue").Text = FormatDateTime("", DateFormat.ShortDate)
+                        panel.Controls("txtValue").Text = FormatDateTime(New Date(2017, 3, 21), DateFormat.ShortDate)
                     Else
                         panel.Controls("txtValue").Text = settings.DefaultValue
                     End If
