@@ -18,7 +18,7 @@ Partial Friend Class ControlDesignerForm
     End Sub
     '-------------------------------------------------------------------------------------------------------------
     Private Sub ShowControlName(ByVal panel As daltaDex.advPanel)
-        cmbControlName.Text = panel.FieldName.Trim & " - " & panel.ControlType.Trim & " - " & panel.DataType.Trim & ")"
+        cmbControlName.Text = panel.FieldName.Trim & " - " & panel.ControlType.Trim & " - " & panel.DataType.Trim
     End Sub
     '-------------------------------------------------------------------------------------------------------------
     Private Sub ArrangePanels()
@@ -209,6 +209,7 @@ Partial Friend Class ControlDesignerForm
                 ' A new menu is built on each right click, and only its Delete item is wired to
                 ' DeleteControl.
                 Dim contextMenu As New System.Windows.Forms.ContextMenuStrip
+                AddHandler contextMenu.Closed, Sub(s, ev) Me.BeginInvoke(New MethodInvoker(AddressOf contextMenu.Dispose))
                 Dim menuItem As ToolStripItem = contextMenu.Items.Add("Delete")
                 menuItem.Tag = 1
                 AddHandler menuItem.Click, AddressOf DeleteControl
@@ -353,7 +354,9 @@ Partial Friend Class ControlDesignerForm
             ' The loop bound is read once, so removing index 0 Count times empties the collection
             ' while the indices shift down.
             For i = 0 To panelDesigner.Controls.Count - 1
+                Dim removedControl As Control = panelDesigner.Controls(0)
                 panelDesigner.Controls.RemoveAt(0)
+                removedControl.Dispose()
             Next
 
             propGrid.SelectedObject = Nothing
