@@ -1,3 +1,6 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+
 ''' <summary>
 ''' App's own forms whose code runs without DictionaryAddIn (which can't load here: see AppCoreTests),
 ''' each driven through its own button on a thread of its own, as the host runs its windows.
@@ -73,6 +76,27 @@ Public Class AppFormsTests
                                            designer.btn_D_TextBox.Visible = True
                                            designer.btn_D_TextBox.PerformClick()
                                            Assert.Equal(1, designer.panelDesigner.Controls.Count)
+                                       End Using
+                                   End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A check box added after a field was moved down goes below that field, not over it.
+    ''' </summary>
+    <Fact>
+    Public Sub DesignerCheckBoxToolPlacesTheFieldBelowAMovedField()
+        AFormsTests.OnWindowThread(Sub()
+                                       Using designer As New App.ControlDesignerForm
+                                           designer.Show()
+                                           designer.pnl_ED_Designer.Visible = True
+                                           designer.btn_D_TextBox.Visible = True
+                                           designer.btn_D_CheckBox.Visible = True
+                                           designer.btn_D_TextBox.PerformClick()
+                                           Dim text As Control = designer.panelDesigner.Controls(0)
+                                           text.Top += 30
+                                           designer.btn_D_CheckBox.PerformClick()
+                                           Dim check As Control = designer.panelDesigner.Controls(1)
+                                           Assert.True(check.Top >= text.Bottom, "check box at " & check.Top & ", text box ends at " & text.Bottom)
                                        End Using
                                    End Sub)
     End Sub

@@ -230,8 +230,8 @@ Partial Friend Class ControlDesignerForm
         End Try
     End Function
     ''' <summary>
-    ''' Builds a checkbox field. It does not refresh _nextTop from GetNextControlTop, so a panel
-    ''' with no given position stacks at whatever _nextTop last held.
+    ''' Builds a checkbox field. It refreshes _nextTop from GetNextControlTop, so a panel with no
+    ''' given position stacks on the next free row.
     ''' </summary>
     Private Function AddCheckField(Optional ByVal ctlLeft As Integer = 0, Optional ByVal ctlTop As Integer = 0, Optional ByVal ctlWidth As Integer = 0, Optional ByVal ctlHeight As Integer = 0) As daltaDex.advPanel
         Dim chckbxCheckbox As New CheckBox
@@ -253,6 +253,7 @@ Partial Friend Class ControlDesignerForm
             Title.MaxLength = 35
             Title.DisplayOnly = False
 
+            _nextTop = GetNextControlTop()
             If ctlLeft = 0 Then
                 Title.LocationReset = True
             Else
