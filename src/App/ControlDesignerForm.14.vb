@@ -435,9 +435,9 @@ Partial Friend Class ControlDesignerForm
 
         Try
 
-            ' Always shows the first tab's properties, whichever tab was clicked. With no tabs
+            ' Shows the properties of the selected (clicked) tab. With no tabs
             ' this throws, and the error is swallowed.
-            Dim myTab As TabPage = tabControlDemo.TabPages(0)
+            Dim myTab As TabPage = tabControlDemo.TabPages(tabControlDemo.SelectedIndex)
             ShowPropertiesTab(myTab)
 
         Catch ex As Exception
