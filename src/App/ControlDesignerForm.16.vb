@@ -17,8 +17,8 @@ Partial Friend Class ControlDesignerForm
         Dim cn As New SqlClient.SqlConnection
         Dim dt As New DataTable
 
-        Dim dr As SqlDataReader
-        Dim drTemp As SqlDataReader
+        Dim dr As SqlDataReader = Nothing
+        Dim drTemp As SqlDataReader = Nothing
         Dim advControl As daltaDex.advPanel
 
         Dim strScreen_Name As String
@@ -161,7 +161,7 @@ Partial Friend Class ControlDesignerForm
                     StrTable_Name = DictionaryAddIn.MessageKey39 And strFieldName = StringTable.ReadString(787241) Or
                     StrTable_Name = DictionaryAddIn.MessageKey41 And strFieldName = StringTable.ReadString(787258) Or
                     StrTable_Name = DictionaryAddIn.MessageKey42 And (strFieldName = StringTable.ReadString(787275) Or strFieldName = StringTable.ReadString(787290) Or strFieldName = StringTable.ReadString(787107) Or strFieldName = StringTable.ReadString(787124) Or strFieldName = StringTable.ReadString(787307) Or strFieldName = StringTable.ReadString(787324)) Or
-                    (StrTable_Name = DictionaryAddIn.ScreenTitleExtraB Or strFieldName = StringTable.ReadString(787275) And (strFieldName = StringTable.ReadString(787290) Or strFieldName = StringTable.ReadString(787124) Or strFieldName = StringTable.ReadString(787341) Or strFieldName = StringTable.ReadString(787358) Or strFieldName = StringTable.ReadString(787307))) Or
+                    (StrTable_Name = DictionaryAddIn.ScreenTitleExtraB And (strFieldName = StringTable.ReadString(787275) Or strFieldName = StringTable.ReadString(787290) Or strFieldName = StringTable.ReadString(787124) Or strFieldName = StringTable.ReadString(787341) Or strFieldName = StringTable.ReadString(787358) Or strFieldName = StringTable.ReadString(787307))) Or
                     StrTable_Name = DictionaryAddIn.Choice14 And (strFieldName = StringTable.ReadString(787443) Or strFieldName = StringTable.ReadString(787392) Or strFieldName = StringTable.ReadString(787107)) Or
                     StrTable_Name = DictionaryAddIn.Choice16 And (strFieldName = StringTable.ReadString(787443) Or strFieldName = StringTable.ReadString(787392) Or strFieldName = StringTable.ReadString(787107)) Or
                     StrTable_Name = DictionaryAddIn.Choice15 And (strFieldName = StringTable.ReadString(787107) Or strFieldName = StringTable.ReadString(787409) Or strFieldName = StringTable.ReadString(787426)) Or
@@ -485,7 +485,6 @@ Partial Friend Class ControlDesignerForm
                             advControl.Description = dr(StringTable.ReadString(10713))
                         End If
                     End If
-                    advControl.ToolTip = dr(StringTable.ReadString(10713))
 
                     ' The entry combines field name, control type and data type with fixed
                     ' separators. Entries are added in row order, and the returned index is not
@@ -561,6 +560,8 @@ Partial Friend Class ControlDesignerForm
             Dim bShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3953782) & ex.Message, StringTable.ReadString(3953833), 0, 0, "", Color.Red, StringTable.ReadString(12546))
 
         Finally
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+            If drTemp IsNot Nothing AndAlso Not drTemp.IsClosed Then drTemp.Close()
             ' The designer state is set here on success, on error and on every early exit.
             SetDesignerState(StringTable.ReadString(3934300))
         End Try
