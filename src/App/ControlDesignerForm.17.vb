@@ -145,6 +145,7 @@ Partial Friend Class ControlDesignerForm
                 AddHandler menu.Items(0).Click, AddressOf OnFormLoad
                 menu.Items.Add(StringTable.ReadString(3928755)).Tag = 2
                 AddHandler menu.Items(1).Click, AddressOf OnFormResize
+                AddHandler menu.Closed, Sub(s, a) Me.BeginInvoke(New MethodInvoker(AddressOf menu.Dispose))
                 menu.Show(CType(sender, Control), e.Location)
             End If
         Catch ex As Exception
@@ -195,7 +196,7 @@ Partial Friend Class ControlDesignerForm
             pnlDrawing.BackColor = Color.FromArgb(157, 165, 212)
             tsStatusBar.Text = StringTable.ReadString(3955425)
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -203,7 +204,7 @@ Partial Friend Class ControlDesignerForm
         Dim objCommand As New SqlCommand
         ' objConnection is never used. The query runs on the shared add-in connection.
         Dim objConnection As New SqlConnection
-        Dim objReader As SqlDataReader
+        Dim objReader As SqlDataReader = Nothing
         Dim intOP As Integer = 1
         Dim strSQLBuilder As String
         'compute new ID
@@ -232,6 +233,7 @@ Partial Friend Class ControlDesignerForm
 
         Catch ex As Exception
             ' Any failure returns a fixed fallback name instead of a numbered one.
+            If objReader IsNot Nothing AndAlso Not objReader.IsClosed Then objReader.Close()
             GenerateNextName = StringTable.ReadString(13487)
         End Try
     End Function
