@@ -66,14 +66,15 @@ Partial Friend Class ControlDesignerForm
     End Sub
 
     ''' <summary>
-    ''' Any error is swallowed and Finally still returns count, which is 0 unless a row was read. A
-    ''' failed count therefore looks like no matching rows.
+    ''' Any error is passed on to the caller; otherwise count is returned, which is 0 unless a row
+    ''' was read.
     ''' </summary>
     Private Function QueryWindowCount(ByVal sqlClause As String) As Integer
         Dim count As Integer
         Dim command As New SqlClient.SqlCommand
 
         Try
+            DictionaryAddIn.EnsureConnected(False)
             command.Connection = DictionaryAddIn.Connection
             command.CommandType = CommandType.Text
             command.CommandText = StringTable.ReadString(3956340) & sqlClause
@@ -84,7 +85,7 @@ Partial Friend Class ControlDesignerForm
             End If
             reader.Close()
         Catch ex As Exception
-
+            Throw
         Finally
             QueryWindowCount = count
 
@@ -101,7 +102,7 @@ Partial Friend Class ControlDesignerForm
             DictionaryAddIn.ShowMessage(StringTable.ReadString(3953913) + _moduleSummary, StringTable.ReadString(3953833), 0, 0, "", Color.DarkOrange, StringTable.ReadString(115380))
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, StringTable.ReadString(3939795), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -175,7 +176,7 @@ Partial Friend Class ControlDesignerForm
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, StringTable.ReadString(3939795), MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
