@@ -192,7 +192,6 @@ Partial Class ControlDesignerForm
                 End If
             End If
 
-            _selectedIndex = 10
             step_counter = StringTable.ReadString(3959028)
 
         Catch ex As Exception
@@ -200,6 +199,9 @@ Partial Class ControlDesignerForm
             ' exception from the query, the read or the button updates ends up here instead of
             ' escaping the form.
             DictionaryAddIn.ShowMessage(StringTable.ReadString(3959041) & ex.Message, StringTable.ReadString(3959078) & step_counter, 0, 0, "", System.Drawing.Color.Red, StringTable.ReadString(115380))
+        Finally
+            If reader IsNot Nothing Then reader.Close()
+            cmd.Dispose()
         End Try
 
     End Sub
