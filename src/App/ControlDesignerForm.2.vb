@@ -20,11 +20,6 @@ Partial Friend Class ControlDesignerForm
             _windowCaption = "" : _originalText = ""
 
 
-            ' A blank or whitespace-only level returns here after the slots are cleared but before
-            ' any checkbox is touched. The checkboxes then keep whatever text, visibility and
-            ' checked state the previous call left.
-            If _editedWindowName.Trim() = "" Then Exit Sub
-
             ' Invisible All CheckBoxes
             CheckBox1.Visible = False : CheckBox2.Visible = False : CheckBox3.Visible = False
             ' Hide every box first. The display block at the end makes a box visible again only
@@ -37,6 +32,13 @@ Partial Friend Class ControlDesignerForm
             ' checks. The Cases only ever set Checked to True, never back to False.
             CheckBox4.Checked = False : CheckBox5.Checked = False : CheckBox6.Checked = False
 
+            ' A blank or whitespace-only level returns here after every checkbox is hidden,
+            ' unchecked and cleared of its label.
+            If _editedWindowName.Trim() = "" Then
+                CheckBox1.Text = "" : CheckBox2.Text = "" : CheckBox3.Text = ""
+                CheckBox4.Text = "" : CheckBox5.Text = "" : CheckBox6.Text = ""
+                Exit Sub
+            End If
 
             ' Enabled depends on _instructionCaption alone, not on the level. When the boxes are
             ' disabled, they are still labelled, shown and pre-checked below, so the user sees the
@@ -400,7 +402,7 @@ Partial Friend Class ControlDesignerForm
                 Case DictionaryAddIn.MessageKey33.Replace(StringTable.ReadString(108849), ""), DictionaryAddIn.ScreenTitleSkipAt.Replace(StringTable.ReadString(108849), "")
                     _pendingWindowName = StringTable.ReadString(787509)
                     _libraryFileName = StringTable.ReadString(787124) : _blankTemplateName = StringTable.ReadString(787550)
-                    _moduleName = StringTable.ReadString(787571) : _blankTemplateName = StringTable.ReadString(787629)
+                    _moduleName = StringTable.ReadString(787571) : _windowCaption = StringTable.ReadString(787629)
                     CheckBox1.Checked = True
 
                 Case DictionaryAddIn.MessageKey24.Replace(StringTable.ReadString(108849), ""), DictionaryAddIn.ScreenTitleSkipAu.Replace(StringTable.ReadString(108849), "")
