@@ -101,4 +101,25 @@ Public Class AppFormsTests
                                    End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Clearing the design (as erasing, resetting or loading a window does) drops the unsaved-changes
+    ''' mark from the title and frees the removed fields.
+    ''' </summary>
+    <Fact>
+    Public Sub DesignerClearDropsTheChangeMarkAndFreesTheFields()
+        AFormsTests.OnWindowThread(Sub()
+                                       Using designer As New App.ControlDesignerForm
+                                           designer.Show()
+                                           designer.pnl_ED_Designer.Visible = True
+                                           designer.btn_D_TextBox.Visible = True
+                                           designer.btn_D_TextBox.PerformClick()
+                                           Dim field As Control = designer.panelDesigner.Controls(0)
+                                           Assert.EndsWith(" *", designer.Text)
+                                           GetType(App.ControlDesignerForm).GetMethod("ClearElasticWindow", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(designer, Nothing)
+                                           Assert.False(designer.Text.EndsWith("*"), designer.Text)
+                                           Assert.True(field.IsDisposed)
+                                       End Using
+                                   End Sub)
+    End Sub
+
 End Class

@@ -233,6 +233,10 @@ Partial Friend Class ControlDesignerForm
 
                 lblChanged.Visible = True
             Else
+                If Me.Text.EndsWith(" *") Then
+                    Me.Text = Me.Text.Substring(0, Me.Text.Length - 2)
+                End If
+
                 lblChanged.Visible = False
             End If
         Catch ex As Exception
