@@ -44,17 +44,21 @@ Partial Friend Class ControlDesignerForm
             cmd.Parameters.AddWithValue("@ACTNUMST", bank_account_format)
 
             reader = cmd.ExecuteReader
+            Try
 
-            ' Only the first row is read. If several accounts share the number, whichever row the
-            ' server returns first supplies the result.
-            If reader.Read Then
-                'we have found it
+                ' Only the first row is read. If several accounts share the number, whichever row the
+                ' server returns first supplies the result.
+                If reader.Read Then
+                    'we have found it
 
-                Return reader.Item("ACTNUMST")
-            Else
-                'we have not found it
-                Return bank_account_format.Trim
-            End If
+                    Return reader.Item("ACTNUMST")
+                Else
+                    'we have not found it
+                    Return bank_account_format.Trim
+                End If
+            Finally
+                reader.Close()
+            End Try
 
 
         Catch ex As Exception
