@@ -49,8 +49,8 @@ Namespace App
                         checkField2 = CheckBox2.Text.Substring(0, CheckBox2.Text.IndexOf(StringTable.ReadString(108101))).Trim
                     Else
                         checkField2 = CheckBox2.Text.Trim
-                        traceId = StringTable.ReadString(3935057)
                     End If
+                    traceId = StringTable.ReadString(3935057)
                 End If
 
                 If CheckBox3.Visible = True Then
@@ -89,11 +89,11 @@ Namespace App
                     traceId = StringTable.ReadString(3935101)
                 End If
 
-                ' When _instructionCaption is set, tabHeader is built from its own empty start
-                ' value, and tabCodeHeader stays empty unless useCodeName rebuilds it below.
+                ' When _instructionCaption is set, tabHeader is built from the resolved window
+                ' name, and tabCodeHeader stays empty unless useCodeName rebuilds it below.
                 If _instructionCaption <> "" Then
                     windowName = ResolveName(_editedWindowName).ToString.Replace(StringTable.ReadString(108849), "")
-                    tabHeader = StringTable.ReadString(113198) + tabHeader + StringTable.ReadString(111929)
+                    tabHeader = StringTable.ReadString(113198) + windowName + StringTable.ReadString(111929)
                     _currentObjectName = tabHeader
                     traceId = StringTable.ReadString(3935112)
                 Else
@@ -190,7 +190,7 @@ Namespace App
                     ' an advName, both rows resolve to the first panel, so that panel is written
                     ' twice and the other never is.
                     For Each sortedRow As System.Data.DataRowView In fieldTable.DefaultView
-                        For Each item As daltaDex.advPanel In panelDesigner.Controls
+                        For Each item As Object In panelDesigner.Controls
                             If item.GetType Is GetType(daltaDex.advPanel) Then
                                 Dim panel As daltaDex.advPanel = item
                                 ' A panel whose FieldName is Nothing is skipped entirely, with no
@@ -452,7 +452,7 @@ Namespace App
                         _moduleSummary += StringTable.ReadString(3935496) + DictionaryAddIn.UserName + StringTable.ReadString(87886)
                         _moduleSummary += StringTable.ReadString(3935533) + Now.ToString + StringTable.ReadString(87886)
                         _moduleSummary += StringTable.ReadString(87886)
-                        _moduleSummary += StringTable.ReadString(814268) + _moduleSummary + StringTable.ReadString(3937806) + Replace(Replace(tabCodeHeader, StringTable.ReadString(113198), ""), StringTable.ReadString(111929), "")
+                        _moduleSummary += StringTable.ReadString(814268) + StringTable.ReadString(3937806) + Replace(Replace(tabCodeHeader, StringTable.ReadString(113198), ""), StringTable.ReadString(111929), "")
                         _moduleSummary += StringTable.ReadString(3937857) + tabCodeHeader + StringTable.ReadString(39364)
                         _moduleSummary += StringTable.ReadString(3937960) + tabCodeHeader + StringTable.ReadString(3937989)
                         _moduleSummary += StringTable.ReadString(3938002) + tabCodeHeader + StringTable.ReadString(3938029)
