@@ -122,4 +122,27 @@ Public Class AppFormsTests
                                    End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Deleting a field removes every panel that carries its name, also two that stand side by side
+    ''' (as a loaded design can have them).
+    ''' </summary>
+    <Fact>
+    Public Sub DesignerDeleteRemovesBothAdjacentPanelsOfTheName()
+        AFormsTests.OnWindowThread(Sub()
+                                       Using designer As New App.ControlDesignerForm
+                                           designer.Show()
+                                           designer.pnl_ED_Designer.Visible = True
+                                           designer.btn_D_TextBox.Visible = True
+                                           designer.btn_D_TextBox.PerformClick()
+                                           designer.btn_D_TextBox.PerformClick()
+                                           Dim first As daltaDex.advPanel = designer.panelDesigner.Controls(0)
+                                           CType(designer.panelDesigner.Controls(1), daltaDex.advPanel).advName = first.advName
+                                           ' the user clicks the field, which selects it, and chooses Delete in its menu
+                                           GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(first, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+                                           GetType(App.ControlDesignerForm).GetMethod("DeleteControl", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(designer, New Object() {Nothing, EventArgs.Empty})
+                                           Assert.Equal(0, designer.panelDesigner.Controls.Count)
+                                       End Using
+                                   End Sub)
+    End Sub
+
 End Class

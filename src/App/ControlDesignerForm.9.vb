@@ -12,7 +12,7 @@ Partial Friend Class ControlDesignerForm
                 Return
             End If
 
-            For Each c As Object In panelDesigner.Controls
+            For Each c As Object In New System.Collections.ArrayList(panelDesigner.Controls)
                 If c.GetType() Is GetType(advPanel) Then
                     ' Fields are matched by advName alone, so every advPanel carrying that name is
                     ' targeted. Controls of other types are skipped.
@@ -74,8 +74,7 @@ Partial Friend Class ControlDesignerForm
             Else
                 app.CaseFormatting = "FullScreen"
             End If
-            app.CaseFormatting = tabControlDemo.TabPages(0).Width
-            ApplyWindowSize(Val(Microsoft.VisualBasic.Left(app.CaseFormatting, 3)))
+            ApplyWindowSize(tmpWidth)
             propGrid.SelectedObject = app
         Catch ex As Exception
         End Try
@@ -90,8 +89,8 @@ Partial Friend Class ControlDesignerForm
             ' Any clsWindow text is removed from the window name before the prefix is added again,
             ' so the prefix appears once. The tab's caption ends the name.
             app.TableName = daltaDex.cGlobals.clsWindow + _editedWindowName.Replace(daltaDex.cGlobals.clsWindow, "") + daltaDex.cGlobals.clsTab + aControl.Text
-            app.Description = tabControlDemo.TabPages(0).AccessibleDescription
-            app.ToolTip = tabControlDemo.TabPages(0).ToolTipText
+            app.Description = aControl.AccessibleDescription
+            app.ToolTip = aControl.ToolTipText
             ' The record count and window state are both keyed on TableName, so TableName must be
             ' set before these two calls.
             app.Records = QueryWindowCount(app.TableName)
@@ -121,7 +120,9 @@ Partial Friend Class ControlDesignerForm
             Dim tc As TabControl = sender
             ' The fill is narrowed 4 pixels on each side and keeps the full height.
             fillRect.Inflate(-4, 0)
-            e.Graphics.FillRectangle(New SolidBrush(tc.TabPages(e.Index).BackColor), fillRect)
+            Using fillBrush As New SolidBrush(tc.TabPages(e.Index).BackColor)
+                e.Graphics.FillRectangle(fillBrush, fillRect)
+            End Using
             ' A blank or whitespace-only ImageKey counts as no image. With an image the text is
             ' inset 20 pixels per side instead of 4. A 100x24 header gives a 60x12 text area, or
             ' 92x12 without an image.
