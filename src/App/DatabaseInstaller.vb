@@ -70,9 +70,10 @@ Friend Class DatabaseInstaller
             Do While cDR.Read()
                 ' A site counts as selected only when its trimmed name followed by separator 18986
                 ' appears in siteList, so the list needs the separator after every name, including
-                ' the last. This is a substring test: name "B" plus separator also matches inside
-                ' "AB" plus separator. A name returned twice gets its batch run twice.
-                If siteList.Contains(cDR.Item(0).ToString.Trim & StringTable.ReadString(18986)) And cDR.Item(0).ToString.Trim <> "" Then
+                ' the last. The separator is also put before the name and before siteList, so name
+                ' "B" plus separator does not match inside "AB" plus separator. A name returned
+                ' twice gets its batch run twice.
+                If (StringTable.ReadString(18986) & siteList).Contains(StringTable.ReadString(18986) & cDR.Item(0).ToString.Trim & StringTable.ReadString(18986)) And cDR.Item(0).ToString.Trim <> "" Then
                     ReDim Preserve siteNames(i)
                     siteNames(i) = cDR.Item(0)
 
@@ -92,8 +93,8 @@ Friend Class DatabaseInstaller
                 If currentSite.Trim = "" Then Exit For
 
                 ' A fresh array of 1001 slots per site keeps one site's commands out of the next.
-                ' The field loop leaves i at 160 (16 + 24 × 6). The custom block adds 74 more, so
-                ' i reaches at most 234.
+                ' The field loop leaves i at 161 (17 + 24 × 6). The custom block adds 74 more, so
+                ' i reaches at most 235.
                 ReDim commands(1000)
                 i = 0
                 commands(i) = StringTable.ReadString(19014) + currentSite
@@ -131,6 +132,7 @@ Friend Class DatabaseInstaller
                 commands(i) = StringTable.ReadString(37338)
                 i = i + 1
                 commands(i) = StringTable.ReadString(38880)
+                i = i + 1
 
                 ' Only 24 keys and 6 prefixes are filled. If entries are added, the loop bounds 23
                 ' and 5 must change with them.
