@@ -10,7 +10,8 @@ Partial Class DbSearchForm
 
     ''' <summary>
     ''' Runs once when the form loads. Every step sits in one Try, so an exception at any step
-    ''' silently skips all the steps after it, including the product list and the Ctrl+C handler.
+    ''' skips all the steps after it, including the product list and the Ctrl+C handler, and its
+    ''' message is shown.
     ''' </summary>
     Private Sub RefreshGridData(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
@@ -58,6 +59,7 @@ Partial Class DbSearchForm
             Dim reader As SqlDataReader
 
             reader = cmd.ExecuteReader()
+            Try
             Dim read As Boolean = reader.Read()
             ' With no settings row, the tables are not loaded and the grid panel is not shown.
             If reader.HasRows = True Then
@@ -74,13 +76,14 @@ Partial Class DbSearchForm
             End If
             ' Closed before the later steps because a SqlConnection without MARS allows only one
             ' open reader.
-            reader.Close()
+            Finally
+                reader.Close()
+            End Try
 
             LoadProducts()
 
 
-            ' _sharedCache1 is Shared, so a later form instance replaces the helper that the
-            ' Shared key handler uses.
+            ' _sharedCache1 is Shared, so a later form instance replaces this helper.
             _sharedCache1 = New ClipboardHelper(IGridTGPResources)
 
             AddHandler IGridTGPResources.KeyDown, AddressOf OnGridKeyDown
@@ -91,6 +94,7 @@ Partial Class DbSearchForm
             picSearch.Enabled = True
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
     End Sub
     Private Shared Sub OnGridKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
@@ -98,18 +102,20 @@ Partial Class DbSearchForm
         If e.KeyCode = Keys.C Then
             ' Modifiers must be exactly Control, so Ctrl+Shift+C or Ctrl+Alt+C does not copy.
             If e.Modifiers = Keys.Control Then
-                _sharedCache1.CopySelectedCellsToClipboard()
+                Dim helper As New ClipboardHelper(grid)
+                helper.CopySelectedCellsToClipboard()
             End If
         End If
     End Sub
     ''' <summary>
-    ''' Same Ctrl+C rule as OnGridKeyDown, but it copies through _sharedCache2.
+    ''' Same Ctrl+C rule as OnGridKeyDown, for the results grid.
     ''' </summary>
     Private Shared Sub OnCopyKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         Dim grid As iGrid = CType(sender, iGrid)
         If e.KeyCode = Keys.C Then
             If e.Modifiers = Keys.Control Then
-                _sharedCache2.CopySelectedCellsToClipboard()
+                Dim helper As New ClipboardHelper(grid)
+                helper.CopySelectedCellsToClipboard()
             End If
         End If
     End Sub
@@ -132,6 +138,7 @@ Partial Class DbSearchForm
             lstProducts.DisplayMember = "Database_Name"
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
