@@ -97,12 +97,11 @@ Partial Friend Class DbSearchForm
             ' Cleared before the thread starts so that an error left from an earlier run is not
             ' reported again.
             _lastError = ""
-            Dim newThread As New System.Threading.Thread(AddressOf Me.RebuildProductTables)
-            newThread.Start()
-
             ' The loop below runs until _isBusy becomes False, and nothing in this method clears
             ' it.
             _isBusy = True
+            Dim newThread As New System.Threading.Thread(AddressOf Me.RebuildProductTables)
+            newThread.Start()
 
             While _isBusy = True
                 _timeLimit = _deadline.Subtract(DateTime.Now)
