@@ -23,7 +23,7 @@ Partial Friend Class DbSearchForm
             If radSearchTables.Checked Then
                 ' The search text goes into a DataView filter expression. Quotes or wildcard
                 ' characters in it change how the expression is parsed, and any resulting error is
-                ' caught below without a message.
+                ' reported by the handler below.
                 _resultsDataSet.Tables(0).DefaultView.RowFilter = "DynUserTables LIKE '%" + txtSearchGrid.Text.Trim + "%'"
                 IGridTGPResources.FillWithData(_resultsDataSet.Tables(0).DefaultView)
                 IGridTGPResources.Tag = "TABLES"
@@ -39,7 +39,8 @@ Partial Friend Class DbSearchForm
             IGridTGPResources.Cols("DynUserTables").CellStyle.Font = New Font("Segoe UI", 8.5, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
             IGridTGPResources.ResumeLayout()
         Catch ex As Exception
-
+            IGridTGPResources.ResumeLayout()
+            DictionaryAddIn.ShowMessage("Error filtering search results: " + ex.Message, "", 0, 0, "", Nothing, "")
         End Try
     End Sub
     Private Sub ClearSearchResults()
@@ -62,7 +63,7 @@ Partial Friend Class DbSearchForm
             ProgressBar1.Visible = True
             IGridTGPResources.Tag = "TABLES"
             Dim sSql As String = "SELECT "
-            sSql = sSql & String.Concat(DictionaryAddIn.ServerName2, ".DynUserTables as TableName, ")
+            sSql = sSql & String.Concat(DictionaryAddIn.ServerName2, ".DynUserTables, ")
             ' Only checked options add a column; each piece ends with ", " except the value
             ' column.
             sSql = sSql & If(chkTables.Checked, "TABLES.UserTables, ", "")
@@ -71,7 +72,7 @@ Partial Friend Class DbSearchForm
             sSql = sSql & If(chkFormFields.Checked, "BROWSE_LOOKUP.USERLKUP as FormLookup, ", "")
             sSql = sSql & If(chkValues.Checked, String.Concat(DictionaryAddIn.ServerName2, ".USRDFS01 as Value"), "")
 
-            sSql = sSql.Substring(0, Len(sSql) - 1) + " "
+            sSql = sSql.TrimEnd(","c, " "c) + " "
             ' When chkAll is checked, no ORDER BY is added.
             sSql = sSql + If(chkAll.Checked, "", " ORDER by 1")
             Dim sqlCommand1 As New SqlCommand
@@ -89,9 +90,12 @@ Partial Friend Class DbSearchForm
             _resultsDataSet = New DataSet
             _resultsAdapter.SelectCommand = sqlCommand1
 
-            ' This also empties the search box and the column results, and it runs on the freshly
+            ' This empties the grid and the column results, and it runs on the freshly
             ' created dataset.
-            ClearSearchResults()
+            IGridTGPResources.Cols.Clear()
+            IGridTGPResources.Rows.Clear()
+            _resultsDataSet.Clear()
+            _columnsDataSet.Clear()
 
             Dim countt As Integer = _resultsAdapter.Fill(_resultsDataSet)
             ToolStripStatusLabel1.Text = "Rows: " + _resultsDataSet.Tables(0).Rows.Count.ToString
@@ -184,10 +188,10 @@ Partial Friend Class DbSearchForm
                 .Cols("tableExists").Visible = False
                 For row As Integer = 0 To .Rows.Count - 1
                     ' This reads the header text of column 4, not a cell of this row, so every row
-                    ' gets the same result. The grid needs at least six columns or the exception
+                    ' gets the same result. The grid needs at least five columns or the exception
                     ' below ends the formatting.
                     If .Cols(4).Text = "DynUserTables" And radSearchTables.Checked Then
-                        With .Cells(row, 5)
+                        With .Cells(row, 4)
                             .ForeColor = Color.Blue
                             .Font = New Font("Segoe UI", 8.5, FontStyle.Underline, GraphicsUnit.Point, CType(0, Byte))
                         End With
