@@ -200,6 +200,7 @@ Partial Friend Class DbSearchForm
             ' ExecuteReader needs DictionaryAddIn.Connection to be open already. Unlike Fill, it
             ' does not open the connection itself.
             mDr = mCmd.ExecuteReader
+            Try
 
             If mDr.Read Then
                 ' Each value is converted to text implicitly. A NULL throws, the remaining labels
@@ -213,7 +214,9 @@ Partial Friend Class DbSearchForm
 
             End If
 
+            Finally
             mDr.Close()
+            End Try
 
         Catch ex As Exception
 
@@ -379,6 +382,7 @@ Partial Friend Class DbSearchForm
 
                 ' The connection must already be open, because ExecuteReader does not open it.
                 mDr = mCmd.ExecuteReader
+                Try
 
                 If mDr.Read Then
                     lblT_Records.Text = mDr.Item("T_Records")
@@ -389,7 +393,9 @@ Partial Friend Class DbSearchForm
                     lblT_DexRowID.Text = mDr.Item("DEX_ROW_ID")
                 End If
 
+                Finally
                 mDr.Close()
+                End Try
 
             End With
         Catch ex As Exception
