@@ -104,7 +104,8 @@ Partial Friend Class DbSearchForm
 
 
         Catch ex As Exception
-
+            webSQLView.ResumeLayout()
+            Dim bretval As Boolean = DictionaryAddIn.ShowMessage("Error: " & ex.Message, "", 0, 0, "", Color.Red)
         End Try
     End Sub
 
@@ -374,6 +375,9 @@ Partial Friend Class DbSearchForm
     End Sub
 
     Private Sub SaveSearchLog(ByVal sender As Object, ByVal e As EventArgs) Handles btnCreateView.Click
+        ' The USE below moves the shared connection to the view's database, so it is moved back
+        ' to this one when done.
+        Dim companyDb As String = DictionaryAddIn.Connection.Database
 
         Try
             Dim sqlCommand As New SqlCommand
@@ -386,10 +390,11 @@ Partial Friend Class DbSearchForm
                     .CommandType = CommandType.Text
                     .Connection = DictionaryAddIn.Connection
 
-                    .CommandText = "USE " & _previousSql.Replace("tempdb..", "") & "DROP VIEW IF EXISTS dbo.TempView" & _lastSearch
+                    .CommandText = "USE " & _previousSql.Replace("tempdb..", "") & vbCrLf & "DROP VIEW IF EXISTS dbo.TempView"
 
                     Dim intRETVAL As Integer = .ExecuteNonQuery()
-                    .CommandText = "USE " & _previousSql.Replace("tempdb..", "") & "CREATE OR ALTER VIEW dbo.TempView AS "
+                    'The session is already on the target database after the drop; CREATE VIEW must start its own batch
+                    .CommandText = "CREATE OR ALTER VIEW dbo.TempView AS " & _lastSearch
 
                     .ExecuteNonQuery()
                     Dim bRETVAL As Boolean = DictionaryAddIn.ShowMessage("The Following Script in the database was successfully created (TGPRessources)", "", 0, 0, "", Color.LimeGreen)
@@ -398,7 +403,8 @@ Partial Friend Class DbSearchForm
             End If
         Catch ex As Exception
             Dim bretval As Boolean = DictionaryAddIn.ShowMessage("Error: The following script could not be executed: " & _previousSql.Replace("tempdb..", "") & " " & ex.Message, "", 0, 0, "", Color.Red)
-
+        Finally
+            If DictionaryAddIn.Connection.State = ConnectionState.Open AndAlso DictionaryAddIn.Connection.Database <> companyDb Then DictionaryAddIn.Connection.ChangeDatabase(companyDb)
         End Try
 
     End Sub
