@@ -20,7 +20,7 @@ Partial Friend Class DetailsForm
         Dim sqlString As String
         Dim sqlCmd As New SqlCommand
         Dim dataReader25 As SqlDataReader
-        Dim dataReader As SqlDataReader
+        Dim dataReader As SqlDataReader = Nothing
         Dim beforeValueX As Int32
         Dim fieldLabel As Label
         Dim faoOverSize As Label
@@ -276,6 +276,10 @@ Partial Friend Class DetailsForm
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, StringTable.ReadString(4137633))
+        Finally
+            If dataReader IsNot Nothing AndAlso Not dataReader.IsClosed Then
+                dataReader.Close()
+            End If
         End Try
     End Sub
 
