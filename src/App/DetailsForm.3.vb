@@ -25,7 +25,7 @@ Partial Friend Class DetailsForm
     Private Sub UpdateFontStyle(ByVal sender As Object, ByVal e As System.EventArgs)
         Try  'Intermittent error
             If sender.Parent IsNot Nothing Then
-                If sender.BackColor <> sender.Parent Then
+                If sender.BackColor <> sender.Parent.BackColor Then
                     ' The font family comes from this form, not the sender; the size is always 9
                     ' points.
                     sender.Font = New Drawing.Font(Font.FontFamily, 9, Drawing.FontStyle.Bold)
