@@ -76,15 +76,6 @@ Partial Friend Class DetailsForm
             resultGrid.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithAutoHeaderText
             AddHandler resultGrid.DataError, AddressOf OnGridDataError
 
-            ' Columns are sized to their content first, and the loop below caps each one at 250
-            ' pixels.
-            resultGrid.AutoResizeColumns()
-            resultGrid.AutoSizeColumnsMode = System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells
-            For Each gridColumn As DataGridViewColumn In resultGrid.Columns
-                'set max width
-                If gridColumn.Width > 250 Then gridColumn.Width = 250
-            Next
-
             _procedureNotes &= StringTable.ReadString(4138743) & _selectedIndex.ToString.Trim & _
                 " Rows Affected: " & _reader.RecordsAffected.ToString & _
                 " Rows Returned: " & _resultTable.Rows.Count.ToString & _
@@ -98,6 +89,14 @@ Partial Friend Class DetailsForm
 
             'add the grid
             Panel2.Controls.Add(resultGrid)
+
+            ' Columns are sized to their content first, and the loop below caps each one at 250
+            ' pixels.
+            resultGrid.AutoResizeColumns(System.Windows.Forms.DataGridViewAutoSizeColumnsMode.AllCells)
+            For Each gridColumn As DataGridViewColumn In resultGrid.Columns
+                'set max width
+                If gridColumn.Width > 250 Then gridColumn.Width = 250
+            Next
 
             'now add a label next to the grid
             resultLabel.Font = New Font(FontFamily.GenericSansSerif, 6.5)
@@ -166,7 +165,7 @@ Partial Friend Class DetailsForm
 
                     Case StringTable.ReadString(792650)
                         _includeFlagBox = CType(ctrl, advCheckBox)
-                        _includeFlagBox.Checked = _command.Parameters(_includeFlagBox.FieldName).Value
+                        _includeFlagBox.Checked = Not IsDBNull(_command.Parameters(_includeFlagBox.FieldName).Value) AndAlso CBool(_command.Parameters(_includeFlagBox.FieldName).Value)
                         _procedureNotes &= StringTable.ReadString(4138823) & _includeFlagBox.FieldName & StringTable.ReadString(96368)
                         _procedureNotes = _procedureNotes + StringTable.ReadString(4137908) + IIf(_includeFlagBox.Checked = True, StringTable.ReadString(39355), StringTable.ReadString(89498)) + StringTable.ReadString(96368)
 
@@ -177,7 +176,7 @@ Partial Friend Class DetailsForm
                         StringTable.ReadString(113250),
                         StringTable.ReadString(4137442)
                         _dateFilterPicker = CType(ctrl, advDatePicker)
-                        _dateFilterPicker.Value = _command.Parameters(_dateFilterPicker.FieldName).Value
+                        If Not IsDBNull(_command.Parameters(_dateFilterPicker.FieldName).Value) Then _dateFilterPicker.Value = _command.Parameters(_dateFilterPicker.FieldName).Value
                         _procedureNotes &= StringTable.ReadString(4138823) & _dateFilterPicker.FieldName & StringTable.ReadString(96368)
                         _procedureNotes &= StringTable.ReadString(4137908) & _dateFilterPicker.Value.ToShortDateString.Trim & StringTable.ReadString(96368)
 
