@@ -184,8 +184,8 @@ End Sub
 
 #Region "Private Sub CopyGridToClipboard(ByVal dgv As DataGridView)"
 ''' <summary>
-''' Errors are ignored. If there is no content, the clipboard keeps what it held before, and that is
-''' what gets pasted.
+''' Errors are passed on to the caller. If there is no content, an error is raised so that nothing
+''' old from the clipboard gets pasted.
 ''' </summary>
 Private Sub CopyGridToClipboard(ByVal dgv As DataGridView)
     Try
@@ -193,8 +193,11 @@ Private Sub CopyGridToClipboard(ByVal dgv As DataGridView)
         Dim dataObj As DataObject = dgv.GetClipboardContent()
         If dataObj IsNot Nothing Then
             Clipboard.SetDataObject(dataObj)
+        Else
+            Throw New InvalidOperationException("The grid content could not be copied to the clipboard.")
         End If
     Catch e As Exception
+        Throw
     End Try
 End Sub
 
