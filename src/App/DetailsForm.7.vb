@@ -24,9 +24,9 @@ Namespace App
                 ' final "GO" line always ends in exactly four removable characters. For example,
                 ' "a" CRLF "GO" becomes tab "a" CRLF tab "GO" CRLF; cutting four characters and
                 ' trimming leaves "a". Trim also drops the first line's leading tab.
-                If NormalizeMultilineText.EndsWith("GO" & vbCrLf) Then NormalizeMultilineText = NormalizeMultilineText.Substring(0, Len(NormalizeMultilineText) - 4).Trim
-                If NormalizeMultilineText.EndsWith("Go" & vbCrLf) Then NormalizeMultilineText = NormalizeMultilineText.Substring(0, Len(NormalizeMultilineText) - 4).Trim
-                If NormalizeMultilineText.EndsWith("go" & vbCrLf) Then NormalizeMultilineText = NormalizeMultilineText.Substring(0, Len(NormalizeMultilineText) - 4).Trim
+                If NormalizeMultilineText.EndsWith("GO" & vbCrLf) AndAlso Char.IsWhiteSpace(NormalizeMultilineText.Chars(Len(NormalizeMultilineText) - 5)) Then NormalizeMultilineText = NormalizeMultilineText.Substring(0, Len(NormalizeMultilineText) - 4).Trim
+                If NormalizeMultilineText.EndsWith("Go" & vbCrLf) AndAlso Char.IsWhiteSpace(NormalizeMultilineText.Chars(Len(NormalizeMultilineText) - 5)) Then NormalizeMultilineText = NormalizeMultilineText.Substring(0, Len(NormalizeMultilineText) - 4).Trim
+                If NormalizeMultilineText.EndsWith("go" & vbCrLf) AndAlso Char.IsWhiteSpace(NormalizeMultilineText.Chars(Len(NormalizeMultilineText) - 5)) Then NormalizeMultilineText = NormalizeMultilineText.Substring(0, Len(NormalizeMultilineText) - 4).Trim
             End If
         End Function
 
@@ -138,7 +138,7 @@ Namespace App
                     End If
                 Next
 
-                ListView1.Columns(0).Name = i.ToString.Trim & " Matches"
+                ListView1.Columns(0).Text = i.ToString.Trim & " Matches"
                 ListView1.View = System.Windows.Forms.View.Details
             Catch ex As Exception
                 Dim Msgbox As DialogResult = MessageBox.Show("Unexpected Error" & vbCrLf & ex.Message, "Error")
@@ -163,7 +163,7 @@ Namespace App
         End Sub
 
         Private Sub OnSuggestionKeyDown(sender As Object, e As KeyEventArgs) Handles ListView1.KeyUp
-            If e.KeyCode = Keys.Enter Then
+            If e.KeyCode = Keys.Enter AndAlso ListView1.SelectedItems.Count > 0 Then
                 txtSPName.Text = ListView1.SelectedItems(0).SubItems(0).Text.ToString
                 ExecuteClick()
                 ListView1.Visible = False
