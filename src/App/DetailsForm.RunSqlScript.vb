@@ -10,6 +10,7 @@ Namespace App
         Private Sub RunSqlScript(sender As Object, e As EventArgs) Handles btnExecute.Click
             Dim iRecordsAffected As Integer
             Dim bReturn As Boolean
+            Dim bRunCompleted As Boolean
 
             ' Per-run state is reset here so that the log entry and the status text describe only
             ' this run.
@@ -242,6 +243,9 @@ Namespace App
                 _reader = _command.EndExecuteReader(iar)
 
                 Call BuildResultGrids()
+                ' A run whose last result set has no rows, such as an update, leaves the reader
+                ' open, and the transaction cannot be committed while it is.
+                _reader.Close()
 
                 _windowCaption = StringTable.ReadString(4137923) & _currentSql.Trim & StringTable.ReadString(4138071)
 
@@ -251,6 +255,7 @@ Namespace App
                 iRecordsAffected = IIf(_reader.RecordsAffected < 0, 0, _reader.RecordsAffected)
 
                 btnCancel.Enabled = False
+                bRunCompleted = True
 
                 ' Finally still runs after this, and it commits unless the rollback box is
                 ' checked.
@@ -259,7 +264,7 @@ Namespace App
             Catch er As SqlClient.SqlException
                 Try
                     ' After this rollback the transaction is finished, so the later Commit or
-                    ' Rollback in Finally throws and is absorbed by its empty Catch.
+                    ' Rollback in Finally throws and is absorbed by its Catch.
                     _transaction.Rollback()
                     _isHistoryDirty = True
                 Catch ex As Exception
@@ -352,7 +357,15 @@ Namespace App
                     End If
                     _executionSummary = ""
                 Catch ex As Exception
-
+                    If bRunCompleted Then
+                        Try
+                            _transaction.Rollback()
+                        Catch rbEx As Exception
+                        End Try
+                        _isRollbackEnabled = True
+                        iRecordsAffected = 0
+                        bReturn = DictionaryAddIn.ShowMessage(StringTable.ReadString(4138464) & ex.Message, StringTable.ReadString(4138153), 0, 0, "", Nothing, StringTable.ReadString(12546))
+                    End If
                 End Try
 
                 If Me.rtResults.Text.Trim = "" Then
