@@ -246,7 +246,7 @@ Partial Friend Class DictionaryAddIn
             ShowMessage(idata, StringTable.ReadString(109889), 0, 0, "", Nothing, StringTable.ReadString(12546))
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, StringTable.ReadString(108010))
         End Try
 
     End Sub
