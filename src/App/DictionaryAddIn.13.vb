@@ -18,7 +18,6 @@ Partial Friend Class DictionaryAddIn
             ' Manage Payables Transactions
 
             If Not IsReloading Then Exit Sub
-            If IsReloading = IsReloading Then Exit Sub
 
             'Replace Window's Name
             windowName = Replace(windowName, StringTable.ReadString(110276), "")
@@ -303,6 +302,9 @@ Partial Friend Class DictionaryAddIn
             Select Case windowName
                 Case Choice43
                     GeneralMaintenanceWindow.IsChanged = True
+
+                Case ScreenTitleSkipB
+                    BookMaintenanceWindow.IsChanged = True
 
             End Select
 
