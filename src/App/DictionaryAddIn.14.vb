@@ -475,15 +475,16 @@ Partial Friend Class DictionaryAddIn
                                 End If
                             Next
                             ' Each appended field ends with a 3-character separator, which is cut
-                            ' off here. If no field was appended, the cut removes the last 3
-                            ' characters of the opening text instead.
-                            sSqlValues = sSqlValues.Substring(0, Len(sSqlValues) - 3)
-                            sSqlLabels = sSqlLabels.Substring(0, Len(sSqlLabels) - 3)
-                            sSqlValues += StringTable.ReadString(113977)
-                            sSqlValues += StringTable.ReadString(113990)
-                            sSqlLabels += StringTable.ReadString(113977)
-                            sSqlLabels += StringTable.ReadString(113990)
-                            LookupHandlers.EmptyResult(sSqlValues, sFollowUp)
+                            ' off here. If no field was appended, the follow-up is not run.
+                            If Len(sSqlValues) > Len(StringTable.ReadString(113712)) Then
+                                sSqlValues = sSqlValues.Substring(0, Len(sSqlValues) - 3)
+                                sSqlLabels = sSqlLabels.Substring(0, Len(sSqlLabels) - 3)
+                                sSqlValues += StringTable.ReadString(113977)
+                                sSqlValues += StringTable.ReadString(113990)
+                                sSqlLabels += StringTable.ReadString(113977)
+                                sSqlLabels += StringTable.ReadString(113990)
+                                LookupHandlers.EmptyResult(sSqlValues, sFollowUp)
+                            End If
                         End If
                     End If
                 Else
@@ -500,8 +501,7 @@ Partial Friend Class DictionaryAddIn
                 sInfoMsg = ""
 
             End While
-            ' rdr2 is closed only on the normal path. After an exception it is left to the
-            ' connection.
+            ' rdr2 is closed here on the normal path. After an exception it is closed below.
             rdr2.Close()
 
         Catch Ex As System.IO.IOException
@@ -511,6 +511,9 @@ Partial Friend Class DictionaryAddIn
             ' failure occurred.
             Dim result As DialogResult = MessageBox.Show(ex.Message, StringTable.ReadString(113999))
 
+        Finally
+            If rdr IsNot Nothing AndAlso Not rdr.IsClosed Then rdr.Close()
+            If rdr2 IsNot Nothing AndAlso Not rdr2.IsClosed Then rdr2.Close()
         End Try
 
 ExitFunction:
