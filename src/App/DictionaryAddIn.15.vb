@@ -16,7 +16,7 @@ Namespace App
             Dim procCommand As New SqlClient.SqlCommand
             Dim scriptCommand As New SqlClient.SqlCommand
             Dim columnsReader As SqlClient.SqlDataReader
-            Dim scriptReader As SqlClient.SqlDataReader
+            Dim scriptReader As SqlClient.SqlDataReader = Nothing
             Dim fieldsTable As New DataTable
 
             Dim useWindowPrefix As Boolean
@@ -35,6 +35,7 @@ Namespace App
             Dim hasInfoMessage As Boolean = False
 
             Dim result As Boolean = True
+            Dim blocked As Boolean = False
 
             Try
 
@@ -306,10 +307,11 @@ Namespace App
 
                     End If
 
-                    If errorNumber = 0 Then
+                    If errorNumber = 0 And Not blocked Then
                         result = True
                     Else
                         result = False
+                        blocked = True
                     End If
 
                     ' These are reset so output flags and messages from one procedure do not carry
@@ -329,6 +331,8 @@ Namespace App
                 ' Any other failure is shown to the user, and the result keeps the value it had
                 ' when the exception was thrown.
                 Dim dialogAnswer As DialogResult = MessageBox.Show(ex.Message, StringTable.ReadString(113999))
+            Finally
+                If scriptReader IsNot Nothing Then scriptReader.Close()
             End Try
 
             Return result
