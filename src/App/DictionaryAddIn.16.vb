@@ -242,6 +242,7 @@ Namespace App
                                 Next
 
                             End While
+                            paramReader.Close()
 
                             ' Output parameters are added only when the procedure declares them,
                             ' so procedures without them still run.
@@ -376,6 +377,15 @@ Namespace App
                 ' Other errors are shown to the user, and isValid is returned as it stood when the
                 ' error happened. IOException is swallowed above without any message.
                 Dim messageResult As DialogResult = MessageBox.Show(ex.Message, StringTable.ReadString(113999))
+
+            Finally
+
+                If paramReader IsNot Nothing AndAlso Not paramReader.IsClosed Then
+                    paramReader.Close()
+                End If
+                If formReader IsNot Nothing AndAlso Not formReader.IsClosed Then
+                    formReader.Close()
+                End If
 
             End Try
 
