@@ -101,7 +101,7 @@ Partial Friend Class DictionaryAddIn
                 Exit Sub
             End If
 
-            If Not IsEnabled Then
+            If Not FlagBit9 Then
                 Exit Sub
             End If
 
