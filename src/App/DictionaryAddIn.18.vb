@@ -80,15 +80,19 @@ Implements IDexterityAddIn
 
             ' Fresh objects are built even when old ones exist, so each one gets the new
             ' connection string before logging in.
+            Connection.Dispose()
             Connection = Nothing
             Connection = New SqlClient.SqlConnection
 
+            ReportConnection.Dispose()
             ReportConnection = Nothing
             ReportConnection = New SqlClient.SqlConnection
 
+            AuxConnection.Dispose()
             AuxConnection = Nothing
             AuxConnection = New SqlClient.SqlConnection
 
+            FourthConnection.Dispose()
             FourthConnection = Nothing
             FourthConnection = New SqlClient.SqlConnection
 
@@ -289,6 +293,7 @@ Implements IDexterityAddIn
                     LoginDialog = New MessageDialog
                 Else
                     stepNo = 3
+                    LoginDialog.Dispose()
                     LoginDialog = Nothing
                     LoginDialog = New MessageDialog
 
@@ -395,6 +400,7 @@ Implements IDexterityAddIn
                     LoginDialog = New MessageDialog
                 Else
                     stepNo = 3
+                    LoginDialog.Dispose()
                     LoginDialog = Nothing
                     LoginDialog = New MessageDialog
                 End If
