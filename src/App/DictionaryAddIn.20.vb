@@ -83,12 +83,12 @@ Partial Friend Class DictionaryAddIn
         If noteText Is Nothing Then noteText = StringTable.ReadString(120647)
         Dim sqlText As String = ""
         sqlText += StringTable.ReadString(120662)
-        sqlText &= StringTable.ReadString(120812) & LookupHandlers.ExtractLeadingSegment(messageField1, 65, "") &
-            StringTable.ReadString(39328) & LookupHandlers.ExtractLeadingSegment(messageField2, 65, "") &
+        sqlText &= StringTable.ReadString(120812) & Replace(LookupHandlers.ExtractLeadingSegment(messageField1, 65, ""), "'", "''") &
+            StringTable.ReadString(39328) & Replace(LookupHandlers.ExtractLeadingSegment(messageField2, 65, ""), "'", "''") &
             StringTable.ReadString(39328) & Left(ClientName, 15).Trim &
             StringTable.ReadString(12134) & Microsoft.Dexterity.Applications.Dynamics.Globals.SqlSessionId.Value.ToString.Trim &
-            StringTable.ReadString(121012) & LookupHandlers.ExtractLeadingSegment(detailText, 1500, "") &
-            StringTable.ReadString(39328) & LookupHandlers.ExtractLeadingSegment(noteText + IIf(noteText.Trim = "", "", StringTable.ReadString(92492)) + StringTable.ReadString(121023) + Now.ToString.Trim, 1500, "") &
+            StringTable.ReadString(121012) & Replace(LookupHandlers.ExtractLeadingSegment(detailText, 1500, ""), "'", "''") &
+            StringTable.ReadString(39328) & Replace(LookupHandlers.ExtractLeadingSegment(noteText + IIf(noteText.Trim = "", "", StringTable.ReadString(92492)) + StringTable.ReadString(121023) + Now.ToString.Trim, 1500, ""), "'", "''") &
             StringTable.ReadString(121034) & System.Reflection.Assembly.GetExecutingAssembly.GetName.Version.ToString.Trim &
             StringTable.ReadString(121057)
         command.CommandText = sqlText
@@ -100,13 +100,14 @@ Partial Friend Class DictionaryAddIn
 
     Public Shared Sub LoadRecordSet()
         Dim command As New SqlClient.SqlCommand
+        Dim reader As SqlClient.SqlDataReader = Nothing
         Try
             EnsureConnected(False)
             command.Connection = Connection
             command.CommandType = CommandType.Text
             command.CommandText = StringTable.ReadString(121064)
             command.CommandTimeout = 60
-            Dim reader As SqlClient.SqlDataReader = command.ExecuteReader
+            reader = command.ExecuteReader
             FlaggedIndex = 0
             RecordTotal = 0
             Dim rowIndex As Integer = -1
@@ -128,18 +129,23 @@ Partial Friend Class DictionaryAddIn
             reader.Close()
             command = Nothing
         Catch ex As Exception
+            RecordTotal = 0
+            Throw
+        Finally
+            If reader IsNot Nothing Then reader.Close()
         End Try
     End Sub
 
     Friend Shared Function CheckSchemaInstalled() As Boolean
         If SchemaChecked = 1 Then Return True
         Dim command As New SqlClient.SqlCommand
+        Dim reader As SqlClient.SqlDataReader = Nothing
         Try
             EnsureConnected(False)
             command.CommandType = CommandType.Text
             command.CommandText = StringTable.ReadString(121263)
             command.Connection = Connection
-            Dim reader As SqlClient.SqlDataReader = command.ExecuteReader
+            reader = command.ExecuteReader
             If reader.Read Then
                 If reader.Item(0) = 1 Then
                     SchemaChecked = 1
@@ -148,6 +154,8 @@ Partial Friend Class DictionaryAddIn
             reader.Close()
             If SchemaChecked = 1 Then Return True
         Catch ex As Exception
+        Finally
+            If reader IsNot Nothing Then reader.Close()
         End Try
     End Function
 End Class
