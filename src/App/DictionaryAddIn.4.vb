@@ -76,7 +76,7 @@ Partial Friend Class DictionaryAddIn
 
             ' A specific name replaces only the first entry, so that database alone gets the
             ' per-database statements.
-            If targetDatabase.Trim() <> "" And targetDatabase.Trim() <> StringTable.ReadString(92900) Then
+            If targetDatabase.Trim() <> "" And targetDatabase.Trim() <> StringTable.ReadString(92900) And targetDatabase.ToUpper.Trim <> StringTable.ReadString(92630) Then
                 ' Force Updates to occur for specific Database Name 
                 rows(0) = targetDatabase
             End If
@@ -211,9 +211,8 @@ Partial Friend Class DictionaryAddIn
 
     Public Shared Sub ShowWindowOnClick(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            ' VB's And does not short-circuit, so ExecuteDayClose runs on every click, even when
-            ' neither flag is set.
-            If Not ExecuteDayClose("") And (IsDebugMode Or IsAdminBypass) Then
+            ' AndAlso short-circuits, so ExecuteDayClose runs only when one of the flags is set.
+            If (IsDebugMode Or IsAdminBypass) AndAlso Not ExecuteDayClose("") Then
                 If ViewerForm Is Nothing Then
                     ViewerForm = New LicenseForm()
                 End If
