@@ -16,7 +16,7 @@ Partial Friend Class DictionaryAddIn
             Dim ls_Frequency As String
             Dim cmd As New SqlClient.SqlCommand
             Dim cmd2 As New SqlClient.SqlCommand
-            Dim sqlReader As SqlClient.SqlDataReader
+            Dim sqlReader As SqlClient.SqlDataReader = Nothing
             Dim lastdeliveryday As Integer = 0
 
             Dim h_itemNumber As New AddInSettings
@@ -153,6 +153,7 @@ Partial Friend Class DictionaryAddIn
 
                     ' Rows with a blank item number are skipped without a message.
                     If sqlReader(StringTable.ReadString(96164)).ToString.Trim <> "" Then
+                        totalitem = totalitem + 1
                         ' A fresh settings object for each row keeps the previous item's data from
                         ' carrying over.
                         h_itemNumber = Nothing
@@ -381,6 +382,9 @@ NextObject:
                 ' Flag evaluation and the report below still run with whatever was gathered so
                 ' far.
                 MessageBox.Show(ex.Message, StringTable.ReadString(97397))
+                If sqlReader IsNot Nothing AndAlso Not sqlReader.IsClosed Then
+                    sqlReader.Close()
+                End If
             End Try
 
 
