@@ -13,7 +13,7 @@ Partial Friend Class DictionaryAddIn
     Public Shared Sub PurgeStalePages(Optional daysToKeep As Integer = 3)
         Dim clsSQLCmdD As New SqlClient.SqlCommand
         Dim clsSQLCmdU As New SqlClient.SqlCommand
-        Dim clsSQLReaderDB1 As SqlClient.SqlDataReader
+        Dim clsSQLReaderDB1 As SqlClient.SqlDataReader = Nothing
         Dim cls2 As New AddInSettings
 
         Dim cmdText As String = ""
@@ -107,7 +107,7 @@ Partial Friend Class DictionaryAddIn
             clsSQLCmdD.Dispose()
 
         Catch ex As Exception
-
+            If clsSQLReaderDB1 IsNot Nothing AndAlso Not clsSQLReaderDB1.IsClosed Then clsSQLReaderDB1.Close()
         End Try
 
     End Sub
@@ -206,6 +206,7 @@ Partial Friend Class DictionaryAddIn
         Catch ex As Exception
             ' Errors are shown to the user with the exception message appended.
             Dim ok As Boolean = ShowMessage(StringTable.ReadString(100846) & ex.Message, StringTable.ReadString(100889), 0, 0, "", Color.Red, StringTable.ReadString(12546))
+            Return False
         End Try
 
         SaveDocument = True
@@ -278,7 +279,7 @@ Partial Friend Class DictionaryAddIn
             LookupHandlers.ExecuteWrite(strTableAlias, strFieldname, "", StringTable.ReadString(39355), False)
 
         Catch ex As Exception
-
+            Return False
         End Try
         ParseDocument = True
     End Function
