@@ -16,6 +16,11 @@ Partial Friend Class DictionaryAddIn
     ''' </summary>
     Public Shared Sub ShowTrayIcon(Optional ByVal showBalloon As Boolean = True)
 
+        If TrayIcon IsNot Nothing Then
+            RemoveHandler TrayIcon.DoubleClick, AddressOf ShowLogForm
+            RemoveHandler TrayIcon.Click, AddressOf ShowMenuAtMouse
+            TrayIcon.Dispose()
+        End If
         TrayIcon = Nothing
         TrayIcon = New NotifyIcon
 
@@ -156,9 +161,6 @@ Partial Friend Class DictionaryAddIn
                 Dim ts As TimeSpan = TimeSpan.FromSeconds(SecondsToInterval)
                 Dim dtDateTime As DateTime = New DateTime(ts.Ticks)
                 returnStr = dtDateTime.ToString(StringTable.ReadString(108702))
-                ' The value returned is DayCloseTime converted to text, which replaces the
-                ' formatted span.
-                returnStr = DayCloseTime
             End If
         Catch ex As Exception
 
@@ -210,6 +212,7 @@ Partial Friend Class DictionaryAddIn
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, StringTable.ReadString(108010))
         End Try
     End Sub
 
