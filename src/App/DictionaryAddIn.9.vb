@@ -137,7 +137,7 @@ Namespace App
                 ' RmaEntryDropDownWindow is set only in the first block, so this step also needs
                 ' FieldServiceEnabled to be true. If the window is Nothing, AddHandler throws and
                 ' the Catch below reports it.
-                If IsEnabled And FlagBit9 Then
+                If FieldServiceEnabled And IsEnabled And FlagBit9 Then
                     ' ClickBeforeOriginal runs HandleFormClosing before the window's own save
                     ' script.
                     AddHandler RmaEntryDropDownWindow.SaveButton.ClickBeforeOriginal, AddressOf HandleFormClosing
