@@ -1618,7 +1618,7 @@ Partial Friend Class DictionaryAddIn
     ''' <summary>
     ''' The return value is an HRESULT, and enabled holds a meaningful value only when it is 0.
     ''' </summary>
-    Friend Declare Function DwmIsCompositionEnabled Lib "dwmapi.dll" Alias "DwmIsCompositionEnabled" (ByRef enabled As Long) As Long
+    Friend Declare Function DwmIsCompositionEnabled Lib "dwmapi.dll" Alias "DwmIsCompositionEnabled" (ByRef enabled As Long) As Integer
 
 
     ''' <summary>
