@@ -10,10 +10,8 @@ Friend Class ElasticWindowOffset
     Private _size As System.Drawing.Size
 
     Public Sub New(ByVal left As Integer, ByVal top As Integer, ByVal width As Integer, ByVal height As Integer)
-        left = left
-        top = top
-        width = width
-        height = height
+        _position = New Point(left, top)
+        _size = New System.Drawing.Size(width, height)
     End Sub
 
     ''' <summary>
