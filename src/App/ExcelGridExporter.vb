@@ -5,10 +5,12 @@ Friend Class ExcelGridExporter
     Private Const FirstRow As Integer = 1
 
     Friend Shared Sub ExportGrid(ByVal grid As TenTec.Windows.iGridLib.iGrid)
+        Dim AcApp As Object = Nothing
+        Dim workbooks As Object = Nothing
+        Dim xlBook As Object = Nothing
         Try
             Dim excelType As Type
             Dim Ac As Object
-            Dim AcApp As Object
             Dim progId As String = StringTable.ReadString(107801)
             excelType = Type.GetTypeFromProgID(progId)
             ' The ProgID lookup returns Nothing when the spreadsheet application is not
@@ -19,8 +21,8 @@ Friend Class ExcelGridExporter
             Else
                 AcApp = Activator.CreateInstance(excelType)
                 Ac = AcApp
-                Dim workbooks = CallByName(Ac, StringTable.ReadString(864954), CallType.Get)
-                Dim xlBook = CallByName(workbooks, StringTable.ReadString(803014), CallType.Get)
+                workbooks = CallByName(Ac, StringTable.ReadString(864954), CallType.Get)
+                xlBook = CallByName(workbooks, StringTable.ReadString(803014), CallType.Get)
                 Dim columnPositions As Integer()
                 ' Indexed by grid column index, so it needs Cols.Count entries. Unexported columns
                 ' keep position 0.
@@ -93,13 +95,13 @@ Friend Class ExcelGridExporter
                 CallByName(xlSheet, StringTable.ReadString(865091), CallType.Let, 1)
                 CallByName(xlSheet, StringTable.ReadString(865108), CallType.Let, True)
                 CallByName(Ac, StringTable.ReadString(806967), CallType.Let, True)
-
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(workbooks)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(AcApp)
             End If
         Catch ex As Exception
             Dim result As DialogResult = MessageBox.Show(StringTable.ReadString(865131) & ex.Message, StringTable.ReadString(865184))
+        Finally
+            If workbooks IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(workbooks)
+            If xlBook IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlBook)
+            If AcApp IsNot Nothing Then System.Runtime.InteropServices.Marshal.ReleaseComObject(AcApp)
         End Try
     End Sub
     Private Shared Function ToOleColor(ByVal value As System.Drawing.Color) As Integer
