@@ -106,12 +106,15 @@ Friend Class FileInfoForm
                 ' Cells 0 and 1 are the first two columns of SELECT *, in table order. Database
                 ' NULLs arrive as DBNull, whose text is empty, so those rows are skipped.
                 If row.Cells(0).Value.ToString.Trim <> "" And row.Cells(1).Value.ToString.Trim <> "" Then
-                    cmdSaveCustomInfo.CommandText = "UPDATE dbo.AMDATA_User_Defined_Fields SET FIELDNAME = @FieldName,FIELD = @Field WHERE AMSQLRECORDINDEX = " & RecordId.ToString & ";"
+                    Dim boundRow As DataRow = DirectCast(row.DataBoundItem, DataRowView).Row
+                    Dim keyVersion As DataRowVersion = If(boundRow.HasVersion(DataRowVersion.Original), DataRowVersion.Original, DataRowVersion.Current)
+                    cmdSaveCustomInfo.CommandText = "UPDATE dbo.AMDATA_User_Defined_Fields SET FIELDNAME = @FieldName,FIELD = @Field WHERE AMSQLRECORDINDEX = " & RecordId.ToString & " AND FIELDNAME = @OldFieldName;"
                     ' The command is reused for every row, so the previous row's parameters must
                     ' be removed before new ones with the same names are added.
                     cmdSaveCustomInfo.Parameters.Clear()
                     cmdSaveCustomInfo.Parameters.AddWithValue("@FieldName", row.Cells(0).Value.ToString.Trim)
                     cmdSaveCustomInfo.Parameters.AddWithValue("@Field", row.Cells(1).Value.ToString.Trim)
+                    cmdSaveCustomInfo.Parameters.AddWithValue("@OldFieldName", boundRow("FIELDNAME", keyVersion))
                     Dim iRowsAffectedCustomInfo As Integer
                     iRowsAffectedCustomInfo = cmdSaveCustomInfo.ExecuteNonQuery()
                 End If
@@ -145,7 +148,7 @@ Friend Class FileInfoForm
             ' dots. Only the displayed text changes; the raw value is kept in the row Tag.
             If e.ColumnIndex = 7 Then
                 If e.Value IsNot Nothing Then
-                    dgvFileInfo.Rows(e.RowIndex).Tag = e.Value
+                    DirectCast(sender, DataGridView).Rows(e.RowIndex).Tag = e.Value
                     Dim num As Integer = e.Value.ToString().Length
                     s = New String("●"c, num)
                     e.Value = s
@@ -173,14 +176,16 @@ Friend Class FileInfoForm
             ' Any third-column text containing "date", in any case, marks the row as a date field;
             ' the picker covers whichever cell was clicked.
             If dgvCustomInfo.Rows(e.RowIndex).Cells(2).Value().ToString.ToLower.Contains("date") Then
-                dpTimeCtrl1 = New DateTimePicker
-                dgvCustomInfo.Controls.Add(dpTimeCtrl1)
-                dpTimeCtrl1.Format = DateTimePickerFormat.Short
+                If dpTimeCtrl1 Is Nothing Then
+                    dpTimeCtrl1 = New DateTimePicker
+                    dgvCustomInfo.Controls.Add(dpTimeCtrl1)
+                    dpTimeCtrl1.Format = DateTimePickerFormat.Short
+                    AddHandler dpTimeCtrl1.CloseUp, AddressOf dpTimeCtrl_CloseUp
+                    AddHandler dpTimeCtrl1.TextChanged, AddressOf dpTimeCtrl1_TextChanged
+                End If
                 Dim oRectangle As Rectangle = dgvCustomInfo.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, True)
                 dpTimeCtrl1.Size = New Size(oRectangle.Width, oRectangle.Height)
                 dpTimeCtrl1.Location = New Point(oRectangle.X, oRectangle.Y)
-                AddHandler dpTimeCtrl1.CloseUp, AddressOf dpTimeCtrl_CloseUp
-                AddHandler dpTimeCtrl1.TextChanged, AddressOf dpTimeCtrl1_TextChanged
                 dpTimeCtrl1.Visible = True
             End If
         End If
