@@ -32,7 +32,7 @@ Namespace App
             Catch ex As Exception
             End Try
             Dim settingKey As String = StringTable.ReadString(779973)
-            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.MessageKey30, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.SopLineElastic) Then
+            If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.MessageKey31, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.SopLineElastic) Then
                 ScheduleDelayedExtend(DictionaryAddIn.MessageKey31, DictionaryAddIn.SopLineElastic)
             End If
         End Sub
