@@ -38,7 +38,7 @@ Partial Friend Class FormEventHandlers
         ' LookupTitle and LookupResult are shared across handlers and set before OpenSpecs runs. A
         ' handler that does not set them leaves whatever the last handler stored.
         DictionaryAddIn.LookupTitle = StringTable.ReadString(781411)
-        DictionaryAddIn.LookupResult = DictionaryAddIn.IvTransactionInquiryWindow.IvDocumentType.Value.ToString
+        DictionaryAddIn.LookupResult = DictionaryAddIn.IvTransactionInquiryWindow.DocumentNumber.Value.ToString
         OpenSpecs(DictionaryAddIn.InventoryDocumentLinesKey, False, DictionaryAddIn.IvTransactionInquiryWindow.IvDocumentType.Value.ToString(), DictionaryAddIn.IvTransactionInquiryWindow.DocumentNumber.Value.ToString(), DictionaryAddIn.IvTransactionInquiryWindow.IvTransactionScroll.ItemNumber.Value.ToString(), DictionaryAddIn.IvTransactionInquiryWindow.IvTransactionScroll.LineSeqNumber.Value.ToString(), "", "", "")
     End Sub
 
