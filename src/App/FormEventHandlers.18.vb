@@ -55,7 +55,7 @@ Namespace App
         End Sub
 
         Public Shared Sub TransferLotSelectionScroll(sender As Object, e As EventArgs)
-            OpenSpecs(DictionaryAddIn.LotSelectionScrollForm, False, DictionaryAddIn.BinTransferPostedWindow.BinTransferDocumentNumber.Value.ToString(), DictionaryAddIn.LotSelectionScrollWindow.ItemNumber.Value.ToString(), DictionaryAddIn.LotSelectionScrollWindow.SelLotScroll.SerialLotNumber.Value.ToString().Trim(), DictionaryAddIn.LotSelectionScrollWindow.SelLotScroll.SequenceNumber.Value.ToString(), DictionaryAddIn.LotSelectionWindow.LocalFromBin.Value.ToString().Trim(), DictionaryAddIn.LotSelectionWindow.LocalToBin.Value.ToString().Trim(), "")
+            OpenSpecs(DictionaryAddIn.LotSelectionScrollForm, False, DictionaryAddIn.BinTransferPostedWindow.BinTransferDocumentNumber.Value.ToString(), DictionaryAddIn.LotSelectionScrollWindow.ItemNumber.Value.ToString(), DictionaryAddIn.LotSelectionScrollWindow.SelLotScroll.SerialLotNumber.Value.ToString().Trim(), DictionaryAddIn.LotSelectionScrollWindow.SelLotScroll.SequenceNumber.Value.ToString(), DictionaryAddIn.BinTransferPostedWindow.LocalFromBin.Value.ToString().Trim(), DictionaryAddIn.BinTransferPostedWindow.LocalToBin.Value.ToString().Trim(), "")
         End Sub
 
         Public Shared Sub TransferFillSelectionAlt(sender As Object, e As EventArgs)
