@@ -86,7 +86,7 @@ Partial Friend Class FormEventHandlers
         End Try
     End Sub
     Public Shared Sub HandleIvDeleteDocument(sender As Object, e As Microsoft.Dexterity.Applications.DynamicsDictionary.IvDeleteDocumentProcedure.InvokeEventArgs)
-        ' Failures here end the handler with nothing logged. Unmatched types are also ignored.
+        ' Failures here end the handler and are logged. Unmatched types are ignored.
         Try
             Dim ActionTypeIvc As String = ""
             ' For documents the type comes from the fourth parameter. The line handler below reads
@@ -99,6 +99,7 @@ Partial Friend Class FormEventHandlers
                     SaveForm(DictionaryAddIn.IvReceiptGridForm, True, "", DictionaryAddIn.IvReceiptWindow.IvDocumentType.Value.ToString(), DictionaryAddIn.IvReceiptWindow.IvDocumentNumber.Value.ToString(), "", "", "", "")
             End Select
         Catch ex As Exception
+            DictionaryAddIn.WriteSessionLog("HandleIvDeleteDocument", "Custom data deletion not completed", "", ex.Message)
         End Try
     End Sub
     Public Shared Sub HandleIvDeleteLineItem(sender As Object, e As Microsoft.Dexterity.Applications.DynamicsDictionary.IvDeleteLineItemProcedure.InvokeEventArgs)
@@ -114,6 +115,7 @@ Partial Friend Class FormEventHandlers
                     SaveForm(DictionaryAddIn.IvReceiptGridForm, False, "", e.inParam1.ToString, e.inParam2.ToString, e.inParam5.ToString, e.inParam3.ToString, "", "")
             End Select
         Catch ex As Exception
+            DictionaryAddIn.WriteSessionLog("HandleIvDeleteLineItem", "Custom data deletion not completed", "", ex.Message)
         End Try
     End Sub
 
@@ -123,6 +125,7 @@ Partial Friend Class FormEventHandlers
             ' The document number comes before the type here, the reverse of the inventory calls.
             SaveForm(DictionaryAddIn.SixthGridForm, False, "", DictionaryAddIn.EntryWindow.SopNumber.Value.ToString(), DictionaryAddIn.EntryWindow.SopTypeDatabase.Value.ToString(), "", "", "", "")
         Catch ex As Exception
+            DictionaryAddIn.WriteSessionLog("HandleSopDeleteDocument", "Custom data deletion not completed", "", ex.Message)
         End Try
     End Sub
     Public Shared Sub HandleSopDeleteLine(sender As Object, e As Microsoft.Dexterity.Applications.DynamicsDictionary.SopDeleteLineProcedure.InvokeEventArgs)
