@@ -1930,6 +1930,7 @@ Partial Friend Class DictionaryAddIn
     Friend Shared SuppressClose02 As Boolean
     Friend Shared SuppressClose03 As Boolean
     Friend Shared SuppressClose04 As Boolean
+    Friend Shared SuppressClose05 As Boolean
     Friend Shared SuppressClose06 As Boolean
     Friend Shared SuppressClose07 As Boolean
     Friend Shared SuppressClose08 As Boolean
@@ -2110,6 +2111,8 @@ Partial Friend Class DictionaryAddIn
     Friend Shared Window03Open As Boolean
     Friend Shared Window04
     Friend Shared Window04Open As Boolean
+    Friend Shared Window05
+    Friend Shared Window05Open As Boolean
     Friend Shared Window07
     Friend Shared Window07Open As Boolean
     Friend Shared Window08

@@ -42,9 +42,9 @@ Partial Friend Class FormEventHandlers
     End Sub
 
     Public Shared Sub CloseFormHandler05(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose04 Then DictionaryAddIn.SuppressClose04 = False : Return
-        If DictionaryAddIn.Window04 IsNot Nothing Then CType(DictionaryAddIn.Window04, Form).Close() : DictionaryAddIn.Window04 = Nothing
-        DictionaryAddIn.Window04Open = False
+        If DictionaryAddIn.SuppressClose05 Then DictionaryAddIn.SuppressClose05 = False : Return
+        If DictionaryAddIn.Window05 IsNot Nothing Then CType(DictionaryAddIn.Window05, Form).Close() : DictionaryAddIn.Window05 = Nothing
+        DictionaryAddIn.Window05Open = False
     End Sub
 
     Public Shared Sub CloseTimerWindowHandler(ByVal sender As Object, ByVal e As EventArgs)
