@@ -1866,6 +1866,7 @@ Partial Friend Class DictionaryAddIn
     Friend Shared SkipClose28 As Boolean
     Friend Shared SkipClose29 As Boolean
     Friend Shared SkipClose30 As Boolean
+    Friend Shared SkipClose31 As Boolean
     Friend Shared SkipClose32 As Boolean
     Friend Shared SkipComponentBomClose As Boolean
     Friend Shared SkipCurrentFormClose As Boolean

@@ -383,8 +383,8 @@ Partial Friend Class FormEventHandlers
     End Sub
 
     Public Shared Sub HandleFormClosing31(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose30 Then
-            DictionaryAddIn.SkipClose30 = False
+        If DictionaryAddIn.SkipClose31 Then
+            DictionaryAddIn.SkipClose31 = False
             Exit Sub
         End If
         If DictionaryAddIn.ChildForm31 IsNot Nothing Then
