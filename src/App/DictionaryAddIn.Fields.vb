@@ -294,6 +294,7 @@ Partial Friend Class DictionaryAddIn
     Friend Shared bIsFormLoaded_frmOptions As Boolean
     Friend Shared bIsFormLoaded_frmPreview As Boolean
     Friend Shared bIsFormLoaded_frmReport As Boolean
+    Friend Shared bIsFormLoaded_frmSearch As Boolean
     Friend Shared bIsFormLoaded_frmSecond As Boolean
     Friend Shared bIsFormLoaded_frmSettings As Boolean
     Friend Shared bIsFormLoaded_frmStatus As Boolean

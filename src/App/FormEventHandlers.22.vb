@@ -73,7 +73,7 @@ Partial Friend Class FormEventHandlers
             DictionaryAddIn.frmSearch.Close()
             DictionaryAddIn.frmSearch = Nothing
         End If
-        DictionaryAddIn.bIsFormLoaded_frmSecond = False
+        DictionaryAddIn.bIsFormLoaded_frmSearch = False
     End Sub
 
     ''' <summary>
