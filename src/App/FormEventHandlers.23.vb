@@ -95,7 +95,7 @@ Namespace App
         Public Shared Sub OpenMasterLookup(sender As Object, e As EventArgs)
             If CallByName(sender, StringTable.ReadString(111830), CallType.Get) = True Then
                 Dim result As Object = SaveFormData(DictionaryAddIn.MasterLookupForm, DictionaryAddIn.AddressMasterWindow.LocalMasterType.Value.ToString(), DictionaryAddIn.AddressMasterWindow.MasterId.Value.ToString(), DictionaryAddIn.AddressMasterWindow.AddressCode.Value.ToString(), "", "", "")
-                ClearForm(DictionaryAddIn.CheckedLookupForm)
+                ClearForm(DictionaryAddIn.MasterLookupForm)
             End If
         End Sub
 
