@@ -150,6 +150,7 @@ Partial Friend Class DictionaryAddIn
     Friend Shared AnswerFlag02 As Boolean
     Friend Shared AnswerFlag03 As Boolean
     Friend Shared AnswerFlag04 As Boolean
+    Friend Shared AnswerFlag05 As Boolean
     Friend Shared AnswerFlag06 As Boolean
     Friend Shared AnswerFlag07 As Boolean
     Friend Shared AnswerFlag08 As Boolean

@@ -81,10 +81,10 @@ Partial Friend Class FormEventHandlers
 
     Public Shared Sub RecordYesAnswer05(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag01 = True
+            DictionaryAddIn.AnswerFlag05 = True
 
         Else
-            DictionaryAddIn.AnswerFlag01 = False
+            DictionaryAddIn.AnswerFlag05 = False
         End If
     End Sub
 
