@@ -111,7 +111,7 @@ Partial Friend Class FormEventHandlers
         Try
             DictionaryAddIn.SegmentDistributionsForm = CType(sender, DictionaryForm)
             ShowElasticWindow(DictionaryAddIn.Choice44, DictionaryAddIn.SegmentDistributionsElastic)
-            DictionaryAddIn.AccountDistributionsElastic.GPTable1 = "GL00100"
+            DictionaryAddIn.SegmentDistributionsElastic.GPTable1 = "GL00100"
             OpenSpecs(DictionaryAddIn.SegmentDistributionsElastic, False, DictionaryAddIn.SegmentWindow.SegmentId.Value.ToString, DictionaryAddIn.SegmentWindow.SegmentNumber.Value.ToString, "", "", "", "", "")
         Catch ex As Exception
         End Try
