@@ -85,6 +85,7 @@ Namespace App
                     OpenSpecs(DictionaryAddIn.PrePaymentExportForm, False, DictionaryAddIn.PrePaymentEntryWindow.PpDocumentNumber.Value.ToString, "", "", "", "", "", "")
                 End If
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
             End Try
 
@@ -99,6 +100,7 @@ Namespace App
                 ' specifications were opened.
                 DictionaryAddIn.CustomerNotesWindow.IsChanged = False
             Catch ex As Exception
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
             End Try
 
