@@ -25,6 +25,7 @@ Namespace App
             Dim frmWait As New SplashForm
             Dim blnDockMode As Boolean = True
             Dim intWidth As Integer = 0
+            Dim blnOwnsFlag As Boolean = False
             Try
                 DictionaryAddIn.WriteTrace(StringTable.ReadString(782731), pScreenTitle, StringTable.ReadString(109851))
                 If Not DictionaryAddIn.CanAddMenuHandlers Or Not DictionaryAddIn.FlagBit0 Then
@@ -52,8 +53,8 @@ Namespace App
 
                 If IsFormVisible(pElasticForm) Or IsValidSerial(pScreenTitle) Then Exit Sub
 
-                ' Exit Sub inside this Try still runs the outer Finally, so a call turned away
-                ' here also sets ElasticOpen back to False.
+                ' Exit Sub inside this Try still runs the outer Finally, which clears ElasticOpen
+                ' only for the call that set it.
                 If DictionaryAddIn.ElasticOpen Then
                     Exit Sub
                 End If
@@ -62,6 +63,7 @@ Namespace App
                 ' into this method while the panel is still loading. Both Finally blocks clear it
                 ' on every exit after this point.
                 DictionaryAddIn.ElasticOpen = True
+                blnOwnsFlag = True
 
                 intWidth = ReadNumericValue(pScreenTitle)
                 DictionaryAddIn.WriteTrace(StringTable.ReadString(782731), StringTable.ReadString(782967) & intWidth.ToString(), StringTable.ReadString(109851))
@@ -194,6 +196,7 @@ Namespace App
                     frmWait = Nothing
                     If DictionaryAddIn.GetActiveWindow() <> hwnd Then DictionaryAddIn.SetFocus(hwnd)
                 Catch exShow As Exception
+                    If frmWait IsNot Nothing Then frmWait.Close()
                     ' Errors containing that text are silently dropped. All others are shown.
                     ' Errors outside this block are only written to the session log.
                     If Not exShow.Message.Contains(StringTable.ReadString(783231)) Then
@@ -205,7 +208,7 @@ Namespace App
             Catch ex As Exception
                 DictionaryAddIn.WriteSessionLog(StringTable.ReadString(783369), pScreenTitle, "", ex.Message)
             Finally
-                DictionaryAddIn.ElasticOpen = False
+                If blnOwnsFlag Then DictionaryAddIn.ElasticOpen = False
             End Try
         End Sub
 
@@ -299,6 +302,10 @@ Namespace App
                         DictionaryAddIn.IsReloading = False
                         Dim parentWindow As New NativeWindow
                         parentWindow.AssignHandle(hwnd)
+                        ' The wrapper stays the panel's owner while the panel lives: a rebuilt handle,
+                        ' as the ShowInTaskbar change after docking makes, reads the owner from it
+                        ' again. It is released when the panel closes.
+                        AddHandler pElasticForm.FormClosed, Sub(s, ev) parentWindow.ReleaseHandle()
                         ' Form.Show(owner) refuses a form that is already visible, so the panel is
                         ' hidden first.
                         pElasticForm.Visible = False
