@@ -13,7 +13,7 @@ Namespace App
         Public Shared Sub LoadTabs(ByVal frm As daltaDex.frmElastic)
             Dim mySQLCommand As New SqlCommand
             Dim mySQLCommand2 As New SqlCommand
-            Dim mSQLReader As SqlDataReader
+            Dim mSQLReader As SqlDataReader = Nothing
             Dim myName As String
             Dim osystableLoaded As Boolean
             Dim strsel As String
@@ -331,15 +331,15 @@ Namespace App
                         ' The ImageKey is set only for a non-blank image column. The notes, grid,
                         ' custom and file branches below overwrite it.
                         If Not mSQLReader(StringTable.ReadString(786222)).ToString.Trim() = "" Then otabControl.TabPages(myName).ImageKey = mSQLReader(StringTable.ReadString(786222)).ToString.Trim
-                        ' Each AddHandler adds one more subscription on the shared tab control,
-                        ' and nothing here removes it. The handler then runs once per subscription
-                        ' on every Selecting event, including subscriptions from earlier LoadTabs
-                        ' calls.
+                        ' Each handler is removed before it is added, so the shared tab control
+                        ' keeps at most one subscription per handler across rows and across
+                        ' LoadTabs calls.
                         If mSQLReader(StringTable.ReadString(786237)).ToString.Trim = StringTable.ReadString(39355) Then
+                            RemoveHandler otabControl.Selecting, AddressOf SaveChangesOnTabChange
                             AddHandler otabControl.Selecting, AddressOf SaveChangesOnTabChange
                         End If
 
-                        If mSQLReader(StringTable.ReadString(786258)).ToString.Trim = StringTable.ReadString(39355) Then AddHandler otabControl.Selecting, AddressOf SaveTabState
+                        If mSQLReader(StringTable.ReadString(786258)).ToString.Trim = StringTable.ReadString(39355) Then RemoveHandler otabControl.Selecting, AddressOf SaveTabState : AddHandler otabControl.Selecting, AddressOf SaveTabState
 
                         ' The flag is True for the first field type and False for the second, and
                         ' other types leave it unchanged. It is read only in the field branch at
@@ -361,6 +361,7 @@ Namespace App
                         ElseIf mSQLReader(StringTable.ReadString(785985)).ToString = StringTable.ReadString(786349) And mSQLReader(StringTable.ReadString(786161)).ToString = StringTable.ReadString(4309) Then
                             otabControl.TabPages(myName).Tag = StringTable.ReadString(786362) + mSQLReader(StringTable.ReadString(786161)).ToString
                             otabControl.TabPages(myName).ImageKey = StringTable.ReadString(786367)
+                            RemoveHandler otabControl.Selecting, AddressOf SaveChangesOnTabChange
                             AddHandler otabControl.Selecting, AddressOf SaveChangesOnTabChange
                             BuildNotesTab(osysTable, otabControl.TabPages(myName))
                             DictionaryAddIn.LogText = DictionaryAddIn.LogText + StringTable.ReadString(786392) + mSQLReader(StringTable.ReadString(786161)).ToString() + StringTable.ReadString(108849) + Now.ToString + StringTable.ReadString(87886)
@@ -385,7 +386,7 @@ Namespace App
 
                     DictionaryAddIn.LogText = DictionaryAddIn.LogText + StringTable.ReadString(786720) + Now.ToString() + StringTable.ReadString(87886)
 
-                    ' The reader is closed only on this normal path.
+                    ' The reader is closed here on the normal path, and in the Catch on failure.
                     mSQLReader.Close()
 
                     System.Windows.Forms.Application.DoEvents()
@@ -393,6 +394,7 @@ Namespace App
                     DictionaryAddIn.LogText = DictionaryAddIn.LogText + StringTable.ReadString(786759) + Now.ToString + StringTable.ReadString(87886)
 
                 Catch ex As Exception
+                    If mSQLReader IsNot Nothing AndAlso Not mSQLReader.IsClosed Then mSQLReader.Close()
 
                     ' Exceptions whose message contains this text are dropped without a dialog.
                     ' Any exception ends the load with the tabs built so far, and the remaining
