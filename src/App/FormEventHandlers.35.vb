@@ -11,10 +11,10 @@ Namespace App
         ''' stops the build, shows a message and leaves the controls added so far in place.
         ''' </summary>
         Public Shared Sub BuildFieldControls(ByVal frmTarget As daltaDex.frmElastic, ByVal bReadOnly As Boolean, ByVal sTableName As String, ByVal sMode As String, ByVal nTabPage As TabPage, Optional ByVal sInfo As String = "")
+            Dim myReader2 As SqlDataReader = Nothing
+            Dim myReader3 As SqlDataReader = Nothing
             Try
                 Dim nTop As Integer
-                Dim myReader2 As SqlDataReader
-                Dim myReader3 As SqlDataReader
                 Dim sControl As Control
                 Dim nLabel As Label
                 Dim mLabelSX As Label
@@ -1923,14 +1923,14 @@ Namespace App
                         ' captions, trimmed.
                         nLabel.Text = Replace(myReader2(StringTable.ReadString(791171)), StringTable.ReadString(16370), StringTable.ReadString(792657)).ToString.Trim
 
-                        ' The large layout moves the control 15 pixels down. With a top override
-                        ' the height shrinks by 15, so the bottom stays put: top 100 and height
-                        ' 200 become 115 and 185.
+                        ' The large layout moves the control 15 pixels down. With a top and a
+                        ' height override the height shrinks by 15, so the bottom stays put: top
+                        ' 100 and height 200 become 115 and 185.
                         If LookupColumnValue(srcTable, nDictIndex, StringTable.ReadString(792055), "").ToString.ToUpper.Trim = StringTable.ReadString(792319) Then
                             sControl.Top = rRowIndex + 15
                             If VTextBoxText <> 0 Then
                                 sControl.Top = VTextBoxText + 15
-                                sControl.Height = VTextBoxLabel - 15
+                                If VTextBoxLabel <> 0 Then sControl.Height = VTextBoxLabel - 15
                             End If
                         End If
 
@@ -2028,6 +2028,8 @@ Namespace App
                 Exit Sub
 
             Catch ex As Exception
+                If myReader3 IsNot Nothing AndAlso Not myReader3.IsClosed Then myReader3.Close()
+                If myReader2 IsNot Nothing AndAlso Not myReader2.IsClosed Then myReader2.Close()
                 ' Any failure ends the build at the current field and shows the exception message.
                 ' Controls already added stay on the panel.
                 DictionaryAddIn.ShowMessage(StringTable.ReadString(793227) + ex.Message + StringTable.ReadString(87886), StringTable.ReadString(793298), 0, 16, "", Nothing, StringTable.ReadString(12546))
