@@ -156,7 +156,7 @@ Partial Friend Class FormEventHandlers
     Private Shared Sub SaveFileToDatabase(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim sql As String
         Dim command As New SqlCommand
-        Dim reader As SqlDataReader
+        Dim reader As SqlDataReader = Nothing
         Dim listItem As System.Windows.Forms.ListViewItem
         Dim fileIcon As System.Drawing.Icon
         Dim fileInfo As System.IO.FileInfo
@@ -175,7 +175,7 @@ Partial Friend Class FormEventHandlers
 
             fileInfo = New System.IO.FileInfo(filePath)
 
-            If StringTable.ReadString(793925).Contains(fileInfo.Extension.Replace(StringTable.ReadString(96365), "").ToUpper.Trim) Then
+            If fileInfo.Extension.Replace(StringTable.ReadString(96365), "").Trim <> "" AndAlso StringTable.ReadString(793925).Contains(fileInfo.Extension.Replace(StringTable.ReadString(96365), "").ToUpper.Trim) Then
                 Dim messageResult As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(794026) & fileInfo.Extension, StringTable.ReadString(794103), 0, 0, "", System.Drawing.Color.Red, StringTable.ReadString(12546))
                 listItem.Remove()
                 Exit Sub
@@ -194,20 +194,29 @@ Partial Friend Class FormEventHandlers
 
             If (filePath.Trim.Substring(1, 1) <> StringTable.ReadString(12026)) Then
                 fileIcon = System.Drawing.Icon.ExtractAssociatedIcon(filePath)
-                If (StringTable.ReadString(12029).Contains(fileInfo.Extension.ToUpper.Trim)) Then
-                    Dim sourceImage As Image = Image.FromFile(filePath)
+                Dim iconHandle As IntPtr = IntPtr.Zero
+                If (fileInfo.Extension.Trim <> "" AndAlso StringTable.ReadString(12029).Contains(fileInfo.Extension.ToUpper.Trim)) Then
+                    Using sourceImage As Image = Image.FromFile(filePath)
 
-                    thumbnail = sourceImage.GetThumbnailImage(80, 80, Nothing, New IntPtr)
+                        thumbnail = sourceImage.GetThumbnailImage(80, 80, Nothing, New IntPtr)
 
-                    Dim iconBitmap As New Bitmap(thumbnail)
-                    fileIcon = Icon.FromHandle(iconBitmap.GetHicon())
-                    thumbnail = sourceImage.GetThumbnailImage(32, 32, Nothing, New IntPtr)
+                        Using iconBitmap As New Bitmap(thumbnail)
+                            iconHandle = iconBitmap.GetHicon()
+                        End Using
+                        thumbnail.Dispose()
+                        fileIcon.Dispose()
+                        fileIcon = Icon.FromHandle(iconHandle)
+                        thumbnail = sourceImage.GetThumbnailImage(32, 32, Nothing, New IntPtr)
+                        thumbnail.Dispose()
+                    End Using
                 End If
 
                 Using stream As New MemoryStream
                     fileIcon.Save(stream)
                     iconBytes = stream.ToArray
                 End Using
+                fileIcon.Dispose()
+                If iconHandle <> IntPtr.Zero Then DictionaryAddIn.DestroyIcon(iconHandle)
 
             End If
 
@@ -271,6 +280,8 @@ Partial Friend Class FormEventHandlers
 
         Catch ex As Exception
             Dim messageResult As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(795206) & filePath & StringTable.ReadString(795279) & ex.Message, StringTable.ReadString(795298), 0, 0, "", System.Drawing.Color.Red, StringTable.ReadString(12546))
+        Finally
+            If reader IsNot Nothing Then reader.Close()
         End Try
 
     End Sub
