@@ -6,7 +6,7 @@ Partial Friend Class FormEventHandlers
     Private Shared Sub DeleteSelectedItems(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim cmd As New SqlCommand
         Dim _tempfolder As String = System.IO.Path.GetTempPath()
-        Dim _tempadottofile As String = System.IO.Path.GetTempFileName()
+        Dim _tempadottofile As String = System.IO.Path.Combine(_tempfolder, System.IO.Path.GetRandomFileName())
         Dim _querystring As String
         Dim _checked_lelements As ListView.SelectedListViewItemCollection
         Dim _checked_elem As ListViewItem
@@ -35,7 +35,7 @@ Partial Friend Class FormEventHandlers
     Private Shared Sub RenameSelectedItems(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim cmd As New SqlCommand
         Dim _tempfolder As String = System.IO.Path.GetTempPath()
-        Dim _tempadottofile As String = System.IO.Path.GetTempFileName()
+        Dim _tempadottofile As String = System.IO.Path.Combine(_tempfolder, System.IO.Path.GetRandomFileName())
         Dim _querystring As String
         Dim _checked_lelements As ListView.SelectedListViewItemCollection
         Dim _checked_elem As ListViewItem
@@ -47,7 +47,7 @@ Partial Friend Class FormEventHandlers
                 _currentlink = _checked_elem.Tag.ToString().Replace(StringTable.ReadString(795731), StringTable.ReadString(108849)).Replace(StringTable.ReadString(18808), StringTable.ReadString(108849)).Replace(StringTable.ReadString(795734), StringTable.ReadString(108849)).Replace(StringTable.ReadString(13808), StringTable.ReadString(108849)).Replace(StringTable.ReadString(795737), StringTable.ReadString(795742)).Replace(StringTable.ReadString(107990), StringTable.ReadString(108849)).Replace(StringTable.ReadString(795749), StringTable.ReadString(108849)).Replace(StringTable.ReadString(795752), StringTable.ReadString(108849)).Replace(StringTable.ReadString(795755), StringTable.ReadString(108849)).Replace(StringTable.ReadString(114459), StringTable.ReadString(108849)).Replace(StringTable.ReadString(12026), StringTable.ReadString(108849)).Replace(StringTable.ReadString(18986), StringTable.ReadString(108849)).Trim()
                 _newlink = InputBox(StringTable.ReadString(795758), StringTable.ReadString(11901), _currentlink)
                 Dim _newlink_notstring As String = _newlink.Replace(StringTable.ReadString(795731), StringTable.ReadString(108849)).Replace(StringTable.ReadString(18808), StringTable.ReadString(108849)).Replace(StringTable.ReadString(795734), StringTable.ReadString(108849)).Replace(StringTable.ReadString(13808), StringTable.ReadString(108849)).Replace(StringTable.ReadString(795737), StringTable.ReadString(795742)).Replace(StringTable.ReadString(107990), StringTable.ReadString(108849)).Replace(StringTable.ReadString(795749), StringTable.ReadString(108849)).Replace(StringTable.ReadString(795752), StringTable.ReadString(108849)).Replace(StringTable.ReadString(795755), StringTable.ReadString(108849)).Replace(StringTable.ReadString(114459), StringTable.ReadString(108849)).Replace(StringTable.ReadString(12026), StringTable.ReadString(108849)).Replace(StringTable.ReadString(18986), StringTable.ReadString(108849)).Trim()
-                If _currentlink <> _newlink Then
+                If _currentlink <> _newlink AndAlso _newlink <> "" Then
                     Dim cmdpb As New SqlCommand With {.Connection = DictionaryAddIn.ReportConnection, .CommandType = CommandType.Text}
                     _querystring = StringTable.ReadString(795813) & CInt(_checked_elem.SubItems(StringTable.ReadString(11207)).Text)
                     cmdpb.CommandText = _querystring
@@ -66,10 +66,10 @@ Partial Friend Class FormEventHandlers
     Private Shared Sub OpenAttachment(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim cmd As New SqlCommand
         Dim _querystring As String
-        Dim _dtr As SqlDataReader
+        Dim _dtr As SqlDataReader = Nothing
         Dim _lvelemn As ListViewItem
         Dim _tempfolder As String = System.IO.Path.GetTempPath()
-        Dim _tempadottofile As String = System.IO.Path.GetTempFileName()
+        Dim _tempadottofile As String = System.IO.Path.Combine(_tempfolder, System.IO.Path.GetRandomFileName())
         Dim _strFilename As String = ""
         Try
             _lvelemn = CType(sender, System.Windows.Forms.ListViewItem)
@@ -103,13 +103,15 @@ Partial Friend Class FormEventHandlers
 
         Catch ex As Exception
             Dim aa As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(797081) & ex.Message, StringTable.ReadString(797136), 0, 0, "", Nothing, StringTable.ReadString(12546))
+        Finally
+            If _dtr IsNot Nothing Then _dtr.Close()
         End Try
     End Sub
 
     Private Shared Sub SaveAttachment(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim cmd As New SqlCommand
         Dim _querystring As String
-        Dim _dtr As SqlDataReader
+        Dim _dtr As SqlDataReader = Nothing
         Dim _lvelemn As ListViewItem
         Dim _strFilename As String = ""
         Dim _strtype As String = ""
@@ -145,6 +147,8 @@ Partial Friend Class FormEventHandlers
             End If
         Catch ex As Exception
             Dim aaBimas As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(797367) & ex.Message, StringTable.ReadString(797136), 0, 0, "", Nothing, StringTable.ReadString(12546))
+        Finally
+            If _dtr IsNot Nothing Then _dtr.Close()
         End Try
     End Sub
 
