@@ -229,7 +229,7 @@ Namespace App
         '=====================================================================
         Public Shared Sub LoadNotesGrid(sender As Object, e As EventArgs)
             Dim cmd As SqlCommand = New SqlCommand
-            Dim dr As SqlDataReader
+            Dim dr As SqlDataReader = Nothing
             Dim CurrentNote As daltaDex.advNotes = New daltaDex.advNotes
             Dim CurrentNoteKey As String = ""
             Dim SearchString As String = ""
@@ -267,7 +267,7 @@ Namespace App
 
                 dr = cmd.ExecuteReader()
                 ' Rows are cleared only after ExecuteReader returns. If the query throws, the
-                ' empty Catch leaves the previous rows on screen.
+                ' Catch reports the error and leaves the previous rows on screen.
                 CurrentNote.dgvNotes.Rows.Clear()
                 Do While dr.Read
                     Dim intRow As Integer = CurrentNote.dgvNotes.Rows.Add
@@ -305,7 +305,8 @@ Namespace App
                 dr.Close()
 
             Catch ex As Exception
-
+                If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
+                MessageBox.Show("Error in LoadNotesGrid.  Error Description: " & ex.Message)
             End Try
 
         End Sub
