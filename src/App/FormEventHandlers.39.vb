@@ -107,8 +107,8 @@ Partial Friend Class FormEventHandlers
             ' With no resolver, external DTDs or entities named in the cell's XML are never
             ' fetched.
             oDoc.XmlResolver = Nothing
-            ' A DBNull cell does nothing, with no prompt and no message.
-            If cell.GetType Is GetType(DBNull) Then
+            ' An empty or DBNull cell does nothing, with no prompt and no message.
+            If cell Is Nothing OrElse cell.GetType Is GetType(DBNull) Then
 
             Else
                 ' putting xml string in xml doc
@@ -126,12 +126,12 @@ Partial Friend Class FormEventHandlers
                 If MessageBox.Show("VENDOR ADDRESS: " + DictionaryAddIn.VendorAddressWindow.Address1.Value.Trim() + ", " + If(DictionaryAddIn.VendorAddressWindow.Address2.Value.Trim() = "", "", DictionaryAddIn.VendorAddressWindow.Address2.Value.Trim() + ", ") + DictionaryAddIn.VendorAddressWindow.City.Value.Trim() + " " + DictionaryAddIn.VendorAddressWindow.State.Value.Trim() + " " + DictionaryAddIn.VendorAddressWindow.Zip.Value.Trim() + " " + DictionaryAddIn.VendorAddressWindow.Country.Value.Trim() + " DESEA COLOCAR LA SIGUIENTE VENDOR ADDRESS FORMATEADA: " + nodesList("Address1").InnerXml.Trim() + ", " + If(nodesList("Address2").InnerXml.Trim() = "", "", nodesList("Address2").InnerXml.Trim() + ", ") + nodesList("City").InnerXml.Trim() + " " + nodesList("State").InnerXml.Trim() + " " + nodesList("Zip").InnerXml.Trim() + " " + nodesList("Country").InnerXml.Trim(), "CARGA MASIVA", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.Yes Then
                     ' A blank or whitespace-only element leaves the existing field in place, so a
                     ' partial address only overwrites the parts it carries.
-                    If Not nodesList("Address1").InnerXml.Trim() = "" Then DictionaryAddIn.VendorAddressWindow.Address1.Value = nodesList("Address1").InnerXml
-                    If Not nodesList("Address2").InnerXml.Trim() = "" Then DictionaryAddIn.VendorAddressWindow.Address2.Value = nodesList("Address2").InnerXml
-                    If Not nodesList("City").InnerXml.Trim() = "" Then DictionaryAddIn.VendorAddressWindow.City.Value = nodesList("City").InnerXml
-                    If Not nodesList("State").InnerXml.Trim() = "" Then DictionaryAddIn.VendorAddressWindow.State.Value = nodesList("State").InnerXml
-                    If Not nodesList("Zip").InnerXml.Trim() = "" Then DictionaryAddIn.VendorAddressWindow.Zip.Value = nodesList("Zip").InnerXml
-                    If Not nodesList("Country").InnerXml.Trim() = "" Then DictionaryAddIn.VendorAddressWindow.Country.Value = nodesList("Country").InnerXml
+                    If Not nodesList("Address1").InnerText.Trim() = "" Then DictionaryAddIn.VendorAddressWindow.Address1.Value = nodesList("Address1").InnerText
+                    If Not nodesList("Address2").InnerText.Trim() = "" Then DictionaryAddIn.VendorAddressWindow.Address2.Value = nodesList("Address2").InnerText
+                    If Not nodesList("City").InnerText.Trim() = "" Then DictionaryAddIn.VendorAddressWindow.City.Value = nodesList("City").InnerText
+                    If Not nodesList("State").InnerText.Trim() = "" Then DictionaryAddIn.VendorAddressWindow.State.Value = nodesList("State").InnerText
+                    If Not nodesList("Zip").InnerText.Trim() = "" Then DictionaryAddIn.VendorAddressWindow.Zip.Value = nodesList("Zip").InnerText
+                    If Not nodesList("Country").InnerText.Trim() = "" Then DictionaryAddIn.VendorAddressWindow.Country.Value = nodesList("Country").InnerText
 
                     ' Flagging the window as changed makes these programmatic writes count as
                     ' unsaved edits, just like typed ones.
