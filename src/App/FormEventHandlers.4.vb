@@ -10,7 +10,7 @@ Namespace App
 #Region "Inquiry_Lookup Code"
 
         Public Shared Sub OnTransferFormLoaded(ByVal sender As Object, ByVal e As System.EventArgs)
-            ' Any exception ends the handler silently with no log. That includes sender not being
+            ' Any exception is logged and ends the handler. That includes sender not being
             ' a DictionaryForm or a window field that cannot be read. A failure before OpenSpecs
             ' leaves the grid unfilled.
             Try
@@ -22,19 +22,19 @@ Namespace App
                 OpenSpecs(DictionaryAddIn.TransferLookupGrid, False, DirectCast(DirectCast(DictionaryAddIn.TransferWindow.CmXfrTransfer, Microsoft.Dexterity.Applications.DynamicsDictionary.CmXfrTransferComposite).Value.ToString, String), DirectCast(DictionaryAddIn.TransferWindow.CheckbookId, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.ToString, "", "", "", "", "")
 
             Catch ex As Exception
-
+                DictionaryAddIn.WriteSessionLog("DEX_SQL_LENGTH", "OnTransferFormLoaded", "", ex.Message)
             End Try
         End Sub
         Public Shared Sub OnFormLoadedLateBound(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
 
                 ' Option Strict Off lets APBankAccountLookupWindow bind at run time. If sender has
-                ' no such member, the exception is swallowed and BankAccountLookupForm keeps its
+                ' no such member, the exception is logged and BankAccountLookupForm keeps its
                 ' earlier value.
                 DictionaryAddIn.BankAccountLookupForm = CType(sender.APBankAccountLookupWindow, Microsoft.Dexterity.Bridge.DictionaryForm)
 
             Catch ex As Exception
-
+                DictionaryAddIn.WriteSessionLog("DEX_SQL_LENGTH", "OnFormLoadedLateBound", "", ex.Message)
             End Try
         End Sub
         Public Shared Sub OnCustomerInquiryFormLoaded(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -49,7 +49,7 @@ Namespace App
                 OpenSpecs(DictionaryAddIn.FirstGridForm, False, DirectCast(DictionaryAddIn.CustomerInquiryWindow.CustomerNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.ToString, "", "", "", "", "", "")
 
             Catch ex As Exception
-
+                DictionaryAddIn.WriteSessionLog("DEX_SQL_LENGTH", "OnCustomerInquiryFormLoaded", "", ex.Message)
             End Try
         End Sub
         Public Shared Sub OnSimpleFormLoaded(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -58,7 +58,7 @@ Namespace App
                 DictionaryAddIn.AccountLookupForm = DirectCast(sender, Microsoft.Dexterity.Bridge.DictionaryForm)
 
             Catch ex As Exception
-
+                DictionaryAddIn.WriteSessionLog("DEX_SQL_LENGTH", "OnSimpleFormLoaded", "", ex.Message)
             End Try
         End Sub
         Public Shared Sub OnItemFormLoaded(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -73,7 +73,7 @@ Namespace App
                 OpenSpecs(DictionaryAddIn.ItemLookupGrid, False, DirectCast(DictionaryAddIn.ItemWindow.ItemNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.ToString, "", "", "", "", "", "")
 
             Catch ex As Exception
-
+                DictionaryAddIn.WriteSessionLog("DEX_SQL_LENGTH", "OnItemFormLoaded", "", ex.Message)
             End Try
         End Sub
         Public Shared Sub OnLotInquiryFormLoaded(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -86,7 +86,7 @@ Namespace App
                 OpenSpecs(DictionaryAddIn.LotLookupGrid, False, DirectCast(DictionaryAddIn.LotInquiryWindow.ItemNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.ToString, DirectCast(DictionaryAddIn.LotInquiryWindow.LocationCode, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.ToString, DirectCast(DictionaryAddIn.LotInquiryWindow.IvLotNumberInquiryScroll.LotNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.ToString.Trim, "", "", "", "")
 
             Catch ex As Exception
-
+                DictionaryAddIn.WriteSessionLog("DEX_SQL_LENGTH", "OnLotInquiryFormLoaded", "", ex.Message)
             End Try
         End Sub
         Public Shared Sub OnSerialInquiryFormLoaded(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -99,7 +99,7 @@ Namespace App
                 OpenSpecs(DictionaryAddIn.SerialLookupGrid, False, DirectCast(DictionaryAddIn.SerialInquiryWindow.ItemNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.ToString, DirectCast(DictionaryAddIn.SerialInquiryWindow.IvSerialNumberInquiryScroll.SerialNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.ToString.Trim, "", "", "", "", "")
 
             Catch ex As Exception
-
+                DictionaryAddIn.WriteSessionLog("DEX_SQL_LENGTH", "OnSerialInquiryFormLoaded", "", ex.Message)
             End Try
         End Sub
         Public Shared Sub OnVendorFormLoaded(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -112,7 +112,7 @@ Namespace App
                 OpenSpecs(DictionaryAddIn.VendorLookupGrid, False, DirectCast(DictionaryAddIn.VendorWindow.VendorId, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.ToString, "", "", "", "", "", "")
 
             Catch ex As Exception
-
+                DictionaryAddIn.WriteSessionLog("DEX_SQL_LENGTH", "OnVendorFormLoaded", "", ex.Message)
             End Try
         End Sub
         Public Shared Sub OnEmployeeFormLoaded(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -126,7 +126,7 @@ Namespace App
 
 
             Catch ex As Exception
-
+                DictionaryAddIn.WriteSessionLog("DEX_SQL_LENGTH", "OnEmployeeFormLoaded", "", ex.Message)
             End Try
         End Sub
         Public Shared Sub OnCustomerNumberFormLoaded(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -134,13 +134,13 @@ Namespace App
 
                 DictionaryAddIn.CustomerNumberForm = DirectCast(sender, Microsoft.Dexterity.Bridge.DictionaryForm)
                 ShowElasticWindow(DictionaryAddIn.MessageKey03, DictionaryAddIn.CustomerNumberLookupGrid)
-                DictionaryAddIn.CustomerNumberLookupGrid.GPTable1 = "GP_UPR00102_UPR00100"
+                DictionaryAddIn.CustomerNumberLookupGrid.GPTable1 = "GP_AR00102_AR00104"
                 DictionaryAddIn.CustomerNumberLookupGrid.GPTable2 = ""
                 OpenSpecs(DictionaryAddIn.CustomerNumberLookupGrid, False, DirectCast(DictionaryAddIn.CustomerNumberWindow.CustomerNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.ToString, "", "", "", "", "", "")
 
 
             Catch ex As Exception
-
+                DictionaryAddIn.WriteSessionLog("DEX_SQL_LENGTH", "OnCustomerNumberFormLoaded", "", ex.Message)
             End Try
         End Sub
         Public Shared Sub OnProspectFormLoaded(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -154,7 +154,7 @@ Namespace App
 
 
             Catch ex As Exception
-
+                DictionaryAddIn.WriteSessionLog("DEX_SQL_LENGTH", "OnProspectFormLoaded", "", ex.Message)
             End Try
         End Sub
         Public Shared Sub OnAppliedDocumentFormLoaded(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -167,7 +167,7 @@ Namespace App
                 OpenSpecs(DictionaryAddIn.AppliedDocumentLookupGrid, False, DirectCast(DictionaryAddIn.Window5.CustomerNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.Trim, DirectCast(DictionaryAddIn.Window5.DocumentNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.Trim, DirectCast(DictionaryAddIn.Window5.RmAppliedDocumentScroll.DocumentNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.Trim, "", "", "", "")
 
             Catch ex As Exception
-
+                DictionaryAddIn.WriteSessionLog("DEX_SQL_LENGTH", "OnAppliedDocumentFormLoaded", "", ex.Message)
             End Try
         End Sub
         Public Shared Sub OnParentFormValidated(ByVal sender As Object, ByVal e As System.EventArgs)
