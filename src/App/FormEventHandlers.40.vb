@@ -2,6 +2,7 @@ Imports System.Data.Services.Client
 Imports daltaDex.MelissaData
 Imports System.Xml
 Imports System.Net
+Imports System.Security
 Namespace App
   Partial Friend Class FormEventHandlers
 
@@ -89,10 +90,10 @@ Namespace App
           row.Cells(0).ToolTipText = tip.Trim()
           ' The Tag carries the suggestion as XML text that HandleSuggestionCellClick parses. The
           ' element names written here must stay in step with the names that handler looks up.
-          row.Cells(0).Tag = StringTable.ReadString(800718) & suggestion.AddressLine.ToString().Trim() & StringTable.ReadString(800769) &
-            suggestion.AddressLine2.ToString().Trim() & StringTable.ReadString(800826) & suggestion.City.ToString().Trim() & StringTable.ReadString(800869) &
-            suggestion.State.ToString().Trim() & StringTable.ReadString(800898) & suggestion.ZipCode.ToString().Trim() & StringTable.ReadString(108101) &
-            suggestion.Plus4.ToString() & StringTable.ReadString(800933) & suggestion.Country.ToString().Trim() & StringTable.ReadString(800972)
+          row.Cells(0).Tag = StringTable.ReadString(800718) & SecurityElement.Escape(suggestion.AddressLine.ToString().Trim()) & StringTable.ReadString(800769) &
+            SecurityElement.Escape(suggestion.AddressLine2.ToString().Trim()) & StringTable.ReadString(800826) & SecurityElement.Escape(suggestion.City.ToString().Trim()) & StringTable.ReadString(800869) &
+            SecurityElement.Escape(suggestion.State.ToString().Trim()) & StringTable.ReadString(800898) & SecurityElement.Escape(suggestion.ZipCode.ToString().Trim()) & If(suggestion.Plus4.ToString().Trim() = "", "", StringTable.ReadString(108101)) &
+            SecurityElement.Escape(suggestion.Plus4.ToString().Trim()) & StringTable.ReadString(800933) & SecurityElement.Escape(suggestion.Country.ToString().Trim()) & StringTable.ReadString(800972)
           ' The cell is read-only, so a click only selects it and the click handler decides what
           ' happens next.
           row.Cells(0).ReadOnly = True
@@ -135,24 +136,24 @@ Namespace App
             DictionaryAddIn.TargetAddressWindow.State.Value.Trim() & StringTable.ReadString(798982) &
             DictionaryAddIn.TargetAddressWindow.Zip.Value.Trim() & StringTable.ReadString(798982) &
             DictionaryAddIn.TargetAddressWindow.Country.Value.Trim() & StringTable.ReadString(798987) &
-            root(StringTable.ReadString(799000)).InnerXml.Trim() & StringTable.ReadString(87886) &
-            If(root(StringTable.ReadString(799023)).InnerXml.Trim() = "", "", root(StringTable.ReadString(799023)).InnerXml.Trim() & StringTable.ReadString(87886)) &
-            root(StringTable.ReadString(90844)).InnerXml.Trim() & StringTable.ReadString(798982) &
-            root(StringTable.ReadString(90890)).InnerXml.Trim() & StringTable.ReadString(798982) &
-            root(StringTable.ReadString(90940)).InnerXml.Trim() & StringTable.ReadString(798982) &
-            root(StringTable.ReadString(90996)).InnerXml.Trim(),
+            root(StringTable.ReadString(799000)).InnerText.Trim() & StringTable.ReadString(87886) &
+            If(root(StringTable.ReadString(799023)).InnerText.Trim() = "", "", root(StringTable.ReadString(799023)).InnerText.Trim() & StringTable.ReadString(87886)) &
+            root(StringTable.ReadString(90844)).InnerText.Trim() & StringTable.ReadString(798982) &
+            root(StringTable.ReadString(90890)).InnerText.Trim() & StringTable.ReadString(798982) &
+            root(StringTable.ReadString(90940)).InnerText.Trim() & StringTable.ReadString(798982) &
+            root(StringTable.ReadString(90996)).InnerText.Trim(),
             StringTable.ReadString(799048), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> DialogResult.Yes Then
           Return
         End If
         ' Only non-blank suggested fields overwrite the window. A blank Address2, for example,
         ' leaves the current second line in place. The untrimmed value is written, although the
         ' blank test trims.
-        If root(StringTable.ReadString(799000)).InnerXml.Trim() <> "" Then DictionaryAddIn.TargetAddressWindow.Address1.Value = root(StringTable.ReadString(799000)).InnerXml
-        If root(StringTable.ReadString(799023)).InnerXml.Trim() <> "" Then DictionaryAddIn.TargetAddressWindow.Address2.Value = root(StringTable.ReadString(799023)).InnerXml
-        If root(StringTable.ReadString(90844)).InnerXml.Trim() <> "" Then DictionaryAddIn.TargetAddressWindow.City.Value = root(StringTable.ReadString(90844)).InnerXml
-        If root(StringTable.ReadString(90890)).InnerXml.Trim() <> "" Then DictionaryAddIn.TargetAddressWindow.State.Value = root(StringTable.ReadString(90890)).InnerXml
-        If root(StringTable.ReadString(90940)).InnerXml.Trim() <> "" Then DictionaryAddIn.TargetAddressWindow.Zip.Value = root(StringTable.ReadString(90940)).InnerXml
-        If root(StringTable.ReadString(90996)).InnerXml.Trim() <> "" Then DictionaryAddIn.TargetAddressWindow.Country.Value = root(StringTable.ReadString(90996)).InnerXml
+        If root(StringTable.ReadString(799000)).InnerText.Trim() <> "" Then DictionaryAddIn.TargetAddressWindow.Address1.Value = root(StringTable.ReadString(799000)).InnerText
+        If root(StringTable.ReadString(799023)).InnerText.Trim() <> "" Then DictionaryAddIn.TargetAddressWindow.Address2.Value = root(StringTable.ReadString(799023)).InnerText
+        If root(StringTable.ReadString(90844)).InnerText.Trim() <> "" Then DictionaryAddIn.TargetAddressWindow.City.Value = root(StringTable.ReadString(90844)).InnerText
+        If root(StringTable.ReadString(90890)).InnerText.Trim() <> "" Then DictionaryAddIn.TargetAddressWindow.State.Value = root(StringTable.ReadString(90890)).InnerText
+        If root(StringTable.ReadString(90940)).InnerText.Trim() <> "" Then DictionaryAddIn.TargetAddressWindow.Zip.Value = root(StringTable.ReadString(90940)).InnerText
+        If root(StringTable.ReadString(90996)).InnerText.Trim() <> "" Then DictionaryAddIn.TargetAddressWindow.Country.Value = root(StringTable.ReadString(90996)).InnerText
         ' This flag is set after every confirmed copy, even when no field was written.
         DictionaryAddIn.TargetAddressWindow.IsChanged = True
       Catch ex As Exception
