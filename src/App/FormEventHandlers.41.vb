@@ -122,13 +122,13 @@ Partial Friend Class FormEventHandlers
                     ' child elements by name, so the element names used here must match the names
                     ' read there.
                     Row.Cells(0).Tag = StringTable.ReadString(800718) + _
-                                 address.AddressLine.ToString().Trim + StringTable.ReadString(800769) + _
-                                 address.AddressLine2.ToString().Trim + StringTable.ReadString(800826) + _
-                                 address.City.ToString().Trim + StringTable.ReadString(800869) + _
-                                 address.State.ToString().Trim + StringTable.ReadString(800898) + _
-                                 address.ZipCode.ToString().Trim + StringTable.ReadString(108101) + _
-                                 address.Plus4.ToString() + StringTable.ReadString(800933) + _
-                                 address.Country.ToString().Trim + StringTable.ReadString(800972)
+                                 System.Security.SecurityElement.Escape(address.AddressLine.ToString().Trim) + StringTable.ReadString(800769) + _
+                                 System.Security.SecurityElement.Escape(address.AddressLine2.ToString().Trim) + StringTable.ReadString(800826) + _
+                                 System.Security.SecurityElement.Escape(address.City.ToString().Trim) + StringTable.ReadString(800869) + _
+                                 System.Security.SecurityElement.Escape(address.State.ToString().Trim) + StringTable.ReadString(800898) + _
+                                 System.Security.SecurityElement.Escape(address.ZipCode.ToString().Trim) + If(address.Plus4.ToString().Trim = "", "", StringTable.ReadString(108101)) + _
+                                 System.Security.SecurityElement.Escape(address.Plus4.ToString()) + StringTable.ReadString(800933) + _
+                                 System.Security.SecurityElement.Escape(address.Country.ToString().Trim) + StringTable.ReadString(800972)
                     Row.Cells(0).ReadOnly = True
 
 
@@ -145,11 +145,13 @@ Partial Friend Class FormEventHandlers
 
 
     ''' <summary>
-    ''' Clicking a header cell gives RowIndex or ColumnIndex -1. Rows(-1) then throws, and the catch
-    ''' block shows that as an error message.
+    ''' Clicking a header cell gives RowIndex or ColumnIndex -1, and such a click is ignored.
     ''' </summary>
     Public Shared Sub OnSuggestionCellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         Try
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then
+                Exit Sub
+            End If
 
             Dim obj As Object = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
             Dim xmlDoc As XmlDocument = New XmlDocument
@@ -176,12 +178,12 @@ Partial Friend Class FormEventHandlers
                                                       DictionaryAddIn.AddressMaintenanceWindow.State.Value.Trim + StringTable.ReadString(798982) + _
                                                       DictionaryAddIn.AddressMaintenanceWindow.ZipCode.Value.Trim + StringTable.ReadString(798982) + _
                                                       DictionaryAddIn.AddressMaintenanceWindow.Country.Value.Trim + StringTable.ReadString(798987) + _
-                                                      xrlROOT(StringTable.ReadString(799000)).InnerXml.Trim + StringTable.ReadString(87886) + _
-                                                      If(xrlROOT(StringTable.ReadString(799023)).InnerXml.Trim = "", "", xrlROOT(StringTable.ReadString(799023)).InnerXml.Trim + StringTable.ReadString(87886)) + _
-                                                      xrlROOT(StringTable.ReadString(90844)).InnerXml.Trim + StringTable.ReadString(798982) + _
-                                                      xrlROOT(StringTable.ReadString(90890)).InnerXml.Trim + StringTable.ReadString(798982) + _
-                                                      xrlROOT(StringTable.ReadString(90940)).InnerXml.Trim + StringTable.ReadString(798982) + _
-                                                      xrlROOT(StringTable.ReadString(90996)).InnerXml.Trim, StringTable.ReadString(801230), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
+                                                      xrlROOT(StringTable.ReadString(799000)).InnerText.Trim + StringTable.ReadString(87886) + _
+                                                      If(xrlROOT(StringTable.ReadString(799023)).InnerText.Trim = "", "", xrlROOT(StringTable.ReadString(799023)).InnerText.Trim + StringTable.ReadString(87886)) + _
+                                                      xrlROOT(StringTable.ReadString(90844)).InnerText.Trim + StringTable.ReadString(798982) + _
+                                                      xrlROOT(StringTable.ReadString(90890)).InnerText.Trim + StringTable.ReadString(798982) + _
+                                                      xrlROOT(StringTable.ReadString(90940)).InnerText.Trim + StringTable.ReadString(798982) + _
+                                                      xrlROOT(StringTable.ReadString(90996)).InnerText.Trim, StringTable.ReadString(801230), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
 
             ' Both No and Cancel leave the window unchanged.
             If Not (Selection = System.Windows.Forms.DialogResult.Yes) Then
@@ -190,12 +192,12 @@ Partial Friend Class FormEventHandlers
 
             ' Only non-blank suggested parts overwrite the window, so a blank suggested Address2
             ' keeps the current value. The test trims, but the value written is untrimmed.
-            If xrlROOT(StringTable.ReadString(799000)).InnerXml.Trim <> "" Then DictionaryAddIn.AddressMaintenanceWindow.Address1.Value = xrlROOT(StringTable.ReadString(799000)).InnerXml
-            If xrlROOT(StringTable.ReadString(799023)).InnerXml.Trim <> "" Then DictionaryAddIn.AddressMaintenanceWindow.Address2.Value = xrlROOT(StringTable.ReadString(799023)).InnerXml
-            If xrlROOT(StringTable.ReadString(90844)).InnerXml.Trim <> "" Then DictionaryAddIn.AddressMaintenanceWindow.City.Value = xrlROOT(StringTable.ReadString(90844)).InnerXml
-            If xrlROOT(StringTable.ReadString(90890)).InnerXml.Trim <> "" Then DictionaryAddIn.AddressMaintenanceWindow.State.Value = xrlROOT(StringTable.ReadString(90890)).InnerXml
-            If xrlROOT(StringTable.ReadString(90940)).InnerXml.Trim <> "" Then DictionaryAddIn.AddressMaintenanceWindow.ZipCode.Value = xrlROOT(StringTable.ReadString(90940)).InnerXml
-            If xrlROOT(StringTable.ReadString(90996)).InnerXml.Trim <> "" Then DictionaryAddIn.AddressMaintenanceWindow.Country.Value = xrlROOT(StringTable.ReadString(90996)).InnerXml
+            If xrlROOT(StringTable.ReadString(799000)).InnerText.Trim <> "" Then DictionaryAddIn.AddressMaintenanceWindow.Address1.Value = xrlROOT(StringTable.ReadString(799000)).InnerText
+            If xrlROOT(StringTable.ReadString(799023)).InnerText.Trim <> "" Then DictionaryAddIn.AddressMaintenanceWindow.Address2.Value = xrlROOT(StringTable.ReadString(799023)).InnerText
+            If xrlROOT(StringTable.ReadString(90844)).InnerText.Trim <> "" Then DictionaryAddIn.AddressMaintenanceWindow.City.Value = xrlROOT(StringTable.ReadString(90844)).InnerText
+            If xrlROOT(StringTable.ReadString(90890)).InnerText.Trim <> "" Then DictionaryAddIn.AddressMaintenanceWindow.State.Value = xrlROOT(StringTable.ReadString(90890)).InnerText
+            If xrlROOT(StringTable.ReadString(90940)).InnerText.Trim <> "" Then DictionaryAddIn.AddressMaintenanceWindow.ZipCode.Value = xrlROOT(StringTable.ReadString(90940)).InnerText
+            If xrlROOT(StringTable.ReadString(90996)).InnerText.Trim <> "" Then DictionaryAddIn.AddressMaintenanceWindow.Country.Value = xrlROOT(StringTable.ReadString(90996)).InnerText
 
             ' This is set after any confirmed choice, even when every suggested part was blank and
             ' nothing was written.
