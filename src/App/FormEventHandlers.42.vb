@@ -85,12 +85,12 @@ Friend Partial Class FormEventHandlers
                 ' The Tag keeps each field separate so it can be copied on its own. Unlike the
                 ' summary, Plus4 is not trimmed, and its separator is added even when Plus4 is
                 ' blank.
-                row.Cells(0).Tag = StringTable.ReadString(800718) + objStandardAddress.AddressLine.ToString.Trim _
-                    + StringTable.ReadString(800769) + objStandardAddress.AddressLine2.ToString.Trim _
-                    + StringTable.ReadString(800826) + objStandardAddress.City.ToString.Trim _
-                    + StringTable.ReadString(800869) + objStandardAddress.State.ToString.Trim _
-                    + StringTable.ReadString(800898) + objStandardAddress.ZipCode.ToString.Trim + StringTable.ReadString(108101) + objStandardAddress.Plus4.ToString _
-                    + StringTable.ReadString(800933) + objStandardAddress.Country.ToString.Trim + StringTable.ReadString(800972)
+                row.Cells(0).Tag = StringTable.ReadString(800718) + System.Security.SecurityElement.Escape(objStandardAddress.AddressLine.ToString.Trim) _
+                    + StringTable.ReadString(800769) + System.Security.SecurityElement.Escape(objStandardAddress.AddressLine2.ToString.Trim) _
+                    + StringTable.ReadString(800826) + System.Security.SecurityElement.Escape(objStandardAddress.City.ToString.Trim) _
+                    + StringTable.ReadString(800869) + System.Security.SecurityElement.Escape(objStandardAddress.State.ToString.Trim) _
+                    + StringTable.ReadString(800898) + System.Security.SecurityElement.Escape(objStandardAddress.ZipCode.ToString.Trim) + StringTable.ReadString(108101) + System.Security.SecurityElement.Escape(objStandardAddress.Plus4.ToString) _
+                    + StringTable.ReadString(800933) + System.Security.SecurityElement.Escape(objStandardAddress.Country.ToString.Trim) + StringTable.ReadString(800972)
                 row.Cells(0).ReadOnly = True
                 ' Rows are built with New, not from the template, so this height of 60 wins over
                 ' the template's 50.
@@ -118,7 +118,7 @@ Friend Partial Class FormEventHandlers
             ' Entity and DTD references in the cell text are not resolved while it is parsed.
             xmlCell.XmlResolver = Nothing
             ' A cell with no stored value returns here, before any parsing is tried.
-            If cellValue.GetType() Is GetType(System.DBNull) Then Return
+            If cellValue Is Nothing OrElse TypeOf cellValue Is System.DBNull Then Return
             ' Text that is not well-formed XML throws here, and the handler below reports it
             ' before anything is changed.
             xmlCell.InnerXml = CStr(CallByName(CallByName(CallByName(sender, StringTable.ReadString(798852), CallType.Get, e.RowIndex), StringTable.ReadString(798861), CallType.Get, e.ColumnIndex), StringTable.ReadString(798872), CallType.Get))
@@ -144,12 +144,12 @@ Friend Partial Class FormEventHandlers
                 ' Blank elements are skipped, so an empty suggested value never clears a field the
                 ' user already filled. The check trims, but the untrimmed text is what gets
                 ' stored.
-                If xmlRoot.Item(StringTable.ReadString(799000)).InnerXml.Trim <> "" Then DictionaryAddIn.CustomerAddressWindow.Address1.Value = xmlRoot.Item(StringTable.ReadString(799000)).InnerXml
-                If xmlRoot.Item(StringTable.ReadString(799023)).InnerXml.Trim <> "" Then DictionaryAddIn.CustomerAddressWindow.Address2.Value = xmlRoot.Item(StringTable.ReadString(799023)).InnerXml
-                If xmlRoot.Item(StringTable.ReadString(90844)).InnerXml.Trim() <> "" Then DictionaryAddIn.CustomerAddressWindow.City.Value = xmlRoot.Item(StringTable.ReadString(90844)).InnerXml
-                If xmlRoot.Item(StringTable.ReadString(90890)).InnerXml.Trim <> "" Then DictionaryAddIn.CustomerAddressWindow.State.Value = xmlRoot.Item(StringTable.ReadString(90890)).InnerXml
-                If xmlRoot.Item(StringTable.ReadString(90940)).InnerXml.Trim <> "" Then DictionaryAddIn.CustomerAddressWindow.ZipCode.Value = xmlRoot.Item(StringTable.ReadString(90940)).InnerXml
-                If xmlRoot.Item(StringTable.ReadString(90996)).InnerXml.Trim <> "" Then DictionaryAddIn.CustomerAddressWindow.Country.Value = xmlRoot.Item(StringTable.ReadString(90996)).InnerXml
+                If xmlRoot.Item(StringTable.ReadString(799000)).InnerXml.Trim <> "" Then DictionaryAddIn.CustomerAddressWindow.Address1.Value = xmlRoot.Item(StringTable.ReadString(799000)).InnerText
+                If xmlRoot.Item(StringTable.ReadString(799023)).InnerXml.Trim <> "" Then DictionaryAddIn.CustomerAddressWindow.Address2.Value = xmlRoot.Item(StringTable.ReadString(799023)).InnerText
+                If xmlRoot.Item(StringTable.ReadString(90844)).InnerXml.Trim() <> "" Then DictionaryAddIn.CustomerAddressWindow.City.Value = xmlRoot.Item(StringTable.ReadString(90844)).InnerText
+                If xmlRoot.Item(StringTable.ReadString(90890)).InnerXml.Trim <> "" Then DictionaryAddIn.CustomerAddressWindow.State.Value = xmlRoot.Item(StringTable.ReadString(90890)).InnerText
+                If xmlRoot.Item(StringTable.ReadString(90940)).InnerXml.Trim <> "" Then DictionaryAddIn.CustomerAddressWindow.ZipCode.Value = xmlRoot.Item(StringTable.ReadString(90940)).InnerText
+                If xmlRoot.Item(StringTable.ReadString(90996)).InnerXml.Trim <> "" Then DictionaryAddIn.CustomerAddressWindow.Country.Value = xmlRoot.Item(StringTable.ReadString(90996)).InnerText
                 ' This flag is set only after at least the Yes branch has run, including when
                 ' every element was blank and nothing was copied.
                 DictionaryAddIn.CustomerAddressWindow.IsChanged = True
