@@ -101,7 +101,7 @@ Partial Friend Class FormEventHandlers
 
                 ' This markup is what ApplySuggestion later loads as an XML document, so its
                 ' element names must match the ones read there.
-                row.Cells(0).Tag = StringTable.ReadString(800718) & suggestion.AddressLine.ToString().Trim() & StringTable.ReadString(800769) & suggestion.AddressLine2.ToString().Trim() & StringTable.ReadString(800826) & suggestion.City.ToString().Trim() & StringTable.ReadString(800869) & suggestion.State.ToString().Trim() & StringTable.ReadString(800898) & suggestion.ZipCode.ToString().Trim() & StringTable.ReadString(108101) & suggestion.Plus4.ToString() & StringTable.ReadString(800933) & suggestion.Country.ToString().Trim() & StringTable.ReadString(800972)
+                row.Cells(0).Tag = StringTable.ReadString(800718) & System.Security.SecurityElement.Escape(suggestion.AddressLine.ToString().Trim()) & StringTable.ReadString(800769) & System.Security.SecurityElement.Escape(suggestion.AddressLine2.ToString().Trim()) & StringTable.ReadString(800826) & System.Security.SecurityElement.Escape(suggestion.City.ToString().Trim()) & StringTable.ReadString(800869) & System.Security.SecurityElement.Escape(suggestion.State.ToString().Trim()) & StringTable.ReadString(800898) & System.Security.SecurityElement.Escape(suggestion.ZipCode.ToString().Trim()) & CType(IIf(suggestion.Plus4.ToString().Trim() = "", "", StringTable.ReadString(108101)), String) & System.Security.SecurityElement.Escape(suggestion.Plus4.ToString().Trim()) & StringTable.ReadString(800933) & System.Security.SecurityElement.Escape(suggestion.Country.ToString().Trim()) & StringTable.ReadString(800972)
 
                 row.Cells(0).ReadOnly = True
                 ' Each added row is 60 pixels high, whatever the row template says.
@@ -151,22 +151,22 @@ Partial Friend Class FormEventHandlers
                                DictionaryAddIn.AddressWindow.State.Value.Trim() & StringTable.ReadString(798982) & _
                                DictionaryAddIn.AddressWindow.ZipCode.Value.Trim() & StringTable.ReadString(798982) & _
                                DictionaryAddIn.AddressWindow.Country.Value.Trim() & StringTable.ReadString(798987) & _
-                               addressNode(StringTable.ReadString(799000)).InnerXml.Trim() & StringTable.ReadString(87886) & _
-                               If(addressNode(StringTable.ReadString(799023)).InnerXml.Trim() = "", "", addressNode(StringTable.ReadString(799023)).InnerXml.Trim() & StringTable.ReadString(87886)) & _
-                               addressNode(StringTable.ReadString(90844)).InnerXml.Trim() & StringTable.ReadString(798982) & _
-                               addressNode(StringTable.ReadString(90890)).InnerXml.Trim() & StringTable.ReadString(798982) & _
-                               addressNode(StringTable.ReadString(90940)).InnerXml.Trim() & StringTable.ReadString(798982) & _
-                               addressNode(StringTable.ReadString(90996)).InnerXml.Trim(), StringTable.ReadString(799048), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.Yes Then Return
+                               addressNode(StringTable.ReadString(799000)).InnerText.Trim() & StringTable.ReadString(87886) & _
+                               If(addressNode(StringTable.ReadString(799023)).InnerText.Trim() = "", "", addressNode(StringTable.ReadString(799023)).InnerText.Trim() & StringTable.ReadString(87886)) & _
+                               addressNode(StringTable.ReadString(90844)).InnerText.Trim() & StringTable.ReadString(798982) & _
+                               addressNode(StringTable.ReadString(90890)).InnerText.Trim() & StringTable.ReadString(798982) & _
+                               addressNode(StringTable.ReadString(90940)).InnerText.Trim() & StringTable.ReadString(798982) & _
+                               addressNode(StringTable.ReadString(90996)).InnerText.Trim(), StringTable.ReadString(799048), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.Yes Then Return
 
             ' A field is overwritten only when the suggestion's element is non-blank after
             ' trimming. Blank elements keep the window's current value. The untrimmed text is what
             ' gets assigned.
-            If addressNode(StringTable.ReadString(799000)).InnerXml.Trim() <> "" Then DictionaryAddIn.AddressWindow.Address1.Value = addressNode(StringTable.ReadString(799000)).InnerXml
-            If addressNode(StringTable.ReadString(799023)).InnerXml.Trim() <> "" Then DictionaryAddIn.AddressWindow.Address2.Value = addressNode(StringTable.ReadString(799023)).InnerXml
-            If addressNode(StringTable.ReadString(90844)).InnerXml.Trim() <> "" Then DictionaryAddIn.AddressWindow.City.Value = addressNode(StringTable.ReadString(90844)).InnerXml
-            If addressNode(StringTable.ReadString(90890)).InnerXml.Trim() <> "" Then DictionaryAddIn.AddressWindow.State.Value = addressNode(StringTable.ReadString(90890)).InnerXml
-            If addressNode(StringTable.ReadString(90940)).InnerXml.Trim() <> "" Then DictionaryAddIn.AddressWindow.ZipCode.Value = addressNode(StringTable.ReadString(90940)).InnerXml
-            If addressNode(StringTable.ReadString(90996)).InnerXml.Trim() <> "" Then DictionaryAddIn.AddressWindow.Country.Value = addressNode(StringTable.ReadString(90996)).InnerXml
+            If addressNode(StringTable.ReadString(799000)).InnerXml.Trim() <> "" Then DictionaryAddIn.AddressWindow.Address1.Value = addressNode(StringTable.ReadString(799000)).InnerText
+            If addressNode(StringTable.ReadString(799023)).InnerXml.Trim() <> "" Then DictionaryAddIn.AddressWindow.Address2.Value = addressNode(StringTable.ReadString(799023)).InnerText
+            If addressNode(StringTable.ReadString(90844)).InnerXml.Trim() <> "" Then DictionaryAddIn.AddressWindow.City.Value = addressNode(StringTable.ReadString(90844)).InnerText
+            If addressNode(StringTable.ReadString(90890)).InnerXml.Trim() <> "" Then DictionaryAddIn.AddressWindow.State.Value = addressNode(StringTable.ReadString(90890)).InnerText
+            If addressNode(StringTable.ReadString(90940)).InnerXml.Trim() <> "" Then DictionaryAddIn.AddressWindow.ZipCode.Value = addressNode(StringTable.ReadString(90940)).InnerText
+            If addressNode(StringTable.ReadString(90996)).InnerXml.Trim() <> "" Then DictionaryAddIn.AddressWindow.Country.Value = addressNode(StringTable.ReadString(90996)).InnerText
 
             ' Reached only after a Yes answer and after all assignments succeed.
             DictionaryAddIn.AddressWindow.IsChanged = True
