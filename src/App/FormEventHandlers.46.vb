@@ -113,13 +113,16 @@ Namespace App
                 com.Connection = DictionaryAddIn.FourthConnection
                 com.CommandType = CommandType.Text
                 rdr = com.ExecuteReader
-                ' Each returned field name becomes one more list column. HasExtraFields stays
-                ' False when the query returns no rows.
-                Do While rdr.Read()
-                    package.nListView.Columns.Add(rdr.Item(0))
-                    package.HasExtraFields = True
-                Loop
-                rdr.Close()
+                Try
+                    ' Each returned field name becomes one more list column. HasExtraFields stays
+                    ' False when the query returns no rows.
+                    Do While rdr.Read()
+                        package.nListView.Columns.Add(rdr.Item(0))
+                        package.HasExtraFields = True
+                    Loop
+                Finally
+                    rdr.Close()
+                End Try
                 ''
                 container.Controls.Add(package)
                 ''
@@ -181,7 +184,7 @@ Namespace App
             Dim sender1row As TenTec.Windows.iGridLib.iGRow = sender1.Rows(e.RowIndex)
             ' Only cell values longer than 9 characters that start with "INSERITO" load detail
             ' rows. Any other click does nothing.
-            If cell.Value.ToString.Trim.Length > 9 Then
+            If cell.Value IsNot Nothing AndAlso cell.Value.ToString.Trim.Length > 9 Then
                 If cell.Value.ToString.Substring(0, 8) = "INSERITO" Then
                     DictionaryAddIn.EnsureConnected(False)
                     Dim centinello1 = LookupHandlers.LoadSecondaryStatus()
@@ -194,8 +197,7 @@ Namespace App
                     sqlText = sqlText.Replace("@advdb", "" & DictionaryAddIn.ServerName2 & "") _
                                      .Replace("@company", "" & DictionaryAddIn.ServerName2 & "") _
                                      .Replace("@contab", "" & DictionaryAddIn.Space2 & "") _
-                                     .Replace("@azienda", "" & DictionaryAddIn.Tab2 & "") _
-                                     .Replace("@IDRec", "" & DictionaryAddIn.Space2 & "")
+                                     .Replace("@azienda", "" & DictionaryAddIn.Tab2 & "")
 
                     Dim com As SqlCommand = New SqlCommand(sqlText, DictionaryAddIn.Connection)
                     ''
@@ -216,7 +218,7 @@ Namespace App
                         iG.BackgroundImage = Nothing
                         iG.FillWithData(ds.Tables(0))
                         iG.AutoResizeCols = True
-                        For Each col As TenTec.Windows.iGridLib.iGCol In sender1.Cols
+                        For Each col As TenTec.Windows.iGridLib.iGCol In iG.Cols
                             col.AutoWidth()
                         Next
                         iG.EndUpdate()
@@ -264,7 +266,7 @@ Namespace App
             Dim cell As TenTec.Windows.iGridLib.iGCell = sender1.Rows(e.RowIndex).Cells(e.ColIndex)
             Dim iG As TenTec.Windows.iGridLib.iGrid = CType(sender.InnerGrid, TenTec.Windows.iGridLib.iGrid)
             Dim sender1row As TenTec.Windows.iGridLib.iGRow = sender1.Rows(e.RowIndex)
-            If cell.Value.ToString.Trim.Length > 9 Then
+            If cell.Value IsNot Nothing AndAlso cell.Value.ToString.Trim.Length > 9 Then
                 If cell.Value.ToString.Substring(0, 8) = "INSERITO" Then
                     DictionaryAddIn.EnsureConnected(False)
                     Dim centinello1 = LookupHandlers.LoadSecondaryStatus()
@@ -277,8 +279,7 @@ Namespace App
                     sqlText = sqlText.Replace("@advdb", "" & DictionaryAddIn.ServerName2 & "") _
                                      .Replace("@company", "" & DictionaryAddIn.ServerName2 & "") _
                                      .Replace("@contab", "" & DictionaryAddIn.Space2 & "") _
-                                     .Replace("@azienda", "" & DictionaryAddIn.Tab2 & "") _
-                                     .Replace("@IDRec", "" & DictionaryAddIn.Space2 & "")
+                                     .Replace("@azienda", "" & DictionaryAddIn.Tab2 & "")
 
                     Dim com As SqlCommand = New SqlCommand(sqlText, DictionaryAddIn.Connection)
                     ''
