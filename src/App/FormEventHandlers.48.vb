@@ -59,17 +59,17 @@ Partial Class FormEventHandlers
         Try
             ' Ancestors are tested from farthest to nearest, and each match overwrites the last,
             ' so the closest frmElastic wins.
-            If choost.Parent.Parent.Parent.Parent.Parent IsNot Nothing Then
+            If choost.Parent.Parent IsNot Nothing AndAlso choost.Parent.Parent.Parent IsNot Nothing AndAlso choost.Parent.Parent.Parent.Parent IsNot Nothing AndAlso choost.Parent.Parent.Parent.Parent.Parent IsNot Nothing Then
                 If choost.Parent.Parent.Parent.Parent.Parent.GetType() Is GetType(daltaDex.frmElastic) Then
                     parentForm = choost.Parent.Parent.Parent.Parent.Parent
                 End If
             End If
-            If choost.Parent.Parent.Parent.Parent IsNot Nothing Then
+            If choost.Parent.Parent IsNot Nothing AndAlso choost.Parent.Parent.Parent IsNot Nothing AndAlso choost.Parent.Parent.Parent.Parent IsNot Nothing Then
                 If choost.Parent.Parent.Parent.Parent.GetType() Is GetType(daltaDex.frmElastic) Then
                     parentForm = choost.Parent.Parent.Parent.Parent
                 End If
             End If
-            If choost.Parent.Parent.Parent IsNot Nothing Then
+            If choost.Parent.Parent IsNot Nothing AndAlso choost.Parent.Parent.Parent IsNot Nothing Then
                 If choost.Parent.Parent.Parent.GetType() Is GetType(daltaDex.frmElastic) Then
                     parentForm = choost.Parent.Parent.Parent
                 End If
@@ -100,8 +100,8 @@ Partial Class FormEventHandlers
             DictionaryAddIn.EnsureConnected(False)
             DictionaryAddIn.WriteTrace(StringTable.ReadString(807624), StringTable.ReadString(9819), StringTable.ReadString(109851))
             lblTitle = choost.Parent.Controls(StringTable.ReadString(801701)).Controls(StringTable.ReadString(801465))
-            DictionaryAddIn.WriteTrace(StringTable.ReadString(807673) & lblTitle.Name, StringTable.ReadString(9819), StringTable.ReadString(109851))
-            Dim dd10 = DictionaryAddIn.WriteTrace(StringTable.ReadString(807673) & lblTitle.Name, StringTable.ReadString(9819), StringTable.ReadString(109851))
+            DictionaryAddIn.WriteTrace(StringTable.ReadString(807673) & If(lblTitle Is Nothing, "", lblTitle.Name), StringTable.ReadString(9819), StringTable.ReadString(109851))
+            Dim dd10 = DictionaryAddIn.WriteTrace(StringTable.ReadString(807673) & If(lblTitle Is Nothing, "", lblTitle.Name), StringTable.ReadString(9819), StringTable.ReadString(109851))
 
             If lblTitle IsNot Nothing Then lblTitle.Text = StringTable.ReadString(807706) & parentForm.GPTable1 & StringTable.ReadString(807721) & parentForm.Key1
             Dim dd6 = DictionaryAddIn.WriteTrace(StringTable.ReadString(807673) & parentForm.GPTable1, StringTable.ReadString(9819), StringTable.ReadString(109851))
