@@ -81,9 +81,12 @@ Namespace App
                 Dim result As DialogResult = dlg.ShowDialog()
                 ' The text is copied back whatever ShowDialog returns.
                 txt.Text = DictionaryAddIn.SelectedDateText
+                dlg.Dispose()
                 DictionaryAddIn.EventsEnabled = True
             Catch ex As Exception
                 DictionaryAddIn.ShowMessage(StringTable.ReadString(814356) + ex.Message, StringTable.ReadString(814477), 0, 0, "", Nothing, StringTable.ReadString(12546))
+            Finally
+                DictionaryAddIn.EventsEnabled = True
             End Try
         End Sub
 
@@ -96,12 +99,13 @@ Namespace App
             Dim dateText As String = ""
             Try
                 dateText = Replace(text.Trim(), StringTable.ReadString(108101), StringTable.ReadString(114459), 1, -1, CompareMethod.Binary)
-                If text.Length < 6 Then
-                    NormalizeDateText = ""
-                    Exit Function
-                End If
                 If dateText.Length = 3 Or dateText.Length = 4 Then
                     dateText += Year(Today).ToString().Trim()
+                End If
+                If dateText.Length < 6 Then
+                    dateText = ""
+                    NormalizeDateText = ""
+                    Exit Function
                 End If
                 If dateText.Length = 5 Or dateText.Length = 7 Then
                     dateText = StringTable.ReadString(13378) + dateText
@@ -113,7 +117,7 @@ Namespace App
                     dateText = Mid(dateText, 1, 2) + StringTable.ReadString(114459) + Mid(dateText, 3, 2) + StringTable.ReadString(114459) + Mid(dateText, 5, 2)
                 End If
                 If IsDate(dateText) Then
-                    text = CDate(dateText).ToShortDateString()
+                    dateText = CDate(dateText).ToShortDateString()
                 Else
                     text = dateText
                 End If
