@@ -6,7 +6,8 @@ Partial Class FormEventHandlers
         Dim Y As New Panel
         Dim ctr_index As Integer
         Dim cmd As New SqlClient.SqlCommand
-        Dim rs As SqlClient.SqlDataReader
+        Dim rs As SqlClient.SqlDataReader = Nothing
+        Dim rs1 As SqlClient.SqlDataReader = Nothing
         Dim cmd1 As New SqlClient.SqlCommand
         Try
 
@@ -22,12 +23,11 @@ Partial Class FormEventHandlers
             Y.BorderStyle = BorderStyle.None
             Y.Enabled = True
             'End Adjust
-            Dim rs1 As SqlClient.SqlDataReader
             Dim SQLStri As String = ""
             DictionaryAddIn.EnsureConnected(False)
             cmd.Connection = DictionaryAddIn.ReportConnection
 
-            SQLStri = StringTable.ReadString(814504) & aTbl & StringTable.ReadString(814876) & aTFK & StringTable.ReadString(814925)
+            SQLStri = StringTable.ReadString(814504) & aTbl & StringTable.ReadString(814876) & Replace(aTFK, "'", "''") & StringTable.ReadString(814925)
             cmd.CommandType = CommandType.Text
             cmd.CommandText = SQLStri
 
@@ -265,6 +265,8 @@ Partial Class FormEventHandlers
         Catch ex As Exception
             MessageBox.Show(StringTable.ReadString(817304) & ex.Message, StringTable.ReadString(793298), MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
+            If rs1 IsNot Nothing AndAlso Not rs1.IsClosed Then rs1.Close()
+            If rs IsNot Nothing AndAlso Not rs.IsClosed Then rs.Close()
             x.Controls.Add(Y)
 
         End Try
