@@ -87,11 +87,15 @@ Namespace App
                         ' value is put back afterwards.
                         Dim wasReloading As Boolean = DictionaryAddIn.IsReloading
                         DictionaryAddIn.IsReloading = False
-                        PopulateControlsFromKeys(form, clickedCBTab.SelectedTab.Name.ToString)
-                        DictionaryAddIn.IsReloading = wasReloading
+                        Try
+                            PopulateControlsFromKeys(form, clickedCBTab.SelectedTab.Name.ToString)
+                        Finally
+                            DictionaryAddIn.IsReloading = wasReloading
+                        End Try
                     End If
                 Catch ex As Exception
                     If DictionaryAddIn.ShowErrorMessages Then
+                        MessageBox.Show(ex.Message)
                     End If
                 Finally
                     Dim traceEnd As Boolean = DictionaryAddIn.WriteTrace(StringTable.ReadString(818071), StringTable.ReadString(9819), StringTable.ReadString(109851))
@@ -165,6 +169,7 @@ Namespace App
                 target_Keys = sender.Tag.Split(StringTable.ReadString(18986))
                 Dim ParentForm As daltaDex.frmElastic = ResolveForm(target_Keys(0))
                 ' TopMost is cleared so the file dialog is not hidden behind the form.
+                Dim wasTopMost As Boolean = ParentForm.TopMost
                 ParentForm.TopMost = False
                 PictureBox = ParentForm.Controls(StringTable.ReadString(783426)).Controls(target_Keys(1)).Controls(0).Controls(target_Keys(2))
                 selectImage.InitialDirectory = StringTable.ReadString(818245)
@@ -175,7 +180,13 @@ Namespace App
                 ' Puts back the process's current directory after the dialog closes.
                 selectImage.RestoreDirectory = True
 
-                If selectImage.ShowDialog() = DialogResult.OK Then
+                Dim result As DialogResult
+                Try
+                    result = selectImage.ShowDialog()
+                Finally
+                    ParentForm.TopMost = wasTopMost
+                End Try
+                If result = DialogResult.OK Then
 
                     ' A failure while loading the picture or in HandlePictureChanged is shown to
                     ' the user. Earlier failures are swallowed.
