@@ -283,6 +283,7 @@ Partial Friend Class ConfigForm
                 InitializeConfigList()
             End If
             Me.pnlConfig.Visible = True
+            RemoveHandler lvConfig.ItemCheck, New ItemCheckEventHandler(AddressOf lvConfig_ItemCheck)
             AddHandler lvConfig.ItemCheck, New ItemCheckEventHandler(AddressOf lvConfig_ItemCheck)
 
             Me.Text = "System Configuration"
