@@ -63,7 +63,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             valCust = CBool(Dgw.Cells(CO_dgv_chk_valCust).Value)
 
             Dgw.Cells(CO_dgv_cmb_Option).ErrorText = ""
-            If Not Dgw.Cells(CO_C_System_Code).Value.ToString.Trim = "" Then
+            If Not Convert.ToString(Dgw.Cells(CO_C_System_Code).Value).Trim = "" Then
                 If Oper = "" Then
                     sSql = CO_SQLstring_TGP_Val_Select + Dgw.Tag + CO_SQLstring_TGP_Val_Oper
                     CO_tmpCmd.CommandText = sSql
@@ -74,7 +74,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                         CO_advLogging(CO_L_Validation, CO_L_ValUpd + Dgw.Tag, sSql, CO_L_ValOper & Oper & CO_L_ValRows & RowsAffeted.ToString)
                     End If
                 Else
-                    sSql = CO_SQLstring_TGP_Val_Exists & Oper & CO_SQLstring_TGP_Val_Exists1
+                    sSql = CO_SQLstring_TGP_Val_Exists & Oper.Replace("'", "''") & CO_SQLstring_TGP_Val_Exists1
 
                     CO_tmpCmd.CommandText = sSql
                     RowsAffeted = CO_tmpCmd.ExecuteScalar()
@@ -84,7 +84,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                     Else
                         sSql = CO_SQLstring_TGP_Val_addGRs + Dgw.Tag + CO_SQLstring_TGP_Val_Opt1
                         sSql = sSql + CO_SQLstring_TGP_Val_Opt2 + Dgw.Tag + CO_SQLstring_TGP_Val_addGRs_Tag
-                        sSql = sSql + CO_SQLstring_TGP_Val_addGRs_Val + Oper + CO_SQLstring_TGP_Val_addGRs_Where + Dgw.Tag + CO_SQLstring_TGP_Val_Opt3
+                        sSql = sSql + CO_SQLstring_TGP_Val_addGRs_Val + Oper.Replace("'", "''") + CO_SQLstring_TGP_Val_addGRs_Where + Dgw.Tag + CO_SQLstring_TGP_Val_Opt3
 
                         CO_tmpCmd.CommandText = sSql
                         CO_tmpCmd.ExecuteNonQuery()
