@@ -352,4 +352,23 @@ Public Class AControlDeskTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ValidateSaveGoesPastTheGridsNewRow()
+        Dim enabled As Boolean = A.CO_advTitaniumGP_TitaniumGP.CO_EnabledValidate
+        A.CO_advTitaniumGP_TitaniumGP.CO_EnabledValidate = True
+        Try
+            AFormsTests.OnWindowThread(Sub()
+                                           Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                               desk.Show()
+                                               desk.CO_btnTGPValidate.PerformClick()
+                                               ' Only the grid's new row: nothing to save.
+                                               desk.CO_btn_Val_Save.PerformClick()
+                                               desk.Hide()
+                                           End Using
+                                       End Sub)
+        Finally
+            A.CO_advTitaniumGP_TitaniumGP.CO_EnabledValidate = enabled
+        End Try
+    End Sub
+
 End Class
