@@ -19,15 +19,15 @@ Partial Class LockedItemsForm
                         unlockCommand.Connection = DictionaryAddIn.Connection
                         unlockCommand.CommandType = CommandType.Text
                         If dgvLockedDocs.Rows(e.RowIndex).Cells(5).Value.ToString.Trim = StringTable.ReadString(838780) Then
-                            unlockCommand.CommandText = StringTable.ReadString(3848518) & dgvLockedDocs.Rows(e.RowIndex).Cells(StringTable.ReadString(3752273)).Value.ToString.Trim & StringTable.ReadString(3984528) & dgvLockedDocs.Rows(e.RowIndex).Cells(StringTable.ReadString(3848650)).Value.ToString.Trim
+                            unlockCommand.CommandText = StringTable.ReadString(3848518) & dgvLockedDocs.Rows(e.RowIndex).Cells(StringTable.ReadString(3752273)).Value.ToString.Trim.Replace("'", "''") & StringTable.ReadString(3984528) & dgvLockedDocs.Rows(e.RowIndex).Cells(StringTable.ReadString(3848650)).Value.ToString.Trim.Replace("'", "''")
                             Dim firstRowsAffected As Integer = unlockCommand.ExecuteNonQuery
                         End If
                         If dgvLockedDocs.Rows(e.RowIndex).Cells(6).Value.ToString.Trim = StringTable.ReadString(838780) Then
-                            unlockCommand.CommandText = StringTable.ReadString(3848690) & DictionaryAddIn.ServerName2 & StringTable.ReadString(3984557) & dgvLockedDocs.Rows(e.RowIndex).Cells(StringTable.ReadString(801640)).Value.ToString.Trim & StringTable.ReadString(3984528) & dgvLockedDocs.Rows(e.RowIndex).Cells(StringTable.ReadString(3848813)).Value.ToString.Trim
+                            unlockCommand.CommandText = StringTable.ReadString(3848690) & DictionaryAddIn.ServerName2 & StringTable.ReadString(3984557) & dgvLockedDocs.Rows(e.RowIndex).Cells(StringTable.ReadString(801640)).Value.ToString.Trim.Replace("'", "''") & StringTable.ReadString(3984528) & dgvLockedDocs.Rows(e.RowIndex).Cells(StringTable.ReadString(3848813)).Value.ToString.Trim.Replace("'", "''")
                             Dim secondRowsAffected As Integer = unlockCommand.ExecuteNonQuery
                         End If
                         If dgvLockedDocs.Rows(e.RowIndex).Cells(7).Value.ToString.Trim = StringTable.ReadString(838780) Then
-                            unlockCommand.CommandText = StringTable.ReadString(3848690) & DictionaryAddIn.ServerName2 & StringTable.ReadString(3984614) & dgvLockedDocs.Rows(e.RowIndex).Cells(StringTable.ReadString(3752273)).Value.ToString.Trim & StringTable.ReadString(3984528) & dgvLockedDocs.Rows(e.RowIndex).Cells(StringTable.ReadString(3848908)).Value.ToString.Trim
+                            unlockCommand.CommandText = StringTable.ReadString(3848690) & DictionaryAddIn.ServerName2 & StringTable.ReadString(3984614) & dgvLockedDocs.Rows(e.RowIndex).Cells(StringTable.ReadString(3752273)).Value.ToString.Trim.Replace("'", "''") & StringTable.ReadString(3984528) & dgvLockedDocs.Rows(e.RowIndex).Cells(StringTable.ReadString(3848908)).Value.ToString.Trim.Replace("'", "''")
                             Dim thirdRowsAffected As Integer = unlockCommand.ExecuteNonQuery
                         End If
                         Call LoadLockedItems()
@@ -50,7 +50,7 @@ Partial Class LockedItemsForm
                     If System.Windows.Forms.MessageBox.Show(StringTable.ReadString(3849047) & dgvLockedBatches.Rows(e.RowIndex).Cells(0).Value.ToString & StringTable.ReadString(3848496), StringTable.ReadString(3848038), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                         unlockCommand.Connection = DictionaryAddIn.Connection
                         unlockCommand.CommandType = CommandType.Text
-                        unlockCommand.CommandText = StringTable.ReadString(3849171) & dgvLockedBatches.Rows(e.RowIndex).Cells(0).Value.ToString.TrimEnd & StringTable.ReadString(3848774) & dgvLockedBatches.Rows(e.RowIndex).Cells(4).Value.ToString.TrimEnd
+                        unlockCommand.CommandText = StringTable.ReadString(3849171) & dgvLockedBatches.Rows(e.RowIndex).Cells(0).Value.ToString.TrimEnd.Replace("'", "''") & StringTable.ReadString(3848774) & dgvLockedBatches.Rows(e.RowIndex).Cells(4).Value.ToString.TrimEnd.Replace("'", "''")
                         Dim rowsAffected As Integer = unlockCommand.ExecuteNonQuery
                         Call LoadLockedItems()
                     End If
