@@ -61,7 +61,7 @@ Public Class frmTGPRemoteControlUserConfig
                 If DaysRemoteControl.Substring(8, 1) = StringTable.ReadString(3656141) Then
                     chkRCSun.Checked = True
                 End If
-                If DaysRemoteControl.Substring(9, 1) = StringTable.ReadString(95054) Then
+                If Len(DaysRemoteControl) >= 10 AndAlso DaysRemoteControl.Substring(9, 1) = StringTable.ReadString(95054) Then
                     chkRCSun.Checked = True
                 End If
             End If
