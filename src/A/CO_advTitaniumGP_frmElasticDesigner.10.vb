@@ -114,7 +114,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
         Try
             ' Only panels of exact type advPanel whose ControlName matches are removed.
             If CO_aControlSelected <> "" Then
-                For Each aControl In CO_panelDesigner.Controls
+                For Each aControl In New System.Collections.ArrayList(CO_panelDesigner.Controls)
                     If aControl.GetType Is GetType(advPanel) Then
                         If aControl.ControlName = CO_aControlSelected Then
                             CO_panelDesigner.Controls.Remove(aControl)
@@ -163,9 +163,8 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
 
             aNewCOElasticWindowGrid = New AppSettings_ElasticWindow
             aNewCOElasticWindowGrid.ControlName = "CO_tabControl"
-            ' The description always comes from the first tab page, while TabName comes from the
-            ' page passed in.
-            aNewCOElasticWindowGrid.Description = CO_tabControlDemo.TabPages(0).ToolTipText
+            ' The description and TabName both come from the page passed in.
+            aNewCOElasticWindowGrid.Description = aControl.ToolTipText
             aNewCOElasticWindowGrid.TabName = aControl.Text
             CO_propGrid.SelectedObject = aNewCOElasticWindowGrid
         Catch ex As Exception
