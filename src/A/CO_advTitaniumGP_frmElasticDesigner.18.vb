@@ -390,8 +390,7 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
 
 
     ''' <summary>
-    ''' Clicking the tab control always shows the first page's properties, whichever tab is
-    ''' selected.
+    ''' Clicking the tab control shows the properties of the selected (clicked) page.
     ''' </summary>
     Private Sub CO_tabControlDemo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tabControlDemo.Click
         Try
@@ -399,7 +398,7 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
             Dim iSelectedTabPage As TabPage
             ' Errors here are swallowed, including a missing page, so a click never raises.
             Try
-                iSelectedTabPage = CO_tabControlDemo.TabPages(0)
+                iSelectedTabPage = CO_tabControlDemo.SelectedTab
                 ShowPropertiesTab(iSelectedTabPage)
             Catch ex As Exception
             End Try
