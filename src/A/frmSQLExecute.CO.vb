@@ -29,7 +29,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         Dim oSPDatePicker As advDatePicker
         Dim oDateTimePicker As DateTimePicker
 
-        Dim oSqlDataReader As SqlDataReader
+        Dim oSqlDataReader As SqlDataReader = Nothing
         Dim oSqlDataReader1 As SqlDataReader
 
         Dim bFoundParameters As Boolean
@@ -391,6 +391,8 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         Catch ex As Exception
             ' Controls added before a failure stay in g.
             MessageBox.Show(ex.Message, "Unable to obtain parameters.")
+        Finally
+            If oSqlDataReader IsNot Nothing AndAlso Not oSqlDataReader.IsClosed Then oSqlDataReader.Close()
         End Try
 
     End Sub
