@@ -356,9 +356,8 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         Try
 
 
-            If g.KeyCode = Keys.Enter Then
+            If g.KeyCode = Keys.Enter AndAlso CO_ListView1.SelectedItems.Count > 0 Then
 
-                ' Unlike the click handler, an Enter with no selected item rethrows.
                 CO_txtSPName.Text = CO_ListView1.SelectedItems(0).SubItems(0).Text.ToString()
 
                 CO_SPName_Selected()
