@@ -154,13 +154,13 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
                         Case "CheckType01"
                             CO_aCheckBox = aControl
-                            CO_aCheckBox.Checked = CO_sCmd.Parameters(CO_aCheckBox.FieldName).Value
+                            CO_aCheckBox.Checked = Not IsDBNull(CO_sCmd.Parameters(CO_aCheckBox.FieldName).Value) AndAlso CBool(CO_sCmd.Parameters(CO_aCheckBox.FieldName).Value)
                             CO_sParamOutput = CO_sParamOutput & "PARAMETER_PREFIX" & CO_aCheckBox.FieldName & "LINE_SUFFIX"
                             CO_sParamOutput = CO_sParamOutput + "VALUE_PREFIX" + IIf(CO_aCheckBox.Checked, "TRUE_TEXT", "FALSE_TEXT") + "LINE_SUFFIX"
 
                         Case "DateType01", "DateType02", "DateType03", "DateType04", "DateType05", "DateType06"
                             CO_aDate = aControl
-                            CO_aDate.Value = CO_sCmd.Parameters(CO_aDate.FieldName).Value
+                            If Not IsDBNull(CO_sCmd.Parameters(CO_aDate.FieldName).Value) Then CO_aDate.Value = CO_sCmd.Parameters(CO_aDate.FieldName).Value
                             CO_sParamOutput = CO_sParamOutput & "PARAMETER_PREFIX" & CO_aDate.FieldName & "LINE_SUFFIX"
                             CO_sParamOutput = CO_sParamOutput & "VALUE_PREFIX" & CO_aDate.Value.ToShortDateString.Trim & "LINE_SUFFIX"
 
