@@ -9,6 +9,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             Handles CO_btnExecute.Click
 
         Dim iCount As Integer
+        Dim bRunCompleted As Boolean
 
         ' Per-run state is reset before anything can throw, since both handlers and the Finally
         ' block read it.
@@ -287,6 +288,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             ' RecordsAffected is -1 when the procedure only selects, so it is clamped to 0, e.g.
             ' -1 gives 0 and the status omits the row count.
             iCount = IIf(CO_sReaderResults.RecordsAffected < 0, 0, CO_sReaderResults.RecordsAffected)
+            bRunCompleted = True
 
             CO_btnCancel.Enabled = True
 
@@ -375,7 +377,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             Try
 
                 ' The transaction ends here as the checkbox says. After either handler has rolled
-                ' back, this second Rollback or Commit throws and the empty Catch absorbs it.
+                ' back, this second Rollback or Commit throws and the Catch absorbs it.
                 If CO_chkRollback.Checked = True Then
                     CO_sTransaction.Rollback()
                     CO_iRollback = True
@@ -388,6 +390,15 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
 
             Catch ex2 As Exception
+                If bRunCompleted Then
+                    Try
+                        CO_sTransaction.Rollback()
+                    Catch rlex As Exception
+                    End Try
+                    CO_iRollback = True
+                    iCount = 0
+                    CO_advMessage("The following SQL error occurred during your SP execution - " & vbCrLf & ex2.Message, "")
+                End If
             End Try
 
             'Calculate the result pane
