@@ -145,4 +145,18 @@ Public Class AppFormsTests
                                    End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The SQL window's text tidy-up drops a closing GO line but leaves a last word that merely ends
+    ''' in "go".
+    ''' </summary>
+    <Fact>
+    Public Sub SqlTidyUpDropsAClosingGoLineButKeepsAWordEndingInGo()
+        AFormsTests.OnWindowThread(Sub()
+                                       Using details As New App.DetailsForm
+                                           Assert.Equal("SELECT 1", details.NormalizeMultilineText("SELECT 1" & vbCrLf & "GO"))
+                                           Assert.Contains("FROM CARGO", details.NormalizeMultilineText("SELECT *" & vbCrLf & "FROM CARGO"))
+                                       End Using
+                                   End Sub)
+    End Sub
+
 End Class
