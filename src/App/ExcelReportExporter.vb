@@ -26,6 +26,7 @@ Partial Friend Class ExcelReportExporter
 		Dim dataAdapter As New SqlClient.SqlDataAdapter
 		Dim reader As SqlClient.SqlDataReader
 		Dim dialogResultValue As Integer
+		Dim fileSaved As Boolean = False
 		Dim sqlText As String
 		Dim firstDetailRow As Integer
 		' Doubling single quotes lets the account sit inside a quoted SQL literal. Every query
@@ -889,7 +890,7 @@ Partial Friend Class ExcelReportExporter
 				' Only the last LineStyle assignment to this border stays in effect, which leaves
 				' a double bottom edge that the next line colours black.
 				worksheet.Range(worksheet.Cells(row - 1, 3), worksheet.Cells(row - 1, 3)).Borders(Excel.XlBordersIndex.xlEdgeBottom).LineStyle = Excel.XlBorderWeight.xlHairline
-				worksheet.Range(worksheet.Cells(row - 1, 3), worksheet.Cells(row - 1, 3)).Borders(Excel.XlBordersIndex.xlEdgeBottom).LineStyle = Excel.XlBordersIndex.xlEdgeRight
+				worksheet.Range(worksheet.Cells(row - 1, 3), worksheet.Cells(row - 1, 3)).Borders(Excel.XlBordersIndex.xlEdgeBottom).LineStyle = Excel.XlLineStyle.xlContinuous
 				worksheet.Range(worksheet.Cells(row - 1, 3), worksheet.Cells(row - 1, 3)).Borders(Excel.XlBordersIndex.xlEdgeBottom).LineStyle = Excel.XlLineStyle.xlDouble
 				worksheet.Range(worksheet.Cells(row - 1, 3), worksheet.Cells(row - 1, 3)).Borders(Excel.XlBordersIndex.xlEdgeBottom).Color = ColorTranslator.ToOle(Color.Black)
 
@@ -899,7 +900,7 @@ Partial Friend Class ExcelReportExporter
 				CallByName(worksheet.Cells(row, 3), StringTable.ReadString(3770864), CallType.Let, StringTable.ReadString(3770879) & firstAmountCell & StringTable.ReadString(107990) & lastAmountCell & StringTable.ReadString(12139))
 				worksheet.Range(worksheet.Cells(row, 3), worksheet.Cells(row, 3)).NumberFormat = StringTable.ReadString(3763980)
 				worksheet.Range(worksheet.Cells(row, 3), worksheet.Cells(row, 3)).Borders(Excel.XlBordersIndex.xlEdgeBottom).LineStyle = Excel.XlBorderWeight.xlHairline
-				worksheet.Range(worksheet.Cells(row, 3), worksheet.Cells(row, 3)).Borders(Excel.XlBordersIndex.xlEdgeBottom).LineStyle = Excel.XlBordersIndex.xlEdgeRight
+				worksheet.Range(worksheet.Cells(row, 3), worksheet.Cells(row, 3)).Borders(Excel.XlBordersIndex.xlEdgeBottom).LineStyle = Excel.XlLineStyle.xlContinuous
 				worksheet.Range(worksheet.Cells(row, 3), worksheet.Cells(row, 3)).Borders(Excel.XlBordersIndex.xlEdgeBottom).LineStyle = Excel.XlLineStyle.xlDouble
 				worksheet.Range(worksheet.Cells(row, 3), worksheet.Cells(row, 3)).Borders(Excel.XlBordersIndex.xlEdgeBottom).Color = ColorTranslator.ToOle(Color.Black)
 			End If
@@ -953,6 +954,7 @@ Partial Friend Class ExcelReportExporter
 			' The workbook was just saved by SaveAs, so closing with True saves it again to the
 			' same path.
 			workbook.Close(True, missingValue, missingValue)
+			fileSaved = True
 			' Alerts are turned off so that Quit does not stop on a prompt.
 			excelApp.DisplayAlerts = False
 			excelApp.Quit()
@@ -960,7 +962,7 @@ Partial Friend Class ExcelReportExporter
 
 		Catch ex As Exception
 			' Only the message is shown. Execution continues below, so the Excel objects and the
-			' temporary logo are still handled.
+			' temporary logo are still handled; the open step is skipped unless the file was saved.
 			Dim messageResult = MessageBox.Show(ex.Message)
 			If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
 			Try
@@ -982,7 +984,7 @@ Partial Friend Class ExcelReportExporter
 		End If
 
 		'--------- Open Books
-		If saveDialog.FileName.ToString.Trim <> "" Then
+		If fileSaved AndAlso saveDialog.FileName.ToString.Trim <> "" Then
 			Process.Start(saveDialog.FileName)
 		End If
 
