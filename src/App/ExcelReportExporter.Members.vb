@@ -62,6 +62,7 @@ Partial Friend Class ExcelReportExporter
         Catch ex As Exception
             DictionaryAddIn.ShowMessage(ex.Message, title, 0, 0, "", Color.Red, StringTable.ReadString(12546))
             workbook.Close(False)
+            excelApp.Quit()
         End Try
     End Sub
 End Class
