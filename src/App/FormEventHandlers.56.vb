@@ -56,7 +56,7 @@ Partial Friend Class FormEventHandlers
                     li.Tag = ch
                 Next
             ElseIf (e.Data.GetDataPresent("FileContents")) Then
-                Dim ms As Stream = e.Data.GetData("FileContents"), bt As Byte(), sb As New StringBuilder("")
+                Dim ms As Stream = e.Data.GetData("FileGroupDescriptor"), bt As Byte(), sb As New StringBuilder("")
                 ReDim bt(511)
 
                 ' The name is read as one character per byte, from offset 76 up to the first zero
@@ -72,7 +72,7 @@ Partial Friend Class FormEventHandlers
                 ' GetFileName drops any folder parts, so the file is written straight into the
                 ' temp folder.
                 Dim tp As String = System.IO.Path.GetTempPath() + System.IO.Path.GetFileName(sb.ToString)
-                Dim mstream As MemoryStream = e.Data.GetData("FileGroupDescriptor", True)
+                Dim mstream As MemoryStream = e.Data.GetData("FileContents", True)
                 ReDim bt(mstream.Length - 1)
                 mstream.Position = 0
                 l = mstream.Read(bt, 0, mstream.Length)
@@ -92,8 +92,7 @@ Partial Friend Class FormEventHandlers
                     Dim li As ListViewItem
                     li = FileList.Items.Add(fil.Name, DictionaryAddIn.si)
                     li.Tag = tp
-                    ' The item's Tag keeps the temp path after the file is deleted.
-                    fil.Delete()
+                    ' The item's Tag keeps the temp path, and the file stays in the temp folder.
                 Else
                     Trace.WriteLine("file does not exist")
                 End If
