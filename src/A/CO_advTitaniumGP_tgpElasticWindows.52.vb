@@ -148,8 +148,6 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                         CO_advTitaniumGP_TitaniumGP.CO_IconIndex = (CO_TempListView.FileIcons.Images.Count - 1)
                         TempListViewItem = CO_TempListView.Items.Add(IFile.Name, CO_advTitaniumGP_TitaniumGP.CO_IconIndex)
                         TempListViewItem.Tag = fullname
-
-                        IFile.Delete()
                     Else
 
                         System.Diagnostics.Trace.WriteLine("Unable to extract file.")
