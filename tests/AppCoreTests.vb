@@ -16,4 +16,14 @@ Public Class AppCoreTests
         Assert.Equal((0).ToString("0.00"), App.LookupHandlers.FormatAmount(vbTab))
     End Sub
 
+    ''' <summary>
+    ''' A date typed into an extension window's date field: a 4 character entry (month and day)
+    ''' takes this year, as the entry with the year typed out does, and a too short entry is cleared.
+    ''' </summary>
+    <Fact>
+    Public Sub ADateEntryOfMonthAndDayTakesThisYearAndATooShortOneIsCleared()
+        Assert.Equal(App.FormEventHandlers.NormalizeDateText("1225" & Today.Year), App.FormEventHandlers.NormalizeDateText("1225"))
+        Assert.Equal("", App.FormEventHandlers.NormalizeDateText("12"))
+    End Sub
+
 End Class
