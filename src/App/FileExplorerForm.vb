@@ -267,7 +267,7 @@ Partial Friend Class FileExplorerForm
     Private Shared Sub ToolStripButton2_Click(sender As Object, e As EventArgs)
         Dim sSQLString As String
         Dim Cmd As New SqlClient.SqlCommand
-        Dim dr As SqlClient.SqlDataReader
+        Dim dr As SqlClient.SqlDataReader = Nothing
         Dim iListView As ListViewItem
         Dim CurFileInfo As FileInfo
         Dim sIcon As System.Drawing.Icon
@@ -285,17 +285,26 @@ Partial Friend Class FileExplorerForm
 
             If CurFileName.Trim.Substring(1, 1) <> ":" Then
                 sIcon = System.Drawing.Icon.ExtractAssociatedIcon(CurFileName)
-                Dim IsImageFile As Boolean = ",.BMP.DIB.EMF.GIF.PNG.JPG.JPEG.TIFF.WMF.EXIF.ICO.".Contains(CurFileInfo.Extension.ToUpper.Trim)
+                Dim iconHandle As IntPtr = IntPtr.Zero
+                Dim IsImageFile As Boolean = CurFileInfo.Extension.Trim <> "" AndAlso ",.BMP.DIB.EMF.GIF.PNG.JPG.JPEG.TIFF.WMF.EXIF.ICO.".Contains(CurFileInfo.Extension.ToUpper.Trim)
                 If IsImageFile Then
-                    Dim sImage As System.Drawing.Image = System.Drawing.Image.FromFile(CurFileName)
-                    sThumb = sImage.GetThumbnailImage(80, 80, Nothing, IntPtr.Zero)
-                    Dim sBitmap As New System.Drawing.Bitmap(sThumb)
-                    sIcon = System.Drawing.Icon.FromHandle(sBitmap.GetHicon)
-                    sThumb = sImage.GetThumbnailImage(32, 32, Nothing, IntPtr.Zero)
+                    Using sImage As System.Drawing.Image = System.Drawing.Image.FromFile(CurFileName)
+                        sThumb = sImage.GetThumbnailImage(80, 80, Nothing, IntPtr.Zero)
+                        Using sBitmap As New System.Drawing.Bitmap(sThumb)
+                            iconHandle = sBitmap.GetHicon
+                        End Using
+                        sThumb.Dispose()
+                        sIcon.Dispose()
+                        sIcon = System.Drawing.Icon.FromHandle(iconHandle)
+                        sThumb = sImage.GetThumbnailImage(32, 32, Nothing, IntPtr.Zero)
+                        sThumb.Dispose()
+                    End Using
                 End If
                 Using Stream As New IO.MemoryStream
                     sIcon.Save(Stream) : CurImageFile = Stream.ToArray
                 End Using
+                sIcon.Dispose()
+                If iconHandle <> IntPtr.Zero Then DictionaryAddIn.DestroyIcon(iconHandle)
             End If
             Using fs As New FileStream(CurFileName, FileMode.Open, FileAccess.Read)
                 Using br As New BinaryReader(fs)
@@ -352,13 +361,15 @@ Partial Friend Class FileExplorerForm
             End If
         Catch ex As Exception
             Dim b As Boolean = DictionaryAddIn.ShowMessage("UpLoad" & vbCrLf & CurFileName & vbCrLf & ex.Message, StringTable.ReadString(3975933), 0, 0, "", Color.Red, StringTable.ReadString(12546))
+        Finally
+            If dr IsNot Nothing Then dr.Close()
         End Try
     End Sub
 
     Private Sub DeleteButtonTolls_Click(sender As Object, e As EventArgs)
         Dim Cmd As New SqlClient.SqlCommand
         Dim FilePath As String = System.IO.Path.GetTempPath
-        Dim TempName As String = System.IO.Path.GetTempFileName
+        Dim TempName As String = System.IO.Path.Combine(FilePath, System.IO.Path.GetRandomFileName)
         Dim sSQLString As String
         Dim CurFileName As String = ""
         Try
@@ -446,7 +457,7 @@ Partial Friend Class FileExplorerForm
         Dim grid As iGrid
         Dim MainKey As String = StringTable.ReadString(13378)
         Dim FilePath As String = System.IO.Path.GetTempPath
-        Dim TempName As String = System.IO.Path.GetTempFileName
+        Dim TempName As String = System.IO.Path.Combine(FilePath, System.IO.Path.GetRandomFileName)
         Dim sourceCtl As Control = CType(CType(sender, ToolStripItem).Owner, ContextMenuStrip).SourceControl
         Try
             DictionaryAddIn.EnsureConnected(False)
@@ -468,7 +479,7 @@ Partial Friend Class FileExplorerForm
     Private Shared Sub SaveButtonTolls_Click(sender As Object, e As EventArgs)
         Dim Cmd As New SqlClient.SqlCommand
         Dim sSQLString As String
-        Dim sqlDr As SqlClient.SqlDataReader
+        Dim sqlDr As SqlClient.SqlDataReader = Nothing
         Dim grid As iGrid
         Dim CurFileName As String = ""
         Dim CurExtension As String = ""
@@ -510,6 +521,8 @@ Partial Friend Class FileExplorerForm
             End If
         Catch ex As Exception
             DictionaryAddIn.ShowMessage(StringTable.ReadString(797367) & ex.Message, StringTable.ReadString(797136), 0, 0, "", Nothing, StringTable.ReadString(12546))
+        Finally
+            If sqlDr IsNot Nothing Then sqlDr.Close()
         End Try
     End Sub
 
@@ -578,7 +591,7 @@ Partial Friend Class FileExplorerForm
         Dim sSQLstring As String
         Dim sqlDr As SqlClient.SqlDataReader
         Dim FilePath As String = System.IO.Path.GetTempPath
-        Dim TempName As String = System.IO.Path.GetTempFileName
+        Dim TempName As String = System.IO.Path.Combine(FilePath, System.IO.Path.GetRandomFileName)
         Dim CurFileName As String = ""
         sqlDr = Nothing
 
@@ -625,7 +638,7 @@ Partial Friend Class FileExplorerForm
     Private Sub IGrid2_AfterCommitEdit(sender As Object, e As iGAfterCommitEditEventArgs) Handles IGrid2.AfterCommitEdit
         Dim Cmd As New SqlClient.SqlCommand
         Dim FilePath As String = System.IO.Path.GetTempPath
-        Dim TempName As String = System.IO.Path.GetTempFileName
+        Dim TempName As String = System.IO.Path.Combine(FilePath, System.IO.Path.GetRandomFileName)
         Dim sSQLstring As String
         Dim NewValue As String = ""
         Try
