@@ -22,6 +22,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim iconHandle As IntPtr = IntPtr.Zero
         Dim command As New SqlCommand
         Dim filePath As String = ""
+        Dim reader As SqlDataReader = Nothing
         Try
             fileItem = e
             filePath = fileItem.Tag
@@ -29,8 +30,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             If Not System.IO.File.Exists(filePath) Then Exit Try
             fileIcon = System.Drawing.Icon.ExtractAssociatedIcon(filePath)
             selectedFile = New System.IO.FileInfo(filePath)
-            ' Extensions are compared upper-cased and with their leading dot, e.g. ".PNG".
-            If CO_sFileImagePermittedExtensions.Contains(selectedFile.Extension.ToUpper.Trim) Then
+            ' Extensions are compared upper-cased and with their leading dot, e.g. ".PNG"; a file
+            ' with no extension is never taken for an image.
+            If selectedFile.Extension <> "" AndAlso CO_sFileImagePermittedExtensions.Contains(selectedFile.Extension.ToUpper.Trim) Then
                 sourceImage = Image.FromFile(filePath)
                 ' For permitted images the 32x32 thumbnail replaces the shell's associated icon as
                 ' the stored preview.
@@ -109,7 +111,6 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             command.Parameters.Add("@advFile", SqlDbType.Image, fileBytes.Length).Value = fileBytes
             command.CommandText = sqlText
             command.Connection = CO_sCon1
-            Dim reader As SqlDataReader
             reader = command.ExecuteReader
             ' The new noteIndx from SCOPE_IDENTITY is written back to the list item, because
             ' delete and open find the row by that value.
@@ -118,6 +119,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Catch ex As Exception
             CO_advMessage("Can't open File " & filePath & " ,Error:" & ex.Message, "Add File", , , , Color.Red)
         Finally
+            If reader IsNot Nothing Then reader.Close()
             If thumbnail IsNot Nothing Then thumbnail.Dispose()
             If sourceImage IsNot Nothing Then sourceImage.Dispose()
             If fileIcon IsNot Nothing Then fileIcon.Dispose()
