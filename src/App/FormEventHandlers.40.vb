@@ -112,15 +112,16 @@ Namespace App
     ''' </summary>
     Public Shared Sub HandleSuggestionCellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
       Try
+        ' A header cell gives RowIndex or ColumnIndex -1.
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
         Dim cellData As Object
         cellData = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag
         Dim doc As New XmlDocument()
         ' With no resolver, DTDs or external entities referenced in the Tag text are not fetched
         ' during parsing.
         doc.XmlResolver = Nothing
-        ' A DBNull Tag is ignored silently. A Tag of Nothing makes GetType throw, which ends in
-        ' the error message.
-        If cellData.GetType() Is GetType(DBNull) Then
+        ' An empty or a DBNull Tag is ignored silently.
+        If cellData Is Nothing OrElse cellData.GetType() Is GetType(DBNull) Then
           Return
         End If
         ' Assigning InnerXml parses the text. Malformed XML throws and is reported by the Catch
