@@ -157,9 +157,8 @@ Partial Friend Class FormEventHandlers
             Dim xmlDoc As XmlDocument = New XmlDocument
             ' With no resolver, parsing the Tag never fetches external DTDs or entities.
             xmlDoc.XmlResolver = Nothing
-            ' A DBNull cell is ignored. A cell whose value is Nothing fails at GetType instead and
-            ' reaches the catch block.
-            If (obj.GetType() Is GetType(System.DBNull)) Then
+            ' An empty or DBNull cell is ignored.
+            If (obj Is Nothing OrElse obj.GetType() Is GetType(System.DBNull)) Then
                 Exit Sub
             End If
 
