@@ -99,6 +99,8 @@ Partial Friend Class FormEventHandlers
 
     Public Shared Sub ImportAddressFromCell(sender As Object, e As DataGridViewCellEventArgs)
         Try
+            ' A header cell gives RowIndex or ColumnIndex -1, and such a click is ignored.
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
             ' The value is read by late binding, going from the row to the cell to its value, so
             ' any grid-like sender works.
             Dim cell As Object = CallByName(CallByName(CallByName(sender, StringTable.ReadString(798852), CallType.Get, e.RowIndex), StringTable.ReadString(798861), CallType.Get, e.ColumnIndex), StringTable.ReadString(111736), CallType.Get)
