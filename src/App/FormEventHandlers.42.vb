@@ -83,13 +83,13 @@ Friend Partial Class FormEventHandlers
                 row.Cells(0).ToolTipText = tooltip1.Trim
 
                 ' The Tag keeps each field separate so it can be copied on its own. Unlike the
-                ' summary, Plus4 is not trimmed, and its separator is added even when Plus4 is
-                ' blank.
+                ' summary, Plus4 is not trimmed; as in the summary, its separator is added only
+                ' when Plus4 has text.
                 row.Cells(0).Tag = StringTable.ReadString(800718) + System.Security.SecurityElement.Escape(objStandardAddress.AddressLine.ToString.Trim) _
                     + StringTable.ReadString(800769) + System.Security.SecurityElement.Escape(objStandardAddress.AddressLine2.ToString.Trim) _
                     + StringTable.ReadString(800826) + System.Security.SecurityElement.Escape(objStandardAddress.City.ToString.Trim) _
                     + StringTable.ReadString(800869) + System.Security.SecurityElement.Escape(objStandardAddress.State.ToString.Trim) _
-                    + StringTable.ReadString(800898) + System.Security.SecurityElement.Escape(objStandardAddress.ZipCode.ToString.Trim) + StringTable.ReadString(108101) + System.Security.SecurityElement.Escape(objStandardAddress.Plus4.ToString) _
+                    + StringTable.ReadString(800898) + System.Security.SecurityElement.Escape(objStandardAddress.ZipCode.ToString.Trim) + If(objStandardAddress.Plus4.ToString.Trim = "", "", StringTable.ReadString(108101)) + System.Security.SecurityElement.Escape(objStandardAddress.Plus4.ToString) _
                     + StringTable.ReadString(800933) + System.Security.SecurityElement.Escape(objStandardAddress.Country.ToString.Trim) + StringTable.ReadString(800972)
                 row.Cells(0).ReadOnly = True
                 ' Rows are built with New, not from the template, so this height of 60 wins over
@@ -111,6 +111,8 @@ Friend Partial Class FormEventHandlers
     ''' </summary>
     Public Shared Sub ApplySelectedSuggestion(sender As Object, e As DataGridViewCellEventArgs)
         Try
+            ' A header cell gives RowIndex or ColumnIndex -1, and such a click is ignored.
+            If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Return
             ' Members are reached late-bound through CallByName, so sender can stay typed as
             ' Object.
             Dim cellValue As Object = CallByName(CallByName(CallByName(sender, StringTable.ReadString(798852), CallType.Get, e.RowIndex), StringTable.ReadString(798861), CallType.Get, e.ColumnIndex), StringTable.ReadString(111736), CallType.Get)
