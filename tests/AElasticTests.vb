@@ -378,4 +378,32 @@ Public Class AElasticTests
                            End Using
                        End Sub)
     End Sub
+
+    ''' <summary>
+    ''' A file with no extension added to an extension window's files list is stored like any other
+    ''' file: its empty extension is not taken for an image's. (The message shown after the insert
+    ''' comes from reading the new row's index back, and is answered.)
+    ''' </summary>
+    <Fact>
+    Public Sub AFileWithNoExtensionIsStoredFromTheFilesList()
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "NOTES" & Guid.NewGuid().ToString("N").Substring(0, 8))
+        IO.File.WriteAllText(path, "Plain notes")
+        AFormsTests.OnWindowThread(Sub()
+                           Company("CREATE TABLE advFile (noteIndx int IDENTITY(1,1) NOT NULL, CREATEDBY nvarchar(200) NULL, ModifiedBy nvarchar(200) NULL, " &
+                                   "CREATIONDATE nvarchar(50) NULL, ModifyDate nvarchar(50) NULL, advFileSize int NULL, advFileName nvarchar(200) NULL, advFileExt nvarchar(20) NULL, " &
+                                   "Description nvarchar(200) NULL, Company nvarchar(200) NULL, ComputerName nvarchar(20) NULL, advFileTable nvarchar(20) NULL, " &
+                                   "advFileFullName nvarchar(200) NULL, advFileExtension nvarchar(20) NULL, advFileImage image NULL, advFile image NULL, currentStatus int NULL)")
+                           Dim answer = Answering(Sub(f) If f.GetType().Name = "CO_advTitaniumGP_frmMessage" Then f.Close())
+                           Try
+                               A.CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(False)
+                               Dim item As New ListViewItem(New String() {"NOTES", "", "", "ZZTOP", "TGPMRP01"}) With {.Tag = path}
+                               GetType(A.CO_advTitaniumGP_tgpElasticWindows).GetMethod("CO_nFiles_AddFile", BindingFlags.NonPublic Or BindingFlags.Static).Invoke(Nothing, New Object() {item, EventArgs.Empty})
+                               Assert.Equal(1, CInt(CompanyValue("SELECT COUNT(*) FROM advFile WHERE advFileExtension = ''")))
+                           Finally
+                               answer.Stop()
+                               Company("DROP TABLE advFile")
+                               IO.File.Delete(path)
+                           End Try
+                       End Sub)
+    End Sub
 End Class
