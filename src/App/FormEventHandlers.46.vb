@@ -161,8 +161,8 @@ Namespace App
         End Sub
 
         ''' <summary>
-        ''' Only Ctrl alone triggers the copy, so Ctrl+Shift+C is ignored. _clipboardHelper must be
-        ''' assigned before this handler fires.
+        ''' Only Ctrl alone triggers the copy, so Ctrl+Shift+C is ignored. It copies the grid that
+        ''' raised the key.
         ''' </summary>
         Private Shared Sub OnGridKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
             ''
@@ -170,7 +170,8 @@ Namespace App
             ''
             If e.KeyCode = Keys.C Then
                 If e.Modifiers = Keys.Control Then
-                    _clipboardHelper.CopySelectedCellsToClipboard()
+                    Dim helper As New ClipboardHelper(gr)
+                    helper.CopySelectedCellsToClipboard()
                 End If
             End If
         End Sub
