@@ -16,7 +16,12 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     Public Shared Sub CO_TurnOnNotification(Optional ByVal e As Boolean = True)
 
         ' A new NotifyIcon is created on every call, so its menu, icon and handlers are set again
-        ' below.
+        ' below. The previous icon is unhooked and disposed first so it does not stay in the tray.
+        If CO_NotificationIcon1 IsNot Nothing Then
+            RemoveHandler CO_NotificationIcon1.DoubleClick, AddressOf CO_NotificationIcon1_DoubleClick
+            RemoveHandler CO_NotificationIcon1.Click, AddressOf CO_NotificationIcon1_Click
+            CO_NotificationIcon1.Dispose()
+        End If
         CO_NotificationIcon1 = Nothing
         CO_NotificationIcon1 = New System.Windows.Forms.NotifyIcon()
 
