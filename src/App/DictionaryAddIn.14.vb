@@ -16,8 +16,8 @@ Partial Friend Class DictionaryAddIn
     ''' <summary>
     ''' Runs every stored procedure configured for the form's table and reports whether the save may
     ''' go on. It returns True when nothing is configured, when the guard is set, when no procedure
-    ''' rows exist, or when the last procedure succeeded or its error was accepted. It returns False
-    ''' when the last procedure ended in an error that was not accepted.
+    ''' rows exist, or when every procedure succeeded or had its error accepted. It returns False
+    ''' when any procedure ended in an error that was not accepted.
     ''' </summary>
     Public Shared Function RunStoredProcedure(ByVal pForm As Microsoft.Dexterity.Bridge.DictionaryForm, ByVal pTableName As String) As Boolean
         Dim cmd As New SqlClient.SqlCommand
@@ -26,6 +26,7 @@ Partial Friend Class DictionaryAddIn
         Dim rdr, rdr2 As SqlDataReader
         Dim dt As New DataTable
         Dim bIsVoid As Boolean
+        Dim bBlocked As Boolean = False
         Dim bPrefixWindow As Boolean
         Dim iErrNumber As Integer = 0
         Dim sErrMsg As String = ""
@@ -442,8 +443,8 @@ Partial Friend Class DictionaryAddIn
                     End If
                 End If
 
-                ' bIsVoid is overwritten for each procedure, so the value returned reflects only
-                ' the last procedure in the list.
+                ' bIsVoid is set for each procedure; once one ends in an error that was not
+                ' accepted, bBlocked keeps it False for the rest of the list.
                 If iErrNumber = 0 Then
                     bIsVoid = True
                     If bRunFollowUp Then
@@ -489,7 +490,11 @@ Partial Friend Class DictionaryAddIn
                     End If
                 Else
                     bIsVoid = False
+                    bBlocked = True
                 End If
+                ' An error that was not accepted keeps the save blocked whatever later procedures
+                ' return.
+                If bBlocked Then bIsVoid = False
 
                 ' The flags and messages are reset because the next procedure may declare a
                 ' different set of output parameters.
