@@ -90,4 +90,22 @@ Public Class ACoreTests
         Assert.False(A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureElastic)
     End Sub
 
+    ''' <summary>
+    ''' Turning the tray notification on a second time replaces the icon and disposes the earlier one,
+    ''' so only one icon stays in the tray.
+    ''' </summary>
+    <Fact>
+    Public Sub TurningTheNotificationOnAgainDisposesTheEarlierTrayIcon()
+        AFormsTests.OnWindowThread(Sub()
+                                       A.CO_advTitaniumGP_TitaniumGP.CO_TurnOnNotification(False)
+                                       Dim first As System.Windows.Forms.NotifyIcon = A.CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon1
+                                       Dim disposed As Boolean = False
+                                       AddHandler first.Disposed, Sub() disposed = True
+                                       A.CO_advTitaniumGP_TitaniumGP.CO_TurnOnNotification(False)
+                                       Assert.NotSame(first, A.CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon1)
+                                       Assert.True(disposed)
+                                       A.CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon1.Dispose()
+                                   End Sub)
+    End Sub
+
 End Class
