@@ -401,13 +401,13 @@ Namespace App
 
                 If ScreenSQLScript.Trim() <> "" Then
                     SQLScript = SQLScript &
-                            ScreenSQLScript.Replace(StringTable.ReadString(821419), files.Key1).Replace(StringTable.ReadString(821430), files.Key2).Replace(StringTable.ReadString(821441), files.Key3).Replace(StringTable.ReadString(821452), files.Key4).Replace(StringTable.ReadString(821463), files.Key5).Replace(StringTable.ReadString(821474), files.Key6)
+                            ScreenSQLScript.Replace(StringTable.ReadString(821419), EscapeSqlText(files.Key1)).Replace(StringTable.ReadString(821430), EscapeSqlText(files.Key2)).Replace(StringTable.ReadString(821441), EscapeSqlText(files.Key3)).Replace(StringTable.ReadString(821452), EscapeSqlText(files.Key4)).Replace(StringTable.ReadString(821463), EscapeSqlText(files.Key5)).Replace(StringTable.ReadString(821474), EscapeSqlText(files.Key6))
 
                 Else
                     SQLScript = SQLScript &
-                      StringTable.ReadString(824295) & elasticScreen.pScreenTitle &
-                        StringTable.ReadString(824342) & elasticScreen.pInquiryTitle &
-                        StringTable.ReadString(824377) & files.GPWindowKey & StringTable.ReadString(18808)
+                      StringTable.ReadString(824295) & EscapeSqlText(elasticScreen.pScreenTitle) &
+                        StringTable.ReadString(824342) & EscapeSqlText(elasticScreen.pInquiryTitle) &
+                        StringTable.ReadString(824377) & EscapeSqlText(files.GPWindowKey) & StringTable.ReadString(18808)
                 End If
 
                 SQLScript = SQLScript & StringTable.ReadString(824414)
@@ -418,13 +418,13 @@ Namespace App
 
                 If ScreenSQLScript.Trim() <> "" Then
                     SQLScript = SQLScript &
-                            ScreenSQLScript.Replace(StringTable.ReadString(821419), files.Key1).Replace(StringTable.ReadString(821430), files.Key2).Replace(StringTable.ReadString(821441), files.Key3).Replace(StringTable.ReadString(821452), files.Key4).Replace(StringTable.ReadString(821463), files.Key5).Replace(StringTable.ReadString(821474), files.Key6)
+                            ScreenSQLScript.Replace(StringTable.ReadString(821419), EscapeSqlText(files.Key1)).Replace(StringTable.ReadString(821430), EscapeSqlText(files.Key2)).Replace(StringTable.ReadString(821441), EscapeSqlText(files.Key3)).Replace(StringTable.ReadString(821452), EscapeSqlText(files.Key4)).Replace(StringTable.ReadString(821463), EscapeSqlText(files.Key5)).Replace(StringTable.ReadString(821474), EscapeSqlText(files.Key6))
 
                 Else
                     SQLScript = SQLScript &
-                       StringTable.ReadString(824295) & elasticScreen.pScreenTitle &
-                        StringTable.ReadString(824342) & elasticScreen.pInquiryTitle &
-                        StringTable.ReadString(824377) & files.GPWindowKey & StringTable.ReadString(18808)
+                       StringTable.ReadString(824295) & EscapeSqlText(elasticScreen.pScreenTitle) &
+                        StringTable.ReadString(824342) & EscapeSqlText(elasticScreen.pInquiryTitle) &
+                        StringTable.ReadString(824377) & EscapeSqlText(files.GPWindowKey) & StringTable.ReadString(18808)
                 End If
 
                 cmd.CommandText = SQLScript
@@ -432,6 +432,8 @@ Namespace App
                 Dim drIV As SqlDataReader
                 drIV = cmd.ExecuteReader()
 
+                Using cmd
+                Using drIV
                 While drIV.Read()
                     Dim data As Byte()
                     Dim data2 As Byte()
@@ -450,6 +452,8 @@ Namespace App
                         FillItemFromRow(lItem, CInt(drIV(StringTable.ReadString(11207))))
                     End If
                 End While
+                End Using
+                End Using
 
 
             Catch ex As Exception
