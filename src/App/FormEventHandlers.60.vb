@@ -6,7 +6,7 @@ Partial Friend Class FormEventHandlers
 
     Public Shared Sub FillItemFromRow(ByVal this As ListViewItem, ByVal lId As Integer)
         Dim cm As New SqlCommand
-        Dim rs As SqlDataReader
+        Dim rs As SqlDataReader = Nothing
         Dim x As String = ""
         cm = New SqlCommand
         cm.Connection = DictionaryAddIn.AuxConnection
@@ -30,6 +30,8 @@ Partial Friend Class FormEventHandlers
 
         Catch ex As Exception
 
+        Finally
+            If rs IsNot Nothing Then rs.Close()
         End Try
 
     End Sub
