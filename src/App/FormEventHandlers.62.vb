@@ -12,9 +12,8 @@ Namespace App
         ''' </summary>
         Public Shared Function PopulateControlFromSql(targetControl As Control, key1 As String, value1 As String, key2 As String, value2 As String, key3 As String, value3 As String, key4 As String, value4 As String, key5 As String, value5 As String, key6 As String, value6 As String) As String
 
-            ' Created up front so textControl is never Nothing. The Catch reads
-            ' textControl.SQLScript whatever the control type, and for other controls that is this
-            ' fresh instance's value.
+            ' Created up front so textControl is never Nothing. The Catch reports sqlScript,
+            ' the main script read from whichever control type matched.
             Dim textControl As New advTextBox
             Dim treeControl As New advTreeView
 
@@ -37,8 +36,8 @@ Namespace App
             ' advMultiColumnComboBox or advTreeView matches none of these branches.
             If targetControl.GetType() Is GetType(advTextBox) Then
                 textControl = CType(targetControl, advTextBox)
-                ' A text box's configured default seeds the return value and stands unless a later
-                ' query overwrites newValue.
+                ' A text box's configured default seeds the return value and stands unless the shown
+                ' text of a text box with no script or a later query overwrites newValue.
                 If textControl.DefaultValue <> "" Then newValue = textControl.DefaultValue
                 sqlScript = textControl.SQLScript
                 autoCompleteScript = textControl.AutoCompleteScript
@@ -72,15 +71,15 @@ Namespace App
                     defaultValue = defaultValue
                 End If
 
-                If textControl.Text.Trim <> "" And Not textControl.ShowAsReadOnly And textControl.AutoCompleteScript = "" Then
-                    PopulateControlFromSql = textControl.Text.Trim
+                If textControl.Text.Trim <> "" And Not textControl.ShowAsReadOnly And textControl.AutoCompleteScript = "" And Trim(sqlScript) = "" Then
+                    newValue = textControl.Text.Trim
                 End If
             End If
             If targetControl.GetType() Is GetType(advCheckBox) Then
                 PopulateControlFromSql = ""
             End If
             If targetControl.GetType() Is GetType(advMultiColumnComboBox) Then
-                If comboControl.Text.Trim <> "" Then PopulateControlFromSql = comboControl.Text.Trim
+                If comboControl.Text.Trim <> "" Then newValue = comboControl.Text.Trim
             End If
             ' Normalized so the Trim calls below do not throw on Nothing.
             If sqlScript Is Nothing Then sqlScript = ""
@@ -105,7 +104,7 @@ Namespace App
                     If key4.Trim <> "" And sqlScript.ToUpper.Contains(StringTable.ReadString(821596)) Then command.Parameters.AddWithValue(StringTable.ReadString(821452), value4)
                     If key5.Trim <> "" And sqlScript.ToUpper.Contains(StringTable.ReadString(821607)) Then Dim param5 As SqlParameter = command.Parameters.AddWithValue(StringTable.ReadString(821463), value5)
                     If key6.Trim <> "" And sqlScript.ToUpper.Contains(StringTable.ReadString(821618)) Then Dim param6 As SqlParameter = command.Parameters.AddWithValue(StringTable.ReadString(821474), value6)
-                    Dim reader As SqlDataReader = command.ExecuteReader
+                    Using reader As SqlDataReader = command.ExecuteReader
                     If targetControl.GetType() Is GetType(advMultiColumnComboBox) Then
                         comboControl = CType(targetControl, advMultiColumnComboBox)
                         ' Index 0 is always a blank entry, so when no default matches the combo
@@ -120,7 +119,7 @@ Namespace App
                             Else
                                 newValue = CType(reader(0), String)
                                 If reader.FieldCount > 1 Then
-                                    Dim secondColumn As String = CType(reader(1), String)
+                                    Dim secondColumn As String = reader(1).ToString
                                 End If
                             End If
                         End If
@@ -164,6 +163,7 @@ Namespace App
                     ' The reader must be closed before the next command on FourthConnection, since
                     ' a SqlConnection without MARS allows only one open reader.
                     reader.Close()
+                    End Using
                 End If
                 If autoCompleteScript.Trim <> "" And targetControl.GetType() Is GetType(advTextBox) Then
                     DictionaryAddIn.EnsureConnected(False)
@@ -186,7 +186,7 @@ Namespace App
                     While reader.Read
                         Dim hasRows = reader.HasRows
                         If targetControl.GetType() Is GetType(advTextBox) Then
-                            If Not reader(0) Is Nothing Then
+                            If Not IsDBNull(reader(0)) Then
                                 Dim addedIndex As Integer = textControl.AutoCompleteCustomSource.Add(reader(0))
                             End If
                         End If
@@ -218,7 +218,7 @@ Namespace App
                                 newValue = CType(reader(0), String)
                             End If
                         End If
-                        If Not reader(0) Is Nothing Then
+                        If Not IsDBNull(reader(0)) Then
                             Dim addedIndex As Integer = comboControl.AutoCompleteCustomSource.Add(CType(reader(0), String))
                         End If
                     End While
@@ -240,7 +240,7 @@ Namespace App
                     End If
                 End If
                 If targetControl.GetType() Is GetType(advTextBox) Then currentText = textControl.Text
-                If targetControl.GetType() Is GetType(advCheckBox) Then currentText = cCheckBox.Checked.ToString
+                If targetControl.GetType() Is GetType(advCheckBox) AndAlso cCheckBox.Checked Then currentText = cCheckBox.Checked.ToString
                 If targetControl.GetType() Is GetType(advMultiColumnComboBox) Then currentText = comboControl.Text
                 If targetControl.Name = StringTable.ReadString(825971) Then
                 End If
@@ -330,7 +330,7 @@ Namespace App
             Catch ex As Exception
                 ' The error is shown and not rethrown; execution continues into Finally with
                 ' whatever newValue held when the failure happened.
-                Dim messageResult As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(825986) + ex.Message + StringTable.ReadString(16995) + textControl.SQLScript, StringTable.ReadString(821680), 0, 0, "", Nothing, StringTable.ReadString(12546))
+                Dim messageResult As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(825986) + ex.Message + StringTable.ReadString(16995) + sqlScript, StringTable.ReadString(821680), 0, 0, "", Nothing, StringTable.ReadString(12546))
             Finally
                 ' The function result is assigned here on every path, even after a caught
                 ' exception. The caller always receives newValue as it stood at that point, and
