@@ -61,15 +61,16 @@ Partial Friend Class FormEventHandlers
                 End If
 
                 reader = command.ExecuteReader
+                Using reader
 
                 ' Only the first column of the first row is used; any other rows are never read.
                 If reader.Read Then
                     If reader.HasRows Then
                         text = reader(0) 'Debe regresar una sola columna y sola n registro
-                        ' Length above 4 keeps Substring(0, 4) in range; a value that does not
+                        ' A trimmed length above 4 keeps Substring(0, 4) in range; a value that does not
                         ' start with HTTP (any case) is returned as plain text and the label is
                         ' left unchanged.
-                        If text.Length > 4 Then
+                        If text.Trim.Length > 4 Then
                             If text.ToString.Trim.ToUpper.Substring(0, 4) = "HTTP" Then
                                 linkLabel.Links.Clear()
                                 linkLabel.Text = "Link"
@@ -83,6 +84,7 @@ Partial Friend Class FormEventHandlers
                 End If
 
                 reader.Close()
+                End Using
 
             End If
 
@@ -118,7 +120,7 @@ Partial Friend Class FormEventHandlers
             command.Parameters.AddWithValue("@Serial", serial)
             command.Parameters.AddWithValue("@Fecha", dateValue)
             command.Parameters.AddWithValue("@Profile", profile)
-            Dim reader As SqlDataReader = command.ExecuteReader
+            Using reader As SqlDataReader = command.ExecuteReader
 
             ' Nodes are cleared only after the query has run, so a failing query keeps the
             ' previous tree.
@@ -148,6 +150,7 @@ Partial Friend Class FormEventHandlers
                 treeView.Nodes(parentText).Nodes.Add(childKey, childText)
             End While
             reader.Close()
+            End Using
 
         Catch ex As Exception
             DictionaryAddIn.ShowMessage("Error al refrescar, TV_SQLSCRIPT al llenar los datos." + vbCrLf + ex.Message + vbCrLf + treeView.SecondaryText, "", 0, 0, "", Nothing, Nothing)
