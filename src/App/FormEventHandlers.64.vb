@@ -23,8 +23,8 @@ Partial Friend Class FormEventHandlers
         Dim actionCmd As New SqlCommand
 
 
-        Dim tableReader As SqlDataReader
-        Dim columnReader As SqlDataReader
+        Dim tableReader As SqlDataReader = Nothing
+        Dim columnReader As SqlDataReader = Nothing
         Dim errorDetails As String = ""
         Dim controlLog As String = ""
         Dim tableName As String = ""
@@ -107,7 +107,7 @@ Partial Friend Class FormEventHandlers
                     keyColumn2 = StringTable.ReadString(787041)
                     keyColumn3 = StringTable.ReadString(786992)
                     keyColumn4 = StringTable.ReadString(787058)
-                    If Val(keyValue3) = 0 Then
+                    If Val(keyValue4) = 0 Then
                         missingKey = True
                         missingKeyIndex = 4
                     End If
@@ -624,7 +624,7 @@ Partial Friend Class FormEventHandlers
                         If numericKeyIndex = 1 And IsNumeric(keyValue1) Then
                             sql = sql & StringTable.ReadString(113198) & keyColumn1 & StringTable.ReadString(820918) & Convert.ToInt32(Val(keyValue1)).ToString & StringTable.ReadString(108849)
                         Else
-                            sql = sql & StringTable.ReadString(113198) & keyColumn1 & StringTable.ReadString(820927) & keyValue1 & StringTable.ReadString(18808)
+                            sql = sql & StringTable.ReadString(113198) & keyColumn1 & StringTable.ReadString(820927) & Replace(keyValue1, "'", "''") & StringTable.ReadString(18808)
                         End If
                     End If
                     If hasKey1 And hasKey2 Then
@@ -634,7 +634,7 @@ Partial Friend Class FormEventHandlers
                         If numericKeyIndex = 2 And IsNumeric(keyValue2) Then
                             sql = sql & StringTable.ReadString(113198) & keyColumn2 & StringTable.ReadString(820918) & Convert.ToInt32(Val(keyValue2)).ToString & StringTable.ReadString(108849)
                         Else
-                            sql = sql & StringTable.ReadString(113198) & keyColumn2 & StringTable.ReadString(820927) & keyValue2 & StringTable.ReadString(18808)
+                            sql = sql & StringTable.ReadString(113198) & keyColumn2 & StringTable.ReadString(820927) & Replace(keyValue2, "'", "''") & StringTable.ReadString(18808)
                         End If
                     End If
                     If (hasKey1 Or hasKey2) And hasKey3 Then
@@ -644,7 +644,7 @@ Partial Friend Class FormEventHandlers
                         If numericKeyIndex = 3 And IsNumeric(keyValue3) Then
                             sql = sql & StringTable.ReadString(113198) & keyColumn3 & StringTable.ReadString(820918) & Convert.ToInt32(Val(keyValue3)).ToString & StringTable.ReadString(108849)
                         Else
-                            sql = sql & StringTable.ReadString(113198) & keyColumn3 & StringTable.ReadString(820927) & keyValue3 & StringTable.ReadString(18808)
+                            sql = sql & StringTable.ReadString(113198) & keyColumn3 & StringTable.ReadString(820927) & Replace(keyValue3, "'", "''") & StringTable.ReadString(18808)
                         End If
                     End If
                     If (hasKey1 Or hasKey2 Or hasKey3) And hasKey4 Then
@@ -654,7 +654,7 @@ Partial Friend Class FormEventHandlers
                         If numericKeyIndex = 4 And IsNumeric(keyValue4) Then
                             sql = sql & StringTable.ReadString(113198) & keyColumn4 & StringTable.ReadString(820918) & Convert.ToInt32(Val(keyValue4)).ToString & StringTable.ReadString(108849)
                         Else
-                            sql = sql & StringTable.ReadString(113198) & keyColumn4 & StringTable.ReadString(820927) & keyValue4 & StringTable.ReadString(18808)
+                            sql = sql & StringTable.ReadString(113198) & keyColumn4 & StringTable.ReadString(820927) & Replace(keyValue4, "'", "''") & StringTable.ReadString(18808)
                         End If
                     End If
                     If (hasKey1 Or hasKey2 Or hasKey3 Or hasKey4) And hasKey5 Then
@@ -664,7 +664,7 @@ Partial Friend Class FormEventHandlers
                         If numericKeyIndex = 5 And IsNumeric(keyValue5) Then
                             sql = sql & StringTable.ReadString(113198) & keyColumn5 & StringTable.ReadString(820918) & Convert.ToInt32(Val(keyValue5)).ToString & StringTable.ReadString(108849)
                         Else
-                            sql = sql & StringTable.ReadString(113198) & keyColumn5 & StringTable.ReadString(820927) & keyValue5 & StringTable.ReadString(18808)
+                            sql = sql & StringTable.ReadString(113198) & keyColumn5 & StringTable.ReadString(820927) & Replace(keyValue5, "'", "''") & StringTable.ReadString(18808)
                         End If
                     End If
                     If (hasKey1 Or hasKey2 Or hasKey3 Or hasKey4 Or hasKey5) And hasKey6 Then
@@ -674,7 +674,7 @@ Partial Friend Class FormEventHandlers
                         If numericKeyIndex = 6 And IsNumeric(keyValue6) Then
                             sql = sql & StringTable.ReadString(113198) & keyColumn6 & StringTable.ReadString(820918) & Convert.ToInt32(Val(keyValue6)).ToString & StringTable.ReadString(108849)
                         Else
-                            sql = sql & StringTable.ReadString(113198) & keyColumn6 & StringTable.ReadString(820927) & keyValue6 & StringTable.ReadString(18808)
+                            sql = sql & StringTable.ReadString(113198) & keyColumn6 & StringTable.ReadString(820927) & Replace(keyValue6, "'", "''") & StringTable.ReadString(18808)
                         End If
                     End If
 
@@ -798,7 +798,7 @@ Partial Friend Class FormEventHandlers
                             controlIndex = controlIndex + 1
 
                             'Write to Log file
-                            If DictionaryAddIn.AuditEnabled Then controlLog = controlLog & StringTable.ReadString(826990) & ctl.Tag.ToString & StringTable.ReadString(113198) & ctl.GetType.ToString & StringTable.ReadString(114462)
+                            If DictionaryAddIn.AuditEnabled Then controlLog = controlLog & StringTable.ReadString(826990) & Convert.ToString(ctl.Tag) & StringTable.ReadString(113198) & ctl.GetType.ToString & StringTable.ReadString(114462)
 
                             If ctl.Tag IsNot Nothing And Not ctl.GetType Is GetType(Windows.Forms.Button) And Not ctl.GetType Is GetType(Windows.Forms.Label) Then
                                 If ctl.Tag <> keyColumn1 And ctl.Tag <> keyColumn2 And ctl.Tag <> keyColumn3 And ctl.Tag <> keyColumn4 And ctl.Tag <> keyColumn5 And ctl.Tag <> keyColumn6 Then
@@ -1040,12 +1040,15 @@ Partial Friend Class FormEventHandlers
 
             End While
             tableReader.Close()
+            If SaveFormData IsNot Nothing Then Return SaveFormData
             SaveFormData = True
             frm.AmIChanged = False
             frm.lblChanged.Visible = False
             frm.pChanged.Visible = False
 
         Catch ex As Exception
+            If columnReader IsNot Nothing AndAlso Not columnReader.IsClosed Then columnReader.Close()
+            If tableReader IsNot Nothing AndAlso Not tableReader.IsClosed Then tableReader.Close()
             SaveFormData = False
             If 1 = 1 Then
                 frm.TopMost = False
