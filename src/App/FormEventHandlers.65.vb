@@ -31,8 +31,8 @@ Optional key6 As String = "") As Object
 		Dim tabsCommand As New SqlClient.SqlCommand
 		Dim fieldsCommand As New SqlClient.SqlCommand
 		Dim updateCommand As New SqlClient.SqlCommand
-		Dim tabsReader As SqlClient.SqlDataReader
-		Dim fieldsReader As SqlClient.SqlDataReader
+		Dim tabsReader As SqlClient.SqlDataReader = Nothing
+		Dim fieldsReader As SqlClient.SqlDataReader = Nothing
 		Dim sqlErrors As String = ""
 		Dim auditSql As String = ""
 
@@ -52,6 +52,7 @@ Optional key6 As String = "") As Object
 		Dim found3, found4 As Integer
 		Dim found5, found6 As Integer
 		Dim keyMissing As Boolean
+		Dim tableSkipped As Boolean = False
 		Dim requiredIndex As Integer = 0
 
 		Dim numericIndex As Integer = 0
@@ -125,10 +126,10 @@ Optional key6 As String = "") As Object
 					' as 12. The same test recurs in the cases below.
 					If Val(key3) = 0 Then
 						keyMissing = True
-						requiredIndex = 5
+						requiredIndex = 3
 					End If
 
-					numericIndex = 5
+					numericIndex = 3
 
 				Case DictionaryAddIn.Choice05
 
@@ -137,7 +138,7 @@ Optional key6 As String = "") As Object
 					field3 = StringTable.ReadString(786992)
 					field4 = StringTable.ReadString(787058)
 
-					If Val(key3) = 0 Then
+					If Val(key4) = 0 Then
 						keyMissing = True
 						requiredIndex = 4
 					End If
@@ -857,6 +858,7 @@ Optional key6 As String = "") As Object
 				If keyMissing And (found1 And requiredIndex = 1 Or found2 And requiredIndex = 2 Or found3 And requiredIndex = 3 Or found4 And requiredIndex = 4 Or found5 And requiredIndex = 5 Or found6 And requiredIndex = 6) Or Not tabs.TabPages.Item(tabName).Enabled Then
 
 					SaveElasticData = False
+					tableSkipped = True
 
 				Else
 
@@ -998,6 +1000,7 @@ Optional key6 As String = "") As Object
 						   found5 And key5 = "" Or
 						   found6 And key6 = "" Then
 						SaveElasticData = False
+						tabsReader.Close()
 						Exit Function
 					End If
 
@@ -1069,7 +1072,12 @@ Optional key6 As String = "") As Object
 
 			tabsReader.Close()
 
-			' This is reached only after every table row was handled. The changed flag and both
+			If tableSkipped Then
+				SaveElasticData = False
+				Exit Function
+			End If
+
+			' This is reached only after every table row was handled and none was skipped. The changed flag and both
 			' indicators are cleared only here.
 			SaveElasticData = True
 
@@ -1081,6 +1089,9 @@ Optional key6 As String = "") As Object
 		Catch ex As Exception
 
 			SaveElasticData = False
+
+			If fieldsReader IsNot Nothing AndAlso Not fieldsReader.IsClosed Then fieldsReader.Close()
+			If tabsReader IsNot Nothing AndAlso Not tabsReader.IsClosed Then tabsReader.Close()
 
 			' TopMost is lowered so the message box can appear above the form, then set back to
 			' True whatever it was before.
