@@ -15,9 +15,9 @@ Partial Class FormEventHandlers
         Dim _UpdateCmd As New SqlCommand
         Dim _GPUpdateCmd As New SqlCommand
 
-        Dim _Reader As SqlDataReader
-        Dim _DataReader As SqlDataReader
-        Dim _GPReader As SqlDataReader
+        Dim _Reader As SqlDataReader = Nothing
+        Dim _DataReader As SqlDataReader = Nothing
+        Dim _GPReader As SqlDataReader = Nothing
 
         Dim _ErrorMessage As String = ""
 
@@ -688,11 +688,11 @@ Partial Class FormEventHandlers
                         _DataSQLstmt = _DataSQLstmt + StringTable.ReadString(113198) + _Component5 + StringTable.ReadString(827063) + sValue5 + StringTable.ReadString(18808)
                     End If
 
-                    If (_Component1Updated Or _Component2Updated Or _Component3Updated Or _Component4Updated Or _Component5Updated) And _Component6Updated Then
+                    If (_Component1Updated Or _Component2Updated Or _Component3Updated Or _Component4Updated Or _Component5Updated) And _Component6Updated And (Not bLimitColumns Or bLimitColumns And _i2App >= 6) Then
                         _DataSQLstmt += StringTable.ReadString(820940)
                     End If
 
-                    If _Component6Updated Then
+                    If _Component6Updated And (Not bLimitColumns Or bLimitColumns And _i2App >= 6) Then
                         _DataSQLstmt = _DataSQLstmt + StringTable.ReadString(113198) + _Component6 + StringTable.ReadString(827063) + sValue6 + StringTable.ReadString(18808)
                     End If
 
@@ -730,6 +730,7 @@ Partial Class FormEventHandlers
                                 cGPSuccess = True
 
                             Catch sex As SqlException
+                                If _GPReader IsNot Nothing AndAlso Not _GPReader.IsClosed Then _GPReader.Close()
                                 If sex.Number <> -2 And sex.Number <> 701 And sex.Number <> 1204 And sex.Number <> 1222 And sex.Number <> 1205 And sex.Number <> 8645 Then
                                     For i As Integer = 0 To sex.Errors.Count - 1
                                         _ErrorMessage = _ErrorMessage + StringTable.ReadString(827483) + i.ToString + _
@@ -767,6 +768,8 @@ Partial Class FormEventHandlers
             SaveForm = True
 
         Catch ex As Exception
+            If _DataReader IsNot Nothing AndAlso Not _DataReader.IsClosed Then _DataReader.Close()
+            If _Reader IsNot Nothing AndAlso Not _Reader.IsClosed Then _Reader.Close()
             If Not ex.Message.ToLower.Contains(StringTable.ReadString(827748)) Then
                 SaveForm = False
 
