@@ -99,7 +99,7 @@ Namespace App
                                                     cCheckBox.Checked = False
                                                 ElseIf ctxt.GetType Is GetType(PictureBox) Then
                                                     DirectCast(ctxt, PictureBox).Image = Nothing
-                                                ElseIf ctxt.GetType Is GetType(Date) Then
+                                                ElseIf ctxt.GetType Is GetType(DateTimePicker) Then
                                                     DirectCast(ctxt, DateTimePicker).Value = StringTable.ReadString(823447)
                                                 ElseIf (ctxt.GetType Is GetType(TextBox)) Or ctxt.GetType.Name = StringTable.ReadString(17251) Then
                                                     DirectCast(ctxt, TextBox).Text = ""
@@ -130,7 +130,6 @@ Namespace App
                                                 ElseIf ctxt.GetType Is GetType(daltaDex.advRichTextBox) Then
                                                     Dim cRich As daltaDex.advRichTextBox = DirectCast(ctxt, daltaDex.advRichTextBox)
                                                     With cRich
-                                                        .Text = ""
                                                         If Not (ctxt.Tag = StringTable.ReadString(823031) Or ctxt.Tag = StringTable.ReadString(791008)) Then
                                                             .Text = ""
                                                         End If
@@ -283,16 +282,12 @@ Namespace App
                                             .Image = Nothing
                                             .BackgroundImage = Nothing
                                         End With
-                                    ElseIf ctxt.GetType Is GetType(Date) Then
+                                    ElseIf ctxt.GetType Is GetType(DateTimePicker) Then
                                         DirectCast(ctxt, DateTimePicker).Value = StringTable.ReadString(823447)
                                     ElseIf (ctxt.GetType Is GetType(TextBox)) Or ctxt.GetType.Name = StringTable.ReadString(17251) Then
                                         DirectCast(ctxt, TextBox).Text = ""
                                     ElseIf ctxt.GetType Is GetType(ListView) Then
                                         DirectCast(ctxt, ListView).Clear()
-                                    ElseIf ctxt.GetType Is GetType(daltaDex.advTreeView) Then
-                                        DirectCast(ctxt, daltaDex.advTreeView).CollapseAll()
-                                    ElseIf ctxt.GetType Is GetType(daltaDex.advFiles) Then
-                                        DirectCast(ctxt, daltaDex.advFiles).Clear()
                                     ElseIf ctxt.GetType Is GetType(daltaDex.advDataGridView) Then
                                         Dim cDgv As DataGridView = DirectCast(ctxt, DataGridView)
                                         ' A grid with no rows or no columns is left as it is.
