@@ -36,6 +36,7 @@ Partial Friend Class FormEventHandlers
     Catch ex As Exception
       Dim answer As DialogResult = MessageBox.Show(ex.Message, StringTable.ReadString(830301), MessageBoxButtons.OK, MessageBoxIcon.Error)
     Finally
+      If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
       ' Runs even after an error, so callers always get a number: the value read, or 330 if no row
       ' returns or the query fails.
       ReadNumericValue = result
