@@ -10,7 +10,7 @@ Partial Friend Class FormEventHandlers
         description = GetDescription(docType)
 
         Dim Cmd As New SqlCommand
-        Dim CmdRec As SqlDataReader
+        Dim CmdRec As SqlDataReader = Nothing
 
         Dim StrSQL As String = ""
         Try
@@ -51,6 +51,9 @@ Partial Friend Class FormEventHandlers
                 DictionaryAddIn.WriteSessionLog(StringTable.ReadString(785863), StringTable.ReadString(835243), StrSQL, StringTable.ReadString(785939) & DictionaryAddIn.LastRunTime.ToString.Trim)
             End If
             result = ""
+        Finally
+            If CmdRec IsNot Nothing Then CmdRec.Close()
+            Cmd.Dispose()
         End Try
         Return result
     End Function
