@@ -1460,6 +1460,7 @@ Partial Friend Class DictionaryAddIn
     Friend Shared ParentForm08
     Friend Shared ParentForm09
     Friend Shared ParentForm10
+    Friend Shared ParentForm11
     Friend Shared ParentForm12
     Friend Shared ParentForm13
     Friend Shared ParentForm14

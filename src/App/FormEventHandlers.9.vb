@@ -133,7 +133,7 @@ Namespace App
         End Sub
         Public Shared Sub HandleFormEvent11(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
-                DictionaryAddIn.ParentForm09 = 
+                DictionaryAddIn.ParentForm11 = 
                         CType(TryCast(sender, Microsoft.Dexterity.Bridge.Window).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
 
             Catch ex As Exception
