@@ -16,8 +16,10 @@ Partial Class FormEventHandlers
     End Sub
 
     Public Shared Sub ProcessLocationBin(ByVal sender as object, ByVal e as System.EventArgs)
-      Dim result As Object = SaveFormData(DictionaryAddIn.LocationBinForm, DictionaryAddIn.LocationBinWindow.LocationCode.Value.Trim, DictionaryAddIn.LocationBinWindow.LineScroll.Bin.Value.Trim, "", "", "", "")
-      ClearForm(DictionaryAddIn.LocationBinForm)
+      If sender.Success = True Then
+        Dim result As Object = SaveFormData(DictionaryAddIn.LocationBinForm, DictionaryAddIn.LocationBinWindow.LocationCode.Value.Trim, DictionaryAddIn.LocationBinWindow.LineScroll.Bin.Value.Trim, "", "", "", "")
+        ClearForm(DictionaryAddIn.LocationBinForm)
+      End If
     End Sub
 
     Public Shared Sub OpenTransferScroll(ByVal sender as object, ByVal e as System.EventArgs)
