@@ -167,6 +167,7 @@ Friend Class SchemaUpgrader
         Dim cmdSql As New SqlCommand
         Dim rdSql As SqlDataReader
         Dim Who As String = ""
+        Dim Switched As Boolean = False
         Try
             ApplyDatabaseObjects = 0
             DictionaryAddIn.EnsureConnected(False)
@@ -189,8 +190,10 @@ Friend Class SchemaUpgrader
                 rdSql.Close()
                 '
                 If Exists Then DictionaryAddIn.FourthConnection.ChangeDatabase(DictionaryAddIn.ServerName2)
+                Switched = Exists
                 If Cmd.ToUpper.Substring(0, 2) = StringTable.ReadString(3718534) Then
                     DictionaryAddIn.FourthConnection.ChangeDatabase(DictionaryAddIn.ServerName2)
+                    Switched = True
                     Cmd = Cmd.Substring(2)
                 End If
                 .CommandText = _
@@ -258,6 +261,8 @@ Friend Class SchemaUpgrader
             End With
         Catch ex As Exception
             ApplyDatabaseObjects = 2
+        Finally
+            If Switched Then DictionaryAddIn.FourthConnection.ChangeDatabase(DictionaryAddIn.DatabaseName.Trim())
         End Try
         Return ApplyDatabaseObjects
     End Function
@@ -306,6 +311,8 @@ Friend Class SchemaUpgrader
                     CmdVerMstNew.CommandType = CommandType.Text
                     CmdVerMstNew.CommandText = LoadStored
                     iVerAdvanceNew = CmdVerMstNew.ExecuteNonQuery()
+                Else
+                    rdSql.Close()
                 End If
             Else
                 rdSql.Close()
