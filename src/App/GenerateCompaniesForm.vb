@@ -23,6 +23,7 @@ Partial Class GenerateCompaniesForm
             dgvCompanies.Rows(iRow).Cells(1).Value = dr.Item("cInterId")
             dgvCompanies.Rows(iRow).Cells(2).Value = dr.Item("cCompany")
         Loop
+        dr.Close()
 
     End Sub
 
