@@ -97,14 +97,14 @@ ByVal saturation As Integer, ByVal brightness As Integer)
         Dim saturationFraction As Double = CType(saturationValue / 100.0F, Double)
         Dim valueFraction As Double = CType(brightnessValue / 100.0F, Double)
         ' With no saturation every channel equals the brightness level; brightness 50 gives
-        ' CInt(127.5), which rounds to even 128. This branch builds an opaque color without
-        ' alphaValue.
+        ' CInt(127.5), which rounds to even 128. This branch keeps alphaValue like the other
+        ' branch.
         If saturationValue = 0 Then
             Dim gray As Integer = CInt(255.0 * valueFraction)
             redValue = gray
             greenValue = gray
             blueValue = gray
-            resultColor = Drawing.Color.FromArgb(redValue, greenValue, blueValue)
+            resultColor = Drawing.Color.FromArgb(alphaValue, redValue, greenValue, blueValue)
         Else
             ' minLevel is the weakest channel. Hue 20, saturation 75 and brightness 78 give
             ' CInt(255 * 0.25 * 0.78) = 50.
@@ -150,9 +150,9 @@ ByVal saturation As Integer, ByVal brightness As Integer)
             Return hueValue
         End Get
         Set(ByVal value As Single)
-            ' The hue is stored as whole degrees from 0 through 310. The second line reads the
-            ' already capped value back through Hue.
-            Dim maxValue As Single = 310.0F
+            ' The hue is stored as whole degrees from 0 through 360 (360 rebuilds as 0). The
+            ' second line reads the already capped value back through Hue.
+            Dim maxValue As Single = 360.0F
             Dim minValue As Single = 0.0F
             hueValue = CInt(System.Math.Min(value, maxValue))
             hueValue = CInt(System.Math.Max(Hue, minValue))
