@@ -70,7 +70,7 @@ Partial Class IdGeneratorForm
             oCmd.CommandText = "SELECT Parameter , StringParameter as 'Value' " + _
                 "FROM TitaniumConfig " + _
                 "WHERE recordtype IN ('SoundexParams', @RecordType)"
-            oCmd.Parameters.AddWithValue("@RecordType", EntityType)
+            oCmd.Parameters.AddWithValue("@RecordType", "DEF-" & EntityType)
             oCmd.CommandTimeout = 60
             oRdr = oCmd.ExecuteReader
             Do While oRdr.Read
@@ -275,6 +275,9 @@ Partial Class IdGeneratorForm
             End If
             If EntityType = "Item" Then
                 oCmd.CommandText = "select PRITMNMBR as 'ID', PRITNAME as 'Name' from PRO1002 where left(PRITNAME,30) = left(@sName,30)"
+            End If
+            If String.IsNullOrEmpty(oCmd.CommandText) Then
+                Exit Sub
             End If
             oCmd.Parameters.AddWithValue("@sName", tName.Text.Trim())
 
