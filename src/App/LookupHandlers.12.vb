@@ -18,7 +18,7 @@ Partial Friend Class LookupHandlers
             If Not DictionaryAddIn.DimensionCodeForm.IsChanged And DictionaryAddIn.DimensionCodeForm.IsOpen Then
                 DictionaryAddIn.DimensionCodeForm.Close()
             End If
-            Return CBool(L_sFunctionName)
+            Return True
         Catch ex As Exception
 
         End Try
@@ -31,7 +31,7 @@ Partial Friend Class LookupHandlers
             If Not DictionaryAddIn.CustomerNotesForm.IsChanged And DictionaryAddIn.CustomerNotesForm.IsOpen Then
                 DictionaryAddIn.CustomerNotesForm.Close()
             End If
-            Return CBool(L_sFunctionName)
+            Return True
         Catch ex As Exception
 
         End Try
@@ -71,7 +71,7 @@ Partial Friend Class LookupHandlers
                 DictionaryAddIn.SerialMaintenanceForm.Close()
             End If
 
-            Return CBool(L_sFunctionName)
+            Return True
         Catch ex As Exception
 
         End Try
@@ -88,7 +88,7 @@ Partial Friend Class LookupHandlers
                 DictionaryAddIn.GeneralMaintenanceForm.Close()
             End If
 
-            Return CBool(L_sFunctionName)
+            Return True
         Catch ex As Exception
 
         End Try
@@ -126,7 +126,7 @@ Partial Friend Class LookupHandlers
                 DictionaryAddIn.GroupDForm9.Close()
             End If
 
-            Return CBool(L_sFunctionName)
+            Return True
         Catch ex As Exception
 
         End Try
@@ -155,7 +155,7 @@ Partial Friend Class LookupHandlers
                 DictionaryAddIn.GroupBForm6.Close()
             End If
 
-            Return CBool(L_sFunctionName)
+            Return True
         Catch ex As Exception
 
         End Try
@@ -178,7 +178,7 @@ Partial Friend Class LookupHandlers
                 DictionaryAddIn.GroupCForm4.Close()
             End If
 
-            Return CBool(L_sFunctionName)
+            Return True
         Catch ex As Exception
 
         End Try
@@ -192,7 +192,7 @@ Partial Friend Class LookupHandlers
                 DictionaryAddIn.PrePaymentEntryForm.Close()
             End If
 
-            Return CBool(L_sFunctionName)
+            Return True
         Catch ex As Exception
 
         End Try
