@@ -63,7 +63,9 @@ Namespace App
                 Dim cSqlReader As SqlClient.SqlDataReader
                 cSqlReader = cCommand.ExecuteReader
                 If cSqlReader.Read Then
-                    ret = cSqlReader(StringTable.ReadString(787324))
+                    If Not IsDBNull(cSqlReader(StringTable.ReadString(787324))) Then
+                        ret = cSqlReader(StringTable.ReadString(787324))
+                    End If
                 End If
                 cSqlReader.Close()
                 If IsDBNull(ret) Then
