@@ -87,14 +87,13 @@ Partial Friend Class LookupHandlers
                 ' run each time.
                 If DictionaryAddIn.MessageWindow.LocalMessageString1.Value.ToString.Contains(StringTable.ReadString(852657)) And (DictionaryAddIn.MessageWindow.LocalContextId.Value = 8142847 Or DictionaryAddIn.MessageWindow.LocalContextId.Value = 10239999 Or strWindowTitle = DictionaryAddIn.MessageKey48) Then
 
-                    ' The close is cancelled as soon as the text and context match, before the
-                    ' entry window is checked. If the window is closed, the message stays open and
-                    ' nothing is logged or shown.
-                    e.Cancel = True
+                    ' The close is cancelled only when the entry window is open. If the window is
+                    ' closed, the close goes ahead and nothing is logged or shown.
                     strAccounts = ""
                     strDeposits = ""
                     blnHandled = True
                     If DictionaryAddIn.JournalEntryWindow.IsOpen Then
+                        e.Cancel = True
 
                         DictionaryAddIn.WriteSessionLog(StringTable.ReadString(852758), StringTable.ReadString(852791) & strWindowTitle.Trim & StringTable.ReadString(852822) & DictionaryAddIn.MessageWindow.LocalContextId.Value.ToString.Trim & StringTable.ReadString(852841) & DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString() & StringTable.ReadString(12139), DictionaryAddIn.ClientName, strMessage)
 
@@ -448,7 +447,7 @@ Partial Friend Class LookupHandlers
                         rdr = cmdMessage.ExecuteReader
 
                         Do While rdr.Read()
-                            strAccounts = StringTable.ReadString(859972) & strAccounts & rdr(StringTable.ReadString(853649)).ToString.Trim & StringTable.ReadString(12134) & rdr(StringTable.ReadString(787986)).ToString.Trim & StringTable.ReadString(12139)
+                            strAccounts = If(strAccounts = "", StringTable.ReadString(859972), strAccounts) & rdr(StringTable.ReadString(853649)).ToString.Trim & StringTable.ReadString(12134) & rdr(StringTable.ReadString(787986)).ToString.Trim & StringTable.ReadString(12139)
                             If DictionaryAddIn.IncludeNotes Then
                                 strAccounts = strAccounts & StringTable.ReadString(853666) & rdr(StringTable.ReadString(853697)).ToString.Trim
                             End If
