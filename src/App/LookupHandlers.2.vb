@@ -34,15 +34,14 @@ Partial Friend Class LookupHandlers
                     Dim _SqlCommand As New SqlClient.SqlCommand
                     DictionaryAddIn.EnsureConnected(False)
                     If DictionaryAddIn.FourthConnection.State <> ConnectionState.Open Then
-                        _Result = StringTable.ReadString(89498)
+                        _Value = StringTable.ReadString(89498)
                         Exit Try
                     End If
                     _SqlCommand.Connection = DictionaryAddIn.FourthConnection
                     _SqlCommand.CommandType = CommandType.Text
                     _SqlCommand.CommandText = _Query
                     _SqlCommand.CommandTimeout = 60
-                    Dim reader As SqlDataReader
-                    reader = _SqlCommand.ExecuteReader()
+                    Using reader As SqlDataReader = _SqlCommand.ExecuteReader()
                     reader.Read()
                     If reader.HasRows Then
                         If IsDBNull(reader(0)) Then
@@ -60,14 +59,17 @@ Partial Friend Class LookupHandlers
                         _Value = DefaultValue
                     End If
                     reader.Close()
+                    End Using
                     _SqlCommand.Dispose()
                     _SqlCommand = Nothing
                 Else
                     _Value = _Query
                 End If
             Catch ex As SqlException
+                _Value = StringTable.ReadString(89498)
                 DictionaryAddIn.WriteSessionLog(StringTable.ReadString(837897), TableName, KeyName, StringTable.ReadString(837920) & ex.Message)
             Catch ex As Exception
+                _Value = StringTable.ReadString(89498)
                 DictionaryAddIn.WriteSessionLog(StringTable.ReadString(837897), TableName, KeyName, StringTable.ReadString(95348) & ex.Message)
             Finally
                 _Result = _Value
