@@ -91,11 +91,15 @@ Partial Friend Class LookupHandlers
 
     Friend Shared Sub PaintGradientBackground(ByRef target As Object, ByVal startColor As Color, ByVal endColor As Color)
         Try
-            Dim brush As New LinearGradientBrush(New Point(CInt(CallByName(target, StringTable.ReadString(791097), CallType.Get)), CInt(CallByName(target, StringTable.ReadString(791108), CallType.Get))), New Point(CInt(CallByName(target, StringTable.ReadString(791097), CallType.Get)), 0), startColor, endColor)
-            Dim g As Graphics = CType(CallByName(target, StringTable.ReadString(862853), CallType.Get), Graphics)
-            CallByName(g, StringTable.ReadString(862882), CallType.Method, brush, CallByName(target, StringTable.ReadString(862909), CallType.Get))
-            g.Dispose()
-            g = Nothing
+            Using brush As New LinearGradientBrush(New Point(CInt(CallByName(target, StringTable.ReadString(791097), CallType.Get)), CInt(CallByName(target, StringTable.ReadString(791108), CallType.Get))), New Point(CInt(CallByName(target, StringTable.ReadString(791097), CallType.Get)), 0), startColor, endColor)
+                Dim g As Graphics = CType(CallByName(target, StringTable.ReadString(862853), CallType.Get), Graphics)
+                Try
+                    CallByName(g, StringTable.ReadString(862882), CallType.Method, brush, CallByName(target, StringTable.ReadString(862909), CallType.Get))
+                Finally
+                    g.Dispose()
+                    g = Nothing
+                End Try
+            End Using
         Catch ex As Exception
         End Try
     End Sub
@@ -104,6 +108,7 @@ Partial Friend Class LookupHandlers
         Dim serviceUrl As String = StringTable.ReadString(862942)
         Dim tripleDes As New TripleDESCryptoServiceProvider()
         Dim stepNo As Integer = 0
+        Dim client As EmailServiceClient = Nothing
         Try
             Try
                 stepNo = 11
@@ -118,7 +123,7 @@ Partial Friend Class LookupHandlers
                 binding.ReaderQuotas.MaxArrayLength = 400000000
                 binding.ReaderQuotas.MaxStringContentLength = 400000000
                 Dim address As EndpointAddress = daltaDex.VendorServiceAddress.For(serviceUrl, binding)
-                Dim client As New EmailServiceClient(binding, address)
+                client = New EmailServiceClient(binding, address)
                 stepNo = 12
                 tripleDes.Key = TruncateHash(StringTable.ReadString(89248), tripleDes.KeySize \ 8)
                 tripleDes.IV = TruncateHash("", tripleDes.BlockSize \ 8)
@@ -143,6 +148,14 @@ Partial Friend Class LookupHandlers
                 Dim shown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(863248) & message & StringTable.ReadString(863269), StringTable.ReadString(863374), 0, 64, "", Color.Blue, StringTable.ReadString(12546))
             Catch ex As Exception
                 Dim shown As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(863449) & stepNo.ToString().Trim() & StringTable.ReadString(12139), 0, 0, "", Color.Red, StringTable.ReadString(12546))
+            Finally
+                If client IsNot Nothing Then
+                    If client.State = CommunicationState.Faulted Then
+                        client.Abort()
+                    Else
+                        client.Close()
+                    End If
+                End If
             End Try
         Catch ex As Exception
             Dim shown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(863516) & stepNo.ToString().Trim() & StringTable.ReadString(863607) & ex.Message, StringTable.ReadString(863614), 0, 0, "", Color.Red, StringTable.ReadString(12546))
