@@ -305,9 +305,8 @@ Partial Friend Class LookupHandlers
             End With
         Catch oErr As Exception
             DictionaryAddIn.ShowMessage(StringTable.ReadString(95348) + oErr.Message, StringTable.ReadString(864259), 0, 0, "", Nothing, StringTable.ReadString(12546))
-            ' The error path stores a different text from the default used when the value is not
-            ' accepted.
-            DictionaryAddIn.Space2 = StringTable.ReadString(801528)
+            ' The error path stores the same default used when the value is not accepted.
+            DictionaryAddIn.Space2 = StringTable.ReadString(806833)
         Finally
             LoadSecondaryStatus = DictionaryAddIn.Space2
         End Try
