@@ -36,7 +36,7 @@ Namespace App
                         cmd.CommandType = CommandType.Text
                         cmd.CommandText = sSQL
                         cmd.CommandTimeout = 60
-                        Dim reader As SqlDataReader = cmd.ExecuteReader()
+                        Using reader As SqlDataReader = cmd.ExecuteReader()
                         Dim bFound As Boolean = reader.Read()
                         If reader.HasRows Then
                             If IsDBNull(reader(0)) Then
@@ -54,6 +54,7 @@ Namespace App
                             sValue = pDefault
                         End If
                         reader.Close()
+                        End Using
                         cmd.Dispose()
                         cmd = Nothing
                     Else
@@ -104,6 +105,8 @@ Namespace App
                     SaveRecord = CStr(False)
                 Catch ex As Exception
                     SaveRecord = CStr(False)
+                Finally
+                    cmd.Dispose()
                 End Try
             End If
         End Function
@@ -147,6 +150,8 @@ Namespace App
                     RemoveRecord = StringTable.ReadString(838789)
                 Catch ex As Exception
                     RemoveRecord = StringTable.ReadString(838789)
+                Finally
+                    cmd.Dispose()
                 End Try
             End If
         End Function
@@ -154,7 +159,7 @@ Namespace App
         Public Shared Function ReadScalar() As String
             Dim cmd As New SqlCommand()
             DictionaryAddIn.EnsureConnected(False)
-            Dim reader As SqlDataReader
+            Dim reader As SqlDataReader = Nothing
             Dim sSQL As String
             Dim sValue As String = ""
             cmd.Connection = DictionaryAddIn.FourthConnection
@@ -177,6 +182,8 @@ Namespace App
             Catch ex As Exception
                 Dim dlgResult As DialogResult = MessageBox.Show(ex.Message, StringTable.ReadString(839490), MessageBoxButtons.OK, MessageBoxIcon.Hand)
             Finally
+                If reader IsNot Nothing Then reader.Close()
+                If cmd IsNot Nothing Then cmd.Dispose()
                 ReadScalar = sValue
             End Try
         End Function
