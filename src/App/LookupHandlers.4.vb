@@ -10,6 +10,7 @@ Namespace App
 
             'If the table already exists do a truncate. 
             Dim cmd As New SqlCommand()
+            Dim rs As SqlDataReader = Nothing
             Try
 
                 'If the Table is Already Validated then there is no need to validate it every time
@@ -26,7 +27,7 @@ Namespace App
                                   " and xtype='U') BEGIN" & _
                                   " Truncate Table dbo." & DictionaryAddIn.ServerName2 & "Browse END"
                 cmd.Connection = DictionaryAddIn.Connection
-                Dim rs As SqlDataReader = cmd.ExecuteReader()
+                rs = cmd.ExecuteReader()
                 Dim blnRead As Boolean = rs.Read()
                 If rs.HasRows Then
                     If rs(0) = StringTable.ReadString(10623) Then
@@ -36,7 +37,10 @@ Namespace App
                 End If
                 rs.Close()
             Catch e As System.Exception
-
+                AppendLineToLogFile(e.Message)
+            Finally
+                If rs IsNot Nothing Then rs.Close()
+                cmd.Dispose()
             End Try
 
         End Function
@@ -73,6 +77,7 @@ Namespace App
                     Else
                         strAccountDescription = ""
                     End If
+                    RSMaster.Close()
                 Else
                     strAccountDescription = ""
                 End If
@@ -84,7 +89,7 @@ Namespace App
                 CMD.Dispose()
                 CMD = Nothing
             Catch ex As SqlException
-
+                MessageBox.Show(ex.Message, "Titanium GP", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Titanium GP", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Finally
@@ -191,7 +196,7 @@ Codepoint:
                 GoTo Get_Out
 
 Get_Out:
-                rtb.SelectedText = strChar
+                strHTMLCode = strHTMLCode & strChar
                 i = i + 1
             Loop
             ToFormattedMarkup = strHTMLCode & String.Format("</font>", ctb_constDefault_Font)
@@ -405,13 +410,13 @@ Get_Out:
 
                 Dim valueAllowToCreate As Object = Nothing
 
-                If DictionaryAddIn.UseDexWarnings = True Then
+                If DictionaryAddIn.UseDexWarnings = True Or strText.Trim <> "" Then
                     valueAllowToCreate = strText
                 Else
                     valueAllowToCreate = System.Windows.Forms.Clipboard.GetData(System.Windows.Forms.DataFormats.UnicodeText)
                 End If
 
-                gpCount = valueAllowToCreate.ToString.Split(Chr(13))
+                gpCount = valueAllowToCreate.ToString.Replace(vbCrLf, vbCr).Split(Chr(13))
 
                 For a As Integer = 0 To gpCount.Length - 1
                     gpCount1 = gpCount(a).ToString.Split(Chr(9))
