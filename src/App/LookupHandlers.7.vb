@@ -33,10 +33,6 @@ Partial Friend Class LookupHandlers
                 Dim drFORM As DataRow = dtForms.Rows.Add(New Object() {DictionaryAddIn.c852dc456dbdb8dec4e83926ddee1751e.ToString.Replace(StringTable.ReadString(844121), ""), IIf(DictionaryAddIn.c852dc456dbdb8dec4e83926ddee1751e.IsChanged, StringTable.ReadString(835538), IIf(DictionaryAddIn.c852dc456dbdb8dec4e83926ddee1751e.IsOpen, StringTable.ReadString(835553), ""))})
             End If
 
-            If DictionaryAddIn.c852dc456dbdb8dec4e83926ddee1751e.IsChanged Or DictionaryAddIn.c852dc456dbdb8dec4e83926ddee1751e.IsOpen Then
-                dtForms.Rows.Add(New Object() {DictionaryAddIn.c852dc456dbdb8dec4e83926ddee1751e.ToString.Replace(StringTable.ReadString(844121), ""), IIf(DictionaryAddIn.c852dc456dbdb8dec4e83926ddee1751e.IsChanged, StringTable.ReadString(835538), IIf(DictionaryAddIn.c852dc456dbdb8dec4e83926ddee1751e.IsOpen, StringTable.ReadString(835553), ""))})
-            End If
-
             ' Each block below repeats the same shape for another form. Where a block sits in this
             ' sequence decides where its row sits in the table, so a new form needs its own block
             ' placed where its row should appear.
