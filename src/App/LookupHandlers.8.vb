@@ -40,7 +40,7 @@ Partial Friend Class LookupHandlers
                 ' least two columns, otherwise Rows.Add throws and no row is added.
                 formTable.Rows.Add(New Object() {DictionaryAddIn.DimensionCodeForm.ToString.Replace(StringTable.ReadString(844121), ""), IIf(DictionaryAddIn.DimensionCodeForm.IsChanged, StringTable.ReadString(835538), IIf(DictionaryAddIn.DimensionCodeForm.IsOpen, StringTable.ReadString(835553), ""))})
             End If
-            ReportUnsavedForms = message
+            ReportUnsavedForms = (message.Length > 0)
 
 
         Catch ex As Exception
@@ -62,7 +62,7 @@ Partial Friend Class LookupHandlers
             Else
                 DictionaryAddIn.CustomerNotesForm.Close()
             End If
-            CloseUnchangedMainForm = message
+            CloseUnchangedMainForm = (message.Length > 0)
         Catch ex As Exception
 
         End Try
@@ -132,7 +132,7 @@ Partial Friend Class LookupHandlers
                 DictionaryAddIn.SerialMaintenanceForm.Close()
             End If
 
-            CloseUnchangedDetailForms = message
+            CloseUnchangedDetailForms = (message.Length > 0)
         Catch ex As Exception
         End Try
 
@@ -157,7 +157,7 @@ Partial Friend Class LookupHandlers
                 DictionaryAddIn.GeneralMaintenanceForm.Close()
             End If
 
-            CloseUnchangedSummaryForms = message
+            CloseUnchangedSummaryForms = (message.Length > 0)
         Catch ex As Exception
         End Try
 
