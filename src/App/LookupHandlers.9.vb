@@ -128,9 +128,9 @@ Partial Friend Class LookupHandlers
             Else
                 DictionaryAddIn.frmAdjustAP.Close()
             End If
-            AddFormStatusRows = CBool(Retorno)
+            AddFormStatusRows = (Retorno.Length > 0)
         Catch ex As Exception
-
+            AppendLineToLogFile(ex.Message)
         End Try
     End Function
 
@@ -171,9 +171,9 @@ Partial Friend Class LookupHandlers
             Else
                 DictionaryAddIn.frmCM_Trx_CheckPayments.Close()
             End If
-            CloseUnchangedForms = CBool(Retorno)
+            CloseUnchangedForms = (Retorno.Length > 0)
         Catch ex As Exception
-
+            AppendLineToLogFile(ex.Message)
         End Try
     End Function
 
@@ -204,9 +204,9 @@ Partial Friend Class LookupHandlers
             Else
                 DictionaryAddIn.frmPA_Forecast.Close()
             End If
-            CloseUnchangedSearchForms = CBool(Retorno)
+            CloseUnchangedSearchForms = (Retorno.Length > 0)
         Catch ex As Exception
-
+            AppendLineToLogFile(ex.Message)
         End Try
     End Function
 
@@ -222,9 +222,9 @@ Partial Friend Class LookupHandlers
             Else
                 DictionaryAddIn.PrePaymentEntryForm.Close()
             End If
-            CloseSingleUnchangedForm = CBool(Retorno)
+            CloseSingleUnchangedForm = (Retorno.Length > 0)
         Catch ex As Exception
-
+            AppendLineToLogFile(ex.Message)
         End Try
     End Function
 
