@@ -41,7 +41,7 @@ Partial Friend Class LookupHandlers
 
             Dim USOSerr As TableError = .Change
 
-            If USOSerr = Bridge.TableError.NoError Or USOSerr = TableError.Duplicate Then
+            If USOSerr = Bridge.TableError.NoError Or USOSerr = TableError.Duplicate Or USOSerr = TableError.NotFound Then
                 .PropertyValue.Value = PropertyValue
                 USOSerr = .Save
                 If USOSerr = TableError.NoError Then
@@ -294,6 +294,8 @@ Partial Friend Class LookupHandlers
                 End If
 
             Catch ex As Exception
+            Finally
+                If sqlReader21 IsNot Nothing Then sqlReader21.Close()
             End Try
         End If
     End Function
@@ -317,6 +319,9 @@ Partial Friend Class LookupHandlers
                     GetSqlColumnText = sqlReader21(StringTable.ReadString(786992)).ToString
                 End If
             Catch ex As Exception
+            Finally
+                If sqlReader21 IsNot Nothing Then sqlReader21.Close()
+                cmd2.Dispose()
             End Try
         End If
     End Function
