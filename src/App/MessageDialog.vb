@@ -53,7 +53,7 @@ Friend Class MessageDialog
             If MessageContent.StartsWith("{\rtf", StringComparison.Ordinal) Then
                 lMessage.Rtf = MessageContent
             Else
-                Dim t As Array = MessageContent.Split(New Char() {vbCrLf})
+                Dim t As Array = MessageContent.Split(New String() {vbCrLf}, StringSplitOptions.None)
                 ' A non-blank ExtraNote adds a leading blank line. Every split piece gets a
                 ' trailing CRLF.
                 If ExtraNote.Trim <> "" Then
@@ -236,7 +236,7 @@ Friend Class MessageDialog
 
     Private Sub txtPassword_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPassword.KeyPress
         ' KeyPress runs before the key is added, so this sees the text as it was.
-        If txtPassword.Text.Trim <> "" Then
+        If txtPassword.Text.Trim <> "" OrElse Not (Char.IsWhiteSpace(e.KeyChar) OrElse Char.IsControl(e.KeyChar)) Then
             btnCancel.Enabled = True
         End If
     End Sub
