@@ -55,7 +55,7 @@ Partial Class MessageDialog2
             lMessage.ReadOnly = False
             ' Texts shorter than six characters are swapped for a stock message, so the
             ' five-character prefix check below cannot run past the end.
-            If MessageText.Length < 6 Then
+            If MessageText Is Nothing OrElse MessageText.Length < 6 Then
                 MessageText = StringTable.ReadString(4066516)
             End If
             ' A body whose first five characters match this table entry is loaded as RTF; anything
@@ -75,8 +75,8 @@ Partial Class MessageDialog2
                     lMessage.Text = lMessage.Text + lines(i) + StringTable.ReadString(16995)
                 Next
             End If
-            tsslVersionNo.Text = StringTable.ReadString(4066529) & DictionaryAddIn.ProductName & StringTable.ReadString(4066538) & System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString() & StringTable.ReadString(3825183) & DictionaryAddIn.DatabaseName.Trim() & StringTable.ReadString(12134) & DictionaryAddIn.ClientName & StringTable.ReadString(4066565) & Now.ToShortDateString() & StringTable.ReadString(108849) & Now.ToLongTimeString() & StringTable.ReadString(4066578) & If(DictionaryAddIn.IsDebugMode, StringTable.ReadString(4022566), "") & If(DictionaryAddIn.IsAdminBypass, StringTable.ReadString(4022569), "")
-            lHeader.Text = Summary.TrimEnd()
+            tsslVersionNo.Text = StringTable.ReadString(4066529) & DictionaryAddIn.ProductName & StringTable.ReadString(4066538) & System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString() & StringTable.ReadString(3825183) & If(DictionaryAddIn.DatabaseName, "").Trim() & StringTable.ReadString(12134) & DictionaryAddIn.ClientName & StringTable.ReadString(4066565) & Now.ToShortDateString() & StringTable.ReadString(108849) & Now.ToLongTimeString() & StringTable.ReadString(4066578) & If(DictionaryAddIn.IsDebugMode, StringTable.ReadString(4022566), "") & If(DictionaryAddIn.IsAdminBypass, StringTable.ReadString(4022569), "")
+            lHeader.Text = If(Summary, "").TrimEnd()
             ' ReadOnly is lifted only while the body is filled in.
             lMessage.ReadOnly = True
             ' An unset colour keeps the designer's line colour and green icon; Red and Gold switch
