@@ -15,10 +15,11 @@ Friend Class NoteEditForm
     Public _userName As String = ""
     Public _categoryText As String = ""
     Public _isDirty As Boolean = False
+    Private _savingOnClose As Boolean = False
 
     Private Sub NoteEditForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim cmd As New SqlCommand
-        Dim reader As SqlDataReader
+        Dim reader As SqlDataReader = Nothing
         Dim sql As String = ""
         txtKey.Text = _recordKey
         txtUser.Text = _userName
@@ -177,12 +178,13 @@ Friend Class NoteEditForm
             End If
 
         Catch ex As Exception
-
+            DictionaryAddIn.ShowMessage("ERROR: NOTES_LOAD" & vbCrLf & ex.Message, StringTable.ReadString(798204), 0, 0, "", Color.Red, StringTable.ReadString(12546))
         Finally
             ' Filling the controls above raises the TextChanged, ValueChanged and CheckedChanged
             ' handlers, which set _isDirty. Resetting it here means a note that was only opened
-            ' does not prompt on close. This also runs when the load fails, because the Catch
-            ' swallows the error.
+            ' does not prompt on close. This also runs when the load fails, after the Catch has
+            ' shown the error.
+            If reader IsNot Nothing Then reader.Close()
             _isDirty = False
         End Try
 
@@ -207,6 +209,7 @@ Friend Class NoteEditForm
             i = cmbAlertUsers.Items.Add(dr(0).ToString)
         Loop
 
+        dr.Close()
         cmd.Dispose()
         Return data
 
@@ -224,6 +227,7 @@ Friend Class NoteEditForm
             i = data.Add(dr(0).ToString)
         Loop
 
+        dr.Close()
         cmd.Dispose()
         Return data
 
@@ -264,9 +268,9 @@ Friend Class NoteEditForm
                     ") VALUES ( "
                 sql &= "'" & EscapeSqlLiteral(_titleSuffix.ToString.Trim) & StringTable.ReadString(794799)
                 sql &= "'" & EscapeSqlLiteral(_recordKey.ToString.Trim) & StringTable.ReadString(794799)
-                ' Dates are written with DateTime.ToString, which uses the current culture's
-                ' format. The server must be able to parse that format.
-                sql &= "'" & dtNoteDate.Value.ToString & StringTable.ReadString(794799)
+                ' Dates are written in the sortable ISO 8601 form, which does not depend on the
+                ' current culture and which the server parses the same way everywhere.
+                sql &= "'" & dtNoteDate.Value.ToString("s") & StringTable.ReadString(794799)
                 sql &= "'" & EscapeSqlLiteral(_userName.Trim) & StringTable.ReadString(794799)
                 ' The note type is taken from whichever radio button is checked. If none is
                 ' checked, an empty string is stored.
@@ -275,7 +279,7 @@ Friend Class NoteEditForm
                 sql &= StringTable.ReadString(4094324)
                 sql &= StringTable.ReadString(4094347)
                 sql &= StringTable.ReadString(4094366)
-                sql &= "'" & dtDueAlertOn.Value.ToString & StringTable.ReadString(794799)
+                sql &= "'" & dtDueAlertOn.Value.ToString("s") & StringTable.ReadString(794799)
                 sql &= StringTable.ReadString(4094389)
                 sql &= If(Me.chkAlert.Checked, "1", "0") & StringTable.ReadString(96368)
                 sql &= StringTable.ReadString(3975928)
@@ -293,7 +297,7 @@ Friend Class NoteEditForm
                 sql &= StringTable.ReadString(4094513)
                 sql &= StringTable.ReadString(4094570)
                 sql &= StringTable.ReadString(4094619)
-                sql &= ",[AlertOnDate] = '" & dtDueAlertOn.Value.ToString & "'"
+                sql &= ",[AlertOnDate] = '" & dtDueAlertOn.Value.ToString("s") & "'"
                 sql &= StringTable.ReadString(4094725)
                 sql &= ",[Alert] = " & If(Me.chkAlert.Checked, "1", "0")
                 sql &= ",[Completed] = " & If(Me.chkCompleted.Checked, "1", "0")
@@ -327,7 +331,7 @@ Friend Class NoteEditForm
             _isDirty = False
         End Try
 
-        Me.Close()
+        If Not _savingOnClose Then Me.Close()
 
     End Sub
     ''' <summary>
@@ -433,15 +437,18 @@ Friend Class NoteEditForm
     End Sub
     Private Sub NoteEditForm_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
-        ' The form closes only when PromptLogin returns 6; any other result cancels the close.
-        ' This handler does not save anything itself.
+        ' When PromptLogin returns 6 the changes are saved before the form closes; any other
+        ' result closes the form without saving.
         If _isDirty Then
 
             If DictionaryAddIn.PromptLogin("Would you like to save your changes?", StringTable.ReadString(798204), "", 4, 0, "", Nothing, StringTable.ReadString(12546), "", "", "") = 6 Then
                 'Yes
+                _savingOnClose = True
+                tsSave_Click(sender, EventArgs.Empty)
+                _savingOnClose = False
 
             Else
-                e.Cancel = True
+                e.Cancel = False
 
             End If
 
@@ -469,11 +476,10 @@ Friend Class NoteEditForm
                 Exit Sub
             End If
 
-            ' Deleting never removes the row; it only sets Completed to 1. If this condition is
-            ' false, sql stays empty, any error from the execute is swallowed, and the form closes
-            ' either way.
-            If _recordId <> -1 And _
-                DictionaryAddIn.PromptLogin("Delete Note?", StringTable.ReadString(4095283), "", 4, 0, "", Nothing, StringTable.ReadString(12546), "", "", "") = 6 Then
+            ' Deleting never removes the row; it only sets Completed to 1. A declined prompt runs
+            ' nothing and leaves the form open; a new note has no row, so Yes only closes the form.
+            Dim answer As Integer = DictionaryAddIn.PromptLogin("Delete Note?", StringTable.ReadString(4095283), "", 4, 0, "", Nothing, StringTable.ReadString(12546), "", "", "")
+            If _recordId <> -1 And answer = 6 Then
 
                 sql = ""
                 sql &= "UPDATE [SCH_USER_NOTE] "
@@ -481,19 +487,25 @@ Friend Class NoteEditForm
                 sql &= "Completed = 1 "
                 sql &= "WHERE [KEY] = " & _recordId.ToString
 
+            ElseIf answer <> 6 Then
+                Exit Sub
             End If
 
             cmd.CommandText = sql
             cmd.CommandType = CommandType.Text
             cmd.Connection = _connection
 
-            cmd.ExecuteNonQuery()
+            If sql <> "" Then cmd.ExecuteNonQuery()
+            ' A confirmed delete drops the unsaved edits, so the close below asks nothing and a
+            ' save cannot write Completed back to 0.
+            _isDirty = False
 
         Catch ex As Exception
+            DictionaryAddIn.ShowMessage("ERROR: NOTES_DELETE" & vbCrLf & ex.Message, StringTable.ReadString(798204), 0, 0, "", Color.Red, StringTable.ReadString(12546))
         End Try
 
-        ' This Close still passes through NoteEditForm_Closing, so the save prompt appears if
-        ' fields were edited before deleting.
+        ' This Close still passes through NoteEditForm_Closing; the save prompt appears only if
+        ' fields were edited and the delete failed.
         Me.Close()
 
     End Sub
