@@ -43,9 +43,8 @@ Partial Class PropertiesForm
         Dim firstLoop As Boolean = False
         Dim WindowName As String = ""
         Dim indvWindow As String = ""
-        ' These three are shared by every element of every window and sub-window. Only xDefValue
-        ' is cleared, and only when the element has the default-value property, so an element
-        ' lacking Name or FieldID keeps the previous element's value.
+        ' These three are shared by every element of every window and sub-window and are
+        ' cleared at the start of each element, so no element keeps the previous element's value.
         Dim xfieldName As String = ""
         Dim xfieldValue As String = ""
         Dim xDefValue As String = ""
@@ -82,6 +81,9 @@ Partial Class PropertiesForm
             For Each w As Object In _dictionaryForm.Windows
                 'get all visual elements first
                 For Each vis As Object In w.VisibleFocusOrder
+                    xfieldName = ""
+                    xfieldValue = ""
+                    xDefValue = ""
                     Try
                         For Each proper As Object In vis.GetType.GetProperties
                             Dim pName = proper.Name
@@ -213,6 +215,9 @@ Partial Class PropertiesForm
                 If CallByName(w, StringTable.ReadString(111932), CallType.Get) IsNot Nothing Then
                     For Each subWindow As Object In CallByName(w, StringTable.ReadString(111932), CallType.Get)
                         For Each vis As Object In subWindow.VisibleFocusOrder
+                            xfieldName = ""
+                            xfieldValue = ""
+                            xDefValue = ""
                             Try
                                 For Each proper As Object In vis.GetType.GetProperties
                                     Dim pName = proper.Name
@@ -287,7 +292,7 @@ Partial Class PropertiesForm
                                                     allText_JSON = allText_JSON & StringTable.ReadString(4100009) & Strings.Left(strAllText_WithDefault.Trim() & StringTable.ReadString(795731) & Space(45), 45) & StringTable.ReadString(4100022)
 
                                                     If design = StringTable.ReadString(112318) Or design = StringTable.ReadString(112255) Or design = StringTable.ReadString(112335) Or xDefValue.Trim = "" Then
-                                                        allText_JSON = allText_JSON & StringTable.ReadString(795731) & xDefValue & StringTable.ReadString(4100031)
+                                                        allText_JSON = allText_JSON & StringTable.ReadString(795731) & xDefValue.Trim & StringTable.ReadString(4100031)
                                                     Else
                                                         allText_JSON = allText_JSON & xDefValue & StringTable.ReadString(4100040)
                                                     End If
@@ -319,9 +324,8 @@ Partial Class PropertiesForm
 
             allText_JSON = allText_JSON.Trim
             ' Drops the last character and wraps the rest in braces. If no field produced a JSON
-            ' entry the string is empty, Substring gets length -1 and throws, so the catch below
-            ' shows the error and neither text box nor the grid is updated.
-            allText_JSON = "{" & allText_JSON.Substring(0, allText_JSON.Length - 1) & "}"
+            ' entry the string is empty and the result is just the braces.
+            allText_JSON = "{" & If(allText_JSON = "", "", allText_JSON.Substring(0, allText_JSON.Length - 1)) & "}"
             allText = allText & StringTable.ReadString(4100111) & formHeader & vbLf & vbLf & "____________________________________________________"
             rtfTGPValidate.Text = allText
             rtbJSONforFlow.Text = allText_JSON
