@@ -62,6 +62,7 @@ Partial Friend Class ResultsForm2
             dataGridView1.ColumnHeadersDefaultCellStyle.BackColor = Color.LightBlue
 
             dataGridView1.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithAutoHeaderText
+            dataGridView1.BindingContext = Me.BindingContext
             dataGridView1.AutoResizeColumns()
             dataGridView1.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
 
@@ -71,6 +72,7 @@ Partial Friend Class ResultsForm2
                 If column.Width > 250 Then
                     Select Case 1
                         Case 1
+                            column.AutoSizeMode = DataGridViewAutoSizeColumnMode.None
                             column.Width = 250
                     End Select
                 End If
