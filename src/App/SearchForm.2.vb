@@ -19,9 +19,9 @@ Partial Friend Class SearchForm
                             _searchEngine.lstSearchList.SelectedIndices.Add(0)
                         Else
                             If _searchEngine.lstSearchList.Items.Count > _searchEngine.lstSearchList.SelectedIndices(0) + 1 Then
-                                With _searchEngine.lstSearchList.Items(0)
-                                    .Selected = Not .Selected
-                                End With
+                                Dim lcNextIndex As Integer = _searchEngine.lstSearchList.SelectedIndices(0) + 1
+                                _searchEngine.lstSearchList.SelectedIndices.Clear()
+                                _searchEngine.lstSearchList.SelectedIndices.Add(lcNextIndex)
                             End If
                         End If
                     End If
@@ -159,7 +159,7 @@ Partial Friend Class SearchForm
                         Dim lcNewGroup As ListViewGroup
                         lcNewGroup = _searchEngine.lstSearchList.Groups.Add(_dataReader(StringTable.ReadString(4061847)).ToString.Trim, _dataReader(StringTable.ReadString(4061847)).ToString.Trim)
                         _searchEngine.lstSearchList.Items.Add(_dataReader(StringTable.ReadString(4061860)).ToString.Trim, _dataReader(StringTable.ReadString(4061869)))
-                        _searchEngine.lstSearchList.Items(Row).Group = _searchEngine.lstSearchList.Groups(_dataReader(StringTable.ReadString(4061847)))
+                        _searchEngine.lstSearchList.Items(Row).Group = _searchEngine.lstSearchList.Groups(_dataReader(StringTable.ReadString(4061847)).ToString.Trim)
                         _searchEngine.lstSearchList.Items(Row).SubItems.Add(_dataReader(StringTable.ReadString(4047182)).ToString.Trim)
                         _searchEngine.lstSearchList.Items(Row).SubItems.Add(_dataReader(StringTable.ReadString(4061884)).ToString.Trim)
                         Row = Row + 1
@@ -216,6 +216,9 @@ Partial Friend Class SearchForm
                     Call SearchCode()
                 End If
             Catch ex As Exception
+                If _dataReader IsNot Nothing AndAlso Not _dataReader.IsClosed Then
+                    _dataReader.Close()
+                End If
                 txtSearchCode.Text = ""
                 Dim intResult As System.Windows.Forms.DialogResult
                 intResult = System.Windows.Forms.MessageBox.Show(StringTable.ReadString(4061921) & SaveInputSearch & StringTable.ReadString(87886) & ex.Message & StringTable.ReadString(4061974), StringTable.ReadString(4062041), MessageBoxButtons.OK, MessageBoxIcon.Error)
