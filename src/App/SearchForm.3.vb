@@ -365,7 +365,7 @@ Partial Friend Class SearchForm
                         Dim hasRow As Boolean = reader.Read
                         ' The receipt field is filled only when the voucher query finds a row.
                         If reader.HasRows Then
-                            Dynamics.Forms.PopInvoiceEntry.PopInvoiceEntry.PopReceiptNumber.Value = documentNumber.Trim
+                            Dynamics.Forms.PopInvoiceEntry.PopInvoiceEntry.PopReceiptNumber.Value = reader.Item("VoucherNumber").ToString.Trim
                             Dynamics.Forms.PopInvoiceEntry.PopInvoiceEntry.PopReceiptNumber.RunValidate()
                         End If
                         reader.Close()
