@@ -228,6 +228,7 @@ Partial Friend Class SearchForm
                 _dataReader.Close()
             End If
         Catch myError As Exception
+            If _dataReader IsNot Nothing AndAlso Not _dataReader.IsClosed Then _dataReader.Close()
         End Try
     End Sub
 
