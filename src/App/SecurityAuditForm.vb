@@ -161,6 +161,7 @@ Partial Class SecurityAuditForm
                         cmbPossibleValues.SelectedIndex = cmbPossibleValues.Items.Count - 1
                     End If
                 End While
+                SQLReader.Close()
                 cmbPossibleValues.SelectedValue = Now.Year.ToString.Trim
                 cmbPossibleValues.Visible = True
                 AutoCompleteTxt(1, "<KEY 3>")
@@ -183,7 +184,7 @@ Partial Class SecurityAuditForm
 
             End If
 
-            If cmbProcess.SelectedItem = CLs_All_Configuration_Changes Then
+            If cmbProcess.SelectedItem = CLs_All_Security_Changes Then
                 lblProcessDescription.Text = "<LABEL 2>"
                 Label2.Visible = True : Label3.Visible = True
                 dtFrom.Visible = True
@@ -281,6 +282,7 @@ Partial Class SecurityAuditForm
             ' name and the year.
             ToolStripStatusLabel1.Text = " -- " & DictionaryAddIn.SiteName & " --- " & DictionaryAddIn.ProductName & "<TEXT 1>" & System.Reflection.Assembly.GetExecutingAssembly().GetName().Version.ToString() & "  Userid: " & DictionaryAddIn.CurrentUser.ToString.Trim & " :: Company Name: " & DictionaryAddIn.DatabaseName.Trim & "<TEXT 2>" & DictionaryAddIn.ClientName & "       " & Microsoft.VisualBasic.Right("0" & Now.Day.ToString, 2) & MonthName(Now.Month, True) & Now.Year.ToString & " " & Now.ToShortTimeString
         Catch ex As Exception
+            DictionaryAddIn.ShowMessage("Process Programming error:" & ex.Message, "Window_Analysis", 0, 0, "", Nothing, "0")
         End Try
     End Sub
     ''' <summary>
@@ -827,8 +829,8 @@ Partial Class SecurityAuditForm
         Dim grid As iGrid = DirectCast(sender, iGrid)
         Dim cell As iGCell = grid.Rows(e.RowIndex).Cells(e.ColIndex)
         Dim row As iGRow = grid.Rows(e.RowIndex)
-        If Val(cell.Value.ToString.Trim.Length) > 9 Then 'Make sure we have a minimum size to handle when we want to access it in the below code
-            If cell.Value.ToString.Substring(0, 8) = "_GP_to_TG" Then
+        If cell.Value IsNot Nothing AndAlso Val(cell.Value.ToString.Trim.Length) > 9 Then 'Make sure we have a minimum size to handle when we want to access it in the below code
+            If cell.Value.ToString.Substring(0, 9) = "_GP_to_TG" Then
                 ToolStripProgressBar1.Visible = True
                 Dim mSql As String
                 DictionaryAddIn.EnsureConnected(False)
@@ -914,7 +916,7 @@ Partial Class SecurityAuditForm
             If e.KeyCode = Keys.Enter Then
                 list = txtValue1.AutoCompleteCustomSource
                 For Each vr As Object In list
-                    If txtValue1.Text.ToUpper.Trim = vr.vendorid.Trim Then
+                    If txtValue1.Text.ToUpper.Trim = vr.ToString.ToUpper.Trim Then
                         txtValue1.Text = vr
                     End If
                 Next
