@@ -117,7 +117,7 @@ Partial Friend Class SqlObjectForm
             txtSQLTitle.Text = CStr(IIf(scriptSettings.FriendlyName.Trim <> "", scriptSettings.FriendlyName, scriptName))
             txtSQLTitle.ForeColor = System.Drawing.Color.Black
             If scriptSettings.Purpose.Trim <> "" Then
-                txtTGPEDescription.Text = "Description: " & scriptSettings.Purpose.Trim
+                txtTGPEDescription.Text = scriptSettings.Purpose.Trim
                 txtTGPEDescription.ForeColor = System.Drawing.Color.Black
             Else
                 txtTGPEDescription.Text = "Description"
@@ -438,6 +438,9 @@ Partial Friend Class SqlObjectForm
 
 
         Catch ex As Exception
+            scriptSettings.SqlObjectName = Nothing
+            scriptSettings.IsDirty = False
+            Throw
         End Try
     End Sub
 
@@ -465,6 +468,9 @@ Partial Friend Class SqlObjectForm
             scriptSettings.IsDirty = False
 
         Catch ex As Exception
+            scriptSettings.IsDirty = True
+            Dim message As Boolean
+            message = DictionaryAddIn.ShowMessage("Error => " & ex.Message, "Error", 0, 0, "", Nothing, StringTable.ReadString(12546))
         End Try
 
 
@@ -495,7 +501,7 @@ Partial Friend Class SqlObjectForm
             reader.Close()
             cmd.Dispose()
         Catch ex As Exception
-
+            Throw
         End Try
         Return result
 
@@ -537,6 +543,7 @@ Partial Friend Class SqlObjectForm
     Private Sub btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSave.Click
 
         SaveScriptProperties()
+        If scriptSettings.IsDirty AndAlso scriptSettings.SqlObjectName IsNot Nothing Then Exit Sub
         btnClear_Click(sender, e)
     End Sub
 
@@ -595,6 +602,7 @@ Partial Friend Class SqlObjectForm
             cmd.Connection = DictionaryAddIn.Connection
             reader = cmd.ExecuteReader
             lbStoredProcs.Items.Clear()
+            cmbSecurity.Items.Clear()
 
             While reader.Read()
                 lbActiveSPs.Items.Add(reader(StringTable.ReadString(110514)))
