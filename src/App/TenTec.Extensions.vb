@@ -17,6 +17,7 @@ Namespace App
         Private Class SavedRow
             Public Cells() As SavedCell
             Public Pattern As iGRowPattern
+            Public Type As iGRowType
         End Class
 
         Private Structure SavedCell
@@ -37,9 +38,11 @@ Namespace App
 
                 Dim _GridRow As iGRow = Grid.Rows(i)
                 Select Case _GridRow.Type
-                    Case iGRowType.Normal
+                    Case iGRowType.Normal, _
+                         iGRowType.ManualGroupRow
                         Dim _Row As New SavedRow
                         _Row.Pattern = _GridRow.Pattern
+                        _Row.Type = _GridRow.Type
                         ' One extra slot holds column -1, the row text cell, at index 0. With 4
                         ' columns each row keeps 5 cells, so column k is stored at k + 1.
                         ReDim _Row.Cells(0 To Grid.Cols.Count)
@@ -53,10 +56,12 @@ Namespace App
                             End With
                         Next k
                         _LastState.Rows.Add(_Row)
-                    ' Group rows are not stored as rows. Only their expanded state is kept, in
+                        If _GridRow.Type = iGRowType.ManualGroupRow Then
+                            _LastState.ExpandedFlags.Add(_GridRow.Expanded)
+                        End If
+                    ' Auto group rows are not stored as rows. Only their expanded state is kept, in
                     ' top-to-bottom order.
-                    Case iGRowType.AutoGroupRow, _
-                         iGRowType.ManualGroupRow
+                    Case iGRowType.AutoGroupRow
                         _LastState.ExpandedFlags.Add(_GridRow.Expanded)
                 End Select
 
@@ -85,11 +90,12 @@ Namespace App
             Grid.BeginUpdate()
 
             Grid.Rows.Clear()
-            ' Only normal rows are recreated here.
+            ' Normal and manual group rows are recreated here.
             Grid.Rows.Count = _LastState.Rows.Count
             For i As Integer = 0 To Grid.Rows.Count - 1
                 Dim _RowData As SavedRow = _LastState.Rows(i)
                 Grid.Rows(i).Pattern = _RowData.Pattern
+                Grid.Rows(i).Type = _RowData.Type
                 For k As Integer = -1 To Grid.Cols.Count - 1
                     Dim _CellData As SavedCell = _RowData.Cells(k + 1)
                     Dim Cel As iGCell = Grid.Cells(i, k)
