@@ -78,9 +78,11 @@ Namespace App
 
         Public Sub SaveWindow(ByVal handle As IntPtr, ByVal path As String, ByVal format As ImageFormat)
 
-            Dim bmp As Image = CaptureWindow(handle)
+            Using bmp As Image = CaptureWindow(handle)
 
-            bmp.Save(path, format)
+                bmp.Save(path, format)
+
+            End Using
 
         End Sub
 
@@ -95,9 +97,11 @@ Namespace App
 
         Public Sub SaveDesktop(ByVal path As String, ByVal format As ImageFormat)
 
-            Dim img As Image = GetDesktopImage()
+            Using img As Image = GetDesktopImage()
 
-            img.Save(path, format)
+                img.Save(path, format)
+
+            End Using
 
         End Sub
 
@@ -112,13 +116,15 @@ Namespace App
         ''' </summary>
         Public Function CropDesktop(ByVal rectFrom As Rectangle, ByVal intWidth As Integer, ByVal intHeight As Integer) As Bitmap
             Dim v As New WindowCapture
-            Dim bmpFrom As Bitmap = New Bitmap(v.GetDesktopImage())
-            Dim bmpTo As Bitmap = New Bitmap(intWidth, intHeight, bmpFrom.PixelFormat)
-            Dim rectTo As Rectangle = New Rectangle(rectFrom.X, rectFrom.Y, intWidth, intHeight)
-            Dim gh As Graphics = Graphics.FromImage(bmpTo)
-            Dim destRect As Rectangle = New Rectangle(0, 0, intWidth, intHeight)
-            gh.DrawImage(bmpFrom, destRect, rectTo.X, rectTo.Y, rectTo.Width, rectTo.Height, GraphicsUnit.Pixel)
-            Return bmpTo
+            Using desktop As Image = v.GetDesktopImage(), bmpFrom As Bitmap = New Bitmap(desktop)
+                Dim bmpTo As Bitmap = New Bitmap(intWidth, intHeight, bmpFrom.PixelFormat)
+                Dim rectTo As Rectangle = New Rectangle(rectFrom.X, rectFrom.Y, intWidth, intHeight)
+                Using gh As Graphics = Graphics.FromImage(bmpTo)
+                    Dim destRect As Rectangle = New Rectangle(0, 0, intWidth, intHeight)
+                    gh.DrawImage(bmpFrom, destRect, rectTo.X, rectTo.Y, rectTo.Width, rectTo.Height, GraphicsUnit.Pixel)
+                End Using
+                Return bmpTo
+            End Using
         End Function
 
         Private Class GdiNative
