@@ -147,7 +147,11 @@ Namespace App
                     ' This redraws the capture onto itself through its own Graphics, so
                     ' captureBitmap is darkened in place.
                     captureGraphics.DrawImage(captureBitmap, targetRect, 0, 0, captureBitmap.Width, captureBitmap.Height, System.Drawing.GraphicsUnit.Pixel, imageAttributes)
+                    captureGraphics.Dispose()
+                    imageAttributes.Dispose()
+                    Dim previousImage As Image = DictionaryAddIn.PreviewForm.BackgroundImage
                     DictionaryAddIn.PreviewForm.BackgroundImage = captureBitmap
+                    If previousImage IsNot Nothing AndAlso previousImage IsNot captureBitmap Then previousImage.Dispose()
                     ' The form was sized to the capture above, so Stretch draws it at about one to
                     ' one.
                     DictionaryAddIn.PreviewForm.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
