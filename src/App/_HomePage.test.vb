@@ -22,6 +22,9 @@ Namespace App
         Private m_Keywords As String
         Private m_ObjectType As String
         Private m_AutoSave As Boolean
+        Private m_IncludeSqlScript As Boolean
+        Private m_MultiValueParam As Boolean
+        Private m_ExcelFilePath As String
 
         '----------------------------------------------------------------------------------------------------------------
         <Category("Export"), DisplayName("Separate Thread"),
@@ -208,19 +211,42 @@ Namespace App
             End Set
         End Property
         ''' <summary>
-        ''' This and the auto-properties below it have no setter logic, so changing them never sets
-        ''' IsDirty.
+        ''' This and the two properties below it mark the settings dirty on any assignment.
         ''' </summary>
         <Category("Export"), DisplayName("Include SQL Script"), DefaultValue(False),
         Description("Include SQL Script in Excel File as hidden tab")>
         Public Property IncludeSqlScript() As Boolean
+            Get
+                Return m_IncludeSqlScript
+            End Get
+            Set(value As Boolean)
+                m_IncludeSqlScript = value
+                IsDirty = True
+            End Set
+        End Property
         <Category("Export"), DisplayName("Multi Value Param"), DefaultValue(False),
         Description("Allow converstion to '','','' when pasting multiple lines if string parameter with more than 100 char, to be used with 'IN (@param)' form ")>
         Public Property MultiValueParam() As Boolean
+            Get
+                Return m_MultiValueParam
+            End Get
+            Set(value As Boolean)
+                m_MultiValueParam = value
+                IsDirty = True
+            End Set
+        End Property
         '----------------------------------------------------------------------------------------------------------------
         <Category("Export"), Editor(GetType(System.Windows.Forms.Design.FolderNameEditor), GetType(System.Drawing.Design.UITypeEditor)),
         Description("Path of Excel File")>
         Public Property ExcelFilePath() As String
+            Get
+                Return m_ExcelFilePath
+            End Get
+            Set(value As String)
+                m_ExcelFilePath = value
+                IsDirty = True
+            End Set
+        End Property
         '----------------------------------------------------------------------------------------------------------------
         <Category("Version"), DefaultValue("2.5")>
         Public Property ScriptVersion() As String = "2.5"
