@@ -60,7 +60,7 @@ Namespace App
             obj_field_tooltips.Add(StringTable.ReadString(102072), StringTable.ReadString(788049))
             obj_field_labels.Add(StringTable.ReadString(102132), StringTable.ReadString(786916))
             obj_field_tooltips.Add(StringTable.ReadString(102132), StringTable.ReadString(786939))
-            obj_field_labels.Add(StringTable.ReadString(102132), StringTable.ReadString(786958))
+            obj_field_labels(StringTable.ReadString(102132)) = StringTable.ReadString(786958)
             ' This field has entries in every table except the relation table and the two relation
             ' query tables.
             obj_field_labels.Add(StringTable.ReadString(102202), StringTable.ReadString(788213))
@@ -125,7 +125,7 @@ Namespace App
             obj_field_tooltips.Add(StringTable.ReadString(104457), StringTable.ReadString(787192))
             obj_field_ImgKeys.Add(StringTable.ReadString(104457), StringTable.ReadString(787124))
             obj_field_RndLength.Add(StringTable.ReadString(104457), StringTable.ReadString(787550))
-            obj_field_RndLength.Add(StringTable.ReadString(104457), StringTable.ReadString(787571))
+            obj_field_RndLength(StringTable.ReadString(104457)) = StringTable.ReadString(787571)
             obj_field_ImgActionKeys.Add(StringTable.ReadString(104457), StringTable.ReadString(13393))
             obj_field_RelationCol.Add(StringTable.ReadString(104457), StringTable.ReadString(842203))
             obj_field_labels.Add(StringTable.ReadString(104589), StringTable.ReadString(787595))
