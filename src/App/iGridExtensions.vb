@@ -217,7 +217,7 @@ Namespace App
                 fmtRange.DeviceContext = hdc            'Use the same device context for calculating size
                 fmtRange.TargetContext = hdc            'on target device as the one that will be used for drawing
                 fmtRange.RenderRect = rect
-                fmtRange.RenderRect = fmtRange.PageRect
+                fmtRange.PageRect = rect
                 fmtRange.CharStart = 0                  'Indicates starting character in text
                 fmtRange.CharEnd = -1                   'Indicates last character by -1, i.e., format all
 
@@ -232,6 +232,8 @@ Namespace App
                 Try
                     ' Send the msg to the control without rendering
                     rich_text_box().SendNativeMessage(EM_FORMATRANGE, New IntPtr(Convert.ToInt32(m)), pin.AddrOfPinnedObject())
+                    ' Read back the pinned copy, which the control has updated
+                    fmtRange = CType(pin.Target, FormatRange)
                 Finally
                     ' Free the pinned handle
                     pin.Free()
@@ -452,6 +454,8 @@ Namespace App
     ' Draws a numeric cell value (a fraction) as a percentage bar.
     ' Cells without a value are not drawn.
     Friend Class ProgressBarCellPainter
+        Private attachedCols As New List(Of iGCol)()
+
         Public Sub New()
         End Sub
 
@@ -460,8 +464,11 @@ Namespace App
         Public Sub AttachToColumn(ByVal grid As iGrid, ByVal col As iGCol)
             ' To receive the 'grid.CustomDrawCellForeground' event set the flag 'Foreground'
             col.CellStyle.CustomDrawFlags = col.CellStyle.CustomDrawFlags Or iGCustomDrawFlags.Foreground
-            ' Each call adds another handler. The handler does not check the column, so it acts on
-            ' every cell the grid raises the event for.
+            ' The handler is attached once per grid and only draws cells of attached columns.
+            If Not attachedCols.Contains(col) Then
+                attachedCols.Add(col)
+            End If
+            RemoveHandler grid.CustomDrawCellForeground, New iGCustomDrawCellEventHandler(AddressOf CustomDrawCellForeground_Handler)
             AddHandler grid.CustomDrawCellForeground, New iGCustomDrawCellEventHandler(AddressOf CustomDrawCellForeground_Handler)
         End Sub
 
@@ -473,6 +480,9 @@ Namespace App
 
             'Get the cell  and cell value
             Dim cell As iGCell = grid.Cells(e.RowIndex, e.ColIndex)
+            If Not attachedCols.Contains(cell.Col) Then
+                Return
+            End If
             Dim value As Object = cell.Value
 
             Dim rect As Rectangle
@@ -498,11 +508,12 @@ Namespace App
                     e.Graphics.FillRectangle(Brushes.SandyBrown, rect.X, rect.Y, width, rect.Height)
                     'Draw border
                     e.Graphics.DrawRectangle(Pens.SaddleBrown, rect)
-                    Dim format As New StringFormat()
-                    format.Alignment = StringAlignment.Center
-                    format.LineAlignment = StringAlignment.Center
-                    'Draw string
-                    e.Graphics.DrawString(String.Format("{0:0}%", percent * 100.0), grid.Font, SystemBrushes.ControlText, rect, format)
+                    Using format As New StringFormat()
+                        format.Alignment = StringAlignment.Center
+                        format.LineAlignment = StringAlignment.Center
+                        'Draw string
+                        e.Graphics.DrawString(String.Format("{0:0}%", percent * 100.0), grid.Font, SystemBrushes.ControlText, rect, format)
+                    End Using
                 End If
                 '========================================================================== 
             End If
