@@ -222,8 +222,8 @@ Namespace A
             Dim exInner As Exception = Nothing
             Try
 
-                ' An exception raised in this block is held in exInner and not rethrown, so the
-                ' outer Catch handles only errors outside it.
+                ' An exception raised in this block is held in exInner and rethrown, so the
+                ' outer Catch also handles it.
                 Try
                     '================================================================================
                     If CO_GPIsClosing Then
@@ -246,6 +246,7 @@ Namespace A
                     If CO_GPIsClosing = CO_No Then CO_tmrDelayExtend.Enabled = CO_Yes
 
                 Catch exInner
+                    Throw
                 End Try
 
             Catch Ex As Exception
