@@ -100,12 +100,19 @@ Namespace A
 				Dim rectangle As System.Drawing.Rectangle
 				Dim rectanglef As System.Drawing.RectangleF
 				brush = New System.Drawing.Drawing2D.LinearGradientBrush(pointStart, pointStop, g, m)
-				' Drawing through CreateGraphics is not kept, so the next repaint of the window
-				' covers it.
-				graphics = e.CreateGraphics()
-				graphics.FillRectangle(brush, e.ClientRectangle)
-				graphics.Dispose()
-				graphics = Nothing
+				Try
+					' Drawing through CreateGraphics is not kept, so the next repaint of the window
+					' covers it.
+					graphics = e.CreateGraphics()
+					Try
+						graphics.FillRectangle(brush, e.ClientRectangle)
+					Finally
+						graphics.Dispose()
+					End Try
+					graphics = Nothing
+				Finally
+					brush.Dispose()
+				End Try
 			Catch ex As Exception
 			End Try
 		End Sub
