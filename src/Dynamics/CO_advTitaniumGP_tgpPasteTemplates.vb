@@ -104,7 +104,6 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
                 "          <td width="" 30%"" align=""left"" rowspan="" 2"">Address ID</td>" &
                 "          <td width="" 70%"" align=""left"" bgcolor="" #D1D2CA"" rowspan=""2"">{ADDTEMP.ADDRESSID}</td>"
             sHTML = sHTML & "        </tr>"
-            sHTML = sHTML & "</table>"
             ' CO_TemplateExtended is read again for the second Field Service block below. Both
             ' blocks appear together as long as the flag does not change during this call.
             If CO_advTitaniumGP_TitaniumGP.CO_TemplateExtended = True Then
@@ -119,6 +118,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
                 sHTML = sHTML & "  </tr>" & "  <tr>" & "    <td width=""146"" align=""left"">Battery Information</td>"
                 sHTML = sHTML & "    <td width=""199"" align=""left"" bgcolor=""#D1D2CA"">{FS_Battery_Information.UDS_DESCRIPTION}</td>" & "  </tr>"
             End If
+            sHTML = sHTML & "</table>"
             sHTML = sHTML & "      </table>"
             sHTML = sHTML & "<table border=""0"" width=""100%"">" &
                 "<tr>" &
@@ -287,7 +287,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
                     "          <td align=""left"" width=""18%"">Account Row ID</td>" &
                     "          <td align=""left"" bgcolor="" #D1D2CA"" width=""32%"">{PMTRANS.ARDSCTTYPID}</td>"
             End If
-            If CO_advTitaniumGP_TitaniumGP.CO_TemplateIncludeExchangeRate = True Then sHTML = sHTML & "        </tr>"
+            If CO_advTitaniumGP_TitaniumGP.CO_TemplateExtended = True Then sHTML = sHTML & "        </tr>"
             sHTML = sHTML & "      </table>"
             sHTML = sHTML & "    </td>"
             sHTML = sHTML & "  </tr>"
@@ -328,10 +328,10 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
                 sHTML = sHTML & "        <tr>"
                 sHTML = sHTML & "          <td colspan="" 4"" bgcolor="" #003366"" align=""left"" height="" 24""><b>"
                 sHTML = sHTML & "          <font color="" #c0c0c0"" size="" 4"">Accounting Transactions Information</font></b></td>"
+                sHTML = sHTML & "        </tr>"
                 ' Tax Commission is the only placeholder row in this section, and it needs both
                 ' the extended and AA options. Without AA the section shows only its heading.
                 If CO_advTitaniumGP_TitaniumGP.CO_TemplateAA = True Then
-                    sHTML = sHTML & "        </tr>"
                     sHTML = sHTML & "        <tr>"
                     sHTML = sHTML & "          <td align=""left"" height=""20"" width=""18%"">Tax Commission</td>"
                     sHTML = sHTML & "          <td align=""left"" bgcolor="" #D1D2CA"" height=""20"" width=""82%"">{PMTRANS.TAXCMMSN}</td>"
@@ -402,9 +402,8 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
                     sHTML = sHTML & "  <tr>"
                     sHTML = sHTML & "    <td align=""left"" height=""20""style=""border-bottom-style: solid; border-bottom-width: 0px""><b>Transaction Amount</b></td>"
                     sHTML = sHTML & "    <td align=""right"" bgcolor=""#D1D2CA"" height=""20"" style=""border-bottom-style: solid; border-bottom-width: 0px"">{PM_TaxDetail.PURTAX}</td>"
-                End If
-                ' From here to the end of the block, rows are appended whenever the extended
-                ' option is on, whether or not the exchange-rate option is set.
+                ' The remaining tax rows and the closing tags of the tax detail table also need
+                ' the exchange-rate option.
                 sHTML = sHTML & "    <td width=""45%""></td>" & "  </tr>"
                 sHTML = sHTML & "  <tr>" &
                     "    <td align=""left"" height=""20"" style=""border-top-style: solid; border-top-width: 1px"">Trade Tax</td>"
@@ -428,6 +427,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
                     "  </tr>"
                 sHTML = sHTML & "</table>"
                 sHTML = sHTML & "</td>" & "</tr>"
+                End If
                 sHTML = sHTML & "</table>"
             End If
             sHTML = sHTML & "</html>"
