@@ -111,7 +111,7 @@ Partial Public Class CO_advTitaniumGP_frmGrid
                 CO_dGrid.Columns(7).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                 CO_dGrid.Columns(8).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                 CO_dGrid.Columns(9).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-                CO_dGrid.Columns(10).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+                If CO_dGrid.Columns.Count > 10 Then CO_dGrid.Columns(10).DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
 
                 ' The integer part always has at least two digits: 5.1 shows as "05.10", and
                 ' 1234.56789 as "1,234.5679".
@@ -121,7 +121,7 @@ Partial Public Class CO_advTitaniumGP_frmGrid
 
                 CO_dGrid.Columns(9).DefaultCellStyle.Format = "d"
 
-                CO_dGrid.Columns(10).DefaultCellStyle.Format = "c"
+                If CO_dGrid.Columns.Count > 10 Then CO_dGrid.Columns(10).DefaultCellStyle.Format = "c"
 
                 '2015-01-13 prevent error on autoresize in dgrid
                 If CO_dGrid.RowCount > 0 Then
@@ -134,7 +134,7 @@ Partial Public Class CO_advTitaniumGP_frmGrid
                 CO_dGrid.Columns(1).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 CO_dGrid.Columns(5).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
                 CO_dGrid.Columns(6).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
-                CO_dGrid.Columns(10).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
+                If CO_dGrid.Columns.Count > 10 Then CO_dGrid.Columns(10).HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
 
                 CO_dGrid.ColumnHeadersHeight = 25
 
