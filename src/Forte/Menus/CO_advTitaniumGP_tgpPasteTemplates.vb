@@ -160,7 +160,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
                                 "<main-window>yes</main-window>" & cCRLF & _
                                 "<customer-specific>yes</customer-specific>" & cCRLF & _
                                 "<tablename>IV00107</tablename>" & cCRLF & _
-                                "<window-title>Item Maintenance</window-title>" & cCRLF & _
+                                "<window-title>Item Currency Maintenance</window-title>" & cCRLF & _
                                 "<table-access-method>Forward Only</table-access-method>" & cCRLF & _
                                 "<specific-key-values>Yes</specific-key-values>" & cCRLF & _
                                 "<compare-fields>Use key fields</compare-fields>" & cCRLF & _
