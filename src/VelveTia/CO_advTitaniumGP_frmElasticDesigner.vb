@@ -5,7 +5,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
 
     Private Sub CO_cmbtabimage_DrawItem(ByVal e As System.Object, ByVal g As System.Windows.Forms.DrawItemEventArgs)
         Try
-            If g.Index = CO_cmbtabimage.Items.Count - 1 Then
+            If g.Index >= 0 AndAlso g.Index <= CO_cmbtabimage.Items.Count - 1 Then
                 ' Assumes the image list holds an image at each entry's index; the image is drawn
                 ' from the entry's top-left corner.
                 g.Graphics.DrawImage(CO_ilTabImages.Images(g.Index), g.Bounds.Left, g.Bounds.Top)
