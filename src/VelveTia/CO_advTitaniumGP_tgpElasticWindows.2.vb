@@ -372,9 +372,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     Public Shared Sub CO_tnIntransitEntry_DeleteRecordHdr(ByVal e As System.Object, ByVal g As System.EventArgs)
         Try
 
-            ' Runs only when a number was stored but the window field is now empty; in that case
+            ' Runs only when no number was stored but the window field still has one; in that case
             ' the stored value is replaced with the trimmed window value.
-            If CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindowDocumentNo.Trim <> "" And CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.OrderDocumentId.Value.ToString = "" Then
+            If CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindowDocumentNo.Trim = "" And CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.OrderDocumentId.Value.ToString.Trim <> "" Then
                 CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindowDocumentNo = CO_advTitaniumGP_TitaniumGP.CO_tnInTransitEntryWindow.OrderDocumentId.Value.ToString.Trim
             End If
             ' The header key is the stored document number, not the live window field. The two
