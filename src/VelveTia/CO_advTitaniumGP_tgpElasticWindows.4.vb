@@ -5,7 +5,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Try
             ' Single quotes are doubled so the value stays inside the filter literal. The value is
             ' trimmed before matching.
-            Dim lrows() As DataRow = p_oTable.Select("[" & p_iColumn & "]" & "='" & p_sValue.Trim.Replace("'", "''") & "'")
+            Dim lrows() As DataRow = p_oTable.Select("[" & p_oTable.Columns(p_iColumn).ColumnName & "]" & "='" & p_sValue.Trim.Replace("'", "''") & "'")
             Dim lint As Integer
 
             If p_iColumn = lDS_CompaniesAcl.strBNLCLNTD_COLUMN__NAME And p_sValue.Trim = cstrSPACE Then lint = BOJ_LoadloadTenantID
