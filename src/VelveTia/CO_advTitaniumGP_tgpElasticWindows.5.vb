@@ -92,12 +92,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_ReturnDate = mtbDate.Text
             '-- Show the modal window
             fcalCalendar.ShowDialog()
+            fcalCalendar.Dispose()
             '-- Once going back to the source window
             '-- Set the values of the text box that is pressed at the control panel
             mtbDate.Text = CO_advTitaniumGP_TitaniumGP.CO_ReturnDate
             '-- So you can move the window again
             CO_advTitaniumGP_TitaniumGP.CO_TGPCanRepositionWindow = True
         Catch ex As Exception
+            CO_advTitaniumGP_TitaniumGP.CO_TGPCanRepositionWindow = True
             ' The answer is ignored, so either button just ends the handler.
             If CO_advTitaniumGP_TitaniumGP.CO_advMessage(String.Concat(CO_MESSAGECALENDARERROR, ex.Message), CO_INFORMATION, CO_CONTINUATIONMESSAGE, CO_CANCELMESSAGE, "", Nothing, CO_TGPSERVER) Then
 
