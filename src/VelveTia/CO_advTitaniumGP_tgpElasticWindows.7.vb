@@ -78,7 +78,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNInternetAddress
                     CO_sKeyfields = "Master_Type"
                     CO_sKeyfields1 = "Master_ID"
-                    CO_sKeyfields = "ADRSCODE"
+                    CO_sKeyfields2 = "ADRSCODE"
 
                 Case (CO_advTitaniumGP_TitaniumGP.CO_sWNAccountMaintenance)  ' ************Accounts**************************************************************************
                     CO_sKeyfields = "ACTNUMST"
@@ -594,11 +594,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
                     ' The last key column has no CO_iTabPage condition. It is added whenever the
                     ' table has it and CO_sAuxKey5 is not blank.
-                    If (CO_iFound Or CO_iFound1 Or CO_iFound2 Or CO_iFound3 Or CO_iFound4) And CO_iFound5 And CO_sAuxKey5.Trim <> "" Then CO_sSQL += " AND "
+                    If (CO_iFound Or CO_iFound1 Or CO_iFound2 Or CO_iFound3 Or CO_iFound4) And CO_iFound5 And CO_sAuxKey5.Trim <> "" And CO_sSQL.EndsWith(" WHERE ") = False Then CO_sSQL += " AND "
                     If CO_sKeyfields5 <> "" And CO_iFound5 And CO_sAuxKey5.Trim <> "" Then
                         CO_sSQL = CO_sSQL & " " & CO_sKeyfields5 & " = @CO_sKey5"
                         CO_ConnectionCommand3.Parameters.AddWithValue("@CO_sKey5", CO_sAuxKey5)
                     End If
+                    If CO_sSQL.EndsWith(" WHERE ") Then Continue While
 
                     ' 100 attempts with a 10 ms pause each give at least about one second of
                     ' waiting before the last transient error is rethrown. That does not count the
