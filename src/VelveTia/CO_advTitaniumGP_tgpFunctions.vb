@@ -39,9 +39,11 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 myCommand.Parameters.AddWithValue("@ACTINDX", lIndexNo)
 
                 dtrGLAccountNum = myCommand.ExecuteReader()
-                If dtrGLAccountNum.Read Then
-                    cResult = dtrGLAccountNum("ACTNUMST")
-                End If
+                Using dtrGLAccountNum
+                    If dtrGLAccountNum.Read Then
+                        cResult = dtrGLAccountNum("ACTNUMST")
+                    End If
+                End Using
 
             Catch ex As Exception
             End Try
@@ -80,9 +82,11 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 myCommand.Parameters.AddWithValue("@ACTNUMST", lAcctNum.Trim)
 
                 dtrGLAccountNum = myCommand.ExecuteReader()
-                If dtrGLAccountNum.Read Then
-                    cResult = dtrGLAccountNum("ACTINDX").ToString
-                End If
+                Using dtrGLAccountNum
+                    If dtrGLAccountNum.Read Then
+                        cResult = dtrGLAccountNum("ACTINDX").ToString
+                    End If
+                End Using
 
             Catch ex As Exception
             End Try
