@@ -258,9 +258,9 @@ Namespace VelveTia
                     .CommandType = CommandType.Text
                     .CommandText = gSQLString
                     ' The window's current transaction number is passed as TrxID, which is
-                    ' declared as an output.
+                    ' declared as an input and output.
                     Dim gxSQLResult As SqlClient.SqlParameter = .Parameters.AddWithValue("TrxID", CType(CO_advTitaniumGP_TitaniumGP.CO_tnAssemblyEntryWindow.TrxId, FieldReadWrite(Of String)).Value.ToString.Trim)
-                    .Parameters.Item("TrxID").Direction = ParameterDirection.Output
+                    .Parameters.Item("TrxID").Direction = ParameterDirection.InputOutput
                     Dim gxErrString As SqlClient.SqlParameter = .Parameters.Add(CO_StrErrs, SqlDbType.NVarChar, rsConnTwo)
                     .Parameters.Item(CO_StrErrs).Direction = ParameterDirection.Output
                     Call CO_advTitaniumGP_TitaniumGP.CO_advLogging(CO_Res_Starting, CO_sString, gMacroString)
