@@ -33,6 +33,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Dim intCurr As Integer
         Dim k As Integer
         Dim ex As Exception
+        Dim bTran As Boolean = False
 
         Dim msgColor As Color
         Dim cm As SqlCommand = New SqlCommand
@@ -74,14 +75,14 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
             'Set here the Data Types of Fields of Table in Paste.
             sDataArray(0) = Constants.DataTypeString
-            sDataArray(1) = Constants.DataTypeString
+            sDataArray(1) = Constants.DataTypeDate
             sDataArray(2) = Constants.DataTypeCurrency
-            sDataArray(3) = Constants.DataTypeCurrency
-            sDataArray(4) = Constants.DataTypeCurrency
-            sDataArray(5) = Constants.DataTypeCurrency
-            sDataArray(6) = Constants.DataTypeCurrency
-            sDataArray(7) = Constants.DataTypeDate
-            sDataArray(8) = Constants.DataTypeDate
+            sDataArray(3) = Constants.DataTypeString
+            sDataArray(4) = Constants.DataTypeString
+            sDataArray(5) = Constants.DataTypeString
+            sDataArray(6) = Constants.DataTypeString
+            sDataArray(7) = Constants.DataTypeString
+            sDataArray(8) = Constants.DataTypeCurrency
             sDataArray(9) = Constants.DataTypeString
             sDataArray(10) = Constants.DataTypeString
 
@@ -99,7 +100,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             iSizeArray(10) = 1
 
             'Re-numbering column numbers....
-            For k = 4 To dtData.Columns.Count - 5
+            For k = 0 To dtData.Columns.Count - 1
                 sCol = CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(dtData.Rows(0)(k).ToString)
                 If "DOCNUMBR, DOCNUMBER, DOCUMENT NUMBER, DOCUMENTNUMBER, NOTA DI CREDITO, CREDIT NOTE, CREDITNOTE, AVOIR".Contains(sCol) And sCol.Length > 6 Then
                     dtData.Columns(k).ColumnName = sFieldArray(0)
@@ -142,9 +143,9 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                     'Inforamation for Main Part of Batch
                     'For GP
-                    For j = 0 To dtData.Rows.Count - 1
+                    For j = 1 To dtData.Rows.Count - 1
                         'For GP includes all fields for rmApplySQL
-                        cmsql += ",@tgpDocument=N'"
+                        If j = 1 Then cmsql += ",@tgpDocument=N'"
                         For i = 0 To sFieldArray.Length - 1
                             cmsql = cmsql & sFieldArray(i).ToString.Trim & "','"
                         Next
@@ -229,6 +230,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                     cm.CommandText = Resources.BeginTransaction
                     cm.ExecuteNonQuery()
+                    bTran = True
                     cm.CommandText = Resources.SetIDontCareEuro
                     cm.ExecuteNonQuery()
 
@@ -245,16 +247,27 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                     SourceDocumentNumber = cm.Parameters(Resources.Dex_Sql_Flag).Value.ToString
 
-                    cm.CommandText = Resources.BeginTransaction
+                    cm.CommandText = "COMMIT TRANSACTION"
                     cm.ExecuteNonQuery()
+                    bTran = False
 
                     'Show Message
                     CO_advTitaniumGP_TitaniumGP.CO_advMessage(Resources.Code_10545 + SourceDocumentNumber.Trim, Resources.Paste, Constants.DexStatusMessageInformationalIcon, Constants.DexStatusMessageOKOnly, "", Color.LimeGreen, Resources.Register)
 
                     System.Windows.Forms.Clipboard.Clear()
                 Catch ex
+                    If bTran Then
+                        Try
+                            cm.Parameters.Clear()
+                            cm.CommandText = "IF @@TRANCOUNT > 0 ROLLBACK TRANSACTION"
+                            cm.ExecuteNonQuery()
+                        Catch
+                        End Try
+                    End If
                     'Get and Display exception message
                     CO_advTitaniumGP_TitaniumGP.CO_advMessage(ex.Message, Resources.Paste, Constants.DexStatusMessageInformationalIcon, Constants.DexStatusMessageOKOnly, "", Color.Red, Resources.Register)
+                Finally
+                    cm.Dispose()
                 End Try
             End If
         End If
