@@ -48,8 +48,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         Dim tgpDebug As Boolean
         Dim tgpSQL As String
         Dim tgpParameter As String
-        Dim tgpdbr As SqlClient.SqlDataReader
-        Dim tgpdbr2 As SqlClient.SqlDataReader
+        Dim tgpdbr As SqlClient.SqlDataReader = Nothing
+        Dim tgpdbr2 As SqlClient.SqlDataReader = Nothing
         Dim objwin As Object
         Dim objdb As Object
         Dim p As Object
@@ -201,7 +201,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                                             ElseIf tProp = "DataType" Then
                                                 cColumn3Value = objfld.GetType().ToString
                                             ElseIf tProp = "ColumnDesc" Then
-                                                If objfld.GetType.ToString() = tgpt.tgpt And objfld.GetType.ToString() = tgpt.tgptP Then
+                                                If objfld.GetType.ToString() = tgpt.tgpt OrElse objfld.GetType.ToString() = tgpt.tgptP Then
                                                     cColumn4Value = p2.GetValue(objfld, Nothing).ToString & "_pa"
                                                 Else
                                                     cColumn4Value = ""
@@ -251,6 +251,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 tgpCmd2.Connection = CO_sConn
                 tgpCmd2.CommandType = CommandType.StoredProcedure
                 tgpCmd2.CommandText = cmdName
+                tgpCmd2.Parameters.Clear()
                 ' Collects the name/value pairs bound for this procedure. They are written to the
                 ' log entry only.
                 tgpParameter2 = ""
@@ -298,6 +299,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                         End If
                     Next r
                 End While
+                tgpdbr.Close()
                 ' The return-value and output parameters are added only when the procedure
                 ' declares them, and always after the field parameters.
                 If bParaDefault Then
@@ -458,6 +460,9 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             Debug.Print(ex.Message)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "")
+        Finally
+            If tgpdbr IsNot Nothing Then tgpdbr.Close()
+            If tgpdbr2 IsNot Nothing Then tgpdbr2.Close()
         End Try
         Return tgpReturnCommand
     End Function
