@@ -351,7 +351,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 
             End If
             
-            CO_advTitaniumGP_TitaniumGP.CO_IsItemTransactionEntryExtended = False
+            CO_advTitaniumGP_TitaniumGP.CO_isItemTransactionSerialsExtended = False
             
         End If
 
