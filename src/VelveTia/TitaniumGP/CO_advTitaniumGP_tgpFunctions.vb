@@ -17,15 +17,15 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             Dim tValue As String
 
             tValue = pValue.Replace(Chr(34), "'")
-            pValue.Replace(Chr(34), "'")
-            tValue = pValue.Replace(Chr(10), " ")
-            tValue = pValue.Replace(Chr(13), " ")
-            tValue = pValue.Replace("|", " ")
+            pValue = pValue.Replace(Chr(34), "'")
+            pValue = pValue.Replace(Chr(10), " ")
+            pValue = pValue.Replace(Chr(13), " ")
+            pValue = pValue.Replace("|", " ")
 
             tSwitch = Left(pValue, pWidth) <> Chr(1) And (pValue.Trim.ToLower <> pTruncPrefix.Trim.ToLower)
             If tSwitch Then
                 Select Case True
-                    Case 1
+                    Case Else
                         Return """" & Replace(Left(pValue, pWidth), """", "''") & """"
                 End Select
             Else
@@ -110,13 +110,14 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
             ''replaces enconters
 
-            pValue.Replace(Chr(34), "'")
-            pValue.Replace(Chr(34), "'")
-            pValue.Replace(Chr(10), " ")
+            pValue = pValue.Replace(Chr(34), "'")
+            pValue = pValue.Replace(Chr(13), " ")
+            pValue = pValue.Replace(Chr(10), " ")
             Dim ptemp As String = pValue
             'more replacements 
             Dim tBig As String = ptemp.Replace(tSepSet, String.Concat("", tSepValue, "", tSepValue, ""))
             Dim tchar2 As String = pValue.Replace("|", " ")
+            pValue = tchar2
 
 
             Try
@@ -147,9 +148,8 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(False)
                 t_SqlCmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
                 t_SqlCmd.CommandType = CommandType.Text
-                t_SqlCmd.CommandText = "SELECT ACTNUMST FROM GL00105 WHERE ACTNUMBR_1 = @pValue" _
-                                   & " AND ACTNUMBR_2 = @pSepValue AND ACTNUMBR_3 = @pValue" _
-                                   & " AND LEN(ACTNUMST) = @pAcctLength"
+                t_SqlCmd.CommandText = "SELECT ACTNUMST FROM GL00105 WHERE REPLACE(ACTNUMST, @pSepValue, '') = @pValue" _
+                                   & " AND LEN(REPLACE(ACTNUMST, @pSepValue, '')) = @pAcctLength"
                 t_SqlCmd.Parameters.AddWithValue("@pValue", pValue.Trim)
                 t_SqlCmd.Parameters.AddWithValue("@pSepValue", tSepValue)
                 t_SqlCmd.Parameters.AddWithValue("@pAcctLength", CO_advTitaniumGP_TitaniumGP.CO_aAcctLength.ToString)
@@ -185,11 +185,11 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
             ' replace Eneters 
 
-            pValue.Replace(Chr(34), "'")
+            pValue = pValue.Replace(Chr(34), "'")
             tValue = pValue.Replace(Chr(34), "'")
-            tValue = pValue.Replace(Chr(10), " ")
-            tValue = pValue.Replace(Chr(13), " ")
-            tValue = pValue.Replace("|", " ")
+            pValue = pValue.Replace(Chr(10), " ")
+            pValue = pValue.Replace(Chr(13), " ")
+            pValue = pValue.Replace("|", " ")
 
             tSwitch = pValue.Trim = "" Or pValue.Trim = Chr(13)
             Select Case True
@@ -210,7 +210,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                     tSwitch = pValue = "**"
                     If tSwitch Then pValue = ""
 
-                    tSwitch = CO_advTitaniumGP_TitaniumGP.CO_UseValFunction
+                    tSwitch = CO_advTitaniumGP_TitaniumGP.CO_UseValFunction Or Not IsNumeric(pValue)
                     If tSwitch Then pValue = Str(Val(pValue))
                     pValue = FormatNumber(pValue.ToString, pDecPlace, TriState.True, TriState.False, TriState.False)
                     tReturn = pValue
@@ -257,6 +257,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                     tSwitch = pValue = "**"
                     If tSwitch Then pValue = ""
 
+                    If Not IsNumeric(pValue) Then pValue = Str(Val(pValue))
                     pValue = FormatNumber(pValue, pDecPlace, TriState.False, TriState.False, TriState.False)
                     tReturn = pValue
             End Select
