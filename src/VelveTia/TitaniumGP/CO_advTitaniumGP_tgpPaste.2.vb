@@ -24,7 +24,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                 ' The line is empty when the table has no columns.
                 If sLine.Length > 0 Then
-                    sLine = sLine.Substring(0, sLine.Length - 1)
+                    sLine = sLine.Substring(0, sLine.Length - 2)
                 End If
                 Debug.Print(sLine)
 
