@@ -156,7 +156,8 @@ Namespace VelveTia.TitaniumGP
             ' Row 0 is read as the header row, and each header is renamed to the first list that
             ' contains it. An empty header never matches. An unrecognised header keeps its own
             ' name for CO_UnmatchedColumns. Two headers that map to the same name raise
-            ' DuplicateNameException, and this loop is outside the Try.
+            ' DuplicateNameException, which is reported and stops the paste.
+            Try
             For lcvCon = 0 To dtRng.Columns.Count - 1
                 ssCol = CStr(CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(dtRng.Rows(0)(lcvCon).ToString))
                 If advTitaniumGP_sItemNumberHeaders.Contains(ssCol) And ssCol.Length > 0 Then
@@ -191,6 +192,10 @@ Namespace VelveTia.TitaniumGP
                     dtRng.Columns(lcvCon).ColumnName = advTitaniumGP_sITEMDESC
                 End If
             Next
+            Catch ex As System.Data.DuplicateNameException
+                CO_advTitaniumGP_TitaniumGP.CO_advMessage(advTitaniumGP_sCopypasteError + ex.Message, advTitaniumGP_sSystemexception, advTitaniumGP_iStart, advTitaniumGP_iStart, CStr(advTitaniumGP_sNull2))
+                Exit Sub
+            End Try
 
             ' Item number and quantity are the only required columns. This check must come before
             ' the loop that adds missing columns, since that loop would create both of them empty
@@ -206,7 +211,7 @@ Namespace VelveTia.TitaniumGP
             ' Unknown columns do not block the paste. The user may go on with OK, and any other
             ' answer stops before anything is entered.
             If ssUnmatchedColumns <> advTitaniumGP_sNull2 Then
-                iResult = CShort(CO_advTitaniumGP_TitaniumGP.CO_advInput(ssUnmatchedColumns, advTitaniumGP_sUnmatchedColumns + CO_advTitaniumGP_TitaniumGP.CO_sWNVendorMaintenance, advTitaniumGP_sNull2, advTitaniumGP_sNull6, advTitaniumGP_sNull6, advTitaniumGP_sNull2, Drawing.Color.Gold))
+                iResult = CShort(CO_advTitaniumGP_TitaniumGP.CO_advInput(ssUnmatchedColumns, advTitaniumGP_sUnmatchedColumns + advTitaniumGP_sStockCountEntryWindow, advTitaniumGP_sNull2, advTitaniumGP_sNull6, advTitaniumGP_sNull6, advTitaniumGP_sNull2, Drawing.Color.Gold))
                 If iResult <> advTitaniumGP_OK Then
                     Exit Sub
                 End If
@@ -251,13 +256,15 @@ Namespace VelveTia.TitaniumGP
                                 ssValue = CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(dtRng.Rows(lcvRng)(asHead(lcvLbl)).ToString.Trim, advTitaniumGP_n2d2, True)
                             Case advTitaniumGP_sTypeDate
                                 If dtRng.Rows(lcvRng)(asHead(lcvLbl)).ToString.Trim = advTitaniumGP_sNull2 Then
-                                    ssValue = advTitaniumGP_sDateNull
+                                    ssValue = advTitaniumGP_dNull
                                 Else
-                                    ssValue = advTitaniumGP_sDateOpen + CO_advTitaniumGP_tgpFunctions.CO_PrepDate(dtRng.Rows(lcvRng)(asHead(lcvLbl)).ToString.Trim, advTitaniumGP_dNull) + advTitaniumGP_sDateClose
+                                    ssValue = CO_advTitaniumGP_tgpFunctions.CO_PrepDate(dtRng.Rows(lcvRng)(asHead(lcvLbl)).ToString.Trim, advTitaniumGP_dNull)
                                 End If
                             Case Else
                                 ssValue = dtRng.Rows(lcvRng)(asHead(lcvLbl)).ToString.Trim
                         End Select
+
+                        If IsDBNull(dtRng.Rows(lcvRng)(asHead(lcvLbl))) = False Then dtRng.Rows(lcvRng)(asHead(lcvLbl)) = ssValue
 
                     Next lcvLbl
                 Next lcvRng
