@@ -145,7 +145,7 @@ Namespace App
 				SQLCmd.CommandText = StringTable.ReadString(886247)
 				SQLCmd.Connection = DictionaryAddIn.Connection
 				SQLReader = SQLCmd.ExecuteReader
-				If SQLReader.Read Then
+				If SQLReader.Read AndAlso Not SQLReader.IsDBNull(0) Then
 					value = SQLReader(0)
 				End If
 				SQLReader.Close()
