@@ -58,7 +58,7 @@ Public Class AppSettings_GPWindow
     ''' Point is a structure, so callers get a copy. Changing X on the returned value leaves the
     ''' stored offset unchanged.
     ''' </summary>
-    <DefaultValue(False)> _
+    <DefaultValue(GetType(Point), "0, 0")> _
     <Category("Global Settings")> _
     <Description("Offset values to adjust the position of the Elastic Window")> _
     Public Property AdjustPosition() As Point
@@ -69,7 +69,7 @@ Public Class AppSettings_GPWindow
             _positionAdjustment = value
         End Set
     End Property
-    <DefaultValue(False)> _
+    <DefaultValue(GetType(Size), "0, 0")> _
     <Category("Global Settings")> _
     <Description("Offset values to adjust the size of the Elastic Window ")> _
     Public Property AdjustSize() As Size
