@@ -104,7 +104,7 @@ Friend Class AppSettings_TreeView
     Private _values() As String
     <CategoryAttribute("Global Settings")>
     <Description("Should this field be read only?")>
-    <DefaultValue(False)>
+    <DefaultValue(True)>
     Public Property DisplayOnly As Boolean = True
 
     Private _characterCasing As String = App.StringTable.ReadString(12546)
