@@ -16,7 +16,7 @@ Class advCheckBox
     Private dWindow As String = ""
     Private dTab As String = ""
     Private dReadOnly As Boolean
-    Private dEnabled As Boolean
+    Private dEnabled As Boolean = True
     Private dSQLScript As String = ""
     Private dDefaultValue As String = ""
 
@@ -141,8 +141,8 @@ Class advCheckBox
         End Get
         Set(ByVal value As Boolean)
             Me.dReadOnly = value
-            ' False greys the switch and blanks the text; True redraws it from Checked.
-            If Not dReadOnly Then
+            ' True greys the switch and blanks the text; False redraws it from Checked.
+            If dReadOnly Then
                 picToggle.Image = App.ImageResources.tglGray
                 lblValue.Text = ""
             Else
@@ -163,6 +163,7 @@ Class advCheckBox
     Private Sub picToggle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picToggle.Click
         ' Raised before the value flips, so handlers reading Checked see the value from before the
         ' click.
+        If dReadOnly Then Exit Sub
         RaiseEvent CheckedChanged(sender, e)
         Checked = Not Checked
         ProcessCheckBox()
