@@ -94,7 +94,7 @@ Partial Class advNotes
     End Sub
 
     Private Sub dgvNotes_KeyDown(sender As Object, e As KeyEventArgs) Handles dgvNotes.KeyDown
-        If e.KeyCode = Keys.Enter Then
+        If e.KeyCode = Keys.Enter AndAlso dgvNotes.CurrentRow IsNot Nothing Then
             Dim NoteId = dgvNotes.Rows.Item(dgvNotes.CurrentRow.Index).Tag
             If IsDBNull(NoteId) Then
                 NoteId = -1
