@@ -34,6 +34,9 @@ Partial Class frmHTTPRest
         Me.RadioButton4 = New System.Windows.Forms.RadioButton()
         Me.RadioButton2 = New System.Windows.Forms.RadioButton()
         Me.RadioButton1 = New System.Windows.Forms.RadioButton()
+        Me.pnlJoin1 = New System.Windows.Forms.Panel()
+        Me.pnlJoin2 = New System.Windows.Forms.Panel()
+        Me.pnlJoin3 = New System.Windows.Forms.Panel()
         Me.pnlFilter4_2 = New System.Windows.Forms.Panel()
         Me.btnFind4_2 = New System.Windows.Forms.Button()
         Me.txtFilter4_2 = New System.Windows.Forms.TextBox()
@@ -124,12 +127,9 @@ Partial Class frmHTTPRest
         '
         Me.GroupBox1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Left) _
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.GroupBox1.Controls.Add(Me.RadioButton5)
-        Me.GroupBox1.Controls.Add(Me.RadioButton6)
-        Me.GroupBox1.Controls.Add(Me.RadioButton3)
-        Me.GroupBox1.Controls.Add(Me.RadioButton4)
-        Me.GroupBox1.Controls.Add(Me.RadioButton2)
-        Me.GroupBox1.Controls.Add(Me.RadioButton1)
+        Me.GroupBox1.Controls.Add(Me.pnlJoin3)
+        Me.GroupBox1.Controls.Add(Me.pnlJoin2)
+        Me.GroupBox1.Controls.Add(Me.pnlJoin1)
         Me.GroupBox1.Controls.Add(Me.pnlFilter4_2)
         Me.GroupBox1.Controls.Add(Me.pnlFilter3_2)
         Me.GroupBox1.Controls.Add(Me.pnlFilter2_2)
@@ -163,11 +163,38 @@ Partial Class frmHTTPRest
         Me.GroupBox1.Text = "Do not enter critieria for all records."
         Me.GroupBox1.Visible = False
         '
+        'pnlJoin1
+        '
+        Me.pnlJoin1.Controls.Add(Me.RadioButton2)
+        Me.pnlJoin1.Controls.Add(Me.RadioButton1)
+        Me.pnlJoin1.Location = New System.Drawing.Point(7, 79)
+        Me.pnlJoin1.Name = "pnlJoin1"
+        Me.pnlJoin1.Size = New System.Drawing.Size(80, 20)
+        Me.pnlJoin1.TabIndex = 49
+        '
+        'pnlJoin2
+        '
+        Me.pnlJoin2.Controls.Add(Me.RadioButton3)
+        Me.pnlJoin2.Controls.Add(Me.RadioButton4)
+        Me.pnlJoin2.Location = New System.Drawing.Point(7, 134)
+        Me.pnlJoin2.Name = "pnlJoin2"
+        Me.pnlJoin2.Size = New System.Drawing.Size(80, 20)
+        Me.pnlJoin2.TabIndex = 50
+        '
+        'pnlJoin3
+        '
+        Me.pnlJoin3.Controls.Add(Me.RadioButton5)
+        Me.pnlJoin3.Controls.Add(Me.RadioButton6)
+        Me.pnlJoin3.Location = New System.Drawing.Point(7, 189)
+        Me.pnlJoin3.Name = "pnlJoin3"
+        Me.pnlJoin3.Size = New System.Drawing.Size(80, 20)
+        Me.pnlJoin3.TabIndex = 51
+        '
         'RadioButton5
         '
         Me.RadioButton5.AutoSize = True
         Me.RadioButton5.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.RadioButton5.Location = New System.Drawing.Point(49, 189)
+        Me.RadioButton5.Location = New System.Drawing.Point(42, 0)
         Me.RadioButton5.Name = "RadioButton5"
         Me.RadioButton5.Size = New System.Drawing.Size(36, 17)
         Me.RadioButton5.TabIndex = 48
@@ -179,7 +206,7 @@ Partial Class frmHTTPRest
         '
         Me.RadioButton6.AutoSize = True
         Me.RadioButton6.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.RadioButton6.Location = New System.Drawing.Point(7, 189)
+        Me.RadioButton6.Location = New System.Drawing.Point(0, 0)
         Me.RadioButton6.Name = "RadioButton6"
         Me.RadioButton6.Size = New System.Drawing.Size(44, 17)
         Me.RadioButton6.TabIndex = 47
@@ -191,7 +218,7 @@ Partial Class frmHTTPRest
         '
         Me.RadioButton3.AutoSize = True
         Me.RadioButton3.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.RadioButton3.Location = New System.Drawing.Point(49, 134)
+        Me.RadioButton3.Location = New System.Drawing.Point(42, 0)
         Me.RadioButton3.Name = "RadioButton3"
         Me.RadioButton3.Size = New System.Drawing.Size(36, 17)
         Me.RadioButton3.TabIndex = 46
@@ -203,7 +230,7 @@ Partial Class frmHTTPRest
         '
         Me.RadioButton4.AutoSize = True
         Me.RadioButton4.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.RadioButton4.Location = New System.Drawing.Point(7, 134)
+        Me.RadioButton4.Location = New System.Drawing.Point(0, 0)
         Me.RadioButton4.Name = "RadioButton4"
         Me.RadioButton4.Size = New System.Drawing.Size(44, 17)
         Me.RadioButton4.TabIndex = 45
@@ -215,7 +242,7 @@ Partial Class frmHTTPRest
         '
         Me.RadioButton2.AutoSize = True
         Me.RadioButton2.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.RadioButton2.Location = New System.Drawing.Point(49, 79)
+        Me.RadioButton2.Location = New System.Drawing.Point(42, 0)
         Me.RadioButton2.Name = "RadioButton2"
         Me.RadioButton2.Size = New System.Drawing.Size(36, 17)
         Me.RadioButton2.TabIndex = 44
@@ -227,7 +254,7 @@ Partial Class frmHTTPRest
         '
         Me.RadioButton1.AutoSize = True
         Me.RadioButton1.Font = New System.Drawing.Font("Microsoft Sans Serif", 7.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.RadioButton1.Location = New System.Drawing.Point(7, 79)
+        Me.RadioButton1.Location = New System.Drawing.Point(0, 0)
         Me.RadioButton1.Name = "RadioButton1"
         Me.RadioButton1.Size = New System.Drawing.Size(44, 17)
         Me.RadioButton1.TabIndex = 43
@@ -840,6 +867,9 @@ Partial Class frmHTTPRest
     Friend WithEvents RadioButton4 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
+    Friend WithEvents pnlJoin1 As System.Windows.Forms.Panel
+    Friend WithEvents pnlJoin2 As System.Windows.Forms.Panel
+    Friend WithEvents pnlJoin3 As System.Windows.Forms.Panel
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
