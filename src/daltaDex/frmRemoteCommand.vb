@@ -43,7 +43,7 @@ Public Class frmRemoteCommand
             Me.lblRequestor.Text = "Requestor : " & fRequestor
             Me.Left = My.Computer.Screen.Bounds.Size.Width - Me.Width - 20
             Me.Top = My.Computer.Screen.Bounds.Size.Height - Me.Height - 20
-            Me.tmrCommand.Interval = 15000
+            Me.tmrCommand.Interval = 1000
             Me.tmrCommand.Start()
 
         Catch ex As Exception
