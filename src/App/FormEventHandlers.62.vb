@@ -135,7 +135,7 @@ Namespace App
                             OnControlValueLoaded(cCheckBox, args)
                             Exit While
                         ElseIf targetControl.GetType() Is GetType(advTextBox) Then
-                            If Not reader(0) Is Nothing Then textControl.AutoCompleteCustomSource.Add(reader(0))
+                            If Not IsDBNull(reader(0)) Then textControl.AutoCompleteCustomSource.Add(reader(0))
                         End If
                         If targetControl.GetType() Is GetType(advMultiColumnComboBox) Then
                             If reader.FieldCount > 1 Then
