@@ -134,11 +134,11 @@ Partial Friend Class LookupHandlers
                 ' a different message text. It adds a second lookup that heads the body.
                 If DictionaryAddIn.MessageWindow.LocalMessageString1.Value.ToString.Contains(StringTable.ReadString(853788)) And (DictionaryAddIn.MessageWindow.LocalContextId.Value = 8142847 Or DictionaryAddIn.MessageWindow.LocalContextId.Value = 10239999 Or strWindowTitle = DictionaryAddIn.MessageKey48) Then
 
-                    e.Cancel = True
                     strAccounts = ""
                     strDeposits = ""
                     blnHandled = True
                     If DictionaryAddIn.JournalEntryWindow.IsOpen Then
+                        e.Cancel = True
                         DictionaryAddIn.EnsureConnected(False)
                         cmdMessage.Connection = DictionaryAddIn.FourthConnection
                         cmdMessage.CommandType = CommandType.Text
@@ -184,9 +184,9 @@ Partial Friend Class LookupHandlers
                 ' or the receivables window title.
                 If (DictionaryAddIn.MessageWindow.LocalMessageString1.Value.ToString.Contains(StringTable.ReadString(854146)) Or DictionaryAddIn.MessageWindow.LocalMessageString1.Value.ToString.Contains(StringTable.ReadString(854269))) And (DictionaryAddIn.MessageWindow.LocalContextId.Value = 54935551 Or DictionaryAddIn.MessageWindow.LocalContextId.Value = 53231615 Or strWindowTitle = DictionaryAddIn.ReceivablesTitle) Then
 
-                    e.Cancel = True
                     blnHandled = True
                     If DictionaryAddIn.ReceivablesEntryWindow.IsOpen Then
+                        e.Cancel = True
 
                         DictionaryAddIn.WriteSessionLog(StringTable.ReadString(852758), StringTable.ReadString(854390) & strWindowTitle.Trim & StringTable.ReadString(852822) & DictionaryAddIn.MessageWindow.LocalContextId.Value.ToString.Trim & StringTable.ReadString(854417) & DictionaryAddIn.ReceivablesEntryWindow.RmDocumentNumberWork.Value.ToString() & StringTable.ReadString(12139), DictionaryAddIn.ClientName, strMessage)
 
@@ -220,8 +220,8 @@ Partial Friend Class LookupHandlers
                 If DictionaryAddIn.MessageWindow.LocalMessageString1.Value.ToString.Contains(StringTable.ReadString(855309)) And (DictionaryAddIn.MessageWindow.LocalContextId.Value = 35667967 Or strWindowTitle = DictionaryAddIn.MessageKey23) Then
 
                     blnHandled = True
-                    e.Cancel = True
                     If DictionaryAddIn.PayablesEntryWindow.IsOpen Then
+                        e.Cancel = True
 
                         DictionaryAddIn.WriteSessionLog(StringTable.ReadString(852758), StringTable.ReadString(855436) & strWindowTitle.Trim & StringTable.ReadString(852822) & DictionaryAddIn.MessageWindow.LocalContextId.Value.ToString.Trim & StringTable.ReadString(855457) & DictionaryAddIn.PayablesEntryWindow.VoucherNumberWork.Value.ToString() & StringTable.ReadString(12139), DictionaryAddIn.ClientName, strMessage)
 
@@ -254,11 +254,11 @@ Partial Friend Class LookupHandlers
                 ' trimmed and with its quotes doubled.
                 If DictionaryAddIn.MessageWindow.LocalMessageString1.Value.ToString.Contains(StringTable.ReadString(853788)) And (DictionaryAddIn.MessageWindow.LocalContextId.Value = 28983295 Or strWindowTitle = DictionaryAddIn.BatchEntryTitle) Then
 
-                    e.Cancel = True
                     strAccounts = ""
                     strDeposits = ""
                     blnHandled = True
                     If DictionaryAddIn.BatchEntryWindow.IsOpen Then
+                        e.Cancel = True
 
                         DictionaryAddIn.WriteSessionLog(StringTable.ReadString(852758), StringTable.ReadString(856204) & strWindowTitle.Trim & StringTable.ReadString(852822) & DictionaryAddIn.MessageWindow.LocalContextId.Value.ToString.Trim & StringTable.ReadString(855457) & DictionaryAddIn.BatchEntryWindow.BatchNumber.Value.ToString.Trim & StringTable.ReadString(12139), DictionaryAddIn.ClientName, strMessage)
 
@@ -288,9 +288,9 @@ Partial Friend Class LookupHandlers
                 ' The purchase order lookup keeps only its first row.
                 If DictionaryAddIn.MessageWindow.LocalMessageString1.Value.ToString.Contains(StringTable.ReadString(857053)) And (DictionaryAddIn.MessageWindow.LocalContextId.Value = 103694335 Or strWindowTitle = DictionaryAddIn.MessageKey32) Then
 
-                    e.Cancel = True
                     blnHandled = True
                     If DictionaryAddIn.PurchaseOrderWindow.IsOpen Then
+                        e.Cancel = True
 
                         DictionaryAddIn.WriteSessionLog(StringTable.ReadString(852758), StringTable.ReadString(857120) & strWindowTitle.Trim & StringTable.ReadString(852822) & DictionaryAddIn.MessageWindow.LocalContextId.Value.ToString.Trim & StringTable.ReadString(857141) & DictionaryAddIn.PurchaseOrderWindow.PoNumber.Value.ToString() & StringTable.ReadString(12139), DictionaryAddIn.ClientName, strMessage)
 
@@ -320,9 +320,9 @@ Partial Friend Class LookupHandlers
                 ' sales context ids or the sales title.
                 If DictionaryAddIn.MessageWindow.LocalMessageString1.Value.ToString.Contains(StringTable.ReadString(857053)) And (DictionaryAddIn.MessageWindow.LocalContextId.Value = 87965695 Or DictionaryAddIn.MessageWindow.LocalContextId.Value = 86654975 Or DictionaryAddIn.MessageWindow.LocalContextId.Value = 87965695 Or DictionaryAddIn.MessageWindow.LocalContextId.Value = 81149951 Or strWindowTitle = DictionaryAddIn.MessageKey42) Then
 
-                    e.Cancel = True
                     blnHandled = True
                     If DictionaryAddIn.EntryWindow.IsOpen Then
+                        e.Cancel = True
 
                         DictionaryAddIn.WriteSessionLog(StringTable.ReadString(852758), StringTable.ReadString(857845) & strWindowTitle.Trim & StringTable.ReadString(852822) & DictionaryAddIn.MessageWindow.LocalContextId.Value.ToString.Trim & StringTable.ReadString(857868) & DictionaryAddIn.EntryWindow.SopNumber.Value.ToString() & StringTable.ReadString(12139), DictionaryAddIn.ClientName, strMessage)
 
@@ -353,9 +353,9 @@ Partial Friend Class LookupHandlers
                 ' branch.
                 If DictionaryAddIn.MessageWindow.LocalMessageString1.Value.ToString.Contains(StringTable.ReadString(858600)) And (DictionaryAddIn.MessageWindow.LocalContextId.Value = 87965695 Or strWindowTitle = DictionaryAddIn.MessageKey42) Then
 
-                    e.Cancel = True
                     blnHandled = True
                     If DictionaryAddIn.EntryWindow.IsOpen Then
+                        e.Cancel = True
 
                         DictionaryAddIn.WriteSessionLog(StringTable.ReadString(852758), StringTable.ReadString(857845) & strWindowTitle.Trim & StringTable.ReadString(852822) & DictionaryAddIn.MessageWindow.LocalContextId.Value.ToString.Trim & StringTable.ReadString(857868) & DictionaryAddIn.EntryWindow.SopNumber.Value.ToString() & StringTable.ReadString(12139), DictionaryAddIn.ClientName, strMessage)
 
@@ -430,11 +430,11 @@ Partial Friend Class LookupHandlers
                 ' number comes from the sales batch window.
                 If DictionaryAddIn.MessageWindow.LocalMessageString1.Value.ToString.Contains(StringTable.ReadString(853788)) And (DictionaryAddIn.MessageWindow.LocalContextId.Value = 87965695 Or strWindowTitle = DictionaryAddIn.SalesBatchTitle) Then
 
-                    e.Cancel = True
                     strAccounts = ""
                     strDeposits = ""
                     blnHandled = True
                     If DictionaryAddIn.SalesBatchWindow.IsOpen Then
+                        e.Cancel = True
 
                         DictionaryAddIn.WriteSessionLog(StringTable.ReadString(852758), StringTable.ReadString(857845) & strWindowTitle.Trim & StringTable.ReadString(852822) & DictionaryAddIn.MessageWindow.LocalContextId.Value.ToString.Trim & StringTable.ReadString(859949) & DictionaryAddIn.SalesBatchWindow.BatchNumber.Value.ToString.Trim & StringTable.ReadString(12139), DictionaryAddIn.ClientName, strMessage)
 
@@ -528,11 +528,11 @@ Partial Friend Class LookupHandlers
                 ' closed and nothing was shown. This branch also blocks the next one.
                 If (DictionaryAddIn.MessageWindow.LocalMessageString1.Value.ToString.Contains(StringTable.ReadString(860985)) Or DictionaryAddIn.MessageWindow.LocalMessageString1.Value.ToString.Contains(StringTable.ReadString(861090))) And (DictionaryAddIn.MessageWindow.LocalContextId.Value = 61620223 Or strWindowTitle = DictionaryAddIn.BankEntryTitle) And Not blnHandled Then
 
-                    e.Cancel = True
                     strAccounts = ""
                     strDeposits = ""
                     blnHandled = True
                     If DictionaryAddIn.BankEntryWindow.IsOpen Then
+                        e.Cancel = True
 
                         DictionaryAddIn.WriteSessionLog(StringTable.ReadString(852758), StringTable.ReadString(861205) & strWindowTitle.Trim & StringTable.ReadString(852822) & DictionaryAddIn.MessageWindow.LocalContextId.Value.ToString.Trim & StringTable.ReadString(861248), DictionaryAddIn.ClientName, strMessage)
 
@@ -566,9 +566,9 @@ Partial Friend Class LookupHandlers
                 ' Runs only when no earlier branch matched, including the bank branch just above.
                 If DictionaryAddIn.MessageWindow.LocalMessageString1.Value.ToString.Contains(StringTable.ReadString(853788)) And (DictionaryAddIn.MessageWindow.LocalContextId.Value = 57294847 Or strWindowTitle = DictionaryAddIn.GlBatchTitle) And Not blnHandled Then
 
-                    e.Cancel = True
                     blnHandled = True
                     If DictionaryAddIn.GlBatchWindow.IsOpen Then
+                        e.Cancel = True
 
                         DictionaryAddIn.WriteSessionLog(StringTable.ReadString(852758), StringTable.ReadString(861773) & strWindowTitle.Trim & StringTable.ReadString(852822) & DictionaryAddIn.MessageWindow.LocalContextId.Value.ToString.Trim & StringTable.ReadString(861808) & DictionaryAddIn.GlBatchWindow.BatchNumber.Value.ToString.Trim & StringTable.ReadString(12139), DictionaryAddIn.ClientName, strMessage)
 
