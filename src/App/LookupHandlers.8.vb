@@ -44,6 +44,7 @@ Partial Friend Class LookupHandlers
 
 
         Catch ex As Exception
+            AppendLineToLogFile(ex.Message)
         End Try
 
     End Function
@@ -64,7 +65,7 @@ Partial Friend Class LookupHandlers
             End If
             CloseUnchangedMainForm = (message.Length > 0)
         Catch ex As Exception
-
+            AppendLineToLogFile(ex.Message)
         End Try
 
     End Function
@@ -134,6 +135,7 @@ Partial Friend Class LookupHandlers
 
             CloseUnchangedDetailForms = (message.Length > 0)
         Catch ex As Exception
+            AppendLineToLogFile(ex.Message)
         End Try
 
     End Function
@@ -159,6 +161,7 @@ Partial Friend Class LookupHandlers
 
             CloseUnchangedSummaryForms = (message.Length > 0)
         Catch ex As Exception
+            AppendLineToLogFile(ex.Message)
         End Try
 
     End Function
