@@ -122,8 +122,6 @@ CO_IsConnectedToGP_Exit:
 
 
 
-            ' The length is read again on every pass because replacing a character with an entity
-            ' below makes the text longer.
             Do While i < rt.Text.Length
 
                 Dim sText As String
@@ -197,31 +195,20 @@ CO_IsConnectedToGP_Exit:
                     Case CO_Constants.CO_vbCrLf, _
                             CO_Constants.CO_vbNewLine
                         sText = "<BR>"
-                        ' Each replacement puts a multi-character entity into the control. Moving
-                        ' i by its length minus one, plus the step at the end of the loop, jumps
-                        ' past the whole entity. For example "&nbsp;" is 6 characters, so i moves
-                        ' 5 here and 1 below.
-                        i = i + ("<BR>".Length - 1)
 
                     Case " "
                         sText = "&nbsp;"
-                        i = i + ("&nbsp;".Length - 1)
 
                     Case ">"
                         sText = "&gt;"
-                        i = i + ("&gt;".Length - 1)
 
                     Case "<"
                         sText = "&lt;"
-                        i = i + ("&lt;".Length - 1)
                     Case """"
                         sText = "&quot;"
-                        i = i + ("&quot;".Length - 1)
                 End Select
 
-                ' This writes into the control itself, so the caller's rich text box is changed in
-                ' place.
-                rt.SelectedText = sText
+                sHtml &= sText
 
                 i += 1
 
