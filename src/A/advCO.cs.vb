@@ -122,14 +122,14 @@
                 S = CO__sc / 100.0F
                 V = CO__vc / 100.0F
 
-                ' Zero saturation is grey: every channel is 255 * V, e.g. V = 0.4 gives 102. The
-                ' three-argument FromArgb makes this result opaque whatever CO__ac holds.
+                ' Zero saturation is grey: every channel is 255 * V, e.g. V = 0.4 gives 102,
+                ' with CO__ac kept as in the other branch.
                 If CO__sc = 0 Then
                     CO_grey = (255 * V)
                     CO__rc = CO_grey
                     CO__gc = CO_grey
                     CO__bc = CO_grey
-                    Return System.Drawing.Color.FromArgb(CO__rc, CO__gc, CO__bc)
+                    Return System.Drawing.Color.FromArgb(CO__ac, CO__rc, CO__gc, CO__bc)
                 Else
                     ' This is the smallest channel value, e.g. S = 0.5 and V = 1 give 127.5, which
                     ' the Integer conversion rounds to 128.
