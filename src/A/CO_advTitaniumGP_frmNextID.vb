@@ -250,6 +250,7 @@ Public Class CO_advTitaniumGP_frmNextID
             If CO_Entity = "EMPLOYEE" Then CO_SqlCommand.CommandText = "SELECT EMPLOYID AS [ID], EMPLNAME AS [Name] FROM UPR00100 WHERE EMPLNAME = @Name"
             If CO_Entity = "VENDOR" Then CO_SqlCommand.CommandText = "SELECT VENDORID AS [ID], VENDNAME AS [Name] FROM PM00200 WHERE VENDNAME = @Name"
             If CO_Entity = "ITEM" Then CO_SqlCommand.CommandText = "SELECT ITEMNMBR AS [ID], ITEMDESC AS [Name] FROM IV00101 WHERE ITEMDESC = @Name"
+            If CO_SqlCommand.CommandText = "" Then Exit Sub
             CO_SqlCommand.CommandTimeout = 0
             Dim CO_SqlDataReader As SqlDataReader = CO_SqlCommand.ExecuteReader()
             ' The label is reset to "no match" on every run. Only the first matching row is
