@@ -118,6 +118,40 @@ Public Class ACopyExcelNextIdTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Generate on Prospect Maintenance gives the host a new prospect ID with no error shown (the duplicate check has
+    ''' no query for prospects).
+    ''' </summary>
+    <Fact>
+    Public Sub NextIdOnProspectMaintenanceGeneratesWithoutAnError()
+        Dim prospect = Dynamics.Forms.SopProspectMaintenance
+        Dim shown As New List(Of String)
+        Try
+            prospect.Open()
+            AMenuItems.Run(prospect, "Next ID",
+                           Sub()
+                               ' a message the clicks show is noted and closed, as a person closes it
+                               Dim answer As New Timer With {.Interval = 100}
+                               AddHandler answer.Tick, Sub()
+                                                           For Each m In Application.OpenForms.OfType(Of A.CO_advTitaniumGP_frmMessage)().Where(Function(f) f.Visible).ToList()
+                                                               shown.Add(m.CO_Message)
+                                                               m.Close()
+                                                           Next
+                                                       End Sub
+                               answer.Start()
+                               TGP.CO_fNextProspectID.CO_btnGenerate.PerformClick()
+                               TGP.CO_fNextProspectID.CO_btnInsert.PerformClick()
+                               answer.Stop()
+                           End Sub)
+
+            Assert.Empty(shown)
+            Assert.NotEqual("", prospect.SopProspectMaintenance.ProspectId.Value)
+        Finally
+            prospect.SopProspectMaintenance.ProspectId.Clear()
+            prospect.Close()
+        End Try
+    End Sub
+
 End Class
 
 ''' <summary>
