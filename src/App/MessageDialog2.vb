@@ -63,8 +63,8 @@ Partial Class MessageDialog2
             If MessageText.Substring(0, 5) = StringTable.ReadString(823009) Then
                 lMessage.Rtf = MessageText
             Else
-                ' Splits on CR only, so any LF stays at the start of the following line.
-                Dim lines As Array = MessageText.Split(New Char() {ControlChars.Cr})
+                ' Splits on whole CRLF pairs, so no LF is left at the start of the following line.
+                Dim lines As Array = MessageText.Split(New String() {vbCrLf}, StringSplitOptions.None)
                 ' A non-blank Details adds one leading separator before the lines.
                 If Details.Trim() <> "" Then
                     lMessage.Text = StringTable.ReadString(16995)
