@@ -20,7 +20,7 @@ Partial Friend Class SearchForm
         ' case adds @DocNumber once, so no parameter is added twice. A case that ran a second
         ' query on this object would need to clear Parameters first.
         Dim sqlCmd As New SqlCommand
-        Dim reader As SqlDataReader
+        Dim reader As SqlDataReader = Nothing
         Dim bracketPos As Integer
         Dim v, y As Microsoft.Dexterity.Applications.DynamicsDictionary.AccountNumberCsCompositeData
         Dim searchText As String
@@ -1014,6 +1014,7 @@ Partial Friend Class SearchForm
             ' Sub paths skip this and rely on the clear at the start.
             txtSearchCode.Text = ""
         Catch ex As Exception
+            If reader IsNot Nothing AndAlso Not reader.IsClosed Then reader.Close()
             ' Every failure in any case ends here. documentNumber holds whatever was parsed before
             ' the failure and may be empty.
             DictionaryAddIn.WriteSessionLog("Cart Search Failure", "", "", "Error:" + ex.Message + vbNewLine + "Document Number try" + documentNumber)
