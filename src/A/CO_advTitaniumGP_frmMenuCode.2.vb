@@ -40,7 +40,9 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
                         If CO_fSearchList.lstSearchList.SelectedIndices.Count = 0 Then
                             CO_fSearchList.lstSearchList.SelectedIndices.Add(0)
                         ElseIf CO_fSearchList.lstSearchList.Items.Count > CO_fSearchList.lstSearchList.SelectedIndices(0) + 1 Then
-                            CO_fSearchList.lstSearchList.Items(1).Selected += 1
+                            Dim fNext As Integer = CO_fSearchList.lstSearchList.SelectedIndices(0) + 1
+                            CO_fSearchList.lstSearchList.SelectedIndices.Clear()
+                            CO_fSearchList.lstSearchList.SelectedIndices.Add(fNext)
                         End If
                     End If
                 ElseIf (CO_eChar.KeyCode = Keys.Enter) = False Then
@@ -148,7 +150,7 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
                         While CO_sReader.Read
                             CO_fSearchList.lstSearchList.Groups.Add(CO_sReader("SORT").ToString.Trim, CO_sReader("SORT").ToString.Trim)
                             CO_fSearchList.lstSearchList.Items.Add(CO_sReader("SKU").ToString.Trim, CO_sReader("ICON"))
-                            CO_fSearchList.lstSearchList.Items.Item(fRows).Group = CO_fSearchList.lstSearchList.Groups(CO_sReader("SORT"))
+                            CO_fSearchList.lstSearchList.Items.Item(fRows).Group = CO_fSearchList.lstSearchList.Groups(CO_sReader("SORT").ToString.Trim)
                             CO_fSearchList.lstSearchList.Items(fRows).SubItems.Add(CO_sReader("PROJECT").ToString.Trim)
                             CO_fSearchList.lstSearchList.Items(fRows).SubItems.Add(CO_sReader("Qty Per").ToString.Trim)
                             fRows = fRows + 1
@@ -201,6 +203,7 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
                     CO_ExecCommand()
                 End If
             Catch eError2 As Exception
+                If CO_sReader IsNot Nothing AndAlso Not CO_sReader.IsClosed Then CO_sReader.Close()
                 CO_txtSearchCode.Text = ""
                 MessageBox.Show("Error calling SearchList" & vbCrLf & lText & vbCrLf & eError2.Message & vbCrLf & "Tell advTGP Support", "Error Form (advTGP_CO_ExecSearch)", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try
