@@ -10,7 +10,7 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
         Dim ex As Exception
 
         ' The connection is opened outside the Try, so a failure here reaches the caller instead
-        ' of the empty Catch below.
+        ' of the Catch below.
         CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(0&)
         CO_sCmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
         CO_sCmd.CommandType = CommandType.Text
@@ -142,7 +142,7 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
                 CO_sReader.Close()
             End If
         Catch ex
-            'do nothing
+            If CO_sReader IsNot Nothing AndAlso Not CO_sReader.IsClosed Then CO_sReader.Close()
         End Try
     End Sub
 
