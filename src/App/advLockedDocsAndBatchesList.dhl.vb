@@ -45,7 +45,7 @@ Partial Class LockedItemsForm
             If DictionaryAddIn.IsProcessing Then
                 daltaDex.advMsgBox.Show(StringTable.ReadString(3848929), StringTable.ReadString(3808518), daltaDex.advMsgBox.Buttons.OK, daltaDex.advMsgBox.MsgIcon.Application, daltaDex.advMsgBox.AnimateStyle.FadeIn)
             Else
-                If e.ColumnIndex = 5 Then 'Unlock Batch Button
+                If e.ColumnIndex = 5 AndAlso e.RowIndex >= 0 Then 'Unlock Batch Button
                     Dim unlockCommand As New SqlCommand
                     If System.Windows.Forms.MessageBox.Show(StringTable.ReadString(3849047) & dgvLockedBatches.Rows(e.RowIndex).Cells(0).Value.ToString & StringTable.ReadString(3848496), StringTable.ReadString(3848038), MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
                         unlockCommand.Connection = DictionaryAddIn.Connection
