@@ -47,7 +47,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
             Me.CO_txtSQLTitle.ForeColor = Color.Black
 
             If CO_SQLLibAppSet.CO_Description.Trim <> "" = True Then
-                Me.CO_txtTGPEDescription.Text = "Description: " & CO_SQLLibAppSet.CO_Description.Trim
+                Me.CO_txtTGPEDescription.Text = CO_SQLLibAppSet.CO_Description.Trim
                 Me.CO_txtTGPEDescription.ForeColor = Color.Black
             Else
                 Me.CO_txtTGPEDescription.Text = "Enter description here to display with executable and in Titanium GP Documenter."
