@@ -140,6 +140,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
             cmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
             reader = cmd.ExecuteReader
             CO_lbStoredProcs.Items.Clear()
+            CO_cmbSecurity.Items.Clear()
             While reader.Read = True
                 ' Every procedure is listed, but only privileged users get the names in
                 ' CO_cmbSecurity.
