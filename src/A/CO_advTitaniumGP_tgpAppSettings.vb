@@ -224,9 +224,8 @@ Public Class CO_advTitaniumGP_tgpAppSettings
             Return CO__includesqlscript
         End Get
         Set(ByVal value As Boolean)
-            ' No change is recorded here, so toggling this option alone leaves CO_SettingsChanged
-            ' as it was.
             CO__includesqlscript = value
+            CO__settingsChanged = True
         End Set
     End Property
 
@@ -238,8 +237,8 @@ Public Class CO_advTitaniumGP_tgpAppSettings
             Return CO__multivalueparam
         End Get
         Set(ByVal value As Boolean)
-            ' As with the SQL script option, this setter does not touch the changed flag.
             CO__multivalueparam = value
+            CO__settingsChanged = True
         End Set
     End Property
     <Category("Export"), Description("Path of Excel File"), Editor(GetType(System.Windows.Forms.Design.FolderNameEditor), GetType(System.Drawing.Design.UITypeEditor))> _
@@ -248,8 +247,8 @@ Public Class CO_advTitaniumGP_tgpAppSettings
             Return CO__path
         End Get
         Set(ByVal value As String)
-            ' The path is stored without recording a change.
             CO__path = value
+            CO__settingsChanged = True
 
         End Set
     End Property
