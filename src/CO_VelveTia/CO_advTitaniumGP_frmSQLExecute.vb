@@ -166,8 +166,8 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
                     End Select
 
-                ElseIf CO_iResultSets = 0 Then
-                    ' With no result sets, the grid fills the panel from its top down to 40 pixels
+                ElseIf CO_iResultSets = 1 Then
+                    ' With a single result set, the grid fills the panel from its top down to 40 pixels
                     ' above the bottom.
                     If aControl.GetType Is GetType(System.Windows.Forms.DataGridView) Then
                         CO_aDataGridView = aControl
