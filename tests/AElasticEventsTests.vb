@@ -147,6 +147,56 @@ Public Class AElasticEventsTests
     End Sub
 
     ''' <summary>
+    ''' In-Transit Transfer Entry on a transfer with its extension window open (one tab keyed by the transfer and its two
+    ''' locations): the host window's Delete, which empties the window's transfer number, removes the transfer's
+    ''' extension record with it.
+    ''' </summary>
+    <Fact>
+    Public Sub DeletingTheTransferInTheHostWindowRemovesItsExtensionRecord()
+        AFormsTests.OnWindowThread(Sub()
+                                       Dim answer As New Timer With {.Interval = 250}
+                                       AddHandler answer.Tick, Sub()
+                                                                   For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                                                                       If f.GetType().Name = "MessageBoxForm" Then f.Close()
+                                                                   Next
+                                                               End Sub
+                                       answer.Start()
+                                       Company("CREATE TABLE TGPINT01 (co_sDocNumber char(17) NOT NULL, POIRcptNo char(11) NOT NULL, LOCNCODE char(11) NOT NULL, CARRIER nvarchar(30) NULL)",
+                                               "INSERT INTO TGPINT01 VALUES ('TRF1001', 'NORTH', 'WAREHOUSE', 'Truck 7')",
+                                               "INSERT INTO tgp_FormTabs (SQLWindow, SQLTable, SQLType, PostImage, WindowCaption) VALUES ('" & TGP.CO_sWNInTransit & "', 'TGPINT01', 'Master', '', 'Transport')")
+                                       ' the host's own delete, after the add-in's handler before it, empties the window
+                                       Dim hostDelete As System.ComponentModel.CancelEventHandler = Sub(s, e) TGP.CO_tnInTransitEntryWindow.OrderDocumentId.Value = ""
+                                       Try
+                                           TGP.CO_EnabledElastic = True : TGP.CO_rFeatureElastic = True
+                                           TGP.CO_TurnOnTitanium()
+                                           TGP.CO_tmrDayChange.Enabled = False : TGP.CO_tmrTGPCheckUpdates.Enabled = False
+                                           TGP.CO_tgpFieldService = True
+                                           TGP.CO_TurnOnFieldService()
+                                           Dim transfer = TGP.CO_tnInTransitEntryWindow
+                                           AddHandler transfer.DeleteButton.ClickBeforeOriginal, hostDelete
+                                           transfer.Open()
+                                           transfer.TransferFromLocation.Value = "NORTH"
+                                           transfer.LocationCode.Value = "WAREHOUSE"
+                                           transfer.OrderDocumentId.Value = "TRF1001"
+                                           Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is TGP.CO_tn_frmIntransitTransfer AndAlso m.Caption = "Extension Maintenance").Run()
+                                           Assert.True(TGP.CO_fExtInTransit.Visible)
+                                           transfer.DeleteButton.RunValidate()
+                                           Using cmd As New SqlCommand("SELECT COUNT(*) FROM TGPINT01", TGP.CO_sConn)
+                                               Assert.Equal(0L, CLng(cmd.ExecuteScalar()))
+                                           End Using
+                                       Finally
+                                           answer.Stop()
+                                           RemoveHandler TGP.CO_tnInTransitEntryWindow.DeleteButton.ClickBeforeOriginal, hostDelete
+                                           TGP.CO_tnInTransitEntryWindow.Close()
+                                           TGP.CO_tgpFieldService = False
+                                           TGP.CO_EnabledElastic = False : TGP.CO_rFeatureElastic = False
+                                           If TGP.CO_fExtInTransit IsNot Nothing Then TGP.CO_fExtInTransit.Close()
+                                           Company("DROP TABLE TGPINT01", "DELETE FROM tgp_FormTabs WHERE SQLWindow = '" & TGP.CO_sWNInTransit & "'")
+                                       End Try
+                                   End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Sales Transaction Entry's "void this batch" prompt: the add-in asks "void and delete?" in its place, and a No
     ''' to that question answers the host's prompt No, so the batch is not voided.
     ''' </summary>
