@@ -55,11 +55,11 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             Dim tSwitch As Boolean
             Dim tValue As String
 
-            pValue.Replace(Chr(34), "'")
+            pValue = pValue.Replace(Chr(34), "'")
             tValue = pValue.Replace(Chr(34), "'")
-            pValue.Replace(Chr(10), " ")
-            tValue = pValue.Replace(Chr(13), " ")
-            tValue = pValue.Replace("|", " ")
+            pValue = pValue.Replace(Chr(10), " ")
+            pValue = pValue.Replace(Chr(13), " ")
+            pValue = pValue.Replace("|", " ")
 
 
             tSwitch = IsDate(pValue) = False
@@ -233,10 +233,10 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             Dim tValue As String
 
             tValue = pValue.Replace(Chr(34), "'")
-            tValue = pValue.Replace(Chr(34), "'")
-            tValue = pValue.Replace(Chr(10), " ")
-            tValue = pValue.Replace(Chr(13), " ")
-            tValue = pValue.Replace("|", " ")
+            pValue = pValue.Replace(Chr(34), "'")
+            pValue = pValue.Replace(Chr(10), " ")
+            pValue = pValue.Replace(Chr(13), " ")
+            pValue = pValue.Replace("|", " ")
 
             tSwitch = pValue.Trim = "" Or pValue.Trim = Chr(13)
             Select Case True
