@@ -27,7 +27,7 @@ Friend Class ElasticWindowSettings
         End Set
     End Property
 
-    <DefaultValue(False)>
+    <DefaultValue(GetType(Point), "0, 0")>
     <Description("Offset values to adjust the position of the Elastic Window")>
     <Category("Global Settings")>
     Public Property PositionOffset() As Point
@@ -39,7 +39,7 @@ Friend Class ElasticWindowSettings
         End Set
     End Property
 
-    <DefaultValue(False)>
+    <DefaultValue(GetType(System.Drawing.Size), "0, 0")>
     <Category("Global Settings")>
     <Description("Offset values to adjust the size of the Elastic Window ")>
     Public Property SizeOffset() As System.Drawing.Size
