@@ -204,6 +204,33 @@ Public Class APasteTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A zero amount copied from a spreadsheet's comma style shows as a dash; the lines are written with it as zero.
+    ''' </summary>
+    <Fact>
+    Public Sub JournalEntryPasteTakesTheDashOfAZeroAmountAsZero()
+        Dim window = A.CO_advTitaniumGP_TitaniumGP.CO_tnJEWindow
+        Try
+            window.Reference.Value = "Rent"
+            window.SourceDocument.Value = "GJ"
+            window.JournalEntry.Value = 6
+            If Microsoft.Dexterity.Applications.Dynamics.Globals.AccountSegmentSeperator.Value = "" Then Microsoft.Dexterity.Applications.Dynamics.Globals.AccountSegmentSeperator.Value = "-"
+            AFormsTests.OnWindowThread(Sub() Clipboard.SetText("Account Number" & vbTab & "Debit" & vbTab & "Credit" & vbTab & "Description" & vbCrLf &
+                                                               "000-1100-00" & vbTab & " 100.00 " & vbTab & " -   " & vbTab & "Rent" & vbCrLf &
+                                                               "000-1100-00" & vbTab & " -   " & vbTab & " 100.00 " & vbTab & "Cash" & vbCrLf))
+            Dim messages = AMenuItems.Run(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmJE, "Paste")
+
+            Assert.True(messages.All(Function(m) m.StartsWith("Copy and Paste Tool - Journal Entry | 2 journal entry line(s) pasted")), String.Join(" ~ ", messages))
+            Using c = AMenuItems.Open(), cmd As New SqlCommand("SELECT DSCRIPTN, DEBITAMT, CRDTAMNT FROM GL10001 WHERE JRNENTRY = 6 ORDER BY SQNCLINE", c)
+                Assert.Equal({"Rent/100/0", "Cash/0/100"}, Rows(cmd))
+            End Using
+        Finally
+            window.Reference.Clear()
+            window.SourceDocument.Clear()
+            window.JournalEntry.Clear()
+        End Try
+    End Sub
+
     ''' <summary>The rows a query gives, each as its values joined with "/" (numbers without trailing zeros).</summary>
     Private Shared Function Rows(ByVal cmd As SqlCommand) As List(Of String)
         Dim list As New List(Of String)
