@@ -101,7 +101,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
         Dim cResult As String = ""
         Dim cSelect As String = ""
         Dim cmd As SqlCommand
-        Dim dtrGPSReader As SqlDataReader
+        Dim dtrGPSReader As SqlDataReader = Nothing
 
         ' When the add-in is disabled and ReturnOnNull is set, no query runs: "" with bSelect set,
         ' else CC0015.
@@ -210,6 +210,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             ' the result is whatever cSelect held, "" if nothing was read yet. On the early return
             ' it is the same CC0015.
             CO_tgpCheckConfig = cSelect
+            If dtrGPSReader IsNot Nothing Then dtrGPSReader.Close()
         End Try
 
     End Function
