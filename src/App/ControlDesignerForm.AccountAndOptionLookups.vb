@@ -19,29 +19,29 @@ Partial Friend Class ControlDesignerForm
     ''' When no row matches it returns the entry trimmed, and when any step throws it returns the
     ''' entry as passed.
     ''' </summary>
-    Private Function QueryValue(ByVal bank_account_format As String) As String
+    Private Function QueryValue(ByVal accountNumber As String) As String
         Dim s_bank_account As String
         Dim cmd As New SqlCommand
         Dim con As New SqlConnection
 
         Try
-            s_bank_account = bank_account_format.Trim & gb_fixed_format_value_delimiter.ToString
+            s_bank_account = accountNumber.Trim & gb_fixed_format_value_delimiter.ToString
             ' The connection has to be ensured before DictionaryAddIn.Connection is handed to the
             ' command below.
             DictionaryAddIn.EnsureConnected(False)
 
             ' Only the server name is joined into the text. The account number goes in through
             ' @ACTNUMST, so the entry itself is never spliced into the SQL.
-            Dim qyuStqt As String = "" & gb_text_Select_All_From_Table & DictionaryAddIn.ServerName2 & "..cm00200 where CSHACCTTYPE = 1 and Active = 1 and Inactive = 0 and ACTNUMST = @ACTNUMST"
+            Dim queryText As String = "" & gb_text_Select_All_From_Table & DictionaryAddIn.ServerName2 & "..cm00200 where CSHACCTTYPE = 1 and Active = 1 and Inactive = 0 and ACTNUMST = @ACTNUMST"
 
             Dim reader As SqlDataReader
 
             cmd.Connection = DictionaryAddIn.Connection
             cmd.CommandType = CommandType.Text
-            cmd.CommandText = qyuStqt
+            cmd.CommandText = queryText
             ' The parameter carries the entry as passed, not trimmed, so leading spaces in the
             ' entry take part in the match.
-            cmd.Parameters.AddWithValue("@ACTNUMST", bank_account_format)
+            cmd.Parameters.AddWithValue("@ACTNUMST", accountNumber)
 
             reader = cmd.ExecuteReader
             Try
@@ -54,7 +54,7 @@ Partial Friend Class ControlDesignerForm
                     Return reader.Item("ACTNUMST")
                 Else
                     'we have not found it
-                    Return bank_account_format.Trim
+                    Return accountNumber.Trim
                 End If
             Finally
                 reader.Close()
@@ -64,144 +64,144 @@ Partial Friend Class ControlDesignerForm
         Catch ex As Exception
             ' Any failure, including a lost connection, hands back the entry untrimmed, unlike the
             ' not-found branch which trims it.
-            Return bank_account_format
+            Return accountNumber
         End Try
 
     End Function
     ''' <summary>
     ''' Maps the typed text onto one of the configured DictionaryAddIn option values and returns
     ''' that configured value. The result is declared as Object, but every path returns the String
-    ''' held in sgp_User_Branch. It is the empty string when nothing matches.
+    ''' held in matchedOption. It is the empty string when nothing matches.
     ''' </summary>
-    Private Function MatchOption(ByVal s_lkup_branch As String) As Object
-        Dim sgp_User_Branch As String = ""
+    Private Function MatchOption(ByVal lookupText As String) As Object
+        Dim matchedOption As String = ""
         Try
             ' Cases are tested top to bottom and the first equal one wins. If two configured
             ' values are equal, the earlier Case decides the result, so reordering the list can
             ' change what is returned.
-            Select Case s_lkup_branch
+            Select Case lookupText
                 Case DictionaryAddIn.MessageKey01.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey01
+                    matchedOption = DictionaryAddIn.MessageKey01
                 Case DictionaryAddIn.MessageKey48.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey48
+                    matchedOption = DictionaryAddIn.MessageKey48
                 Case DictionaryAddIn.Choice03.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice03
+                    matchedOption = DictionaryAddIn.Choice03
                 Case DictionaryAddIn.Choice04.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice04
+                    matchedOption = DictionaryAddIn.Choice04
                 Case DictionaryAddIn.Choice05.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice05
+                    matchedOption = DictionaryAddIn.Choice05
                 Case DictionaryAddIn.Choice06.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice06
+                    matchedOption = DictionaryAddIn.Choice06
                 Case DictionaryAddIn.MessageKey05.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey05
+                    matchedOption = DictionaryAddIn.MessageKey05
                 Case DictionaryAddIn.MessageKey02.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey02
+                    matchedOption = DictionaryAddIn.MessageKey02
                 Case DictionaryAddIn.MessageKey40.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey40
+                    matchedOption = DictionaryAddIn.MessageKey40
                 Case DictionaryAddIn.MessageKey04.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey04
+                    matchedOption = DictionaryAddIn.MessageKey04
                 Case DictionaryAddIn.MessageKey39.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey39
+                    matchedOption = DictionaryAddIn.MessageKey39
                 Case DictionaryAddIn.MessageKey41.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey41
+                    matchedOption = DictionaryAddIn.MessageKey41
                 Case DictionaryAddIn.MessageKey42.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey42
+                    matchedOption = DictionaryAddIn.MessageKey42
                 Case DictionaryAddIn.Choice14.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice14
+                    matchedOption = DictionaryAddIn.Choice14
                 Case DictionaryAddIn.Choice15.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice15
+                    matchedOption = DictionaryAddIn.Choice15
                 Case DictionaryAddIn.Choice16.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice16
+                    matchedOption = DictionaryAddIn.Choice16
                 Case DictionaryAddIn.MessageKey23.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey23
+                    matchedOption = DictionaryAddIn.MessageKey23
                 Case DictionaryAddIn.Choice18.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice18
+                    matchedOption = DictionaryAddIn.Choice18
                 Case DictionaryAddIn.Choice19.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice19
+                    matchedOption = DictionaryAddIn.Choice19
                 Case DictionaryAddIn.MessageKey26.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey26
+                    matchedOption = DictionaryAddIn.MessageKey26
                 Case DictionaryAddIn.MessageKey27.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey27
+                    matchedOption = DictionaryAddIn.MessageKey27
                 Case DictionaryAddIn.MessageKey06.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey06
+                    matchedOption = DictionaryAddIn.MessageKey06
                 Case DictionaryAddIn.MessageKey51.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey51
+                    matchedOption = DictionaryAddIn.MessageKey51
                 Case DictionaryAddIn.MessageKey49.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey49
+                    matchedOption = DictionaryAddIn.MessageKey49
                 Case DictionaryAddIn.MessageKey32.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey32
+                    matchedOption = DictionaryAddIn.MessageKey32
                 Case DictionaryAddIn.MessageKey35.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey35
+                    matchedOption = DictionaryAddIn.MessageKey35
                 Case DictionaryAddIn.MessageKey52.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey52
+                    matchedOption = DictionaryAddIn.MessageKey52
                 Case DictionaryAddIn.MessageKey36.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey36
+                    matchedOption = DictionaryAddIn.MessageKey36
                 Case DictionaryAddIn.MessageKey17.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey17
+                    matchedOption = DictionaryAddIn.MessageKey17
                 Case DictionaryAddIn.MessageKey15.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey15
+                    matchedOption = DictionaryAddIn.MessageKey15
                 Case DictionaryAddIn.MessageKey19.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey19
+                    matchedOption = DictionaryAddIn.MessageKey19
                 Case DictionaryAddIn.Choice32.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice32
+                    matchedOption = DictionaryAddIn.Choice32
                 Case DictionaryAddIn.Choice33.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice33
+                    matchedOption = DictionaryAddIn.Choice33
                 Case DictionaryAddIn.MessageKey44.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey44
+                    matchedOption = DictionaryAddIn.MessageKey44
                 Case DictionaryAddIn.MessageKey45.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey45
+                    matchedOption = DictionaryAddIn.MessageKey45
                 Case DictionaryAddIn.MessageKey18.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey18
+                    matchedOption = DictionaryAddIn.MessageKey18
                 Case DictionaryAddIn.MessageKey20.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey20
+                    matchedOption = DictionaryAddIn.MessageKey20
                 Case DictionaryAddIn.MessageKey21.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey21
+                    matchedOption = DictionaryAddIn.MessageKey21
                 Case DictionaryAddIn.MessageKey22.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey22
+                    matchedOption = DictionaryAddIn.MessageKey22
                 Case DictionaryAddIn.MessageKey10.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey10
+                    matchedOption = DictionaryAddIn.MessageKey10
                 Case DictionaryAddIn.MessageKey47.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey47
+                    matchedOption = DictionaryAddIn.MessageKey47
                 Case DictionaryAddIn.Choice42.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice42
+                    matchedOption = DictionaryAddIn.Choice42
                 Case DictionaryAddIn.Choice43.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice43
+                    matchedOption = DictionaryAddIn.Choice43
                 Case DictionaryAddIn.Choice44.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice44
+                    matchedOption = DictionaryAddIn.Choice44
                 Case DictionaryAddIn.Choice45.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice45
+                    matchedOption = DictionaryAddIn.Choice45
                 Case DictionaryAddIn.Choice46.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice46
+                    matchedOption = DictionaryAddIn.Choice46
                 Case DictionaryAddIn.Choice47.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice47
+                    matchedOption = DictionaryAddIn.Choice47
                 Case DictionaryAddIn.Choice48.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice48
+                    matchedOption = DictionaryAddIn.Choice48
                 Case DictionaryAddIn.Choice49.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice49
+                    matchedOption = DictionaryAddIn.Choice49
                 Case DictionaryAddIn.Choice50.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice50
+                    matchedOption = DictionaryAddIn.Choice50
                 Case DictionaryAddIn.MessageKey37.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey37
+                    matchedOption = DictionaryAddIn.MessageKey37
                 Case DictionaryAddIn.MessageKey38.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.MessageKey38
+                    matchedOption = DictionaryAddIn.MessageKey38
                 Case DictionaryAddIn.Choice53.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice53
+                    matchedOption = DictionaryAddIn.Choice53
                 Case DictionaryAddIn.Choice54.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice54
+                    matchedOption = DictionaryAddIn.Choice54
                 Case DictionaryAddIn.Choice55.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice55
+                    matchedOption = DictionaryAddIn.Choice55
                 Case DictionaryAddIn.Choice56.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice56
+                    matchedOption = DictionaryAddIn.Choice56
                 Case DictionaryAddIn.Choice57.Replace("", "")
-                    sgp_User_Branch = DictionaryAddIn.Choice57
+                    matchedOption = DictionaryAddIn.Choice57
             End Select
 
             ' No match leaves the initial empty string, so callers must treat "" as not found.
-            Return sgp_User_Branch
+            Return matchedOption
         Catch ex As Exception
             ' An exception during the comparisons lands here before any assignment, so it also
             ' yields the empty string, indistinguishable from no match.
-            Return sgp_User_Branch
+            Return matchedOption
         End Try
 
     End Function
