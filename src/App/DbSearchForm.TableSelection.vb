@@ -81,12 +81,12 @@ Partial Friend Class DbSearchForm
             If cQueryType = "VT" Then
 
                 mCmd.CommandText = "Select Top 1 * From ResourceDictionary Where VALOR = @Nombre".Replace("@DB", DictionaryAddIn.ServerName2)
-                Dim NombreFichero As SqlParameter = mCmd.Parameters.AddWithValue("@Nombre", _searchText)
+                Dim searchTextParameter As SqlParameter = mCmd.Parameters.AddWithValue("@Nombre", _searchText)
 
             ElseIf cQueryType = "SY" Then
 
                 mCmd.CommandText = "Select Top 1 * From ResourceDictionary Where VALOR = @Nombre".Replace("@DB", DictionaryAddIn.ServerName2)
-                Dim NombreFichero As SqlParameter = mCmd.Parameters.AddWithValue("@Nombre", _searchText)
+                Dim searchTextParameter As SqlParameter = mCmd.Parameters.AddWithValue("@Nombre", _searchText)
             Else
 
                 ' The loaded text may hold an @DB placeholder, which is replaced with the server
@@ -95,8 +95,8 @@ Partial Friend Class DbSearchForm
                 ' These parameter names are read from the string table and must match the
                 ' placeholders in the query text loaded above.
                 mCmd.Parameters.AddWithValue(StringTable.ReadString(4166119), _searchText)
-                Dim NumeroTablaTarget1 As SqlParameter = mCmd.Parameters.AddWithValue("@nTableID", _rowCount)
-                Dim NumeroTablaTarget12 As SqlParameter = mCmd.Parameters.AddWithValue("@IndexName", "")
+                Dim tableIdParameter As SqlParameter = mCmd.Parameters.AddWithValue("@nTableID", _rowCount)
+                Dim indexNameParameter As SqlParameter = mCmd.Parameters.AddWithValue("@IndexName", "")
                 mCmd.Parameters.AddWithValue(StringTable.ReadString(4330846), "")
 
             End If
@@ -280,7 +280,7 @@ Partial Friend Class DbSearchForm
                 ElseIf cQueryType = "SY" Then
 
                     mCmd.CommandText = "Select Top 1 * From ResourceDictionary Where VALOR = @Nombre".Replace("@DB", DictionaryAddIn.ServerName2)
-                    Dim NombreFichero As SqlParameter = mCmd.Parameters.AddWithValue("@Nombre", _searchText)
+                    Dim searchTextParameter As SqlParameter = mCmd.Parameters.AddWithValue("@Nombre", _searchText)
 
                 Else
 
@@ -288,10 +288,10 @@ Partial Friend Class DbSearchForm
                     ' placeholders in this loaded text.
                     mCmd.CommandText = StringTable.ReadString(4322266).Replace("@DB", DictionaryAddIn.ServerName2)
 
-                    Dim NombreFichero As SqlParameter = mCmd.Parameters.AddWithValue(StringTable.ReadString(4166119), _searchText)
-                    Dim NumeroTablaTarget1 As SqlParameter = mCmd.Parameters.AddWithValue("@nTableID", _rowCount)
-                    Dim NumeroTablaTarget12 As SqlParameter = mCmd.Parameters.AddWithValue("@IndexName", "")
-                    Dim NumeroTablaTarget123 As SqlParameter = mCmd.Parameters.AddWithValue(StringTable.ReadString(4332694), "")
+                    Dim searchTextParameter As SqlParameter = mCmd.Parameters.AddWithValue(StringTable.ReadString(4166119), _searchText)
+                    Dim tableIdParameter As SqlParameter = mCmd.Parameters.AddWithValue("@nTableID", _rowCount)
+                    Dim indexNameParameter As SqlParameter = mCmd.Parameters.AddWithValue("@IndexName", "")
+                    Dim extraParameter As SqlParameter = mCmd.Parameters.AddWithValue(StringTable.ReadString(4332694), "")
                 End If
 
                 'Clear The Find Result On Change Of Table Name
