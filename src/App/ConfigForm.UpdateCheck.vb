@@ -12,7 +12,7 @@ Partial Friend Class ConfigForm
     ''' error messages can report the step.
     ''' </summary>
     Private Sub CheckForUpdates()
-        Dim gg_upd_gptitaniumgp As String = StringTable.ReadString(844645)
+        Dim updateServiceUrl As String = StringTable.ReadString(844645)
         Dim mydownloadPath = Path.GetTempPath()
 
         Dim requestBytes As New MemoryStream
@@ -25,9 +25,9 @@ Partial Friend Class ConfigForm
         Dim LocalApp_At_Shared_Location As Version
         Dim LocalApp_At_Client As Version
         Dim LocationStep As Integer = 0
-        Dim strmFiles = System.IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.CodeBase)
-        Dim LoadModulName As String = strmFiles.Replace(StringTable.ReadString(87939), "").Trim
-        Dim cf As UpdateServiceClient = Nothing
+        Dim assemblyFolder = System.IO.Path.GetDirectoryName(Reflection.Assembly.GetExecutingAssembly.CodeBase)
+        Dim LoadModulName As String = assemblyFolder.Replace(StringTable.ReadString(87939), "").Trim
+        Dim updateClient As UpdateServiceClient = Nothing
         Try
             ' Transport security means the endpoint address must use https; WCF rejects an http
             ' address with this mode.
@@ -44,13 +44,13 @@ Partial Friend Class ConfigForm
             basicBind.ReaderQuotas.MaxArrayLength = 400000000
             basicBind.ReaderQuotas.MaxStringContentLength = 400000000
 
-            Dim functionAddress As EndpointAddress = daltaDex.VendorServiceAddress.For(gg_upd_gptitaniumgp, basicBind)
-            cf = New UpdateServiceClient(basicBind, functionAddress)
+            Dim functionAddress As EndpointAddress = daltaDex.VendorServiceAddress.For(updateServiceUrl, basicBind)
+            updateClient = New UpdateServiceClient(basicBind, functionAddress)
             LocationStep = 0
             LocationStep = 1
             getDataForRequest = CStr(LookupHandlers.GetVersion(StringTable.ReadString(3891473), "", ""))
             LocationStep = 4
-            If cf Is Nothing Then
+            If updateClient Is Nothing Then
                 DictionaryAddIn.ShowMessage(
                                       StringTable.ReadString(844889),
                                       StringTable.ReadString(844936),
@@ -58,7 +58,7 @@ Partial Friend Class ConfigForm
                                       StringTable.ReadString(12546)
                                       )
             End If
-            If cf.Functions_HelloWorldOperator(getDataForRequest) Is Nothing Then
+            If updateClient.Functions_HelloWorldOperator(getDataForRequest) Is Nothing Then
                 DictionaryAddIn.ShowMessage(
                                        StringTable.ReadString(3891504) + getDataForRequest,
                                        StringTable.ReadString(845012),
@@ -67,7 +67,7 @@ Partial Friend Class ConfigForm
                                        )
 
             End If
-            getResultForRequest = cf.Functions_HelloWorldOperator(getDataForRequest)
+            getResultForRequest = updateClient.Functions_HelloWorldOperator(getDataForRequest)
             LocationStep = 5
             ' A Nothing reply throws here and lands in the NullReferenceException handler, whose
             ' message omits LocationStep.
@@ -152,11 +152,11 @@ Partial Friend Class ConfigForm
                                     StringTable.ReadString(12546)
                                   )
         Finally
-            If cf IsNot Nothing Then
+            If updateClient IsNot Nothing Then
                 Try
-                    cf.Close()
+                    updateClient.Close()
                 Catch
-                    cf.Abort()
+                    updateClient.Abort()
                 End Try
             End If
         End Try
