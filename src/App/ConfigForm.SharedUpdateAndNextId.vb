@@ -12,17 +12,17 @@ Partial Friend Class ConfigForm
         Dim path As String = System.IO.Path.GetTempPath()
 
         Dim ReportStream As New MemoryStream
-        Dim temp_oprep As String
+        Dim dllFolder As String
 
         Dim tempfileName As String = System.IO.Path.GetTempFileName()
-        Dim File As Byte() = Nothing
+        Dim dllBytes As Byte() = Nothing
         Dim tempFolder As String = System.IO.Path.GetTempPath()
         Dim TGPServerVersion As String
         Dim SQLServerVersion As Version
 
 
         Dim step_number As Integer = 0
-        Dim x As UpdateServiceClient = Nothing
+        Dim updateClient As UpdateServiceClient = Nothing
         Try
             ' The debug check comes before any network or file work, so outside debug mode nothing
             ' is downloaded and the shared copy is left as it is.
@@ -31,29 +31,29 @@ Partial Friend Class ConfigForm
                 Exit Sub
             End If
 
-            Dim b As New BasicHttpBinding
+            Dim binding As New BasicHttpBinding
 
 
 
-            b.Name = "SmartDotNetTools"
-            b.AllowCookies = True
+            binding.Name = "SmartDotNetTools"
+            binding.AllowCookies = True
             ' These limits let the whole library arrive in a single buffered reply. With buffered
             ' transfer, WCF requires MaxBufferSize to equal MaxReceivedMessageSize, so change both
             ' together.
-            b.MaxReceivedMessageSize = 400000000
-            b.MaxBufferSize = 400000000
-            b.MaxBufferPoolSize = 400000000
+            binding.MaxReceivedMessageSize = 400000000
+            binding.MaxBufferSize = 400000000
+            binding.MaxBufferPoolSize = 400000000
             ' Transport security needs an https address in url.
-            b.Security.Mode = BasicHttpSecurityMode.Transport
-            b.ReaderQuotas.MaxDepth = 400000000
-            b.ReaderQuotas.MaxArrayLength = 400000000
-            b.ReaderQuotas.MaxStringContentLength = 400000000
+            binding.Security.Mode = BasicHttpSecurityMode.Transport
+            binding.ReaderQuotas.MaxDepth = 400000000
+            binding.ReaderQuotas.MaxArrayLength = 400000000
+            binding.ReaderQuotas.MaxStringContentLength = 400000000
 
-            Dim endp As EndpointAddress = daltaDex.VendorServiceAddress.For(url, b)
-            x = New UpdateServiceClient(b, endp)
+            Dim endp As EndpointAddress = daltaDex.VendorServiceAddress.For(url, binding)
+            updateClient = New UpdateServiceClient(binding, endp)
 
-            temp_oprep = LookupHandlers.GetSettingValueGlobal("TGP_DLL_FOLDER", "", "")
-            If x Is Nothing Then
+            dllFolder = LookupHandlers.GetSettingValueGlobal("TGP_DLL_FOLDER", "", "")
+            If updateClient Is Nothing Then
                 DictionaryAddIn.ShowMessage("tk_settings not set ", "Settings", 0, 0, "", Nothing, True)
             End If
 
@@ -64,24 +64,24 @@ Partial Friend Class ConfigForm
                 DictionaryAddIn.ShowMessage("Please update the folder in OPTIONS( MICRO SERVICES >> AT SHARED LOCATION) for TiTanium_GP  ", "Shared Location", 0, 0, "", Nothing, True)
                 Exit Sub
             End If
-            x.Endpoint.Binding.Name = "SmartDotNetTools"
-            x.Endpoint.Binding = b
+            updateClient.Endpoint.Binding.Name = "SmartDotNetTools"
+            updateClient.Endpoint.Binding = binding
 
-            x.Endpoint.Contract.ConfigurationName = "SmartDotNetToolsClient"
+            updateClient.Endpoint.Contract.ConfigurationName = "SmartDotNetToolsClient"
             ' The last step_number that was set is shown in the error messages, to tell how far
             ' the update got before failing.
             step_number = 10
 
-            File = x.GetTiTaniumGPVersion(temp_oprep)
+            dllBytes = updateClient.GetTiTaniumGPVersion(dllFolder)
 
-            If File Is Nothing Then
+            If dllBytes Is Nothing Then
                 MessageBox.Show("ERP VERSION NOT FOUND  ", "TiTaniumGP   FILE")
                 Exit Sub
             End If
             step_number = 11
 
             Dim newFile As New FileStream(tempfileName, FileMode.Create)
-            newFile.Write(File, 0, File.Length)
+            newFile.Write(dllBytes, 0, dllBytes.Length)
             newFile.Close()
             ' File.Copy without overwrite throws if the target already exists, so the old copy is
             ' deleted first.
@@ -96,7 +96,7 @@ Partial Friend Class ConfigForm
             Label1.Text = "Last Successfull Download:"
             step_number = 34
             NewFolderMessageLabel.Text = "Completed"
-            TGPServerVersion = x.GetTiTaniumGPVersionNumber(temp_oprep)
+            TGPServerVersion = updateClient.GetTiTaniumGPVersionNumber(dllFolder)
             step_number = 5
 
             ' A blank reply counts as 1.0.0.0. If the reply is Nothing, Trim throws, and the
@@ -122,7 +122,7 @@ Partial Friend Class ConfigForm
             pic_Upd_SharedLocation.Image = Nothing
 
 
-            x.Close()
+            updateClient.Close()
 
 
             lbl_Upd_AtTitaniumGP.Text = (New Version(TGPServerVersion.Replace("""", ""))).ToString()
@@ -159,8 +159,8 @@ Partial Friend Class ConfigForm
 
             DictionaryAddIn.ShowMessage("General Exceptions ex" & ex.Message & "last step executed  " & step_number.ToString & " ", "Update", 0, 0, "", Color.Red, True)
         Finally
-            If x IsNot Nothing AndAlso x.State <> CommunicationState.Closed Then
-                x.Abort()
+            If updateClient IsNot Nothing AndAlso updateClient.State <> CommunicationState.Closed Then
+                updateClient.Abort()
             End If
             If IO.File.Exists(tempfileName) Then
                 IO.File.Delete(tempfileName)
