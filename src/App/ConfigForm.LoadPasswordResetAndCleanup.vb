@@ -155,10 +155,10 @@ Partial Friend Class ConfigForm
     Private Sub CheckForUpdates(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnEnableRemember.Click
         If DictionaryAddIn.IsAuthenticated = False Then
             DictionaryAddIn.ShowMessage("To setup items to remember, the utility must be running and logging on at a certain rate. To set this up, go to Tools->Setttings of the VelveTia Remember window.", StringTable.ReadString(3909252), 0, 0, "", Drawing.Color.Gold, StringTable.ReadString(12546))
-            Dim FRem As New DbSearchForm
+            Dim searchWindow As New DbSearchForm
 
-            FRem._isDirty = True
-            FRem.Show()
+            searchWindow._isDirty = True
+            searchWindow.Show()
             Exit Sub
         End If
         SchemaUpgrader.InitializeSchema()
@@ -289,16 +289,16 @@ Partial Friend Class ConfigForm
 #End Region
 
     Private Shared Function EncryptText(ByVal strString As String) As String
-        Dim utfName As New System.IO.MemoryStream
+        Dim encryptedStream As New System.IO.MemoryStream
         Try
             Dim byteArray() As Byte = Encoding.Unicode.GetBytes(strString)
-            Dim cs As New CryptoStream(utfName, _textEncryptor.CreateEncryptor, CryptoStreamMode.Write)
+            Dim cs As New CryptoStream(encryptedStream, _textEncryptor.CreateEncryptor, CryptoStreamMode.Write)
             cs.Write(byteArray, 0, byteArray.Length)
             cs.FlushFinalBlock()
         Catch ex As Exception
 
         End Try
-        Return Convert.ToBase64String(utfName.ToArray())
+        Return Convert.ToBase64String(encryptedStream.ToArray())
     End Function
 
     Friend Shared Function ComputeTruncatedHash(ByVal pstrInput As String, ByVal pintLength As Int32) As Byte()
