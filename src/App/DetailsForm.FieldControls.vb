@@ -19,14 +19,14 @@ Partial Friend Class DetailsForm
     Private Sub BuildFieldControls(ByVal tableid As String, ByVal cPanel As Panel, ByVal trxtype As String)
         Dim sqlString As String
         Dim sqlCmd As New SqlCommand
-        Dim dataReader25 As SqlDataReader
+        Dim valueReader As SqlDataReader
         Dim dataReader As SqlDataReader = Nothing
         Dim beforeValueX As Int32
         Dim fieldLabel As Label
         Dim faoOverSize As Label
         Dim fieldTextBox As advTextBox
         Dim datePick As advDatePicker
-        Dim checkbo As advCheckBox
+        Dim fieldCheckBox As advCheckBox
         Dim controler As Control
         Dim tValue As String
         Dim newControl As Boolean = False
@@ -82,14 +82,14 @@ Partial Friend Class DetailsForm
                 sqlCmd.Connection = DictionaryAddIn.ReportConnection
                 sqlCmd.CommandText = sqlString
                 sqlCmd.CommandType = CommandType.Text
-                dataReader25 = sqlCmd.ExecuteReader
+                valueReader = sqlCmd.ExecuteReader
 
                 ' Only the first column of the first row is used.
-                If dataReader25.Read() Then
-                    tValue = dataReader25.Item(0).ToString.Trim
+                If valueReader.Read() Then
+                    tValue = valueReader.Item(0).ToString.Trim
                 End If
                 ' Closed before the next iteration reuses sqlCmd.
-                dataReader25.Close()
+                valueReader.Close()
                 ' Placeholder so that controler is never Nothing. A data type matching no Case
                 ' adds a bare Control and still uses its height.
                 controler = New Control()
@@ -217,27 +217,27 @@ Partial Friend Class DetailsForm
 
 
                     Case StringTable.ReadString(792650)
-                        checkbo = New advCheckBox()
-                        checkbo.Name = StringTable.ReadString(4137469) + SplitPascalCase(dataReader(StringTable.ReadString(113095)))
-                        checkbo.FieldName = dataReader(StringTable.ReadString(113095))
-                        checkbo.DataType = dataReader(StringTable.ReadString(793753))
-                        checkbo.Left = beforeValueX
-                        checkbo.Top = _executionCount
-                        checkbo.Anchor = AnchorStyles.Top Or AnchorStyles.Left
+                        fieldCheckBox = New advCheckBox()
+                        fieldCheckBox.Name = StringTable.ReadString(4137469) + SplitPascalCase(dataReader(StringTable.ReadString(113095)))
+                        fieldCheckBox.FieldName = dataReader(StringTable.ReadString(113095))
+                        fieldCheckBox.DataType = dataReader(StringTable.ReadString(793753))
+                        fieldCheckBox.Left = beforeValueX
+                        fieldCheckBox.Top = _executionCount
+                        fieldCheckBox.Anchor = AnchorStyles.Top Or AnchorStyles.Left
                         If dataReader(StringTable.ReadString(4137258)) = 1 Then
-                            checkbo.Checked = dataReader(StringTable.ReadString(4137293))
+                            fieldCheckBox.Checked = dataReader(StringTable.ReadString(4137293))
                         End If
                         ' Only these three stored forms turn the box on. Any other value leaves
                         ' the default state.
                         If tValue = StringTable.ReadString(13381) Or tValue.ToUpper() = StringTable.ReadString(39355) Or tValue.ToUpper() = StringTable.ReadString(821403) Then
-                            checkbo.Checked = True
+                            fieldCheckBox.Checked = True
                         End If
-                        AddHandler checkbo.CheckedChanged, AddressOf MarkModified
+                        AddHandler fieldCheckBox.CheckedChanged, AddressOf MarkModified
 
                         If trxtype = StringTable.ReadString(1235911) Then
-                            checkbo.Enabled = False
+                            fieldCheckBox.Enabled = False
                         End If
-                        controler = checkbo
+                        controler = fieldCheckBox
                         faoOverSize.Text = StringTable.ReadString(4137476)
                 End Select
                 ' Hidden fields are still added to the panel but do not advance the offset. In the

@@ -73,11 +73,11 @@ Namespace App
                 sqlHisCmd.CommandType = CommandType.Text
                 dgvHisReader = sqlHisCmd.ExecuteReader
 
-                Dim datatble As New DataTable
+                Dim historyTable As New DataTable
                 ' DataTable.Load reads every row before the reader is closed below.
-                datatble.Load(dgvHisReader)
+                historyTable.Load(dgvHisReader)
                 dgvHistory.DataSource = bdHis
-                bdHis.DataSource = datatble
+                bdHis.DataSource = historyTable
                 dgvHisReader.Close()
 
             Catch ex As Exception
@@ -214,7 +214,7 @@ Namespace App
                     While sqlRd1.Read
                         index = index + 1
 
-                        Dim Wawa As ListViewItem = ListAll.Items.Add(New ListViewItem(New String() {sqlRd1.Item("COLUMN_NAME").ToString.Trim, sqlRd1.Item("DATA_TYPE").ToString.Trim}))
+                        Dim columnItem As ListViewItem = ListAll.Items.Add(New ListViewItem(New String() {sqlRd1.Item("COLUMN_NAME").ToString.Trim, sqlRd1.Item("DATA_TYPE").ToString.Trim}))
                     End While
                     sqlRd1.Close()
                 Catch ex As Exception
