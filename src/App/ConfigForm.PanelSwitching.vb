@@ -198,8 +198,8 @@ Partial Friend Class ConfigForm
             ' Opens a new, non-modal instance on each click. While DictionaryAddIn.IsProcessing is
             ' set, the click does nothing and shows no message.
             If Not DictionaryAddIn.IsProcessing Then
-                Dim frm_test As New DetailsForm
-                frm_test.Show()
+                Dim newWindow As New DetailsForm
+                newWindow.Show()
                 Exit Sub
             End If
         Catch ex As Exception
@@ -208,8 +208,8 @@ Partial Friend Class ConfigForm
     Private Sub OpenContactForm(sender As Object, e As EventArgs) Handles btn_P_SQLLibrary.Click
         Try
             If Not DictionaryAddIn.IsProcessing Then
-                Dim frm_test As New SqlObjectForm
-                frm_test.Show()
+                Dim newWindow As New SqlObjectForm
+                newWindow.Show()
                 Exit Sub
             End If
         Catch ex As Exception
@@ -219,8 +219,8 @@ Partial Friend Class ConfigForm
     Private Sub OpenSecondaryForm(sender As Object, e As EventArgs) Handles btn_P_ElasticDesigner.Click
         Try
             If Not DictionaryAddIn.IsProcessing Then
-                Dim frm_test As New ControlDesignerForm
-                frm_test.Show()
+                Dim newWindow As New ControlDesignerForm
+                newWindow.Show()
                 Exit Sub
             End If
         Catch ex As Exception
@@ -229,8 +229,8 @@ Partial Friend Class ConfigForm
     Private Sub OpenToolForm(sender As Object, e As EventArgs) Handles btn_P_Tools.Click
         Try
             If Not DictionaryAddIn.IsProcessing Then
-                Dim frm_test As New ScreenShotForm
-                frm_test.Show()
+                Dim newWindow As New ScreenShotForm
+                newWindow.Show()
                 Exit Sub
             End If
         Catch ex As Exception
