@@ -2,7 +2,7 @@ Namespace App
 Partial Friend Class ConfigForm
     Inherits System.Windows.Forms.Form
 
-    ' The form's designer code, which the first commit does not hold: it creates every control that the form's
+    ' The form's designer code: it creates every control that the form's
     ' parts declare and places it where it shows: the page buttons (btn_P_*) down the left, one page panel per
     ' page filling the rest (shown one at a time by ShowSplashOnly and the buttons' Click handlers), and each
     ' other control on the page that holds it. Controls whose page is not known are created but not placed.

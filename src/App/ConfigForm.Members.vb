@@ -2,7 +2,7 @@ Namespace App
 Partial Friend Class ConfigForm
     Inherits System.Windows.Forms.Form
 
-    ' Members that ConfigForm's own parts call and no part holds, written from their callers.
+    ' Members that ConfigForm's own parts call.
 
     ''' <summary>
     ''' Saves a module switch of the settings list when its tick changes: the item's key names the
