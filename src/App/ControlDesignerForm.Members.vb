@@ -3,7 +3,7 @@ Imports daltaDex
 Namespace App
 Partial Friend Class ControlDesignerForm
 
-    ' Members that ControlDesignerForm's own parts call and no part holds, written from their callers.
+    ' Members that ControlDesignerForm's own parts call.
 
     ' The start of the bank-account query and the delimiter QueryValue appends to a format.
     Private ReadOnly gb_text_Select_All_From_Table As String = "SELECT * FROM "
