@@ -3,7 +3,7 @@ Imports Microsoft.Office.Interop
 
 Namespace App
 Partial Friend Class ExcelReportExporter
-    ' The document exports ActionHandlers calls and no part holds: each writes the document's
+    ' The document exports ActionHandlers calls: each writes the document's
     ' header and lines, read from the company database by key, to a new workbook and shows it.
 
     ''' <summary>Sales document (SOP type and number) with the customer line under the title.</summary>
