@@ -322,10 +322,10 @@ Partial Friend Class ConfigForm
         End Try
     End Sub
     ''' <summary>
-    ''' Shows the Forms panel and selects the third-level node whose Tag matches sFoundation,
+    ''' Shows the Forms panel and selects the third-level node whose Tag matches screenTitle,
     ''' ignoring surrounding spaces. Only that depth is searched.
     ''' </summary>
-    Public Sub SelectFormNode(Optional ByVal sFoundation As String = "")
+    Public Sub SelectFormNode(Optional ByVal screenTitle As String = "")
         Try
             ShowSplashOnly()
             pnlForms.Visible = True
@@ -335,7 +335,7 @@ Partial Friend Class ConfigForm
             For Each node As Object In tvFormConfig.Nodes
                 For Each cnode As Object In node.nodes
                     For Each lnode As Object In cnode.Nodes
-                        If (lnode.tag).ToString.Trim = sFoundation.Trim Then
+                        If (lnode.tag).ToString.Trim = screenTitle.Trim Then
                             tvFormConfig.SelectedNode = lnode
                         End If
                     Next lnode
