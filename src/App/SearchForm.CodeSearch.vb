@@ -22,7 +22,7 @@ Partial Friend Class SearchForm
         Dim sqlCmd As New SqlCommand
         Dim reader As SqlDataReader = Nothing
         Dim bracketPos As Integer
-        Dim v, y As Microsoft.Dexterity.Applications.DynamicsDictionary.AccountNumberCsCompositeData
+        Dim glAccountNumber, unitAccountNumber As Microsoft.Dexterity.Applications.DynamicsDictionary.AccountNumberCsCompositeData
         Dim searchText As String
         Dim documentNumber As String = ""
         Dim docType As Short = 0
@@ -105,8 +105,8 @@ Partial Friend Class SearchForm
                     Me.Visible = False
 
                 Case "GPDIARY", "GPDIARY;"
-                    Dim frmdiary As New ScreenShotForm
-                    frmdiary.Show()
+                    Dim screenShotWindow As New ScreenShotForm
+                    screenShotWindow.Show()
 
                 Case "MYDYNAMICS", "MYDYNAMICS;"
                     System.Diagnostics.Process.Start("http://www.product-site.example")
@@ -162,8 +162,8 @@ Partial Friend Class SearchForm
                     aboutForm.Show()
 
                 Case "EXECEIPT", "EXECEIPT;"
-                    Dim frmexreceipt As New ControlDesignerForm
-                    frmexreceipt.Show()
+                    Dim designerWindow As New ControlDesignerForm
+                    designerWindow.Show()
 
                 Case "ADMIN", "ADMIN;"
                     ToggleKeepOnTop()
@@ -392,10 +392,10 @@ Partial Friend Class SearchForm
                             ' three segments, ActInx1, ActInx2 and ActInx3 fill elements 0, 1 and
                             ' 2. The composite's Length sets how many columns are read, so the row
                             ' needs at least that many ActInx columns.
-                            For segment = 1 To v.Length
-                                v(segment - 1) = reader.Item("ActInx" + segment.ToString.Trim)
+                            For segment = 1 To glAccountNumber.Length
+                                glAccountNumber(segment - 1) = reader.Item("ActInx" + segment.ToString.Trim)
                             Next
-                            Dynamics.Forms.GlAccountMaintenance.GlAccountMaintenance.AccountNumberCs.Value = v
+                            Dynamics.Forms.GlAccountMaintenance.GlAccountMaintenance.AccountNumberCs.Value = glAccountNumber
                             Dynamics.Forms.GlAccountMaintenance.GlAccountMaintenance.AccountNumberCs.RunValidate()
                         End If
                         reader.Close()
@@ -407,7 +407,7 @@ Partial Friend Class SearchForm
                         System.Windows.Forms.Application.DoEvents()
                     End If
                     If documentNumber.Trim <> "" Then
-                        Dim segment As Integer = y.Length
+                        Dim segment As Integer = unitAccountNumber.Length
                         sqlCmd.Connection = DictionaryAddIn.Connection
                         sqlCmd.CommandType = CommandType.Text
                         sqlCmd.CommandText = "Select * from GL00100 Where acctnumb = @DocNumber"
@@ -417,10 +417,10 @@ Partial Friend Class SearchForm
                         Dim hasRow As Boolean = reader.Read
                         If reader.HasRows Then
                             ' Same segment mapping as in the GLACCOUNT case.
-                            For segment = 1 To y.Length
-                                y(segment - 1) = reader.Item("ActInx" + segment.ToString.Trim)
+                            For segment = 1 To unitAccountNumber.Length
+                                unitAccountNumber(segment - 1) = reader.Item("ActInx" + segment.ToString.Trim)
                             Next
-                            Dynamics.Forms.GlUnitAccountMaintenance.GlUnitAccountMaintenance.AccountNumberCs.Value = y
+                            Dynamics.Forms.GlUnitAccountMaintenance.GlUnitAccountMaintenance.AccountNumberCs.Value = unitAccountNumber
                             Dynamics.Forms.GlUnitAccountMaintenance.GlUnitAccountMaintenance.AccountNumberCs.RunValidate()
                         End If
                         reader.Close()
