@@ -8,7 +8,7 @@ Partial Class ConfigForm
         ' Held True while the switches are filled from stored values. The Finally block sets it
         ' back to False on every path: the early Exit Sub for a non-screen node, a full load, or a
         ' caught exception.
-        _isDirty = True
+        _isFillingScreenSettings = True
         Try
             ' Only nodes at depth 2 (root is 0) are screens. Any other node clears every switch
             ' and disables the group so nothing stale can be edited.
@@ -196,7 +196,7 @@ Partial Class ConfigForm
             wiErrorString = StringTable.ReadString(3891377) + ex.Message
             Dim wiResult As Boolean = DictionaryAddIn.ShowMessage(wiErrorString, StringTable.ReadString(3891436), 0, 0, "", Color.Red, StringTable.ReadString(12546))
         Finally
-            _isDirty = False
+            _isFillingScreenSettings = False
         End Try
     End Sub
 

@@ -6,9 +6,9 @@ Partial Friend Class ConfigForm
 
         Try
             ' Or does not short-circuit, so a missing selection throws and the Catch turns
-            ' it into no write. Only level-2 nodes are saved, and nothing is saved while _isDirty
+            ' it into no write. Only level-2 nodes are saved, and nothing is saved while _isFillingScreenSettings
             ' is True.
-            If tvFormConfig.SelectedNode.Level <> 2 Or _isDirty Then Exit Sub
+            If tvFormConfig.SelectedNode.Level <> 2 Or _isFillingScreenSettings Then Exit Sub
             Dim formName As String = tvFormConfig.SelectedNode.Text.Trim
             If Not formName.Trim = "" Then
                 Dim settingKey As String = StringTable.ReadString(11077)
@@ -40,7 +40,7 @@ Partial Friend Class ConfigForm
         ' The writes run one after another. If one throws, the writes already done stay stored,
         ' the rest are skipped and the error is shown.
         Try
-            If tvFormConfig.SelectedNode.Level <> 2 Or _isDirty Then Exit Sub
+            If tvFormConfig.SelectedNode.Level <> 2 Or _isFillingScreenSettings Then Exit Sub
             Dim formName As String = tvFormConfig.SelectedNode.Text.Trim
             If Not formName.Trim = "" Then
                 Dim settingKey As String = ""

@@ -125,7 +125,7 @@ Namespace App
         ''' something assigns it.
         ''' </summary>
         Dim _isLoading As Boolean
-        Dim _isDirty As Boolean
+        Dim _isFillingScreenSettings As Boolean
         Dim _isEncrypted As Boolean
         Dim _isChecking As Boolean
         Dim _configLoaded As Boolean
