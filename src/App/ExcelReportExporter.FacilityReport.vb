@@ -8,8 +8,8 @@ Namespace App
         ''' totals; the second sheet repeats the headers and lists the amount columns.
         ''' </summary>
         Friend Sub ExportReport2(ByVal facilityId As String)
-            Dim oWB As Microsoft.Office.Interop.Excel.Application
-            Dim oWorkBooks As Microsoft.Office.Interop.Excel.Workbook
+            Dim excelApp As Microsoft.Office.Interop.Excel.Application
+            Dim workbook As Microsoft.Office.Interop.Excel.Workbook
             Dim objWorkBuiltInDocProperties As Object
             Dim oWS As Microsoft.Office.Interop.Excel.Worksheet
             Dim oMissing As Object = System.Reflection.Missing.Value
@@ -28,12 +28,12 @@ Namespace App
 
             ' A new Excel instance is created for each export. The new workbook's first default
             ' sheet is renamed and filled below.
-            oWB = New Microsoft.Office.Interop.Excel.Application
-            oWorkBooks = oWB.Workbooks.Add(oMissing)
+            excelApp = New Microsoft.Office.Interop.Excel.Application
+            workbook = excelApp.Workbooks.Add(oMissing)
             vendorId = ""
             Logo = ""
 
-            oWS = oWorkBooks.Sheets("Sheet1")
+            oWS = workbook.Sheets("Sheet1")
 
             Try
 
@@ -43,7 +43,7 @@ Namespace App
                 '# SET EXCEL COLUMN WIDTH AND GRID LINES TURNED OFF
                 '########################################################
 
-                oWB.ActiveWindow.DisplayGridlines = False
+                excelApp.ActiveWindow.DisplayGridlines = False
                 ' Column widths are in Excel character units.
                 oWS.Columns(1).ColumnWidth = 6.71
                 oWS.Columns(2).ColumnWidth = 15.43
@@ -467,10 +467,10 @@ Namespace App
                 cmd.CommandText = sql
                 dr = cmd.ExecuteReader
 
-                oWB.ActiveWindow.DisplayGridlines = False
+                excelApp.ActiveWindow.DisplayGridlines = False
                 ' Passing only After puts the new sheet after the current last sheet. From here on
                 ' oWS refers to this second sheet.
-                oWS = oWorkBooks.Worksheets.Add(, oWorkBooks.Worksheets(oWorkBooks.Worksheets.Count))
+                oWS = workbook.Worksheets.Add(, workbook.Worksheets(workbook.Worksheets.Count))
                 oWS.Name = StringTable.ReadString(3786636)
                 ' These widths repeat the first sheet's widths, so the two sheets keep the same
                 ' layout if these are changed together.
@@ -618,31 +618,31 @@ Namespace App
                 ' ShowDialog returns DialogResult.Cancel (2) or DialogResult.No (7) when the user
                 ' does not pick a file, and in either case nothing is saved.
                 If result = 2 Or result = 7 Then
-                    oWorkBooks.Close(False, oMissing, oMissing)
-                    oWB.Quit()
+                    workbook.Close(False, oMissing, oMissing)
+                    excelApp.Quit()
                     ReleaseCom(oWS)
-                    ReleaseCom(oWorkBooks)
-                    ReleaseCom(oWB)
+                    ReleaseCom(workbook)
+                    ReleaseCom(excelApp)
                     If System.IO.File.Exists(Logo) Then System.IO.File.Delete(Logo)
                     Exit Sub
                 End If
 
                 ' Title, Subject and Company are set just before saving so they are stored in the
                 ' saved file.
-                objWorkBuiltInDocProperties = oWorkBooks.BuiltinDocumentProperties
+                objWorkBuiltInDocProperties = workbook.BuiltinDocumentProperties
                 objWorkBuiltInDocProperties("Title").Value = facilityId & StringTable.ReadString(3760619) & vendorId
                 objWorkBuiltInDocProperties("Subject").Value = Microsoft.Dexterity.Applications.Dynamics.Globals.UserName.Value.ToString
                 objWorkBuiltInDocProperties("Company").Value = Microsoft.Dexterity.Applications.Dynamics.Globals.CompanyName.Value.ToString
                 ' FilterIndex is 1-based and must follow the order of the entries in
                 ' saveDialog.Filter. 1 saves as xlOpenXMLWorkbook, 2 as xlExcel9795, and any other
                 ' index as xlHtml. The file is opened in exclusive access mode.
-                oWorkBooks.SaveAs(saveDialog.FileName, If(saveDialog.FilterIndex = 1, Microsoft.Office.Interop.Excel.XlFileFormat.xlOpenXMLWorkbook, If(saveDialog.FilterIndex = 2, Microsoft.Office.Interop.Excel.XlFileFormat.xlExcel9795, Microsoft.Office.Interop.Excel.XlFileFormat.xlHtml)), oMissing, oMissing, oMissing, oMissing, Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlExclusive, oMissing, oMissing, oMissing, oMissing, oMissing)
+                workbook.SaveAs(saveDialog.FileName, If(saveDialog.FilterIndex = 1, Microsoft.Office.Interop.Excel.XlFileFormat.xlOpenXMLWorkbook, If(saveDialog.FilterIndex = 2, Microsoft.Office.Interop.Excel.XlFileFormat.xlExcel9795, Microsoft.Office.Interop.Excel.XlFileFormat.xlHtml)), oMissing, oMissing, oMissing, oMissing, Microsoft.Office.Interop.Excel.XlSaveAsAccessMode.xlExclusive, oMissing, oMissing, oMissing, oMissing, oMissing)
 
                 ' Close(True) saves changes to the path just used by SaveAs.
-                oWorkBooks.Close(True, oMissing, oMissing)
+                workbook.Close(True, oMissing, oMissing)
 
                 ' Excel is asked to quit before its COM references are released below.
-                oWB.Quit()
+                excelApp.Quit()
 
             Catch ex As Exception
                 ' Any failure inside the Try is shown as a message, and execution continues to the
@@ -650,10 +650,10 @@ Namespace App
                 Dim answer As DialogResult = MessageBox.Show(ex.Message)
                 If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
                 Try
-                    oWorkBooks.Close(False, oMissing, oMissing)
+                    workbook.Close(False, oMissing, oMissing)
                 Catch
                 End Try
-                oWB.Quit()
+                excelApp.Quit()
             End Try
 
             '********************************************************
@@ -661,8 +661,8 @@ Namespace App
             '*******************************************************
             ReleaseCom(oWS)
             ' References are released child first: sheet, workbook, then application.
-            ReleaseCom(oWorkBooks)
-            ReleaseCom(oWB)
+            ReleaseCom(workbook)
+            ReleaseCom(excelApp)
             ' The temporary logo is deleted only after Excel has been released. The picture
             ' survives in the workbook because it was saved with the document. If no logo row was
             ' found, Logo was never set to a path and no file is deleted.
