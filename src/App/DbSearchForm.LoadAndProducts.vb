@@ -83,11 +83,11 @@ Partial Class DbSearchForm
             LoadProducts()
 
 
-            ' _sharedCache1 is Shared, so a later form instance replaces this helper.
-            _sharedCache1 = New ClipboardHelper(IGridTGPResources)
+            ' _resourcesGridClipboard is Shared, so a later form instance replaces this helper.
+            _resourcesGridClipboard = New ClipboardHelper(IGridTGPResources)
 
             AddHandler IGridTGPResources.KeyDown, AddressOf OnGridKeyDown
-            _sharedCache2 = New ClipboardHelper(IGridResults)
+            _resultsGridClipboard = New ClipboardHelper(IGridResults)
             AddHandler IGridResults.KeyDown, AddressOf OnCopyKeyDown
 
             txtSearchGrid.Enabled = True

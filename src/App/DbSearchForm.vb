@@ -116,8 +116,8 @@ Partial Friend Class DbSearchForm
     ''' Shared fields are a single instance for the whole type, so every open DbSearchForm sees and
     ''' changes the same objects.
     ''' </summary>
-    Private Shared _sharedCache1 As ClipboardHelper
-    Private Shared _sharedCache2 As ClipboardHelper
+    Private Shared _resourcesGridClipboard As ClipboardHelper
+    Private Shared _resultsGridClipboard As ClipboardHelper
     Private _resultsDataSet As DataSet = New DataSet()
     Private _resultsAdapter As SqlDataAdapter = New SqlDataAdapter()
     Private _resultDataSet As DataSet = New DataSet()
