@@ -159,12 +159,12 @@ Partial Friend Class DetailsForm
 				End If
 			Next
 
-			Dim strState = oBook.BuiltInDocumentProperties
-			strState("Company").Value = "VelveTia Inc."
-            strState("Title").Value = IIf(Me.lblSPDescription.Text = "", Me.txtSPName.Text, Me.lblSPDescription.Text)
-			strState("Keywords").Value = "Financial Dashboard on GP"
-			strState("Manager").Value = Dynamics.Globals.CompanyName.Value.ToString.Trim
-            strState("Subject").Value = "Stored procedure name " & txtSPName.Text
+			Dim docProperties = oBook.BuiltInDocumentProperties
+			docProperties("Company").Value = "VelveTia Inc."
+            docProperties("Title").Value = IIf(Me.lblSPDescription.Text = "", Me.txtSPName.Text, Me.lblSPDescription.Text)
+			docProperties("Keywords").Value = "Financial Dashboard on GP"
+			docProperties("Manager").Value = Dynamics.Globals.CompanyName.Value.ToString.Trim
+            docProperties("Subject").Value = "Stored procedure name " & txtSPName.Text
 			oBook.Worksheets(1).Select()
 
 bye:
