@@ -130,7 +130,7 @@ Partial Friend Class ConfigForm
                 ' charted. An empty device name makes Substring throw, which jumps to the Catch
                 ' and stops the rest of the refresh.
                 If Me.tvwFreeSpace.Nodes.Item(dtReader("physical_device_name").ToString.Substring(0, 1)) IsNot Nothing Then
-                    Dim hub = Me.tvwFreeSpace.Nodes.Item(dtReader("physical_device_name").ToString.Substring(0, 1)).Nodes.Add(dtReader("DBName") + sInfoText)
+                    Dim backupNode = Me.tvwFreeSpace.Nodes.Item(dtReader("physical_device_name").ToString.Substring(0, 1)).Nodes.Add(dtReader("DBName") + sInfoText)
                 End If
 
                 ' Late-bound comparison of an integer with "0". A backup whose compressed size
