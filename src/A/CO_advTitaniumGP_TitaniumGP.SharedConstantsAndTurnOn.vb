@@ -1,8 +1,7 @@
 Namespace A
-' Members of the add-in class that the other parts of A read and that no file of the first commit
-' declares: the shared constants and flags (empty like their declared neighbours where the first
-' commit holds no value for them), the hidden-text lookups, the logging call, the company switch and
-' CO_TurnOnTitanium, which registers the menu handlers the ...Handler fields hold.
+' Members of the add-in class that the other parts of A read: the shared constants and flags, the
+' hidden-text lookups, the logging call, the company switch and CO_TurnOnTitanium, which registers
+' the menu handlers the ...Handler fields hold.
 Partial Public Class CO_advTitaniumGP_TitaniumGP
     Implements Microsoft.Dexterity.Bridge.IDexterityAddIn
 
