@@ -1,5 +1,5 @@
 Namespace A
-' Members of tgpFunctions that its parts read and that no file of the first commit declares. The
+' Members of tgpFunctions that its parts read. The
 ' CC0... fragments of the configuration query belong to the hidden text (see
 ' CO_advTitaniumGP_HiddenText.vb) and read back as markers.
 Partial Public Class CO_advTitaniumGP_tgpFunctions
@@ -73,8 +73,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
 End Class
 
-' The parameters of a SQL procedure run (CO_sSQLParams); the first commit declares the shared
-' instance and reads none of it.
+' The parameters of a SQL procedure run (CO_sSQLParams); nothing reads the shared instance.
 Public Class sSQLParams
 End Class
 
@@ -112,7 +111,7 @@ Friend Module Module1
     End Property
 End Module
 
-' My.Computer under the name TitaniumGP.3.vb reads it by.
+' My.Computer under the name CO_advTitaniumGP_TitaniumGP.Initialization.vb reads it by.
 Friend Module CO_advTitaniumGP_My_MyProject
     Friend ReadOnly Property CO_Computer As Microsoft.VisualBasic.Devices.Computer
         Get
