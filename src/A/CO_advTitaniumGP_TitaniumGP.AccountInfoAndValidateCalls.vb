@@ -16,7 +16,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     ''' fields may be left partly updated.
     ''' </summary>
     Public Shared Sub CO_InitAccountInfo()
-        Dim t As Integer
+        Dim segmentCount As Integer
         Dim oSqlCommand As SqlCommand
         Dim oSqlDR As SqlDataReader
         Dim ex As Exception
@@ -31,26 +31,26 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             oSqlDR = oSqlCommand.ExecuteReader()
             CO_aMainSegment = 0
             CO_aAcctLength = 0
-            t = 0
+            segmentCount = 0
             While oSqlDR.Read() = True
-                t = t + 1
+                segmentCount = segmentCount + 1
                 ' CO_aFramework is 1-based and index 0 is never filled. ReDim Preserve grows it by
                 ' one slot per row. For segment lengths 4, 5 and 3, CO_aFramework(1..3) is 4, 5,
                 ' 3, CO_aAcctLength is 12 and CO_aNumSegments is 3.
-                ReDim Preserve CO_aFramework(t)
-                CO_aFramework(t) = oSqlDR.Item(CO_adv_MAINLENGTH)
+                ReDim Preserve CO_aFramework(segmentCount)
+                CO_aFramework(segmentCount) = oSqlDR.Item(CO_adv_MAINLENGTH)
                 CO_aAcctLength = CO_aAcctLength + oSqlDR.Item(CO_adv_MAINLENGTH)
                 ' The last row whose ORMAINACCOUNTSEGMENT is 0 sets the main segment, so a later
                 ' match replaces an earlier one. If no row matches, it stays 0.
                 If oSqlDR.Item("ORMAINACCOUNTSEGMENT") = 0 Then
                     Select Case 1
                         Case 1
-                            CO_aMainSegment = t
+                            CO_aMainSegment = segmentCount
                     End Select
                 End If
             End While
             ' With no rows, this is 0 and CO_aFramework keeps whatever array it held before.
-            CO_aNumSegments = t
+            CO_aNumSegments = segmentCount
             oSqlDR.Close()
             oSqlCommand = Nothing
         Catch ex

@@ -35,9 +35,9 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     Public Sub Initialize() Implements Microsoft.Dexterity.Bridge.IDexterityAddIn.Initialize
         Try
             Dim CO_tDomain As AppDomain
-            Dim CO_tReportDir As String
-            Dim CO_tpcOrLen As Long
-            Dim CO_tfiPCOr As IO.FileInfo
+            Dim CO_tAddInDllPath As String
+            Dim CO_tAddInDllLength As Long
+            Dim CO_tAddInDllInfo As IO.FileInfo
 
             ' Time from CO_TGPLoadLogTime to the start of Initialize. The same entry is added
             ' again at the end, so the two entries bracket this method. For example, 2.5 then 4.1
@@ -74,27 +74,27 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
             ' CodeBase is a file URI, so GetDirectoryName leaves a "file:\" prefix. That prefix is
             ' stripped next, then "\bin" is taken out and TitaniumGP.dll is appended.
-            CO_tReportDir = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.CodeBase).Trim
-            If String.IsNullOrEmpty(CO_tReportDir) Then CO_tReportDir = "C:\PROGRAMDATA\CUSTOMCODE3RDPARTY\TITANIUMGP"
-            CO_tReportDir = CO_tReportDir.Replace("file:\", "")
-            CO_tReportDir = CO_advTitaniumGP_tgpFunctions.CO_ReplaceCI(CO_tReportDir, "\bin", "") & "\TitaniumGP.dll"
+            CO_tAddInDllPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.CodeBase).Trim
+            If String.IsNullOrEmpty(CO_tAddInDllPath) Then CO_tAddInDllPath = "C:\PROGRAMDATA\CUSTOMCODE3RDPARTY\TITANIUMGP"
+            CO_tAddInDllPath = CO_tAddInDllPath.Replace("file:\", "")
+            CO_tAddInDllPath = CO_advTitaniumGP_tgpFunctions.CO_ReplaceCI(CO_tAddInDllPath, "\bin", "") & "\TitaniumGP.dll"
             ' Stays 0 when the file is missing or empty. Either case keeps the progress bar
             ' hidden.
-            CO_tpcOrLen = 0
-            If CO_advTitaniumGP_My_MyProject.CO_Computer.FileSystem.FileExists(CO_tReportDir) Then
-                CO_tfiPCOr = New IO.FileInfo(CO_tReportDir)
-                CO_tpcOrLen = CO_tfiPCOr.Length
+            CO_tAddInDllLength = 0
+            If CO_advTitaniumGP_My_MyProject.CO_Computer.FileSystem.FileExists(CO_tAddInDllPath) Then
+                CO_tAddInDllInfo = New IO.FileInfo(CO_tAddInDllPath)
+                CO_tAddInDllLength = CO_tAddInDllInfo.Length
             End If
 
             ' The bar shows only when the variable is set, the file is non-empty, this is the web
             ' client, and the main window rectangle was read.
             If CO_NewFeaturesOn = True Then
-                If CO_tpcOrLen > 0 Then
+                If CO_tAddInDllLength > 0 Then
                     If CO_InWebClient = True Then
                         Dim CO_tMainWindow As IntPtr
                         CO_tMainWindow = CO_GetWindowHandle("FORM ! Dynamics")
                         If CO_GetWindowRect(CO_tMainWindow, CO_r) Then
-                            If CO_tpcOrLen > 0 Then CO_tInitialize.CO_TGPPasswordEnabled = True
+                            If CO_tAddInDllLength > 0 Then CO_tInitialize.CO_TGPPasswordEnabled = True
                             CO_tInitialize.Show()
                             CO_tInitialize.Left = CO_r.CO_left
                             ' The bar sits 6 pixels below the main window and is 12 pixels

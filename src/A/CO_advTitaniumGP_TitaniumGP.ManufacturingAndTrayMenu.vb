@@ -169,9 +169,9 @@ CO_ExitInstruction:
         End If
         Dim CO_r_GetWindowRect As Boolean
         Try
-            Dim CO_triptr As IntPtr = CO_GetWindowHandle(CO_tgpTGPCalendar)
-            CO_r_GetWindowRect = CO_GetWindowRect(CO_triptr, CO_r)
-            Dim CO_r_BringWindowToTop As Integer = CO_BringWindowToTop(CO_triptr)
+            Dim CO_tHostHwnd As IntPtr = CO_GetWindowHandle(CO_tgpTGPCalendar)
+            CO_r_GetWindowRect = CO_GetWindowRect(CO_tHostHwnd, CO_r)
+            Dim CO_r_BringWindowToTop As Integer = CO_BringWindowToTop(CO_tHostHwnd)
         Catch ex As DllNotFoundException
             ' Where the platform has no user32 the host window's place is not known.
         Catch ex As EntryPointNotFoundException

@@ -72,68 +72,68 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 dirSec.AddAccessRule(New FileSystemAccessRule(Environment.UserName, FileSystemRights.Write, AccessControlType.Allow))
                 dirSec.AddAccessRule(New FileSystemAccessRule(Environment.UserName, FileSystemRights.FullControl, AccessControlType.Allow))
 
-                Dim cc As String = CO_tgpUpdateLocation
+                Dim updateFilePath As String = CO_tgpUpdateLocation
 
-                If cc.EndsWith("\") = False Then
-                    cc = cc & "\"
+                If updateFilePath.EndsWith("\") = False Then
+                    updateFilePath = updateFilePath & "\"
                 End If
-                cc = cc & "advTitaniumGP.dll"
+                updateFilePath = updateFilePath & "advTitaniumGP.dll"
 
-                If FileIO.FileSystem.FileExists(cc) = True Then
+                If FileIO.FileSystem.FileExists(updateFilePath) = True Then
 
                 Else
                     Exit Sub
                 End If
 
 
-                Dim dv1 As New Version(FileVersionInfo.GetVersionInfo(cc).FileVersion.ToString)
+                Dim updateVersion As New Version(FileVersionInfo.GetVersionInfo(updateFilePath).FileVersion.ToString)
 
 
-                Dim bs As String
+                Dim installDir As String
 
-                bs = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().CodeBase).Replace("file:\", "").Trim
+                installDir = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().CodeBase).Replace("file:\", "").Trim
 
 
-                If String.IsNullOrEmpty(bs) = True Then
-                    bs = String.Empty
+                If String.IsNullOrEmpty(installDir) = True Then
+                    installDir = String.Empty
                     Exit Sub
                 End If
-                If bs.EndsWith("\") = False Then
-                    bs = bs & "\"
+                If installDir.EndsWith("\") = False Then
+                    installDir = installDir & "\"
                 End If
 
-                Dim dv3 As Version = System.Reflection.Assembly.GetExecutingAssembly.GetName().Version
+                Dim runningVersion As Version = System.Reflection.Assembly.GetExecutingAssembly.GetName().Version
 
-                If IO.Directory.Exists(bs & "tgpupdate") = False Then
-                    Dim updateDir As System.IO.DirectoryInfo = IO.Directory.CreateDirectory(bs & "tgpupdate", dirSec)
+                If IO.Directory.Exists(installDir & "tgpupdate") = False Then
+                    Dim updateDir As System.IO.DirectoryInfo = IO.Directory.CreateDirectory(installDir & "tgpupdate", dirSec)
                 End If
 
-                If dv1.CompareTo(dv3) = 1 Then
-                    CO_TGPDelete_Oldversions(bs & "tgpupdate")
+                If updateVersion.CompareTo(runningVersion) = 1 Then
+                    CO_TGPDelete_Oldversions(installDir & "tgpupdate")
 
-                    Dim a2 As Integer = 0
-                    Do While IO.File.Exists(bs & "tgpupdate\advTitaniumGP[" & Right("00" & a2.ToString.Trim, 2)) = True
+                    Dim backupIndex As Integer = 0
+                    Do While IO.File.Exists(installDir & "tgpupdate\advTitaniumGP[" & Right("00" & backupIndex.ToString.Trim, 2)) = True
 
-                        a2 += 1
+                        backupIndex += 1
                     Loop
 
-                    If a2 > 99 Then
+                    If backupIndex > 99 Then
                         Exit Sub
                     End If
 
-                    Dim backupPath As String = bs & "tgpupdate\advTitaniumGP[" & Right("00" & a2.ToString.Trim, 2)
+                    Dim backupPath As String = installDir & "tgpupdate\advTitaniumGP[" & Right("00" & backupIndex.ToString.Trim, 2)
 
-                    If IO.File.Exists(bs & "advTitaniumGP.dl_") = True Then
-                        IO.File.Delete(bs & "advTitaniumGP.dl_")
+                    If IO.File.Exists(installDir & "advTitaniumGP.dl_") = True Then
+                        IO.File.Delete(installDir & "advTitaniumGP.dl_")
                     End If
 
-                    IO.File.Copy(cc, bs & "advTitaniumGP.dl_")
+                    IO.File.Copy(updateFilePath, installDir & "advTitaniumGP.dl_")
 
-                    IO.File.Move(bs & "advTitaniumGP.dll", backupPath)
-                    IO.File.Move(bs & "advTitaniumGP.dl_", bs & "advTitaniumGP.dll")
+                    IO.File.Move(installDir & "advTitaniumGP.dll", backupPath)
+                    IO.File.Move(installDir & "advTitaniumGP.dl_", installDir & "advTitaniumGP.dll")
 
-                    If IO.File.Exists(bs & "advTitaniumGP.dl_") = True Then
-                        IO.File.Delete(bs & "advTitaniumGP.dl_")
+                    If IO.File.Exists(installDir & "advTitaniumGP.dl_") = True Then
+                        IO.File.Delete(installDir & "advTitaniumGP.dl_")
                     End If
                 End If
 
@@ -192,12 +192,12 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
     Public Shared Function CO_HasColumn(ByVal dr As SqlClient.SqlDataReader, ByVal colName As String) As Boolean
         Try
-            Dim aex As String
-            Dim w As DataRow
+            Dim schemaColumnName As String
+            Dim schemaRow As DataRow
 
-            For Each w In dr.GetSchemaTable().Rows
-                aex = w(("ColumnName")).ToString()
-                If aex = colName Then Return True
+            For Each schemaRow In dr.GetSchemaTable().Rows
+                schemaColumnName = schemaRow(("ColumnName")).ToString()
+                If schemaColumnName = colName Then Return True
             Next
             Return False
         Catch ex As Exception
