@@ -33,15 +33,15 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
     Private Sub CO_btnCancel_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btnCancel.Click
 
-        Dim t As System.Threading.Thread
-        t = New System.Threading.Thread(AddressOf CO_SQLThread_Cancel)
+        Dim cancelThread As System.Threading.Thread
+        cancelThread = New System.Threading.Thread(AddressOf CO_SQLThread_Cancel)
         ' Disabled before starting so a repeated click cannot launch a second cancel.
         Me.CO_btnCancel.Enabled = False
 
-        t.Start()
+        cancelThread.Start()
         ' Join blocks the UI thread until the cancel thread finishes, so the form does not respond
         ' meanwhile.
-        t.Join()
+        cancelThread.Join()
 
     End Sub
 

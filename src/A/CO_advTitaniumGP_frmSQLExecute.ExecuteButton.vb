@@ -264,12 +264,12 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
             ' The reader is started asynchronously and polled every 100 ms with DoEvents, so the
             ' form keeps painting and accepting clicks, such as Cancel, while the procedure runs.
-            Dim asy As IAsyncResult = CO_sCmd.BeginExecuteReader()
+            Dim pendingRead As IAsyncResult = CO_sCmd.BeginExecuteReader()
 
             ' Browse is blocked because waiting for the results
 
 
-            While asy.IsCompleted = False
+            While pendingRead.IsCompleted = False
                 ' Wait for the DB Call completion.
                 Threading.Thread.Sleep(100)
                 Application.DoEvents()
@@ -278,7 +278,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
             ' The Call is completed, it is no more blocked.
 
-            CO_sReaderResults = CO_sCmd.EndExecuteReader(asy)
+            CO_sReaderResults = CO_sCmd.EndExecuteReader(pendingRead)
 
 
             CO_ExecutingResults()

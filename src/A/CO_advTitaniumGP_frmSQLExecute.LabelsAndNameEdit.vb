@@ -6,9 +6,9 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
     Public Function CO_FixLabel(ByVal ln As String) As Object
         Dim i As Integer
-        Dim va As String = ""
+        Dim dottedLabel As String = ""
         Try
-            va = ""
+            dottedLabel = ""
             ln = Trim(ln)
             ' The length check stops Substring from throwing on input shorter than four
             ' characters; empty input returns "".
@@ -16,13 +16,13 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             ' Starts at index 1, so the first character is always dropped; "ABcd" gives "B.c.d".
             For i = 1 To Len(ln) - 1
                 ' ASCII 97 to 122 are lowercase a to z, and each one gets a "." before it.
-                If Asc(ln.Substring(i, 1)) > 96 And Asc(ln.Substring(i, 1)) < 123 Then va &= "."
-                va &= ln.Substring(i, 1)
+                If Asc(ln.Substring(i, 1)) > 96 And Asc(ln.Substring(i, 1)) < 123 Then dottedLabel &= "."
+                dottedLabel &= ln.Substring(i, 1)
             Next i
-            Return va
+            Return dottedLabel
         Catch ex As System.Exception
             ' Report the error, then rethrow so the caller still sees the failure.
-            ErrorReporter.ReportException(ex, Me, ln, CO_FixLabel, i, va)
+            ErrorReporter.ReportException(ex, Me, ln, CO_FixLabel, i, dottedLabel)
             Throw
         End Try
     End Function
