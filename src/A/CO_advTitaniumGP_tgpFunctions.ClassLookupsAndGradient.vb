@@ -47,12 +47,12 @@ Namespace A
 
 		Public Shared Sub CO_CustomerClassLookup_Click(ByVal e As Object, ByVal g As System.EventArgs)
 			Try
-				Dim CO_ActiveRows As String = CO_advTitaniumGP_TitaniumGP.CO_fNextCustID.CO_tClass.Text
+				Dim customerClass As String = CO_advTitaniumGP_TitaniumGP.CO_fNextCustID.CO_tClass.Text
 				CO_advTitaniumGP_TitaniumGP.CO_ReturnToCustomerClassLookup = True
 				CO_advTitaniumGP_TitaniumGP.CO_CustomerClassLookupForm.Open()
 				' The class already typed in the field is passed to Initialize after the lookup
 				' opens.
-				CO_advTitaniumGP_TitaniumGP.CO_CustomerClassLookupForm.Procedures.Initialize.Invoke(1S, 1S, CO_ActiveRows, "")
+				CO_advTitaniumGP_TitaniumGP.CO_CustomerClassLookupForm.Procedures.Initialize.Invoke(1S, 1S, customerClass, "")
 			Catch ex As Exception
 				Dim RibbonError As DialogResult = MessageBox.Show("Error: " & ex.Message, "CO_heaven", MessageBoxButtons.OK, MessageBoxIcon.Error)
 			End Try
@@ -89,17 +89,17 @@ Namespace A
 		''' The target is late bound, so it needs Width, Height, CreateGraphics and ClientRectangle.
 		''' Any error is silently ignored.
 		''' </summary>
-		Public Shared Sub CO_BackgroundGradient(ByRef e As Object, ByVal g As System.Drawing.Color, ByVal m As System.Drawing.Color)
+		Public Shared Sub CO_BackgroundGradient(ByRef e As Object, ByVal bottomColor As System.Drawing.Color, ByVal topColor As System.Drawing.Color)
 			Try
 				Dim graphics As System.Drawing.Graphics
 				Dim brush As System.Drawing.Drawing2D.LinearGradientBrush
-				' The gradient runs from the bottom edge to the top, with g at the bottom and m at
-				' the top. A 400x300 window gives (400,300) to (400,0).
+				' The gradient runs from the bottom edge to the top. A 400x300 window gives (400,300)
+				' to (400,0).
 				Dim pointStart As New System.Drawing.Point(e.Width, e.Height)
 				Dim pointStop As New System.Drawing.Point(e.Width, 0)
 				Dim rectangle As System.Drawing.Rectangle
 				Dim rectanglef As System.Drawing.RectangleF
-				brush = New System.Drawing.Drawing2D.LinearGradientBrush(pointStart, pointStop, g, m)
+				brush = New System.Drawing.Drawing2D.LinearGradientBrush(pointStart, pointStop, bottomColor, topColor)
 				Try
 					' Drawing through CreateGraphics is not kept, so the next repaint of the window
 					' covers it.

@@ -36,22 +36,22 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
     ''' </summary>
     Public Shared Sub CO_CustomerLookup_Click(ByVal e As Object, ByVal g As EventArgs)
         Try
-            Dim D2 As Microsoft.Dexterity.Shell.DexUIForm
-            Dim D3 As String
-            Dim D4(1000) As String
+            Dim extForm As Microsoft.Dexterity.Shell.DexUIForm
+            Dim lookupText As String
+            Dim tagParts(1000) As String
 
             ' Split replaces the declared array, so the number of parts comes from the Tag alone.
             ' A missing part throws and ends in the message box below.
-            D4 = e.Tag.Split(":")
-            D2 = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(D4(0))
+            tagParts = e.Tag.Split(":")
+            extForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(tagParts(0))
             ' A topmost extended window would stay above the lookup window about to open.
-            D2.TopMost = False
-            Dim d5 As TextBox
+            extForm.TopMost = False
+            Dim fieldBox As TextBox
             ' The path runs from the frame to the named panel, then to that panel's first child,
             ' then to the named field. A missing name yields Nothing and a null reference, and a
             ' control that is not a TextBox fails the cast.
-            d5 = D2.Controls("frameFormFrame").Controls(D4(1)).Controls(0).Controls(D4(2))
-            D3 = d5.Text
+            fieldBox = extForm.Controls("frameFormFrame").Controls(tagParts(1)).Controls(0).Controls(tagParts(2))
+            lookupText = fieldBox.Text
             ' The flag and the stored Tag let the chosen record be written back to this same
             ' field.
             CO_advTitaniumGP_TitaniumGP.CO_ReturnToCustomerLookup = True
@@ -59,7 +59,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             CO_advTitaniumGP_TitaniumGP.CO_CustomerLookupTag = e.Tag
             ' A Tag with fewer than four parts fails here, after the lookup window is already
             ' open.
-            CO_advTitaniumGP_TitaniumGP.CO_CustomerLookupForm.Procedures.Initialize.Invoke(1, 1, D3, "", D4(3), "", "", "")
+            CO_advTitaniumGP_TitaniumGP.CO_CustomerLookupForm.Procedures.Initialize.Invoke(1, 1, lookupText, "", tagParts(3), "", "", "")
 
         Catch ex As Exception
             Dim result As DialogResult = MessageBox.Show(CO_ERR_ClickLookup + ex.Message, "Customer Lookup", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -68,16 +68,16 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
     Public Shared Sub CO_ItemLookup_Click(ByVal e As Object, ByVal g As EventArgs)
         Try
-            Dim D2 As Microsoft.Dexterity.Shell.DexUIForm
-            Dim D3 As String
-            Dim D4(1000) As String
+            Dim extForm As Microsoft.Dexterity.Shell.DexUIForm
+            Dim lookupText As String
+            Dim tagParts(1000) As String
 
-            D4 = e.Tag.Split(":")
-            D2 = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(D4(0))
-            D2.TopMost = False
-            Dim d5 As TextBox
-            d5 = D2.Controls("frameFormFrame").Controls(D4(1)).Controls(0).Controls(D4(2))
-            D3 = d5.Text
+            tagParts = e.Tag.Split(":")
+            extForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(tagParts(0))
+            extForm.TopMost = False
+            Dim fieldBox As TextBox
+            fieldBox = extForm.Controls("frameFormFrame").Controls(tagParts(1)).Controls(0).Controls(tagParts(2))
+            lookupText = fieldBox.Text
             CO_advTitaniumGP_TitaniumGP.CO_ReturnToItemLookup = True
             CO_advTitaniumGP_TitaniumGP.CO_ItemLookupForm.Open()
             CO_advTitaniumGP_TitaniumGP.CO_ItemLookupTag = e.Tag
@@ -87,13 +87,13 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             Select Case CO_advTitaniumGP_TitaniumGP.CO_ItemLookupForm.IvItemNumberLookup.SortByIvItems.Value
 
                 Case 1
-                    CO_advTitaniumGP_TitaniumGP.CO_ItemLookupForm.IvItemNumberLookup.ItemNumber.Value = D3
+                    CO_advTitaniumGP_TitaniumGP.CO_ItemLookupForm.IvItemNumberLookup.ItemNumber.Value = lookupText
                 Case 2
-                    CO_advTitaniumGP_TitaniumGP.CO_ItemLookupForm.IvItemNumberLookup.ItemDescription.Value = D3
+                    CO_advTitaniumGP_TitaniumGP.CO_ItemLookupForm.IvItemNumberLookup.ItemDescription.Value = lookupText
                 Case 3
-                    CO_advTitaniumGP_TitaniumGP.CO_ItemLookupForm.IvItemNumberLookup.ItemClassCode.Value = D3
+                    CO_advTitaniumGP_TitaniumGP.CO_ItemLookupForm.IvItemNumberLookup.ItemClassCode.Value = lookupText
                 Case 4
-                    CO_advTitaniumGP_TitaniumGP.CO_ItemLookupForm.IvItemNumberLookup.ItemShortName.Value = D3
+                    CO_advTitaniumGP_TitaniumGP.CO_ItemLookupForm.IvItemNumberLookup.ItemShortName.Value = lookupText
             End Select
             ' Validating the redisplay button refreshes the list with the value just set.
             CO_advTitaniumGP_TitaniumGP.CO_ItemLookupForm.IvItemNumberLookup.RedisplayButton.RunValidate()
@@ -105,20 +105,20 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
     Public Shared Sub CO_VendorLookup_Click(ByVal e As Object, ByVal g As EventArgs)
         Try
-            Dim D2 As Microsoft.Dexterity.Shell.DexUIForm
-            Dim D3(1000) As String
-            Dim D4 As String
+            Dim extForm As Microsoft.Dexterity.Shell.DexUIForm
+            Dim tagParts(1000) As String
+            Dim lookupText As String
 
-            D3 = e.Tag.Split(":")
-            D2 = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(D3(0))
-            D2.TopMost = False
-            Dim d5 As TextBox
-            d5 = D2.Controls("frameFormFrame").Controls(D3(1)).Controls(0).Controls(D3(2))
-            D4 = d5.Text
+            tagParts = e.Tag.Split(":")
+            extForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(tagParts(0))
+            extForm.TopMost = False
+            Dim fieldBox As TextBox
+            fieldBox = extForm.Controls("frameFormFrame").Controls(tagParts(1)).Controls(0).Controls(tagParts(2))
+            lookupText = fieldBox.Text
             CO_advTitaniumGP_TitaniumGP.CO_ReturnToVendorLookup = True
             CO_advTitaniumGP_TitaniumGP.CO_VendorLookupTag = e.Tag
             CO_advTitaniumGP_TitaniumGP.CO_VendorLookupForm.Open()
-            CO_advTitaniumGP_TitaniumGP.CO_VendorLookupForm.VendorLookup.VendorId.Value = D4
+            CO_advTitaniumGP_TitaniumGP.CO_VendorLookupForm.VendorLookup.VendorId.Value = lookupText
             ' The other search fields are cleared so only the vendor ID narrows the list.
             CO_advTitaniumGP_TitaniumGP.CO_VendorLookupForm.VendorLookup.VendorName.Value = ""
             CO_advTitaniumGP_TitaniumGP.CO_VendorLookupForm.VendorLookup.VendorClassId.Value = ""
@@ -132,19 +132,19 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
     End Sub
     Public Shared Sub CO_ProspectLookup_Click(ByVal e As Object, ByVal g As EventArgs)
         Try
-            Dim D2 As Microsoft.Dexterity.Shell.DexUIForm
-            Dim D3 As String
-            Dim D4(1000) As String
-            D4 = e.Tag.Split(":")
-            D2 = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(D4(0))
-            D2.TopMost = False
-            Dim d5 As TextBox
-            d5 = D2.Controls("frameFormFrame").Controls(D4(1)).Controls(0).Controls(D4(2))
-            D3 = d5.Text
+            Dim extForm As Microsoft.Dexterity.Shell.DexUIForm
+            Dim lookupText As String
+            Dim tagParts(1000) As String
+            tagParts = e.Tag.Split(":")
+            extForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(tagParts(0))
+            extForm.TopMost = False
+            Dim fieldBox As TextBox
+            fieldBox = extForm.Controls("frameFormFrame").Controls(tagParts(1)).Controls(0).Controls(tagParts(2))
+            lookupText = fieldBox.Text
             CO_advTitaniumGP_TitaniumGP.CO_ReturnToProspectLookup = True
             CO_advTitaniumGP_TitaniumGP.CO_ProspectLookupTag = e.Tag
             CO_advTitaniumGP_TitaniumGP.CO_ProspectLookupForm.Open()
-            CO_advTitaniumGP_TitaniumGP.CO_ProspectLookupForm.SopProspectLookup.ProspectId.Value = D3
+            CO_advTitaniumGP_TitaniumGP.CO_ProspectLookupForm.SopProspectLookup.ProspectId.Value = lookupText
             CO_advTitaniumGP_TitaniumGP.CO_ProspectLookupForm.SopProspectLookup.RedisplayButton.RunValidate()
 
         Catch ex As Exception
@@ -158,19 +158,19 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
         Try
             ' Only Form members are used on this window, so it is typed as Form rather than
             ' DexUIForm.
-            Dim D2 As Form
-            Dim D3 As String
-            Dim D4(1000) As String
-            D4 = e.Tag.Split(":")
-            D2 = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(D4(0))
-            D2.TopMost = False
-            Dim d5 As TextBox
-            d5 = D2.Controls("frameFormFrame").Controls(D4(1)).Controls(0).Controls(D4(2))
-            D3 = d5.Text
+            Dim extForm As Form
+            Dim lookupText As String
+            Dim tagParts(1000) As String
+            tagParts = e.Tag.Split(":")
+            extForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(tagParts(0))
+            extForm.TopMost = False
+            Dim fieldBox As TextBox
+            fieldBox = extForm.Controls("frameFormFrame").Controls(tagParts(1)).Controls(0).Controls(tagParts(2))
+            lookupText = fieldBox.Text
             CO_advTitaniumGP_TitaniumGP.CO_ReturnToFixedAssetLookup = True
             CO_advTitaniumGP_TitaniumGP.CO_FixedAssetLookupTag = e.Tag
             CO_advTitaniumGP_TitaniumGP.CO_FixedAssetLookupForm.Open()
-            CO_advTitaniumGP_TitaniumGP.CO_FixedAssetLookupForm.FaGeneralLookup.AssetId.Value = D3
+            CO_advTitaniumGP_TitaniumGP.CO_FixedAssetLookupForm.FaGeneralLookup.AssetId.Value = lookupText
             ' The description filter is cleared so only the asset ID narrows the list.
             CO_advTitaniumGP_TitaniumGP.CO_FixedAssetLookupForm.FaGeneralLookup.AssetDescription.Value = ""
             CO_advTitaniumGP_TitaniumGP.CO_FixedAssetLookupForm.FaGeneralLookup.SortBy.Value = 0
