@@ -15,27 +15,27 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
     Public Shared Sub CO_PriceSheetFind(ByVal e As Object, ByVal g As EventArgs)
         Try
-            Dim suggestedPrice As Integer = 0
+            Dim skippedRows As Integer = 0
             Const luTitle As String = "Locate Item Number"
-            Dim ps As Global.Microsoft.Dexterity.Applications.DynamicsDictionary.IvExtPricingPriceSheetWorkTable = CO_advTitaniumGP_TitaniumGP.CO_tn_frmPriceSheetMnt.Tables.IvExtPricingPriceSheetWork
+            Dim priceSheetWork As Global.Microsoft.Dexterity.Applications.DynamicsDictionary.IvExtPricingPriceSheetWorkTable = CO_advTitaniumGP_TitaniumGP.CO_tn_frmPriceSheetMnt.Tables.IvExtPricingPriceSheetWork
             'lookup dialog
             Dim retVal = InputBox("Item Number (or part of)", luTitle, "", 450, 103)
-            ps.Key = 1 : ps.PriceSheetId.Value = CO_advTitaniumGP_TitaniumGP.CO_tnPriceSheetWindow.PriceSheetId.Value.ToString().Trim()
-            Dim status As TableError = ps.GetFirst()
+            priceSheetWork.Key = 1 : priceSheetWork.PriceSheetId.Value = CO_advTitaniumGP_TitaniumGP.CO_tnPriceSheetWindow.PriceSheetId.Value.ToString().Trim()
+            Dim status As TableError = priceSheetWork.GetFirst()
             Do While status = TableError.NoError
-                If ps.ItemNumber.Value.ToString.ToUpper.Contains(retVal.ToUpper) Then
+                If priceSheetWork.ItemNumber.Value.ToString.ToUpper.Contains(retVal.ToUpper) Then
                     Exit Do
                 End If
-                suggestedPrice += 1
-                status = ps.GetNext()
+                skippedRows += 1
+                status = priceSheetWork.GetNext()
             Loop
             If status = TableError.NoError Then
                 Dim Doc, w As String
                 Dim sum As Integer
                 w = ""
                 Doc = ""
-                Dim demo As Object
-                demo = CreateObject("Scripting.Dictionary")
+                Dim docDictionary As Object
+                docDictionary = CreateObject("Scripting.Dictionary")
                 Doc += "<table>"
                 Doc += "<tr>"
                 Doc += "<td>Item</td>"
@@ -45,9 +45,9 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 Doc += "<td>Item</td>"
                 Doc += "<td>Currency</td>"
                 Doc += "<td>Item</td>"
-                sum = demo.Add(Doc, w)
+                sum = docDictionary.Add(Doc, w)
             End If
-            ps.Close()
+            priceSheetWork.Close()
         Catch
             Throw
         End Try

@@ -59,13 +59,13 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
     Private Function CO_GetMenuObject(ByVal MenuObj As String)
 
-        Dim tmp
+        Dim glAccountForm
 
         ' Always acts on the GL account maintenance form, whatever MenuObj holds.
-        tmp = Dynamics.Forms.GlAccountMaintenance
+        glAccountForm = Dynamics.Forms.GlAccountMaintenance
 
-        tmp.DoMenuItem()
-        Return tmp
+        glAccountForm.DoMenuItem()
+        Return glAccountForm
 
     End Function
 
@@ -159,7 +159,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             If (([dO] Is Nothing) = False) Then
 
                 If [dO].GetDataPresent(DataFormats.UnicodeText) Then
-                    Dim dataOne As Object = Nothing
+                    Dim clipboardData As Object = Nothing
                     Dim dataRows As Array
                     Dim columns As Array
                     Dim col As Integer
@@ -172,12 +172,12 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
 
                     If CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True Or strClipboard <> "" Then
-                        dataOne = strClipboard
+                        clipboardData = strClipboard
                     Else
-                        dataOne = Clipboard.GetData(DataFormats.UnicodeText)
+                        clipboardData = Clipboard.GetData(DataFormats.UnicodeText)
                     End If
 
-                    dataRows = dataOne.ToString().Split(New Char() {ControlChars.Cr})
+                    dataRows = clipboardData.ToString().Split(New Char() {ControlChars.Cr})
 
 
                     For row = 0 To dataRows.Length - 1
