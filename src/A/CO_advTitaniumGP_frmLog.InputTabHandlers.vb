@@ -19,8 +19,8 @@ Partial Public Class CO_advTitaniumGP_frmLog
 #Region "Input"
 
     Private Sub CO_dgvResults_DataError(ByVal e As Object, ByVal g As MSForms.DataGridViewDataErrorEventArgs)
-        Dim erN As Exception
-        Dim erL As Integer
+        Dim caughtError As Exception
+        Dim errorLevel As Integer
         Try
             Try
                 ' A DBNull cell value is an empty cell, so its error is cancelled silently and no
@@ -43,13 +43,13 @@ Partial Public Class CO_advTitaniumGP_frmLog
             Catch ex As Exception
                 ' Failures while showing the message are stored with level 1 and not rethrown, so
                 ' they never leave this handler.
-                erN = ex
-                erL = 1
+                caughtError = ex
+                errorLevel = 1
             End Try
 s:
         Catch ex As Exception
             ' The error is logged with the grid arguments, then rethrown to the caller.
-            tslError_ItemClicked(ex, Me, e, g, erN, erL)
+            tslError_ItemClicked(ex, Me, e, g, caughtError, errorLevel)
             Throw
         End Try
     End Sub
