@@ -53,7 +53,7 @@ Partial Public Class CO_advTitaniumGP_frmGrid
     ''' </summary>
     Private Sub CO_GetOrder(ByVal CO_Vendor As String, ByVal CO_Contract As String)
         Dim CO_oBindingSource As BindingSource
-        Dim CO_RowNumber As Integer
+        Dim CO_ColumnIndex As Integer
         Dim CO_sql As String
         Dim CO_er As Exception
 
@@ -99,7 +99,7 @@ Partial Public Class CO_advTitaniumGP_frmGrid
                     "order by po asc"
 
 
-                CO_RowNumber = 0
+                CO_ColumnIndex = 0
 
                 CO_dGrid.DataSource = CO_oBindingSource
 
@@ -138,13 +138,13 @@ Partial Public Class CO_advTitaniumGP_frmGrid
 
                 CO_dGrid.ColumnHeadersHeight = 25
 
-                CO_RowNumber = 2
+                CO_ColumnIndex = 2
                 ' Adds 60 pixels to columns 2 to 4 after the fixed width is set, so column 3 ends
                 ' at 210.
-                Do While CO_RowNumber <= 4
-                    CO_dGrid.Columns(CO_RowNumber).Width = CO_dGrid.Columns(CO_RowNumber).Width + 60
+                Do While CO_ColumnIndex <= 4
+                    CO_dGrid.Columns(CO_ColumnIndex).Width = CO_dGrid.Columns(CO_ColumnIndex).Width + 60
 
-                    CO_RowNumber = CO_RowNumber + 1
+                    CO_ColumnIndex = CO_ColumnIndex + 1
 
                 Loop
                 Dim CO_b As Boolean = CO_dGrid.Focus()
@@ -155,7 +155,7 @@ Partial Public Class CO_advTitaniumGP_frmGrid
 
             End Try
         Catch exc As Exception
-            ExceptionHandling.HandleException(exc, Me, CO_Vendor, CO_Contract, CO_oBindingSource, CO_RowNumber, CO_sql, CO_er)
+            ExceptionHandling.HandleException(exc, Me, CO_Vendor, CO_Contract, CO_oBindingSource, CO_ColumnIndex, CO_sql, CO_er)
             Throw
 
         End Try
