@@ -12,7 +12,6 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         ' IsChanged flag that was never set cannot be told apart from a window that did not match.
         Try
             'If you don't want to change the window status, you can set CO_AllowChangeWindowStatus to False
-            '1/18/2018 - TFS 39173
             If Not CO_AllowChangeWindowStatus Then
                 ' Exit Sub leaves the whole method, so turning the switch off also skips the
                 ' analytical accounting call after the Try block, not only the Select Case.
@@ -118,7 +117,6 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
                 Case CO_sWNVoidOpen
                     'Void Open Apply Hist. (3-30-80-060)
-                    '12/28/2017 - TFS 39173
                     CO_tnPMVoidOpenWindow.IsChanged = True
 
 
@@ -167,7 +165,6 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
                 Case CO_sWNItemResourcePlanning
                     'Item Resource Planning (5-40-10-010)
-                    '11/10/2017 - For TFS 35779
                     CO_tnItemResourcePlanningWindow.IsChanged = True
 
                 Case CO_sWNPayablesTransactionEntry
@@ -214,7 +211,6 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
                 Case CO_sWNItemTransferEntry
                     'Transfer Entry (5-40-20-010)
-                    '12/28/2017 - For TFS 39173
                     CO_tnInvTransferWindow.IsChanged = True
 
                 Case CO_sWNInvTransferLot
@@ -234,7 +230,6 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
                 Case CO_sWNSiteBinMaint
                     'Bin Maintenance(5-10-80-010)
-                    '12/28/2017 - For TFS 39173
                     CO_tnSiteBinMaintWindow.IsChanged = True
 
                 Case CO_sWNEmployeeMaintenance

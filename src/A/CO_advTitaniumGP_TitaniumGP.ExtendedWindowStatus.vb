@@ -151,10 +151,10 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                     Case CO_sWNMFGBillOfMaterialsView
                         CO_ISMFGBOMViewExtended = 21301
 
-                        '' MFG BILL OF MATERIALS ENTRY SCREEN TRACKING (START - MARCH 15, 2010 CR 10170
+                        '' MFG BILL OF MATERIALS ENTRY SCREEN TRACKING (START)
                     Case CO_sWNMFGBillOfMaterialsEntry
                         CO_IsMFGBOMEntryExtended = 21302
-                        '' MFG BILL OF MATERIALS ENTRY SCREEN TRACKING (END - MARCH 15, 2010 CR 10170
+                        '' MFG BILL OF MATERIALS ENTRY SCREEN TRACKING (END)
 
                 End Select
 
