@@ -6,7 +6,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     ''' Marks the window object that matches the given window name as changed, or hands the name to
     ''' a module handler. Names that match no Case are ignored.
     ''' </summary>
-    Public Shared Sub CO_ChangeWindowStatus(ByVal e As String)
+    Public Shared Sub CO_ChangeWindowStatus(ByVal windowName As String)
 
         ' Any exception in the guard, the Replace or a Case branch is caught and dropped here. An
         ' IsChanged flag that was never set cannot be told apart from a window that did not match.
@@ -23,11 +23,11 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
             ' module handler compares against the name without the localized text.
             ' CompareMethod.Text removes every occurrence whatever its letter case, so "Name X"
             ' and "Name x" both become "Name " if x is the localized text.
-            e = Replace(e, CO_localizedText, "", , , CompareMethod.Text)
+            windowName = Replace(windowName, CO_localizedText, "", , , CompareMethod.Text)
 
             ' Only the first Case whose value equals the name runs. Adding a window means adding
             ' its name constant and window object together, in one Case only.
-            Select Case e
+            Select Case windowName
 
                 ' Each branch below sets IsChanged on a single window object and touches no other
                 ' window.
@@ -279,7 +279,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                      CO_sWNHRDiscipline
 
                     '2/21/2014 - Break Out the Human Resource Additional Information by Module
-                    CO_ChangeWindowStatusHumanResources(e)
+                    CO_ChangeWindowStatusHumanResources(windowName)
 
 
                 ' The collections window is passed to its own handler with the stripped name
@@ -287,7 +287,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 Case CO_sWNCollectionsMaint
 
                     '11/3/2011 - VelveTiaCollections
-                    CO_ChangeWindowStatusCollections(e)
+                    CO_ChangeWindowStatusCollections(windowName)
 
                 Case CO_sWNMOEntry, _
                      CO_sWNMRPItemInquiry, _
@@ -298,7 +298,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
                     ' Each listed manufacturing window goes to one handler, which decides what to
                     ' mark. A window added to this list and not handled there is left unchanged.
-                    CO_ChangeWindowStatusManufacturing(e)
+                    CO_ChangeWindowStatusManufacturing(windowName)
 
 
             End Select
@@ -311,7 +311,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         ' far, whether or not a Case matched. It receives the name with the localized text already
         ' removed.
         If CO_tgpAnalyticalAccounting Then
-            CO_ChangeWindowStatusAA(e)
+            CO_ChangeWindowStatusAA(windowName)
         End If
 
     End Sub

@@ -7,7 +7,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     ''' left. A name that matches no constant leaves every flag unchanged, and no flag is ever
     ''' cleared here.
     ''' </summary>
-    Public Shared Sub CO_ChangeWindowsExtendedtatus(ByVal e As String)
+    Public Shared Sub CO_ChangeWindowsExtendedtatus(ByVal windowName As String)
 
         ' The inner Catch stores its exception in this variable rather than declaring a new one,
         ' so it stays Nothing unless the Select fails.
@@ -16,14 +16,14 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         Try
             ' Replace removes every occurrence of sWindowType, not only a prefix, so the rest must
             ' equal a CO_sWN constant exactly to match.
-            e = Replace(e, sWindowType, "")
+            windowName = Replace(windowName, sWindowType, "")
 
             ' Errors raised while setting a flag end here and are not rethrown, so the caller sees
             ' a normal return.
             Try
-                ' Only the first Case whose constant equals e runs. If two constants share a
+                ' Only the first Case whose constant equals the name runs. If two constants share a
                 ' value, or one is listed twice, later branches for it are never reached.
-                Select Case e
+                Select Case windowName
 
                     Case CO_sWNCompanySetup
                         ' Each (n = n) comparison is always True; the number inside has no effect
@@ -163,8 +163,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
         Catch exp As Exception
             ' This is reached only when the Replace step throws, since the inner Catch takes
-            ' everything from the Select. At this point e still holds the name as passed in.
-            GPLogExceptions(exp, e, innerExp)
+            ' everything from the Select. At this point windowName holds the name as passed in.
+            GPLogExceptions(exp, windowName, innerExp)
             ' A bare Throw rethrows after logging and keeps the original stack trace for the
             ' caller.
             Throw
