@@ -99,7 +99,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
         CO_txtSPName.Select()
     End Sub
-    Private Sub CO_ShowSPHeaderInfo(ByVal e As String)
+    Private Sub CO_ShowSPHeaderInfo(ByVal procedureName As String)
         Dim m_cmdSelect As SqlCommand
         Dim m_rsSelect As SqlDataReader
         Dim MyExecuteSQLStr As String
@@ -119,7 +119,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             m_cmdSelect.CommandText = MyExecuteSQLStr
             m_cmdSelect.CommandType = Data.CommandType.Text
             ' A Nothing name is sent as an empty string, so the parameter always carries a value.
-            m_cmdSelect.Parameters.AddWithValue("@SPName", If(e, ""))
+            m_cmdSelect.Parameters.AddWithValue("@SPName", If(procedureName, ""))
             m_rsSelect = m_cmdSelect.ExecuteReader()
 
             If m_rsSelect.Read Then

@@ -5,15 +5,15 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmSQLExecute
     Inherits Microsoft.Dexterity.Shell.DexUIForm
 
-    Private Sub CO_copyAlltoClipboard(ByVal e As System.Windows.Forms.DataGridView)
+    Private Sub CO_copyAlltoClipboard(ByVal sourceGrid As System.Windows.Forms.DataGridView)
         Dim dataObj As DataObject
         Dim ex As Exception
         Try
 
             ' SelectAll leaves every cell selected after the copy. Any error leaves the clipboard
             ' unchanged.
-            e.SelectAll()
-            dataObj = e.GetClipboardContent()
+            sourceGrid.SelectAll()
+            dataObj = sourceGrid.GetClipboardContent()
 
             If Not (dataObj Is Nothing) Then Clipboard.SetDataObject(dataObj)
 

@@ -9,11 +9,11 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
 #Region "Parameter Related functions"
     ''' <summary>
-    ''' Rebuilds g with one label, entry control and type label per parameter of procedure e. Mode m
-    ''' "View" makes fields read-only and shows output parameters; "SQL" allows the no-parameter
-    ''' hint.
+    ''' Rebuilds parameterPanel with one label, entry control and type label per parameter of
+    ''' procedureName. displayMode "View" makes fields read-only and shows output parameters; "SQL"
+    ''' allows the no-parameter hint.
     ''' </summary>
-    Private Sub CO_ShowParameters(ByVal e As String, ByVal g As Panel, ByVal m As String)
+    Private Sub CO_ShowParameters(ByVal procedureName As String, ByVal parameterPanel As Panel, ByVal displayMode As String)
 
         '// function will display the Panel Containing any dynamic parameters
         Dim oSqlCommand As New SqlCommand
@@ -45,14 +45,14 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         Try
 
             ' Clear first so repeated calls do not stack controls from the previous procedure.
-            Do While g.Controls.Count > 0
-                g.Controls(0).Dispose()
+            Do While parameterPanel.Controls.Count > 0
+                parameterPanel.Controls(0).Dispose()
             Loop
-            g.Controls.Clear()
+            parameterPanel.Controls.Clear()
 
 
             '// This will show the Stored Procedure Info in the HEADER
-            Call CO_ShowSPHeaderInfo(e)
+            Call CO_ShowSPHeaderInfo(procedureName)
 
             '// This is the command we want to execute
             Dim s As String
@@ -73,7 +73,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                 + " LEFT JOIN sysprocedures ON sysobjects.id = sysprocedures.id " _
                 + " WHERE sysobjects.xtype = 'P' " _
                 + " AND syscolumns.name like '%' " _
-                + " AND sysobjects.name = '" & e.Replace("'", "''") & "'"
+                + " AND sysobjects.name = '" & procedureName.Replace("'", "''") & "'"
 
             '//This is the process of the stored procedure parameters 
             CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(True)
@@ -104,13 +104,13 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
                 Dim sType As String = ""
 
-                ' Reads the parameter name as a column of an object named e, with "]" doubled
+                ' Reads the parameter name as a column of an object named procedureName, with "]" doubled
                 ' inside the brackets. The first row's trimmed value becomes sType, which later
                 ' overrides the defaults; with no rows sType stays "".
                 s = "" _
                     + " SELECT " _
                     + " [" + oSqlDataReader.Item("ColName").ToString.Replace("]", "]]") + "]" _
-                    + " FROM [" + e.Replace("]", "]]") + "]"
+                    + " FROM [" + procedureName.Replace("]", "]]") + "]"
 
                 ' A second connection is needed because oSqlDataReader keeps CO_sConn busy until
                 ' it is closed.
@@ -146,7 +146,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                 oSQLLabelX.Width = 85
                 oSQLLabelX.Anchor = AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right
 
-                g.Controls.Add(oSQLLabelX)
+                parameterPanel.Controls.Add(oSQLLabelX)
 
                 oSPLabel = New Label
 
@@ -213,7 +213,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                         ' edit.
                         AddHandler oSPTextBox.TextChanged, AddressOf Me.CO_ParameterChanged
 
-                        If m = "View" Then
+                        If displayMode = "View" Then
                             oSPTextBox.ReadOnly = (1 = 1)
                         End If
 
@@ -262,7 +262,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
                         AddHandler oSPTextBox.TextChanged, AddressOf Me.CO_ParameterChanged
 
-                        If m = "View" Then
+                        If displayMode = "View" Then
                             oSPTextBox.ReadOnly = (1 = 1)
                         End If
 
@@ -303,7 +303,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
                         AddHandler oSPDatePicker.ValueChanged, AddressOf Me.CO_ParameterChanged
 
-                        If m = "View" Then
+                        If displayMode = "View" Then
                             oSPDatePicker.Enabled = (1 = 0)
                         End If
 
@@ -335,7 +335,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
                         AddHandler oSPCheckBox.CheckedChanged, AddressOf Me.CO_ParameterChanged
 
-                        If m = "View" Then
+                        If displayMode = "View" Then
                             oSPCheckBox.Enabled = (1 = 0)
                         End If
 
@@ -346,7 +346,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                 End Select
 
                 '// Output parameters are hidden unless we are viewing
-                If oSqlDataReader.Item("IsOutputParameter") <> 0 And (m = "View") = False Then
+                If oSqlDataReader.Item("IsOutputParameter") <> 0 And (displayMode = "View") = False Then
                     ' Outside View mode output parameters are still added but hidden and disabled,
                     ' and CO_iTop does not advance, so the next field takes their row.
                     oSQLLabelX.Visible = (1 = 0)
@@ -361,21 +361,21 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                 End If
 
                 '//Place the object on the group box
-                g.Controls.Add(oSQLControlX)
+                parameterPanel.Controls.Add(oSQLControlX)
                 '//Place the label on the groupbox
-                g.Controls.Add(oSPLabel)
+                parameterPanel.Controls.Add(oSPLabel)
 
                 oSPTextBox = Nothing
 
             Loop
 
-            ' Because m must be "SQL" here, the IIf below always picks the "found..." wording.
-            If bFoundParameters = False And m = "SQL" Then
+            ' Because displayMode must be "SQL" here, the IIf below always picks the "found..." wording.
+            If bFoundParameters = False And displayMode = "SQL" Then
                 oNoParameterLabel = New Label
                 oNoParameterLabel.Size = New System.Drawing.Size(CO_Panel1.Width - 8, 55)
                 oNoParameterLabel.Location = New System.Drawing.Point(4, 6)
-                oNoParameterLabel.Text = "No parameters " + IIf(m = "View", "to display", "found. Type '*' and press 'Insert Parameter' to obtain an additional parameter") + "."
-                g.Controls.Add(oNoParameterLabel)
+                oNoParameterLabel.Text = "No parameters " + IIf(displayMode = "View", "to display", "found. Type '*' and press 'Insert Parameter' to obtain an additional parameter") + "."
+                parameterPanel.Controls.Add(oNoParameterLabel)
 
             End If
 
@@ -389,7 +389,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
 
         Catch ex As Exception
-            ' Controls added before a failure stay in g.
+            ' Controls added before a failure stay in parameterPanel.
             MessageBox.Show(ex.Message, "Unable to obtain parameters.")
         Finally
             If oSqlDataReader IsNot Nothing AndAlso Not oSqlDataReader.IsClosed Then oSqlDataReader.Close()
