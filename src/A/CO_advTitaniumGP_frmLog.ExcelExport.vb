@@ -11,11 +11,12 @@ Namespace A
         Inherits System.Windows.Forms.Form
 
         ''' <summary>
-        ''' Pastes grid e into the first worksheet of a new, visible Excel workbook, then adds
-        ''' headers, number formats, totals and details text, with g written into the details cell.
+        ''' Pastes sourceGrid into the first worksheet of a new, visible Excel workbook, then adds
+        ''' headers, number formats, totals and details text, with logName written into the details
+        ''' cell.
         ''' The status label reports the result and any exception goes to CO_advMessage.
         ''' </summary>
-        Private Sub CO_GenerateExcel(ByVal e As DataGridView, ByVal g As String)
+        Private Sub CO_GenerateExcel(ByVal sourceGrid As DataGridView, ByVal logName As String)
             Dim sPageIdentifier As String
             Dim cmn As DataGridViewColumn
             Dim xlColEnd As Integer
@@ -44,19 +45,19 @@ Namespace A
                 xlBook = xlApp.Workbooks.Add(xlObj)
                 xlLastRow = CO_FALSE_INT
 
-                If (e.ColumnCount > CO_FALSE_INT) Then
+                If (sourceGrid.ColumnCount > CO_FALSE_INT) Then
 
                     ' Grids over 250 columns jump to the status line, which skips the paste,
                     ' formatting and document properties and leaves the new workbook empty.
-                    If e.ColumnCount > 250 Then
+                    If sourceGrid.ColumnCount > 250 Then
                         sPageIdentifier = CO_MsgTooManyColumns_CONST
                         GoTo _CO_NoExportPossible
                     End If
                     ' Every cell must be selected first, since GetClipboardContent only copies the
                     ' selection.
-                    e.SelectAll()
+                    sourceGrid.SelectAll()
 
-                    clippy = e.GetClipboardContent()
+                    clippy = sourceGrid.GetClipboardContent()
                     If Not clippy Is Nothing Then
                         Clipboard.SetDataObject(clippy)
                     End If
@@ -84,7 +85,7 @@ Namespace A
 
                     xlShowPageNo = CO_TRUE_INT
 
-                    For Each cmn In e.Columns
+                    For Each cmn In sourceGrid.Columns
                         ' The column index is raised before each write, so the first header lands
                         ' one column past the starting value.
                         xlShowPageNo = xlShowPageNo + CO_TRUE_INT
@@ -153,7 +154,7 @@ Namespace A
                     Next
 
                     xlSheet.Cells.Item(CO_FIX_INT_02, CO_TRUE_INT) = Dynamics.Globals.CompanyName.Value.ToString.Trim
-                    xlSheet.Cells.Item(CO_FIX_INT_02, CO_FIX_INT_02) = CO_CompanyName_CONST & g & CO_LINBRK & CO_UserComments_CONST & CO_lblProcess.Text & CO_LINBRK & CO_lblProgram.Text
+                    xlSheet.Cells.Item(CO_FIX_INT_02, CO_FIX_INT_02) = CO_CompanyName_CONST & logName & CO_LINBRK & CO_UserComments_CONST & CO_lblProcess.Text & CO_LINBRK & CO_lblProgram.Text
                     xlSheet.Cells.Item(CO_FIX_INT_02, CO_FIX_INT_03) = CO_Error_Page_CONST & _
                                                                         Now.ToLongDateString() & CO_EMPTY_STRING_CONST & Now.ToLongTimeString()
                     xlSheet.Cells.Item(CO_FIX_INT_02, CO_FIX_INT_04) = CO_UserID_CONST & CO_lblUserID.Text & CO_TRAN_DATE_CONST & CO_lblDate.Text & CO_TRAN_TIME_CONST & CO_lblTime.Text & CO_EventLog_CONST & CO_lblEventID.Text
