@@ -76,7 +76,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 If cCompareThis.Contains(" - Dexterity") Or cCompareThis.Contains(" - GreatPlains") Then
                     cCompareThis = cCompareThis.Replace(" - Dexterity", "#@$$@#") 'Randomize/Sanitize dirty window title; it can't include thest characters, so...
                     cCompareThis = cCompareThis.Replace(" - GreatPlains", "$$@#$$")
-                    If cCompareThis.IndexOf("[") > -1 Then cCompareThis = RTrim(cCompareThis.Substring(0, cCompareThis.IndexOf(CStr("["))))
+                    If cCompareThis.IndexOf("[") > -1 Then cCompareThis = RTrim(cCompareThis.Substring(0, cCompareThis.IndexOf("[")))
                     cCompareThis = cCompareThis.Replace("#@$$@#", " - Dexterity")
                     cCompareThis = cCompareThis.Replace("$$@#$$", " - GreatPlains")
                 End If
