@@ -7,7 +7,7 @@ Partial Friend Class DictionaryAddIn
     ' The members below are read and set by name across the App and daltaDex files and were declared in
     ' no part of this class. Each takes the type its callers show (a host form from its Forms
     ' assignment, an extension window, a flag, a text, a menu handler); where the callers show none, it
-    ' is left without an As clause, as DictionaryAddIn.2.vb does for its late-bound window fields.
+    ' is left without an As clause, as DictionaryAddIn.StaticFields.vb does for its late-bound window fields.
     Friend Shared AccountDistributionsElastic As daltaDex.frmElastic
     Friend Shared AccountDistributionsForm
     Friend Shared AccountElasticForm
