@@ -18,9 +18,9 @@ Implements Microsoft.Dexterity.Bridge.IDexterityAddIn
 
         Dim BU_objSQLCommand As New System.Data.SqlClient.SqlCommand
         Dim oBU_StartupPath As String = ""
-        Dim oBU_AccessingSys_Name As String = ""
-        Dim oBU_PC_Name As String = ""
-        Dim oBU_DexStationID As String = ""
+        Dim computerName As String = ""
+        Dim assemblyFullName As String = ""
+        Dim addInVersion As String = ""
         ' This read sits outside both Try blocks, so an exception here leaves the sub instead of
         ' being caught.
         Dim oBU_KeySuffix As String = StringTable.ReadString(13378)
@@ -40,22 +40,22 @@ Implements Microsoft.Dexterity.Bridge.IDexterityAddIn
                 oBU_StartupPath = Mid(oBU_StartupPath, 7)
             End If
 
-            oBU_AccessingSys_Name = My.Computer.Name.Trim
+            computerName = My.Computer.Name.Trim
 
-            If String.IsNullOrEmpty(oBU_AccessingSys_Name) Then
-                oBU_AccessingSys_Name = StringTable.ReadString(121332)
+            If String.IsNullOrEmpty(computerName) Then
+                computerName = StringTable.ReadString(121332)
             End If
 
-            oBU_DexStationID = System.Reflection.Assembly.GetExecutingAssembly.GetName.Version.ToString.Trim
+            addInVersion = System.Reflection.Assembly.GetExecutingAssembly.GetName.Version.ToString.Trim
 
-            If String.IsNullOrEmpty(oBU_DexStationID) Then
-                oBU_DexStationID = StringTable.ReadString(121379)
+            If String.IsNullOrEmpty(addInVersion) Then
+                addInVersion = StringTable.ReadString(121379)
             End If
 
-            oBU_PC_Name = System.Reflection.Assembly.GetExecutingAssembly.GetName().FullName.ToString().Trim
+            assemblyFullName = System.Reflection.Assembly.GetExecutingAssembly.GetName().FullName.ToString().Trim
 
-            If String.IsNullOrEmpty(oBU_PC_Name) Then
-                oBU_PC_Name = StringTable.ReadString(121414)
+            If String.IsNullOrEmpty(assemblyFullName) Then
+                assemblyFullName = StringTable.ReadString(121414)
             End If
 
             oBU_ClientName = ClientName
@@ -63,7 +63,7 @@ Implements Microsoft.Dexterity.Bridge.IDexterityAddIn
                 oBU_ClientName = StringTable.ReadString(121451)
             End If
 
-            Dim BU_WebConfigConnectionGP As String = System.Windows.Forms.SystemInformation.TerminalServerSession.ToString
+            Dim terminalSessionText As String = System.Windows.Forms.SystemInformation.TerminalServerSession.ToString
 
         Catch Ex As Exception
             Err.Clear()
@@ -125,12 +125,12 @@ Implements Microsoft.Dexterity.Bridge.IDexterityAddIn
                 ' Rows are keyed by computer name. The value joins the folder, the file length in
                 ' bytes and the last write time, formatted with the same pattern used for the
                 ' logon time.
-                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, StringTable.ReadString(121555) & oBU_AddIn_Folder & StringTable.ReadString(121572) & oArr_FileLength_EmpExpense.ToString() & StringTable.ReadString(121591) & oArr_FileTime_EmpExpense.ToString(StringTable.ReadString(121628)), False)
+                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, StringTable.ReadString(121555) & oBU_AddIn_Folder & StringTable.ReadString(121572) & oArr_FileLength_EmpExpense.ToString() & StringTable.ReadString(121591) & oArr_FileTime_EmpExpense.ToString(StringTable.ReadString(121628)), False)
 
             Else
                 oBU_Section = StringTable.ReadString(121507)
                 oBU_Key = StringTable.ReadString(121530)
-                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, StringTable.ReadString(121667), False)
+                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, StringTable.ReadString(121667), False)
             End If
 
 
@@ -143,12 +143,12 @@ Implements Microsoft.Dexterity.Bridge.IDexterityAddIn
 
                 oBU_Section = StringTable.ReadString(121507)
                 oBU_Key = StringTable.ReadString(121723)
-                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, StringTable.ReadString(121555) & oBU_AddIn_Folder & StringTable.ReadString(121572) & oArr_FileLength_FA.ToString() & StringTable.ReadString(121591) & oArr_FileTime_FA.ToString(StringTable.ReadString(121628)), False)
+                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, StringTable.ReadString(121555) & oBU_AddIn_Folder & StringTable.ReadString(121572) & oArr_FileLength_FA.ToString() & StringTable.ReadString(121591) & oArr_FileTime_FA.ToString(StringTable.ReadString(121628)), False)
 
             Else
                 oBU_Section = StringTable.ReadString(121507)
                 oBU_Key = StringTable.ReadString(121723)
-                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, StringTable.ReadString(121667), False)
+                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, StringTable.ReadString(121667), False)
             End If
 
 
@@ -161,12 +161,12 @@ Implements Microsoft.Dexterity.Bridge.IDexterityAddIn
 
                 oBU_Section = StringTable.ReadString(121507)
                 oBU_Key = StringTable.ReadString(121779)
-                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, StringTable.ReadString(121555) & oBU_AddIn_Folder & StringTable.ReadString(121798) & oArr_FileLength_HR.ToString() & StringTable.ReadString(121591) & oArr_FileTime_HR.ToString(StringTable.ReadString(121628)), False)
+                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, StringTable.ReadString(121555) & oBU_AddIn_Folder & StringTable.ReadString(121798) & oArr_FileLength_HR.ToString() & StringTable.ReadString(121591) & oArr_FileTime_HR.ToString(StringTable.ReadString(121628)), False)
 
             Else
                 oBU_Section = StringTable.ReadString(121507)
                 oBU_Key = StringTable.ReadString(121779)
-                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, StringTable.ReadString(121667), False)
+                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, StringTable.ReadString(121667), False)
             End If
 
 
@@ -179,72 +179,72 @@ Implements Microsoft.Dexterity.Bridge.IDexterityAddIn
 
                 oBU_Section = StringTable.ReadString(121507)
                 oBU_Key = StringTable.ReadString(121864)
-                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, StringTable.ReadString(121555) & oBU_AddIn_Folder & StringTable.ReadString(121798) & oArr_FileLength_IN.ToString() & StringTable.ReadString(121591) & oArr_FileTime_IN.ToString(StringTable.ReadString(121628)), False)
+                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, StringTable.ReadString(121555) & oBU_AddIn_Folder & StringTable.ReadString(121798) & oArr_FileLength_IN.ToString() & StringTable.ReadString(121591) & oArr_FileTime_IN.ToString(StringTable.ReadString(121628)), False)
 
             Else
                 oBU_Section = StringTable.ReadString(121507)
                 oBU_Key = StringTable.ReadString(121864)
-                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, StringTable.ReadString(121667), False)
+                LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, StringTable.ReadString(121667), False)
             End If
 
 
             oBU_Section = StringTable.ReadString(121507)
             oBU_Key = StringTable.ReadString(121887)
-            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, oBU_AddIn_Folder, False)
+            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, oBU_AddIn_Folder, False)
 
             oBU_Section = StringTable.ReadString(121507)
             oBU_Key = StringTable.ReadString(121908)
-            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, oBU_DexStationID, False)
+            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, addInVersion, False)
 
             oBU_Section = StringTable.ReadString(121507)
             oBU_Key = StringTable.ReadString(121943)
-            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, oBU_PC_Name, False)
+            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, assemblyFullName, False)
 
             oBU_Section = StringTable.ReadString(121507)
             oBU_Key = StringTable.ReadString(121972)
-            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, oBU_AccessingSys_Name, False)
+            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, computerName, False)
 
             'OSVersion from Environment....
             oBU_Section = StringTable.ReadString(121507)
             oBU_Key = StringTable.ReadString(121997)
-            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, Environment.OSVersion.ToString(), False)
+            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, Environment.OSVersion.ToString(), False)
 
             'CultureInfo.CurrentCulture.ThreeLetterISOLanguageName....
             oBU_Section = StringTable.ReadString(121507)
             oBU_Key = StringTable.ReadString(122026)
-            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, System.Globalization.CultureInfo.CurrentCulture.ThreeLetterISOLanguageName, False)
+            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, System.Globalization.CultureInfo.CurrentCulture.ThreeLetterISOLanguageName, False)
 
             'CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern.ToString()....
             oBU_Section = StringTable.ReadString(121507)
             oBU_Key = StringTable.ReadString(122057)
-            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern.ToString(), False)
+            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern.ToString(), False)
 
             oBU_Section = StringTable.ReadString(121507)
             oBU_Key = StringTable.ReadString(122092)
-            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, StringTable.ReadString(122109) & oBU_ClientName & StringTable.ReadString(122124) & CompanyId.ToString().Trim() & StringTable.ReadString(122147) & oBU_AccessingSys_Name & StringTable.ReadString(122176) & Microsoft.Dexterity.Applications.Dynamics.Globals.SqlSessionId.Value.ToString().Trim() & StringTable.ReadString(122205) & LookupHandlers.GetLocalIPv4Address(""), False)
+            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, StringTable.ReadString(122109) & oBU_ClientName & StringTable.ReadString(122124) & CompanyId.ToString().Trim() & StringTable.ReadString(122147) & computerName & StringTable.ReadString(122176) & Microsoft.Dexterity.Applications.Dynamics.Globals.SqlSessionId.Value.ToString().Trim() & StringTable.ReadString(122205) & LookupHandlers.GetLocalIPv4Address(""), False)
 
             oBU_Section = StringTable.ReadString(121507)
             oBU_Key = StringTable.ReadString(122230)
             ' This row is keyed by the SQL session id plus a suffix instead of the computer name,
             ' so each session gets its own row.
-            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, Microsoft.Dexterity.Applications.Dynamics.Globals.SqlSessionId.Value.ToString().Trim() & StringTable.ReadString(108101) & oBU_KeySuffix, StringTable.ReadString(122251) & oBU_ClientName & StringTable.ReadString(122124) & CompanyId.ToString().Trim() & StringTable.ReadString(122147) & oBU_AccessingSys_Name & StringTable.ReadString(122205) & LookupHandlers.GetLocalIPv4Address(""), False)
+            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, Microsoft.Dexterity.Applications.Dynamics.Globals.SqlSessionId.Value.ToString().Trim() & StringTable.ReadString(108101) & oBU_KeySuffix, StringTable.ReadString(122251) & oBU_ClientName & StringTable.ReadString(122124) & CompanyId.ToString().Trim() & StringTable.ReadString(122147) & computerName & StringTable.ReadString(122205) & LookupHandlers.GetLocalIPv4Address(""), False)
 
             'Set the LogonTime....
             oBU_Section = StringTable.ReadString(121507)
             oBU_Key = StringTable.ReadString(122268)
             ' Uses local time, in the same format as the file times above, so the two can be
             ' compared directly.
-            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, Date.Now.ToString(StringTable.ReadString(121628)), False)
+            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, Date.Now.ToString(StringTable.ReadString(121628)), False)
 
             oBU_Section = StringTable.ReadString(121507)
             oBU_Key = StringTable.ReadString(122287)
             ' If Connection is Nothing here, the exception is caught and logged, and the last
             ' write is skipped.
-            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, Connection.DataSource, False)
+            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, Connection.DataSource, False)
 
             oBU_Section = StringTable.ReadString(121507)
             oBU_Key = StringTable.ReadString(122308)
-            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, oBU_AccessingSys_Name, Microsoft.Dexterity.Applications.Dynamics.Globals.SqlDataSourceName.Value.ToString(), False)
+            LookupHandlers.ExecuteWrite(oBU_Section, oBU_Key, computerName, Microsoft.Dexterity.Applications.Dynamics.Globals.SqlDataSourceName.Value.ToString(), False)
 
         Catch Ex As Exception
             WriteSessionLog(StringTable.ReadString(122325), "", Ex.Message, Ex.Message)
