@@ -93,14 +93,14 @@ Partial Friend Class LookupHandlers
     End Function
 
     Friend Shared Sub ReportOpenForms()
-        Dim LoadedQuestionable_Form As String = ""
+        Dim changedFormsText As String = ""
         Dim varRawVariables As String = StringTable.ReadString(835292)
 
         DictionaryAddIn.FormChangesText = ""
         DictionaryAddIn.RawVariableTable.Rows.Clear()
         DictionaryAddIn.RawVariableTable.Columns.Clear()
-        Dim dgvc1 As DataColumn = DictionaryAddIn.RawVariableTable.Columns.Add(StringTable.ReadString(110514))
-        Dim dgvc2 As DataColumn = DictionaryAddIn.RawVariableTable.Columns.Add(StringTable.ReadString(835434))
+        Dim formColumn As DataColumn = DictionaryAddIn.RawVariableTable.Columns.Add(StringTable.ReadString(110514))
+        Dim statusColumn As DataColumn = DictionaryAddIn.RawVariableTable.Columns.Add(StringTable.ReadString(835434))
 
         Try
             Dim varObjectForm As Dynamics.DynamicsForms = Dynamics.Forms
@@ -114,24 +114,24 @@ Partial Friend Class LookupHandlers
                 Dim myProperty As PropertyInfo = varObjectForm.GetType().GetProperty(PropertyName)
 
                 If myProperty IsNot Nothing Then
-                    Dim TableReadWrite As Bridge.FormProxy
+                    Dim hostForm As Bridge.FormProxy
                     Try
-                        TableReadWrite = DirectCast(myProperty.GetValue(varObjectForm), Bridge.FormProxy)
+                        hostForm = DirectCast(myProperty.GetValue(varObjectForm), Bridge.FormProxy)
                     Catch ex As System.Reflection.TargetInvocationException
 
                         varRawVariables = varRawVariables & StringTable.ReadString(96368) & PropertyName_Uncensored
                         Continue For
                     End Try
 
-                    Dim varIsOpen As Boolean = TableReadWrite.IsOpen
+                    Dim varIsOpen As Boolean = hostForm.IsOpen
                     If varIsOpen Then
 
-                        Dim varIsChanged As Boolean = TableReadWrite.IsChanged
+                        Dim varIsChanged As Boolean = hostForm.IsChanged
 
                         Dim FormStatus As String = String.Format(StringTable.ReadString(835447), PropertyName_Uncensored, varIsOpen, varIsChanged)
 
                         If varIsChanged Then
-                            LoadedQuestionable_Form = LoadedQuestionable_Form & String.Format(StringTable.ReadString(835447), PropertyName_Uncensored, varIsOpen, varIsChanged)
+                            changedFormsText = changedFormsText & String.Format(StringTable.ReadString(835447), PropertyName_Uncensored, varIsOpen, varIsChanged)
                         End If
                         If varIsChanged Or varIsOpen Then
                             DictionaryAddIn.RawVariableTable.Rows.Add(New Object() _
@@ -146,8 +146,8 @@ Partial Friend Class LookupHandlers
         Catch ex As Exception
         End Try
 
-        If LoadedQuestionable_Form.Trim <> "" Then
-            DictionaryAddIn.FormChangesText = LoadedQuestionable_Form
+        If changedFormsText.Trim <> "" Then
+            DictionaryAddIn.FormChangesText = changedFormsText
         Else
             DictionaryAddIn.FormChangesText = StringTable.ReadString(835562)
         End If
@@ -155,7 +155,7 @@ Partial Friend Class LookupHandlers
 
     Friend Shared Sub ReadPopReceiptNumber(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
-        Dim SQlquery1 As String = DictionaryAddIn.PopReceivingsForm.PopReceiptNumber.Value.ToString
+        Dim receiptNumber As String = DictionaryAddIn.PopReceivingsForm.PopReceiptNumber.Value.ToString
 
     End Sub
 
@@ -280,22 +280,22 @@ Partial Friend Class LookupHandlers
         GetSqlStringValue = StringTable.ReadString(96689)
 
         If MyVarName.Trim <> "" Then
-            Dim sqlReadS2 As String = StringTable.ReadString(836689) & MyVarName
-            Dim sqlReader21 As SqlClient.SqlDataReader = Nothing
+            Dim selectText As String = StringTable.ReadString(836689) & MyVarName
+            Dim valueReader As SqlClient.SqlDataReader = Nothing
             Try
 
                 cmd2.Connection = DictionaryAddIn.FourthConnection
-                cmd2.CommandText = sqlReadS2
+                cmd2.CommandText = selectText
                 cmd2.CommandType = CommandType.Text
-                sqlReader21 = cmd2.ExecuteReader()
+                valueReader = cmd2.ExecuteReader()
 
-                If sqlReader21.Read() Then
-                    GetSqlStringValue = CStr(sqlReader21(StringTable.ReadString(106183)))
+                If valueReader.Read() Then
+                    GetSqlStringValue = CStr(valueReader(StringTable.ReadString(106183)))
                 End If
 
             Catch ex As Exception
             Finally
-                If sqlReader21 IsNot Nothing Then sqlReader21.Close()
+                If valueReader IsNot Nothing Then valueReader.Close()
             End Try
         End If
     End Function
@@ -305,22 +305,22 @@ Partial Friend Class LookupHandlers
         Dim cmd2 As New SqlClient.SqlCommand
         GetSqlColumnText = CStr(0)
         If MyVarName.Trim <> "" Then
-            Dim sqlReadS2 As String = StringTable.ReadString(836780) & MyVarName.Trim & StringTable.ReadString(18808)
-            Dim sqlReader21 As SqlClient.SqlDataReader = Nothing
+            Dim selectText As String = StringTable.ReadString(836780) & MyVarName.Trim & StringTable.ReadString(18808)
+            Dim valueReader As SqlClient.SqlDataReader = Nothing
 
             Try
 
                 cmd2.Connection = DictionaryAddIn.FourthConnection
-                cmd2.CommandText = sqlReadS2
+                cmd2.CommandText = selectText
                 cmd2.CommandType = CommandType.Text
-                sqlReader21 = cmd2.ExecuteReader()
+                valueReader = cmd2.ExecuteReader()
 
-                If sqlReader21.Read() Then
-                    GetSqlColumnText = sqlReader21(StringTable.ReadString(786992)).ToString
+                If valueReader.Read() Then
+                    GetSqlColumnText = valueReader(StringTable.ReadString(786992)).ToString
                 End If
             Catch ex As Exception
             Finally
-                If sqlReader21 IsNot Nothing Then sqlReader21.Close()
+                If valueReader IsNot Nothing Then valueReader.Close()
                 cmd2.Dispose()
             End Try
         End If
