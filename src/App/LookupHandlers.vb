@@ -265,7 +265,7 @@ Partial Friend Class LookupHandlers
 
         Dim Forms As GlAccountMaintenanceForm = Dynamics.Forms.GlAccountMaintenance
         For varCntr As Integer = 0 To LongString.Length - 1
-            out = out & LongString(varCntr) & Convert.ToString(StringTable.ReadString(108849))
+            out = out & LongString(varCntr) & StringTable.ReadString(108849)
         Next
 
         FormatAccountNumber = out.Trim.Replace(StringTable.ReadString(108849), StringTable.ReadString(108101))
