@@ -119,42 +119,42 @@ Partial Friend Class LookupHandlers
 
 
     ''' <summary>
-    ''' Exceptions are swallowed and whatever cStr holds at that point is returned; Nothing as input
+    ''' Exceptions are swallowed and whatever whereClause holds at that point is returned; Nothing as input
     ''' comes back as Nothing.
     ''' </summary>
     Private Shared Function StripTrailingNotes(cWhereClauseIn As String) As String
-        Dim [cStr] As String = ""
+        Dim whereClause As String = ""
 
         Try
-            [cStr] = cWhereClauseIn
+            whereClause = cWhereClauseIn
 
-            If [cStr].Contains(StringTable.ReadString(108101)) = True And Not ([cStr].Contains(StringTable.ReadString(114379)) = True Or [cStr].Contains(StringTable.ReadString(114400)) = True) Then
-                [cStr] = RTrim([cStr].Substring(0, [cStr].IndexOf(StringTable.ReadString(108101))))
+            If whereClause.Contains(StringTable.ReadString(108101)) = True And Not (whereClause.Contains(StringTable.ReadString(114379)) = True Or whereClause.Contains(StringTable.ReadString(114400)) = True) Then
+                whereClause = RTrim(whereClause.Substring(0, whereClause.IndexOf(StringTable.ReadString(108101))))
             End If
 
-            If [cStr].Contains(StringTable.ReadString(114379)) = True Or [cStr].Contains(StringTable.ReadString(114400)) = True Then
+            If whereClause.Contains(StringTable.ReadString(114379)) = True Or whereClause.Contains(StringTable.ReadString(114400)) = True Then
                 ' The two alternative tokens are swapped out first, so the cut below cannot land
                 ' inside them, and they are restored afterwards.
-                [cStr] = [cStr].Replace(StringTable.ReadString(114379), StringTable.ReadString(114421))
-                [cStr] = [cStr].Replace(StringTable.ReadString(114400), StringTable.ReadString(114440))
+                whereClause = whereClause.Replace(StringTable.ReadString(114379), StringTable.ReadString(114421))
+                whereClause = whereClause.Replace(StringTable.ReadString(114400), StringTable.ReadString(114440))
                 ' > 0 leaves the text uncut when the marker sits at position 0.
-                If [cStr].IndexOf(StringTable.ReadString(108101)) > 0 Then
-                    [cStr] = RTrim([cStr].Substring(0, [cStr].IndexOf(StringTable.ReadString(108101))))
+                If whereClause.IndexOf(StringTable.ReadString(108101)) > 0 Then
+                    whereClause = RTrim(whereClause.Substring(0, whereClause.IndexOf(StringTable.ReadString(108101))))
                 End If
-                [cStr] = [cStr].Replace(StringTable.ReadString(114421), StringTable.ReadString(114379))
-                [cStr] = [cStr].Replace(StringTable.ReadString(114440), StringTable.ReadString(114400))
+                whereClause = whereClause.Replace(StringTable.ReadString(114421), StringTable.ReadString(114379))
+                whereClause = whereClause.Replace(StringTable.ReadString(114440), StringTable.ReadString(114400))
             End If
-            If [cStr].Contains(StringTable.ReadString(111929)) = True And [cStr].Contains(StringTable.ReadString(113198)) = True Then
+            If whereClause.Contains(StringTable.ReadString(111929)) = True And whereClause.Contains(StringTable.ReadString(113198)) = True Then
                 ' The +1 keeps the text up to and including the first character of the second
                 ' marker.
-                [cStr] = LTrim(RTrim([cStr].Substring(0, [cStr].IndexOf(StringTable.ReadString(113198)) + 1)))
+                whereClause = LTrim(RTrim(whereClause.Substring(0, whereClause.IndexOf(StringTable.ReadString(113198)) + 1)))
             End If
 
         Catch ex As Exception
         Finally
         End Try
 
-        Return [cStr]
+        Return whereClause
 
     End Function
 
