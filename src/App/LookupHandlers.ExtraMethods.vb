@@ -373,34 +373,34 @@ Get_Out:
 
             Try
                 Dim strText As String = "" '	Temp data 
-                Dim ido As System.Windows.Forms.IDataObject
+                Dim clipboardData As System.Windows.Forms.IDataObject
                 If DictionaryAddIn.UseDexWarnings = True Or DictionaryAddIn.gstrStickDataTable.Trim <> "" Then
                     strText = DictionaryAddIn.gstrStickDataTable
                     DictionaryAddIn.gstrStickDataTable = ""
-                    ido = New System.Windows.Forms.DataObject(System.Windows.Forms.DataFormats.Text, strText)
+                    clipboardData = New System.Windows.Forms.DataObject(System.Windows.Forms.DataFormats.Text, strText)
                 Else
-                    ido = Clipboard.GetDataObject()
+                    clipboardData = Clipboard.GetDataObject()
                 End If
 
-                If ido Is Nothing = True Then
+                If clipboardData Is Nothing = True Then
                     Return False
                 End If
 
-                If ido.GetDataPresent(System.Windows.Forms.DataFormats.UnicodeText) = True Then
+                If clipboardData.GetDataPresent(System.Windows.Forms.DataFormats.UnicodeText) = True Then
 
                 Else
                     Return False
                 End If
 
-                Dim acb_row As DataRow
+                Dim pastedRow As DataRow
 
-                Dim gpCount As Array
+                Dim textLines As Array
 
-                Dim InOneRow As Integer = -1
+                Dim cellsPerRow As Integer = -1
 
                 Dim i As Integer
 
-                Dim gpCount1 As Array
+                Dim lineCells As Array
 
                 Dim have_data As Boolean
 
@@ -408,32 +408,32 @@ Get_Out:
 
                 Dim create As Boolean
 
-                Dim valueAllowToCreate As Object = Nothing
+                Dim clipboardText As Object = Nothing
 
                 If DictionaryAddIn.UseDexWarnings = True Or strText.Trim <> "" Then
-                    valueAllowToCreate = strText
+                    clipboardText = strText
                 Else
-                    valueAllowToCreate = System.Windows.Forms.Clipboard.GetData(System.Windows.Forms.DataFormats.UnicodeText)
+                    clipboardText = System.Windows.Forms.Clipboard.GetData(System.Windows.Forms.DataFormats.UnicodeText)
                 End If
 
-                gpCount = valueAllowToCreate.ToString.Replace(vbCrLf, vbCr).Split(Chr(13))
+                textLines = clipboardText.ToString.Replace(vbCrLf, vbCr).Split(Chr(13))
 
-                For a As Integer = 0 To gpCount.Length - 1
-                    gpCount1 = gpCount(a).ToString.Split(Chr(9))
+                For a As Integer = 0 To textLines.Length - 1
+                    lineCells = textLines(a).ToString.Split(Chr(9))
 
-                    If InOneRow = -1 Then
-                        InOneRow = gpCount1.Length
+                    If cellsPerRow = -1 Then
+                        cellsPerRow = lineCells.Length
                     End If
 
-                    If Not (InOneRow = gpCount1.Length) And gpCount1.Length > 1 Then
+                    If Not (cellsPerRow = lineCells.Length) And lineCells.Length > 1 Then
 
-                        DictionaryAddIn.ShowMessage("File is not of one type only. There is error in File on Line " & InOneRow.ToString.Trim & " because the Count of cells is " & a.ToString & " and " & gpCount1.Length.ToString.Trim & " cells on previous Line(s)", StringTable.ReadString(9819), 0, 0, "", Color.Gold, "W7511")
+                        DictionaryAddIn.ShowMessage("File is not of one type only. There is error in File on Line " & cellsPerRow.ToString.Trim & " because the Count of cells is " & a.ToString & " and " & lineCells.Length.ToString.Trim & " cells on previous Line(s)", StringTable.ReadString(9819), 0, 0, "", Color.Gold, "W7511")
 
                         Return False
                     End If
 
                     If have_FirstDelimeter = False Then
-                        For i = 0 To gpCount1.Length - 1
+                        For i = 0 To lineCells.Length - 1
 
                             dt.Columns.Add()
 
@@ -441,30 +441,30 @@ Get_Out:
                         have_FirstDelimeter = True
                     End If
 
-                    acb_row = dt.NewRow()
+                    pastedRow = dt.NewRow()
 
-                    If gpCount1.Length > 1 Then have_data = True
+                    If lineCells.Length > 1 Then have_data = True
 
                     create = False
-                    For i = 0 To gpCount1.Length - 1
+                    For i = 0 To lineCells.Length - 1
 
-                        acb_row(i) = Replace(Replace(gpCount1(i), vbTab, "", 1, -1), vbCrLf, "", 1, -1)
+                        pastedRow(i) = Replace(Replace(lineCells(i), vbTab, "", 1, -1), vbCrLf, "", 1, -1)
 
-                        If acb_row(i).ToString <> "" Then create = True
+                        If pastedRow(i).ToString <> "" Then create = True
 
                     Next
 
                     If create = True Then
-                        dt.Rows.Add(acb_row)
+                        dt.Rows.Add(pastedRow)
 
                     Else
-                        acb_row.Delete()
+                        pastedRow.Delete()
 
                     End If
 
                 Next
 
-                If have_data = True And gpCount.Length >= 2 Then
+                If have_data = True And textLines.Length >= 2 Then
                     Return True
                 Else
                     Return False
