@@ -141,24 +141,24 @@ Partial Friend Class DictionaryAddIn
     End Sub
 
     Public Shared Function GetTimeUntilDayClose() As String
-        Dim SecondsToInterval As Integer = 0
+        Dim secondsToClose As Integer = 0
         Dim returnStr As String = StringTable.ReadString(108685)
 
         Try
             ' The target time is DayCloseTime plus the timer interval. For example, 09:00 with an
             ' interval of 3,600,000 ms gives 10:00, and at 09:30 this yields 1800 seconds.
-            Dim Dayclose As DateTime = DayCloseTime.AddMilliseconds(tmrDayClose.Interval)
+            Dim closeTime As DateTime = DayCloseTime.AddMilliseconds(tmrDayClose.Interval)
             ' CInt throws OverflowException once the gap passes about 24.8 days of milliseconds.
             ' That exception, or a tmrDayClose of Nothing, is caught and the default text is
             ' returned.
-            SecondsToInterval = (CInt(Dayclose.Subtract(DateTime.Now).TotalMilliseconds) / 1000)
+            secondsToClose = (CInt(closeTime.Subtract(DateTime.Now).TotalMilliseconds) / 1000)
 
             ' A time already past also returns the default text, which callers compare against.
-            If SecondsToInterval < 0 Then
+            If secondsToClose < 0 Then
 
             Else
 
-                Dim ts As TimeSpan = TimeSpan.FromSeconds(SecondsToInterval)
+                Dim ts As TimeSpan = TimeSpan.FromSeconds(secondsToClose)
                 Dim dtDateTime As DateTime = New DateTime(ts.Ticks)
                 returnStr = dtDateTime.ToString(StringTable.ReadString(108702))
             End If
@@ -175,7 +175,7 @@ Partial Friend Class DictionaryAddIn
         ' Try.
         Dim item As ToolStripItem = sender
 
-        Dim tooltipst As String
+        Dim tipText As String
         Try
             Dim dcTitle As String = StringTable.ReadString(108719)
             Dim dcSubTitle As String
@@ -184,28 +184,28 @@ Partial Friend Class DictionaryAddIn
             Else
                 dcSubTitle = StringTable.ReadString(108765)
             End If
-            tooltipst = dcTitle & dcSubTitle
+            tipText = dcTitle & dcSubTitle
 
             ' The remaining-time part is added only when a real value, not the default text, comes
             ' back.
             If GetTimeUntilDayClose() <> StringTable.ReadString(108685) Then
-                tooltipst = tooltipst & StringTable.ReadString(108780) & GetTimeUntilDayClose().ToString & StringTable.ReadString(108849)
+                tipText = tipText & StringTable.ReadString(108780) & GetTimeUntilDayClose().ToString & StringTable.ReadString(108849)
             End If
 
-            item.ToolTipText = tooltipst
+            item.ToolTipText = tipText
         Catch ex As Exception
-            tooltipst = ""
+            tipText = ""
         End Try
     End Sub
 
     Private Shared Sub OpenRemoteControlConfig(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Dim res As daltaDex.frmTGPRemoteControlUserConfig
+            Dim remoteControlForm As daltaDex.frmTGPRemoteControlUserConfig
             ' Keeps a single instance: an open form is activated and brought to front instead of
             ' creating another.
             If Not System.Windows.Forms.Application.OpenForms.OfType(Of daltaDex.frmTGPRemoteControlUserConfig).Any Then
-                res = New daltaDex.frmTGPRemoteControlUserConfig
-                res.Show()
+                remoteControlForm = New daltaDex.frmTGPRemoteControlUserConfig
+                remoteControlForm.Show()
             Else
                 Windows.Forms.Application.OpenForms.OfType(Of daltaDex.frmTGPRemoteControlUserConfig).First.Activate()
                 Windows.Forms.Application.OpenForms.OfType(Of daltaDex.frmTGPRemoteControlUserConfig).First.BringToFront()
