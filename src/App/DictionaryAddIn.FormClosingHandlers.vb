@@ -180,32 +180,32 @@ Partial Friend Class DictionaryAddIn
             ' these strings fills each matching slot. Each slot keeps the last window seen for
             ' that form.
             If form.FullName.ToString().Contains("Sales Transaction Entry") Then
-                TrackedWindow2 = win
+                SalesTransactionEntryWindow = win
             End If
 
             If form.FullName.ToString().Contains("Sales Order Processing Entry") Then
-                TrackedWindow1 = win
+                SalesOrderProcessingEntryWindow = win
             End If
 
             If form.FullName.ToString().Contains("Receiving Transactions Entry") Then
-                TrackedWindow5 = win
+                ReceivingTransactionsEntryWindow = win
             End If
 
             If form.FullName.ToString().Contains("Sales Quote Entry") Then
-                TrackedWindow6 = win
+                SalesQuoteEntryWindow = win
             End If
 
             If form.FullName.ToString().Contains("Purchase Return Entry") Then
-                TrackedWindow3 = win
+                PurchaseReturnEntryWindow = win
             End If
 
 
             If form.FullName.ToString().Contains("Ship Via History Entry") Then
-                TrackedWindow4 = win
+                ShipViaHistoryEntryWindow = win
             End If
 
             If form.FullName.ToString().Contains("Item Number Lookup") Then
-                TrackedWindow7 = win
+                ItemNumberLookupWindow = win
             End If
 
 

@@ -135,13 +135,13 @@ Partial Friend Class DictionaryAddIn
     Friend Shared HookedWindow As Window
     Friend Shared HookedForm115 As DictionaryForm
     Friend Shared HookedForm116 As DictionaryForm
-    Friend Shared TrackedWindow1 As Window
-    Friend Shared TrackedWindow2 As Window
-    Friend Shared TrackedWindow3 As Window
-    Friend Shared TrackedWindow4 As Window
-    Friend Shared TrackedWindow5 As Window
-    Friend Shared TrackedWindow6 As Window
-    Friend Shared TrackedWindow7 As Window
+    Friend Shared SalesOrderProcessingEntryWindow As Window
+    Friend Shared SalesTransactionEntryWindow As Window
+    Friend Shared PurchaseReturnEntryWindow As Window
+    Friend Shared ShipViaHistoryEntryWindow As Window
+    Friend Shared ReceivingTransactionsEntryWindow As Window
+    Friend Shared SalesQuoteEntryWindow As Window
+    Friend Shared ItemNumberLookupWindow As Window
     Friend Shared HookedForm117 As DictionaryForm
     Friend Shared HookedForm118 As DictionaryForm
     Friend Shared HookedForm119 As DictionaryForm

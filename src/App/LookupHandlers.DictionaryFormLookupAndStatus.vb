@@ -82,10 +82,10 @@ Partial Friend Class LookupHandlers
         Try
             Select Case cRequestingFormName
                 Case DictionaryAddIn.MessageKey42
-                    SelectWindow = DictionaryAddIn.TrackedWindow2
+                    SelectWindow = DictionaryAddIn.SalesTransactionEntryWindow
 
                 Case DictionaryAddIn.MessageKey32
-                    SelectWindow = DictionaryAddIn.TrackedWindow3
+                    SelectWindow = DictionaryAddIn.PurchaseReturnEntryWindow
 
             End Select
         Catch ex As Exception
