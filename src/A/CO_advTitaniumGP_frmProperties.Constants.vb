@@ -1,6 +1,5 @@
-' The members of the details window that the first commit reads and no file declares, written from
-' their callers: the columns of the validation work table, the pieces of the validation report, and
-' the system tables the table-information button prints.
+' Constants of the details window: the columns of the validation work table, the pieces of the
+' validation report, and the system tables the table-information button prints.
 Namespace A
 Partial Public Class CO_advTitaniumGP_frmProperties
     Inherits Microsoft.Dexterity.Shell.DexUIForm

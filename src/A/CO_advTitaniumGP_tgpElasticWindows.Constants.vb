@@ -1,11 +1,10 @@
-' The constants of the extension windows that the first commit reads and no file declares, written
-' from their callers: captions and messages, the layout of the extension window beside its host, the
-' names of the extension tables' columns and of the controls inside an extension window, and the
-' pieces of SQL CO_InsertRecord assembles.
+' The constants of the extension windows: captions and messages, the layout of the extension
+' window beside its host, the names of the extension tables' columns and of the controls inside an
+' extension window, and the pieces of SQL CO_InsertRecord assembles.
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
-#Region "Clearing an extension form (CO.advForm)"
+#Region "Clearing an extension form (CO_ClearExtensionForm)"
     ' Rich text boxes with these tags keep their text when the form is cleared.
     Friend Const CO_RTF_LinesRoot As String = "RTF_LinesRoot"
     Friend Const CO_RTF_Lines As String = "RTF_Lines"
