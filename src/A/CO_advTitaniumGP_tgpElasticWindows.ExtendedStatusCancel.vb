@@ -13,7 +13,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Clears the extended flag for the window whose name is passed in. A name that matches no case
     ''' leaves every flag unchanged and raises no error.
     ''' </summary>
-    Public Shared Sub CO_CancelWindowsExtendedtatus(ByVal e As String)
+    Public Shared Sub CO_CancelWindowsExtendedtatus(ByVal CO_sWindowName As String)
 
         ' Declared outside the blocks so the inner Catch can store into it. It is passed to
         ' CO_Error along with the outer exception.
@@ -25,13 +25,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' Turns every pilcrow (¶) into a carriage return. A name that arrives with ¶ standing
             ' in for a line break can then match a window name constant that holds a carriage
             ' return.
-            e = Replace(e, ChrW(182), ChrW(13))
+            CO_sWindowName = Replace(CO_sWindowName, ChrW(182), ChrW(13))
             ' Any exception raised while clearing a flag is stored in ex and swallowed. The outer
             ' handler is not reached for these.
             Try
                 ' Only the first Case whose constant equals the name runs. If two constants held
                 ' the same text, only the earlier flag would be cleared.
-                Select Case e
+                Select Case CO_sWindowName
                     Case CO_sWNCompanySetup
                         CO_IsCompanySetupExtended = False
                     Case CO_sWNInternetAddress
@@ -178,7 +178,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Catch ex2 As Exception
             ' Reports the outer exception together with the converted window name and whatever the
             ' inner block caught.
-            CO_Error(ex2, e, ex)
+            CO_Error(ex2, CO_sWindowName, ex)
             ' Rethrows the original exception with its stack intact, so callers still see the
             ' failure after it is reported.
             Throw

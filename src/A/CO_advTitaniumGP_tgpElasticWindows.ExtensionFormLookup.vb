@@ -9,7 +9,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' matches, or anything throws, the caller gets the blank form created below rather than
     ''' Nothing.
     ''' </summary>
-    Public Shared Function CO_GetExtForm(ByVal e As String) As CO_advTitaniumGP_frmElastic
+    Public Shared Function CO_GetExtForm(ByVal CO_sWindowName As String) As CO_advTitaniumGP_frmElastic
         ' Created up front so every path that assigns nothing still returns an instance. Each call
         ' builds a new blank form, even when a match later replaces it.
         Dim formName As New CO_advTitaniumGP_frmElastic
@@ -22,12 +22,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' Removes every underscore (start 1, count -1 means all occurrences), so
             ' "Customer_Maintenance" becomes "CustomerMaintenance". Every CO_sWN value compared
             ' below must therefore contain no underscore, or its Case can never match.
-            e = Replace(e, "_", "", 1, -1, CompareMethod.Binary)
+            CO_sWindowName = Replace(CO_sWindowName, "_", "", 1, -1, CompareMethod.Binary)
 
-            ' Select Case takes the first Case whose value equals e. If two CO_sWN members ever
-            ' held the same string, only the earlier Case would run, so order matters when adding
-            ' entries.
-            Select Case e
+            ' Select Case takes the first Case whose value equals CO_sWindowName. If two CO_sWN
+            ' members ever held the same string, only the earlier Case would run, so order matters
+            ' when adding entries.
+            Select Case CO_sWindowName
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNCompanySetup
                     formName = CO_advTitaniumGP_TitaniumGP.CO_fExtCompany
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNInternetAddress

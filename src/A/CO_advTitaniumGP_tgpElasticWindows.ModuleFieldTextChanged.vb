@@ -6,14 +6,14 @@ Namespace A
 
 #Region "Additional field TXTChanged"
 
-		Public Shared Sub CO_AdditionalField_TextChangedDeferrals(ByVal e As String)
+		Public Shared Sub CO_AdditionalField_TextChangedDeferrals(ByVal CO_sWindowName As String)
             Try
 
             Catch ex As Exception
             End Try
 		End Sub
 
-        Public Shared Sub CO_AdditionaField_TextChangedCollections(ByVal e As String)
+        Public Shared Sub CO_AdditionaField_TextChangedCollections(ByVal CO_sWindowName As String)
             Try
             
                 'badTitaniumGP-31
@@ -26,16 +26,16 @@ Namespace A
             Catch ex As Exception
                 ' The error is logged with the window name and then rethrown, so the caller still
                 ' sees the failure.
-                CO_ErrorHandler(ex, e)
+                CO_ErrorHandler(ex, CO_sWindowName)
                 Throw ex
             End Try
         End Sub
 
-        Public Shared Sub CO_AdditionaField_TextChangedMFG(ByVal e As String)
+        Public Shared Sub CO_AdditionaField_TextChangedMFG(ByVal CO_sWindowName As String)
             Try
-                ' e holds the name of the window that raised the edit. A name that matches no case
-                ' leaves every window's IsChanged as it was.
-                Select Case e
+                ' CO_sWindowName holds the name of the window that raised the edit. A name that
+                ' matches no case leaves every window's IsChanged as it was.
+                Select Case CO_sWindowName
 
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNMOEntry
                         ' Each window passes its own zoom id, and IsChanged takes exactly the
@@ -57,19 +57,19 @@ Namespace A
                 End Select
 
             Catch ex As Exception
-                CO_ErrorHandler(ex, e)
+                CO_ErrorHandler(ex, CO_sWindowName)
                 Throw ex
             End Try
         End Sub
 
 
-        Public Shared Sub CO_AdditionaField_TextChangedAA(ByVal e As String)
+        Public Shared Sub CO_AdditionaField_TextChangedAA(ByVal CO_sWindowName As String)
             Try
                 ' When CO_AllowChangeWindowStatus is True, the edit is ignored. Only the False
                 ' branch can mark the dimension-code window as changed.
                 If CO_advTitaniumGP_TitaniumGP.CO_AllowChangeWindowStatus = True Then
                 Else
-                    Select Case e
+                    Select Case CO_sWindowName
 
                         Case CO_advTitaniumGP_TitaniumGP.CO_sWNAATrxDimCodeMnt
                             'badTitaniumGP-46
@@ -79,7 +79,7 @@ Namespace A
                 End If
 
             Catch ex As Exception
-                CO_ErrorHandler(ex, e)
+                CO_ErrorHandler(ex, CO_sWindowName)
                 Throw ex
             End Try
         End Sub

@@ -24,11 +24,11 @@ Namespace A
         ''' Any window name that matches no case is ignored, and any error while clearing the flag
         ''' is swallowed, so a failed reset never interrupts the save.
         ''' </summary>
-        Public Shared Sub CO_AdditionaField_ResetAA(ByVal e As String)
+        Public Shared Sub CO_AdditionaField_ResetAA(ByVal CO_sWindowName As String)
 			'This function resets specified window to "not changed"
 			'This is needed by Additional field save process
 			Try
-				Select Case e
+				Select Case CO_sWindowName
 					Case CO_advTitaniumGP_TitaniumGP.CO_sWNAATrxDimCodeMnt 'Analytical Accounting Transaction Entry
 						CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.IsChanged = 0
 				End Select
@@ -40,11 +40,11 @@ Namespace A
 
 #Region "Collections"
 
-        Public Shared Sub CO_AdditionalField_ResetCollections(ByVal e As String)
+        Public Shared Sub CO_AdditionalField_ResetCollections(ByVal CO_sWindowName As String)
 			'This function resets specified window to "not changed"
 			'This is needed by Additional field save process
 			Try
-				Select Case e
+				Select Case CO_sWindowName
 					Case CO_advTitaniumGP_TitaniumGP.CO_sWNCollectionsMaint 'Collections Maintenance
 						CO_advTitaniumGP_TitaniumGP.CO_tnCollectMgtWindow.IsChanged = 0
 				End Select
@@ -56,13 +56,13 @@ Namespace A
 
 #Region "Manufacturing"
 
-        Public Shared Sub CO_AdditionalField_ResetMFG(ByVal e As String)
+        Public Shared Sub CO_AdditionalField_ResetMFG(ByVal CO_sWindowName As String)
 			'This function resets specified window to "not changed"
 			'This is needed by Additional field save process
 			Try
 				' Each window name maps to exactly one window object, so a new window needs both
 				' its name constant and its window object added here.
-				Select Case e
+				Select Case CO_sWindowName
 					Case CO_advTitaniumGP_TitaniumGP.CO_sWNMOEntry 'Manufacturing Order Entry
 						CO_advTitaniumGP_TitaniumGP.CO_tnMFGOrderEntryWindow.IsChanged = 0
 					Case CO_advTitaniumGP_TitaniumGP.CO_sWNMRPItemInquiry 'MRP Item Inquiry 
@@ -82,11 +82,11 @@ Namespace A
 
 #Region "Human Resources"
 
-        Public Shared Sub CO_AdditionalField_ResetHR(ByVal e As String)
+        Public Shared Sub CO_AdditionalField_ResetHR(ByVal CO_sWindowName As String)
 			'This function resets specified window to "not changed"
 			'This is needed by Additional field save process
 			Try
-				Select Case e
+				Select Case CO_sWindowName
 					Case CO_advTitaniumGP_TitaniumGP.CO_sWNHRApplicant 'HR Applicant Maintenance
 						CO_advTitaniumGP_TitaniumGP.CO_tnHRApplicantWindow.IsChanged = 0
 					Case CO_advTitaniumGP_TitaniumGP.CO_sWNHRDiscipline 'HR Discipline Maintenance

@@ -1,16 +1,16 @@
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
-    ''' Clears the notes grid on the window named by e. A name that matches no case clears nothing,
-    ''' and any exception is swallowed, so callers never learn whether the clear happened.
+    ''' Clears the notes grid on the window named by CO_sWindowName. A name that matches no case clears
+    ''' nothing, and any exception is swallowed, so callers never learn whether the clear happened.
     ''' </summary>
-    Public Shared Sub CO_nadvNotes_Clear(ByVal e As String)
+    Public Shared Sub CO_nadvNotes_Clear(ByVal CO_sWindowName As String)
         Dim oNote As daltaDex.advNotes
         Try
             oNote = New daltaDex.advNotes
-            ' Case labels compare strings exactly and by value, so e must equal the window-name
-            ' constant to match.
-            Select Case e
+            ' Case labels compare strings exactly and by value, so CO_sWindowName must equal the
+            ' window-name constant to match.
+            Select Case CO_sWindowName
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemMaintenance
                     ' Each panel is found by name along a fixed path. If a name is missing,
                     ' Controls returns Nothing and the next access throws, so the grid stays

@@ -9,10 +9,10 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     ''' <summary>
-    ''' Builds the notes panel for window name e on tab page g. Failures are reported to the user
-    ''' through a message and are not rethrown.
+    ''' Builds the notes panel for window name CO_sWindowName on tab page CO_tpNotesPage. Failures are
+    ''' reported to the user through a message and are not rethrown.
     ''' </summary>
-    Public Shared Sub CO_ShowNotes(ByVal e As String, ByVal g As TabPage)
+    Public Shared Sub CO_ShowNotes(ByVal CO_sWindowName As String, ByVal CO_tpNotesPage As TabPage)
         Dim WHWindow As Panel
         WHWindow = New Panel
 
@@ -49,7 +49,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             ' Width, height and vertical split are all derived from the elastic size returned for
             ' this window name. Int truncates each product to a whole number.
-            iWidth = CO_advGetElasticSize(e)
+            iWidth = CO_advGetElasticSize(CO_sWindowName)
 
             iHeight = iWidth - Int(iWidth * Percent05)
 
@@ -57,7 +57,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             ' The panel joins the tab page before anything else, so an exception later on leaves a
             ' partly built panel on the page.
-            g.Controls.Add(WHWindow)
+            CO_tpNotesPage.Controls.Add(WHWindow)
 
             ' Anchoring on all four sides makes the panel stretch with the tab page when the
             ' window is resized.
@@ -65,9 +65,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             WHWindow.Enabled = True
             WHWindow.Top = PadVertical
             WHWindow.Left = PadHorizontal
-            WHWindow.Width = g.Width
+            WHWindow.Width = CO_tpNotesPage.Width
             ' Leaves a strip at the bottom of the tab page for the navigation buttons.
-            WHWindow.Height = g.Height - (NavButtonHeight + NavButtonTopOffset)
+            WHWindow.Height = CO_tpNotesPage.Height - (NavButtonHeight + NavButtonTopOffset)
             WHWindow.AutoScroll = False
             WHWindow.VerticalScroll.Enabled = True
             WHWindow.HorizontalScroll.Enabled = False
@@ -88,12 +88,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             btnResize.Enabled = True
             ' Tag and Source both receive the window name with every "CO_show" removed, so
             ' "CO_showX" becomes "X". The match is case-sensitive.
-            btnResize.Tag = e.Replace("CO_show", "")
+            btnResize.Tag = CO_sWindowName.Replace("CO_show", "")
             btnResize.Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right
 
             Dim wh As New daltaDex.advNotes
 
-            wh.Source = e.Replace("CO_show", "")
+            wh.Source = CO_sWindowName.Replace("CO_show", "")
 
             wh.Name = "whNotes"
             ' The list starts 102 pixels down, leaving the top band for the button and the
@@ -108,7 +108,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             ' Select Case runs only the first Case that matches. A window name that matches no
             ' Case still gets the panel, but the button and the notes list have no handlers.
-            Select Case e.Trim
+            Select Case CO_sWindowName.Trim
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemMaintenance
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
                     AddHandler wh.NewNote, AddressOf CO_btnNewNote_ItemMaint
@@ -213,7 +213,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             lblWinLabel.Font = New Font("Arial", 9, FontStyle.Bold)
             lblWinLabel.ForeColor = Color.Blue
             ' The leading space keeps the caption text off the panel's left border.
-            lblWinLabel.Text = " " & e
+            lblWinLabel.Text = " " & CO_sWindowName
             lblWinLabel.Width = WHWindow.Width - 15
             lblWinLabel.Height = lblWinLabel.Height - 2
             lblWinLabel.TextAlign = ContentAlignment.MiddleLeft
