@@ -28,7 +28,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' keys. It returns early, leaving everything unchanged, when the form is Nothing, the window
     ''' is not shown (extended), or it has no tab control.
     ''' </summary>
-    Public Shared Sub CO_ClearExtensionForm(ByVal e As CO_advTitaniumGP_frmElastic)
+    Public Shared Sub CO_ClearExtensionForm(ByVal CO_fElastic As CO_advTitaniumGP_frmElastic)
         Dim c As daltaDex.advMultiColumnComboBox
         Dim cb As ComboBox
         Dim dg As DataGridView
@@ -46,24 +46,24 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim sp As Control
         Dim sWindow As String = ""
 
-        If e Is Nothing Then Exit Sub
-        If Not CO_IsWindowExtended(e) Then Exit Sub 'A window that is not shown has nothing to clear.
+        If CO_fElastic Is Nothing Then Exit Sub
+        If Not CO_IsWindowExtended(CO_fElastic) Then Exit Sub 'A window that is not shown has nothing to clear.
         CO_sConnOpen()
         Dim tc As New TabControl
-        tc = CType(e.Controls.Item("CO_advTabControl"), TabControl)
+        tc = CType(CO_fElastic.Controls.Item("CO_advTabControl"), TabControl)
         ' Strips the " - En Espera Principal" suffix so the caption matches the window-name
         ' constants below. For example, "Customer Maintenance - En Espera Principal" becomes
         ' "Customer Maintenance".
-        sWindow = Replace(e.Text, " - En Espera Principal", "")
+        sWindow = Replace(CO_fElastic.Text, " - En Espera Principal", "")
         ' The connection has already been opened before this exit, but the keys are still
         ' untouched.
         If tc Is Nothing Then Exit Sub
-        e.CO_CurrentKey1 = ""
-        e.CO_CurrentKey2 = ""
-        e.CO_CurrentKey3 = ""
-        e.CO_CurrentKey4 = ""
-        e.CO_CurrentKey5 = ""
-        e.CO_CurrentKey6 = ""
+        CO_fElastic.CO_CurrentKey1 = ""
+        CO_fElastic.CO_CurrentKey2 = ""
+        CO_fElastic.CO_CurrentKey3 = ""
+        CO_fElastic.CO_CurrentKey4 = ""
+        CO_fElastic.CO_CurrentKey5 = ""
+        CO_fElastic.CO_CurrentKey6 = ""
         ' Blocks window status changes while fields are reset. The Finally block restores the flag
         ' it found even when clearing fails.
         Dim CO_bAllow As Boolean = CO_AllowChangeWindowStatus
@@ -164,7 +164,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 Next
 
             Next
-            ' Window-specific grids live on the shared extension forms, not on e. Their columns
+            ' Window-specific grids live on the shared extension forms, not on CO_fElastic. Their columns
             ' are cleared regardless of row count. Only the final grid is checked for Nothing, so
             ' each intermediate control on the path must exist.
             Select Case sWindow

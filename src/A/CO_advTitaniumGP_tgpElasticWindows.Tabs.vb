@@ -5,7 +5,7 @@ Imports A.CO_advTitaniumGP_TitaniumGP
 Imports A.CO_advTitaniumGP_tgpFunctions
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
-    Public Shared Sub CO_ShowTabs(ByVal e As CO_advTitaniumGP_frmElastic)
+    Public Shared Sub CO_ShowTabs(ByVal CO_fElastic As CO_advTitaniumGP_frmElastic)
         Dim TC As Windows.Forms.TabControl
         Dim SystemDatabase As Boolean
         Dim tCmd As New SqlCommand
@@ -15,8 +15,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim sWindow As String
 
         SystemDatabase = False
-        sWindow = e.CO_pScreenTitle
-        TC = e.CO_advTabControl
+        sWindow = CO_fElastic.CO_pScreenTitle
+        TC = CO_fElastic.CO_advTabControl
         ' The process log restarts on each call. Later steps append to it with timestamps.
         CO_ProcessLog = "Show Tabs for window: " & Now.ToString
 
@@ -276,7 +276,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 If (dataReader(CSTR_SQLType).ToString = TGPMaster Or dataReader(CSTR_SQLType).ToString = TGPMasterDetail) And dataReader(CSTR_PostImage).ToString <> TGPMaster Then
                     TC.TabPages.Item(sTabname).Tag = IIf(dataReader(CSTR_SQLType).ToString = TGPMaster, TGPMaster, dataReader(CSTR_SQLType).ToString).ToString & dataReader(CSTR_SQLFriendlyName).ToString
                     ' StatusInactive is always False at this point.
-                    CO_ShowAdditionalFields(e, StatusInactive, dataReader(CSTR_SQLFriendlyName).ToString, dataReader(CSTR_SQLType).ToString, TC.TabPages.Item(sTabname), dataReader(CSTR_SQL_Table).ToString)
+                    CO_ShowAdditionalFields(CO_fElastic, StatusInactive, dataReader(CSTR_SQLFriendlyName).ToString, dataReader(CSTR_SQLType).ToString, TC.TabPages.Item(sTabname), dataReader(CSTR_SQL_Table).ToString)
                     CO_ProcessLog = CO_ProcessLog & "Show Tabs - Add Additional Fields: " & dataReader(CSTR_SQLFriendlyName).ToString & CSTR_SingleQuote & Now.ToString & vbNewLine
                 ElseIf dataReader(CSTR_PostImage).ToString = TGPMaster And dataReader(CSTR_SQLType).ToString = TGPMaster Then
                     TC.TabPages.Item(sTabname).Tag = CSTR_tgp.ToString & dataReader(CSTR_SQLFriendlyName).ToString

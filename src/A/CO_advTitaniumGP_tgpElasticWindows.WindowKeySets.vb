@@ -66,13 +66,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' The key columns of one linked table of the window: the list its cross-reference row gave
     ''' (CO_SQLObjectKeys), else the window's own key set.
     ''' </summary>
-    Friend Shared Function CO_ElasticKeyColumns(ByVal e As CO_advTitaniumGP_frmElastic, ByVal CO_sTable As String) As String()
+    Friend Shared Function CO_ElasticKeyColumns(ByVal CO_fElastic As CO_advTitaniumGP_frmElastic, ByVal CO_sTable As String) As String()
         Dim CO_sKeys As String = ""
-        If e.CO_SQLObjectName IsNot Nothing AndAlso e.CO_SQLObjectKeys IsNot Nothing Then
-            Dim i As Integer = e.CO_SQLObjectName.IndexOf(CO_sTable)
-            If i >= 0 AndAlso i < e.CO_SQLObjectKeys.Count AndAlso e.CO_SQLObjectKeys(i) IsNot Nothing Then CO_sKeys = e.CO_SQLObjectKeys(i).ToString.Trim
+        If CO_fElastic.CO_SQLObjectName IsNot Nothing AndAlso CO_fElastic.CO_SQLObjectKeys IsNot Nothing Then
+            Dim i As Integer = CO_fElastic.CO_SQLObjectName.IndexOf(CO_sTable)
+            If i >= 0 AndAlso i < CO_fElastic.CO_SQLObjectKeys.Count AndAlso CO_fElastic.CO_SQLObjectKeys(i) IsNot Nothing Then CO_sKeys = CO_fElastic.CO_SQLObjectKeys(i).ToString.Trim
         End If
-        If CO_sKeys = "" Then CO_sKeys = CO_GetElasticWindowKeys(e.CO_pScreenTitle).Trim("'"c)
+        If CO_sKeys = "" Then CO_sKeys = CO_GetElasticWindowKeys(CO_fElastic.CO_pScreenTitle).Trim("'"c)
         Return CO_sKeys.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(k) k.Trim).ToArray
     End Function
 
@@ -89,8 +89,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' other readers look for on it: the (empty) "notes" container the clearing reads and the table's
     ''' name in "DFCO_txt0" for the data grid.
     ''' </summary>
-    Public Shared Sub CO_ShowAdditionalFields(ByVal e As CO_advTitaniumGP_frmElastic, ByVal CO_bInactive As Boolean, ByVal CO_sFriendlyName As String, ByVal CO_sSQLType As String, ByVal CO_tpPage As TabPage, ByVal CO_sTable As String)
-        Dim CO_sKeys() As String = CO_ElasticKeyColumns(e, CO_sTable)
+    Public Shared Sub CO_ShowAdditionalFields(ByVal CO_fElastic As CO_advTitaniumGP_frmElastic, ByVal CO_bInactive As Boolean, ByVal CO_sFriendlyName As String, ByVal CO_sSQLType As String, ByVal CO_tpPage As TabPage, ByVal CO_sTable As String)
+        Dim CO_sKeys() As String = CO_ElasticKeyColumns(CO_fElastic, CO_sTable)
         Dim CO_iTop As Integer = 8
         If Not CO_tpPage.Controls.ContainsKey(CO_Windows) Then
             CO_tpPage.Controls.Add(New Panel With {.Name = CO_Windows, .Left = 124, .Width = Math.Max(100, CO_tpPage.ClientSize.Width - 124), .Height = CO_tpPage.ClientSize.Height, .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right, .AutoScroll = True})
@@ -109,11 +109,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     Dim CO_iWidth As Integer = Math.Max(80, CO_pnl.ClientSize.Width - 8)
                     If CO_rdr.GetFieldType(i) Is GetType(Boolean) Then
                         Dim CO_chk As New CheckBox
-                        AddHandler CO_chk.CheckedChanged, Sub(s, a) CO_ElasticFieldChanged(e)
+                        AddHandler CO_chk.CheckedChanged, Sub(s, a) CO_ElasticFieldChanged(CO_fElastic)
                         CO_input = CO_chk
                     Else
                         Dim CO_txt As New TextBox
-                        AddHandler CO_txt.TextChanged, Sub(s, a) CO_ElasticFieldChanged(e)
+                        AddHandler CO_txt.TextChanged, Sub(s, a) CO_ElasticFieldChanged(CO_fElastic)
                         CO_input = CO_txt
                         If CO_rdr.GetFieldType(i) Is GetType(DateTime) Then
                             CO_iWidth -= 28
@@ -148,15 +148,15 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         CO_txt.Text = CO_ReturnDate
     End Sub
 
-    Private Shared Sub CO_ElasticFieldChanged(ByVal e As CO_advTitaniumGP_frmElastic)
+    Private Shared Sub CO_ElasticFieldChanged(ByVal CO_fElastic As CO_advTitaniumGP_frmElastic)
         If CO_AllowChangeWindowStatus Then Exit Sub
-        e.CO_AmIChanged = True
-        e.CO_lblChanged.Visible = True
+        CO_fElastic.CO_AmIChanged = True
+        CO_fElastic.CO_lblChanged.Visible = True
     End Sub
 
-    Private Shared Function CO_ElasticPage(ByVal e As CO_advTitaniumGP_frmElastic, ByVal i As Integer) As TabPage
-        If e.CO_ElasticName Is Nothing OrElse i >= e.CO_ElasticName.Count Then Return Nothing
-        Return e.CO_advTabControl.TabPages(CStr(e.CO_ElasticName(i)))
+    Private Shared Function CO_ElasticPage(ByVal CO_fElastic As CO_advTitaniumGP_frmElastic, ByVal i As Integer) As TabPage
+        If CO_fElastic.CO_ElasticName Is Nothing OrElse i >= CO_fElastic.CO_ElasticName.Count Then Return Nothing
+        Return CO_fElastic.CO_advTabControl.TabPages(CStr(CO_fElastic.CO_ElasticName(i)))
     End Function
 
     Private Shared Function CO_ElasticWhere(ByVal CO_sKeys() As String, ByVal CO_cmd As SqlCommand, ByVal CO_sValues() As String) As String
@@ -179,27 +179,27 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' keys shows empty inputs with the configured defaults. CO_oDisplay is the caller's own
     ''' marker (a flag or the caller's name) and does not change what is shown.
     ''' </summary>
-    Public Shared Function CO_DisplayRecord(ByVal e As CO_advTitaniumGP_frmElastic, Optional ByVal CO_oDisplay As Object = Nothing, _
+    Public Shared Function CO_DisplayRecord(ByVal CO_fElastic As CO_advTitaniumGP_frmElastic, Optional ByVal CO_oDisplay As Object = Nothing, _
                                             Optional ByVal CO_sKey1 As String = "", Optional ByVal CO_sKey2 As String = "", _
                                             Optional ByVal CO_sKey3 As String = "", Optional ByVal CO_sKey4 As String = "", _
                                             Optional ByVal CO_sKey5 As String = "", Optional ByVal CO_sKey6 As String = "") As Object
-        If e Is Nothing OrElse e.IsDisposed Then Return False
+        If CO_fElastic Is Nothing OrElse CO_fElastic.IsDisposed Then Return False
         Dim CO_sValues() As String = {CO_sKey1, CO_sKey2, CO_sKey3, CO_sKey4, CO_sKey5, CO_sKey6}
-        e.CO_Key1 = CO_sKey1 : e.CO_Key2 = CO_sKey2 : e.CO_Key3 = CO_sKey3
-        e.CO_Key4 = CO_sKey4 : e.CO_Key5 = CO_sKey5 : e.CO_Key6 = CO_sKey6
-        e.CO_CurrentKey1 = CO_sKey1 : e.CO_CurrentKey2 = CO_sKey2 : e.CO_CurrentKey3 = CO_sKey3
-        e.CO_CurrentKey4 = CO_sKey4 : e.CO_CurrentKey5 = CO_sKey5 : e.CO_CurrentKey6 = CO_sKey6
-        If e.CO_SQLObjectName Is Nothing Then Return False
+        CO_fElastic.CO_Key1 = CO_sKey1 : CO_fElastic.CO_Key2 = CO_sKey2 : CO_fElastic.CO_Key3 = CO_sKey3
+        CO_fElastic.CO_Key4 = CO_sKey4 : CO_fElastic.CO_Key5 = CO_sKey5 : CO_fElastic.CO_Key6 = CO_sKey6
+        CO_fElastic.CO_CurrentKey1 = CO_sKey1 : CO_fElastic.CO_CurrentKey2 = CO_sKey2 : CO_fElastic.CO_CurrentKey3 = CO_sKey3
+        CO_fElastic.CO_CurrentKey4 = CO_sKey4 : CO_fElastic.CO_CurrentKey5 = CO_sKey5 : CO_fElastic.CO_CurrentKey6 = CO_sKey6
+        If CO_fElastic.CO_SQLObjectName Is Nothing Then Return False
         Dim CO_bAllow As Boolean = CO_AllowChangeWindowStatus
         ' Filling the inputs is no user edit.
         CO_AllowChangeWindowStatus = True
         Try
             CO_sConnOpen(False)
-            For i As Integer = 0 To e.CO_SQLObjectName.Count - 1
-                Dim CO_tpPage As TabPage = CO_ElasticPage(e, i)
+            For i As Integer = 0 To CO_fElastic.CO_SQLObjectName.Count - 1
+                Dim CO_tpPage As TabPage = CO_ElasticPage(CO_fElastic, i)
                 If CO_tpPage Is Nothing Then Continue For
-                Dim CO_sTable As String = CStr(e.CO_SQLObjectName(i))
-                Dim CO_sKeys() As String = CO_ElasticKeyColumns(e, CO_sTable)
+                Dim CO_sTable As String = CStr(CO_fElastic.CO_SQLObjectName(i))
+                Dim CO_sKeys() As String = CO_ElasticKeyColumns(CO_fElastic, CO_sTable)
                 If CO_sKeys.Length = 0 Then Continue For
                 Dim CO_bFound As Boolean = False
                 Using CO_cmd As New SqlCommand With {.Connection = CO_sConn}
@@ -213,7 +213,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                         Next
                     End Using
                 End Using
-                If Not CO_bFound Then CO_DisplayRecord_GetAllDefaultValues(e, CO_tpPage.Name)
+                If Not CO_bFound Then CO_DisplayRecord_GetAllDefaultValues(CO_fElastic, CO_tpPage.Name)
                 ' A cleared window (CO_ClearExtensionForm disables its inputs) takes input again
                 ' for the record shown.
                 If CO_tpPage.Controls.ContainsKey(CO_Windows) Then
@@ -222,8 +222,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     Next
                 End If
             Next
-            e.CO_AmIChanged = False
-            e.CO_lblChanged.Visible = False
+            CO_fElastic.CO_AmIChanged = False
+            CO_fElastic.CO_lblChanged.Visible = False
             Return True
         Finally
             CO_AllowChangeWindowStatus = CO_bAllow
@@ -234,21 +234,21 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Saves the extension window's inputs for the host record the key values name: each linked
     ''' table's row for the keys is updated, or added when the record has none yet.
     ''' </summary>
-    Public Shared Function CO_UpdateRecord(ByVal e As CO_advTitaniumGP_frmElastic, _
+    Public Shared Function CO_UpdateRecord(ByVal CO_fElastic As CO_advTitaniumGP_frmElastic, _
                                            Optional ByVal CO_sKey1 As String = "", Optional ByVal CO_sKey2 As String = "", _
                                            Optional ByVal CO_sKey3 As String = "", Optional ByVal CO_sKey4 As String = "", _
                                            Optional ByVal CO_sKey5 As String = "", Optional ByVal CO_sKey6 As String = "") As Object
-        If e Is Nothing OrElse e.IsDisposed OrElse e.CO_SQLObjectName Is Nothing Then Return False
+        If CO_fElastic Is Nothing OrElse CO_fElastic.IsDisposed OrElse CO_fElastic.CO_SQLObjectName Is Nothing Then Return False
         ' A cleared window (CO_ClearExtensionForm blanks its current keys) shows no record: its
         ' empty inputs are not saved over the last record's (a save on Leave or Deactivate).
-        If String.Concat(e.CO_CurrentKey1, e.CO_CurrentKey2, e.CO_CurrentKey3, e.CO_CurrentKey4, e.CO_CurrentKey5, e.CO_CurrentKey6) = "" Then Return False
+        If String.Concat(CO_fElastic.CO_CurrentKey1, CO_fElastic.CO_CurrentKey2, CO_fElastic.CO_CurrentKey3, CO_fElastic.CO_CurrentKey4, CO_fElastic.CO_CurrentKey5, CO_fElastic.CO_CurrentKey6) = "" Then Return False
         Dim CO_sValues() As String = {CO_sKey1, CO_sKey2, CO_sKey3, CO_sKey4, CO_sKey5, CO_sKey6}
         CO_sConnOpen(False)
-        For i As Integer = 0 To e.CO_SQLObjectName.Count - 1
-            Dim CO_tpPage As TabPage = CO_ElasticPage(e, i)
+        For i As Integer = 0 To CO_fElastic.CO_SQLObjectName.Count - 1
+            Dim CO_tpPage As TabPage = CO_ElasticPage(CO_fElastic, i)
             If CO_tpPage Is Nothing Then Continue For
-            Dim CO_sTable As String = "[" & CStr(e.CO_SQLObjectName(i)).Replace("]", "]]") & "]"
-            Dim CO_sKeys() As String = CO_ElasticKeyColumns(e, CStr(e.CO_SQLObjectName(i)))
+            Dim CO_sTable As String = "[" & CStr(CO_fElastic.CO_SQLObjectName(i)).Replace("]", "]]") & "]"
+            Dim CO_sKeys() As String = CO_ElasticKeyColumns(CO_fElastic, CStr(CO_fElastic.CO_SQLObjectName(i)))
             If CO_sKeys.Length = 0 Then Continue For
             Dim CO_sColumns As New List(Of String)
             Using CO_cmd As New SqlCommand("SELECT * FROM " & CO_sTable & " WHERE 1 = 0", CO_sConn)
@@ -281,20 +281,20 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 End If
             End Using
         Next
-        e.CO_AmIChanged = False
-        e.CO_lblChanged.Visible = False
+        CO_fElastic.CO_AmIChanged = False
+        CO_fElastic.CO_lblChanged.Visible = False
         Return True
     End Function
 
-    Private Shared Sub CO_SetElasticValue(ByVal c As Control, ByVal v As Object)
+    Private Shared Sub CO_SetElasticValue(ByVal c As Control, ByVal CO_oValue As Object)
         If TypeOf c Is CheckBox Then
-            DirectCast(c, CheckBox).Checked = v IsNot Nothing AndAlso CBool(v)
+            DirectCast(c, CheckBox).Checked = CO_oValue IsNot Nothing AndAlso CBool(CO_oValue)
         ElseIf TypeOf c Is NumericUpDown Then
-            DirectCast(c, NumericUpDown).Value = If(v Is Nothing, DirectCast(c, NumericUpDown).Minimum, CDec(v))
+            DirectCast(c, NumericUpDown).Value = If(CO_oValue Is Nothing, DirectCast(c, NumericUpDown).Minimum, CDec(CO_oValue))
         ElseIf TypeOf c Is DateTimePicker Then
-            If v IsNot Nothing Then DirectCast(c, DateTimePicker).Value = CDate(v)
+            If CO_oValue IsNot Nothing Then DirectCast(c, DateTimePicker).Value = CDate(CO_oValue)
         Else
-            c.Text = If(v Is Nothing, "", v.ToString.TrimEnd)
+            c.Text = If(CO_oValue Is Nothing, "", CO_oValue.ToString.TrimEnd)
         End If
     End Sub
 
