@@ -28,9 +28,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End Try
     End Function
     ''' <summary> Paint the number of the row right before it is displayed. </summary>
-    Public Shared Sub CO_nDataGridView_RowPostPaint(ByVal senter As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs)
+    Public Shared Sub CO_nDataGridView_RowPostPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs)
         Try
-            Using b As SolidBrush = New SolidBrush(senter.RowHeadersDefaultCellStyle.ForeColor)
+            Using b As SolidBrush = New SolidBrush(sender.RowHeadersDefaultCellStyle.ForeColor)
                 ' Numbers start at 1 (row index 0 paints "1") and are drawn 50 px right of and 4
                 ' px below the row's top-left corner.
                 e.Graphics.DrawString((e.RowIndex + 1).ToString, e.InheritedRowStyle.Font, b, e.RowBounds.Location.X + 50, e.RowBounds.Location.Y + 4)
@@ -38,11 +38,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Catch ex As Exception
         End Try
     End Sub
-    Public Shared Sub CO_nDataGridView_DataError(ByVal senter As Object, ByVal e As DataGridViewDataErrorEventArgs)
+    Public Shared Sub CO_nDataGridView_DataError(ByVal sender As Object, ByVal e As DataGridViewDataErrorEventArgs)
         Dim lint As Integer = cintZERO
         Try
             ' A null cell cancels the change silently. Any other error shows its message first.
-            If IsDBNull(senter.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
+            If IsDBNull(sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
                 e.Cancel = CInt(True)
             Else
                 CO_advTitaniumGP_TitaniumGP.CO_advMessage(e.Exception.Message, cstrERROR)
@@ -52,18 +52,18 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_advLogging(cstrACTION, cstrEource, cstrEvent, ex.Message)
         End Try
     End Sub
-    Public Shared Sub CO_nDataGridView_KeyUp(ByVal senter As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Public Shared Sub CO_nDataGridView_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
         Select Case e.KeyCode
             Case System.Windows.Forms.Keys.F5
-                senter.Dock = System.Windows.Forms.DockStyle.None
+                sender.Dock = System.Windows.Forms.DockStyle.None
         End Select
     End Sub
 
-    Public Shared Sub CO_nControl_DockNone(ByVal senter As Object, ByVal e As System.EventArgs)
+    Public Shared Sub CO_nControl_DockNone(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim lctr As Control
         Try
             ' The cast fails for a sender that is not a Control, and then nothing changes.
-            lctr = senter
+            lctr = sender
             lctr.Dock = DockStyle.None
             lctr.Anchor = AnchorStyles.None
         Catch ex As Exception
@@ -73,10 +73,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Open the web link.
     ''' </summary>
-    Public Shared Sub CO_nLinkLabel_LinkClicked(ByVal senter As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Public Shared Sub CO_nLinkLabel_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
         Dim llblVelveTiaLink As daltaDex.advLinkLabel
         Try
-            llblVelveTiaLink = senter
+            llblVelveTiaLink = sender
             ' The link is marked visited before the open is tried, so it shows as visited even if
             ' opening fails.
             llblVelveTiaLink.LinkVisited = True
@@ -93,16 +93,16 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_nAdvTextbox_KeyPress(ByVal senter As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Public Shared Sub CO_nAdvTextbox_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
         Dim lstrCheckText As String
         Dim lblnSquareBrackets As Boolean
         lstrCheckText = cstrEmpty
         lblnSquareBrackets = False
 
         Try
-            If senter.Tag IsNot Nothing Then
+            If sender.Tag IsNot Nothing Then
                 ' Unmatched tags leave the check list empty, so no key is blocked.
-                Select Case LCase(senter.Tag)
+                Select Case LCase(sender.Tag)
                     Case bytTTPVLD_DATETIME
                         lstrCheckText = cstrDateTimeDigits
                     Case bytTTPVLD_FLOAT, _
