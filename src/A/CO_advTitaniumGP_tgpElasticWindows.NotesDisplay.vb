@@ -13,8 +13,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' reported to the user through a message and are not rethrown.
     ''' </summary>
     Public Shared Sub CO_ShowNotes(ByVal CO_sWindowName As String, ByVal CO_tpNotesPage As TabPage)
-        Dim WHWindow As Panel
-        WHWindow = New Panel
+        Dim notesPanel As Panel
+        notesPanel = New Panel
 
         Dim btnResize As Button
         Dim vertSplitterYPos As Integer
@@ -57,32 +57,32 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             ' The panel joins the tab page before anything else, so an exception later on leaves a
             ' partly built panel on the page.
-            CO_tpNotesPage.Controls.Add(WHWindow)
+            CO_tpNotesPage.Controls.Add(notesPanel)
 
             ' Anchoring on all four sides makes the panel stretch with the tab page when the
             ' window is resized.
-            WHWindow.Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right Or AnchorStyles.Bottom
-            WHWindow.Enabled = True
-            WHWindow.Top = PadVertical
-            WHWindow.Left = PadHorizontal
-            WHWindow.Width = CO_tpNotesPage.Width
+            notesPanel.Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right Or AnchorStyles.Bottom
+            notesPanel.Enabled = True
+            notesPanel.Top = PadVertical
+            notesPanel.Left = PadHorizontal
+            notesPanel.Width = CO_tpNotesPage.Width
             ' Leaves a strip at the bottom of the tab page for the navigation buttons.
-            WHWindow.Height = CO_tpNotesPage.Height - (NavButtonHeight + NavButtonTopOffset)
-            WHWindow.AutoScroll = False
-            WHWindow.VerticalScroll.Enabled = True
-            WHWindow.HorizontalScroll.Enabled = False
-            WHWindow.BorderStyle = BorderStyle.FixedSingle
-            WHWindow.Name = "WHNotes"
+            notesPanel.Height = CO_tpNotesPage.Height - (NavButtonHeight + NavButtonTopOffset)
+            notesPanel.AutoScroll = False
+            notesPanel.VerticalScroll.Enabled = True
+            notesPanel.HorizontalScroll.Enabled = False
+            notesPanel.BorderStyle = BorderStyle.FixedSingle
+            notesPanel.Name = "WHNotes"
 
-            WHWindow.BackgroundImage = My.Resources.Envelope
+            notesPanel.BackgroundImage = My.Resources.Envelope
             ' ImageLayout.None draws the envelope once at the top-left instead of tiling or
             ' stretching it.
-            WHWindow.BackgroundImageLayout = ImageLayout.None
+            notesPanel.BackgroundImageLayout = ImageLayout.None
 
             btnResize = New Button
             ' Places the button at the right edge, inset by the padding, using its default width.
             ' Anchoring left and right makes it widen with the panel instead of sliding.
-            btnResize.Left = WHWindow.Width - btnResize.Width - PadHorizontal
+            btnResize.Left = notesPanel.Width - btnResize.Width - PadHorizontal
             btnResize.Top = PadVertical
             btnResize.Text = "Refresh"
             btnResize.Enabled = True
@@ -91,19 +91,19 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             btnResize.Tag = CO_sWindowName.Replace("CO_show", "")
             btnResize.Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right
 
-            Dim wh As New daltaDex.advNotes
+            Dim notesView As New daltaDex.advNotes
 
-            wh.Source = CO_sWindowName.Replace("CO_show", "")
+            notesView.Source = CO_sWindowName.Replace("CO_show", "")
 
-            wh.Name = "whNotes"
+            notesView.Name = "whNotes"
             ' The list starts 102 pixels down, leaving the top band for the button and the
             ' envelope image. Its height runs to the bottom of the panel.
-            wh.Top = 102
-            wh.Height = WHWindow.Height - 102
+            notesView.Top = 102
+            notesView.Height = notesPanel.Height - 102
 
-            wh.Width = WHWindow.Width
+            notesView.Width = notesPanel.Width
 
-            wh.Anchor = AnchorStyles.Top Or AnchorStyles.Right Or AnchorStyles.Left Or AnchorStyles.Bottom
+            notesView.Anchor = AnchorStyles.Top Or AnchorStyles.Right Or AnchorStyles.Left Or AnchorStyles.Bottom
 
 
             ' Select Case runs only the first Case that matches. A window name that matches no
@@ -111,102 +111,102 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             Select Case CO_sWindowName.Trim
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemMaintenance
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_ItemMaint
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_ItemMaint
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_ItemMaint
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_ItemMaint
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNSalesTransactionEntry
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_SalesTransactionEntry
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_SalesTransactionEntry
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_SalesTransactionEntry
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_SalesTransactionEntry
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNPurchaseOrderEntry
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_PurchaseOrderEntry
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_PurchaseOrderEntry
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_PurchaseOrderEntry
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_PurchaseOrderEntry
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerInquiry
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_CustomerInquiry
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_CustomerInquiry
-                    AddHandler wh.RefreshNotes, AddressOf CO_nadvNotes_CustomerInquiry
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_CustomerInquiry
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_CustomerInquiry
+                    AddHandler notesView.RefreshNotes, AddressOf CO_nadvNotes_CustomerInquiry
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemInquiry
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_ItemInquiry
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_ItemInquiry
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_ItemInquiry
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_ItemInquiry
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNLotNumberInquiry
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_LotNumberInquiry
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_LotNumberInquiry
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_LotNumberInquiry
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_LotNumberInquiry
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNSerialNumberInquiry
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_SerialNumberInquiry
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_SerialNumberInquiry
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_SerialNumberInquiry
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_SerialNumberInquiry
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNVendorInquiry
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_VendorInquiry
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_VendorInquiry
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_VendorInquiry
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_VendorInquiry
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNEmployeeMaintenance
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_EmployeeMaint
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_EmployeeMaint
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_EmployeeMaint
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_EmployeeMaint
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNEmployeeInquiry
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_EmployeeInquiry
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_EmployeeInquiry
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_EmployeeInquiry
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_EmployeeInquiry
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerMaintenance
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_CustomerMaintenance
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_CustomerMaintenance
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_CustomerMaintenance
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_CustomerMaintenance
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerAddressMaintenance
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_CustomerAddress
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_CustomerAddress
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_CustomerAddress
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_CustomerAddress
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNVendorMaintenance
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_VendorMaint
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_VendorMaint
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_VendorMaint
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_VendorMaint
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNVendorInquiry
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_VendorInquiry
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_VendorInquiry
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_VendorInquiry
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_VendorInquiry
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNVendorAddressMaintenance
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_VendorAddress
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_VendorAddress
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_VendorAddress
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_VendorAddress
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNRMAEntry
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_RMAEntry
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_RMAEntry
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_RMAEntry
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_RMAEntry
 
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNEquipmentMaintenance
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_EquipmentMaint
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_EquipmentMaint
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_EquipmentMaint
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_EquipmentMaint
 
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNUserSetup
                     AddHandler btnResize.Click, AddressOf CO_nadvNotes_Refresh
-                    AddHandler wh.NewNote, AddressOf CO_btnNewNote_UserSetup
-                    AddHandler wh.NoteSelected, AddressOf CO_btnNoteSelected_RMAEntry
+                    AddHandler notesView.NewNote, AddressOf CO_btnNewNote_UserSetup
+                    AddHandler notesView.NoteSelected, AddressOf CO_btnNoteSelected_RMAEntry
 
             End Select
 
             ' The button and list are added only after their handlers are attached, so they are
             ' wired before they become visible.
-            WHWindow.Controls.Add(btnResize)
-            WHWindow.Controls.Add(wh)
+            notesPanel.Controls.Add(btnResize)
+            notesPanel.Controls.Add(notesView)
 
 
             Dim lblWinLabel As New Label
@@ -214,17 +214,17 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             lblWinLabel.ForeColor = Color.Blue
             ' The leading space keeps the caption text off the panel's left border.
             lblWinLabel.Text = " " & CO_sWindowName
-            lblWinLabel.Width = WHWindow.Width - 15
+            lblWinLabel.Width = notesPanel.Width - 15
             lblWinLabel.Height = lblWinLabel.Height - 2
             lblWinLabel.TextAlign = ContentAlignment.MiddleLeft
             ' Anchoring left and bottom keeps the caption 22 pixels above the panel's bottom edge
             ' as the panel resizes.
-            lblWinLabel.Top = WHWindow.Height - 22
+            lblWinLabel.Top = notesPanel.Height - 22
             lblWinLabel.Left = 7
             lblWinLabel.Anchor = AnchorStyles.Left Or AnchorStyles.Bottom
 
 
-            WHWindow.Controls.Add(lblWinLabel)
+            notesPanel.Controls.Add(lblWinLabel)
 
         Catch ex As Exception
 

@@ -710,12 +710,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
                     If CO_bApplyScribe Then
                         CO_btCommand2.CommandText = CO_sSQLString
-                        Dim CO_Yup As Integer
+                        Dim CO_iRowsAffected As Integer
                         Dim CO_iRetries As Integer = 10
-                        Dim CO_bZ As Boolean = CO_sWinNo
-                        Do Until CO_iRetries <= 0 OrElse CO_bZ
+                        Dim CO_bExecuted As Boolean = CO_sWinNo
+                        Do Until CO_iRetries <= 0 OrElse CO_bExecuted
                             Try
-                                CO_Yup = CO_btCommand2.ExecuteNonQuery()
+                                CO_iRowsAffected = CO_btCommand2.ExecuteNonQuery()
                                 If CO_LoggingEnabled Then
                                     Call CO_advLogging(CO_WLogRecordPOP10400updateOK, CO_sWinOK, CO_sSQLString, _
                                                  "Execution Started at: " & CO_LogStartTime.ToString.Trim)
@@ -723,7 +723,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                                                  "Execution Started at: " & CO_LogStartTime.ToString.Trim)
                                 End If
                                 CO_btCommand2.Parameters.Clear()
-                                CO_bZ = CO_sWinYes
+                                CO_bExecuted = CO_sWinYes
                             Catch Data_Exception As SqlException
                                 If (Data_Exception.Number = 1205 And _
                                     Data_Exception.Number = 1205 And _
