@@ -20,28 +20,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim vertSplitterYPos As Integer
         vertSplitterYPos = 6660
 
-        Dim sSQL As New SqlCommand
-        Dim cn As New SqlCommand
-
-        Dim WHID As String = ""
-
-        Dim dsAdd As Integer = 1
-        Dim ID As String = ""
-        Dim UName As String = ""
-        Dim WHName As String = ""
-        Dim Loc As String = ""
-        Dim Add As String = ""
-        Dim City As String = ""
-
-        Dim DB As Boolean = False
-        Dim DB1 As Boolean = False
-        Dim sWarehouseID As String = ""
-        Dim sDescription As String = ""
-
         Dim iHeight As Integer
         Dim iWidth As Integer
-
-        Dim bAllowHeight As Boolean
 
         Dim iVert As Integer
 
