@@ -167,26 +167,26 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <param name="ColumnsAdditionals">La Columna perteneciente a dicha tabla </param>
     ''' <returns>El tama;o de dicha columna cuando se utiliza en el grid</returns>
     Private Shared Function CO_advGetElasticSize(ByVal ColumnsAdditionals As String) As Integer
-        Dim sTable As New SqlCommand
+        Dim cmdSize As New SqlCommand
         Dim mySQLQuery As String
         Dim DtReader As SqlDataReader = Nothing
         CO_sConnOpen(False)
-        Dim SizeZero As Integer = 0
-        sTable.Connection = CO_sConn
+        Dim ElasticSize As Integer = 0
+        cmdSize.Connection = CO_sConn
         Try
             mySQLQuery = "CO_advGet_ElasticSizeColumn"
             ' The column name is trimmed before it is sent as @COLUMN.
-            sTable.Parameters.AddWithValue("@COLUMN", ColumnsAdditionals.Trim)
-            sTable.CommandType = CommandType.StoredProcedure
-            sTable.CommandText = mySQLQuery
+            cmdSize.Parameters.AddWithValue("@COLUMN", ColumnsAdditionals.Trim)
+            cmdSize.CommandType = CommandType.StoredProcedure
+            cmdSize.CommandText = mySQLQuery
             ' A timeout of 0 lets the procedure run with no time limit.
-            sTable.CommandTimeout = 0
-            DtReader = sTable.ExecuteReader
+            cmdSize.CommandTimeout = 0
+            DtReader = cmdSize.ExecuteReader
             DtReader.Read()
             ' Only the first column of the first row is read. Val turns non-numeric text into 0,
             ' so for example "120" gives 120 and "abc" gives 0.
-            If DtReader.HasRows Then SizeZero = CInt(Val(DtReader(0)))
-            sTable = Nothing
+            If DtReader.HasRows Then ElasticSize = CInt(Val(DtReader(0)))
+            cmdSize = Nothing
             DtReader.Close()
         Catch ex As Exception
             Dim MyDialog As DialogResult
@@ -195,7 +195,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             If DtReader IsNot Nothing AndAlso Not DtReader.IsClosed Then DtReader.Close()
             ' Set in Finally, so the function returns 0 on no rows or on any error, after the
             ' error has been shown in a message box.
-            CO_advGetElasticSize = SizeZero
+            CO_advGetElasticSize = ElasticSize
         End Try
     End Function
 
