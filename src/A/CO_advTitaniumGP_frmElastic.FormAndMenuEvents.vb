@@ -75,8 +75,8 @@ Partial Public Class CO_advTitaniumGP_frmElastic
 
             CO_advTitaniumGP_frmProperties1.Show()
         Catch ex As Exception
-            Dim CO_Color1 As System.Drawing.Color
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("The data is not available for editing." & vbNewLine & ex.Message, "Configure", 100, 80, "", CO_Color1, "")
+            Dim CO_DefaultColor As System.Drawing.Color
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("The data is not available for editing." & vbNewLine & ex.Message, "Configure", 100, 80, "", CO_DefaultColor, "")
         End Try
     End Sub
 
@@ -106,7 +106,7 @@ Partial Public Class CO_advTitaniumGP_frmElastic
     End Sub
 
     Private Sub CO_ElasticMenu_ElasticPosition(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim CO_String1 As String
+        Dim CO_sSaveResult As String
 
         Try
             ' KeyPreview doubles as the adjust-mode flag; the position is saved only when this
@@ -117,15 +117,15 @@ Partial Public Class CO_advTitaniumGP_frmElastic
                 If CO_advTitaniumGP_TitaniumGP.CO_HasRibbon = True Then
                     ' The position is stored per screen and user as "left,top,width,height", for
                     ' example "10,20,300,400".
-                    CO_String1 = CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("ELASTIC", CO_pScreenTitle, Dynamics.Globals.UserId.Value.ToString, CO_AdjLeft.ToString & "," & CO_AdjTop.ToString & "," & CO_AdjWidth.ToString & "," & CO_AdjHeight.ToString, True)
+                    CO_sSaveResult = CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("ELASTIC", CO_pScreenTitle, Dynamics.Globals.UserId.Value.ToString, CO_AdjLeft.ToString & "," & CO_AdjTop.ToString & "," & CO_AdjWidth.ToString & "," & CO_AdjHeight.ToString, True)
                 Else
-                    CO_String1 = CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("ELASTIC", CO_pScreenTitle, Dynamics.Globals.UserId.Value.ToString, CO_AdjLeft.ToString & "," & CO_AdjTop.ToString & "," & CO_AdjWidth.ToString & "," & CO_AdjHeight.ToString, False)
+                    CO_sSaveResult = CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("ELASTIC", CO_pScreenTitle, Dynamics.Globals.UserId.Value.ToString, CO_AdjLeft.ToString & "," & CO_AdjTop.ToString & "," & CO_AdjWidth.ToString & "," & CO_AdjHeight.ToString, False)
                 End If
             End If
 
         Catch ex As Exception
-            Dim CO_Color1 As System.Drawing.Color
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("The position was not saved." & vbNewLine & ex.Message, "Configure", 100, 80, "", CO_Color1, "")
+            Dim CO_DefaultColor As System.Drawing.Color
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("The position was not saved." & vbNewLine & ex.Message, "Configure", 100, 80, "", CO_DefaultColor, "")
         End Try
     End Sub
 
@@ -135,8 +135,8 @@ Partial Public Class CO_advTitaniumGP_frmElastic
 
         Try
             ' The stored "ON" or "OFF" is the new state; the flag is flipped only once it is saved.
-            Dim CO_String1 As String
-            CO_String1 = CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("ELASTICLOAD", CO_pScreenTitle, Dynamics.Globals.UserId.Value.ToString, IIf(CO_AutoLoad = True, "OFF", "ON"), True)
+            Dim CO_sSaveResult As String
+            CO_sSaveResult = CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig("ELASTICLOAD", CO_pScreenTitle, Dynamics.Globals.UserId.Value.ToString, IIf(CO_AutoLoad = True, "OFF", "ON"), True)
 
             CO_AutoLoad = Not CO_AutoLoad
 
@@ -160,8 +160,8 @@ Partial Public Class CO_advTitaniumGP_frmElastic
             Next
 
         Catch ex As Exception
-            Dim CO_Color1 As System.Drawing.Color
-            CO_advTitaniumGP_TitaniumGP.CO_advMessage("The auto-load setting was not saved." & vbNewLine & ex.Message, "Configure", 100, 80, "", CO_Color1, "")
+            Dim CO_DefaultColor As System.Drawing.Color
+            CO_advTitaniumGP_TitaniumGP.CO_advMessage("The auto-load setting was not saved." & vbNewLine & ex.Message, "Configure", 100, 80, "", CO_DefaultColor, "")
         End Try
     End Sub
 
@@ -205,19 +205,19 @@ Partial Public Class CO_advTitaniumGP_frmElastic
 
     Private Sub CO_ElasticMessages_Show(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim CO_Response1 As Boolean
-        Dim CO_String1 As String
-        Dim CO_String2 As String
+        Dim CO_sMessage As String
+        Dim CO_sHeader As String
 
         ' Empty or whitespace-only messages show "Release" in green; otherwise the collected
         ' messages show in red.
         If Not CO_ElasticErrorMessages.Trim = "" Then
-            CO_String1 = CO_ElasticErrorMessages
+            CO_sMessage = CO_ElasticErrorMessages
         Else
-            CO_String1 = "Release"
+            CO_sMessage = "Release"
         End If
-        CO_String2 = "It is ready for form release."
+        CO_sHeader = "It is ready for form release."
 
-        CO_Response1 = CO_advTitaniumGP_TitaniumGP.CO_advMessage(CO_String1, CO_String2, 320, 200, "", If(CO_ElasticErrorMessages.Trim = "", Color.LimeGreen, Color.Red), "")
+        CO_Response1 = CO_advTitaniumGP_TitaniumGP.CO_advMessage(CO_sMessage, CO_sHeader, 320, 200, "", If(CO_ElasticErrorMessages.Trim = "", Color.LimeGreen, Color.Red), "")
 
         ' The messages are logged whether or not any were collected.
         CO_advTitaniumGP_TitaniumGP.CO_advLogging("", "", "", CO_ElasticErrorMessages)
