@@ -15,8 +15,8 @@ Partial Class CO_advTitaniumGP_frmElastic
 #End Region
 
 #Region "Buttons"
-    Private Sub CO_btnDelete_Click(ByVal e As System.Object, _
-ByVal g As System.EventArgs) _
+    Private Sub CO_btnDelete_Click(ByVal sender As System.Object, _
+ByVal e As System.EventArgs) _
  Handles CO_btnDelete.Click
         Dim CO_ConditionArgument As String
         ' Key 1 is always included; keys 2 to 6 are appended only when their name is non-blank
@@ -67,8 +67,8 @@ ByVal g As System.EventArgs) _
         End Try
     End Sub
 
-    Private Sub CO_btnEdit_Click(ByVal e As System.Object, _
-    ByVal g As System.EventArgs) _
+    Private Sub CO_btnEdit_Click(ByVal sender As System.Object, _
+    ByVal e As System.EventArgs) _
      Handles CO_btnEdit.Click
         Dim CO_CurrentTabName As String
         Dim CO_NewElasticWind As CO_advTitaniumGP_frmElasticDesigner
@@ -94,8 +94,8 @@ ByVal g As System.EventArgs) _
 #End Region
 
 #Region "Labels"
-    Private Sub CO_lblChanged_Click(ByVal e As System.Object, _
-    ByVal g As System.EventArgs) _
+    Private Sub CO_lblChanged_Click(ByVal sender As System.Object, _
+    ByVal e As System.EventArgs) _
      Handles CO_lblChanged.Click
         ' Saves only while the label is visible, which marks pending changes.
         If CO_lblChanged.Visible = True Then
