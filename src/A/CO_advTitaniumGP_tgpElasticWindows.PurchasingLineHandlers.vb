@@ -9,12 +9,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         ByVal e As Object, _
         ByVal g As EventArgs)
         Try
-            ' (1 = 1) is always True, so the record is displayed whether or not the extension data
+            ' The flag is True, so the record is displayed whether or not the extension data
             ' block is visible; the receivings, serial and lot handlers pass IsDataBlockVisible
             ' instead.
             CO_DisplayRecord( _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtPOEntry, _
-                (1 = 1), _
+                True, _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.PoNumber.value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.VendorId.value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.LineScroll.ItemNumber.Value), _
@@ -211,7 +211,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End Try
     End Sub
     ''' <summary>
-    ''' Always deletes, whatever the form's visibility, because the flag is (1 = 1).
+    ''' Always deletes, whatever the form's visibility, because the flag is True.
     ''' </summary>
     Public Shared Sub CO_tnPOPInvoices_Line_Delete( _
         ByVal e As Object, _
@@ -219,7 +219,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Try
             CO_DeleteRecord( _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtPOPInvoice, _
-                (1 = 1), _
+                True, _
                 "", _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPInvoiceWindow.PopReceiptNumber.value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPInvoiceWindow.VendorId.value), _
@@ -234,7 +234,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End Try
     End Sub
     ''' <summary>
-    ''' Always displays, because the flag is (1 = 1).
+    ''' Always displays, because the flag is True.
     ''' </summary>
     Public Shared Sub CO_tnPOPInvoices_Line_Change( _
         ByVal e As Object, _
@@ -242,7 +242,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Try
             CO_DisplayRecord( _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtPOPInvoice, _
-                (1 = 1), _
+                True, _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPInvoiceWindow.PopReceiptNumber.value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPInvoiceWindow.VendorId.value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOPInvoiceWindow.LineScroll.ItemNumber.Value), _
@@ -283,7 +283,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' The key values are taken from the selected scroll row.
             CO_DeleteRecord( _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtRecSerial, _
-                (1 = 1), _
+                True, _
                 "", _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPopSerialWindow.PopReceiptLineData.PopReceiptNumber.Value), _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPopSerialWindow.PopReceiptLineData.ReceiptLineNumber.Value), _
@@ -429,7 +429,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' are passed for this inquiry form.
             CO_DisplayRecord( _
                 CO_advTitaniumGP_TitaniumGP.CO_fExtPOInquirySerialLot, _
-                (1 = 1), _
+                True, _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOInquirySerialLotWindow.PopReceiptNumber.value), _
                 "", _
                 CStr(CO_advTitaniumGP_TitaniumGP.CO_tnPOInquirySerialLotWindow.ItemNumber.Value), _
