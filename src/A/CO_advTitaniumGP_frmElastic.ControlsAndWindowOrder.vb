@@ -51,11 +51,11 @@ Partial Public Class CO_advTitaniumGP_frmElastic
         Dim CO_isTop As Boolean
 
         If Me.CO_ElasticDisconnected Then
-            Return CBool(1)
+            Return True
         End If
 
         Try
-            CO_isTop = (1 = 0)
+            CO_isTop = False
             CO_SiteWindowInfo = New System.Text.StringBuilder(256)
             CO_SiteWindowHandle = CO_advTitaniumGP_TitaniumGP.CO_GetForegroundWindow()
             CO_fg = CO_SiteWindowHandle
@@ -63,7 +63,7 @@ Partial Public Class CO_advTitaniumGP_frmElastic
             ' Zone 1 only when the host or this form is in front and this form is already topmost;
             ' any other foreground window gives zone 2.
             If CO_SiteWindowHandle = CO_ParentHwnd Or CO_SiteWindowHandle = Me.Handle Then
-                If Me.TopMost = (0 = 1) Then
+                If Me.TopMost = False Then
                     CO_TOP_Zone = 2
                 End If
             Else
@@ -74,7 +74,7 @@ Partial Public Class CO_advTitaniumGP_frmElastic
         Catch ex As Exception
             ' Appended one per line, so earlier messages stay in the text for showing to the user.
             Me.CO_ElasticErrorMessages = Me.CO_ElasticErrorMessages & "Error organising windows. TitaniumGP says: " & ex.Message & vbCrLf
-            Return (0 = 1)
+            Return False
         End Try
 
     End Function
