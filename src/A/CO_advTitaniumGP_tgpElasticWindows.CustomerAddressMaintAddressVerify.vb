@@ -67,7 +67,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         ' give "12345 6789", while an empty Plus4 leaves "12345" followed by the country's space.
         phoneStr = (addrs.AddressLine & "").Trim & " " & (addrs.City & "").Trim & " " & (addrs.State & "").Trim & " " & (addrs.ZipCode & "").Trim & IIf((addrs.Plus4 & "").Trim = "", "", " ") & (addrs.Plus4 & "").Trim & " " & (addrs.Country & "").Trim
         dataGridRow.Cells(0).Value = phoneStr
-        phoneStr = addrs.CompanyName & vbCrLf & addrs.Confidence.ToString().ToString & vbCrLf & addrs.AddressKey & " "
+        phoneStr = addrs.CompanyName & vbCrLf & addrs.Confidence.ToString() & vbCrLf & addrs.AddressKey & " "
         phoneStr &= vbCrLf
         phoneStr &= vbCrLf & addrs.AddressLine & " "
         phoneStr &= vbCrLf & addrs.AddressLine2 & vbCrLf & addrs.AddressTypeCode & " " & addrs.AddressTypeDescription & " "

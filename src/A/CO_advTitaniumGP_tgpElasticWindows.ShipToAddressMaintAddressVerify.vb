@@ -83,7 +83,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 Dim ToolTipComponents As String = _
                           CStr(person.CompanyName & vbCrLf & _
                           "Confidence Level " & _
-                           person.Confidence.ToString.ToString() & vbCrLf & _
+                           person.Confidence.ToString() & vbCrLf & _
                           "Address Key " & _
                            person.AddressKey + vbCrLf & "" & "" & _
                            person.AddressLine + vbCrLf & vbCrLf & _

@@ -72,7 +72,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 ' "6789" gives "12345-6789", with no Plus4 it gives "12345".
                 rs = (addr.AddressLine & "").Trim & " " & (addr.City & "").Trim & " " & (addr.State & "").Trim & " " & (addr.ZipCode & "").Trim & IIf((addr.Plus4 & "").Trim = "" = True, "", "-") & (addr.Plus4 & "").Trim & " " & (addr.Country & "").Trim
                 row.Cells(0).Value = rs
-                Dim V = addr.CompanyName & "<Row>" & addr.Confidence.ToString.ToString & "</Row>" & addr.AddressKey & Chr(13)
+                Dim V = addr.CompanyName & "<Row>" & addr.Confidence.ToString & "</Row>" & addr.AddressKey & Chr(13)
                 V = V & "</Table>"
                 V = V & "<Table>" & addr.AddressLine & Chr(13)
                 V = V & "<Row>" & addr.AddressLine2 & "<Row>" & addr.AddressTypeCode
