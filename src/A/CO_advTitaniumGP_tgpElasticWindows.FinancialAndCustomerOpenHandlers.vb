@@ -10,15 +10,15 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' handlers in this class take the same steps for their own window.
     ''' </summary>
     Public Shared Sub CO_tnActMaint_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
-        Dim tw As DexBridge.Window
+        Dim win As DexBridge.Window
         Try
             Try
-                tw = TryCast(e, DexBridge.Window)
+                win = TryCast(e, DexBridge.Window)
 
-                ' If e is not an DexBridge.Window, TryCast gives Nothing and tw.Parent throws. If Parent
+                ' If e is not an DexBridge.Window, TryCast gives Nothing and win.Parent throws. If Parent
                 ' is not a DictionaryForm, CType throws. Either way the Sender field keeps its
                 ' earlier value.
-                CO_advTitaniumGP_TitaniumGP.CO_TGPAccountMaintenance_Sender = CType(tw.Parent, DexBridge.DictionaryForm)
+                CO_advTitaniumGP_TitaniumGP.CO_TGPAccountMaintenance_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
             Catch ex As Exception
                 ' The error is logged and not rethrown, so a failed sender capture does not stop
@@ -51,12 +51,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' CO_TGPTransactionEntry_Sender, and the config is checked under CO_sWNTransactionEntry.
     ''' </summary>
     Public Shared Sub CO_tnJE_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
-        Dim tw As DexBridge.Window
+        Dim win As DexBridge.Window
         Try
             Try
-                tw = TryCast(e, DexBridge.Window)
+                win = TryCast(e, DexBridge.Window)
 
-                CO_advTitaniumGP_TitaniumGP.CO_TGPTransactionEntry_Sender = CType(tw.Parent, DexBridge.DictionaryForm)
+                CO_advTitaniumGP_TitaniumGP.CO_TGPTransactionEntry_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
             Catch ex As Exception
                 CO_advTitaniumGP_TitaniumGP.CO_advLogging(CL_DEXLOGTYPE, CL_TRJOURNALENTRY, "", ex.Message)
@@ -76,12 +76,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' CO_TGPJournalEntry_I_Sender.
     ''' </summary>
     Public Shared Sub CO_tnJE_I_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
-        Dim tw As DexBridge.Window
+        Dim win As DexBridge.Window
         Try
             Try
-                tw = TryCast(e, DexBridge.Window)
+                win = TryCast(e, DexBridge.Window)
 
-                CO_advTitaniumGP_TitaniumGP.CO_TGPJournalEntry_I_Sender = CType(tw.Parent, DexBridge.DictionaryForm)
+                CO_advTitaniumGP_TitaniumGP.CO_TGPJournalEntry_I_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
             Catch ex As Exception
                 CO_advTitaniumGP_TitaniumGP.CO_advLogging(CL_DEXLOGTYPE, CL_TRJOURNALENTRY_I, "", ex.Message)
@@ -104,12 +104,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps for the GL segment window.
     ''' </summary>
     Public Shared Sub CO_tnGLSegment_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
-        Dim tw As DexBridge.Window
+        Dim win As DexBridge.Window
         Try
             Try
-                tw = TryCast(e, DexBridge.Window)
+                win = TryCast(e, DexBridge.Window)
 
-                CO_advTitaniumGP_TitaniumGP.CO_TGPGLSegment_Sender = CType(tw.Parent, DexBridge.DictionaryForm)
+                CO_advTitaniumGP_TitaniumGP.CO_TGPGLSegment_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
             Catch ex As Exception
                 CO_advTitaniumGP_TitaniumGP.CO_advLogging(CL_DEXLOGTYPE, CL_TRGLSEGCHART, "", ex.Message)
@@ -132,12 +132,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps for the customer address maintenance window.
     ''' </summary>
     Public Shared Sub CO_tnCustAddr_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
-        Dim tw As DexBridge.Window
+        Dim win As DexBridge.Window
         Try
             Try
-                tw = TryCast(e, DexBridge.Window)
+                win = TryCast(e, DexBridge.Window)
 
-                CO_advTitaniumGP_TitaniumGP.CO_TGPCustomerAddressMaintenance_Sender = CType(tw.Parent, DexBridge.DictionaryForm)
+                CO_advTitaniumGP_TitaniumGP.CO_TGPCustomerAddressMaintenance_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
             Catch ex As Exception
                 CO_advTitaniumGP_TitaniumGP.CO_advLogging(CL_DEXLOGTYPE, CL_TRCUSTADDR, "", ex.Message)
@@ -160,12 +160,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps for the customer item maintenance window.
     ''' </summary>
     Public Shared Sub CO_tnCustomerItem_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
-        Dim tw As DexBridge.Window
+        Dim win As DexBridge.Window
         Try
             Try
-                tw = TryCast(e, DexBridge.Window)
+                win = TryCast(e, DexBridge.Window)
 
-                CO_advTitaniumGP_TitaniumGP.CO_TGPCustomerItemMaintenance_Sender = CType(tw.Parent, DexBridge.DictionaryForm)
+                CO_advTitaniumGP_TitaniumGP.CO_TGPCustomerItemMaintenance_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
             Catch ex As Exception
                 CO_advTitaniumGP_TitaniumGP.CO_advLogging(CL_DEXLOGTYPE, CL_TRCUSTOMERITEM, "", ex.Message)
@@ -189,12 +189,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' handler.
     ''' </summary>
     Public Shared Sub CO_tnCustomer_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
-        Dim tw As DexBridge.Window
+        Dim win As DexBridge.Window
         Try
             Try
-                tw = TryCast(e, DexBridge.Window)
+                win = TryCast(e, DexBridge.Window)
 
-                CO_advTitaniumGP_TitaniumGP.CO_TGPCustomerMaintenance_Sender = CType(tw.Parent, DexBridge.DictionaryForm)
+                CO_advTitaniumGP_TitaniumGP.CO_TGPCustomerMaintenance_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
             Catch ex As Exception
                 CO_advTitaniumGP_TitaniumGP.CO_advLogging(CL_DEXLOGTYPE, CL_TRCUSTOMER, "", ex.Message)
@@ -223,12 +223,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps for the customer inquiry window.
     ''' </summary>
     Public Shared Sub CO_tnCustomerInquiry_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
-        Dim tw As DexBridge.Window
+        Dim win As DexBridge.Window
         Try
             Try
-                tw = TryCast(e, DexBridge.Window)
+                win = TryCast(e, DexBridge.Window)
 
-                CO_advTitaniumGP_TitaniumGP.CO_TGPCustomerInquiry_Sender = CType(tw.Parent, DexBridge.DictionaryForm)
+                CO_advTitaniumGP_TitaniumGP.CO_TGPCustomerInquiry_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
             Catch ex As Exception
                 CO_advTitaniumGP_TitaniumGP.CO_advLogging(CL_DEXLOGTYPE, CL_TRCUSTINQ, "", ex.Message)
@@ -247,13 +247,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps for the item inquiry window.
     ''' </summary>
     Public Shared Sub CO_tnItemInquiry_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
-        Dim tw As DexBridge.Window
+        Dim win As DexBridge.Window
         Try
             Try
-                tw = TryCast(e, DexBridge.Window)
+                win = TryCast(e, DexBridge.Window)
                 ' A failure here is swallowed without logging, unlike most handlers. The config
                 ' check still runs.
-                CO_advTitaniumGP_TitaniumGP.CO_TGPItemInquiry_Sender = CType(tw.Parent, DexBridge.DictionaryForm)
+                CO_advTitaniumGP_TitaniumGP.CO_TGPItemInquiry_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
             Catch ex As Exception
             End Try
@@ -275,13 +275,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps for the lot number inquiry window.
     ''' </summary>
     Public Shared Sub CO_tnLotNumberInquiry_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
-        Dim tw As DexBridge.Window
+        Dim win As DexBridge.Window
         Try
             Try
-                tw = TryCast(e, DexBridge.Window)
+                win = TryCast(e, DexBridge.Window)
                 ' A failure here is swallowed without logging, unlike most handlers. The config
                 ' check still runs.
-                CO_advTitaniumGP_TitaniumGP.CO_TGPLotNumberInquiry_Sender = CType(tw.Parent, DexBridge.DictionaryForm)
+                CO_advTitaniumGP_TitaniumGP.CO_TGPLotNumberInquiry_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
             Catch ex As Exception
             End Try

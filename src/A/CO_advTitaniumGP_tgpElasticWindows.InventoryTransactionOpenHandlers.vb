@@ -11,11 +11,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     Public Shared Sub CO_tnInvTransactionLots_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
         ' TryCast yields Nothing when e is not a Window. The Parent access below then throws, and
         ' the empty Catch leaves the stored sender at whatever an earlier open set.
-        Dim W1 As Window = TryCast(e, Window)
+        Dim win As Window = TryCast(e, Window)
         Try
             ' The parent is stored before the permission check, so it is recorded even when the
             ' window is not extended.
-            CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransactionLot_Sender = W1.Parent
+            CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransactionLot_Sender = win.Parent
         Catch ex As Exception
         End Try
 
@@ -37,9 +37,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
     Public Shared Sub CO_tnInvTransactionSerials_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim s As Window = TryCast(e, Window)
+        Dim win As Window = TryCast(e, Window)
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransactionSerial_Sender = s.Parent
+            CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransactionSerial_Sender = win.Parent
         Catch ex As Exception
         End Try
 
@@ -53,9 +53,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
     Public Shared Sub CO_tnInvTranInq_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim W1 As Window = TryCast(e, Window)
+        Dim win As Window = TryCast(e, Window)
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPItemTransactionInquiry_Sender = W1.Parent
+            CO_advTitaniumGP_TitaniumGP.CO_TGPItemTransactionInquiry_Sender = win.Parent
         Catch ex As Exception
         End Try
 
@@ -67,9 +67,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
     Public Shared Sub CO_tnInvTransactionInqLots_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim W1 As Window = TryCast(e, Window)
+        Dim win As Window = TryCast(e, Window)
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransactionInquiryLot_Sender = W1.Parent
+            CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransactionInquiryLot_Sender = win.Parent
         Catch ex As Exception
         End Try
 
@@ -81,9 +81,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
     Public Shared Sub CO_tnInvTransactionInqSerials_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim s As Window = TryCast(e, Window)
+        Dim win As Window = TryCast(e, Window)
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransactionInquirySerial_Sender = s.Parent
+            CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransactionInquirySerial_Sender = win.Parent
         Catch ex As Exception
         End Try
 
@@ -96,9 +96,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     Public Shared Sub CO_tnInvXfer_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim W1 As Window = TryCast(e, Window)
+        Dim win As Window = TryCast(e, Window)
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPItemTransferEntry_Sender = W1.Parent
+            CO_advTitaniumGP_TitaniumGP.CO_TGPItemTransferEntry_Sender = win.Parent
         Catch ex As Exception
         End Try
 
@@ -110,9 +110,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
     Public Shared Sub CO_tnInvTransferLots_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim W1 As Window = TryCast(e, Window)
+        Dim win As Window = TryCast(e, Window)
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransferLot_Sender = W1.Parent
+            CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransferLot_Sender = win.Parent
         Catch ex As Exception
         End Try
 
@@ -124,9 +124,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
     Public Shared Sub CO_tnInvTransferSerials_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim s As Window = TryCast(e, Window)
+        Dim win As Window = TryCast(e, Window)
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransferSerial_Sender = s.Parent
+            CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransferSerial_Sender = win.Parent
         Catch ex As Exception
         End Try
 
@@ -142,9 +142,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' window keeps its own shared field.
     ''' </summary>
     Public Shared Sub CO_IvBinToBin_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim W1 As Window = TryCast(e, Window)
+        Dim win As Window = TryCast(e, Window)
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPIvBinToBinTransfer_Sender = W1.Parent
+            CO_advTitaniumGP_TitaniumGP.CO_TGPIvBinToBinTransfer_Sender = win.Parent
         Catch ex As Exception
         End Try
 
@@ -179,9 +179,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
     Public Shared Sub CO_IvBinToBinInquiry_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim W1 As Window = TryCast(e, Window)
+        Dim win As Window = TryCast(e, Window)
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPIvBinToBinInquiry_Sender = W1.Parent
+            CO_advTitaniumGP_TitaniumGP.CO_TGPIvBinToBinInquiry_Sender = win.Parent
         Catch ex As Exception
         End Try
 

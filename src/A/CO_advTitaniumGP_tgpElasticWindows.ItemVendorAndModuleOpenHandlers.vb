@@ -18,12 +18,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' </summary>
     Public Shared Sub CO_tnSite_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
 
-        Dim w As Window
+        Dim win As Window
         ' If e is not a Window, TryCast returns Nothing and reading Parent throws. The empty catch
         ' swallows that and leaves the stored sender as it was, and the check below still runs.
         Try
-            w = TryCast(e, Window)
-            CO_advTitaniumGP_TitaniumGP.CO_TGPSiteMaintenance_Sender = CType(w.Parent, DictionaryForm)
+            win = TryCast(e, Window)
+            CO_advTitaniumGP_TitaniumGP.CO_TGPSiteMaintenance_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
 
@@ -44,10 +44,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' </summary>
     Public Shared Sub CO_tnBillOfMaterials_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
 
-        Dim w As Window
+        Dim win As Window
         Try
-            w = TryCast(e, Window)
-            CO_advTitaniumGP_TitaniumGP.CO_TGPBillOfMaterials_Sender = CType(w.Parent, DictionaryForm)
+            win = TryCast(e, Window)
+            CO_advTitaniumGP_TitaniumGP.CO_TGPBillOfMaterials_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
 
@@ -65,10 +65,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' </summary>
     Public Shared Sub CO_tnAssemblyEntry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
 
-        Dim w As Window
+        Dim win As Window
         Try
-            w = TryCast(e, Window)
-            CO_advTitaniumGP_TitaniumGP.CO_TGPAssemblyEntry_Sender = CType(w.Parent, DictionaryForm)
+            win = TryCast(e, Window)
+            CO_advTitaniumGP_TitaniumGP.CO_TGPAssemblyEntry_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
 
@@ -86,10 +86,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' </summary>
     Public Shared Sub CO_tnAssemblyInquiry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
 
-        Dim w As Window
+        Dim win As Window
         Try
-            w = TryCast(e, Window)
-            CO_advTitaniumGP_TitaniumGP.CO_TGPAssemblyInquiry_Sender = CType(w.Parent, DictionaryForm)
+            win = TryCast(e, Window)
+            CO_advTitaniumGP_TitaniumGP.CO_TGPAssemblyInquiry_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
 
@@ -107,10 +107,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' </summary>
     Public Shared Sub CO_tnItemResourcePlanning_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
 
-        Dim w As Window
+        Dim win As Window
         Try
-            w = TryCast(e, Window)
-            CO_advTitaniumGP_TitaniumGP.CO_TGPItemResourcePlanning_Sender = CType(w.Parent, DictionaryForm)
+            win = TryCast(e, Window)
+            CO_advTitaniumGP_TitaniumGP.CO_TGPItemResourcePlanning_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
 
@@ -128,10 +128,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' </summary>
     Public Shared Sub CO_tnTerritory_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
 
-        Dim w As Window
+        Dim win As Window
         Try
-            w = TryCast(e, Window)
-            CO_advTitaniumGP_TitaniumGP.CO_TGPSalesTerritoryMaintenance_Sender = CType(w.Parent, DictionaryForm)
+            win = TryCast(e, Window)
+            CO_advTitaniumGP_TitaniumGP.CO_TGPSalesTerritoryMaintenance_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
 
@@ -149,10 +149,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' </summary>
     Public Shared Sub CO_tnVendAddr_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
 
-        Dim w As Window
+        Dim win As Window
         Try
-            w = TryCast(e, Window)
-            CO_advTitaniumGP_TitaniumGP.CO_TGPVendorAddressMaintenance_Sender = CType(w.Parent, DictionaryForm)
+            win = TryCast(e, Window)
+            CO_advTitaniumGP_TitaniumGP.CO_TGPVendorAddressMaintenance_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
 
@@ -170,10 +170,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' </summary>
     Public Shared Sub CO_tnVendor_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
 
-        Dim w As Window
+        Dim win As Window
         Try
-            w = TryCast(e, Window)
-            CO_advTitaniumGP_TitaniumGP.CO_TGPVendorMaintenance_Sender = CType(w.Parent, DictionaryForm)
+            win = TryCast(e, Window)
+            CO_advTitaniumGP_TitaniumGP.CO_TGPVendorMaintenance_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
 
@@ -191,10 +191,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' </summary>
     Public Shared Sub CO_tnAATrxDim_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
 
-        Dim w As Window
+        Dim win As Window
         Try
-            w = TryCast(e, Window)
-            CO_advTitaniumGP_TitaniumGP.CO_TGPAATrxDimCodeMnt_Sender = CType(w.Parent, DictionaryForm)
+            win = TryCast(e, Window)
+            CO_advTitaniumGP_TitaniumGP.CO_TGPAATrxDimCodeMnt_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
 
@@ -212,10 +212,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' </summary>
     Public Shared Sub CO_tnCollMgt_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
 
-        Dim w As Window
+        Dim win As Window
         Try
-            w = TryCast(e, Window)
-            CO_advTitaniumGP_TitaniumGP.CO_TGPCollectionsMaint_Sender = CType(w.Parent, DictionaryForm)
+            win = TryCast(e, Window)
+            CO_advTitaniumGP_TitaniumGP.CO_TGPCollectionsMaint_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
 
