@@ -7,7 +7,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' hands the window name to each enabled add-on module. Any exception is caught and written to
     ''' the trace log, and a failure at any step skips every later step, including the module calls.
     ''' </summary>
-    Public Shared Sub CO_AdditionaField_Reset(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_AdditionalField_Reset(ByVal e As Object, ByVal g As EventArgs)
         Dim l_sWindowName As String
         Try
             ' The event object is declared as Object, so this member chain is resolved at run
@@ -84,7 +84,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             If (CO_advTitaniumGP_TitaniumGP.CO_tgpAnalyticalAccounting) Then
                 ' This call's name spells "Additiona" without the "l", unlike the other three
                 ' module calls. A rename must match it exactly as written.
-                CO_AdditionaField_ResetAA(l_sWindowName)
+                CO_AdditionalField_ResetAA(l_sWindowName)
             End If
             If (CO_advTitaniumGP_TitaniumGP.CO_tgpManufacturing) Then
                 ' Runs only while the Manufacturing flag is set. It receives the same window name

@@ -10,7 +10,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Handles text changes in an extra field on an extension form. The sender is typed Object, so
     ''' the Parent chain below is resolved at run time rather than checked when compiled.
     ''' </summary>
-    Public Shared Sub CO_AdditionaField_TextChanged(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_AdditionalField_TextChanged(ByVal e As Object, ByVal g As System.EventArgs)
         Dim ec As CO_advTitaniumGP_frmElastic
         Dim curObject As Object
         Dim FormName As String
@@ -162,7 +162,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 ' only the extension form's own flag and label change.
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNCollectionsMaint
                     If CO_advTitaniumGP_TitaniumGP.CO_tgpCollections Then
-                        CO_AdditionaField_TextChangedCollections(FormName)
+                        CO_AdditionalField_TextChangedCollections(FormName)
                     End If
                 ' These five manufacturing windows share one handler. It receives FormName to tell
                 ' them apart.
@@ -172,13 +172,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                      CO_advTitaniumGP_TitaniumGP.CO_sWNMFGBillOfMaterialsView, _
                      CO_advTitaniumGP_TitaniumGP.CO_sWNMFGBillOfMaterialsEntry
                     If CO_advTitaniumGP_TitaniumGP.CO_tgpManufacturing Then
-                        CO_AdditionaField_TextChangedMFG(FormName)
+                        CO_AdditionalField_TextChangedMFG(FormName)
                     End If
                 ' Analytical-accounting dimension code windows are passed on only when that module
                 ' is on.
                 Case CO_advTitaniumGP_TitaniumGP.CO_sWNAATrxDimCodeMnt
                     If CO_advTitaniumGP_TitaniumGP.CO_tgpAnalyticalAccounting Then
-                        CO_AdditionaField_TextChangedAA(FormName)
+                        CO_AdditionalField_TextChangedAA(FormName)
                     End If
                 ' Unlisted titles leave every host window flag untouched.
                 Case Else

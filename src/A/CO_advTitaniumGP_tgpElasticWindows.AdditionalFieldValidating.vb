@@ -3,7 +3,7 @@ Partial Class CO_advTitaniumGP_tgpElasticWindows
 
 #Region ".Validating()"
 
-    Public Shared Sub CO_AdditionaField_Validating(ByVal e As Object, ByVal g As System.ComponentModel.CancelEventArgs)
+    Public Shared Sub CO_AdditionalField_Validating(ByVal e As Object, ByVal g As System.ComponentModel.CancelEventArgs)
         Dim AdditionalFields As String
         Dim ErrNum As Exception
         Try

@@ -104,11 +104,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 DataRead.Close()
                 If FindControl.GetType Is GetType(daltaDex.advTextBox) Then
                     CO_advTitaniumGP_TitaniumGP.CO_AllowChangeWindowStatus = False
-                    CO_AdditionaField_TextChanged(cSQLControl, New System.EventArgs)
+                    CO_AdditionalField_TextChanged(cSQLControl, New System.EventArgs)
                 End If
                 If FindControl.GetType Is GetType(daltaDex.advCheckBox) Then
                     CO_advTitaniumGP_TitaniumGP.CO_AllowChangeWindowStatus = False
-                    CO_AdditionaField_TextChanged(CO_cCheckBox, New System.EventArgs)
+                    CO_AdditionalField_TextChanged(CO_cCheckBox, New System.EventArgs)
                 End If
             End If
         Catch ex As Exception

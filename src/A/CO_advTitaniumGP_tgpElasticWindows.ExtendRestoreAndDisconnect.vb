@@ -220,7 +220,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                             Dim CO_rRet2 As Boolean = CO_advTitaniumGP_TitaniumGP.CO_MoveWindow(mhwnd, CO_r.CO_left, CO_r.CO_top, CO_r.CO_Width - frmElastic.CO_ElasticWidth + CO_DockSpaceSB, CO_r.CO_Height, 1)
                         End If
                         frmElastic.Close()
-                        CO_CancelWindowsExtendedtatus(pScreenTitle)
+                        CO_CancelWindowsExtendedStatus(pScreenTitle)
                     End If
                 End If
             End If

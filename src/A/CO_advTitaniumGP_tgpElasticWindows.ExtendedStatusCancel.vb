@@ -13,7 +13,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Clears the extended flag for the window whose name is passed in. A name that matches no case
     ''' leaves every flag unchanged and raises no error.
     ''' </summary>
-    Public Shared Sub CO_CancelWindowsExtendedtatus(ByVal CO_sWindowName As String)
+    Public Shared Sub CO_CancelWindowsExtendedStatus(ByVal CO_sWindowName As String)
 
         ' Declared outside the blocks so the inner Catch can store into it. It is passed to
         ' CO_Error along with the outer exception.

@@ -404,10 +404,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                         ' CheckedChanged.
                         If txtDataEntry.GetType() Is GetType(daltaDex.advCheckBox) Then
                             CO_nCheckBox = DirectCast(txtDataEntry, daltaDex.advCheckBox)
-                            AddHandler CO_nCheckBox.CheckedChanged, AddressOf CO_AdditionaField_TextChanged
+                            AddHandler CO_nCheckBox.CheckedChanged, AddressOf CO_AdditionalField_TextChanged
                         Else
-                            AddHandler txtDataEntry.Validating, AddressOf CO_AdditionaField_Validating
-                            AddHandler txtDataEntry.TextChanged, AddressOf CO_AdditionaField_TextChanged
+                            AddHandler txtDataEntry.Validating, AddressOf CO_AdditionalField_Validating
+                            AddHandler txtDataEntry.TextChanged, AddressOf CO_AdditionalField_TextChanged
 
                         End If
                     End If

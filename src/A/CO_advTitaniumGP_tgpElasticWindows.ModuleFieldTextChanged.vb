@@ -13,7 +13,7 @@ Namespace A
             End Try
 		End Sub
 
-        Public Shared Sub CO_AdditionaField_TextChangedCollections(ByVal CO_sWindowName As String)
+        Public Shared Sub CO_AdditionalField_TextChangedCollections(ByVal CO_sWindowName As String)
             Try
             
                 'badTitaniumGP-31
@@ -31,7 +31,7 @@ Namespace A
             End Try
         End Sub
 
-        Public Shared Sub CO_AdditionaField_TextChangedMFG(ByVal CO_sWindowName As String)
+        Public Shared Sub CO_AdditionalField_TextChangedMFG(ByVal CO_sWindowName As String)
             Try
                 ' CO_sWindowName holds the name of the window that raised the edit. A name that
                 ' matches no case leaves every window's IsChanged as it was.
@@ -63,7 +63,7 @@ Namespace A
         End Sub
 
 
-        Public Shared Sub CO_AdditionaField_TextChangedAA(ByVal CO_sWindowName As String)
+        Public Shared Sub CO_AdditionalField_TextChangedAA(ByVal CO_sWindowName As String)
             Try
                 ' When CO_AllowChangeWindowStatus is True, the edit is ignored. Only the False
                 ' branch can mark the dimension-code window as changed.

@@ -24,7 +24,7 @@ Namespace A
         ''' Any window name that matches no case is ignored, and any error while clearing the flag
         ''' is swallowed, so a failed reset never interrupts the save.
         ''' </summary>
-        Public Shared Sub CO_AdditionaField_ResetAA(ByVal CO_sWindowName As String)
+        Public Shared Sub CO_AdditionalField_ResetAA(ByVal CO_sWindowName As String)
 			'This function resets specified window to "not changed"
 			'This is needed by Additional field save process
 			Try
@@ -193,7 +193,7 @@ Namespace A
 						co_tgpPictureBox.ImageLocation = OpenFileDialog1.FileName
 						' This is called with the button as sender, the same way a text edit
 						' reports a change.
-						Call CO_AdditionaField_TextChanged(sender, e)
+						Call CO_AdditionalField_TextChanged(sender, e)
 					Catch ex As Exception
 						'Debug Info
 						MessageBox.Show(CO_advTitaniumGP_TitaniumGP.CO_slMessage & ex.Message)
