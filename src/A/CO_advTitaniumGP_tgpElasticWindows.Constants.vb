@@ -11,7 +11,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     Friend Const CO_Expandir As String = "Expandir"
     ' A tab page holds its inputs in the panel of this name (the name the window's clearing reads);
     ' each input's caption is the label named CO_Label & (the input's Tag without CO_AfterName).
-    Friend Const CO_Windows As String = "SaxPanel"
+    Friend Const CO_FieldsPanel As String = "SaxPanel"
     Friend Const CO_TabControls As String = "TabControls"
     Friend Const CO_Label As String = "lbl"
     Friend Const CO_AfterName As String = "_After"

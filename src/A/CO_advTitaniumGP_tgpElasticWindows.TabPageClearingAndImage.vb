@@ -39,9 +39,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             Dim CO_bAllow As Boolean = CO_AllowChangeWindowStatus
             CO_AllowChangeWindowStatus = True
             Try
-                ' Only direct children of the CO_Windows container on the tab page are visited;
+                ' Only direct children of the CO_FieldsPanel container on the tab page are visited;
                 ' nested controls are not walked.
-                For Each eControl In Control.Controls.Item(CO_Windows).Controls
+                For Each eControl In Control.Controls.Item(CO_FieldsPanel).Controls
                     ' This control is blanked even when it has no Tag.
                     If eControl.Name = CO_TabControls Then eControl.Text = ""
                     ' Untagged controls are neither cleared nor disabled. Tagged buttons and
@@ -69,7 +69,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                                 ' The companion label is named CO_Label plus the tag without
                                 ' CO_AfterName. If no such label exists, Nothing comes back and it
                                 ' is skipped.
-                                oLabel = Control.Controls(CO_Windows).Controls.Item(CO_Label & Replace(eControl.Tag, CO_AfterName, ""))
+                                oLabel = Control.Controls(CO_FieldsPanel).Controls.Item(CO_Label & Replace(eControl.Tag, CO_AfterName, ""))
                                 If oLabel Is Nothing = False Then oLabel.Text = ""
                             ElseIf eControl.GetType Is GetType(daltaDex.advCheckBox) Then
                                 CO_cCheckBox = eControl

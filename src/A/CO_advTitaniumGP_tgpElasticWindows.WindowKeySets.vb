@@ -82,7 +82,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     ''' <summary>
     ''' Puts one input per custom column of the linked table on its tab page, in the page's
-    ''' CO_Windows panel that CO_ClearExtensionForm clears: named and tagged after the column, beside
+    ''' CO_FieldsPanel that CO_ClearExtensionForm clears: named and tagged after the column, beside
     ''' its caption on the page; a check box for a bit column, a text box for the others, and beside a
     ''' date column's box the button that opens the date picker. The key columns are the host record's
     ''' and get no input. A user edit marks the window changed. The page also holds what the window's
@@ -92,12 +92,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     Public Shared Sub CO_ShowAdditionalFields(ByVal CO_fElastic As CO_advTitaniumGP_frmElastic, ByVal CO_bInactive As Boolean, ByVal CO_sFriendlyName As String, ByVal CO_sSQLType As String, ByVal CO_tpPage As TabPage, ByVal CO_sTable As String)
         Dim CO_sKeys() As String = CO_ElasticKeyColumns(CO_fElastic, CO_sTable)
         Dim CO_iTop As Integer = 8
-        If Not CO_tpPage.Controls.ContainsKey(CO_Windows) Then
-            CO_tpPage.Controls.Add(New Panel With {.Name = CO_Windows, .Left = 124, .Width = Math.Max(100, CO_tpPage.ClientSize.Width - 124), .Height = CO_tpPage.ClientSize.Height, .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right, .AutoScroll = True})
+        If Not CO_tpPage.Controls.ContainsKey(CO_FieldsPanel) Then
+            CO_tpPage.Controls.Add(New Panel With {.Name = CO_FieldsPanel, .Left = 124, .Width = Math.Max(100, CO_tpPage.ClientSize.Width - 124), .Height = CO_tpPage.ClientSize.Height, .Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right, .AutoScroll = True})
             CO_tpPage.Controls.Add(New Panel With {.Name = "notes", .Visible = False})
             CO_tpPage.Controls.Add(New TextBox With {.Name = "DFCO_txt0", .Text = CO_sTable, .Visible = False})
         End If
-        Dim CO_pnl As Control = CO_tpPage.Controls(CO_Windows)
+        Dim CO_pnl As Control = CO_tpPage.Controls(CO_FieldsPanel)
         CO_sConnOpen(False)
         Using CO_cmd As New SqlCommand("SELECT * FROM [" & CO_sTable.Replace("]", "]]") & "] WHERE 1 = 0", CO_sConn)
             Using CO_rdr As SqlDataReader = CO_cmd.ExecuteReader(CommandBehavior.SchemaOnly)
@@ -216,8 +216,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 If Not CO_bFound Then CO_DisplayRecord_GetAllDefaultValues(CO_fElastic, CO_tpPage.Name)
                 ' A cleared window (CO_ClearExtensionForm disables its inputs) takes input again
                 ' for the record shown.
-                If CO_tpPage.Controls.ContainsKey(CO_Windows) Then
-                    For Each CO_c As Control In CO_tpPage.Controls(CO_Windows).Controls
+                If CO_tpPage.Controls.ContainsKey(CO_FieldsPanel) Then
+                    For Each CO_c As Control In CO_tpPage.Controls(CO_FieldsPanel).Controls
                         CO_c.Enabled = True
                     Next
                 End If
