@@ -4,8 +4,7 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmControlDesk
     Inherits System.Windows.Forms.Form
 
-    ' The Control Desk's constants, keys, messages and queries that its parts read and the first
-    ' commit does not hold.
+    ' The Control Desk's constants, keys, messages and queries that its parts read.
 
 #Region "Layout and messages"
     Private Const CO_0 As Integer = 0

@@ -2,7 +2,7 @@ Namespace A
 Partial Class CO_advTitaniumGP_frmControlDesk
     Inherits System.Windows.Forms.Form
 
-    ' The Control Desk's designer code, which the first commit does not hold: it creates every control that the
+    ' The Control Desk's designer code: it creates every control that the
     ' form's parts declare and places it in the panel that shows it (the navigation buttons on the left, one
     ' panel per page, docked to fill, shown one at a time by CO_PanelsOff and the buttons' Click handlers).
     <System.Diagnostics.DebuggerStepThrough()> _
