@@ -1,5 +1,5 @@
-' The members of the extension window designer that the first commit reads and no file declares,
-' written from their callers: the SQL it builds, the keys of the window being designed, the defaults
+' The fields and constants of the extension window designer that its other parts read:
+' the SQL it builds, the keys of the window being designed, the defaults
 ' of a new field, the captions of the module tree, and the names of its own tables.
 Namespace A
 Partial Public Class CO_advTitaniumGP_frmElasticDesigner

@@ -7,7 +7,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
     ''' </summary>
     ''' <param name="p_sSetupName">Scenario name</param>
     ''' <returns>Scenario windowname</returns>
-    ''' <remarks> GPNL-1050 11.04.2016 set scenario name for term visibility</remarks>
+    ''' <remarks>Sets the scenario name for term visibility.</remarks>
     Private Function CO_GetSWName(ByVal p_sSetupName As String) As Object
 
         ' Declared as Object to match the function's return type, but it only ever receives the
