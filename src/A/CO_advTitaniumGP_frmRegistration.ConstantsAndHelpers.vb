@@ -27,7 +27,7 @@ Partial Public Class CO_advTitaniumGP_frmRegistration
     Private Const TitaniumGP_LOADING_MESSAGE As String = "Loading..."
     Private Const TitaniumGP_LOADING_SUBMESSAGE As String = "Please wait"
 
-    ' The licence and subscription services (their stand-in refuses every licence).
+    ' The licence and subscription services.
     Private Const pv_URLallFunctions As String = "https://licensing.example/"
     Private Const A_SERVICES_TIMEOUT_ADVLICENSE_PAGE As String = "https://licensing.example/timeout"
     Private Const CO_gbol_AllowCookies As Boolean = True

@@ -2,7 +2,7 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmRegistration
     Inherits Microsoft.Dexterity.Shell.DexUIForm
 
-    ' The Registration form's designer code, which the first commit does not hold: it creates every control
+    ' The Registration form's designer code: it creates every control
     ' the form's parts declare and places it on its page (the page buttons on the left, one panel per page,
     ' shown one at a time by the pages' Click handlers).
 
