@@ -9,7 +9,7 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmControlDesk
     Inherits Form
 
-    Private Sub CO_rbExtended_CheckedChanged(ByVal e As Object, ByVal g As EventArgs) Handles CO_rbExtended.CheckedChanged
+    Private Sub CO_rbExtended_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CO_rbExtended.CheckedChanged
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TemplateExtended = CO_rbExtended.Checked
         Catch ex As Exception
@@ -21,21 +21,21 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     ''' Toggling the radio pair raises both handlers, and both write the same value: Extended
     ''' checked means Regular unchecked.
     ''' </summary>
-    Private Sub CO_rbRegular_CheckedChanged(ByVal e As Object, ByVal g As EventArgs) Handles CO_rbRegular.CheckedChanged
+    Private Sub CO_rbRegular_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CO_rbRegular.CheckedChanged
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TemplateExtended = Not CO_rbRegular.Checked
         Catch ex As Exception
             Throw
         End Try
     End Sub
-    Private Sub CO_chkMultidocument_CheckedChanged(ByVal e As Object, ByVal g As EventArgs) Handles CO_chkMultidocument.CheckedChanged
+    Private Sub CO_chkMultidocument_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CO_chkMultidocument.CheckedChanged
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TemplateMultiDocument = CO_chkMultidocument.Checked
         Catch ex As Exception
             Throw
         End Try
     End Sub
-    Private Sub CO_chkAAcounting_CheckedChanged(ByVal e As Object, ByVal g As EventArgs) Handles CO_chkAAcounting.CheckedChanged
+    Private Sub CO_chkAAcounting_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CO_chkAAcounting.CheckedChanged
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TemplateAA = CO_chkAAcounting.Checked
         Catch ex As Exception
@@ -62,7 +62,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         End Try
     End Sub
 
-    Private Sub CO_chkTGPRemote_CloseRemoteDisconnectedSessions_CheckedChanged(ByVal e As Object, ByVal g As EventArgs) Handles CO_chkTGPRemote_CloseRemoteDisconnectedSessions.CheckedChanged
+    Private Sub CO_chkTGPRemote_CloseRemoteDisconnectedSessions_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CO_chkTGPRemote_CloseRemoteDisconnectedSessions.CheckedChanged
         Try
             Dim CO_vConf As String
             Dim CO_vSection As String
@@ -88,7 +88,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         End Try
     End Sub
 
-    Private Sub CO_btnExcelLocation_Click(ByVal e As Object, ByVal g As EventArgs) Handles CO_btnExcelLocation.Click
+    Private Sub CO_btnExcelLocation_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CO_btnExcelLocation.Click
         Dim folderDlg As FolderBrowserDialog
         Dim ex As Exception
         Try
@@ -107,13 +107,13 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         End Try
     End Sub
 
-    Private Sub CO_grpFormElastic_Click(ByVal e As Object, ByVal g As EventArgs) Handles CO_grpFormElastic.Click
+    Private Sub CO_grpFormElastic_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CO_grpFormElastic.Click
         Try
         Catch
             Throw
         End Try
     End Sub
-    Private Sub CO_FormConfig_TextChanged(ByVal e As Object, ByVal g As EventArgs) Handles CO_txtTopPlus.TextChanged, CO_cmbElasticSize.TextChanged
+    Private Sub CO_FormConfig_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CO_txtTopPlus.TextChanged, CO_cmbElasticSize.TextChanged
         Dim vForm As String
         Dim ex As Exception
         Try
@@ -142,7 +142,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     ''' checkbox must therefore already show that window's values before CO_WaitToSaveOptions is
     ''' cleared, or stale states get saved.
     ''' </summary>
-    Private Sub CO_FormConfig_CheckedChanged(ByVal e As Object, ByVal g As EventArgs) Handles CO_chkElasticNotes.CheckedChanged, _
+    Private Sub CO_FormConfig_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CO_chkElasticNotes.CheckedChanged, _
     CO_chkAutoLoad.CheckedChanged, CO_chkDocktoParent.CheckedChanged, CO_chkAddressValidation.CheckedChanged, CO_chkTGPRemember.CheckedChanged, _
     CO_chkFormProgressBar.CheckedChanged, CO_chkEnableElastic.CheckedChanged, CO_chkElasticDataForm.CheckedChanged, CO_chkWindowProperties.CheckedChanged, _
     CO_chkEnableSaveToExcel.CheckedChanged, CO_chkEnablePaste.CheckedChanged, CO_chkEnableNextId.CheckedChanged, CO_chkEnableCopy.CheckedChanged
@@ -175,7 +175,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         End Try
     End Sub
 
-    Private Sub CO_tvFormConfig_GotFocus(ByVal e As Object, ByVal g As EventArgs) Handles CO_tvFormConfig.GotFocus
+    Private Sub CO_tvFormConfig_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles CO_tvFormConfig.GotFocus
         Try
             Select Case True
                 Case CO_tvFormConfig.SelectedNode Is Nothing
@@ -191,7 +191,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     ''' The selected node is tinted Tomato while the tree lacks focus, so the chosen window stays
     ''' visible. GotFocus resets it to White.
     ''' </summary>
-    Private Sub CO_tvFormConfig_LostFocus(ByVal e As Object, ByVal g As EventArgs) Handles CO_tvFormConfig.LostFocus
+    Private Sub CO_tvFormConfig_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles CO_tvFormConfig.LostFocus
         Try
             Select Case True
                 Case CO_tvFormConfig.SelectedNode Is Nothing
@@ -203,7 +203,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         End Try
     End Sub
 
-    Private Sub CO_btnEventLog_Click(ByVal e As Object, ByVal g As EventArgs) Handles CO_BtnEventLog.Click
+    Private Sub CO_btnEventLog_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CO_BtnEventLog.Click
         Dim fLog As CO_advTitaniumGP_frmLog
         Dim ex As Exception
         Try
@@ -213,7 +213,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         End Try
     End Sub
 
-    Private Sub CO_chkTitaniumGP_CheckedChanged(ByVal e As Object, ByVal g As EventArgs) Handles CO_chkTitaniumGP.CheckedChanged
+    Private Sub CO_chkTitaniumGP_CheckedChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CO_chkTitaniumGP.CheckedChanged
         Try
             Select Case True
                 ' The configuration list can be used only while this checkbox is checked.
@@ -227,7 +227,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         End Try
     End Sub
 
-    Private Sub CO_dgvValidate_CellClick(ByVal e As Object, ByVal g As DataGridViewCellEventArgs) Handles CO_dgvValidate.CellClick
+    Private Sub CO_dgvValidate_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles CO_dgvValidate.CellClick
         Dim fForm As Microsoft.Dexterity.Bridge.DictionaryForm
         Dim fPropForm As Microsoft.Dexterity.Bridge.ScrollingWindow
         Dim fCurrWindowTitle As String
@@ -238,16 +238,16 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             Select Case True
                 ' RowIndex is -1 for the header row, so header clicks are ignored. The column is
                 ' found by its resource name, not by position.
-                Case g.ColumnIndex = CO_dgvValidate.Columns(My.Resources.SelectStr).Index And g.RowIndex >= 0
-                    Debug.Print(Convert.ToString(CO_dgvValidate.Rows(g.RowIndex).Cells(My.Resources.FrmTitle).Value).Trim)
+                Case e.ColumnIndex = CO_dgvValidate.Columns(My.Resources.SelectStr).Index And e.RowIndex >= 0
+                    Debug.Print(Convert.ToString(CO_dgvValidate.Rows(e.RowIndex).Cells(My.Resources.FrmTitle).Value).Trim)
                     fForm = Nothing
                     fPropForm = Nothing
 
                     ' Any failure while finding the form or opening the property window is
                     ' discarded, and no window is shown.
                     Try
-                        fCurrWindowTitle = CO_dgvValidate.Rows(g.RowIndex).Cells(My.Resources.FrmTitle).Value.ToString.Trim
-                        fForm = CO_advTitaniumGP_tgpFunctions.CO_GetCurrentForm(CO_dgvValidate.Rows(g.RowIndex).Cells(My.Resources.FrmTitle).Value.ToString.Trim)
+                        fCurrWindowTitle = CO_dgvValidate.Rows(e.RowIndex).Cells(My.Resources.FrmTitle).Value.ToString.Trim
+                        fForm = CO_advTitaniumGP_tgpFunctions.CO_GetCurrentForm(CO_dgvValidate.Rows(e.RowIndex).Cells(My.Resources.FrmTitle).Value.ToString.Trim)
                         fPropertiesForm = New CO_advTitaniumGP_frmProperties
                         fPropertiesForm.CO_currForm = fForm
                         ' fPropForm is only ever set to Nothing in this method, so CO_currLine is
@@ -268,7 +268,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 
     End Sub
 
-    Private Sub CO_BtnTGPRememberUpgrade_Click(ByVal e As Object, ByVal g As EventArgs) Handles CO_btnTGPRememberUpgrade.Click
+    Private Sub CO_BtnTGPRememberUpgrade_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CO_btnTGPRememberUpgrade.Click
         Try
         Catch
             Throw

@@ -14,7 +14,7 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmControlDesk
     Inherits System.Windows.Forms.Form
 
-    Private Sub CO_btnSendFeedback_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btnSendFeedback.Click
+    Private Sub CO_btnSendFeedback_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnSendFeedback.Click
         Dim CO_LI As Integer
         Dim CO_strServiceURL, strInstruction As String
         Dim CO_binding As BasicHttpBinding
@@ -96,11 +96,11 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         End Try
     End Sub
 
-    Private Sub CO_btndgvActivityFontBigger_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btndgvActivityFontBigger.Click
+    Private Sub CO_btndgvActivityFontBigger_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btndgvActivityFontBigger.Click
         Me.CO_dgvActivity.Font = New Font(Me.CO_dgvActivity.Font.FontFamily, Me.CO_dgvActivity.Font.Size + CO_CONSTANTLEADFONTSTEP1, FontStyle.Regular)
     End Sub
 
-    Private Sub CO_btndgvActivityFontSmaller_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btndgvActivityFontSmaller.Click
+    Private Sub CO_btndgvActivityFontSmaller_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btndgvActivityFontSmaller.Click
         If Me.CO_dgvActivity.Font.Size - CO_CONSTANTLEADFONTSTEP1 > 0 Then
             Me.CO_dgvActivity.Font = New Font(Me.CO_dgvActivity.Font.FontFamily, Me.CO_dgvActivity.Font.Size - CO_CONSTANTLEADFONTSTEP1, FontStyle.Regular)
         End If

@@ -97,13 +97,13 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     ''' Draws a 1-based row number over the row, e.g. RowIndex 0 shows "1", offset 20px right and
     ''' 4px down from the row's top-left corner.
     ''' </summary>
-    Private Sub CO_dvgs_RowPostPaint(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewRowPostPaintEventArgs)
+    Private Sub CO_dvgs_RowPostPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs)
         Try
             Dim ForeColor As Color
             ' Uses the row's inherited text colour and font so the number matches the row's cells;
             ' Using releases the brush after each paint.
-            Using BaseBrush As New SolidBrush(g.InheritedRowStyle.ForeColor)
-                g.Graphics.DrawString((g.RowIndex + 1).ToString(), g.InheritedRowStyle.Font, BaseBrush, g.RowBounds.Location.X + 20, g.RowBounds.Location.Y + 4)
+            Using BaseBrush As New SolidBrush(e.InheritedRowStyle.ForeColor)
+                e.Graphics.DrawString((e.RowIndex + 1).ToString(), e.InheritedRowStyle.Font, BaseBrush, e.RowBounds.Location.X + 20, e.RowBounds.Location.Y + 4)
             End Using
         Catch ex As Exception
 

@@ -18,7 +18,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     ''' <summary>
     ''' Ticks both month-based options as well as all seven weekdays.
     ''' </summary>
-    Private Sub CO_btnRCMarkAll_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btnRCMarkAll.Click
+    Private Sub CO_btnRCMarkAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnRCMarkAll.Click
         CO_chkRCLastDayofMonth.Checked = True
         CO_chkRCFirst3DaysOfMonth.Checked = True
         CO_chkRCMon.Checked = True
@@ -33,7 +33,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     ''' <summary>
     ''' Clears the same nine boxes that the mark-all button ticks.
     ''' </summary>
-    Private Sub CO_btnUnMarkAll_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btnUnMarkAll.Click
+    Private Sub CO_btnUnMarkAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnUnMarkAll.Click
         CO_chkRCLastDayofMonth.Checked = False
         CO_chkRCFirst3DaysOfMonth.Checked = False
         CO_chkRCMon.Checked = False
@@ -177,7 +177,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 
     End Sub
 
-    Private Sub CO_btnCopyPaste_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btnCopyPaste.Click
+    Private Sub CO_btnCopyPaste_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnCopyPaste.Click
         ' Any error is swallowed, so the form stays as it was and no message is shown.
         Try
             CO_PanelsOff()

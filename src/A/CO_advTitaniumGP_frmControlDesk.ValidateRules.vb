@@ -14,7 +14,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 
 #Region "Validate"
 
-    Private Sub CO_cmbSeriesFilter_Validate_SelectedIndexChanged(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_cmbSeriesFilter_Validate.SelectedIndexChanged
+    Private Sub CO_cmbSeriesFilter_Validate_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_cmbSeriesFilter_Validate.SelectedIndexChanged
         Try
             Dim Dgr As DataGridViewRow
 
@@ -31,7 +31,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         End Try
     End Sub
 
-    Private Sub CO_btn_Val_Save_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btn_Val_Save.Click
+    Private Sub CO_btn_Val_Save_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btn_Val_Save.Click
         Dim RowsAffeted As Integer
         Dim Dgw As DataGridViewRow
         Dim Oper As String = ""
@@ -135,12 +135,12 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 
     End Sub
 
-    Private Sub CO_dgvs_CellFormating(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles CO_DataGridView1.CellFormatting
+    Private Sub CO_dgvs_CellFormating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles CO_DataGridView1.CellFormatting
         Try
-            If g.ColumnIndex = CO_C_Val_Option Then
-                If Not g.Value Is Nothing Then
-                    CO_DataGridView1.Rows(g.RowIndex).Tag = g.Value
-                    g.Value = New String("*"c, g.Value.ToString.Length)
+            If e.ColumnIndex = CO_C_Val_Option Then
+                If Not e.Value Is Nothing Then
+                    CO_DataGridView1.Rows(e.RowIndex).Tag = e.Value
+                    e.Value = New String("*"c, e.Value.ToString.Length)
                 End If
             End If
         Catch ex As Exception
@@ -148,7 +148,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         End Try
     End Sub
 
-    Private Sub CO_dgvs_EditingControlShowing(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles CO_DataGridView1.EditingControlShowing
+    Private Sub CO_dgvs_EditingControlShowing(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewEditingControlShowingEventArgs) Handles CO_DataGridView1.EditingControlShowing
 
     End Sub
 

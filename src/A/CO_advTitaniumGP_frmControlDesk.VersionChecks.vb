@@ -9,7 +9,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 
 #Region " Programming and function calls "
 
-    Private Sub CO_btnReloadSQLObjects_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btnReloadSQLObjects.Click
+    Private Sub CO_btnReloadSQLObjects_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnReloadSQLObjects.Click
         Dim CO_Flogs As CO_advTitaniumGP_frmSQLObjects ' Specify the new form to work with
         Dim exVariable As Exception
         Dim MessageBack As Drawing.Color
@@ -33,7 +33,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 
 #Region " Update "
 
-    Private Sub CO_btn_Upd_AtTitaniumGP_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btn_Upd_AtTitaniumGP.Click
+    Private Sub CO_btn_Upd_AtTitaniumGP_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btn_Upd_AtTitaniumGP.Click
         CO_CheckTGPVersions()
     End Sub
 
@@ -164,15 +164,15 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 
     End Sub
 
-    Private Sub CO_btn_Upd_ThisClient_MouseDown(ByVal e As System.Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_btn_Upd_ThisClient.MouseDown
-        If g.Button = MouseButtons.Middle = True Then
+    Private Sub CO_btn_Upd_ThisClient_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_btn_Upd_ThisClient.MouseDown
+        If e.Button = MouseButtons.Middle = True Then
             If CO_advTitaniumGP_TitaniumGP.CO_advInput("Update Client Anyway", "This will update client even if the version is similar. This will replace your current client with the one replacing it.", "", , , "", Drawing.Color.Blue) = DialogResult.OK Then
                 CO_procUpdateThisClient(True)
             End If
         End If
     End Sub
 
-    Private Sub CO_btn_Upd_ThisClient_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btn_Upd_ThisClient.Click
+    Private Sub CO_btn_Upd_ThisClient_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btn_Upd_ThisClient.Click
         CO_procUpdateThisClient(False)
     End Sub
 
