@@ -69,7 +69,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
 
         End Try
     End Function
-    Private Sub CO_dgTable_CellContentClick(ByVal e As System.Object, ByVal g As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub CO_dgTable_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         Dim m As Integer
         Try
             m = 1
@@ -78,7 +78,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
 
         End Try
     End Sub
-    Private Sub CO_cmbTabImage_SelectedIndexChanged(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_cmbTabImage.SelectedIndexChanged
+    Private Sub CO_cmbTabImage_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_cmbTabImage.SelectedIndexChanged
         Try
 
             ' The selected item's text must match a key in the tab control's image list. If

@@ -20,18 +20,18 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
     ''' <summary>
     ''' Arms the drag. Nothing is dragged until the pointer moves while this is set.
     ''' </summary>
-    Private Sub CO_tsComboBox_MouseDown(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsComboBox.MouseDown
+    Private Sub CO_tsComboBox_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsComboBox.MouseDown
         Try
             CO_MouseIsDown = True
         Catch ex As Exception
             ' Logs the failure with the sender and event arguments, then rethrows with Throw so
             ' the original stack trace is kept and the caller still sees the exception.
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsComboBox_MouseMove(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsComboBox.MouseMove
+    Private Sub CO_tsComboBox_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsComboBox.MouseMove
         Try
             If CO_MouseIsDown = True Then
                 ' DoDragDrop blocks until the item is dropped or the drag is cancelled, so the
@@ -45,7 +45,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             ' drag from a completed or cancelled one.
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
@@ -53,25 +53,25 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
     ''' <summary>
     ''' Releasing without moving clears the flag first, so a plain click never starts a drag.
     ''' </summary>
-    Private Sub CO_tsComboBox_MouseUp(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsComboBox.MouseUp
+    Private Sub CO_tsComboBox_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsComboBox.MouseUp
         Try
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsComments_MouseDown(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsComments.MouseDown
+    Private Sub CO_tsComments_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsComments.MouseDown
         Try
             CO_MouseIsDown = True
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsComments_MouseMove(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsComments.MouseMove
+    Private Sub CO_tsComments_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsComments.MouseMove
         Try
             If CO_MouseIsDown = True Then
                 ' The payload is this button's name, with Link only, as for the drop-down button.
@@ -79,30 +79,30 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             End If
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsComments_MouseUp(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsComments.MouseUp
+    Private Sub CO_tsComments_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsComments.MouseUp
         Try
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsLabel_MouseDown(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsLabel.MouseDown
+    Private Sub CO_tsLabel_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsLabel.MouseDown
         Try
             CO_MouseIsDown = True
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsLabel_MouseMove(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsLabel.MouseMove
+    Private Sub CO_tsLabel_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsLabel.MouseMove
         Try
             If CO_MouseIsDown = True Then
                 ' The payload is this button's name, with Link only, as for the drop-down button.
@@ -110,30 +110,30 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             End If
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsLabel_MouseUp(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsLabel.MouseUp
+    Private Sub CO_tsLabel_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsLabel.MouseUp
         Try
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsDate_MouseDown(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsDate.MouseDown
+    Private Sub CO_tsDate_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsDate.MouseDown
         Try
             CO_MouseIsDown = True
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsDate_MouseMove(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsDate.MouseMove
+    Private Sub CO_tsDate_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsDate.MouseMove
         Try
             If CO_MouseIsDown = True Then
                 ' This is the same drag as the other buttons, with this button's name as the
@@ -142,30 +142,30 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             End If
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsDate_MouseUp(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsDate.MouseUp
+    Private Sub CO_tsDate_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsDate.MouseUp
         Try
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsFiles_MouseDown(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsFiles.MouseDown
+    Private Sub CO_tsFiles_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsFiles.MouseDown
         Try
             CO_MouseIsDown = True
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsFiles_MouseMove(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsFiles.MouseMove
+    Private Sub CO_tsFiles_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsFiles.MouseMove
         Try
             If CO_MouseIsDown = True Then
                 ' The payload is this button's name, with Link only, as for the drop-down button.
@@ -173,30 +173,30 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             End If
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsFiles_MouseUp(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsFiles.MouseUp
+    Private Sub CO_tsFiles_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsFiles.MouseUp
         Try
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsGrid_MouseDown(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsGrid.MouseDown
+    Private Sub CO_tsGrid_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsGrid.MouseDown
         Try
             CO_MouseIsDown = True
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsGrid_MouseMove(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsGrid.MouseMove
+    Private Sub CO_tsGrid_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsGrid.MouseMove
         Try
             If CO_MouseIsDown = True Then
                 ' The payload is this button's name, with Link only, as for the drop-down button.
@@ -204,30 +204,30 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             End If
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsGrid_MouseUp(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsGrid.MouseUp
+    Private Sub CO_tsGrid_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsGrid.MouseUp
         Try
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsLookup_MouseDown(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsLookup.MouseDown
+    Private Sub CO_tsLookup_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsLookup.MouseDown
         Try
             CO_MouseIsDown = True
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsLookup_MouseMove(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsLookup.MouseMove
+    Private Sub CO_tsLookup_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsLookup.MouseMove
         Try
             If CO_MouseIsDown = True Then
                 ' The payload is this button's name, with Link only, as for the drop-down button.
@@ -235,30 +235,30 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             End If
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsLookup_MouseUp(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsLookup.MouseUp
+    Private Sub CO_tsLookup_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsLookup.MouseUp
         Try
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsTreeView_MouseDown(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsTreeView.MouseDown
+    Private Sub CO_tsTreeView_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsTreeView.MouseDown
         Try
             CO_MouseIsDown = True
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsTreeView_MouseMove(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsTreeView.MouseMove
+    Private Sub CO_tsTreeView_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsTreeView.MouseMove
         Try
             If CO_MouseIsDown = True Then
                 ' The payload is this button's name, with Link only, as for the drop-down button.
@@ -266,16 +266,16 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             End If
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub
 
-    Private Sub CO_tsTreeView_MouseUp(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_tsTreeView.MouseUp
+    Private Sub CO_tsTreeView_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_tsTreeView.MouseUp
         Try
             CO_MouseIsDown = False
         Catch ex As Exception
-            cf_logError(ex, Me, e, g)
+            cf_logError(ex, Me, sender, e)
             Throw
         End Try
     End Sub

@@ -8,55 +8,55 @@ Namespace A
 Partial Class CO_advTitaniumGP_frmElasticDesigner
     Inherits Form
 
-    Private Sub CO_tsNumericBox_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tsNumericBox.Click
+    Private Sub CO_tsNumericBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tsNumericBox.Click
         CO_AddNumericBox(40, 30, 0, 0)
     End Sub
 
-    Private Sub CO_tsCheckBox_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tsCheckBox.Click
+    Private Sub CO_tsCheckBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tsCheckBox.Click
         CO_AddCheckBox(10, 100, 0, 0)
     End Sub
 
-    Private Sub CO_tsPictureBox_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tsPictureBox.Click
+    Private Sub CO_tsPictureBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tsPictureBox.Click
         CO_AddPictureBox(0, 0, 0, 0, "")
     End Sub
 
-    Private Sub CO_tsComboBox_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tsComboBox.Click
+    Private Sub CO_tsComboBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tsComboBox.Click
         CO_AddComboBox(0, 0, 0, 0)
     End Sub
 
-    Private Sub CO_tsComments_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tsComments.Click
+    Private Sub CO_tsComments_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tsComments.Click
         CO_AddComments(0, 0, 0, 0)
     End Sub
 
-    Private Sub CO_tsLabel_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tsLabel.Click
+    Private Sub CO_tsLabel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tsLabel.Click
         CO_AddLabel(5, 5, 0, 0)
     End Sub
 
-    Private Sub CO_tsDate_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tsDate.Click
+    Private Sub CO_tsDate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tsDate.Click
         CO_AddDate(0, 0, 0, 0)
     End Sub
 
-    Private Sub CO_tsFiles_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tsFiles.Click
+    Private Sub CO_tsFiles_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tsFiles.Click
         CO_AddFiles(0, 0, 0, 0)
     End Sub
 
-    Private Sub CO_tsGrid_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tsGrid.Click
+    Private Sub CO_tsGrid_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tsGrid.Click
         CO_AddGrid(0, 0, 0, 0)
     End Sub
 
-    Private Sub CO_tsLookup_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tsLookup.Click
+    Private Sub CO_tsLookup_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tsLookup.Click
         CO_AddLookup(0, 0, 0, 0)
     End Sub
 
-    Private Sub CO_tsTreeView_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tsTreeView.Click
+    Private Sub CO_tsTreeView_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tsTreeView.Click
         CO_AddTreeView(0, 0, 0, 0)
     End Sub
 
-    Private Sub CO_tsArrangeIcons_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tsArrangeIcons.Click
+    Private Sub CO_tsArrangeIcons_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tsArrangeIcons.Click
         Call CO_ArrangeControls()
     End Sub
 
-    Private Sub CO_tsClearWindow_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tsClearWindow.Click
+    Private Sub CO_tsClearWindow_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tsClearWindow.Click
         ' The result is kept as an Integer and compared with DialogResult values. Button2 makes No
         ' the default, so pressing Enter does not clear the window.
         Dim Clear As Integer = MessageBox.Show("This action will remove ALL processing history." + Chr(13) + "Do you want to continue?" + Chr(13) + "all controls will be deleted from the advanced window ", "Clear Elastic Window", MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
