@@ -3,11 +3,11 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
-    ''' Builds a multiline comment field panel. The value 999999 in e, m or o asks for a default;
+    ''' Builds a multiline comment field panel. The value 999999 in iLeft, iWidth or iHeight asks for a default;
     ''' any other value is used as given. Omitted arguments are 0, not 999999, so a call with no
     ''' arguments gives a zero-sized panel at 0,0.
     ''' </summary>
-    Private Function CO_AddComments(Optional ByVal e As Integer = 0, Optional ByVal g As Integer = 0, Optional ByVal m As Integer = 0, Optional ByVal o As Integer = 0) As daltaDex.advPanel
+    Private Function CO_AddComments(Optional ByVal iLeft As Integer = 0, Optional ByVal iTop As Integer = 0, Optional ByVal iWidth As Integer = 0, Optional ByVal iHeight As Integer = 0) As daltaDex.advPanel
         Try
             Dim aPanel As New daltaDex.advPanel
             Dim aTextBox As New TextBox
@@ -26,33 +26,33 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
             aPanel.DisplayOnly = False
 
             ' Default width leaves a 20-pixel margin inside the designer surface.
-            If m = 999999 Then
+            If iWidth = 999999 Then
                 aPanel.Width = CO_panelDesigner.Width - 20
             Else
-                aPanel.Width = m
+                aPanel.Width = iWidth
             End If
 
-            If o = 999999 Then
+            If iHeight = 999999 Then
                 aPanel.Height = 300
             Else
-                aPanel.Height = o
+                aPanel.Height = iHeight
             End If
 
-            ' Only e controls reset and stacking. When e is 999999, g is ignored and the panel
+            ' Only iLeft controls reset and stacking. When iLeft is 999999, iTop is ignored and the panel
             ' goes to the running top at left 10.
-            If e = 999999 Then
+            If iLeft = 999999 Then
                 aPanel.LocationReset = False
             Else
                 aPanel.LocationReset = True
             End If
 
 
-            If e = 999999 Then
+            If iLeft = 999999 Then
                 aPanel.Top = CO_iLastTop
                 aPanel.Left = 10
             Else
-                aPanel.Top = g
-                aPanel.Left = e
+                aPanel.Top = iTop
+                aPanel.Left = iLeft
             End If
 
             ' Negative coordinates from a caller are moved to 10, not to 0, so the panel keeps the
@@ -116,7 +116,7 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
     ''' Builds a panel with a title and a small handle icon. Its ControlType is "ComboBox" and its
     ''' data comes from a list of values.
     ''' </summary>
-    Private Function CO_AddLabel(Optional ByVal e As Integer = 0, Optional ByVal g As Integer = 0, Optional ByVal m As Integer = 0, Optional ByVal o As Integer = 0) As daltaDex.advPanel
+    Private Function CO_AddLabel(Optional ByVal iLeft As Integer = 0, Optional ByVal iTop As Integer = 0, Optional ByVal iWidth As Integer = 0, Optional ByVal iHeight As Integer = 0) As daltaDex.advPanel
         Try
             Dim aPanel As New daltaDex.advPanel
             Dim aLabel As New Label
@@ -134,31 +134,31 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
             ' A max length of 0 is stored as given.
             aPanel.MaxLength = 0
 
-            If m = 999999 Then
+            If iWidth = 999999 Then
                 aPanel.Width = CO_panelDesigner.Width - 20
             Else
-                aPanel.Width = m
+                aPanel.Width = iWidth
             End If
 
             ' Default height is 80, enough for the title row.
-            If o = 999999 Then
+            If iHeight = 999999 Then
                 aPanel.Height = 80
             Else
-                aPanel.Height = o
+                aPanel.Height = iHeight
             End If
 
-            If e = 999999 Then
+            If iLeft = 999999 Then
                 aPanel.LocationReset = False
             Else
                 aPanel.LocationReset = True
             End If
 
-            If e = 999999 Then
+            If iLeft = 999999 Then
                 aPanel.Top = CO_iLastTop
                 aPanel.Left = 10
             Else
-                aPanel.Top = g
-                aPanel.Left = e
+                aPanel.Top = iTop
+                aPanel.Left = iLeft
             End If
 
             If aPanel.Top < 0 Then
@@ -206,7 +206,7 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
     ''' Builds a date picker field panel. Its default height of 55 fits the title row plus the
     ''' picker at top 30.
     ''' </summary>
-    Private Function CO_AddDate(Optional ByVal e As Integer = 0, Optional ByVal g As Integer = 0, Optional ByVal m As Integer = 0, Optional ByVal o As Integer = 0) As daltaDex.advPanel
+    Private Function CO_AddDate(Optional ByVal iLeft As Integer = 0, Optional ByVal iTop As Integer = 0, Optional ByVal iWidth As Integer = 0, Optional ByVal iHeight As Integer = 0) As daltaDex.advPanel
         Try
             Dim aPanel As New daltaDex.advPanel
             Dim aDatePicker As New DateTimePicker
@@ -225,30 +225,30 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
             aPanel.DisplayOnly = False
             aPanel.advName = CO_GetNewPanelName()
 
-            If m = 999999 Then
+            If iWidth = 999999 Then
                 aPanel.Width = CO_panelDesigner.Width - 20
             Else
-                aPanel.Width = m
+                aPanel.Width = iWidth
             End If
 
-            If o = 999999 Then
+            If iHeight = 999999 Then
                 aPanel.Height = 55
             Else
-                aPanel.Height = o
+                aPanel.Height = iHeight
             End If
 
-            If e = 999999 Then
+            If iLeft = 999999 Then
                 aPanel.LocationReset = False
             Else
                 aPanel.LocationReset = True
             End If
 
-            If e = 999999 Then
+            If iLeft = 999999 Then
                 aPanel.Top = CO_iLastTop
                 aPanel.Left = 10
             Else
-                aPanel.Top = g
-                aPanel.Left = e
+                aPanel.Top = iTop
+                aPanel.Left = iLeft
             End If
 
             If aPanel.Top < 0 Then
@@ -308,7 +308,7 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
     ''' Builds a file attachment panel. Its ControlType is "Link" and it shows a file image with a
     ''' folder button.
     ''' </summary>
-    Private Function CO_AddFiles(Optional ByVal e As Integer = 0, Optional ByVal g As Integer = 0, Optional ByVal m As Integer = 0, Optional ByVal o As Integer = 0) As daltaDex.advPanel
+    Private Function CO_AddFiles(Optional ByVal iLeft As Integer = 0, Optional ByVal iTop As Integer = 0, Optional ByVal iWidth As Integer = 0, Optional ByVal iHeight As Integer = 0) As daltaDex.advPanel
         Try
             Dim aPanel As New daltaDex.advPanel
             Dim aPicture As New PictureBox
@@ -323,33 +323,33 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
             aPanel.ControlType = "Link"
             aPanel.FieldName = CO_GetNewPanelName(aPanel.ControlType)
 
-            If m = 999999 Then
+            If iWidth = 999999 Then
                 aPanel.Width = CO_panelDesigner.Width - 20
             Else
-                aPanel.Width = m
+                aPanel.Width = iWidth
             End If
 
             ' The default height of 300 holds the image area from top 32 to 272, with room below.
-            If o = 999999 Then
+            If iHeight = 999999 Then
                 aPanel.Height = 300
             Else
-                aPanel.Height = o
+                aPanel.Height = iHeight
             End If
 
 
-            If e = 999999 Then
+            If iLeft = 999999 Then
                 aPanel.LocationReset = False
             Else
                 aPanel.LocationReset = True
             End If
 
 
-            If e = 999999 Then
+            If iLeft = 999999 Then
                 aPanel.Top = CO_iLastTop
                 aPanel.Left = 10
             Else
-                aPanel.Top = g
-                aPanel.Left = e
+                aPanel.Top = iTop
+                aPanel.Left = iLeft
             End If
 
             If aPanel.Top < 0 Then

@@ -5,10 +5,10 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
 
     ''' <summary>
     ''' Returns a grid panel already added to the designer, selected in the property editor and
-    ''' draggable. e is Left, g is Top, m is Width and o is Height, and zero means the default for
-    ''' each. When e is zero the panel is stacked at the cursor and g is ignored.
+    ''' draggable. Zero in iLeft, iTop, iWidth or iHeight means the default for
+    ''' each. When iLeft is zero the panel is stacked at the cursor and iTop is ignored.
     ''' </summary>
-    Private Function CO_AddGrid(Optional ByVal e As Integer = 0, Optional ByVal g As Integer = 0, Optional ByVal m As Integer = 0, Optional ByVal o As Integer = 0) As daltaDex.advPanel
+    Private Function CO_AddGrid(Optional ByVal iLeft As Integer = 0, Optional ByVal iTop As Integer = 0, Optional ByVal iWidth As Integer = 0, Optional ByVal iHeight As Integer = 0) As daltaDex.advPanel
 
 
         Try
@@ -33,24 +33,24 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
 
             ' With the default width on a 400-pixel designer, the panel is 390 wide and the inner
             ' grid is 380.
-            If m = 0 Then
+            If iWidth = 0 Then
                 pnlAdvPanelGrid.Width = CO_panelDesigner.Width - 10
 
             Else
-                pnlAdvPanelGrid.Width = m
+                pnlAdvPanelGrid.Width = iWidth
             End If
 
-            If o = 0 Then
+            If iHeight = 0 Then
                 pnlAdvPanelGrid.Height = 35
             Else
 
-                pnlAdvPanelGrid.Height = o
+                pnlAdvPanelGrid.Height = iHeight
             End If
 
 
             ' Auto-placed panels get LocationReset 1 and positioned panels get 0, so the flag
-            ' follows e alone, not g.
-            If e = 0 Then
+            ' follows iLeft alone, not iTop.
+            If iLeft = 0 Then
                 pnlAdvPanelGrid.LocationReset = 1
             Else
                 pnlAdvPanelGrid.LocationReset = 0
@@ -58,12 +58,12 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
 
             End If
 
-            If e = 0 Then
+            If iLeft = 0 Then
                 pnlAdvPanelGrid.Top = CO_iLastTop
                 pnlAdvPanelGrid.Left = 10
             Else
-                pnlAdvPanelGrid.Top = g
-                pnlAdvPanelGrid.Left = e
+                pnlAdvPanelGrid.Top = iTop
+                pnlAdvPanelGrid.Left = iLeft
 
             End If
 
@@ -144,10 +144,10 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
 
 
     ''' <summary>
-    ''' Lookup panel with the same e, g, m, o rules as the grid. It defaults to a 10-character
+    ''' Lookup panel with the same iLeft, iTop, iWidth, iHeight rules as the grid. It defaults to a 10-character
     ''' custom field that can be edited.
     ''' </summary>
-    Private Function CO_AddLookup(Optional ByVal e As Integer = 0, Optional ByVal g As Integer = 0, Optional ByVal m As Integer = 0, Optional ByVal o As Integer = 0) As daltaDex.advPanel
+    Private Function CO_AddLookup(Optional ByVal iLeft As Integer = 0, Optional ByVal iTop As Integer = 0, Optional ByVal iWidth As Integer = 0, Optional ByVal iHeight As Integer = 0) As daltaDex.advPanel
 
 
         Try
@@ -169,22 +169,22 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
             pnlAdvPanelDropDown.DisplayOnly = 0
 
 
-            If m = 0 Then
+            If iWidth = 0 Then
                 pnlAdvPanelDropDown.Width = CO_panelDesigner.Width - 10
 
             Else
-                pnlAdvPanelDropDown.Width = m
+                pnlAdvPanelDropDown.Width = iWidth
             End If
 
-            If o = 0 Then
+            If iHeight = 0 Then
                 pnlAdvPanelDropDown.Height = 35
             Else
 
-                pnlAdvPanelDropDown.Height = o
+                pnlAdvPanelDropDown.Height = iHeight
             End If
 
 
-            If e = 0 Then
+            If iLeft = 0 Then
                 pnlAdvPanelDropDown.LocationReset = 1
             Else
                 pnlAdvPanelDropDown.LocationReset = 0
@@ -192,12 +192,12 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
 
             End If
 
-            If e = 0 Then
+            If iLeft = 0 Then
                 pnlAdvPanelDropDown.Top = CO_iLastTop
                 pnlAdvPanelDropDown.Left = 10
             Else
-                pnlAdvPanelDropDown.Top = g
-                pnlAdvPanelDropDown.Left = e
+                pnlAdvPanelDropDown.Top = iTop
+                pnlAdvPanelDropDown.Left = iLeft
 
             End If
 
@@ -250,10 +250,10 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
     End Function
 
     ''' <summary>
-    ''' Tree panel with the same e, g, m, o rules. It defaults to height 100 and a 15-character
+    ''' Tree panel with the same iLeft, iTop, iWidth, iHeight rules. It defaults to height 100 and a 15-character
     ''' display-only string field. Its default width leaves a 13-pixel margin instead of 10.
     ''' </summary>
-    Private Function CO_AddTreeView(Optional ByVal e As Integer = 0, Optional ByVal g As Integer = 0, Optional ByVal m As Integer = 0, Optional ByVal o As Integer = 0) As daltaDex.advPanel
+    Private Function CO_AddTreeView(Optional ByVal iLeft As Integer = 0, Optional ByVal iTop As Integer = 0, Optional ByVal iWidth As Integer = 0, Optional ByVal iHeight As Integer = 0) As daltaDex.advPanel
 
 
         Try
@@ -276,23 +276,23 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
             pnlAdvPanelTree.DisplayOnly = 1
 
 
-            If m = 0 Then
+            If iWidth = 0 Then
                 pnlAdvPanelTree.Width = CO_panelDesigner.Width - 13
 
             Else
-                pnlAdvPanelTree.Width = m
+                pnlAdvPanelTree.Width = iWidth
             End If
 
-            If o = 0 Then
+            If iHeight = 0 Then
                 pnlAdvPanelTree.Height = 100
             Else
 
-                pnlAdvPanelTree.Height = o
+                pnlAdvPanelTree.Height = iHeight
             End If
             pnlAdvPanelTree.SQLScript = ""
 
 
-            If e = 0 Then
+            If iLeft = 0 Then
                 pnlAdvPanelTree.LocationReset = 1
             Else
                 pnlAdvPanelTree.LocationReset = 0
@@ -300,12 +300,12 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
 
             End If
 
-            If e = 0 Then
+            If iLeft = 0 Then
                 pnlAdvPanelTree.Top = CO_iLastTop
                 pnlAdvPanelTree.Left = 10
             Else
-                pnlAdvPanelTree.Top = g
-                pnlAdvPanelTree.Left = e
+                pnlAdvPanelTree.Top = iTop
+                pnlAdvPanelTree.Left = iLeft
 
             End If
 
@@ -325,7 +325,7 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
             lblName.Name = "Name"
             lblName.Height = 20
             ' The label and tree widths come from the designer width, not the panel width, so a
-            ' custom m does not resize them.
+            ' custom iWidth does not resize them.
             lblName.Width = CO_panelDesigner.Width - 10
             lblName.Left = 5
 
