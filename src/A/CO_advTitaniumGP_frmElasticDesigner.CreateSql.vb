@@ -9,13 +9,13 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
 
 #Region " Extras "
     ''' <summary>
-    ''' Builds the table script for the selected tree node. With e False it returns the column
-    ''' script, then the ...3 separator, then the extended-property script. With e True it returns
+    ''' Builds the table script for the selected tree node. With bExtendedOnly False it returns the column
+    ''' script, then the ...3 separator, then the extended-property script. With bExtendedOnly True it returns
     ''' only the extended-property script. It returns "" when no window name resolves or when any
     ''' step in the Try fails. It overwrites the shared CO_sSQL, CO_sSQLExtended and CO_iLastTop
     ''' fields every time it gets past the window check.
     ''' </summary>
-    Private Function CO_CreateSQL(Optional ByVal e As Boolean = False) As String
+    Private Function CO_CreateSQL(Optional ByVal bExtendedOnly As Boolean = False) As String
         Dim sWinName As String
         Dim sTablename As String
         Dim bPerson As Boolean
@@ -341,7 +341,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             End If
             ' CO_sSQL is rebuilt even when only the extended part is returned, so the shared field
             ' still changes.
-            If e Then
+            If bExtendedOnly Then
                 CO_CreateSQL = CO_sSQLExtended
             Else
                 ' ...3 is the same separator used between header lines, here placed between the

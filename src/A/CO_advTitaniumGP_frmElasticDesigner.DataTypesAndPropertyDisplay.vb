@@ -16,10 +16,10 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
     ''' Maps a field data type name to a SQL Server column type name. Input with no matching case,
     ''' or any error, returns an empty string.
     ''' </summary>
-    Private Function CO_RDataType(ByVal e As String) As String
+    Private Function CO_RDataType(ByVal sDataType As String) As String
         CO_RDataType = ""
         Try
-            Select Case e
+            Select Case sDataType
                 Case CStr(CO_RDataTypes.CO_dtByte) '"Byte"
                     CO_RDataType = CStr(CO_RDataTypes.tinyint) '"tinyint"
                 Case CStr(CO_RDataTypes.CO_dtDBCSChar) '"Char"
@@ -88,18 +88,18 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub CO_ChangeElasticSize(ByVal e As Integer)
+    Private Sub CO_ChangeElasticSize(ByVal iSize As Integer)
         Try
             ' Clamps the size to 1..3 before the width lookup. For example, 5 becomes 3 (160 px)
             ' and 0 or -2 becomes 1 (60 px).
-            If e > 3 Then
-                e = 3
+            If iSize > 3 Then
+                iSize = 3
             End If
-            If e > 0 And e < 1 Then
-                e = 1
+            If iSize > 0 And iSize < 1 Then
+                iSize = 1
             End If
-            If e < 1 Then e = 1
-            Select Case e
+            If iSize < 1 Then iSize = 1
+            Select Case iSize
                 Case 1 : CO_tabControlDemo.Width = 60
                 Case 2 : CO_tabControlDemo.Width = 110
                 Case 3
@@ -130,15 +130,15 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
 
         End Try
     End Sub
-    Private Sub CO_ShowPropertiesGPWindow(ByVal e As String)
+    Private Sub CO_ShowPropertiesGPWindow(ByVal sTabKey As String)
         Dim aRibbonAppButtonsPropertiesWindow As CO_advTitaniumGP_AppSettings_GPWindow
         Dim aTabWidth As Integer
         Try
             aRibbonAppButtonsPropertiesWindow = New CO_advTitaniumGP_AppSettings_GPWindow
 
 
-            ' e is a tab page key. An unknown key leaves the grid unchanged through the catch.
-            aTabWidth = CO_tabControlDemo.TabPages(e).Width
+            ' sTabKey is a tab page key. An unknown key leaves the grid unchanged through the catch.
+            aTabWidth = CO_tabControlDemo.TabPages(sTabKey).Width
             If aTabWidth > 60 Then
                 aRibbonAppButtonsPropertiesWindow.CO_ElasticWindowSize = CO_ElasticSize_160_160
             ElseIf aTabWidth > 110 Then
@@ -147,7 +147,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
                 aRibbonAppButtonsPropertiesWindow.CO_ElasticWindowSize = CO_ElasticSize_60_60
             End If
             ' The grid ends up with the tab page's current width in pixels.
-            aRibbonAppButtonsPropertiesWindow.CO_ElasticWindowSize = CO_tabControlDemo.TabPages(e).Width
+            aRibbonAppButtonsPropertiesWindow.CO_ElasticWindowSize = CO_tabControlDemo.TabPages(sTabKey).Width
 
 
 

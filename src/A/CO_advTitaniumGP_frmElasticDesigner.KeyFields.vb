@@ -15,10 +15,10 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
 #Region "Default Methods"
     ''' <summary>
     ''' Fills the six key-field checkboxes for the window being designed. Visibility follows the key
-    ''' names chosen for that window. Enabled state follows the tree selection, and passing e = True
+    ''' names chosen for that window. Enabled state follows the tree selection, and passing bDisableAll = True
     ''' always disables them.
     ''' </summary>
-    Private Sub CO_EWKeyFields(Optional ByVal e As Boolean = False)
+    Private Sub CO_EWKeyFields(Optional ByVal bDisableAll As Boolean = False)
         Try
             Dim sName As String = ""
             ' Every case below sets only the key names it needs, so all six are cleared first;
@@ -43,9 +43,9 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             CO_CheckBox5.Checked = False
             CO_CheckBox6.Checked = False
             ' The key boxes and the timestamp, row ID and index options can be edited only when a
-            ' "Tables" node is selected and e is False. In every other case they stay visible but
+            ' "Tables" node is selected and bDisableAll is False. In every other case they stay visible but
             ' read-only.
-            If CO_tvElasticWindows.SelectedNode.Tag = "Tables" And e = False Then
+            If CO_tvElasticWindows.SelectedNode.Tag = "Tables" And bDisableAll = False Then
                 CO_CheckBox1.Enabled = True
                 CO_CheckBox2.Enabled = True
                 CO_CheckBox3.Enabled = True

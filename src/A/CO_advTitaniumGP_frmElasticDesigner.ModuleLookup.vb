@@ -8,131 +8,131 @@ Namespace A
         ''' rejected or unmatched input gives "". The return type is undeclared, so callers receive
         ''' the result as Object.
         ''' </summary>
-        Private Function CO_GetModulefromElasticObj(ByVal e As String)
-            Dim m As String = ""
+        Private Function CO_GetModulefromElasticObj(ByVal sElasticObj As String)
+            Dim sModuleKey As String = ""
             Dim sNeat As String = ""
             ' Preset so that the final Return yields "" when an exception skips the Return inside
             ' the Try.
             CO_GetModulefromElasticObj = ""
             Try    'this is to trap the case where it is Power Builder
-                If e.IndexOf("£") = 0 Then
-                    e = e.Substring(1).Split("£"c)(0)
+                If sElasticObj.IndexOf("£") = 0 Then
+                    sElasticObj = sElasticObj.Substring(1).Split("£"c)(0)
                 End If
                 ' Or evaluates all three tests. A Nothing input has already thrown at the IndexOf
                 ' above and landed in the catch. The "Account" search is case-sensitive, while the
                 ' "divider" test ignores case. The 25-character floor keeps the Substring start of
                 ' 16 inside the string.
-                If e.ToString.ToLower.StartsWith("divider") = True Or e.Length < 25 Or e.IndexOf("Account") < 0 Then Return ""
+                If sElasticObj.ToString.ToLower.StartsWith("divider") = True Or sElasticObj.Length < 25 Or sElasticObj.IndexOf("Account") < 0 Then Return ""
                 ' Takes the text from index 16 up to two characters before "Account", then drops
                 ' all spaces. For example, with "Account" at index 40 this reads 22 characters,
                 ' indexes 16 to 37. If "Account" sits before index 18, the length goes negative,
                 ' Substring throws, and the catch below returns "".
-                sNeat = e.Substring(16, e.IndexOf("Account") - 18).Replace(" ", "")
+                sNeat = sElasticObj.Substring(16, sElasticObj.IndexOf("Account") - 18).Replace(" ", "")
                 ' Both sides have their spaces removed, so only the remaining characters must
                 ' match, under the Option Compare setting in effect. The first matching Case wins:
                 ' if two window-name constants strip to the same text, only the earlier module is
-                ' returned. No match leaves m as "".
+                ' returned. No match leaves sModuleKey as "".
                 Select Case sNeat
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNCompanySetup.Replace(" ", "")
-                        m = "CO_CompanySetup"
+                        sModuleKey = "CO_CompanySetup"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNAccountMaintenance.Replace(" ", "")
-                        m = "CO_GLTransactionEntry"
+                        sModuleKey = "CO_GLTransactionEntry"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNQuickJournal.Replace(" ", "")
-                        m = "CO_GLTransactionEntry"
+                        sModuleKey = "CO_GLTransactionEntry"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNAATrxDimCodeMnt.Replace(" ", "")
-                        m = "CO_GLTransactionEntry"
+                        sModuleKey = "CO_GLTransactionEntry"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerAddressMaintenance.Replace(" ", "")
-                        m = "CO_RMCustomerAddress"
+                        sModuleKey = "CO_RMCustomerAddress"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerItemMaintenance.Replace(" ", "")
-                        m = "CO_RMCustomerAddress"
+                        sModuleKey = "CO_RMCustomerAddress"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerMaintenance.Replace(" ", "")
-                        m = "CO_RMCustomerAddress"
+                        sModuleKey = "CO_RMCustomerAddress"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNEmployeeMaintenance.Replace(" ", "")
-                        m = "CO_HREmployee"
+                        sModuleKey = "CO_HREmployee"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemMaintenance.Replace(" ", "")
-                        m = "CO_IVItem"
+                        sModuleKey = "CO_IVItem"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemQuantitiesMaintenance.Replace(" ", "")
-                        m = "CO_IVItem"
+                        sModuleKey = "CO_IVItem"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemTransactionEntry.Replace(" ", "")
-                        m = "CO_IVItem"
+                        sModuleKey = "CO_IVItem"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemTransferEntry.Replace(" ", "")
-                        m = "CO_IVItem"
+                        sModuleKey = "CO_IVItem"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemPriceList.Replace(" ", "")
-                        m = "CO_IVItem"
+                        sModuleKey = "CO_IVItem"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNPayablesTransactionEntry.Replace(" ", "")
-                        m = "CO_PM"
+                        sModuleKey = "CO_PM"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNPayablesTransactionEntryDist.Replace(" ", "")
-                        m = "CO_PM"
+                        sModuleKey = "CO_PM"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNVoidHistoric.Replace(" ", "")
-                        m = "CO_PM"
+                        sModuleKey = "CO_PM"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNVoidOpen.Replace(" ", "")
-                        m = "CO_PM"
+                        sModuleKey = "CO_PM"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNPayablesTransactionInq.Replace(" ", "")
-                        m = "CO_PM"
+                        sModuleKey = "CO_PM"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNPurchaseOrderEntry.Replace(" ", "")
-                        m = "CO_PM"
+                        sModuleKey = "CO_PM"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNReceivingsTransactionEntry.Replace(" ", "")
-                        m = "CO_PM"
+                        sModuleKey = "CO_PM"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNPOPInvoices.Replace(" ", "")
-                        m = "CO_PM"
+                        sModuleKey = "CO_PM"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNRecSerialTransactionEntry.Replace(" ", "")
-                        m = "CO_PM"
+                        sModuleKey = "CO_PM"
                     ' Sales, collections and salesperson windows all map to the receivables key
                     ' "CO_RMCustomerAddress".
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNSalesProspectMaintenance.Replace(" ", "")
-                        m = "CO_RMCustomerAddress"
+                        sModuleKey = "CO_RMCustomerAddress"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNSalesTerritoryMaintenance.Replace(" ", "")
-                        m = "CO_RMCustomerAddress"
+                        sModuleKey = "CO_RMCustomerAddress"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNSalesTransactionEntry.Replace(" ", "")
-                        m = "CO_RMCustomerAddress"
+                        sModuleKey = "CO_RMCustomerAddress"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNPriceSheetMnt.Replace(" ", "")
-                        m = "CO_IVItem"
+                        sModuleKey = "CO_IVItem"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNSalesSerialEntry.Replace(" ", "")
-                        m = "CO_RMCustomerAddress"
+                        sModuleKey = "CO_RMCustomerAddress"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNSalesTransactionInquiry.Replace(" ", "")
-                        m = "CO_RMCustomerAddress"
+                        sModuleKey = "CO_RMCustomerAddress"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNSalespersonMaintenance.Replace(" ", "")
-                        m = "CO_RMCustomerAddress"
+                        sModuleKey = "CO_RMCustomerAddress"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNReceivablesTransactionEntry.Replace(" ", "")
-                        m = "CO_RMCustomerAddress"
+                        sModuleKey = "CO_RMCustomerAddress"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNRMCashApply.Replace(" ", "")
-                        m = "CO_RMCustomerAddress"
+                        sModuleKey = "CO_RMCustomerAddress"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNReceivablesTransactionInquiry.Replace(" ", "")
-                        m = "CO_RMCustomerAddress"
+                        sModuleKey = "CO_RMCustomerAddress"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNSiteMaintenance.Replace(" ", "")
-                        m = "CO_IVItem"
+                        sModuleKey = "CO_IVItem"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemResourcePlanning.Replace(" ", "")
-                        m = "CO_IVItem"
+                        sModuleKey = "CO_IVItem"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNTransactionEntry.Replace(" ", "")
-                        m = "CO_GLTransactionEntry"
+                        sModuleKey = "CO_GLTransactionEntry"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNVendorAddressMaintenance.Replace(" ", "")
-                        m = "CO_PM"
+                        sModuleKey = "CO_PM"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNVendorMaintenance.Replace(" ", "")
-                        m = "CO_PM"
+                        sModuleKey = "CO_PM"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNCollectionsMaint.Replace(" ", "")
-                        m = "CO_RMCustomerAddress"
+                        sModuleKey = "CO_RMCustomerAddress"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNJEInquiry.Replace(" ", "")
-                        m = "CO_GLTransactionEntry"
+                        sModuleKey = "CO_GLTransactionEntry"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNHRApplicant.Replace(" ", "")
-                        m = "CO_HREmployee"
+                        sModuleKey = "CO_HREmployee"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNHRDiscipline.Replace(" ", "")
-                        m = "CO_HREmployee"
+                        sModuleKey = "CO_HREmployee"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNSYPaymentTerms.Replace(" ", "")
-                        m = "CO_SystemMaintenance"
+                        sModuleKey = "CO_SystemMaintenance"
                     ' Manufacturing and planning windows share the inventory key rather than
                     ' having one of their own.
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNMOEntry.Replace(" ", "")
-                        m = "CO_IVItem"
+                        sModuleKey = "CO_IVItem"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNMRPWorkbench.Replace(" ", "")
-                        m = "CO_IVItem"
+                        sModuleKey = "CO_IVItem"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNMRPItemInquiry.Replace(" ", "")
-                        m = "CO_IVItem"
+                        sModuleKey = "CO_IVItem"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNMFGBillOfMaterialsEntry.Replace(" ", "")
-                        m = "CO_IVItem"
+                        sModuleKey = "CO_IVItem"
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNMFGBillOfMaterialsView.Replace(" ", "")
-                        m = "CO_IVItem"
+                        sModuleKey = "CO_IVItem"
                 End Select
-                Return m
+                Return sModuleKey
             Catch ex As Exception
                 ' The warning appears for any exception, including a Nothing input or a bad
                 ' Substring range. Its return value is not used.

@@ -10,7 +10,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
     ''' matches none. The area window picked in each Case only decides whether a match counts; the
     ''' caller receives just the window name, as a String.
     ''' </summary>
-    Private Function CO_GetGPWindowfromElasticObj(ByVal e As String) As Object
+    Private Function CO_GetGPWindowfromElasticObj(ByVal sElasticObj As String) As Object
         Dim sRet As Object
         ' Starts empty so that a rejected identifier passes through the Select without a match and
         ' ends as "".
@@ -21,29 +21,29 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             ' The expression reads as (IndexOf("|") = -1) = False, so it is true only when a "|"
             ' is present. Everything from the first "|" on is dropped, e.g. "abc.window|3" becomes
             ' "abc.window".
-            If e.IndexOf("|") = -1 = False Then
-                e = e.Substring(0, e.IndexOf("|"))
+            If sElasticObj.IndexOf("|") = -1 = False Then
+                sElasticObj = sElasticObj.Substring(0, sElasticObj.IndexOf("|"))
             End If
 
             ' OrElse stops at the first true operand, so an empty identifier never reaches IndexOf
             ' with start index 1 and simply gives no match. A Nothing identifier already throws at
             ' the "|" check. The search starts at 1, so a dot in the first position is ignored, and
             ' the last test only holds when there is no dot after it.
-            If e.ToString.ToLower.StartsWith("frmdictionary") = True OrElse e.Length < 1 OrElse e.IndexOf(".", 1) < 1 Then
+            If sElasticObj.ToString.ToLower.StartsWith("frmdictionary") = True OrElse sElasticObj.Length < 1 OrElse sElasticObj.IndexOf(".", 1) < 1 Then
                 ' This value is always replaced by the assignment after the Select.
                 sRet = ""
             Else
                 ' The length is the dot index minus one, so the character before the dot is cut as
                 ' well: "abc.window" gives "ab". A dot at index 1 gives "", which the blank check
                 ' below treats as no match.
-                sGPObj = e.Substring(0, e.IndexOf(".", 1) - 1)
+                sGPObj = sElasticObj.Substring(0, sElasticObj.IndexOf(".", 1) - 1)
             End If
 
             ' The prefix above is only tested for being non-blank. The value actually matched is
             ' the whole identifier with every ".window" removed, case-sensitively: "abc.window"
             ' gives "abc".
             If sGPObj.Trim <> "" Then
-                sGPObj = e.Replace(".window", "")
+                sGPObj = sElasticObj.Replace(".window", "")
             End If
 
             ' Each Case compares against a name constant with ".window" stripped, so an identifier
