@@ -8,7 +8,7 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmControlDesk
     Inherits System.Windows.Forms.Form
 
-    Private Sub CO_procUpdateThisClient(ByVal e As Boolean)
+    Private Sub CO_procUpdateThisClient(ByVal bForceUpdate As Boolean)
         Dim ws_Url As String = CO_advEmbeddedResources.EmbeddedResources(123587)
         Dim TmpDir As String = System.IO.Path.GetTempPath()
 
@@ -84,8 +84,8 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 End If
 
                 currentAsmblyVersion = System.Reflection.Assembly.GetExecutingAssembly().GetName().Version
-                'if e then we want to ignore versions and require an update
-                If e = True Then
+                'if bForceUpdate then we want to ignore versions and require an update
+                If bForceUpdate = True Then
                     changeZip = 1
                     GoTo upDate
                 ElseIf currentVersionSTR.CompareTo(currentAsmblyVersion) = 1 Then

@@ -50,19 +50,19 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     ''' contains the expected name. Any chain or name error rejects it before the subject is
     ''' examined.
     ''' </summary>
-    Private Shared Function CO_ValidateRemoteCertificate(ByVal e As Object, ByVal g As X509Certificate, ByVal m As X509Chain, ByVal o As SslPolicyErrors) As Boolean
-        Dim x As Boolean
+    Private Shared Function CO_ValidateRemoteCertificate(ByVal sender As Object, ByVal certificate As X509Certificate, ByVal chain As X509Chain, ByVal policyErrors As SslPolicyErrors) As Boolean
+        Dim bNameMatches As Boolean
         Dim y As Boolean
-        x = False
-        If o <> SslPolicyErrors.None OrElse g Is Nothing Then
+        bNameMatches = False
+        If policyErrors <> SslPolicyErrors.None OrElse certificate Is Nothing Then
             Return False
         End If
         ' The subject is upper-cased before the substring match, so the name is found in any case
         ' and at any position in the subject.
-        If g.Subject.ToUpper.Contains("GOLDPLAZA") Then
-            x = True
+        If certificate.Subject.ToUpper.Contains("GOLDPLAZA") Then
+            bNameMatches = True
         End If
-        y = x
+        y = bNameMatches
         Return y
     End Function
 
