@@ -27,16 +27,16 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
 #Region "Events"
 
     Private Sub CO_panelDesigner_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles CO_panelDesigner.DragDrop
-        Dim CS As String
+        Dim sToolTag As String
 
         Try
 
-            CS = DirectCast(e.Data.GetData(DataFormats.Text), String)
+            sToolTag = DirectCast(e.Data.GetData(DataFormats.Text), String)
 
             ' Option Compare Text makes these matches case-insensitive. A drop with no text
             ' payload, or with an unknown tag, matches no case and adds nothing. Each tag must
             ' equal the string its toolbox button passes to DoDragDrop.
-            Select Case CS
+            Select Case sToolTag
                 Case "{TEXTBOX}"
 #If CONFIG = "Debug" Then
                     ' Debug builds halt here on every text box drop. Other configurations compile
@@ -52,17 +52,17 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
                                             , False, False)
 
                 Case "{NUMERICBOX}"
-                    Dim O As daltaDex.advPanel = CO_AddNumericBox(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
+                    Dim oNewPanel As daltaDex.advPanel = CO_AddNumericBox(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
                                                                 , e.Y - Me.Top - CO_tabControlDemo.Top - CO_pnlDrawing.Top - CO_tabDesigner.Top - CO_panelDesigner.Top - 5 _
                                                                 , True, False)
 
                 Case "{CHECKBOX}"
-                    Dim O As daltaDex.advPanel = CO_AddCheckBox(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
+                    Dim oNewPanel As daltaDex.advPanel = CO_AddCheckBox(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
                                                                 , e.Y - Me.Top - CO_tabControlDemo.Top - CO_pnlDrawing.Top - CO_tabDesigner.Top - CO_panelDesigner.Top - 5 _
                                                                 , True, False)
 
                 Case "{PICTUREBOX}"
-                    Dim O As daltaDex.advPanel = CO_AddPictureBox(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
+                    Dim oNewPanel As daltaDex.advPanel = CO_AddPictureBox(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
                                                                         , e.Y - Me.Top - CO_tabControlDemo.Top - CO_pnlDrawing.Top - CO_tabDesigner.Top - CO_panelDesigner.Top - 5 _
                                                                         , False, True)
 
@@ -73,12 +73,12 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
                                             , False, False)
 
                 Case "{COMMENT}"
-                    Dim O As daltaDex.advPanel = CO_AddComments(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
+                    Dim oNewPanel As daltaDex.advPanel = CO_AddComments(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
                                                     , e.Y - Me.Top - CO_tabControlDemo.Top - CO_pnlDrawing.Top - CO_tabDesigner.Top - CO_panelDesigner.Top - 5 _
                                                     , False, False)
 
                 Case "{LABEL}"
-                    Dim O As daltaDex.advPanel = CO_AddLabel(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
+                    Dim oNewPanel As daltaDex.advPanel = CO_AddLabel(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
                                                         , e.Y - Me.Top - CO_tabControlDemo.Top - CO_pnlDrawing.Top - CO_tabDesigner.Top - CO_panelDesigner.Top - 5 _
                                                         , False, True)
 
@@ -88,7 +88,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
                                             , False, False)
 
                 Case "{FILE EXPLORER}"
-                    Dim O As daltaDex.advPanel = CO_AddFiles(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
+                    Dim oNewPanel As daltaDex.advPanel = CO_AddFiles(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
                                                         , e.Y - Me.Top - CO_tabControlDemo.Top - CO_pnlDrawing.Top - CO_tabDesigner.Top - CO_panelDesigner.Top - 5 _
                                                         , False, False)
 
@@ -98,12 +98,12 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
                                         , False, False)
 
                 Case "{LOOKUP}"
-                    Dim O As daltaDex.advPanel = CO_AddLookup(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
+                    Dim oNewPanel As daltaDex.advPanel = CO_AddLookup(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
                                                             , e.Y - Me.Top - CO_tabControlDemo.Top - CO_pnlDrawing.Top - CO_tabDesigner.Top - CO_panelDesigner.Top - 5 _
                                                             , False, False)
 
                 Case "{TREEVIEW}"
-                    Dim O As daltaDex.advPanel = CO_AddTreeView(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
+                    Dim oNewPanel As daltaDex.advPanel = CO_AddTreeView(e.X - Me.Left - CO_tabControlDemo.Left - CO_SplitContainer2.SplitterDistance - CO_pnlDrawing.Left - CO_tabDesigner.Left - CO_panelDesigner.Left - 5 _
                                                             , e.Y - Me.Top - CO_tabControlDemo.Top - CO_pnlDrawing.Top - CO_tabDesigner.Top - CO_panelDesigner.Top - 5 _
                                                             , False, False)
 
@@ -151,7 +151,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             If CO_MouseIsDown Then
                 ' DoDragDrop blocks until the drop finishes or is cancelled, so
                 ' CO_panelDesigner_DragDrop has already run when this returns.
-                Dim DD As DragDropEffects = CO_tsTextBox.DoDragDrop("{TEXTBOX}", DragDropEffects.All)
+                Dim dropEffect As DragDropEffects = CO_tsTextBox.DoDragDrop("{TEXTBOX}", DragDropEffects.All)
             End If
             ' Clearing the flag here stops further moves from starting a second drag before the
             ' button is released.

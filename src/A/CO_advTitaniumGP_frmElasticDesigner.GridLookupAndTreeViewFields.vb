@@ -368,11 +368,11 @@ Partial Class CO_advTitaniumGP_frmElasticDesigner
     ''' Every property edit saves right away, keyed by the Name of the object in the grid. That call
     ''' is late-bound, so it only resolves at run time.
     ''' </summary>
-    Private Sub CO_propGrid_PropertyValueChanged(ByVal s As Object, ByVal e As System.Windows.Forms.PropertyValueChangedEventArgs) Handles CO_propGrid.PropertyValueChanged
+    Private Sub CO_propGrid_PropertyValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.PropertyValueChangedEventArgs) Handles CO_propGrid.PropertyValueChanged
         ' Catch followed by a bare Throw rethrows with the original stack trace, so these wrappers
         ' do not change error behaviour.
         Try
-            SaveProperties(CStr(s.SelectedObject.ControlName))
+            SaveProperties(CStr(sender.SelectedObject.ControlName))
         Catch
             Throw
         End Try

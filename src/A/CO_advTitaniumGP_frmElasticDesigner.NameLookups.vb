@@ -2,43 +2,43 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmElasticDesigner
     Inherits Form
 
-    Private Function CO_GetWindowfromTree(ByVal e_value As String) As Object
+    Private Function CO_GetWindowfromTree(ByVal sNodeText As String) As Object
 
         Dim FuncReturnValue As Object
         Dim Str1 As String = ""
 
         Try
             FuncReturnValue = ""
-            If (e_value.IndexOf("|") = -1) = False Then
-                e_value = e_value.Substring(0, e_value.IndexOf("|"))
+            If (sNodeText.IndexOf("|") = -1) = False Then
+                sNodeText = sNodeText.Substring(0, sNodeText.IndexOf("|"))
             End If
             ' Removes every case-sensitive "Page ", not only a leading one.
-            FuncReturnValue = e_value.Replace("Page ", "")
+            FuncReturnValue = sNodeText.Replace("Page ", "")
         Catch ex As Exception
             FuncReturnValue = ""
         End Try
         Return FuncReturnValue
     End Function
 
-    Private Function CO_GetElasticNamefromElasticObj(ByVal e_value As String) As Object
+    Private Function CO_GetElasticNamefromElasticObj(ByVal sElasticObj As String) As Object
 
         Dim FuncReturnValue As Object
-        Dim Str1 As String = ""
+        Dim sElasticName As String = ""
 
         Try
             FuncReturnValue = ""
-            If (e_value.IndexOf("|") = -1) = False Then
-                e_value = e_value.Substring(0, e_value.IndexOf("|"))
+            If (sElasticObj.IndexOf("|") = -1) = False Then
+                sElasticObj = sElasticObj.Substring(0, sElasticObj.IndexOf("|"))
             End If
-            If e_value.ToString.ToLower.StartsWith("page") = False Or e_value.Length < 5 Or e_value.IndexOf(vbLf, 0) < 0 Then
+            If sElasticObj.ToString.ToLower.StartsWith("page") = False Or sElasticObj.Length < 5 Or sElasticObj.IndexOf(vbLf, 0) < 0 Then
                 FuncReturnValue = ""
                 Return FuncReturnValue
             End If
             ' Skips the five characters of "Page " and keeps the text up to the first line feed,
             ' so "Page Customer\nGeneral" gives "Customer". If the line feed comes before index 5,
             ' the length is negative and the Catch returns "".
-            Str1 = e_value.Substring(5, e_value.IndexOf(vbLf, 0) - 5)
-            FuncReturnValue = Str1
+            sElasticName = sElasticObj.Substring(5, sElasticObj.IndexOf(vbLf, 0) - 5)
+            FuncReturnValue = sElasticName
         Catch ex As Exception
             FuncReturnValue = ""
         End Try
@@ -46,20 +46,20 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
 
     End Function
 
-    Private Function CO_GetElasticTabNamefromElasticObj(ByVal e_value As String) As Object
+    Private Function CO_GetElasticTabNamefromElasticObj(ByVal sElasticObj As String) As Object
 
         Dim FuncReturnValue As Object
-        Dim Str1 As String = ""
+        Dim sTabName As String = ""
 
         Try
-            Str1 = ""
-            If e_value.ToString.ToLower.StartsWith("page") = False Or e_value.Length < 5 Or e_value.IndexOf(vbLf, 0) < 0 Then
+            sTabName = ""
+            If sElasticObj.ToString.ToLower.StartsWith("page") = False Or sElasticObj.Length < 5 Or sElasticObj.IndexOf(vbLf, 0) < 0 Then
                 FuncReturnValue = ""
                 Return FuncReturnValue
             End If
             ' Everything after the first line feed is kept, including any "|" suffix.
-            Str1 = e_value.Substring(e_value.IndexOf(vbLf, 0) + 1)
-            FuncReturnValue = Str1
+            sTabName = sElasticObj.Substring(sElasticObj.IndexOf(vbLf, 0) + 1)
+            FuncReturnValue = sTabName
         Catch ex As Exception
             FuncReturnValue = ""
         End Try

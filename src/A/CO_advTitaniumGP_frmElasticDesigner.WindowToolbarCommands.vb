@@ -256,8 +256,8 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             ' New windows start as a parent, so Show SQL and Create build with False until the
             ' type changes.
             CO_sTableType = "Parent"
-            Dim bb As Boolean
-            bb = CO_panelDesigner.Focus()
+            Dim bFocused As Boolean
+            bFocused = CO_panelDesigner.Focus()
             CO_EWKeyFields(True)
             CO_tsbCancel.Enabled = True
             CO_propGrid.Enabled = True
