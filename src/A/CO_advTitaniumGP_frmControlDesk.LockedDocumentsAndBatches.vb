@@ -23,54 +23,54 @@ Partial Class CO_advTitaniumGP_frmControlDesk
             ' Only the Block column reacts; the header row is -1, so the RowIndex test keeps
             ' header clicks out.
             If e.ColumnIndex = CO_dgvLockedDocs.Columns("Block").Index And e.RowIndex >= 0 Then
-                Dim cmd778 As New SqlClient.SqlCommand
+                Dim cmdUnlockDocument As New SqlClient.SqlCommand
                 ' Button2 makes No the default, so pressing Enter does not delete anything.
                 If MessageBox.Show("Unblock Document " & Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("SOPNUMBE").Value.ToString.Trim, CO_AppName, MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
 
                     ' ExecuteNonQuery needs this shared connection to be open already; it is never
                     ' opened or closed here.
-                    cmd778.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
-                    cmd778.CommandType = CommandType.Text
+                    cmdUnlockDocument.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
+                    cmdUnlockDocument.CommandType = CommandType.Text
 
                     ' Each of the four deletes runs only when its type cell is non-empty, so one
                     ' row can clear from zero to four tables. A DBNull cell becomes an empty
                     ' string and skips its delete. There is no transaction: each delete commits on
                     ' its own, and an exception stops the rest and skips CO_ProcessUnlocks.
                     If Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("CO_DocType").Value.ToString.Trim <> "" Then
-                        cmd778.CommandText = "Delete FROM [ADVCO00100] where SOPNUMBE=@DocNumber and SOPTYPE=@DocType"
+                        cmdUnlockDocument.CommandText = "Delete FROM [ADVCO00100] where SOPNUMBE=@DocNumber and SOPTYPE=@DocType"
                         ' The command is reused, so parameters must be cleared before adding
                         ' @DocNumber and @DocType again. Otherwise the names would be declared
                         ' twice.
-                        cmd778.Parameters.Clear()
-                        cmd778.Parameters.AddWithValue("@DocNumber", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("ORIGNUMB").Value.ToString.Trim)
-                        cmd778.Parameters.AddWithValue("@DocType", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("CO_DocType").Value.ToString.Trim)
-                        Dim RowsRemoved = cmd778.ExecuteNonQuery()
+                        cmdUnlockDocument.Parameters.Clear()
+                        cmdUnlockDocument.Parameters.AddWithValue("@DocNumber", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("ORIGNUMB").Value.ToString.Trim)
+                        cmdUnlockDocument.Parameters.AddWithValue("@DocType", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("CO_DocType").Value.ToString.Trim)
+                        Dim RowsRemoved = cmdUnlockDocument.ExecuteNonQuery()
                     End If
 
                     If Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("SOP_DocType").Value.ToString.Trim <> "" Then
                         ' A database name cannot be a parameter. Doubling any "]" keeps the name
                         ' inside one bracketed identifier.
-                        cmd778.CommandText = "Delete FROM [" & Replace(CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase, "]", "]]") & "]..[SY00800] where DOCID='TRX' and SERIES=4 and DOCNUMBR=@DocNumber and TYPEVALUE=@DocType"
-                        cmd778.Parameters.Clear()
-                        cmd778.Parameters.AddWithValue("@DocNumber", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("SOPNUMBE").Value.ToString.Trim)
-                        cmd778.Parameters.AddWithValue("@DocType", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("SOP_DocType").Value.ToString.Trim)
-                        Dim RowsRemoved = cmd778.ExecuteNonQuery()
+                        cmdUnlockDocument.CommandText = "Delete FROM [" & Replace(CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase, "]", "]]") & "]..[SY00800] where DOCID='TRX' and SERIES=4 and DOCNUMBR=@DocNumber and TYPEVALUE=@DocType"
+                        cmdUnlockDocument.Parameters.Clear()
+                        cmdUnlockDocument.Parameters.AddWithValue("@DocNumber", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("SOPNUMBE").Value.ToString.Trim)
+                        cmdUnlockDocument.Parameters.AddWithValue("@DocType", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("SOP_DocType").Value.ToString.Trim)
+                        Dim RowsRemoved = cmdUnlockDocument.ExecuteNonQuery()
                     End If
 
                     If Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("CO_DocType_Temp").Value.ToString.Trim <> "" Then
-                        cmd778.CommandText = "Delete FROM [" & Replace(CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase, "]", "]]") & "]..[TEMPCO00100] where ORIGNUMB=@DocNumber and SOPTYPE=@DocType"
-                        cmd778.Parameters.Clear()
-                        cmd778.Parameters.AddWithValue("@DocNumber", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("SOPNUMBE").Value.ToString.Trim)
-                        cmd778.Parameters.AddWithValue("@DocType", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("CO_DocType_Temp").Value.ToString.Trim)
-                        Dim RowsRemoved = cmd778.ExecuteNonQuery()
+                        cmdUnlockDocument.CommandText = "Delete FROM [" & Replace(CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase, "]", "]]") & "]..[TEMPCO00100] where ORIGNUMB=@DocNumber and SOPTYPE=@DocType"
+                        cmdUnlockDocument.Parameters.Clear()
+                        cmdUnlockDocument.Parameters.AddWithValue("@DocNumber", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("SOPNUMBE").Value.ToString.Trim)
+                        cmdUnlockDocument.Parameters.AddWithValue("@DocType", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("CO_DocType_Temp").Value.ToString.Trim)
+                        Dim RowsRemoved = cmdUnlockDocument.ExecuteNonQuery()
                     End If
 
                     If Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("SOP_DocType_Temp").Value.ToString.Trim <> "" Then
-                        cmd778.CommandText = "Delete FROM [" & Replace(CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase, "]", "]]") & "]..[TEMPSOP00100] where ORIGNUMB=@DocNumber and SOPTYPE=@DocType"
-                        cmd778.Parameters.Clear()
-                        cmd778.Parameters.AddWithValue("@DocNumber", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("SOPNUMBE").Value.ToString.Trim)
-                        cmd778.Parameters.AddWithValue("@DocType", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("SOP_DocType_Temp").Value.ToString.Trim)
-                        Dim RowsRemoved = cmd778.ExecuteNonQuery()
+                        cmdUnlockDocument.CommandText = "Delete FROM [" & Replace(CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase, "]", "]]") & "]..[TEMPSOP00100] where ORIGNUMB=@DocNumber and SOPTYPE=@DocType"
+                        cmdUnlockDocument.Parameters.Clear()
+                        cmdUnlockDocument.Parameters.AddWithValue("@DocNumber", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("SOPNUMBE").Value.ToString.Trim)
+                        cmdUnlockDocument.Parameters.AddWithValue("@DocType", Me.CO_dgvLockedDocs.Rows(e.RowIndex).Cells("SOP_DocType_Temp").Value.ToString.Trim)
+                        Dim RowsRemoved = cmdUnlockDocument.ExecuteNonQuery()
                     End If
                     CO_ProcessUnlocks()
 
@@ -96,16 +96,16 @@ Partial Class CO_advTitaniumGP_frmControlDesk
             End If
 
             If e.ColumnIndex = CO_dgvLockedBatches.Columns("CO_Block").Index And e.RowIndex >= 0 Then
-                Dim cmd898 As New SqlClient.SqlCommand
+                Dim cmdUnlockBatch As New SqlClient.SqlCommand
                 If MessageBox.Show("Unblock Document Batch " & Me.CO_dgvLockedBatches.Rows(e.RowIndex).Cells("OII_BCHSOURC").Value.ToString, CO_AppName, MessageBoxButtons.YesNo, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
-                    cmd898.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
-                    cmd898.CommandType = CommandType.Text
-                    cmd898.CommandText = "Update [TWO00400] set SCANFLAG=0 where BCHSOURC=@BatchSource and BACHNUMB=@BatchNumber"
+                    cmdUnlockBatch.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
+                    cmdUnlockBatch.CommandType = CommandType.Text
+                    cmdUnlockBatch.CommandText = "Update [TWO00400] set SCANFLAG=0 where BCHSOURC=@BatchSource and BACHNUMB=@BatchNumber"
                     ' Only trailing blanks are trimmed, so any leading characters of the batch
                     ' keys must match as stored.
-                    cmd898.Parameters.AddWithValue("@BatchSource", Me.CO_dgvLockedBatches.Rows(e.RowIndex).Cells("OII_BCHSOURC").Value.ToString.TrimEnd)
-                    cmd898.Parameters.AddWithValue("@BatchNumber", Me.CO_dgvLockedBatches.Rows(e.RowIndex).Cells("CO_BachNumb").Value.ToString.TrimEnd)
-                    cmd898.ExecuteNonQuery()
+                    cmdUnlockBatch.Parameters.AddWithValue("@BatchSource", Me.CO_dgvLockedBatches.Rows(e.RowIndex).Cells("OII_BCHSOURC").Value.ToString.TrimEnd)
+                    cmdUnlockBatch.Parameters.AddWithValue("@BatchNumber", Me.CO_dgvLockedBatches.Rows(e.RowIndex).Cells("CO_BachNumb").Value.ToString.TrimEnd)
+                    cmdUnlockBatch.ExecuteNonQuery()
                     CO_ProcessUnlocks()
                 End If
             End If
