@@ -52,7 +52,6 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     ''' </summary>
     Private Shared Function CO_ValidateRemoteCertificate(ByVal sender As Object, ByVal certificate As X509Certificate, ByVal chain As X509Chain, ByVal policyErrors As SslPolicyErrors) As Boolean
         Dim bNameMatches As Boolean
-        Dim y As Boolean
         bNameMatches = False
         If policyErrors <> SslPolicyErrors.None OrElse certificate Is Nothing Then
             Return False
@@ -62,8 +61,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         If certificate.Subject.ToUpper.Contains("GOLDPLAZA") Then
             bNameMatches = True
         End If
-        y = bNameMatches
-        Return y
+        Return bNameMatches
     End Function
 
     Private Sub CO_chkEnableRemoteControl_CheckedChanged(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_chkEnableRemoteControl.CheckedChanged
