@@ -50,9 +50,9 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
                 ' Blob types use the literal type names text and image, not members of
                 ' CO_RDataTypes.
                 Case CStr(CO_RDataTypes.CO_dtSmallBlob) '"Small Blob"
-                    CO_RDataType = CStr("text")
+                    CO_RDataType = "text"
                 Case CStr(CO_RDataTypes.CO_dtLargeBlob) '"Large Blob"
-                    CO_RDataType = CStr("image")
+                    CO_RDataType = "image"
                 Case CStr(CO_RDataTypes.CO_dtStatusBar) '"Status Bar"
                     CO_RDataType = CStr(CO_RDataTypes.nvarchar)
                 Case CStr(CO_RDataTypes.CO_dtCurrency) '"Currency"
