@@ -13,7 +13,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         ' Header cells have index -1 and keep the grid's default painting.
         If e.RowIndex < 0 Or e.ColumnIndex < 0 Then
 
-        ElseIf CO_dgvValidate.Rows(e.RowIndex).Cells(0).Value = "LIC        " AndAlso (e.ColumnIndex >= 0 And e.ColumnIndex <= 6) Then
+        ElseIf CO_dgvValidate.Rows(e.RowIndex).Cells(CO_C_Sys_Module).Value = "LIC        " AndAlso (e.ColumnIndex >= 0 And e.ColumnIndex <= 6) Then
             Using CO_gridBrush = New SolidBrush(CO_dgvValidate.GridColor), CO_selectedBrush = New SolidBrush(Color.LightBlue), CO_gridPen = New Pen(CO_gridBrush)
                 e.Graphics.FillRectangle(CO_selectedBrush, e.CellBounds)
 
@@ -28,7 +28,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 End If
                 ' Only column 0 gets its text drawn here; columns 1 to 6 of a matched row show
                 ' just the fill.
-                If e.ColumnIndex = 0 Then
+                If e.ColumnIndex = CO_C_Sys_Module Then
                     Using CO_boldFont As New Font("Times New Roman", 9, FontStyle.Bold)
                         e.Graphics.DrawString(CStr(e.Value), CO_boldFont, Brushes.Black, e.CellBounds.X + 2, e.CellBounds.Y + 2)
                     End Using
