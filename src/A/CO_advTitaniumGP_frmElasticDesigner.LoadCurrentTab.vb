@@ -20,7 +20,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
         Dim actWinList As DataTable = New DataTable
         Dim sWindow As String = ""
         Dim oElasticControl As daltaDex.advPanel
-        Dim CentroControl As Integer = 0
+        Dim iElasticSize As Integer = 0
         Dim currentTabName As String = ""
         Dim NodeTagValue As String
         Dim TabName As String
@@ -66,8 +66,8 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             aCommand1.Parameters.AddWithValue("@WINDOW", CO_GetGPWindowfromElasticObj(NodeTagValue).ToString().Replace(CO_advTitaniumGP_TitaniumGP.CO_sSpaceChar, ""))
             drElasticControls = aCommand1.ExecuteReader()
             If drElasticControls.Read Then
-                CentroControl = drElasticControls(0)
-                CO_ChangeElasticSize(CentroControl)
+                iElasticSize = drElasticControls(0)
+                CO_ChangeElasticSize(iElasticSize)
             Else
                 CO_ChangeElasticSize(0)
             End If
@@ -164,41 +164,41 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
                     itemNumber = drElasticControls(29)
                     If IsDBNull(drElasticControls(18)) = False Then
                         If drElasticControls(18) <> "" Then
-                            Dim cadena As String
-                            cadena = drElasticControls(18).ToString
-                            Dim carac(0) As Char
-                            Dim vector() As String
-                            carac(0) = ","
-                            vector = cadena.Split(carac)
-                            If vector.Length > 3 Then
-                                If IsNumeric(vector(0)) Then
-                                    controlId = Val(vector(0))
+                            Dim sPositionList As String
+                            sPositionList = drElasticControls(18).ToString
+                            Dim aSeparators(0) As Char
+                            Dim aPositionParts() As String
+                            aSeparators(0) = ","
+                            aPositionParts = sPositionList.Split(aSeparators)
+                            If aPositionParts.Length > 3 Then
+                                If IsNumeric(aPositionParts(0)) Then
+                                    controlId = Val(aPositionParts(0))
                                 End If
-                                If IsNumeric(vector(1)) Then
-                                    LeftPos = Val(vector(1))
+                                If IsNumeric(aPositionParts(1)) Then
+                                    LeftPos = Val(aPositionParts(1))
                                 End If
-                                If IsNumeric(vector(2)) Then
-                                    topPos = Val(vector(2))
+                                If IsNumeric(aPositionParts(2)) Then
+                                    topPos = Val(aPositionParts(2))
                                 End If
-                                If IsNumeric(vector(3)) Then
-                                    tabId = Val(vector(3))
+                                If IsNumeric(aPositionParts(3)) Then
+                                    tabId = Val(aPositionParts(3))
                                 End If
                             End If
-                            If vector.Length > 4 Then
-                                If IsNumeric(vector(0)) Then
-                                    controlId = Val(vector(0))
+                            If aPositionParts.Length > 4 Then
+                                If IsNumeric(aPositionParts(0)) Then
+                                    controlId = Val(aPositionParts(0))
                                 End If
-                                If IsNumeric(vector(1)) Then
-                                    LeftPos = Val(vector(1))
+                                If IsNumeric(aPositionParts(1)) Then
+                                    LeftPos = Val(aPositionParts(1))
                                 End If
-                                If IsNumeric(vector(2)) Then
-                                    topPos = Val(vector(2))
+                                If IsNumeric(aPositionParts(2)) Then
+                                    topPos = Val(aPositionParts(2))
                                 End If
-                                If IsNumeric(vector(3)) Then
-                                    tabId = Val(vector(3))
+                                If IsNumeric(aPositionParts(3)) Then
+                                    tabId = Val(aPositionParts(3))
                                 End If
-                                If IsNumeric(vector(4)) Then
-                                    extraPosition = Val(vector(4))
+                                If IsNumeric(aPositionParts(4)) Then
+                                    extraPosition = Val(aPositionParts(4))
                                 End If
                             End If
                         End If
