@@ -19,9 +19,9 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         Dim CO_strServiceURL, strInstruction As String
         Dim CO_binding As BasicHttpBinding
         Dim CO_endpoint As EndpointAddress
-        Dim CO_R As String
+        Dim sSaveReply As String
         Dim Client As CO_advTitaniumGP_EmailFunctionsSoapClient = Nothing
-        Dim serverarg As String
+        Dim sFeedbackArgs As String
 
         CO_strServiceURL = "http://www.feedback-service.example/TGPEMAIL/CO_advTitaniumGP_EmailFunctions.asmx"
         CO_LI = 5640
@@ -39,20 +39,20 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 CO_binding.ReaderQuotas.MaxArrayLength = 16384
                 CO_binding.ReaderQuotas.MaxStringContentLength = 8192
                 Client = New CO_advTitaniumGP_EmailFunctionsSoapClient(CO_binding, CO_endpoint)
-                serverarg = ""
-                serverarg = serverarg + "RECVEMAIL^NULL^*CO_ERS*FBACK*"
-                serverarg = serverarg + CO_TGPAccountNumber + vbNullChar
-                serverarg = serverarg + CO_txtFeedbackEmail.Text + vbNullChar
-                serverarg = serverarg + vbNullChar
-                serverarg = serverarg + vbNullChar
-                serverarg = serverarg + CO_txtFeedbackName.Text + vbNullChar
-                serverarg = serverarg + SystemInformation.ComputerName.Trim
-                serverarg = serverarg + vbNullChar
-                serverarg = serverarg + Today.Date.ToString + vbNullChar
-                serverarg = serverarg + CO_txtFeedbackComments.Text + vbNullChar
-                serverarg = serverarg + vbNullChar
-                serverarg = serverarg + vbNullChar
-                strInstruction = CO_xmlTGPInstruction("exeAdv", CO_txtFeedbackEmail.Text, serverarg) ') Mode is exeAdv until TGP sending is live.
+                sFeedbackArgs = ""
+                sFeedbackArgs = sFeedbackArgs + "RECVEMAIL^NULL^*CO_ERS*FBACK*"
+                sFeedbackArgs = sFeedbackArgs + CO_TGPAccountNumber + vbNullChar
+                sFeedbackArgs = sFeedbackArgs + CO_txtFeedbackEmail.Text + vbNullChar
+                sFeedbackArgs = sFeedbackArgs + vbNullChar
+                sFeedbackArgs = sFeedbackArgs + vbNullChar
+                sFeedbackArgs = sFeedbackArgs + CO_txtFeedbackName.Text + vbNullChar
+                sFeedbackArgs = sFeedbackArgs + SystemInformation.ComputerName.Trim
+                sFeedbackArgs = sFeedbackArgs + vbNullChar
+                sFeedbackArgs = sFeedbackArgs + Today.Date.ToString + vbNullChar
+                sFeedbackArgs = sFeedbackArgs + CO_txtFeedbackComments.Text + vbNullChar
+                sFeedbackArgs = sFeedbackArgs + vbNullChar
+                sFeedbackArgs = sFeedbackArgs + vbNullChar
+                strInstruction = CO_xmlTGPInstruction("exeAdv", CO_txtFeedbackEmail.Text, sFeedbackArgs) ') Mode is exeAdv until TGP sending is live.
                 CO_LI = 8480
                 ' ----- Encrypt the data locally.
                 Dim CO_bytesToEncrypt() As Byte = System.Text.Encoding.Unicode.GetBytes(strInstruction)
@@ -60,12 +60,12 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                 Dim CO_cs2 As New CryptoStream(CO_ms3, CO_TripleDesPR.CreateEncryptor, CryptoStreamMode.Write)
                 CO_cs2.Write(CO_bytesToEncrypt, 0, CO_bytesToEncrypt.Length)
                 CO_cs2.FlushFinalBlock()
-                serverarg = Convert.ToBase64String(CO_ms3.ToArray())
+                sFeedbackArgs = Convert.ToBase64String(CO_ms3.ToArray())
                 ' ----- END Encrypt the data locally.
-                CO_R = Client.CO_SaveFeedback(CO_companyID, serverarg)
+                sSaveReply = Client.CO_SaveFeedback(CO_companyID, sFeedbackArgs)
                 Client.Close()
                 CO_LI = 900
-                Dim result As DialogResult = MessageBox.Show("Thank you for sending us your feedback!" + vbNewLine + vbNewLine + CO_R, "Titanium", MessageBoxButtons.OK, MessageBoxIcon.None)
+                Dim result As DialogResult = MessageBox.Show("Thank you for sending us your feedback!" + vbNewLine + vbNewLine + sSaveReply, "Titanium", MessageBoxButtons.OK, MessageBoxIcon.None)
                 Exit Sub
             Catch ex As Exception
                 Dim result As DialogResult = MessageBox.Show(ex.Message, "Error occured")

@@ -35,7 +35,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         Dim oWSgetDLL As CO_advTitaniumGP_CheckUpdatesSoapClient = Nothing
         Dim myDLLtoReplace As String = ""
         Dim sSourceFolder As String = System.IO.Path.GetTempPath
-        Dim myProgressString As Int32 = 276648
+        Dim iProgressStep As Int32 = 276648
         Dim blnDLLD As Boolean = True
         Dim mycolor As Color
         Dim myErrorList As String()
@@ -48,20 +48,20 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             End If
 
             'This will allow you to download the file from the Internet
-            Dim oBHB As BasicHttpBinding = New BasicHttpBinding
+            Dim oBinding As BasicHttpBinding = New BasicHttpBinding
 
-            Dim oEA As EndpointAddress = daltaDex.VendorServiceAddress.For(myNewLocation, oBHB)
-            oBHB.Name = "CO_advTitaniumGP_CheckUpdatesSoap"
-            oBHB.AllowCookies = False
-            oBHB.MaxReceivedMessageSize = 2147483647
-            oBHB.MaxBufferSize = 2147483647
-            oBHB.MaxBufferPoolSize = 6000000
-            oBHB.Security.Mode = BasicHttpSecurityMode.None
-            oBHB.ReaderQuotas.MaxDepth = 128
-            oBHB.ReaderQuotas.MaxArrayLength = 32768
-            oBHB.ReaderQuotas.MaxStringContentLength = 32768
+            Dim oEndpoint As EndpointAddress = daltaDex.VendorServiceAddress.For(myNewLocation, oBinding)
+            oBinding.Name = "CO_advTitaniumGP_CheckUpdatesSoap"
+            oBinding.AllowCookies = False
+            oBinding.MaxReceivedMessageSize = 2147483647
+            oBinding.MaxBufferSize = 2147483647
+            oBinding.MaxBufferPoolSize = 6000000
+            oBinding.Security.Mode = BasicHttpSecurityMode.None
+            oBinding.ReaderQuotas.MaxDepth = 128
+            oBinding.ReaderQuotas.MaxArrayLength = 32768
+            oBinding.ReaderQuotas.MaxStringContentLength = 32768
 
-            oWSgetDLL = New CO_advTitaniumGP_CheckUpdatesSoapClient(oBHB, oEA)
+            oWSgetDLL = New CO_advTitaniumGP_CheckUpdatesSoapClient(oBinding, oEndpoint)
             Dim myReturnString As String = CO_advTitaniumGP_tgpFunctions.CO_xmlTGPInstruction("", "", "")
             If oWSgetDLL Is Nothing Then
                 Dim myReturnValue As Boolean = CO_advTitaniumGP_TitaniumGP.CO_advMessage("You do not have internet connectivity. If this problem persists, call us.", "No Internet Connection at this time.", 276700, 276704, "", mycolor)
@@ -74,11 +74,11 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             End If
 
             oWSgetDLL.Endpoint.Binding.Name = "CO_advTitaniumGP_CheckUpdatesSoap"
-            oWSgetDLL.Endpoint.Binding = oBHB
+            oWSgetDLL.Endpoint.Binding = oBinding
             oWSgetDLL.Endpoint.Contract.ConfigurationName = "CO_advTitaniumGP_CheckUpdatesSoap"
 
             'method in webservice class
-            myProgressString = 276724
+            iProgressStep = 276724
             arrData = oWSgetDLL.CO_DownloadFile(myReturnString)
             If arrData Is Nothing Then
                 'means page did not exist
@@ -87,7 +87,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             End If
 
             'write the data obtained from the web service to a local disc
-            myProgressString = 276728
+            iProgressStep = 276728
             fs = New FileStream(myTempfile, FileMode.Create)
             fs.Write(arrData, 0, arrData.Length)
             fs.Close()
@@ -97,17 +97,17 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             If System.IO.File.Exists(CO_txtNewDLLLocation.Text & "\CO_advTitaniumGP.DLL") = True Then System.IO.File.Delete(CO_txtNewDLLLocation.Text & "\CO_advTitaniumGP.DLL")
             System.IO.File.Move(CO_txtNewDLLLocation.Text & "\CO_advTitaniumGP.DLL.new", CO_txtNewDLLLocation.Text & "\CO_advTitaniumGP.DLL")
 
-            myProgressString = 276740
+            iProgressStep = 276740
             System.IO.File.Delete(myTempfile)
-            myProgressString = 276744
+            iProgressStep = 276744
 
             CO_Label1.Text = "The new version of TitaniumGP has been copied to: "
-            myProgressString = 276748
+            iProgressStep = 276748
             CO_lblNewTGPMsg.Text = "The new version of TitaniumGP has been copied to: "
 
             'Look up the new version (InternetVersion) of the product on the webserver
             Dim ctrlID As String = oWSgetDLL.CO_CurrentVersion(myReturnString)
-            myProgressString = 276752
+            iProgressStep = 276752
             CO_Label5.Text = ctrlID
             If ctrlID.Trim = "" Then ctrlID = "0.0.0"
 
@@ -115,7 +115,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             Dim InternetVersion As New System.Version(ctrlID.Replace("[", ""))
 
             'Look up this version (ThisVersion) of the product's number
-            myProgressString = 276764
+            iProgressStep = 276764
             Dim ThisVersion As System.Version = Reflection.Assembly.GetExecutingAssembly.GetName.Version
 
             Dim myLocalVersion As System.Version
@@ -149,15 +149,15 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
             Dim myReturnValue As Boolean = CO_advTitaniumGP_TitaniumGP.CO_advMessage("You do not have internet connectivity. If this problem persists, call us. Exception: " & ex.Message, _
                                                                "Error 3361016", 276780, 276784, "", Color.Red)
         Catch ex As UnauthorizedAccessException
-            myErrorList = New String() {"Ensure that the Windows or Application Log On has permissions to write to the new DLL Path. Exception: ", ex.Message, " Line Number: ", myProgressString.ToString, " Massive deduction"}
+            myErrorList = New String() {"Ensure that the Windows or Application Log On has permissions to write to the new DLL Path. Exception: ", ex.Message, " Line Number: ", iProgressStep.ToString, " Massive deduction"}
             Dim myReturnValue As Boolean = CO_advTitaniumGP_TitaniumGP.CO_advMessage(String.Concat(myErrorList), "Error 3420959", 276812, 276816, "", Color.Red)
 
         Catch ex As System.Net.WebException
-            myErrorList = New String() {"Ensure that the Windows or Application Log On has permissions to write to the new DLL Path. Exception: ", ex.Message, " Line Number: ", myProgressString.ToString, " WebException"}
+            myErrorList = New String() {"Ensure that the Windows or Application Log On has permissions to write to the new DLL Path. Exception: ", ex.Message, " Line Number: ", iProgressStep.ToString, " WebException"}
             Dim myReturnValue As Boolean = CO_advTitaniumGP_TitaniumGP.CO_advMessage(String.Concat(myErrorList), "Error 3420959", _
                                                                 276844, 276848, "", Color.Red)
         Catch ex As Exception
-            myErrorList = New String() {"Ensure that the Windows or Application Log On has permissions to write to the new DLL Path. Exception: ", ex.Message, " Line Number: ", myProgressString.ToString, " WebException"}
+            myErrorList = New String() {"Ensure that the Windows or Application Log On has permissions to write to the new DLL Path. Exception: ", ex.Message, " Line Number: ", iProgressStep.ToString, " WebException"}
             Dim myReturnValue As Boolean = CO_advTitaniumGP_TitaniumGP.CO_advMessage(String.Concat(myErrorList), "Error 3420959", 276876, 276880, "", Color.Red)
         Finally
             If oWSgetDLL IsNot Nothing Then oWSgetDLL.Abort()
