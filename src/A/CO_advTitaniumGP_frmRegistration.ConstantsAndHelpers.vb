@@ -5,8 +5,7 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmRegistration
     Inherits Microsoft.Dexterity.Shell.DexUIForm
 
-    ' The Registration form's constants, keys and messages that its parts read and the first
-    ' commit does not hold.
+    ' The Registration form's constants, keys and messages that its parts read.
 
     Private Const procname As String = "CO_frmRegistration_Load"
     Private Const CO_from_ As String = "From: "
