@@ -106,7 +106,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
         End If
     End Sub
 
-    Private Sub CO_btnBigBoxes_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btnBigBoxes.Click
+    Private Sub CO_btnBigBoxes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnBigBoxes.Click
         Select Case Me.CO_btnPasswordReset.Width
             Case 260
 

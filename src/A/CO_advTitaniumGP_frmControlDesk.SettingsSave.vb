@@ -8,7 +8,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
     ''' <summary>
     ''' Saves the control desk settings each time the form closes, before the window goes away.
     ''' </summary>
-    Private Sub CO_frmControlDesk_FormClosing(ByVal e As Object, ByVal g As System.EventArgs) Handles Me.FormClosing
+    Private Sub CO_frmControlDesk_FormClosing(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.FormClosing
 
         Try
 
