@@ -325,8 +325,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                         ' Errors are only logged here and not rethrown, so the window still
                         ' closes. Settings written before the failing step stay saved, and those
                         ' after it are skipped.
-                        Dim EX As Exception = ex33
-                        CO_advTitaniumGP_TitaniumGP.CO_advLogging(mdl001_TitaniumGP.ErrorNumbercontrolDesk, mdl001_TitaniumGP.ErrorSource003, EX.Source, EX.Message)
+                        CO_advTitaniumGP_TitaniumGP.CO_advLogging(mdl001_TitaniumGP.ErrorNumbercontrolDesk, mdl001_TitaniumGP.ErrorSource003, ex33.Source, ex33.Message)
                     Finally
                     End Try
 
