@@ -40,12 +40,12 @@ Partial Class ClickHandlers
                 Exit Sub
             End If
             If DictionaryAddIn.IsProcessing Then
-                Dim az As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(127045), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
+                Dim busyShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(127045), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
                 Exit Sub
             End If
             DictionaryAddIn.EnsureConnected(False)
             If DictionaryAddIn.ReceivingsEntryProxy.IsChanged Then
-                Dim bi As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(888369), StringTable.ReadString(888446), 0, 16, "", Nothing, StringTable.ReadString(12546))
+                Dim changedShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(888369), StringTable.ReadString(888446), 0, 16, "", Nothing, StringTable.ReadString(12546))
                 Exit Sub
             End If
 
@@ -162,7 +162,7 @@ Partial Class ClickHandlers
                 Dim siEliminó As Integer = Cmd.ExecuteNonQuery
 
                 Cmd.CommandText = StringTable.ReadString(910425)
-                Dim Six As Integer = Cmd.ExecuteNonQuery
+                Dim setupRows As Integer = Cmd.ExecuteNonQuery
 
                 Cmd.Connection = DictionaryAddIn.Connection
                 Cmd.CommandType = Data.CommandType.Text
@@ -171,14 +171,14 @@ Partial Class ClickHandlers
                 Cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                 Cmd.CommandTimeout = DictionaryAddIn.CommandTimeout
                 DictionaryAddIn.BypassTriggers = True
-                Dim six2 As Integer = Cmd.ExecuteNonQuery
+                Dim loadedRows As Integer = Cmd.ExecuteNonQuery
                 DictionaryAddIn.BypassTriggers = False
 
                 Dim respuestaxml As String = Cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
                 Cmd.CommandText = StringTable.ReadString(910211)
-                Dim sih As Integer = Cmd.ExecuteNonQuery
+                Dim clearedRows As Integer = Cmd.ExecuteNonQuery
 
-                Dim msgbox1 As Boolean = DictionaryAddIn.ShowMessage(respuestaxml.Trim, StringTable.ReadString(912704), 0, 0, "", Drawing.Color.LimeGreen, StringTable.ReadString(12546))
+                Dim resultShown As Boolean = DictionaryAddIn.ShowMessage(respuestaxml.Trim, StringTable.ReadString(912704), 0, 0, "", Drawing.Color.LimeGreen, StringTable.ReadString(12546))
                 System.Windows.Forms.Clipboard.Clear()
 
             Catch ex As Exception
