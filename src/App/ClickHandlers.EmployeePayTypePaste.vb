@@ -22,7 +22,7 @@ Partial Class ClickHandlers
 
         Dim myCmd As New SqlCommand
 
-        Dim date1 As Integer
+        Dim rowNumber As Integer
 
         Dim sql2 As String
 
@@ -34,12 +34,12 @@ Partial Class ClickHandlers
 
         Dim q As String, qa As String
 
-        Dim okstr As Boolean
+        Dim messageShown As Boolean
 
         DictionaryAddIn.Importing = False
 
         If Not DictionaryAddIn.DeferredFlag And Not DictionaryAddIn.FlagBit1 Then
-            okstr = DictionaryAddIn.ShowMessage(StringTable.ReadString(912790), StringTable.ReadString(782930), 0, 0, CStr(0), Color.Red, StringTable.ReadString(12546))
+            messageShown = DictionaryAddIn.ShowMessage(StringTable.ReadString(912790), StringTable.ReadString(782930), 0, 0, CStr(0), Color.Red, StringTable.ReadString(12546))
         ElseIf Not LookupHandlers.PasteClipboardIntoTable(dt1) Then
             If LookupHandlers.ShowOptionsDialog(StringTable.ReadString(1643912), StringTable.ReadString(1644168), 0, 4, 16) = 6 Then
                 ClipboardReporter.CopySystemInfo()
@@ -47,13 +47,13 @@ Partial Class ClickHandlers
         ElseIf DictionaryAddIn.HasErrors = True Then
             DictionaryAddIn.ShowMessage(StringTable.ReadString(126762), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
         ElseIf DictionaryAddIn.IsProcessing = True Then
-            okstr = DictionaryAddIn.ShowMessage(StringTable.ReadString(127045), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
+            messageShown = DictionaryAddIn.ShowMessage(StringTable.ReadString(127045), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
         Else
 
             DictionaryAddIn.EnsureConnected(False)
 
             If DictionaryAddIn.Window3.IsChanged = True Then
-                okstr = DictionaryAddIn.ShowMessage(StringTable.ReadString(1644235), StringTable.ReadString(1644314), 0, 16, "", Nothing, StringTable.ReadString(12546))
+                messageShown = DictionaryAddIn.ShowMessage(StringTable.ReadString(1644235), StringTable.ReadString(1644314), 0, 16, "", Nothing, StringTable.ReadString(12546))
             Else
 
                 Try
@@ -475,13 +475,13 @@ Partial Class ClickHandlers
                     Next
 
                     textqry = Mid(textqry, 1, Len(textqry) - 2) & StringTable.ReadString(892211)
-                    For date1 = 1 To dt1.Rows.Count - 1
+                    For rowNumber = 1 To dt1.Rows.Count - 1
 
                         sql2 &= textqry
 
                         For j = 0 To arrayfieds.Length - 1
 
-                            q = dt1.Rows(date1).Item(arrayfieds(j)).ToString.Trim
+                            q = dt1.Rows(rowNumber).Item(arrayfieds(j)).ToString.Trim
 
                             If arrayfieds(j) = StringTable.ReadString(1142074) Then
                                 qa = UCase(Replace(Replace(q, StringTable.ReadString(108849), ""), StringTable.ReadString(114459), ""))
@@ -866,19 +866,19 @@ Partial Class ClickHandlers
 
                             If arraydatatypes(j) = StringTable.ReadString(107892) Then
                                 If arrayfieds(j) = StringTable.ReadString(1644395) Then
-                                    sql2 = sql2 + LookupHandlers.FormatAmount2(dt1.Rows(date1).Item(arrayfieds(j)).ToString.Trim, StringTable.ReadString(841564), 5) + StringTable.ReadString(798982)
+                                    sql2 = sql2 + LookupHandlers.FormatAmount2(dt1.Rows(rowNumber).Item(arrayfieds(j)).ToString.Trim, StringTable.ReadString(841564), 5) + StringTable.ReadString(798982)
                                 Else
-                                    sql2 = sql2 + LookupHandlers.FormatAmount2(dt1.Rows(date1).Item(arrayfieds(j)).ToString.Trim, StringTable.ReadString(841564), 2) + StringTable.ReadString(798982)
+                                    sql2 = sql2 + LookupHandlers.FormatAmount2(dt1.Rows(rowNumber).Item(arrayfieds(j)).ToString.Trim, StringTable.ReadString(841564), 2) + StringTable.ReadString(798982)
                                 End If
                             ElseIf arraydatatypes(j) = StringTable.ReadString(107705) Then
-                                sql2 &= If(dt1.Rows(date1).Item(arrayfieds(j)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(892234) & LookupHandlers.FormatDate(dt1.Rows(date1).Item(arrayfieds(j)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)) & StringTable.ReadString(798982)
+                                sql2 &= If(dt1.Rows(rowNumber).Item(arrayfieds(j)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(892234) & LookupHandlers.FormatDate(dt1.Rows(rowNumber).Item(arrayfieds(j)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)) & StringTable.ReadString(798982)
 
                             ElseIf arraydatatypes(j) = StringTable.ReadString(95057) Then
-                                sql2 &= LookupHandlers.FormatQuotedSegment(dt1.Rows(date1).Item(arrayfieds(j)).ToString.Trim, arraysizes(j), StringTable.ReadString(841564)) & StringTable.ReadString(798982)
+                                sql2 &= LookupHandlers.FormatQuotedSegment(dt1.Rows(rowNumber).Item(arrayfieds(j)).ToString.Trim, arraysizes(j), StringTable.ReadString(841564)) & StringTable.ReadString(798982)
 
                             Else
 
-                                sql2 &= If(dt1.Rows(date1).Item(arrayfieds(j)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(18808) & LookupHandlers.ExtractLeadingSegment(dt1.Rows(date1).Item(arrayfieds(j)).ToString.Trim, arraysizes(j), "") & StringTable.ReadString(18808)) & StringTable.ReadString(798982)
+                                sql2 &= If(dt1.Rows(rowNumber).Item(arrayfieds(j)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(18808) & LookupHandlers.ExtractLeadingSegment(dt1.Rows(rowNumber).Item(arrayfieds(j)).ToString.Trim, arraysizes(j), "") & StringTable.ReadString(18808)) & StringTable.ReadString(798982)
 
                             End If
 
@@ -897,10 +897,10 @@ Partial Class ClickHandlers
 
                     myCmd.Connection = DictionaryAddIn.Connection
                     myCmd.CommandText = StringTable.ReadString(910211)
-                    date1 = myCmd.ExecuteNonQuery()
+                    rowNumber = myCmd.ExecuteNonQuery()
 
                     myCmd.CommandText = StringTable.ReadString(910425)
-                    date1 = myCmd.ExecuteNonQuery()
+                    rowNumber = myCmd.ExecuteNonQuery()
 
                     myCmd.Connection = DictionaryAddIn.Connection
                     myCmd.CommandType = CommandType.Text
@@ -917,7 +917,7 @@ Partial Class ClickHandlers
                     username = myCmd.Parameters(StringTable.ReadString(912677)).Value.ToString
 
                     myCmd.CommandText = StringTable.ReadString(910211)
-                    date1 = myCmd.ExecuteNonQuery()
+                    rowNumber = myCmd.ExecuteNonQuery()
 
                     DictionaryAddIn.ShowMessage(username.Trim, StringTable.ReadString(1672077), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 
