@@ -6,7 +6,7 @@ Namespace App
                                             ByVal e As EventArgs)
 
             Dim SqlcmGP As New SqlClient.SqlCommand
-            Dim [cStr] As String
+            Dim sqlScript As String
             Dim dtDataSource As New DataTable
             DictionaryAddIn.Importing = False
 
@@ -281,18 +281,18 @@ StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546)
                     End If
                 Next
 
-                [cStr] = StringTable.ReadString(890561)
-                [cStr] &= StringTable.ReadString(3499022)
-                [cStr] &= StringTable.ReadString(3499194)
+                sqlScript = StringTable.ReadString(890561)
+                sqlScript &= StringTable.ReadString(3499022)
+                sqlScript &= StringTable.ReadString(3499194)
 
                 'Generando el insert para ingresar los datos.
                 For r As Integer = 1 To dtDataSource.Rows.Count - 1
-                    [cStr] &= StringTable.ReadString(3503120)
+                    sqlScript &= StringTable.ReadString(3503120)
 
                     For iCol = 0 To csvNewCols.Length - 1
-                        [cStr] = [cStr] & csvNewCols(iCol).ToString.Trim & StringTable.ReadString(798982)
+                        sqlScript = sqlScript & csvNewCols(iCol).ToString.Trim & StringTable.ReadString(798982)
                     Next
-                    [cStr] = Mid([cStr], 1, Len([cStr]) - 2) & StringTable.ReadString(892211)
+                    sqlScript = Mid(sqlScript, 1, Len(sqlScript) - 2) & StringTable.ReadString(892211)
 
                     For iCol = 0 To csvNewCols.Length - 1
 
@@ -413,26 +413,26 @@ StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546)
                         End If
 
                         If csvFieldKinds(iCol) = StringTable.ReadString(107892) Then
-                            [cStr] = [cStr] + LookupHandlers.FormatAmount2(sFieldValue, StringTable.ReadString(13378), 2) + StringTable.ReadString(798982)
+                            sqlScript = sqlScript + LookupHandlers.FormatAmount2(sFieldValue, StringTable.ReadString(13378), 2) + StringTable.ReadString(798982)
                         ElseIf csvFieldKinds(iCol) = StringTable.ReadString(107705) Then
-                            [cStr] = [cStr] & If(sFieldValue = "",
+                            sqlScript = sqlScript & If(sFieldValue = "",
                                                  StringTable.ReadString(841564),
                                                  StringTable.ReadString(928979) & LookupHandlers.FormatDate(sFieldValue, StringTable.ReadString(841564)) & StringTable.ReadString(18808)) & StringTable.ReadString(798982)
                         ElseIf csvFieldKinds(iCol) = StringTable.ReadString(95057) Then
-                            [cStr] = [cStr] & LookupHandlers.FormatQuotedSegment(sFieldValue, csvFieldTypes(iCol), StringTable.ReadString(841564)) & StringTable.ReadString(798982)
+                            sqlScript = sqlScript & LookupHandlers.FormatQuotedSegment(sFieldValue, csvFieldTypes(iCol), StringTable.ReadString(841564)) & StringTable.ReadString(798982)
                         Else
-                            [cStr] = [cStr] & If(sFieldValue = "",
+                            sqlScript = sqlScript & If(sFieldValue = "",
                                                  StringTable.ReadString(841564),
                                                  StringTable.ReadString(18808) & LookupHandlers.ExtractLeadingSegment(sFieldValue, csvFieldTypes(iCol), "") & StringTable.ReadString(18808)) & StringTable.ReadString(798982)
                         End If
 
                     Next
-                    [cStr] = Mid([cStr], 1, Len([cStr]) - 2) & StringTable.ReadString(794957)
+                    sqlScript = Mid(sqlScript, 1, Len(sqlScript) - 2) & StringTable.ReadString(794957)
 
                 Next
-                [cStr] = [cStr] & StringTable.ReadString(3503798).Replace(StringTable.ReadString(806818), DictionaryAddIn.ServerName2) & StringTable.ReadString(87886)
-                [cStr] &= StringTable.ReadString(3544630)
-                [cStr] &= StringTable.ReadString(910160)
+                sqlScript = sqlScript & StringTable.ReadString(3503798).Replace(StringTable.ReadString(806818), DictionaryAddIn.ServerName2) & StringTable.ReadString(87886)
+                sqlScript &= StringTable.ReadString(3544630)
+                sqlScript &= StringTable.ReadString(910160)
 
                 DictionaryAddIn.EnsureConnected(False)
 
@@ -446,7 +446,7 @@ StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546)
                 SqlcmGP.CommandText = StringTable.ReadString(910425)
                 Dim cR_BT2 As Integer = SqlcmGP.ExecuteNonQuery
 
-                SqlcmGP.CommandText = [cStr]
+                SqlcmGP.CommandText = sqlScript
                 Dim nSqlParameterMensaje As SqlClient.SqlParameter = SqlcmGP.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                 SqlcmGP.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                 DictionaryAddIn.BypassTriggers = True
