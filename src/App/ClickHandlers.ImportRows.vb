@@ -3,12 +3,12 @@ Namespace App
     Partial Friend Class ClickHandlers
         Public Shared Sub ImportRows()
             Dim sMsg As String, cmd As New SqlCommand, dtr As SqlDataReader
-            Dim sSQL As String, sMsg3 As String, bookDate As Date
-            Dim dt As New DataTable, OldColName As String, sMsg2 As String, cntr As Integer, camount As Decimal
+            Dim sSQL As String, resultMessage As String, bookDate As Date
+            Dim dt As New DataTable, headerToken As String, invalidValues As String, cntr As Integer, camount As Decimal
             Dim bookedInVault As Integer = 0, checksReturned As Integer = 0, depositsReturned As Integer = 0
 
             If Not DictionaryAddIn.DeferredFlag And Not DictionaryAddIn.FlagBit1 Then
-                Dim A = DictionaryAddIn.ShowMessage(StringTable.ReadString(912790), StringTable.ReadString(782930), 0, 0, 0, Color.Red, StringTable.ReadString(12546))
+                Dim messageShown = DictionaryAddIn.ShowMessage(StringTable.ReadString(912790), StringTable.ReadString(782930), 0, 0, 0, Color.Red, StringTable.ReadString(12546))
                 Exit Sub
             End If
             Dim ColHeader() As String
@@ -21,13 +21,13 @@ Namespace App
                 End If
             Else
                 If DictionaryAddIn.IsLocked Then
-                    Dim A = DictionaryAddIn.ShowMessage(StringTable.ReadString(126762), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
+                    Dim messageShown = DictionaryAddIn.ShowMessage(StringTable.ReadString(126762), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
                     Exit Sub
                 ElseIf DictionaryAddIn.IsProcessing Then
-                    Dim A = DictionaryAddIn.ShowMessage(StringTable.ReadString(127045), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
+                    Dim messageShown = DictionaryAddIn.ShowMessage(StringTable.ReadString(127045), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
                     Exit Sub
                 ElseIf DictionaryAddIn.ActiveWindow.IsChanged Then
-                    Dim A = DictionaryAddIn.ShowMessage(StringTable.ReadString(1124210), StringTable.ReadString(1091320) & DictionaryAddIn.ProductName, 0, 0, "", Nothing, StringTable.ReadString(12546))
+                    Dim messageShown = DictionaryAddIn.ShowMessage(StringTable.ReadString(1124210), StringTable.ReadString(1091320) & DictionaryAddIn.ProductName, 0, 0, "", Nothing, StringTable.ReadString(12546))
                     Exit Sub
                 End If
                 Try
@@ -49,31 +49,31 @@ Namespace App
                     'Checks columns if there are in the file
                     For cntr = 0 To dt.Columns.Count - 1
                         'CHECKS THE HEADER ROW(ROW 1) ONLY OF THE FILE
-                        OldColName = LookupHandlers.ExtractAlphanumericToken(dt.Rows(0)(cntr).ToString)
-                        If OldColName.Length <= 2 Then
+                        headerToken = LookupHandlers.ExtractAlphanumericToken(dt.Rows(0)(cntr).ToString)
+                        If headerToken.Length <= 2 Then
                             'too short to identify a column, keep its name
-                        ElseIf StringTable.ReadString(1124469).Contains(OldColName) Then
+                        ElseIf StringTable.ReadString(1124469).Contains(headerToken) Then
                             dt.Columns(cntr).ColumnName = StringTable.ReadString(788034)
-                        ElseIf StringTable.ReadString(1124542).Contains(OldColName) Then
+                        ElseIf StringTable.ReadString(1124542).Contains(headerToken) Then
                             dt.Columns(cntr).ColumnName = StringTable.ReadString(1124307)
-                        ElseIf StringTable.ReadString(1142216).Contains(OldColName) Then
+                        ElseIf StringTable.ReadString(1142216).Contains(headerToken) Then
                             dt.Columns(cntr).ColumnName = StringTable.ReadString(1142074)
-                        ElseIf StringTable.ReadString(1142237).Contains(OldColName) Then
+                        ElseIf StringTable.ReadString(1142237).Contains(headerToken) Then
                             dt.Columns(cntr).ColumnName = StringTable.ReadString(1142091)
-                        ElseIf StringTable.ReadString(1142298).Contains(OldColName) Then
+                        ElseIf StringTable.ReadString(1142298).Contains(headerToken) Then
                             dt.Columns(cntr).ColumnName = StringTable.ReadString(1142116)
-                        ElseIf StringTable.ReadString(1142331).Contains(OldColName) Then
+                        ElseIf StringTable.ReadString(1142331).Contains(headerToken) Then
                             dt.Columns(cntr).ColumnName = StringTable.ReadString(1142143)
-                        ElseIf StringTable.ReadString(1142368).Contains(OldColName) Then
+                        ElseIf StringTable.ReadString(1142368).Contains(headerToken) Then
                             dt.Columns(cntr).ColumnName = StringTable.ReadString(1142174)
-                        ElseIf StringTable.ReadString(1142443).Contains(OldColName) Then
+                        ElseIf StringTable.ReadString(1142443).Contains(headerToken) Then
                             dt.Columns(cntr).ColumnName = StringTable.ReadString(1142191)
-                        ElseIf StringTable.ReadString(1142607).Contains(OldColName) Then
+                        ElseIf StringTable.ReadString(1142607).Contains(headerToken) Then
                             dt.Columns(cntr).ColumnName = StringTable.ReadString(1126404)
                         End If
                     Next
                     If dt.Columns.IndexOf(StringTable.ReadString(788034)) = -1 Or dt.Columns.IndexOf(StringTable.ReadString(1124307)) = -1 Then
-                        Dim A = DictionaryAddIn.ShowMessage(StringTable.ReadString(1142662), StringTable.ReadString(1091320) & DictionaryAddIn.ProductName, 0, 16, "", Nothing, StringTable.ReadString(12546))
+                        Dim messageShown = DictionaryAddIn.ShowMessage(StringTable.ReadString(1142662), StringTable.ReadString(1091320) & DictionaryAddIn.ProductName, 0, 16, "", Nothing, StringTable.ReadString(12546))
                         Exit Sub
                     End If
                     '------------------------------------------------------------------------------------------------------
@@ -88,12 +88,12 @@ Namespace App
                     cmd.Connection = DictionaryAddIn.Connection
                     cmd.CommandTimeout = DictionaryAddIn.QueryTimeout
                     cmd.CommandType = CommandType.Text
-                    sMsg2 = ""
+                    invalidValues = ""
                     '---------------------------------------------------------------------------------------------------------------------------
                     '1. delete the header row
                     dt.Rows(0).Delete()
                     '---------------------------------------------------------------------------------------------------------------------------
-                    '2. generate the SQL statement(sSQL) and the invalid values(sMsg2) of the file
+                    '2. generate the SQL statement(sSQL) and the invalid values(invalidValues) of the file
                     sSQL = StringTable.ReadString(1061910)
                     sSQL += StringTable.ReadString(1142818)
                     sSQL += StringTable.ReadString(1143030)
@@ -109,12 +109,12 @@ Namespace App
                                 sSQL = sSQL & dt.Rows(Ctr)(ColHeader(cntr)).ToString.Trim & StringTable.ReadString(798982)
                             ElseIf ColType(cntr) = StringTable.ReadString(107892) Then
                                 If Not IsNumeric(dt.Rows(Ctr)(ColHeader(cntr)).ToString.Replace(StringTable.ReadString(96368), "")) And dt.Rows(Ctr)(ColHeader(cntr)).ToString.Trim <> "" Then
-                                    sMsg2 = sMsg2 & StringTable.ReadString(1126436) & Ctr.ToString.Trim & StringTable.ReadString(863607) & dt.Rows(Ctr)(ColHeader(cntr)).ToString & StringTable.ReadString(16995)
+                                    invalidValues = invalidValues & StringTable.ReadString(1126436) & Ctr.ToString.Trim & StringTable.ReadString(863607) & dt.Rows(Ctr)(ColHeader(cntr)).ToString & StringTable.ReadString(16995)
                                 End If
                                 sSQL = sSQL + LookupHandlers.FormatAmount2(dt.Rows(Ctr)(ColHeader(cntr)).ToString.Trim, StringTable.ReadString(841564), 2) + StringTable.ReadString(798982)
                             ElseIf ColType(cntr) = StringTable.ReadString(107705) And dt.Rows(Ctr)(ColHeader(cntr)).ToString.Trim <> "" Then
                                 If Not IsDate(dt.Rows(Ctr)(ColHeader(cntr)).ToString.Replace(StringTable.ReadString(108849), "")) Then
-                                    sMsg2 = sMsg2 & StringTable.ReadString(1126497) & Ctr.ToString.Trim & StringTable.ReadString(863607) & dt.Rows(Ctr)(ColHeader(cntr)).ToString & StringTable.ReadString(16995)
+                                    invalidValues = invalidValues & StringTable.ReadString(1126497) & Ctr.ToString.Trim & StringTable.ReadString(863607) & dt.Rows(Ctr)(ColHeader(cntr)).ToString & StringTable.ReadString(16995)
                                 End If
                                 sSQL = sSQL & If(dt.Rows(Ctr)(ColHeader(cntr)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(928979) & LookupHandlers.FormatDate(dt.Rows(Ctr)(ColHeader(cntr)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)) & StringTable.ReadString(798982)
                             ElseIf ColType(cntr) = StringTable.ReadString(95057) Then
@@ -125,8 +125,8 @@ Namespace App
                         Next
                         sSQL = Mid(sSQL, 1, Len(sSQL) - 2) & StringTable.ReadString(794957)
                     Next
-                    If sMsg2 <> "" Then
-                        Dim A = DictionaryAddIn.ShowMessage(sMsg2, StringTable.ReadString(1126540) & DictionaryAddIn.ProductName, 0, 0, "", Color.Red, StringTable.ReadString(12546))
+                    If invalidValues <> "" Then
+                        Dim messageShown = DictionaryAddIn.ShowMessage(invalidValues, StringTable.ReadString(1126540) & DictionaryAddIn.ProductName, 0, 0, "", Color.Red, StringTable.ReadString(12546))
                         Exit Sub
                     End If
                     '---------------------------------------------------------------------------------------------------------------------------
@@ -152,9 +152,9 @@ Namespace App
                     Finally
                         DictionaryAddIn.SkipTriggers = False
                     End Try
-                    sMsg3 = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString.Trim
-                    If sMsg3 <> "" Then
-                        Dim A = DictionaryAddIn.ShowMessage(sMsg3, StringTable.ReadString(1139362) & DictionaryAddIn.ProductName, 0, 0, "", Color.Red, StringTable.ReadString(12546))
+                    resultMessage = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString.Trim
+                    If resultMessage <> "" Then
+                        Dim messageShown = DictionaryAddIn.ShowMessage(resultMessage, StringTable.ReadString(1139362) & DictionaryAddIn.ProductName, 0, 0, "", Color.Red, StringTable.ReadString(12546))
                         Exit Sub
                     End If
                     '-------------------------------------------------------------------------------------------------------
@@ -164,8 +164,8 @@ Namespace App
                     sMsg += StringTable.ReadString(1139611)
                     sMsg += StringTable.ReadString(1139678)
                     'loop through all the rows of the file
-                    For Each drs As Object In dt.Rows
-                        sSQL = StringTable.ReadString(1152178) & drs(StringTable.ReadString(788034)).ToString.Trim.Replace("'", "''") & StringTable.ReadString(1152490) & drs(StringTable.ReadString(1124307)).ToString.Trim.Replace("'", "''") & StringTable.ReadString(18808)
+                    For Each dataRow As Object In dt.Rows
+                        sSQL = StringTable.ReadString(1152178) & dataRow(StringTable.ReadString(788034)).ToString.Trim.Replace("'", "''") & StringTable.ReadString(1152490) & dataRow(StringTable.ReadString(1124307)).ToString.Trim.Replace("'", "''") & StringTable.ReadString(18808)
                         cmd.Connection = DictionaryAddIn.Connection
                         cmd.CommandType = CommandType.Text
                         cmd.CommandText = sSQL
@@ -178,66 +178,66 @@ Namespace App
                         End If
                         dtr.Close()
                         sMsg += StringTable.ReadString(1139751)
-                        If drs(StringTable.ReadString(788034)).ToString.Trim <> "" Then
-                            sMsg = sMsg & StringTable.ReadString(1139806) & drs(StringTable.ReadString(788034)).ToString.Trim & StringTable.ReadString(1056540)
+                        If dataRow(StringTable.ReadString(788034)).ToString.Trim <> "" Then
+                            sMsg = sMsg & StringTable.ReadString(1139806) & dataRow(StringTable.ReadString(788034)).ToString.Trim & StringTable.ReadString(1056540)
                         End If
                         '---------------------------------------------------------------------------------------------
-                        If drs(StringTable.ReadString(1124307)).ToString.Trim <> "" Then
+                        If dataRow(StringTable.ReadString(1124307)).ToString.Trim <> "" Then
                             sMsg += StringTable.ReadString(1139863)
-                            sMsg = sMsg & StringTable.ReadString(1139924) & drs(StringTable.ReadString(1124307)).ToString.Trim & StringTable.ReadString(1056540)
+                            sMsg = sMsg & StringTable.ReadString(1139924) & dataRow(StringTable.ReadString(1124307)).ToString.Trim & StringTable.ReadString(1056540)
                         End If
                         '---------------------------------------------------------------------------------------------------
-                        If drs(StringTable.ReadString(1142074)).ToString.Trim <> "" Then
+                        If dataRow(StringTable.ReadString(1142074)).ToString.Trim <> "" Then
                             sMsg += StringTable.ReadString(1152601)
-                            If drs(StringTable.ReadString(1142074)).ToString.Trim = StringTable.ReadString(13381) And bookedInVault = 0 Then
+                            If dataRow(StringTable.ReadString(1142074)).ToString.Trim = StringTable.ReadString(13381) And bookedInVault = 0 Then
                                 sMsg += StringTable.ReadString(1152658)
                             End If
-                            If drs(StringTable.ReadString(1142074)).ToString.Trim = StringTable.ReadString(13378) And bookedInVault = 1 Then
+                            If dataRow(StringTable.ReadString(1142074)).ToString.Trim = StringTable.ReadString(13378) And bookedInVault = 1 Then
                                 sMsg += StringTable.ReadString(1152658)
                             End If
                         Else
                             sMsg += StringTable.ReadString(1152717)
                         End If
                         '------------------------------------------------------------------------------------------------------------
-                        If drs(StringTable.ReadString(1142091)).ToString.Trim <> "" Then
+                        If dataRow(StringTable.ReadString(1142091)).ToString.Trim <> "" Then
                             sMsg += StringTable.ReadString(1152774)
-                            sMsg = sMsg & StringTable.ReadString(1152831) & drs(StringTable.ReadString(1142091)) & StringTable.ReadString(1056540)
+                            sMsg = sMsg & StringTable.ReadString(1152831) & dataRow(StringTable.ReadString(1142091)) & StringTable.ReadString(1056540)
                         End If
                         '-------------------------------------------------------------------------------------------------------------------------------------
-                        If drs(StringTable.ReadString(1142116)).ToString.Trim <> "" Then
+                        If dataRow(StringTable.ReadString(1142116)).ToString.Trim <> "" Then
                             sMsg += StringTable.ReadString(1152890)
-                            bookDate = CDate(drs(StringTable.ReadString(1142116)))
+                            bookDate = CDate(dataRow(StringTable.ReadString(1142116)))
                             sMsg = sMsg & StringTable.ReadString(1152961) & bookDate.ToString(StringTable.ReadString(1057101)) & StringTable.ReadString(1056540)
                         End If
                         '----------------------------------------------------------------------------------------------------------------------------------------
-                        If drs(StringTable.ReadString(1142143)).ToString.Trim <> "" Then
+                        If dataRow(StringTable.ReadString(1142143)).ToString.Trim <> "" Then
                             sMsg += StringTable.ReadString(1153034)
-                            bookDate = CDate(drs(StringTable.ReadString(1142143)))
+                            bookDate = CDate(dataRow(StringTable.ReadString(1142143)))
                             sMsg = sMsg & StringTable.ReadString(1153111) & bookDate.ToString(StringTable.ReadString(1057101)) & StringTable.ReadString(1056540)
                         End If
                         '----------------------------------------------------------------------------------------------------------------------------------------
-                        If drs(StringTable.ReadString(1142174)).ToString.Trim <> "" Then
+                        If dataRow(StringTable.ReadString(1142174)).ToString.Trim <> "" Then
                             sMsg += StringTable.ReadString(1153190)
-                            If drs(StringTable.ReadString(1142174)).ToString.Trim = StringTable.ReadString(13381) And depositsReturned = 0 Then
+                            If dataRow(StringTable.ReadString(1142174)).ToString.Trim = StringTable.ReadString(13381) And depositsReturned = 0 Then
                                 sMsg += StringTable.ReadString(1153287)
                             End If
-                            If drs(StringTable.ReadString(1142174)).ToString.Trim = StringTable.ReadString(13378) And depositsReturned = 1 Then
+                            If dataRow(StringTable.ReadString(1142174)).ToString.Trim = StringTable.ReadString(13378) And depositsReturned = 1 Then
                                 sMsg += StringTable.ReadString(1153287)
                             End If
                         End If
                         '-----------------------------------------------------------------------------------------------------------------------------------------
-                        If drs(StringTable.ReadString(1142191)).ToString.Trim <> "" Then
+                        If dataRow(StringTable.ReadString(1142191)).ToString.Trim <> "" Then
                             sMsg += StringTable.ReadString(1153386)
-                            If drs(StringTable.ReadString(1142191)).ToString.Trim = StringTable.ReadString(13381) And checksReturned = 0 Then
+                            If dataRow(StringTable.ReadString(1142191)).ToString.Trim = StringTable.ReadString(13381) And checksReturned = 0 Then
                                 sMsg += StringTable.ReadString(1153501)
                             End If
-                            If drs(StringTable.ReadString(1142191)).ToString.Trim = StringTable.ReadString(13378) And checksReturned = 1 Then
+                            If dataRow(StringTable.ReadString(1142191)).ToString.Trim = StringTable.ReadString(13378) And checksReturned = 1 Then
                                 sMsg += StringTable.ReadString(1153501)
                             End If
                         End If
                         '-----------------------------------------------------------------------------------------------------------------------------------------
-                        If drs(StringTable.ReadString(1126404)).ToString.Trim <> "" Then
-                            camount = CDec(Val(drs(StringTable.ReadString(1126404)).ToString.Replace(",", "")) * 100)
+                        If dataRow(StringTable.ReadString(1126404)).ToString.Trim <> "" Then
+                            camount = CDec(Val(dataRow(StringTable.ReadString(1126404)).ToString.Replace(",", "")) * 100)
                             sMsg += StringTable.ReadString(1140195)
                             sMsg = sMsg & StringTable.ReadString(1140268) & camount.ToString & StringTable.ReadString(1056540)
                         End If
@@ -255,7 +255,7 @@ Namespace App
                     End If
                     '-----------------------------------------------------------------------------------------------------------------------------------------------------
                 Catch ex As Exception
-                    Dim A = DictionaryAddIn.ShowMessage(StringTable.ReadString(1142030) & DictionaryAddIn.ProductName & StringTable.ReadString(1142065) & ex.Message, DictionaryAddIn.ProductName, 0, 0, "", Color.Red, StringTable.ReadString(12546))
+                    Dim messageShown = DictionaryAddIn.ShowMessage(StringTable.ReadString(1142030) & DictionaryAddIn.ProductName & StringTable.ReadString(1142065) & ex.Message, DictionaryAddIn.ProductName, 0, 0, "", Color.Red, StringTable.ReadString(12546))
                 End Try
             End If
         End Sub
