@@ -108,51 +108,51 @@ Namespace App
 
                 For i As Integer = 0 To MyDT.Columns.Count - 1
 
-                    Dim MyH As String = CStr(LookupHandlers.ExtractAlphanumericToken(MyDT.Rows(0)(i).ToString))
-                    If StringTable.ReadString(1060179).Contains(MyH) And MyH.Length > 2 Then
+                    Dim headerToken As String = CStr(LookupHandlers.ExtractAlphanumericToken(MyDT.Rows(0)(i).ToString))
+                    If StringTable.ReadString(1060179).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "entiddocumentnumber"
-                    ElseIf StringTable.ReadString(1060248).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1060248).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "stockcode"
-                    ElseIf StringTable.ReadString(1060317).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1060317).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "Itemdesc"
-                    ElseIf StringTable.ReadString(1060366).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1060366).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "Quantity"
-                    ElseIf StringTable.ReadString(1060483).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1060483).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "location"
-                    ElseIf StringTable.ReadString(1060574).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1060574).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "stkunitcost"
-                    ElseIf StringTable.ReadString(1060667).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1060667).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "bin"
-                    ElseIf StringTable.ReadString(1060760).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1060760).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "issuedoc"
-                    ElseIf StringTable.ReadString(1060833).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1060833).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "Transfer2location"
-                    ElseIf StringTable.ReadString(1060900).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1060900).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "Transfer2bin"
-                    ElseIf StringTable.ReadString(1060961).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1060961).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "markasreceived"
-                    ElseIf StringTable.ReadString(1060980).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1060980).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "docdate"
-                    ElseIf StringTable.ReadString(1060995).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1060995).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "valid"
-                    ElseIf StringTable.ReadString(1061084).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1061084).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "lot_number"
-                    ElseIf StringTable.ReadString(1061226).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1061226).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "expiration_date"
-                    ElseIf StringTable.ReadString(1061364).Contains(MyH) And MyH.Length > 2 Then
+                    ElseIf StringTable.ReadString(1061364).Contains(headerToken) And headerToken.Length > 2 Then
                         MyDT.Columns(i).ColumnName = "serialnum"
                     End If
                 Next
 
                 Dim fromid As String
                 Dim IntransitId As String
-                Dim ToT As String
+                Dim toLocationCode As String
                 fromid = DictionaryAddIn.TransferEntryWindow.TransferFromLocation.Value.ToString().Trim()
                 IntransitId = DictionaryAddIn.TransferEntryWindow.IntransitLocation.Value.ToString().Trim()
-                ToT = DictionaryAddIn.TransferEntryWindow.LocationCode.Value.ToString().Trim()
+                toLocationCode = DictionaryAddIn.TransferEntryWindow.LocationCode.Value.ToString().Trim()
 
                 If MyDT.Columns.IndexOf("entiddocumentnumber") = -1 Or MyDT.Columns.IndexOf("Quantity") = -1 Or (MyDT.Columns.IndexOf("issuedoc") = -1 And fromid.ToString.Trim = "") _
-                 Or (MyDT.Columns.IndexOf("Transfer2bin") = -1 And ToT.ToString.Trim = "") Or (MyDT.Columns.IndexOf("Quantity") = -1 And ToT.ToString.Trim = "") Then
+                 Or (MyDT.Columns.IndexOf("Transfer2bin") = -1 And toLocationCode.ToString.Trim = "") Or (MyDT.Columns.IndexOf("Quantity") = -1 And toLocationCode.ToString.Trim = "") Then
                     DictionaryAddIn.ShowMessage(StringTable.ReadString(1061463), StringTable.ReadString(1061663), 0, 16, "", Nothing, "OK")
                     Exit Sub
                 End If
@@ -167,22 +167,22 @@ Namespace App
                         Dim MyDC As DataColumn = MyDT.Columns.Add(ARCol(i))
                     End If
                 Next
-                Dim MyD As String
+                Dim cellValue As String
                 MyCmd.Connection = DictionaryAddIn.Connection
                 MyCmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
                 MyCmd.CommandType = CommandType.Text
 
                 MyDT.Rows(0).Delete()
 
-                For A As Integer = 0 To MyDT.Rows.Count - 1
+                For rowIndex As Integer = 0 To MyDT.Rows.Count - 1
                     For i As Integer = 0 To ARCol.Length - 1
 
-                        MyD = MyDT.Rows(A)(ARCol(i)).ToString.Trim
-                        If ARCol(i) = "issuedoc" And (StrComp(MyD.Trim, "") = 0) Then MyDT.Rows(A)(ARCol(i)) = fromid.Trim
-                        If ARCol(i) = "Transfer2location" And (StrComp(MyD.Trim, "") = 0) Then MyDT.Rows(A)(ARCol(i)) = IntransitId.Trim
-                        If ARCol(i) = "Transfer2bin" And (StrComp(MyD.Trim, "") = 0) Then MyDT.Rows(A)(ARCol(i)) = ToT.Trim
-                        If ARCol(i) = "Itemdesc" And (StrComp(MyD.Trim, "") = 0) Then MyDT.Rows(A)(ARCol(i)) = ""
-                        If ARCol(i) = "Quantity" And Not IsNumeric(MyD) Then MyDT.Rows(A)(ARCol(i)) = StringTable.ReadString(13378)
+                        cellValue = MyDT.Rows(rowIndex)(ARCol(i)).ToString.Trim
+                        If ARCol(i) = "issuedoc" And (StrComp(cellValue.Trim, "") = 0) Then MyDT.Rows(rowIndex)(ARCol(i)) = fromid.Trim
+                        If ARCol(i) = "Transfer2location" And (StrComp(cellValue.Trim, "") = 0) Then MyDT.Rows(rowIndex)(ARCol(i)) = IntransitId.Trim
+                        If ARCol(i) = "Transfer2bin" And (StrComp(cellValue.Trim, "") = 0) Then MyDT.Rows(rowIndex)(ARCol(i)) = toLocationCode.Trim
+                        If ARCol(i) = "Itemdesc" And (StrComp(cellValue.Trim, "") = 0) Then MyDT.Rows(rowIndex)(ARCol(i)) = ""
+                        If ARCol(i) = "Quantity" And Not IsNumeric(cellValue) Then MyDT.Rows(rowIndex)(ARCol(i)) = StringTable.ReadString(13378)
                     Next
                 Next
 
@@ -191,7 +191,7 @@ Namespace App
                 MySQL &= StringTable.ReadString(1062264)
                 MySQL &= StringTable.ReadString(1063538)
 
-                For A As Integer = 0 To MyDT.Rows.Count - 1
+                For rowIndex As Integer = 0 To MyDT.Rows.Count - 1
                     MySQL &= StringTable.ReadString(1063573)
 
                     For i As Integer = 0 To ARCol.Length - 1
@@ -200,31 +200,31 @@ Namespace App
                     MySQL = Mid(MySQL, 1, Len(MySQL) - 2) & StringTable.ReadString(892211)
                     For i As Integer = 0 To ARCol.Length - 1
                         If TyCol(i) = "numeric" Then
-                            MyD = CStr(LookupHandlers.FormatAmount2(MyDT.Rows(A)(ARCol(i)).ToString.Trim, StringTable.ReadString(841564), 2))
+                            cellValue = CStr(LookupHandlers.FormatAmount2(MyDT.Rows(rowIndex)(ARCol(i)).ToString.Trim, StringTable.ReadString(841564), 2))
                         ElseIf TyCol(i) = StringTable.ReadString(107705) Then
-                            MyD = If(MyDT.Rows(A)(ARCol(i)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(928979) & LookupHandlers.FormatDate(MyDT.Rows(A)(ARCol(i)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273))
+                            cellValue = If(MyDT.Rows(rowIndex)(ARCol(i)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(928979) & LookupHandlers.FormatDate(MyDT.Rows(rowIndex)(ARCol(i)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273))
                         ElseIf TyCol(i) = "string" Then
-                            MyD = If(MyDT.Rows(A)(ARCol(i)).ToString.Trim = "", StringTable.ReadString(841564), LookupHandlers.FormatQuotedSegment(MyDT.Rows(A)(ARCol(i)).ToString.Trim, ACol(i), ""))
+                            cellValue = If(MyDT.Rows(rowIndex)(ARCol(i)).ToString.Trim = "", StringTable.ReadString(841564), LookupHandlers.FormatQuotedSegment(MyDT.Rows(rowIndex)(ARCol(i)).ToString.Trim, ACol(i), ""))
                         Else
-                            MyD = If(MyDT.Rows(A)(ARCol(i)).ToString.Trim = "", StringTable.ReadString(841564), LookupHandlers.ExtractLeadingSegment(MyDT.Rows(A)(ARCol(i)).ToString.Trim, ACol(i), ""))
+                            cellValue = If(MyDT.Rows(rowIndex)(ARCol(i)).ToString.Trim = "", StringTable.ReadString(841564), LookupHandlers.ExtractLeadingSegment(MyDT.Rows(rowIndex)(ARCol(i)).ToString.Trim, ACol(i), ""))
                         End If
 
-                        If ARCol(i) = "issuedoc" And (MyD.ToString.Trim = "" Or MyD.ToString.Trim = StringTable.ReadString(841564)) Then MyDT.Rows(A)(ARCol(i)) = fromid.Trim
-                        If ARCol(i) = "Transfer2location" And (MyD.ToString.Trim = "" Or MyD.ToString.Trim = StringTable.ReadString(841564)) Then MyDT.Rows(A)(ARCol(i)) = IntransitId.Trim
-                        If ARCol(i) = "Transfer2bin" And (MyD.ToString.Trim = "" Or MyD.ToString.Trim = StringTable.ReadString(841564)) Then MyDT.Rows(A)(ARCol(i)) = ToT.Trim
-                        If ARCol(i) = "Itemdesc" And (MyD.ToString.Trim = "" Or MyD.ToString.Trim = StringTable.ReadString(841564)) Then MyDT.Rows(A)(ARCol(i)) = ""
-                        If ARCol(i) = "Quantity" And Not IsNumeric(MyD) Then MyDT.Rows(A)(ARCol(i)) = StringTable.ReadString(13378)
+                        If ARCol(i) = "issuedoc" And (cellValue.ToString.Trim = "" Or cellValue.ToString.Trim = StringTable.ReadString(841564)) Then MyDT.Rows(rowIndex)(ARCol(i)) = fromid.Trim
+                        If ARCol(i) = "Transfer2location" And (cellValue.ToString.Trim = "" Or cellValue.ToString.Trim = StringTable.ReadString(841564)) Then MyDT.Rows(rowIndex)(ARCol(i)) = IntransitId.Trim
+                        If ARCol(i) = "Transfer2bin" And (cellValue.ToString.Trim = "" Or cellValue.ToString.Trim = StringTable.ReadString(841564)) Then MyDT.Rows(rowIndex)(ARCol(i)) = toLocationCode.Trim
+                        If ARCol(i) = "Itemdesc" And (cellValue.ToString.Trim = "" Or cellValue.ToString.Trim = StringTable.ReadString(841564)) Then MyDT.Rows(rowIndex)(ARCol(i)) = ""
+                        If ARCol(i) = "Quantity" And Not IsNumeric(cellValue) Then MyDT.Rows(rowIndex)(ARCol(i)) = StringTable.ReadString(13378)
 
-                        If MyD = StringTable.ReadString(841564) Then
-                            MySQL &= MyD & StringTable.ReadString(798982)
+                        If cellValue = StringTable.ReadString(841564) Then
+                            MySQL &= cellValue & StringTable.ReadString(798982)
                         ElseIf TyCol(i) = "numeric" Then
-                            MySQL &= MyD & StringTable.ReadString(798982)
+                            MySQL &= cellValue & StringTable.ReadString(798982)
                         ElseIf TyCol(i) = StringTable.ReadString(107705) Then
-                            MySQL &= MyD & StringTable.ReadString(798982)
+                            MySQL &= cellValue & StringTable.ReadString(798982)
                         ElseIf TyCol(i) = "string" Then
-                            MySQL &= MyD & StringTable.ReadString(798982)
+                            MySQL &= cellValue & StringTable.ReadString(798982)
                         Else
-                            MySQL &= StringTable.ReadString(18808) & MyD & StringTable.ReadString(827095)
+                            MySQL &= StringTable.ReadString(18808) & cellValue & StringTable.ReadString(827095)
                         End If
                     Next
                     MySQL = Mid(MySQL, 1, Len(MySQL) - 2) & StringTable.ReadString(794957)
@@ -249,7 +249,7 @@ Namespace App
 
                 Para = MyCmd.Parameters.Add(StringTable.ReadString(1083734), SqlDbType.VarChar, 11)
                 MyCmd.Parameters(StringTable.ReadString(1083734)).Direction = ParameterDirection.Input
-                MyCmd.Parameters(StringTable.ReadString(1083734)).Value = ToT
+                MyCmd.Parameters(StringTable.ReadString(1083734)).Value = toLocationCode
 
                 MyCmd.Parameters.Add("@Status", SqlDbType.VarChar, 4000)
                 MyCmd.Parameters("@Status").Direction = ParameterDirection.Output
