@@ -172,26 +172,26 @@ Namespace App
 					command.CommandType = System.Data.CommandType.Text
 					importTable.Rows(0).Delete()
 
-					Dim col1 As Integer
-					For col1 = 0 To importTable.Rows.Count - 1
+					Dim rowIndex As Integer
+					For rowIndex = 0 To importTable.Rows.Count - 1
 						For i = 0 To columnNames.Length - 1
 							'== get field value 
-							fieldValue = importTable.Rows(col1)(columnNames(i)).ToString.Trim
+							fieldValue = importTable.Rows(rowIndex)(columnNames(i)).ToString.Trim
 
 							If columnNames(i) = StringTable.ReadString(1060032) And (fieldValue.Trim = "") Then
-								importTable.Rows(col1)(columnNames(i)) = fromLocation.Trim
+								importTable.Rows(rowIndex)(columnNames(i)) = fromLocation.Trim
 							End If
 							If columnNames(i) = StringTable.ReadString(1060057) And (fieldValue.Trim = "") Then
-								importTable.Rows(col1)(columnNames(i)) = intransitLocation.Trim
+								importTable.Rows(rowIndex)(columnNames(i)) = intransitLocation.Trim
 							End If
 							If columnNames(i) = StringTable.ReadString(1060080) And (fieldValue.Trim = "") Then
-								importTable.Rows(col1)(columnNames(i)) = locationCode.Trim
+								importTable.Rows(rowIndex)(columnNames(i)) = locationCode.Trim
 							End If
 							If columnNames(i) = StringTable.ReadString(915880) And (fieldValue.Trim = "") Then
-								importTable.Rows(col1)(columnNames(i)) = ""
+								importTable.Rows(rowIndex)(columnNames(i)) = ""
 							End If
 							If columnNames(i) = StringTable.ReadString(1059936) And IsNumeric(fieldValue) = False Then
-								importTable.Rows(col1)(columnNames(i)) = StringTable.ReadString(13378)
+								importTable.Rows(rowIndex)(columnNames(i)) = StringTable.ReadString(13378)
 							End If
 						Next
 					Next
@@ -203,7 +203,7 @@ Namespace App
 					sql += StringTable.ReadString(1062264)
 					sql += StringTable.ReadString(1063538)
 
-					For col1 = 0 To importTable.Rows.Count - 1
+					For rowIndex = 0 To importTable.Rows.Count - 1
 						sql += StringTable.ReadString(1063573)
 
 						For i = 0 To columnNames.Length - 1
@@ -214,45 +214,45 @@ Namespace App
 
 						For i = 0 To columnNames.Length - 1
 							If columnTypes(i) = StringTable.ReadString(107892) Then
-								fieldValue = LookupHandlers.FormatAmount2(importTable.Rows(col1)(columnNames(i)).ToString.Trim, StringTable.ReadString(841564), 2)
+								fieldValue = LookupHandlers.FormatAmount2(importTable.Rows(rowIndex)(columnNames(i)).ToString.Trim, StringTable.ReadString(841564), 2)
 							ElseIf columnTypes(i) = StringTable.ReadString(107705) Then
-								If importTable.Rows(col1)(columnNames(i)).ToString.Trim = "" Then
+								If importTable.Rows(rowIndex)(columnNames(i)).ToString.Trim = "" Then
 									fieldValue = StringTable.ReadString(841564)
 								Else
-									fieldValue = StringTable.ReadString(928979) & LookupHandlers.FormatDate(importTable.Rows(col1)(columnNames(i)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)
+									fieldValue = StringTable.ReadString(928979) & LookupHandlers.FormatDate(importTable.Rows(rowIndex)(columnNames(i)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)
 								End If
 
 							ElseIf columnTypes(i) = StringTable.ReadString(95057) Then
 
-								If importTable.Rows(col1)(columnNames(i)).ToString.Trim = "" Then
+								If importTable.Rows(rowIndex)(columnNames(i)).ToString.Trim = "" Then
 									fieldValue = StringTable.ReadString(841564)
 								Else
-									fieldValue = LookupHandlers.FormatQuotedSegment(importTable.Rows(col1)(columnNames(i)).ToString.Trim, columnLengths(i), "")
+									fieldValue = LookupHandlers.FormatQuotedSegment(importTable.Rows(rowIndex)(columnNames(i)).ToString.Trim, columnLengths(i), "")
 								End If
 
 							Else
 
-								If importTable.Rows(col1)(columnNames(i)).ToString.Trim = "" Then
+								If importTable.Rows(rowIndex)(columnNames(i)).ToString.Trim = "" Then
 									fieldValue = StringTable.ReadString(841564)
 								Else
-									fieldValue = LookupHandlers.ExtractLeadingSegment(importTable.Rows(col1)(columnNames(i)).ToString.Trim, columnLengths(i), "")
+									fieldValue = LookupHandlers.ExtractLeadingSegment(importTable.Rows(rowIndex)(columnNames(i)).ToString.Trim, columnLengths(i), "")
 								End If
 							End If
 							If columnNames(i) = StringTable.ReadString(1060032) And (fieldValue.ToString.Trim = "" Or fieldValue.ToString.Trim = StringTable.ReadString(841564)) Then
-								importTable.Rows(col1)(columnNames(i)) = fromLocation.Trim
+								importTable.Rows(rowIndex)(columnNames(i)) = fromLocation.Trim
 							End If
 							If columnNames(i) = StringTable.ReadString(1060057) And (fieldValue.ToString.Trim = "" Or fieldValue.ToString.Trim = StringTable.ReadString(841564)) Then
-								importTable.Rows(col1)(columnNames(i)) = intransitLocation.Trim
+								importTable.Rows(rowIndex)(columnNames(i)) = intransitLocation.Trim
 							End If
 							If columnNames(i) = StringTable.ReadString(1060080) And (fieldValue.ToString.Trim = "" Or fieldValue.ToString.Trim = StringTable.ReadString(841564)) Then
-								importTable.Rows(col1)(columnNames(i)) = locationCode.Trim
+								importTable.Rows(rowIndex)(columnNames(i)) = locationCode.Trim
 							End If
 							If columnNames(i) = StringTable.ReadString(915880) And (fieldValue.ToString.Trim = "" Or fieldValue.ToString.Trim = StringTable.ReadString(841564)) Then
-								importTable.Rows(col1)(columnNames(i)) = ""
+								importTable.Rows(rowIndex)(columnNames(i)) = ""
 							End If
 
 							If columnNames(i) = StringTable.ReadString(1059936) And IsNumeric(fieldValue) = False Then
-								importTable.Rows(col1)(columnNames(i)) = StringTable.ReadString(13378)
+								importTable.Rows(rowIndex)(columnNames(i)) = StringTable.ReadString(13378)
 							End If
 							If fieldValue = StringTable.ReadString(841564) Then
 								sql += fieldValue & StringTable.ReadString(798982)
@@ -309,54 +309,54 @@ Namespace App
 					reportText += StringTable.ReadString(1084403)
 					reportText += StringTable.ReadString(1084098)
 
-					Dim col2 As Integer = 1
+					Dim lineNumber As Integer = 1
 					For Each row As Object In importTable.Rows
-						reportText += StringTable.ReadString(1084510) & col2.ToString & StringTable.ReadString(1084541)
+						reportText += StringTable.ReadString(1084510) & lineNumber.ToString & StringTable.ReadString(1084541)
 
 						If row(StringTable.ReadString(787124)).ToString.Trim <> "" Then
-							reportText += StringTable.ReadString(1084664) & col2.ToString & StringTable.ReadString(1084695) + row(StringTable.ReadString(787124)).ToString.Trim + StringTable.ReadString(1056540)
+							reportText += StringTable.ReadString(1084664) & lineNumber.ToString & StringTable.ReadString(1084695) + row(StringTable.ReadString(787124)).ToString.Trim + StringTable.ReadString(1056540)
 						End If
 
-						reportText += StringTable.ReadString(1084510) & col2.ToString & StringTable.ReadString(1084820)
+						reportText += StringTable.ReadString(1084510) & lineNumber.ToString & StringTable.ReadString(1084820)
 						If row(StringTable.ReadString(1053827)).ToString.Trim <> "" Then
-							reportText += StringTable.ReadString(1084664) & col2.ToString & StringTable.ReadString(1084943) + row(StringTable.ReadString(1053827)).ToString.Trim + StringTable.ReadString(1056540)
+							reportText += StringTable.ReadString(1084664) & lineNumber.ToString & StringTable.ReadString(1084943) + row(StringTable.ReadString(1053827)).ToString.Trim + StringTable.ReadString(1056540)
 						End If
 
-						reportText += StringTable.ReadString(1084510) & col2.ToString & StringTable.ReadString(1085068)
+						reportText += StringTable.ReadString(1084510) & lineNumber.ToString & StringTable.ReadString(1085068)
 						If row(StringTable.ReadString(915880)).ToString.Trim <> "" Then
-							reportText += StringTable.ReadString(1084664) & col2.ToString & StringTable.ReadString(1085181) + row(StringTable.ReadString(915880)).ToString.Trim + StringTable.ReadString(1056540)
+							reportText += StringTable.ReadString(1084664) & lineNumber.ToString & StringTable.ReadString(1085181) + row(StringTable.ReadString(915880)).ToString.Trim + StringTable.ReadString(1056540)
 						End If
 
 
-						reportText += StringTable.ReadString(1084510) & col2.ToString & StringTable.ReadString(1085296)
+						reportText += StringTable.ReadString(1084510) & lineNumber.ToString & StringTable.ReadString(1085296)
 						If row(StringTable.ReadString(1059936)).ToString.Trim <> "" Then
-							reportText += StringTable.ReadString(1084664) & col2.ToString & StringTable.ReadString(1085432) + row(StringTable.ReadString(1059936)).ToString.Trim + StringTable.ReadString(1056540)
+							reportText += StringTable.ReadString(1084664) & lineNumber.ToString & StringTable.ReadString(1085432) + row(StringTable.ReadString(1059936)).ToString.Trim + StringTable.ReadString(1056540)
 						End If
 
-						reportText += StringTable.ReadString(1084510) & col2.ToString & StringTable.ReadString(1085570)
+						reportText += StringTable.ReadString(1084510) & lineNumber.ToString & StringTable.ReadString(1085570)
 						If row(StringTable.ReadString(1059957)).ToString.Trim <> "" Then
-							reportText += StringTable.ReadString(1084664) & col2.ToString & StringTable.ReadString(1085697) + row(StringTable.ReadString(1059957)).ToString.Trim + StringTable.ReadString(1056540)
+							reportText += StringTable.ReadString(1084664) & lineNumber.ToString & StringTable.ReadString(1085697) + row(StringTable.ReadString(1059957)).ToString.Trim + StringTable.ReadString(1056540)
 						End If
 
-						reportText += StringTable.ReadString(1084510) & col2.ToString & StringTable.ReadString(1085827)
+						reportText += StringTable.ReadString(1084510) & lineNumber.ToString & StringTable.ReadString(1085827)
 						If row(StringTable.ReadString(1059997)).ToString.Trim <> "" Then
-							reportText += StringTable.ReadString(1084664) & col2.ToString & StringTable.ReadString(1085969) + row(StringTable.ReadString(1059997)).ToString.Trim + StringTable.ReadString(1056540)
+							reportText += StringTable.ReadString(1084664) & lineNumber.ToString & StringTable.ReadString(1085969) + row(StringTable.ReadString(1059997)).ToString.Trim + StringTable.ReadString(1056540)
 						End If
 
-						reportText += StringTable.ReadString(1084510) & col2.ToString & StringTable.ReadString(1086113)
+						reportText += StringTable.ReadString(1084510) & lineNumber.ToString & StringTable.ReadString(1086113)
 						If row(StringTable.ReadString(1060032)).ToString.Trim <> "" Then
-							reportText += StringTable.ReadString(1084664) & col2.ToString & StringTable.ReadString(1086259) + row(StringTable.ReadString(1060032)).ToString.Trim + StringTable.ReadString(1056540)
+							reportText += StringTable.ReadString(1084664) & lineNumber.ToString & StringTable.ReadString(1086259) + row(StringTable.ReadString(1060032)).ToString.Trim + StringTable.ReadString(1056540)
 						End If
 
-						reportText += StringTable.ReadString(1084510) & col2.ToString & StringTable.ReadString(1086407)
+						reportText += StringTable.ReadString(1084510) & lineNumber.ToString & StringTable.ReadString(1086407)
 						If row(StringTable.ReadString(1060057)).ToString.Trim <> "" Then
-							reportText += StringTable.ReadString(1084664) & col2.ToString & StringTable.ReadString(1086545) + row(StringTable.ReadString(1060057)).ToString.Trim + StringTable.ReadString(1056540)
+							reportText += StringTable.ReadString(1084664) & lineNumber.ToString & StringTable.ReadString(1086545) + row(StringTable.ReadString(1060057)).ToString.Trim + StringTable.ReadString(1056540)
 						End If
 
 
-						reportText += StringTable.ReadString(1084510) & col2.ToString & StringTable.ReadString(1086685)
+						reportText += StringTable.ReadString(1084510) & lineNumber.ToString & StringTable.ReadString(1086685)
 						If row(StringTable.ReadString(1060080)).ToString.Trim <> "" Then
-							reportText += StringTable.ReadString(1084664) & col2.ToString & StringTable.ReadString(1086827) + row(StringTable.ReadString(1060080)).ToString.Trim + StringTable.ReadString(1056540)
+							reportText += StringTable.ReadString(1084664) & lineNumber.ToString & StringTable.ReadString(1086827) + row(StringTable.ReadString(1060080)).ToString.Trim + StringTable.ReadString(1056540)
 						End If
 
 						If DictionaryAddIn.CheckSchemaInstalled() Then
@@ -452,10 +452,10 @@ Namespace App
 
 						End If
 						reportText += StringTable.ReadString(1090699)
-						If col2 Mod 4 = 0 Then
+						If lineNumber Mod 4 = 0 Then
 							reportText += StringTable.ReadString(1090820)
 						End If
-						col2 += 1
+						lineNumber += 1
 					Next
 					reportText += StringTable.ReadString(1083904)
 
