@@ -38,7 +38,7 @@ Namespace App
                 Exit Sub
             End If
 
-            Dim DTMSG As String
+            Dim resultMessage As String
 
             'analizar si contiene todos los campos necesarios
             Dim campo As Integer
@@ -126,51 +126,51 @@ Namespace App
             Try
                 'estandarizar la tabla
                 For campo = 0 To dtdownloadexcel.Columns.Count - 1
-                    Dim tt As String = CStr(LookupHandlers.ExtractAlphanumericToken(dtdownloadexcel.Rows(0).Item(campo).ToString))
+                    Dim headerToken As String = CStr(LookupHandlers.ExtractAlphanumericToken(dtdownloadexcel.Rows(0).Item(campo).ToString))
 
-                    If StringTable.ReadString(1233270).Contains(tt) And tt.Length > 2 Then
+                    If StringTable.ReadString(1233270).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(787870)
-                    ElseIf StringTable.ReadString(1233355).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1233355).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(1233144)
-                    ElseIf StringTable.ReadString(1154948).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1154948).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(1053827)
-                    ElseIf StringTable.ReadString(1233428).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1233428).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(787124)
-                    ElseIf StringTable.ReadString(1053960).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1053960).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(787141)
-                    ElseIf StringTable.ReadString(1233485).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1233485).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(1233171)
-                    ElseIf StringTable.ReadString(1060317).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1060317).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(915880)
-                    ElseIf StringTable.ReadString(1233530).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1233530).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(787812)
-                    ElseIf StringTable.ReadString(1233583).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1233583).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(1233186)
-                    ElseIf StringTable.ReadString(1233622).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1233622).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(787924)
-                    ElseIf StringTable.ReadString(1233673).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1233673).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(1154492)
-                    ElseIf StringTable.ReadString(1233732).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1233732).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(1233203)
-                    ElseIf StringTable.ReadString(1233789).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1233789).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(1233220)
-                    ElseIf StringTable.ReadString(1233923).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1233923).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(1233249)
-                    ElseIf StringTable.ReadString(1234018).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1234018).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(916379)
-                    ElseIf StringTable.ReadString(1097138).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1097138).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(916354)
-                    ElseIf StringTable.ReadString(1234085).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(1234085).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(787986)
-                    ElseIf StringTable.ReadString(889603).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(889603).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(888720)
-                    ElseIf StringTable.ReadString(889694).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(889694).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(888739)
-                    ElseIf StringTable.ReadString(889785).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(889785).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(888758)
-                    ElseIf StringTable.ReadString(889876).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(889876).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(888777)
-                    ElseIf StringTable.ReadString(889967).Contains(tt) And tt.Length > 2 Then
+                    ElseIf StringTable.ReadString(889967).Contains(headerToken) And headerToken.Length > 2 Then
                         dtdownloadexcel.Columns(campo).ColumnName = StringTable.ReadString(888796)
                     End If
 
@@ -220,66 +220,66 @@ Namespace App
 
                     For Campo1 = 0 To CamposTable.Length - 1
 
-                        Dim z As String = dtdownloadexcel.Rows(ff)(CamposTable(Campo1)).ToString.Trim
+                        Dim cellValue As String = dtdownloadexcel.Rows(ff)(CamposTable(Campo1)).ToString.Trim
                         Select Case CamposTable(Campo1)
 
                             Case StringTable.ReadString(1233171)
 
-                                Select Case z.ToUpper
+                                Select Case cellValue.ToUpper
                                     Case "", StringTable.ReadString(1235911), StringTable.ReadString(1235914), StringTable.ReadString(1235919), StringTable.ReadString(1235932)
 
-                                        z = StringTable.ReadString(13381)
+                                        cellValue = StringTable.ReadString(13381)
                                     Case StringTable.ReadString(782691), StringTable.ReadString(782684), StringTable.ReadString(782656), StringTable.ReadString(1235943)
 
-                                        z = StringTable.ReadString(13384)
+                                        cellValue = StringTable.ReadString(13384)
                                     Case StringTable.ReadString(1235960), StringTable.ReadString(1235971), StringTable.ReadString(94507)
 
-                                        z = StringTable.ReadString(13387)
+                                        cellValue = StringTable.ReadString(13387)
                                     Case StringTable.ReadString(1235976), StringTable.ReadString(1235981), StringTable.ReadString(1235992), StringTable.ReadString(1236005), StringTable.ReadString(881908)
 
-                                        z = StringTable.ReadString(13390)
+                                        cellValue = StringTable.ReadString(13390)
 
                                 End Select
 
 
                             Case StringTable.ReadString(1154492)
 
-                                Select Case z.ToUpper
+                                Select Case cellValue.ToUpper
                                     Case StringTable.ReadString(13378), StringTable.ReadString(95054), StringTable.ReadString(1236024), StringTable.ReadString(89498), StringTable.ReadString(107892), StringTable.ReadString(94529)
 
-                                        z = StringTable.ReadString(13378)
+                                        cellValue = StringTable.ReadString(13378)
 
                                     Case StringTable.ReadString(13381), StringTable.ReadString(5582), StringTable.ReadString(39355), StringTable.ReadString(1236031), StringTable.ReadString(821403)
 
-                                        z = StringTable.ReadString(13381)
+                                        cellValue = StringTable.ReadString(13381)
 
                                 End Select
 
 
                             Case StringTable.ReadString(1233203)
 
-                                Select Case z.ToUpper
+                                Select Case cellValue.ToUpper
                                     Case StringTable.ReadString(13378), StringTable.ReadString(1236034), StringTable.ReadString(1236041), StringTable.ReadString(878397), StringTable.ReadString(1236052), StringTable.ReadString(1236073), StringTable.ReadString(1236100)
 
-                                        z = StringTable.ReadString(13378)
+                                        cellValue = StringTable.ReadString(13378)
 
                                     Case StringTable.ReadString(13381), StringTable.ReadString(5582), StringTable.ReadString(39355), StringTable.ReadString(1236031), StringTable.ReadString(821403), StringTable.ReadString(1236137), StringTable.ReadString(880961), StringTable.ReadString(1236142), StringTable.ReadString(1236157), StringTable.ReadString(1236174)
 
-                                        z = StringTable.ReadString(13381)
+                                        cellValue = StringTable.ReadString(13381)
 
                                 End Select
 
 
                             Case StringTable.ReadString(1233220)
 
-                                Select Case z.ToUpper
+                                Select Case cellValue.ToUpper
                                     Case StringTable.ReadString(13378), StringTable.ReadString(95054), StringTable.ReadString(1236024), StringTable.ReadString(89498), StringTable.ReadString(107892), StringTable.ReadString(94529), StringTable.ReadString(1236041), StringTable.ReadString(1236034), StringTable.ReadString(1236201)
 
-                                        z = StringTable.ReadString(13378)
+                                        cellValue = StringTable.ReadString(13378)
 
                                     Case StringTable.ReadString(13381), StringTable.ReadString(5582), StringTable.ReadString(39355), StringTable.ReadString(1236031), StringTable.ReadString(821403), StringTable.ReadString(1236222)
 
-                                        z = StringTable.ReadString(13381)
+                                        cellValue = StringTable.ReadString(13381)
 
                                 End Select
 
@@ -287,28 +287,28 @@ Namespace App
 
                         If campotype(Campo1) = StringTable.ReadString(107892) Then
                             If CamposTable(Campo1) = StringTable.ReadString(1233186) Then
-                                z = CStr(LookupHandlers.FormatAmount2(z, StringTable.ReadString(841564), 5))
+                                cellValue = CStr(LookupHandlers.FormatAmount2(cellValue, StringTable.ReadString(841564), 5))
                             Else
-                                z = CStr(LookupHandlers.FormatAmount2(z, StringTable.ReadString(841564), 2))
+                                cellValue = CStr(LookupHandlers.FormatAmount2(cellValue, StringTable.ReadString(841564), 2))
                             End If
                         ElseIf campotype(Campo1) = StringTable.ReadString(107705) Then
-                            z = If(z = "", StringTable.ReadString(841564), StringTable.ReadString(928979) + LookupHandlers.FormatDate(z, StringTable.ReadString(95327)) + StringTable.ReadString(892273))
+                            cellValue = If(cellValue = "", StringTable.ReadString(841564), StringTable.ReadString(928979) + LookupHandlers.FormatDate(cellValue, StringTable.ReadString(95327)) + StringTable.ReadString(892273))
                         Else
-                            z = If(z = "", StringTable.ReadString(841564), LookupHandlers.ExtractLeadingSegment(z, Longitudcampos(Campo1), ""))
+                            cellValue = If(cellValue = "", StringTable.ReadString(841564), LookupHandlers.ExtractLeadingSegment(cellValue, Longitudcampos(Campo1), ""))
                         End If
 
-                        If z = StringTable.ReadString(841564) Then
+                        If cellValue = StringTable.ReadString(841564) Then
 
-                            ssql = ssql + z + StringTable.ReadString(798982)
+                            ssql = ssql + cellValue + StringTable.ReadString(798982)
 
                         ElseIf campotype(Campo1) = StringTable.ReadString(107892) Then
-                            ssql = ssql + z + StringTable.ReadString(798982)
+                            ssql = ssql + cellValue + StringTable.ReadString(798982)
 
                         ElseIf campotype(Campo1) = StringTable.ReadString(107705) Then
-                            ssql = ssql + z + StringTable.ReadString(798982)
+                            ssql = ssql + cellValue + StringTable.ReadString(798982)
 
                         Else
-                            ssql = ssql + StringTable.ReadString(18808) + z.Replace("'", "''") + StringTable.ReadString(827095)
+                            ssql = ssql + StringTable.ReadString(18808) + cellValue.Replace("'", "''") + StringTable.ReadString(827095)
                         End If
 
                     Next
@@ -336,35 +336,35 @@ Namespace App
                 CmdInsert.CommandType = CommandType.Text
                 CmdInsert.CommandText = StringTable.ReadString(910211)
 
-                Dim su As Integer = CmdInsert.ExecuteNonQuery
+                Dim clearedRows As Integer = CmdInsert.ExecuteNonQuery
                 CmdInsert.CommandText = StringTable.ReadString(910425)
 
                 CmdInsert.ExecuteNonQuery()
 
                 CmdInsert.CommandText = ssql
 
-                Dim LS_total = CmdInsert.Parameters.Add(StringTable.ReadString(1205857), SqlDbType.DateTime)
+                Dim userDateParameter = CmdInsert.Parameters.Add(StringTable.ReadString(1205857), SqlDbType.DateTime)
 
 
                 CmdInsert.Parameters(StringTable.ReadString(1205857)).Direction = ParameterDirection.Input
                 CmdInsert.Parameters(StringTable.ReadString(1205857)).Value = Dynamics.Globals.UserDate.Value
 
 
-                Dim LS_Msg = CmdInsert.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
+                Dim messageParameter = CmdInsert.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                 CmdInsert.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
 
                 DictionaryAddIn.BypassTriggers = True
 
-                Dim l = CmdInsert.ExecuteNonQuery()
+                Dim loadedRows = CmdInsert.ExecuteNonQuery()
                 DictionaryAddIn.BypassTriggers = False
 
-                DTMSG = CmdInsert.Parameters(StringTable.ReadString(912677)).Value.ToString
+                resultMessage = CmdInsert.Parameters(StringTable.ReadString(912677)).Value.ToString
 
                 CmdInsert.CommandText = StringTable.ReadString(910211)
                 CmdInsert.ExecuteNonQuery()
 
-                If DTMSG.Trim <> "" Then
-                    DictionaryAddIn.ShowMessage(DTMSG.Trim, StringTable.ReadString(1256651), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
+                If resultMessage.Trim <> "" Then
+                    DictionaryAddIn.ShowMessage(resultMessage.Trim, StringTable.ReadString(1256651), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
                     Clipboard.Clear()
 
                 End If
