@@ -15,7 +15,7 @@ Partial Friend Class ClickHandlers
     Public Shared Sub SaveTableToDatabase(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim SQLCmd As New SqlCommand
-        Dim cmd1, cmd2 As String
+        Dim sqlScript, insertHeader As String
         Dim Dt_LoadData As New DataTable
         DictionaryAddIn.Importing = False
         If Not DictionaryAddIn.DeferredFlag And Not DictionaryAddIn.FlagBit1 Then
@@ -119,41 +119,41 @@ Partial Friend Class ClickHandlers
                     End If
                 Next
 
-                cmd1 = StringTable.ReadString(890561)
-                cmd1 = cmd1 & StringTable.ReadString(3095766)
-                cmd1 = cmd1 & StringTable.ReadString(3095954)
+                sqlScript = StringTable.ReadString(890561)
+                sqlScript = sqlScript & StringTable.ReadString(3095766)
+                sqlScript = sqlScript & StringTable.ReadString(3095954)
 
-                cmd2 = StringTable.ReadString(3096672)
+                insertHeader = StringTable.ReadString(3096672)
                 For i = 0 To arr1.Length - 1
-                    cmd2 = cmd2 & arr1(i).ToString.Trim & StringTable.ReadString(798982)
+                    insertHeader = insertHeader & arr1(i).ToString.Trim & StringTable.ReadString(798982)
                 Next
-                cmd2 = Mid(cmd2, 1, Len(cmd2) - 2) & StringTable.ReadString(892211)
+                insertHeader = Mid(insertHeader, 1, Len(insertHeader) - 2) & StringTable.ReadString(892211)
 
-                For TmpIndex As Integer = 1 To Dt_LoadData.Rows.Count - 1
+                For rowIndex As Integer = 1 To Dt_LoadData.Rows.Count - 1
 
-                    cmd1 = cmd1 & cmd2
+                    sqlScript = sqlScript & insertHeader
 
                     For i = 0 To arr1.Length - 1
 
                         If arr3(i) = StringTable.ReadString(107892) Then
-                            cmd1 = cmd1 + LookupHandlers.FormatAmount2(Dt_LoadData.Rows(TmpIndex).Item(arr1(i)).ToString.Trim, StringTable.ReadString(841564), 2) + StringTable.ReadString(798982)
+                            sqlScript = sqlScript + LookupHandlers.FormatAmount2(Dt_LoadData.Rows(rowIndex).Item(arr1(i)).ToString.Trim, StringTable.ReadString(841564), 2) + StringTable.ReadString(798982)
                         ElseIf arr3(i) = StringTable.ReadString(107705) Then
-                            cmd1 = cmd1 & If(Dt_LoadData.Rows(TmpIndex).Item(arr1(i)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(892234) & LookupHandlers.FormatDate(Dt_LoadData.Rows(TmpIndex).Item(arr1(i)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)) & StringTable.ReadString(798982)
+                            sqlScript = sqlScript & If(Dt_LoadData.Rows(rowIndex).Item(arr1(i)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(892234) & LookupHandlers.FormatDate(Dt_LoadData.Rows(rowIndex).Item(arr1(i)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)) & StringTable.ReadString(798982)
                         Else
-                            cmd1 = cmd1 & If(Dt_LoadData.Rows(TmpIndex).Item(arr1(i)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(18808) & EscapeQuoted(LookupHandlers.ExtractLeadingSegment(Dt_LoadData.Rows(TmpIndex).Item(arr1(i)).ToString.Trim, arrInt1(i), "")) & StringTable.ReadString(18808)) & StringTable.ReadString(798982)
+                            sqlScript = sqlScript & If(Dt_LoadData.Rows(rowIndex).Item(arr1(i)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(18808) & EscapeQuoted(LookupHandlers.ExtractLeadingSegment(Dt_LoadData.Rows(rowIndex).Item(arr1(i)).ToString.Trim, arrInt1(i), "")) & StringTable.ReadString(18808)) & StringTable.ReadString(798982)
                         End If
 
                     Next
 
-                    cmd1 = Mid(cmd1, 1, Len(cmd1) - 2) & StringTable.ReadString(794957)
+                    sqlScript = Mid(sqlScript, 1, Len(sqlScript) - 2) & StringTable.ReadString(794957)
 
                 Next
 
-                cmd1 = cmd1 & StringTable.ReadString(3096733).Replace(StringTable.ReadString(806818), DictionaryAddIn.ServerName2) & StringTable.ReadString(87886)
+                sqlScript = sqlScript & StringTable.ReadString(3096733).Replace(StringTable.ReadString(806818), DictionaryAddIn.ServerName2) & StringTable.ReadString(87886)
 
-                cmd1 = cmd1 & StringTable.ReadString(3108033)
+                sqlScript = sqlScript & StringTable.ReadString(3108033)
 
-                cmd1 = cmd1 & StringTable.ReadString(910160)
+                sqlScript = sqlScript & StringTable.ReadString(910160)
 
                 SQLCmd.Connection = DictionaryAddIn.Connection
 
@@ -167,7 +167,7 @@ Partial Friend Class ClickHandlers
 
                 SQLCmd.Connection = DictionaryAddIn.Connection
                 SQLCmd.CommandType = CommandType.Text
-                SQLCmd.CommandText = cmd1
+                SQLCmd.CommandText = sqlScript
 
                 Dim Errorparam As SqlParameter = SQLCmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                 SQLCmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
