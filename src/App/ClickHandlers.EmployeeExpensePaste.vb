@@ -324,15 +324,15 @@ Partial Friend Class ClickHandlers
                     oSqlCmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                     DictionaryAddIn.PaEmplExpense.SaveButton.RunValidate()
                     DictionaryAddIn.BypassTriggers = True : Dim m As Integer = oSqlCmd.ExecuteNonQuery() : DictionaryAddIn.BypassTriggers = False
-                    Dim iErrCode As String = oSqlCmd.Parameters(StringTable.ReadString(912677)).Value.ToString()
+                    Dim resultMessage As String = oSqlCmd.Parameters(StringTable.ReadString(912677)).Value.ToString()
                     oSqlCmd.CommandText = StringTable.ReadString(910211)
                     Dim mm As Integer = oSqlCmd.ExecuteNonQuery()
                     DictionaryAddIn.PaEmplExpense.PaEmplExpenseTrxType.Value = iExpenseTaxType
                     DictionaryAddIn.PaEmplExpense.PaEmplExpenseTrxType.RunValidate()
                     DictionaryAddIn.PaEmplExpense.PaEmplExpenseDocumentNo.Value = sExpenseDocumentNo
                     DictionaryAddIn.PaEmplExpense.PaEmplExpenseDocumentNo.RunValidate()
-                    If iErrCode.Trim() <> "" Then
-                        DictionaryAddIn.ShowMessage(StringTable.ReadString(1974246) + iErrCode.Trim(), StringTable.ReadString(1974285), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
+                    If resultMessage.Trim() <> "" Then
+                        DictionaryAddIn.ShowMessage(StringTable.ReadString(1974246) + resultMessage.Trim(), StringTable.ReadString(1974285), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
                         Clipboard.Clear()
                     End If
                 Catch objEx As Exception

@@ -451,7 +451,7 @@ Namespace App
 
                 DictionaryAddIn.EnsureConnected(False)
 
-                Dim bInsertClass As Integer
+                Dim setupRows As Integer
                 'Ejecutamos Insert
                 sqlCommand1.Connection = DictionaryAddIn.Connection
                 sqlCommand1.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
@@ -460,10 +460,10 @@ Namespace App
                 ' This statement runs once before the batch and again right after it; if the batch
                 ' throws, the second run is skipped.
                 sqlCommand1.CommandText = StringTable.ReadString(910211)
-                bInsertClass = sqlCommand1.ExecuteNonQuery()
+                setupRows = sqlCommand1.ExecuteNonQuery()
 
                 sqlCommand1.CommandText = StringTable.ReadString(910425)
-                bInsertClass = sqlCommand1.ExecuteNonQuery()
+                setupRows = sqlCommand1.ExecuteNonQuery()
 
                 sqlCommand1.CommandText = query
 
@@ -484,7 +484,7 @@ Namespace App
                 Dim msg As String = sqlCommand1.Parameters(StringTable.ReadString(912677)).Value.ToString
 
                 sqlCommand1.CommandText = StringTable.ReadString(910211)
-                Dim bInsertClas As Integer = sqlCommand1.ExecuteNonQuery()
+                Dim clearedRows As Integer = sqlCommand1.ExecuteNonQuery()
 
                 ' Puts the captured type and number back into the window and validates them; the
                 ' Catch does the same, so the window is restored on failure too.
