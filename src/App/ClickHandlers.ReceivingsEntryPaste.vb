@@ -20,7 +20,7 @@ Namespace App
             Dim dt As New DataTable
             Dim resultMessage As String
             Dim CustReceiptNo As String
-            Dim rbn As Integer
+            Dim receiptType As Integer
             Dim CustVendorID As String
             Dim iUpdateCount As Integer
             Dim shipDocOffset As Integer = 0
@@ -63,7 +63,7 @@ Namespace App
                 ' later validated through SaveButton, and both the success and failure paths write
                 ' type and number back from these copies.
                 packageid = 0
-                rbn = DictionaryAddIn.ReceivingsEntryWindow.PopType.Value
+                receiptType = DictionaryAddIn.ReceivingsEntryWindow.PopType.Value
                 CustReceiptNo = DictionaryAddIn.ReceivingsEntryWindow.PopReceiptNumber.Value.Trim
                 CustVendorID = DictionaryAddIn.ReceivingsEntryWindow.VendorId.Value.Trim
                 ' Any header cell whose token is found in this list and whose trimmed text exceeds
@@ -81,9 +81,9 @@ Namespace App
                 If packageid = 0 Then
                     ' VB's And binds tighter than Or. So batch and receipt number are always
                     ' required, but a blank vendor ID or vendor name stops the import only when
-                    ' IIf(rbn = 2, 3, rbn) is not 3. Worked: rbn 2 or 3 gives 3 and skips the
-                    ' vendor check; rbn 1 gives 1 and enforces it.
-                    If DictionaryAddIn.ReceivingsEntryWindow.BatchNumber.Value.Trim = "" Or DictionaryAddIn.ReceivingsEntryWindow.PopReceiptNumber.Value.ToString.Trim = "" Or (DictionaryAddIn.ReceivingsEntryWindow.VendorId.Value.ToString.Trim = "" Or DictionaryAddIn.ReceivingsEntryWindow.VendorName.Value.ToString.Trim = "") And IIf(rbn = 2, 3, rbn) <> 3 Then
+                    ' IIf(receiptType = 2, 3, receiptType) is not 3. Worked: receiptType 2 or 3 gives 3 and skips the
+                    ' vendor check; receiptType 1 gives 1 and enforces it.
+                    If DictionaryAddIn.ReceivingsEntryWindow.BatchNumber.Value.Trim = "" Or DictionaryAddIn.ReceivingsEntryWindow.PopReceiptNumber.Value.ToString.Trim = "" Or (DictionaryAddIn.ReceivingsEntryWindow.VendorId.Value.ToString.Trim = "" Or DictionaryAddIn.ReceivingsEntryWindow.VendorName.Value.ToString.Trim = "") And IIf(receiptType = 2, 3, receiptType) <> 3 Then
                         DictionaryAddIn.ShowMessage(StringTable.ReadString(913338), StringTable.ReadString(913704), 0, 16, "", Nothing, StringTable.ReadString(12546))
                         Exit Sub
                     End If
@@ -247,11 +247,11 @@ Namespace App
             ' From here on, any failure restores the receipt type and number on the window in the
             ' catch.
             Try
-                ' Expected column names in script order. strVendItNumb, iColWidth and iColType
+                ' Expected column names in script order. columnNames, columnWidths and columnTypes
                 ' each hold 84 entries and are read by the same index. A column must be added or
                 ' moved in all three at the same position; a shorter width or type array throws
                 ' while the script is built.
-                Dim strVendItNumb() As String = {StringTable.ReadString(915766), StringTable.ReadString(787595), StringTable.ReadString(787578), StringTable.ReadString(787124), StringTable.ReadString(915781),
+                Dim columnNames() As String = {StringTable.ReadString(915766), StringTable.ReadString(787595), StringTable.ReadString(787578), StringTable.ReadString(787124), StringTable.ReadString(915781),
                     StringTable.ReadString(787192), StringTable.ReadString(787612), StringTable.ReadString(787712), StringTable.ReadString(915798), StringTable.ReadString(915815),
                     StringTable.ReadString(915832), StringTable.ReadString(915847), StringTable.ReadString(915880), StringTable.ReadString(915889), StringTable.ReadString(915906),
                     StringTable.ReadString(915923), StringTable.ReadString(915940), StringTable.ReadString(915957), StringTable.ReadString(915982), StringTable.ReadString(915999),
@@ -271,7 +271,7 @@ Namespace App
                 ' A width is read only for columns whose type takes the FormatQuotedSegment or
                 ' Case Else path. Entries typed for FormatAmount2 or FormatDate carry a width that
                 ' is never used.
-                Dim iColWidth() As Integer = {2, 17, 17, 30, 100, 15, 4, 30, 100, 16,
+                Dim columnWidths() As Integer = {2, 17, 17, 30, 100, 15, 4, 30, 100, 16,
                     4, 75, 8, 21, 21, 2, 17, 30, 21, 21,
                     4, 2, 15, 15, 21, 15, 10, 4, 16, 15,
                     15, 15, 2, 500, 2, 50, 50, 50, 8000, 8000,
@@ -283,7 +283,7 @@ Namespace App
                 ' Only three keys occur here: 107892 goes to FormatAmount2, 107705 to FormatDate
                 ' and 95057 to FormatQuotedSegment. Case Else, and the quoting Else when values
                 ' are appended, are reached only if a new key is introduced.
-                Dim iColType() As String = {StringTable.ReadString(107892), StringTable.ReadString(95057), StringTable.ReadString(95057), StringTable.ReadString(95057), StringTable.ReadString(95057),
+                Dim columnTypes() As String = {StringTable.ReadString(107892), StringTable.ReadString(95057), StringTable.ReadString(95057), StringTable.ReadString(95057), StringTable.ReadString(95057),
                     StringTable.ReadString(95057), StringTable.ReadString(107892), StringTable.ReadString(95057), StringTable.ReadString(95057), StringTable.ReadString(107705),
                     StringTable.ReadString(107892), StringTable.ReadString(95057), StringTable.ReadString(95057), StringTable.ReadString(107892), StringTable.ReadString(107892),
                     StringTable.ReadString(107892), StringTable.ReadString(95057), StringTable.ReadString(95057), StringTable.ReadString(107892), StringTable.ReadString(107892),
@@ -581,15 +581,15 @@ Namespace App
 
                 ' Runs after the required-column check and before the missing columns are added,
                 ' so the table it receives holds only the pasted, renamed columns.
-                BuildFieldList(dt, strVendItNumb)
+                BuildFieldList(dt, columnNames)
 
                 'Add new columns.DataColumn
-                For columnIndex = 0 To strVendItNumb.Length - 1
+                For columnIndex = 0 To columnNames.Length - 1
                     ' Adds only expected names that are still missing. Added columns hold DBNull
                     ' on every row, whose ToString is "", so they take the blank path of each
                     ' type.
-                    If Not dt.Columns.IndexOf(strVendItNumb(columnIndex)) <> -1 Then
-                        dt.Columns.Add(strVendItNumb(columnIndex))
+                    If Not dt.Columns.IndexOf(columnNames(columnIndex)) <> -1 Then
+                        dt.Columns.Add(columnNames(columnIndex))
                     End If
                 Next columnIndex
                 'End of change the datatable header to the GP required names
@@ -610,10 +610,10 @@ Namespace App
                     shipDocOffset = shipDocOffset + 16384
                     sql = sql & StringTable.ReadString(928862)
                     Dim fieldValue As String
-                    For columnIndex = 0 To strVendItNumb.Length - 1 ' Loop thru each column that was expected
-                        ' The column list repeats for every row in strVendItNumb order, and the
+                    For columnIndex = 0 To columnNames.Length - 1 ' Loop thru each column that was expected
+                        ' The column list repeats for every row in columnNames order, and the
                         ' values below follow the same order.
-                        sql = sql & strVendItNumb(columnIndex).ToString.Trim & StringTable.ReadString(798982)
+                        sql = sql & columnNames(columnIndex).ToString.Trim & StringTable.ReadString(798982)
                     Next columnIndex ' Next Column
 
                     ' Cuts the last two characters, which are the separator appended after the
@@ -624,7 +624,7 @@ Namespace App
                     ' non-blank; every other row reuses the last number. Worked: three rows whose
                     ' first column holds 5, blank, 3, with the second column blank throughout, get
                     ' 1, 1, 2, and blank rows before the first filled one get 0. Both names are in
-                    ' strVendItNumb, so the columns exist by now even when the paste lacked them.
+                    ' columnNames, so the columns exist by now even when the paste lacked them.
                     If dt.Rows(rowIndex)(StringTable.ReadString(787492)).ToString.Trim <> "" Or dt.Rows(rowIndex)(StringTable.ReadString(787595)).ToString.Trim <> "" Then
                         iColumnCnt = iColumnCnt + 1
                     End If
@@ -635,50 +635,50 @@ Namespace App
                     ' trims leave "12", so with a pad of at least seven characters the value is
                     ' five pad characters followed by "12".
                     sql = sql & Right(StringTable.ReadString(123825) & LTrim(RTrim(Str(iColumnCnt))), 7) & StringTable.ReadString(928970)
-                    For columnIndex = 0 To strVendItNumb.Length - 1 ' Loop thru each column that was expected
+                    For columnIndex = 0 To columnNames.Length - 1 ' Loop thru each column that was expected
                         fieldValue = ""
-                        Select Case iColType(columnIndex)
+                        Select Case columnTypes(columnIndex)
                             Case StringTable.ReadString(107892)
                                 ' Blank cells are passed on too. FormatAmount2 gets the same
                                 ' string used for blank dates as its fallback, and two decimal
                                 ' places.
-                                Dim cellText As String = dt.Rows(rowIndex)(strVendItNumb(columnIndex)).ToString.Trim
+                                Dim cellText As String = dt.Rows(rowIndex)(columnNames(columnIndex)).ToString.Trim
                                 fieldValue = CStr(LookupHandlers.FormatAmount2(cellText, StringTable.ReadString(841564), 2))
                             Case StringTable.ReadString(107705)
-                                Dim cellText As String = dt.Rows(rowIndex)(strVendItNumb(columnIndex)).ToString()
+                                Dim cellText As String = dt.Rows(rowIndex)(columnNames(columnIndex)).ToString()
                                 ' A blank date cell becomes the shared blank string; a filled one
                                 ' is formatted with FormatDate and wrapped in the two strings
                                 ' around it.
                                 If cellText.Trim <> "" Then
-                                    fieldValue = StringTable.ReadString(928979) & LookupHandlers.FormatDate(dt.Rows(rowIndex)(strVendItNumb(columnIndex)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)
+                                    fieldValue = StringTable.ReadString(928979) & LookupHandlers.FormatDate(dt.Rows(rowIndex)(columnNames(columnIndex)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)
                                 Else
                                     fieldValue = StringTable.ReadString(841564)
                                 End If
                             Case StringTable.ReadString(95057)
-                                Dim cellText As String = dt.Rows(rowIndex)(strVendItNumb(columnIndex)).ToString
+                                Dim cellText As String = dt.Rows(rowIndex)(columnNames(columnIndex)).ToString
                                 ' Text goes to FormatQuotedSegment with the width at the same
                                 ' index, for example 17 at index 1.
-                                fieldValue = LookupHandlers.FormatQuotedSegment(cellText.Trim, iColWidth(columnIndex), StringTable.ReadString(841564))
+                                fieldValue = LookupHandlers.FormatQuotedSegment(cellText.Trim, columnWidths(columnIndex), StringTable.ReadString(841564))
                             Case Else
-                                If dt.Rows(rowIndex)(strVendItNumb(columnIndex)).ToString.Trim = "" Then
+                                If dt.Rows(rowIndex)(columnNames(columnIndex)).ToString.Trim = "" Then
                                     fieldValue = StringTable.ReadString(841564)
                                 Else
-                                    fieldValue = LookupHandlers.ExtractLeadingSegment(dt.Rows(rowIndex)(strVendItNumb(columnIndex)).ToString.Trim, iColWidth(columnIndex), "")
+                                    fieldValue = LookupHandlers.ExtractLeadingSegment(dt.Rows(rowIndex)(columnNames(columnIndex)).ToString.Trim, columnWidths(columnIndex), "")
                                 End If
                         End Select
                         'added to add the columns for the Package
                         If packageid = 0 Then
-                            If strVendItNumb(columnIndex) = StringTable.ReadString(915766) Then
+                            If columnNames(columnIndex) = StringTable.ReadString(915766) Then
                                 ' Writes the receipt type with 2 mapped to 3: type 2 writes 3, and
                                 ' any other type writes itself.
-                                fieldValue = CStr(LookupHandlers.FormatAmount2(CStr(IIf(rbn = 2, 3, rbn)), StringTable.ReadString(13378), 2))
+                                fieldValue = CStr(LookupHandlers.FormatAmount2(CStr(IIf(receiptType = 2, 3, receiptType)), StringTable.ReadString(13378), 2))
                             End If
-                            If strVendItNumb(columnIndex) = StringTable.ReadString(787595) Then
+                            If columnNames(columnIndex) = StringTable.ReadString(787595) Then
                                 ' The receipt number is quoted and its single quotes doubled, the
                                 ' same way as in the receipt lookup.
                                 fieldValue = StringTable.ReadString(18808) & CustReceiptNo.ToString.Trim.Replace("'", "''") & StringTable.ReadString(18808)
                             End If
-                            If strVendItNumb(columnIndex) = StringTable.ReadString(787192) Then
+                            If columnNames(columnIndex) = StringTable.ReadString(787192) Then
                                 Dim vendorText As String = StringTable.ReadString(18808) & CustVendorID.ToString.Trim.Replace("'", "''") & StringTable.ReadString(18808)
                                 fieldValue = vendorText
                             End If
@@ -687,18 +687,18 @@ Namespace App
                         ' unknown type is wrapped in quotes and closed by a different string.
                         If fieldValue = StringTable.ReadString(841564) Then
                             sql = sql & fieldValue & StringTable.ReadString(798982)
-                        ElseIf iColType(columnIndex) = StringTable.ReadString(107892) Then
+                        ElseIf columnTypes(columnIndex) = StringTable.ReadString(107892) Then
                             sql = sql & fieldValue & StringTable.ReadString(798982)
-                        ElseIf iColType(columnIndex) = StringTable.ReadString(107705) Then
+                        ElseIf columnTypes(columnIndex) = StringTable.ReadString(107705) Then
                             sql = sql & fieldValue & StringTable.ReadString(798982)
-                        ElseIf iColType(columnIndex) = StringTable.ReadString(95057) Then
+                        ElseIf columnTypes(columnIndex) = StringTable.ReadString(95057) Then
                             sql = sql & fieldValue & StringTable.ReadString(798982)
                         Else
                             sql = sql & StringTable.ReadString(18808) & fieldValue & StringTable.ReadString(827095)
                         End If
                     Next columnIndex ' Next Column
 
-                    ' Same two-character cut as for the column list. Every iColType entry is one
+                    ' Same two-character cut as for the column list. Every columnTypes entry is one
                     ' of the three known keys, so the last thing appended is always that
                     ' separator.
                     sql = Mid(sql, 1, Len(sql) - 2) & StringTable.ReadString(794957)
@@ -748,7 +748,7 @@ Namespace App
                 If packageid = 0 Then
                     ' The success-path restore runs only on the receipt path; the package path
                     ' never touched the window.
-                    DictionaryAddIn.ReceivingsEntryWindow.PopType.Value = CShort(rbn)
+                    DictionaryAddIn.ReceivingsEntryWindow.PopType.Value = CShort(receiptType)
                     DictionaryAddIn.ReceivingsEntryWindow.PopType.RunValidate()
                     DictionaryAddIn.ReceivingsEntryWindow.PopReceiptNumber.Value = CustReceiptNo.TrimEnd
                     DictionaryAddIn.ReceivingsEntryWindow.PopReceiptNumber.RunValidate()
@@ -766,7 +766,7 @@ Namespace App
 
                 DictionaryAddIn.BypassTriggers = False
                 ' restore the receipt values on the window
-                DictionaryAddIn.ReceivingsEntryWindow.PopType.Value = CShort(rbn)
+                DictionaryAddIn.ReceivingsEntryWindow.PopType.Value = CShort(receiptType)
                 ' This restore runs on both paths, including the package path and failures that
                 ' happened before SaveButton validation. It writes back the type and number
                 ' captured at the start.
