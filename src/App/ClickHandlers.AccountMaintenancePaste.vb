@@ -338,24 +338,24 @@ Partial Friend Class ClickHandlers
                 cmd.Connection = DictionaryAddIn.Connection
                 cmd.CommandType = CommandType.Text
                 cmd.CommandText = StringTable.ReadString(910211)
-                Dim x As Integer = cmd.ExecuteNonQuery
+                Dim clearedRows As Integer = cmd.ExecuteNonQuery
                 cmd.CommandText = StringTable.ReadString(910425)
-                Dim x2 As Integer = cmd.ExecuteNonQuery
+                Dim setupRows As Integer = cmd.ExecuteNonQuery
 
                 cmd.CommandText = sql
-                Dim varNumLines As SqlParameter = cmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
+                Dim messageParameter As SqlParameter = cmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                 cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                 DictionaryAddIn.BypassTriggers = True
-                Dim x3 As Integer
+                Dim loadedRows As Integer
                 Try
-                    x3 = cmd.ExecuteNonQuery
+                    loadedRows = cmd.ExecuteNonQuery
                 Finally
                     DictionaryAddIn.BypassTriggers = False
                 End Try
                 sError = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
 
                 cmd.CommandText = StringTable.ReadString(910211)
-                Dim x4 As Integer = cmd.ExecuteNonQuery
+                Dim cleanupRows As Integer = cmd.ExecuteNonQuery
 
                 If DictionaryAddIn.ShowMessage(StringTable.ReadString(3289914) & sError.Trim, StringTable.ReadString(3579222), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546)) Then
                 End If

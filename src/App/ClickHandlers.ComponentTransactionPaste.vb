@@ -99,13 +99,13 @@ Partial Friend Class ClickHandlers
                 For rCount = 1 To sourceTable.Rows.Count - 1
                     For iCol = 0 To strarryNewColnames.Length - 1
                         If strarryNewOldcolnames(iCol) = StringTable.ReadString(107892) Then
-                            Dim qq = CStr(LookupHandlers.FormatAmount2(sourceTable.Rows(rCount).Item(strarryNewColnames(iCol)).ToString.Trim, StringTable.ReadString(13378), 2))
+                            Dim formattedValue = CStr(LookupHandlers.FormatAmount2(sourceTable.Rows(rCount).Item(strarryNewColnames(iCol)).ToString.Trim, StringTable.ReadString(13378), 2))
                         ElseIf strarryNewOldcolnames(iCol) = StringTable.ReadString(107705) Then
                             If sourceTable.Rows(rCount).Item(strarryNewColnames(iCol)).ToString.Trim <> "" Then
-                                Dim qq1 = StringTable.ReadString(928979) & LookupHandlers.FormatDate(sourceTable.Rows(rCount).Item(strarryNewColnames(iCol)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)
+                                Dim formattedDate = StringTable.ReadString(928979) & LookupHandlers.FormatDate(sourceTable.Rows(rCount).Item(strarryNewColnames(iCol)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)
                             End If
                         Else
-                            Dim qq = sourceTable.Rows(rCount).Item(strarryNewColnames(iCol)).ToString.Trim
+                            Dim formattedValue = sourceTable.Rows(rCount).Item(strarryNewColnames(iCol)).ToString.Trim
                         End If
                     Next
                 Next

@@ -916,9 +916,9 @@ Partial Friend Class ClickHandlers
             oCom.Connection = DictionaryAddIn.Connection
             oCom.CommandType = CommandType.Text
             oCom.CommandText = StringTable.ReadString(910211)
-            Dim lnRet As Integer = oCom.ExecuteNonQuery()
+            Dim clearedRows As Integer = oCom.ExecuteNonQuery()
             oCom.CommandText = StringTable.ReadString(910425)
-            Dim lnRet2 As Integer = oCom.ExecuteNonQuery()
+            Dim setupRows As Integer = oCom.ExecuteNonQuery()
 
             intRow = 0
 
@@ -948,7 +948,7 @@ Partial Friend Class ClickHandlers
             lcResult = oCom.Parameters(StringTable.ReadString(912677)).Value.ToString()
 
             oCom.CommandText = StringTable.ReadString(910211)
-            Dim lnRet3 As Integer = oCom.ExecuteNonQuery()
+            Dim cleanupRows As Integer = oCom.ExecuteNonQuery()
 
             If lcNewDocNo.Trim() <> "" Then
                 DictionaryAddIn.RmaEntryDropDownWindow.ReturnDocumentId.Value = lcNewDocNo
