@@ -22,9 +22,9 @@ Partial Friend Class ClickHandlers
         ElseIf DictionaryAddIn.HasErrors = True Then
             DictionaryAddIn.ShowMessage(StringTable.ReadString(126762), StringTable.ReadString(126998), 0, 0, "", Color.Empty, StringTable.ReadString(12546))
         ElseIf DictionaryAddIn.IsProcessing = True Then
-            Dim smg As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(127045), StringTable.ReadString(126998), 0, 0, "", Color.Empty, StringTable.ReadString(12546))
+            Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(127045), StringTable.ReadString(126998), 0, 0, "", Color.Empty, StringTable.ReadString(12546))
         ElseIf DictionaryAddIn.BillEntryWindow.ItemNumber.Value.Trim <> "" Then
-            Dim smg As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3187294), StringTable.ReadString(3187514), 0, 0, "", Color.Empty, StringTable.ReadString(12546))
+            Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3187294), StringTable.ReadString(3187514), 0, 0, "", Color.Empty, StringTable.ReadString(12546))
         Else
             DictionaryAddIn.EnsureConnected(False)
 
@@ -166,7 +166,7 @@ Partial Friend Class ClickHandlers
                 ' below. Added columns hold DBNull, which reads as "" and takes the empty-value
                 ' paths.
                 If dt.Columns.IndexOf(StringTable.ReadString(787124)) = -1 Then
-                    Dim smg As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3189440), StringTable.ReadString(3189618), 0, 16, "", Color.Empty, StringTable.ReadString(12546))
+                    Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3189440), StringTable.ReadString(3189618), 0, 16, "", Color.Empty, StringTable.ReadString(12546))
                     Exit Sub
                 End If
 
@@ -506,13 +506,13 @@ Partial Friend Class ClickHandlers
                         DictionaryAddIn.BillEntryWindow.BillStatus.Value = SQLSTATE
                         DictionaryAddIn.BillEntryWindow.BillStatus.RunValidate()
                     Else
-                        Dim smg As Boolean = DictionaryAddIn.ShowMessage(ErrorMessage.Trim, StringTable.ReadString(3187514), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
+                        Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(ErrorMessage.Trim, StringTable.ReadString(3187514), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
                     End If
                 End If
 
             Catch ex As Exception
                 DictionaryAddIn.BypassTriggers = False
-                Dim smg As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3187241), 0, 16, "", Color.Red, StringTable.ReadString(12546))
+                Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3187241), 0, 16, "", Color.Red, StringTable.ReadString(12546))
             End Try
         End If
 

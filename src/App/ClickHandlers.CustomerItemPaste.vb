@@ -179,15 +179,15 @@ Partial Friend Class ClickHandlers
                     .ExecuteNonQuery()
                     .CommandText = StringTable.ReadString(910425)
 
-                    Dim peek1 As Integer = importCommand.ExecuteNonQuery()
+                    Dim setupRows As Integer = importCommand.ExecuteNonQuery()
 
                     .CommandText = sqlText
-                    Dim pars As System.Data.SqlClient.SqlParameter = importCommand.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
+                    Dim messageParameter As System.Data.SqlClient.SqlParameter = importCommand.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                     .Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                     .CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
                     DictionaryAddIn.BypassTriggers = True
 
-                    Dim peek As Integer = importCommand.ExecuteNonQuery()
+                    Dim loadedRows As Integer = importCommand.ExecuteNonQuery()
 
                     DictionaryAddIn.BypassTriggers = False
 
@@ -195,7 +195,7 @@ Partial Friend Class ClickHandlers
 
                     .CommandText = StringTable.ReadString(910211)
 
-                    Dim viene As Integer = importCommand.ExecuteNonQuery()
+                    Dim cleanupRows As Integer = importCommand.ExecuteNonQuery()
 
                     Dim shown As Boolean = DictionaryAddIn.ShowMessage(resultMessage.Trim(), StringTable.ReadString(3426024), 0, 0, "", System.Drawing.Color.LimeGreen, StringTable.ReadString(12546))
 

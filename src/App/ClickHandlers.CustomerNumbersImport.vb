@@ -762,7 +762,7 @@ Partial Friend Class ClickHandlers
             End Try
             Dim returned As String = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString()
             cmd.CommandText = StringTable.ReadString(910211)
-            Dim x1 As Integer = cmd.ExecuteNonQuery()
+            Dim cleanupRows As Integer = cmd.ExecuteNonQuery()
             DictionaryAddIn.ShowMessage(returned.Trim, StringTable.ReadString(3368890), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
             Clipboard.Clear()
         Catch ex As Exception

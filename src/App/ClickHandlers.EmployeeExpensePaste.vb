@@ -316,9 +316,9 @@ Partial Friend Class ClickHandlers
                     oSqlCmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
                     oSqlCmd.CommandType = CommandType.Text
                     oSqlCmd.CommandText = StringTable.ReadString(910211)
-                    Dim n As Integer = oSqlCmd.ExecuteNonQuery()
+                    Dim clearedRows As Integer = oSqlCmd.ExecuteNonQuery()
                     oSqlCmd.CommandText = StringTable.ReadString(910425)
-                    Dim nn As Integer = oSqlCmd.ExecuteNonQuery()
+                    Dim setupRows As Integer = oSqlCmd.ExecuteNonQuery()
                     oSqlCmd.CommandText = strLine
                     oSqlCmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                     oSqlCmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
@@ -326,7 +326,7 @@ Partial Friend Class ClickHandlers
                     DictionaryAddIn.BypassTriggers = True : Dim m As Integer = oSqlCmd.ExecuteNonQuery() : DictionaryAddIn.BypassTriggers = False
                     Dim resultMessage As String = oSqlCmd.Parameters(StringTable.ReadString(912677)).Value.ToString()
                     oSqlCmd.CommandText = StringTable.ReadString(910211)
-                    Dim mm As Integer = oSqlCmd.ExecuteNonQuery()
+                    Dim cleanupRows As Integer = oSqlCmd.ExecuteNonQuery()
                     DictionaryAddIn.PaEmplExpense.PaEmplExpenseTrxType.Value = iExpenseTaxType
                     DictionaryAddIn.PaEmplExpense.PaEmplExpenseTrxType.RunValidate()
                     DictionaryAddIn.PaEmplExpense.PaEmplExpenseDocumentNo.Value = sExpenseDocumentNo

@@ -726,14 +726,14 @@ Partial Friend Class ClickHandlers
                 Dim lastResult As Integer = importCommand.ExecuteNonQuery()
 
                 ' Shows the server's result text, trimmed, after all four commands have run.
-                Dim mb As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(1599409) & resultMessage.Trim(), StringTable.ReadString(1599520), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
+                Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(1599409) & resultMessage.Trim(), StringTable.ReadString(1599520), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 
 
             Catch ex As Exception
                 ' Any exception from header mapping, SQL building or the commands ends here. The
                 ' handler shows the error text and returns, and none of the remaining steps in the
                 ' Try block run.
-                Dim mb As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(1547708), 0, 16, "", Color.Red, StringTable.ReadString(12546))
+                Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(1547708), 0, 16, "", Color.Red, StringTable.ReadString(12546))
                 Exit Sub
             End Try
 

@@ -906,7 +906,7 @@ Partial Class ClickHandlers
                     myCmd.CommandType = CommandType.Text
                     myCmd.CommandText = sql2
 
-                    Dim userpar As SqlParameter = myCmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
+                    Dim messageParameter As SqlParameter = myCmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                     myCmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
 
                     myCmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds

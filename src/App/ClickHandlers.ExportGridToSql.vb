@@ -11,7 +11,7 @@ Namespace App
             Dim dt As New DataTable()
 
             If Not DictionaryAddIn.DeferredFlag And Not DictionaryAddIn.FlagBit1 Then
-                Dim z As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(912790), StringTable.ReadString(782930), 0, 0, CStr(0), Color.Red, StringTable.ReadString(12546))
+                Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(912790), StringTable.ReadString(782930), 0, 0, CStr(0), Color.Red, StringTable.ReadString(12546))
 
             Else
                 If Not LookupHandlers.PasteClipboardIntoTable(dt) Then
@@ -134,7 +134,7 @@ Namespace App
 
                                 If dt.Columns.IndexOf(StringTable.ReadString(787124)) = -1 Then  ' Validar que la columna existe actualmente en la tabla
 
-                                    Dim z As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3032373), StringTable.ReadString(3597634), 0, 16, "", Nothing, StringTable.ReadString(12546))
+                                    Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3032373), StringTable.ReadString(3597634), 0, 16, "", Nothing, StringTable.ReadString(12546))
                                     Exit Sub
 
 
@@ -187,7 +187,7 @@ Namespace App
                                 cmdCarga.ExecuteNonQuery()
 
                                 cmdCarga.CommandText = StringTable.ReadString(910425)
-                                Dim rowCountt As Integer = cmdCarga.ExecuteNonQuery()
+                                Dim setupRows As Integer = cmdCarga.ExecuteNonQuery()
 
                                 cmdCarga.CommandText = strSQL
                                 Dim rowCount As Integer

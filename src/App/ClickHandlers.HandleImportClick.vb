@@ -471,7 +471,7 @@ Partial Friend Class ClickHandlers
 
                 command.CommandText = StringTable.ReadString(2794494)
 
-                Dim JNMsq As SqlParameter = command.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
+                Dim messageParameter As SqlParameter = command.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                 command.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                 command.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
                 cValue = command.ExecuteNonQuery

@@ -441,16 +441,16 @@ StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546)
 
                 SqlcmGP.CommandType = CommandType.Text
                 SqlcmGP.CommandText = StringTable.ReadString(910211)
-                Dim cR_BT As Integer = SqlcmGP.ExecuteNonQuery
+                Dim clearedRows As Integer = SqlcmGP.ExecuteNonQuery
 
                 SqlcmGP.CommandText = StringTable.ReadString(910425)
-                Dim cR_BT2 As Integer = SqlcmGP.ExecuteNonQuery
+                Dim setupRows As Integer = SqlcmGP.ExecuteNonQuery
 
                 SqlcmGP.CommandText = sqlScript
                 Dim nSqlParameterMensaje As SqlClient.SqlParameter = SqlcmGP.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                 SqlcmGP.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                 DictionaryAddIn.BypassTriggers = True
-                Dim cR_SQLI As Integer = SqlcmGP.ExecuteNonQuery()
+                Dim loadedRows As Integer = SqlcmGP.ExecuteNonQuery()
 
                 DictionaryAddIn.BypassTriggers = False
 

@@ -344,14 +344,14 @@ Namespace App
 
                     ' 910211 runs both before the script and again after it, on the same command.
                     cmd.CommandText = StringTable.ReadString(910211)
-                    Dim iResp As Integer = cmd.ExecuteNonQuery()
+                    Dim clearedRows As Integer = cmd.ExecuteNonQuery()
                     cmd.CommandText = StringTable.ReadString(910425)
-                    Dim iResp1 As Integer = cmd.ExecuteNonQuery()
+                    Dim setupRows As Integer = cmd.ExecuteNonQuery()
 
                     cmd.CommandText = sql
                     ' The parameter is added only after the two statements above have run, so they
                     ' execute without it. Its returned text is limited to 4000 characters.
-                    Dim sp As SqlParameter = cmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
+                    Dim messageParameter As SqlParameter = cmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                     cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
 
                     cmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
@@ -359,7 +359,7 @@ Namespace App
                     ' BypassTriggers is True only while the script runs.
                     DictionaryAddIn.BypassTriggers = True
                     Try
-                        Dim iResp2 As Integer = cmd.ExecuteNonQuery() ' run the sql command
+                        Dim loadedRows As Integer = cmd.ExecuteNonQuery() ' run the sql command
                     Finally
                         DictionaryAddIn.BypassTriggers = False
                     End Try
@@ -368,7 +368,7 @@ Namespace App
                     ' an empty string.
                     sOutput = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString() ' the output parameter value
                     cmd.CommandText = StringTable.ReadString(910211)
-                    Dim iResp4 As Integer = cmd.ExecuteNonQuery()
+                    Dim cleanupRows As Integer = cmd.ExecuteNonQuery()
                     Dim bDone As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(1699994) & sOutput.Trim, StringTable.ReadString(1700103), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 
                     ' The clipboard is cleared only after a successful run. If anything fails, the

@@ -19,7 +19,7 @@ Partial Friend Class ClickHandlers
         Dim Dt_LoadData As New DataTable
         DictionaryAddIn.Importing = False
         If Not DictionaryAddIn.DeferredFlag And Not DictionaryAddIn.FlagBit1 Then
-            Dim Ans As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(912790), StringTable.ReadString(782930), 0, 0, CStr(0), Color.Red, StringTable.ReadString(12546))
+            Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(912790), StringTable.ReadString(782930), 0, 0, CStr(0), Color.Red, StringTable.ReadString(12546))
             Exit Sub
         End If
         If Not LookupHandlers.PasteClipboardIntoTable(Dt_LoadData) Then
@@ -29,16 +29,16 @@ Partial Friend Class ClickHandlers
             End If
         Else
             If DictionaryAddIn.HasErrors Then
-                Dim Ans As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(126762), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
+                Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(126762), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
                 Exit Sub
             End If
             If DictionaryAddIn.IsProcessing Then
-                Dim Ans As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(127045), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
+                Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(127045), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
                 Exit Sub
             End If
             DictionaryAddIn.EnsureConnected(False)
             If DictionaryAddIn.GpWindow.IsChanged Then
-                Dim Ans As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3095194), StringTable.ReadString(3095265), 0, 16, "", Nothing, StringTable.ReadString(12546))
+                Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3095194), StringTable.ReadString(3095265), 0, 16, "", Nothing, StringTable.ReadString(12546))
                 Exit Sub
             End If
             Try
@@ -110,7 +110,7 @@ Partial Friend Class ClickHandlers
                 Next
 
                 If Dt_LoadData.Columns.IndexOf(StringTable.ReadString(787124)) = -1 Or Dt_LoadData.Columns.IndexOf(StringTable.ReadString(787761)) = -1 Then
-                    Dim Ans As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3095523), StringTable.ReadString(3095721), 0, 16, "", Nothing, StringTable.ReadString(12546))
+                    Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3095523), StringTable.ReadString(3095721), 0, 16, "", Nothing, StringTable.ReadString(12546))
                     Exit Sub
                 End If
                 For i = 0 To arr1.Length - 1
@@ -159,11 +159,11 @@ Partial Friend Class ClickHandlers
 
                 SQLCmd.CommandText = StringTable.ReadString(910211)
 
-                Dim Cntq As Integer = SQLCmd.ExecuteNonQuery
+                Dim clearedRows As Integer = SQLCmd.ExecuteNonQuery
 
                 SQLCmd.CommandText = StringTable.ReadString(910425)
 
-                Dim Cntw As Integer = SQLCmd.ExecuteNonQuery
+                Dim setupRows As Integer = SQLCmd.ExecuteNonQuery
 
                 SQLCmd.Connection = DictionaryAddIn.Connection
                 SQLCmd.CommandType = CommandType.Text
@@ -175,7 +175,7 @@ Partial Friend Class ClickHandlers
                 SQLCmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
 
                 DictionaryAddIn.BypassTriggers = True
-                Dim Cntr As Integer = SQLCmd.ExecuteNonQuery
+                Dim loadedRows As Integer = SQLCmd.ExecuteNonQuery
                 DictionaryAddIn.BypassTriggers = False
 
                 Dim ErrorString As String
@@ -183,14 +183,14 @@ Partial Friend Class ClickHandlers
 
                 SQLCmd.CommandText = StringTable.ReadString(910211)
 
-                Dim cnt As Integer = SQLCmd.ExecuteNonQuery
+                Dim cleanupRows As Integer = SQLCmd.ExecuteNonQuery
 
                 Dim Done As Boolean = DictionaryAddIn.ShowMessage(ErrorString.Trim, StringTable.ReadString(3108199), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 
                 System.Windows.Forms.Clipboard.Clear()
             Catch ex As Exception
                 DictionaryAddIn.BypassTriggers = False
-                Dim Ans As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3095721), 0, 16, "", Color.Red, StringTable.ReadString(12546))
+                Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3095721), 0, 16, "", Color.Red, StringTable.ReadString(12546))
             Finally
                 SQLCmd.Dispose()
             End Try

@@ -74,7 +74,7 @@ Namespace App
                     ClipboardReporter.BuildFullReport()
                 End If
             ElseIf DictionaryAddIn.HasErrors And Not DictionaryAddIn.IsProcessing Then
-                Dim UOMmsg As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(126762), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
+                Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(126762), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
             Else
                 DictionaryAddIn.CurrentBounds.Left = 0
                 DictionaryAddIn.CurrentBounds.Top = 0
@@ -94,7 +94,7 @@ Namespace App
 
                 If NumEntity = 0 Then
                     If DictionaryAddIn.TransactionEntryWindow.Reference.Value.Trim() = "" Or DictionaryAddIn.TransactionEntryWindow.SourceDocument.Value.Trim() = "" Or DictionaryAddIn.TransactionEntryWindow.JournalEntry.Value < 1 Then
-                        Dim UOMmsg As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(2794916), StringTable.ReadString(2795200), 0, 16, StringTable.ReadString(1154356), System.Drawing.Color.Gold, StringTable.ReadString(12546))
+                        Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(2794916), StringTable.ReadString(2795200), 0, 16, StringTable.ReadString(1154356), System.Drawing.Color.Gold, StringTable.ReadString(12546))
                         Exit Sub
                     End If
                     DictionaryAddIn.EnsureConnected(False)
@@ -106,7 +106,7 @@ Namespace App
                     reader = cbRemembered.ExecuteReader()
                     reader.Read()
                     If Not reader.HasRows Then
-                        Dim UOMmsg As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(2795368), StringTable.ReadString(2794871), 0, 16, "", Nothing, StringTable.ReadString(12546))
+                        Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(2795368), StringTable.ReadString(2794871), 0, 16, "", Nothing, StringTable.ReadString(12546))
                         reader.Close()
                         Exit Sub
                     End If
@@ -509,7 +509,7 @@ Namespace App
 
                     If DictionaryAddIn.IsProcessing Then
                         If ds.Columns.IndexOf(StringTable.ReadString(2795939)) <> -1 Then
-                            Dim UOMmsg As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(2800577), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
+                            Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(2800577), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
                             Exit Sub
                         End If
                     End If
@@ -806,7 +806,7 @@ Namespace App
                         strMsg = StringTable.ReadString(2933015) & EplsedTime.ToString(StringTable.ReadString(2933040))
                         EplsedTime = Now - StopWatchTime
                         strMsg = strMsg & StringTable.ReadString(2933065) & EplsedTime.ToString(StringTable.ReadString(2933040))
-                        Dim UOMmsg As Boolean = DictionaryAddIn.ShowMessage(FirstRowName & StringTable.ReadString(92492) & strMsg, StringTable.ReadString(2933088), 0, 0, "", System.Drawing.Color.LimeGreen, StringTable.ReadString(12546))
+                        Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(FirstRowName & StringTable.ReadString(92492) & strMsg, StringTable.ReadString(2933088), 0, 0, "", System.Drawing.Color.LimeGreen, StringTable.ReadString(12546))
                         System.Windows.Forms.Clipboard.Clear()
                     End If
                 Catch ex As Exception
@@ -815,7 +815,7 @@ Namespace App
                     strMsg = StringTable.ReadString(2933015) & EplsedTime.ToString(StringTable.ReadString(2933040))
                     EplsedTime = Now - StopWatchTime
                     strMsg = strMsg & StringTable.ReadString(2933065) & EplsedTime.ToString(StringTable.ReadString(2933040))
-                    Dim UOMmsg As Boolean = DictionaryAddIn.ShowMessage(ex.Message & StringTable.ReadString(92492) & strMsg, StringTable.ReadString(2794871), 0, 16, "", System.Drawing.Color.Red, StringTable.ReadString(12546))
+                    Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(ex.Message & StringTable.ReadString(92492) & strMsg, StringTable.ReadString(2794871), 0, 16, "", System.Drawing.Color.Red, StringTable.ReadString(12546))
                     Err.Number = 0
                 Finally
                     If Not DictionaryAddIn.UseDexWarnings Then

@@ -62,7 +62,7 @@ Partial Friend Class ClickHandlers
 
             If CType(DictionaryAddIn.ActiveWindow, Microsoft.Dexterity.Bridge.WindowProxy).IsChanged = True Then
 
-                Dim test As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3222423),
+                Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3222423),
                                                                   StringTable.ReadString(3222512),
                                                                   0, 16, "", Nothing,
                                                                   StringTable.ReadString(12546))
@@ -541,19 +541,19 @@ Partial Friend Class ClickHandlers
 
                 sci.CommandType = CommandType.Text
                 sci.CommandText = StringTable.ReadString(910211)
-                Dim vsci1 As Integer = sci.ExecuteNonQuery()
+                Dim clearedRows As Integer = sci.ExecuteNonQuery()
 
                 sci.CommandText = StringTable.ReadString(910425)
-                Dim vsci2 As Integer = sci.ExecuteNonQuery()
+                Dim setupRows As Integer = sci.ExecuteNonQuery()
 
                 sci.CommandText = vQuery
 
                 sci.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                 sci.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                 DictionaryAddIn.BypassTriggers = True
-                Dim vsci4 As Integer
+                Dim loadedRows As Integer
                 Try
-                    vsci4 = sci.ExecuteNonQuery()
+                    loadedRows = sci.ExecuteNonQuery()
                 Catch
                     DictionaryAddIn.BypassTriggers = False
                     sci.CommandText = StringTable.ReadString(910211)
@@ -564,7 +564,7 @@ Partial Friend Class ClickHandlers
                 Dim valert As String = sci.Parameters(StringTable.ReadString(912677)).Value.ToString
 
                 sci.CommandText = StringTable.ReadString(910211)
-                Dim vsci5 As Integer = sci.ExecuteNonQuery()
+                Dim cleanupRows As Integer = sci.ExecuteNonQuery()
 
                 Dim vDone As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3289914) & valert.Trim,
                                                                    StringTable.ReadString(3289959),

@@ -130,14 +130,14 @@ Namespace App
                 DictionaryAddIn.EnsureConnected(False)
                 cmdSq.Connection = DictionaryAddIn.Connection
                 cmdSq.CommandText = StringTable.ReadString(910211)
-                Dim checks As Integer = cmdSq.ExecuteNonQuery
+                Dim clearedRows As Integer = cmdSq.ExecuteNonQuery
                 cmdSq.CommandText = StringTable.ReadString(910425)
-                Dim countx As Integer = cmdSq.ExecuteNonQuery
+                Dim setupRows As Integer = cmdSq.ExecuteNonQuery
 
                 cmdSq.Connection = DictionaryAddIn.Connection
                 cmdSq.CommandType = CommandType.Text
                 cmdSq.CommandText = sqlStrX
-                Dim returnStatus1 As SqlParameter = cmdSq.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
+                Dim messageParameter As SqlParameter = cmdSq.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
 
                 cmdSq.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                 cmdSq.CommandTimeout = DictionaryAddIn.PrintReportTimeoutSeconds
@@ -145,11 +145,11 @@ Namespace App
                 DictionaryAddIn.UsedInParsingStoredProcedureOnly = True
                 cmdSq.ExecuteNonQuery()
                 DictionaryAddIn.UsedInParsingStoredProcedureOnly = False
-                Dim strZ As String = cmdSq.Parameters(StringTable.ReadString(912677)).Value.ToString
+                Dim resultMessage As String = cmdSq.Parameters(StringTable.ReadString(912677)).Value.ToString
                 cmdSq.CommandText = StringTable.ReadString(910211)
 
                 cmdSq.ExecuteNonQuery()
-                DictionaryAddIn.ShowMessage(strZ.Trim, StringTable.ReadString(3186846), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
+                DictionaryAddIn.ShowMessage(resultMessage.Trim, StringTable.ReadString(3186846), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
                 Clipboard.Clear()
 
             Catch ex As Exception

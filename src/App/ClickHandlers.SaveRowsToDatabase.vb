@@ -356,37 +356,37 @@ Namespace App
                     Next
 
                     'CREAR LOS INSERT
-                    Dim insertar2 As String
-                    Dim strtempo As String
-                    insertar2 = StringTable.ReadString(890561)
-                    insertar2 &= StringTable.ReadString(3113314)
-                    insertar2 &= StringTable.ReadString(3113510)
-                    strtempo = StringTable.ReadString(3116946)
+                    Dim sqlScript As String
+                    Dim insertHeader As String
+                    sqlScript = StringTable.ReadString(890561)
+                    sqlScript &= StringTable.ReadString(3113314)
+                    sqlScript &= StringTable.ReadString(3113510)
+                    insertHeader = StringTable.ReadString(3116946)
 
                     For t = 0 To camposCola.Length - 1
-                        strtempo &= camposCola(t).ToString.Trim & StringTable.ReadString(798982)
+                        insertHeader &= camposCola(t).ToString.Trim & StringTable.ReadString(798982)
                     Next t
-                    strtempo = Mid(strtempo, 1, Len(strtempo) - 2) & StringTable.ReadString(892211)
+                    insertHeader = Mid(insertHeader, 1, Len(insertHeader) - 2) & StringTable.ReadString(892211)
 
                     For f = 1 To dt.Rows.Count - 1
-                        insertar2 &= strtempo
+                        sqlScript &= insertHeader
                         For i = 0 To camposCola.Length - 1
                             If Tipo(i) = StringTable.ReadString(107892) Then
-                                insertar2 = insertar2 + LookupHandlers.FormatAmount2(dt.Rows(f).Item(camposCola(i)).ToString.Trim, StringTable.ReadString(841564), 2) + StringTable.ReadString(798982)
+                                sqlScript = sqlScript + LookupHandlers.FormatAmount2(dt.Rows(f).Item(camposCola(i)).ToString.Trim, StringTable.ReadString(841564), 2) + StringTable.ReadString(798982)
                             ElseIf Tipo(i) = StringTable.ReadString(107705) Then
-                                insertar2 &= If(dt.Rows(f).Item(camposCola(i)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(892234) & LookupHandlers.FormatDate(dt.Rows(f).Item(camposCola(i)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)) & StringTable.ReadString(798982)
+                                sqlScript &= If(dt.Rows(f).Item(camposCola(i)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(892234) & LookupHandlers.FormatDate(dt.Rows(f).Item(camposCola(i)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)) & StringTable.ReadString(798982)
                             ElseIf Tipo(i) = StringTable.ReadString(95057) Then
-                                insertar2 &= LookupHandlers.FormatQuotedSegment(dt.Rows(f).Item(camposCola(i)).ToString.Trim, Largo(i), StringTable.ReadString(841564)) & StringTable.ReadString(798982)
+                                sqlScript &= LookupHandlers.FormatQuotedSegment(dt.Rows(f).Item(camposCola(i)).ToString.Trim, Largo(i), StringTable.ReadString(841564)) & StringTable.ReadString(798982)
                             Else
-                                insertar2 &= If(dt.Rows(f).Item(camposCola(i)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(18808) & LookupHandlers.ExtractLeadingSegment(dt.Rows(f).Item(camposCola(i)).ToString.Trim, Largo(i), "") & StringTable.ReadString(18808)) & StringTable.ReadString(798982)
+                                sqlScript &= If(dt.Rows(f).Item(camposCola(i)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(18808) & LookupHandlers.ExtractLeadingSegment(dt.Rows(f).Item(camposCola(i)).ToString.Trim, Largo(i), "") & StringTable.ReadString(18808)) & StringTable.ReadString(798982)
                             End If
                         Next i
-                        insertar2 = Mid(insertar2, 1, Len(insertar2) - 2) & StringTable.ReadString(794957)
+                        sqlScript = Mid(sqlScript, 1, Len(sqlScript) - 2) & StringTable.ReadString(794957)
                     Next f
 
-                    insertar2 &= StringTable.ReadString(3117011).Replace(StringTable.ReadString(806818), DictionaryAddIn.ServerName2) & StringTable.ReadString(87886)
-                    insertar2 &= StringTable.ReadString(3148009)
-                    insertar2 &= StringTable.ReadString(910160)
+                    sqlScript &= StringTable.ReadString(3117011).Replace(StringTable.ReadString(806818), DictionaryAddIn.ServerName2) & StringTable.ReadString(87886)
+                    sqlScript &= StringTable.ReadString(3148009)
+                    sqlScript &= StringTable.ReadString(910160)
                     sqlcmd.Connection = DictionaryAddIn.Connection
                     sqlcmd.CommandText = StringTable.ReadString(910211)
 
@@ -399,9 +399,9 @@ Namespace App
                     sqlcmd.Connection = DictionaryAddIn.Connection
                     sqlcmd.CommandType = Data.CommandType.Text
 
-                    sqlcmd.CommandText = insertar2
+                    sqlcmd.CommandText = sqlScript
 
-                    Dim pr As SqlClient.SqlParameter = sqlcmd.Parameters.Add(StringTable.ReadString(912677), Data.SqlDbType.VarChar, 4000)
+                    Dim messageParameter As SqlClient.SqlParameter = sqlcmd.Parameters.Add(StringTable.ReadString(912677), Data.SqlDbType.VarChar, 4000)
                     sqlcmd.Parameters(StringTable.ReadString(912677)).Direction = Data.ParameterDirection.Output
                     sqlcmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
                     DictionaryAddIn.BypassTriggers = True

@@ -38,7 +38,7 @@ Namespace App
             Else
 
                 If DictionaryAddIn.PayrollEntryTable.PaTimesheetTrxType.Value.ToString.Trim = "" Or DictionaryAddIn.PayrollEntryTable.PaTimesheetNo.Value.Trim = "" Or DictionaryAddIn.PayrollEntryTable.PaReportingPeriod.Value.ToString.Trim = "" Or DictionaryAddIn.PayrollEntryTable.PaReportingDate.Value.ToString.Trim = "" Or DictionaryAddIn.PayrollEntryTable.EmployeeId.Value.ToString.Trim = "" Then
-                    Dim b As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(1886975), StringTable.ReadString(1887191), 0, 16, StringTable.ReadString(1154356), System.Drawing.Color.Gold, StringTable.ReadString(12546))
+                    Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(1886975), StringTable.ReadString(1887191), 0, 16, StringTable.ReadString(1154356), System.Drawing.Color.Gold, StringTable.ReadString(12546))
                 Else
                     Dim SavedTsTy As Integer = DictionaryAddIn.PayrollEntryTable.PaTimesheetTrxType.Value
                     Dim SavedTsNo As String = DictionaryAddIn.PayrollEntryTable.PaTimesheetNo.Value.ToString
@@ -362,7 +362,7 @@ Namespace App
                         Comm.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                         DictionaryAddIn.PayrollEntryTable.SaveButton.RunValidate()
                         DictionaryAddIn.BypassTriggers = True
-                        Dim xl As Integer = Comm.ExecuteNonQuery()
+                        Dim loadedRows As Integer = Comm.ExecuteNonQuery()
                         DictionaryAddIn.BypassTriggers = False
                         Dim sOutput As String = Comm.Parameters(StringTable.ReadString(912677)).Value.ToString
                         Comm.CommandText = StringTable.ReadString(910211)
@@ -373,7 +373,7 @@ Namespace App
                         DictionaryAddIn.PayrollEntryTable.PaTimesheetNo.Value = SavedTsNo
                         DictionaryAddIn.PayrollEntryTable.PaTimesheetNo.RunValidate()
                         Comm.CommandText = StringTable.ReadString(910211)
-                        Dim SaveOk As Integer = Comm.ExecuteNonQuery()
+                        Dim cleanupRows As Integer = Comm.ExecuteNonQuery()
 
 
                         Dim doneShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(1911208) & sOutput.Trim, StringTable.ReadString(1911251), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
@@ -381,7 +381,7 @@ Namespace App
                         System.Windows.Forms.Clipboard.Clear()
                     Catch ex As Exception
                         DictionaryAddIn.BypassTriggers = False
-                        Dim bocuase As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(1911310), 0, 16, "", Color.Red, StringTable.ReadString(12546))
+                        Dim errorShown As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(1911310), 0, 16, "", Color.Red, StringTable.ReadString(12546))
                     End Try
                 End If
             End If

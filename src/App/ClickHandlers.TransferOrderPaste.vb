@@ -257,7 +257,7 @@ Namespace App
                 DictionaryAddIn.WriteSessionLog(StringTable.ReadString(1083769), StringTable.ReadString(1083788), "", "")
                 DictionaryAddIn.BypassTriggers = True
                 Try
-                    Dim MyOK As Integer = MyCmd.ExecuteNonQuery
+                    Dim loadedRows As Integer = MyCmd.ExecuteNonQuery
                 Finally
                     DictionaryAddIn.BypassTriggers = False
                 End Try

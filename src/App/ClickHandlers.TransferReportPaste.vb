@@ -282,14 +282,14 @@ Namespace App
 					command.CommandType = System.Data.CommandType.Text
 					command.CommandText = sql
 
-					Dim p13 As SqlParameter = command.Parameters.Add(StringTable.ReadString(1083695), SqlDbType.VarChar, 11)
+					Dim fromLocationParameter As SqlParameter = command.Parameters.Add(StringTable.ReadString(1083695), SqlDbType.VarChar, 11)
 					command.Parameters(StringTable.ReadString(1083695)).Direction = ParameterDirection.Input
 					command.Parameters(StringTable.ReadString(1083695)).Value = fromLocation
 					command.Parameters.Add(StringTable.ReadString(1083734), SqlDbType.VarChar, 11)
 					command.Parameters(StringTable.ReadString(1083734)).Direction = ParameterDirection.Input
 					command.Parameters(StringTable.ReadString(1083734)).Value = locationCode
 
-					Dim p14 As SqlParameter = command.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
+					Dim messageParameter As SqlParameter = command.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
 					command.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
 					DictionaryAddIn.WriteSessionLog(StringTable.ReadString(1083769), StringTable.ReadString(1083788), "", "")
 
