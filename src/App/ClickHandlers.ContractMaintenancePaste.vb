@@ -297,7 +297,7 @@ Namespace App
                                                 If dt.Rows(j)(campos(Cuenta)).ToString.Trim = "" Then
                                                     Resultado = StringTable.ReadString(841564)
                                                 Else
-                                                    Resultado = StringTable.ReadString(928979) & CStr(LookupHandlers.FormatDate(dt.Rows(j)(campos(Cuenta)).ToString.Trim, StringTable.ReadString(95327))).Replace("'", "''") & StringTable.ReadString(892273)
+                                                    Resultado = StringTable.ReadString(928979) & LookupHandlers.FormatDate(dt.Rows(j)(campos(Cuenta)).ToString.Trim, StringTable.ReadString(95327)).Replace("'", "''") & StringTable.ReadString(892273)
                                                 End If
                                             Else
                                                 If dt.Rows(j)(campos(Cuenta)).ToString.Trim = "" Then
@@ -385,7 +385,7 @@ Namespace App
                                             ElseIf Formula(Cuenta) = StringTable.ReadString(107705) Then
                                                 strsql2 = strsql2 & Resultado & StringTable.ReadString(798982)
                                             Else
-                                                strsql2 = strsql2 & StringTable.ReadString(18808) & CStr(LookupHandlers.ExtractLeadingSegment(Resultado, 100, "")).Replace("'", "''") & StringTable.ReadString(827095)
+                                                strsql2 = strsql2 & StringTable.ReadString(18808) & LookupHandlers.ExtractLeadingSegment(Resultado, 100, "").Replace("'", "''") & StringTable.ReadString(827095)
                                             End If
                                         Next
                                         strsql2 = Mid(strsql2, 1, Len(strsql2) - 2) & StringTable.ReadString(794957)

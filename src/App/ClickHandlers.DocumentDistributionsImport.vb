@@ -607,7 +607,7 @@ Namespace App
                     LookupHandlers.FormatAmount2(Str(dValor1), StringTable.ReadString(13378), 2) + StringTable.ReadString(96368) +
                     LookupHandlers.FormatAmount2(Str(dValor2), StringTable.ReadString(13378), 2) + StringTable.ReadString(96368) +
                     LookupHandlers.FormatAmount2(Str(dValor3), StringTable.ReadString(13378), 2) + StringTable.ReadString(807734) +
-                    EscapeSqlText(CStr(LookupHandlers.ExtractLeadingSegment(sDescricao.Trim(), 30, ""))) + StringTable.ReadString(39364)
+                    EscapeSqlText(LookupHandlers.ExtractLeadingSegment(sDescricao.Trim(), 30, "")) + StringTable.ReadString(39364)
                 End If
               Next
               sSqlAdiciona = Mid(sSqlAdiciona, 1, Len(sSqlAdiciona) - 2) & StringTable.ReadString(794957)

@@ -287,9 +287,9 @@ Partial Friend Class ClickHandlers
                                 If FT(y) = StringTable.ReadString(107892) Then
                                     strValue = CStr(LookupHandlers.FormatAmount2(strValue, StringTable.ReadString(13378), 2))
                                 ElseIf FT(y) = StringTable.ReadString(107705) Then
-                                    strValue = If(strValue = "", StringTable.ReadString(1025913), StringTable.ReadString(928979) + CStr(LookupHandlers.FormatDate(strValue, StringTable.ReadString(95327))).Replace("'", "''") + StringTable.ReadString(892273))
+                                    strValue = If(strValue = "", StringTable.ReadString(1025913), StringTable.ReadString(928979) + LookupHandlers.FormatDate(strValue, StringTable.ReadString(95327)).Replace("'", "''") + StringTable.ReadString(892273))
                                 ElseIf FT(y) = StringTable.ReadString(5582) Then
-                                    strValue = If(strValue = "", StringTable.ReadString(1855429), StringTable.ReadString(928979) + CStr(LookupHandlers.FormatDate(strValue, StringTable.ReadString(95327))).Replace("'", "''") + StringTable.ReadString(1855416))
+                                    strValue = If(strValue = "", StringTable.ReadString(1855429), StringTable.ReadString(928979) + LookupHandlers.FormatDate(strValue, StringTable.ReadString(95327)).Replace("'", "''") + StringTable.ReadString(1855416))
                                 Else
                                     strValue = LookupHandlers.ExtractLeadingSegment(strValue, FL(y), "")
                                 End If

@@ -620,7 +620,7 @@ Partial Friend Class ClickHandlers
                             ' 928979 and 892273.
                             fieldValue = If(fieldValue = "",
                                             StringTable.ReadString(841564),
-                                            StringTable.ReadString(928979) & Replace(CStr(LookupHandlers.FormatDate(fieldValue, StringTable.ReadString(95327))), "'", "''") & StringTable.ReadString(892273)
+                                            StringTable.ReadString(928979) & Replace(LookupHandlers.FormatDate(fieldValue, StringTable.ReadString(95327)), "'", "''") & StringTable.ReadString(892273)
                                             )
                         Else
                             ' Text fields are passed to ExtractLeadingSegment with fieldSizes(f)
@@ -628,7 +628,7 @@ Partial Friend Class ClickHandlers
                             ' string literal; for example, O'Neil becomes O''Neil.
                             fieldValue = If(fieldValue = "",
                                             StringTable.ReadString(841564),
-                                            Replace(CStr(LookupHandlers.ExtractLeadingSegment(fieldValue, fieldSizes(f), "")), "'", "''")
+                                            Replace(LookupHandlers.ExtractLeadingSegment(fieldValue, fieldSizes(f), ""), "'", "''")
                                             )
 
                         End If

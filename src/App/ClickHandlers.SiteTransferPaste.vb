@@ -283,7 +283,7 @@ Partial Friend Class ClickHandlers
                         If columnTypes(x) = StringTable.ReadString(107892) Then
                             fieldValue = CStr(LookupHandlers.FormatAmount2(table.Rows(rowIndex)(columnNames(x)).ToString().Trim(), StringTable.ReadString(841564), 2))
                         ElseIf columnTypes(x) = StringTable.ReadString(107705) Then
-                            fieldValue = If(table.Rows(rowIndex)(columnNames(x)).ToString().Trim() = "", StringTable.ReadString(841564), StringTable.ReadString(928979) & EscapeSqlLiteral(CStr(LookupHandlers.FormatDate(table.Rows(rowIndex)(columnNames(x)).ToString().Trim(), StringTable.ReadString(95327)))) & StringTable.ReadString(892273))
+                            fieldValue = If(table.Rows(rowIndex)(columnNames(x)).ToString().Trim() = "", StringTable.ReadString(841564), StringTable.ReadString(928979) & EscapeSqlLiteral(LookupHandlers.FormatDate(table.Rows(rowIndex)(columnNames(x)).ToString().Trim(), StringTable.ReadString(95327))) & StringTable.ReadString(892273))
                         Else
                             fieldValue = If(table.Rows(rowIndex)(columnNames(x)).ToString().Trim() = "", StringTable.ReadString(841564), LookupHandlers.ExtractLeadingSegment(table.Rows(rowIndex)(columnNames(x)).ToString().Trim(), columnLengths(x), ""))
                         End If
