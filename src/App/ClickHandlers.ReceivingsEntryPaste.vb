@@ -239,8 +239,7 @@ Namespace App
             Catch ex As Exception
                 ' Nothing on the window has changed in this block, so the error is shown and the
                 ' handler exits without restoring.
-                Dim msg As String = ex.Message
-                DictionaryAddIn.ShowMessage(msg, StringTable.ReadString(914022), 0, 16, "", Color.Red, StringTable.ReadString(12546))
+                DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(914022), 0, 16, "", Color.Red, StringTable.ReadString(12546))
                 Exit Sub
             End Try
 
@@ -679,8 +678,7 @@ Namespace App
                                 fieldValue = StringTable.ReadString(18808) & CustReceiptNo.ToString.Trim.Replace("'", "''") & StringTable.ReadString(18808)
                             End If
                             If columnNames(columnIndex) = StringTable.ReadString(787192) Then
-                                Dim vendorText As String = StringTable.ReadString(18808) & CustVendorID.ToString.Trim.Replace("'", "''") & StringTable.ReadString(18808)
-                                fieldValue = vendorText
+                                fieldValue = StringTable.ReadString(18808) & CustVendorID.ToString.Trim.Replace("'", "''") & StringTable.ReadString(18808)
                             End If
                         End If
                         ' Bare append for the blank string and for all three known types. Only an
