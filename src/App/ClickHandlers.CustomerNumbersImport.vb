@@ -7,7 +7,7 @@ Partial Friend Class ClickHandlers
     Public Shared Sub OnImportClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim cmd As New SqlCommand
         Dim rdr As SqlDataReader
-        Dim st As String
+        Dim sqlScript As String
         Dim dt As New DataTable
         Dim txt4 As String
         Dim b As Boolean = False
@@ -574,15 +574,15 @@ Partial Friend Class ClickHandlers
                 End If
 
             Next
-            st = StringTable.ReadString(890561)
-            st = st & StringTable.ReadString(3326785)
-            st = st & StringTable.ReadString(3326921)
+            sqlScript = StringTable.ReadString(890561)
+            sqlScript = sqlScript & StringTable.ReadString(3326785)
+            sqlScript = sqlScript & StringTable.ReadString(3326921)
             For x = 1 To dt.Rows.Count - 1
-                st = st & StringTable.ReadString(3332673)
+                sqlScript = sqlScript & StringTable.ReadString(3332673)
                 For y = 0 To cols.Length - 1
-                    st = st & cols(y).ToString.Trim & StringTable.ReadString(798982)
+                    sqlScript = sqlScript & cols(y).ToString.Trim & StringTable.ReadString(798982)
                 Next
-                st = Mid(st, 1, Len(st) - 2) & StringTable.ReadString(892211)
+                sqlScript = Mid(sqlScript, 1, Len(sqlScript) - 2) & StringTable.ReadString(892211)
                 For y = 0 To cols.Length - 1
                     If cols(y) = StringTable.ReadString(2610960) Then
                         txt4 = Replace(dt.Rows(x)(cols(y)).ToString.ToUpper.Trim, StringTable.ReadString(108849), "")
@@ -713,20 +713,20 @@ Partial Friend Class ClickHandlers
                         End If
                     End If
                     If colsdata(y) = StringTable.ReadString(107892) Then
-                        st = CStr(st + LookupHandlers.FormatAmount2(dt.Rows(x)(cols(y)).ToString.Trim, StringTable.ReadString(841564), 2) + StringTable.ReadString(798982))
+                        sqlScript = CStr(sqlScript + LookupHandlers.FormatAmount2(dt.Rows(x)(cols(y)).ToString.Trim, StringTable.ReadString(841564), 2) + StringTable.ReadString(798982))
                     ElseIf colsdata(y) = StringTable.ReadString(107705) Then
-                        st = st & If(dt.Rows(x)(cols(y)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(928979) & LookupHandlers.FormatDate(dt.Rows(x)(cols(y)).ToString.Trim, StringTable.ReadString(841564)) & StringTable.ReadString(892273)) & StringTable.ReadString(798982)
+                        sqlScript = sqlScript & If(dt.Rows(x)(cols(y)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(928979) & LookupHandlers.FormatDate(dt.Rows(x)(cols(y)).ToString.Trim, StringTable.ReadString(841564)) & StringTable.ReadString(892273)) & StringTable.ReadString(798982)
                     ElseIf colsdata(y) = StringTable.ReadString(95057) Then
-                        st = st & LookupHandlers.FormatQuotedSegment(dt.Rows(x)(cols(y)).ToString.Trim, fldndlen(y), StringTable.ReadString(841564)) & StringTable.ReadString(798982)
+                        sqlScript = sqlScript & LookupHandlers.FormatQuotedSegment(dt.Rows(x)(cols(y)).ToString.Trim, fldndlen(y), StringTable.ReadString(841564)) & StringTable.ReadString(798982)
                     Else
-                        st = st & If(dt.Rows(x)(cols(y)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(18808) & LookupHandlers.ExtractLeadingSegment(dt.Rows(x)(cols(y)).ToString.Trim, fldndlen(y), "") & StringTable.ReadString(18808)) & StringTable.ReadString(798982)
+                        sqlScript = sqlScript & If(dt.Rows(x)(cols(y)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(18808) & LookupHandlers.ExtractLeadingSegment(dt.Rows(x)(cols(y)).ToString.Trim, fldndlen(y), "") & StringTable.ReadString(18808)) & StringTable.ReadString(798982)
                     End If
                 Next
-                st = Mid(st, 1, Len(st) - 2) & StringTable.ReadString(794957)
+                sqlScript = Mid(sqlScript, 1, Len(sqlScript) - 2) & StringTable.ReadString(794957)
             Next
-            st = st & StringTable.ReadString(3332909).Replace(StringTable.ReadString(806818), DictionaryAddIn.ServerName2) & StringTable.ReadString(87886)
-            st = st & StringTable.ReadString(3368473)
-            st = st & StringTable.ReadString(910160)
+            sqlScript = sqlScript & StringTable.ReadString(3332909).Replace(StringTable.ReadString(806818), DictionaryAddIn.ServerName2) & StringTable.ReadString(87886)
+            sqlScript = sqlScript & StringTable.ReadString(3368473)
+            sqlScript = sqlScript & StringTable.ReadString(910160)
             cmd.Connection = DictionaryAddIn.Connection
             cmd.CommandType = CommandType.Text
             Dim unmatchedcustnumbers As String = ""
@@ -749,7 +749,7 @@ Partial Friend Class ClickHandlers
             cmd.ExecuteNonQuery()
             cmd.CommandText = StringTable.ReadString(910425)
             cmd.ExecuteNonQuery()
-            cmd.CommandText = st
+            cmd.CommandText = sqlScript
             Dim paramMessage As SqlParameter = cmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
             cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
             cmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds

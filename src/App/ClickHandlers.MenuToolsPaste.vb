@@ -337,139 +337,139 @@ Partial Friend Class ClickHandlers
                 Dim i As Integer
 
                 For i = 0 To vDT.Columns.Count - 1
-                    Dim TestVar As String = LookupHandlers.ExtractAlphanumericToken(vDT.Rows(0)(i).ToString)
+                    Dim headerToken As String = LookupHandlers.ExtractAlphanumericToken(vDT.Rows(0)(i).ToString)
 
-                    If StringTable.ReadString(1022115).Contains(TestVar) And TestVar.Length > 2 Then
+                    If StringTable.ReadString(1022115).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(787124)
-                    ElseIf StringTable.ReadString(3223960).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3223960).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(787141)
-                    ElseIf StringTable.ReadString(3224075).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224075).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(1053460)
-                    ElseIf StringTable.ReadString(3224124).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224124).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3222560)
-                    ElseIf StringTable.ReadString(920715).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(920715).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(916195)
-                    ElseIf StringTable.ReadString(3224237).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224237).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3222694)
-                    ElseIf StringTable.ReadString(3224342).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224342).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(1093407)
-                    ElseIf StringTable.ReadString(3224391).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224391).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3222577)
-                    ElseIf StringTable.ReadString(3224442).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224442).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3222827)
-                    ElseIf StringTable.ReadString(3224491).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224491).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3222844)
-                    ElseIf StringTable.ReadString(3224540).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224540).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3222861)
-                    ElseIf StringTable.ReadString(3224589).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224589).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3222878)
-                    ElseIf StringTable.ReadString(3224638).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224638).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3222895)
-                    ElseIf StringTable.ReadString(3224707).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224707).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(787778)
-                    ElseIf StringTable.ReadString(3224742).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224742).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(787793)
-                    ElseIf StringTable.ReadString(3224785).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224785).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3222922)
-                    ElseIf StringTable.ReadString(3224836).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224836).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3222945)
-                    ElseIf StringTable.ReadString(3224889).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224889).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3222966)
-                    ElseIf StringTable.ReadString(3224942).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224942).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3222987)
-                    ElseIf StringTable.ReadString(3224991).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3224991).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223006)
-                    ElseIf StringTable.ReadString(3225050).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3225050).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223029)
-                    ElseIf StringTable.ReadString(3225109).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3225109).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223052)
-                    ElseIf StringTable.ReadString(3225168).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3225168).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223079)
-                    ElseIf StringTable.ReadString(3225251).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3225251).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223118)
-                    ElseIf StringTable.ReadString(3225318).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3225318).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223149)
-                    ElseIf StringTable.ReadString(3225383).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3225383).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223172)
-                    ElseIf StringTable.ReadString(3225472).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3225472).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223203)
-                    ElseIf StringTable.ReadString(3225569).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3225569).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223236)
-                    ElseIf StringTable.ReadString(3225630).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3225630).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223261)
-                    ElseIf StringTable.ReadString(3225707).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3225707).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223290)
-                    ElseIf StringTable.ReadString(3225784).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3225784).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3148626)
-                    ElseIf StringTable.ReadString(3225855).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3225855).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223317)
-                    ElseIf StringTable.ReadString(3225910).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3225910).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223342)
-                    ElseIf StringTable.ReadString(3225961).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3225961).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223363)
-                    ElseIf StringTable.ReadString(3226010).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226010).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223382)
-                    ElseIf StringTable.ReadString(3226097).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226097).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223413)
-                    ElseIf StringTable.ReadString(3226154).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226154).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223436)
-                    ElseIf StringTable.ReadString(3226211).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226211).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223459)
-                    ElseIf StringTable.ReadString(3149796).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3149796).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3148655)
-                    ElseIf StringTable.ReadString(3226278).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226278).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3148680)
-                    ElseIf StringTable.ReadString(3226341).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226341).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3148701)
-                    ElseIf StringTable.ReadString(3226412).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226412).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3148734)
-                    ElseIf StringTable.ReadString(3226463).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226463).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3148757)
-                    ElseIf StringTable.ReadString(3150145).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3150145).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3148778)
-                    ElseIf StringTable.ReadString(3226516).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226516).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3148811)
-                    ElseIf StringTable.ReadString(3150297).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3150297).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3148836)
-                    ElseIf StringTable.ReadString(3226571).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226571).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223490)
-                    ElseIf StringTable.ReadString(3226650).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226650).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223527)
-                    ElseIf StringTable.ReadString(3226713).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226713).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223556)
-                    ElseIf StringTable.ReadString(3226792).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226792).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223593)
-                    ElseIf StringTable.ReadString(3226871).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226871).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223630)
-                    ElseIf StringTable.ReadString(3226954).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3226954).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223669)
-                    ElseIf StringTable.ReadString(3227013).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3227013).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223696)
-                    ElseIf StringTable.ReadString(3227092).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3227092).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223733)
-                    ElseIf StringTable.ReadString(3227167).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3227167).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223768)
-                    ElseIf StringTable.ReadString(3227250).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3227250).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223807)
-                    ElseIf StringTable.ReadString(3227337).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3227337).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223842)
-                    ElseIf StringTable.ReadString(3227372).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3227372).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223871)
-                    ElseIf StringTable.ReadString(3227411).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3227411).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223902)
-                    ElseIf StringTable.ReadString(3227448).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(3227448).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(3223931)
-                    ElseIf StringTable.ReadString(1549008).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(1549008).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(1142074)
-                    ElseIf StringTable.ReadString(921400).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(921400).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(888720)
-                    ElseIf StringTable.ReadString(921493).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(921493).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(888739)
-                    ElseIf StringTable.ReadString(921586).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(921586).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(888758)
-                    ElseIf StringTable.ReadString(921679).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(921679).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(888777)
-                    ElseIf StringTable.ReadString(921772).Contains(TestVar) And TestVar.Length > 2 Then
+                    ElseIf StringTable.ReadString(921772).Contains(headerToken) And headerToken.Length > 2 Then
                         vDT.Columns(i).ColumnName = StringTable.ReadString(888796)
                     End If
 
@@ -499,7 +499,7 @@ Partial Friend Class ClickHandlers
                 vQuery += StringTable.ReadString(3227760)
 
                 vQuery += StringTable.ReadString(3227912)
-                For vh As Integer = 1 To vDT.Rows.Count - 1
+                For rowIndex As Integer = 1 To vDT.Rows.Count - 1
 
                     vQuery += StringTable.ReadString(3232644)
 
@@ -513,20 +513,20 @@ Partial Friend Class ClickHandlers
                     For i = 0 To vExcelToArr.Length - 1
 
                         If vFidToImp(i) = StringTable.ReadString(107892) Then
-                            vQuery = vQuery + LookupHandlers.FormatAmount2(vDT.Rows(vh)(vExcelToArr(i)).ToString.Trim, StringTable.ReadString(841564), 2) + StringTable.ReadString(798982)
+                            vQuery = vQuery + LookupHandlers.FormatAmount2(vDT.Rows(rowIndex)(vExcelToArr(i)).ToString.Trim, StringTable.ReadString(841564), 2) + StringTable.ReadString(798982)
                         ElseIf vFidToImp(i) = StringTable.ReadString(107705) Then
-                            vQuery = vQuery & If(vDT.Rows(vh)(vExcelToArr(i)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(3232697) & LookupHandlers.FormatDate(vDT.Rows(vh)(vExcelToArr(i)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)) & StringTable.ReadString(798982)
+                            vQuery = vQuery & If(vDT.Rows(rowIndex)(vExcelToArr(i)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(3232697) & LookupHandlers.FormatDate(vDT.Rows(rowIndex)(vExcelToArr(i)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)) & StringTable.ReadString(798982)
                         ElseIf vFidToImp(i) = StringTable.ReadString(95057) Then
-                            vQuery = vQuery & LookupHandlers.FormatQuotedSegment(vDT.Rows(vh)(vExcelToArr(i)).ToString.Trim, vLen(i), StringTable.ReadString(841564)) & StringTable.ReadString(798982)
+                            vQuery = vQuery & LookupHandlers.FormatQuotedSegment(vDT.Rows(rowIndex)(vExcelToArr(i)).ToString.Trim, vLen(i), StringTable.ReadString(841564)) & StringTable.ReadString(798982)
                         Else
-                            vQuery = vQuery & If(vDT.Rows(vh)(vExcelToArr(i)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(18808) & LookupHandlers.ExtractLeadingSegment(vDT.Rows(vh)(vExcelToArr(i)).ToString.Trim, vLen(i), "") & StringTable.ReadString(18808)) & StringTable.ReadString(798982)
+                            vQuery = vQuery & If(vDT.Rows(rowIndex)(vExcelToArr(i)).ToString.Trim = "", StringTable.ReadString(841564), StringTable.ReadString(18808) & LookupHandlers.ExtractLeadingSegment(vDT.Rows(rowIndex)(vExcelToArr(i)).ToString.Trim, vLen(i), "") & StringTable.ReadString(18808)) & StringTable.ReadString(798982)
                         End If
 
                     Next i
 
                     vQuery = Mid(vQuery, 1, Len(vQuery) - 2) & StringTable.ReadString(794957)
 
-                Next vh
+                Next rowIndex
 
                 vQuery = vQuery & StringTable.ReadString(3232736).Replace(StringTable.ReadString(806818), DictionaryAddIn.ServerName2) & StringTable.ReadString(87886)
 
