@@ -48,7 +48,7 @@ Namespace App
                                 Dim i As Integer
                                 Dim descripcionTexto As String
                                 Dim Resultado As String
-                                Dim r_code As String
+                                Dim resultMessage As String
                                 Dim resultados2 As Integer
 
                                 campos(0) = StringTable.ReadString(1982704)
@@ -415,11 +415,11 @@ Namespace App
                                     DictionaryAddIn.BypassTriggers = False
 
 
-                                    r_code = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
+                                    resultMessage = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
                                     cmd.CommandText = StringTable.ReadString(910211)
                                     resultados2 = cmd.ExecuteNonQuery
 
-                                    DictionaryAddIn.ShowMessage(StringTable.ReadString(2013053) & r_code.Trim, StringTable.ReadString(2013092), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
+                                    DictionaryAddIn.ShowMessage(StringTable.ReadString(2013053) & resultMessage.Trim, StringTable.ReadString(2013092), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 
 
                                     Clipboard.Clear()

@@ -35,7 +35,7 @@ Partial Friend Class ClickHandlers
         End If
 
         Dim ledgerID As String
-        Dim Exp As String
+        Dim resultMessage As String
 
         Dim strColumnNames(61) As String
         Dim intColumnSize(61) As Integer
@@ -553,7 +553,7 @@ Partial Friend Class ClickHandlers
             DictionaryAddIn.BypassTriggers = True
             Try
                 Dim AFFECTEDR2 As Integer = BulkSqlcmd.ExecuteNonQuery()
-                Exp = BulkSqlcmd.Parameters(StringTable.ReadString(912677)).Value.ToString
+                resultMessage = BulkSqlcmd.Parameters(StringTable.ReadString(912677)).Value.ToString
             Finally
                 DictionaryAddIn.BypassTriggers = False
 
@@ -561,7 +561,7 @@ Partial Friend Class ClickHandlers
                 Dim AFFECTEDnext As Integer = BulkSqlcmd.ExecuteNonQuery()
             End Try
 
-            DictionaryAddIn.ShowMessage(StringTable.ReadString(1643738) & Exp.Trim, StringTable.ReadString(1643845), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
+            DictionaryAddIn.ShowMessage(StringTable.ReadString(1643738) & resultMessage.Trim, StringTable.ReadString(1643845), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 
         Catch ex As Exception
             DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(1599839), 0, 16, "", Color.Red, StringTable.ReadString(12546))

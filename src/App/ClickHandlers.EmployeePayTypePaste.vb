@@ -59,7 +59,7 @@ Partial Class ClickHandlers
                 Try
                     Dim txtfld As String
 
-                    Dim username As String
+                    Dim resultMessage As String
 
                     Dim arrayfieds(45) As String
 
@@ -914,12 +914,12 @@ Partial Class ClickHandlers
                     DictionaryAddIn.BypassTriggers = True
                     myCmd.ExecuteNonQuery()
                     DictionaryAddIn.BypassTriggers = False
-                    username = myCmd.Parameters(StringTable.ReadString(912677)).Value.ToString
+                    resultMessage = myCmd.Parameters(StringTable.ReadString(912677)).Value.ToString
 
                     myCmd.CommandText = StringTable.ReadString(910211)
                     rowNumber = myCmd.ExecuteNonQuery()
 
-                    DictionaryAddIn.ShowMessage(username.Trim, StringTable.ReadString(1672077), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
+                    DictionaryAddIn.ShowMessage(resultMessage.Trim, StringTable.ReadString(1672077), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 
                 Catch ex As Exception
                     DictionaryAddIn.BypassTriggers = False

@@ -4,8 +4,8 @@ Partial Friend Class ClickHandlers
 
     Public Shared Sub HandleImportClick(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim command As New SqlCommand
-        Dim cSQLString, StrSQLDFSub As String
-        Dim cValue As Integer
+        Dim cSQLString, insertHeader As String
+        Dim rowsAffected As Integer
         Dim dtExcel As New DataTable
         Dim TempColumn As String
         Dim Col_DataType() As String
@@ -427,15 +427,15 @@ Partial Friend Class ClickHandlers
                 cSQLString = cSQLString & StringTable.ReadString(2789153)
                 cSQLString = cSQLString & StringTable.ReadString(2789373)
 
-                StrSQLDFSub = StringTable.ReadString(2794417)
+                insertHeader = StringTable.ReadString(2794417)
                 For y As Integer = 0 To ColumnName.Length - 1
-                    StrSQLDFSub = StrSQLDFSub & ColumnName(y).ToString.Trim & StringTable.ReadString(798982)
+                    insertHeader = insertHeader & ColumnName(y).ToString.Trim & StringTable.ReadString(798982)
                 Next
 
-                StrSQLDFSub = Mid(StrSQLDFSub, 1, Len(StrSQLDFSub) - 2) & StringTable.ReadString(892211)
+                insertHeader = Mid(insertHeader, 1, Len(insertHeader) - 2) & StringTable.ReadString(892211)
                 For x As Integer = 1 To dtExcel.Rows.Count - 1
 
-                    cSQLString = cSQLString & StrSQLDFSub
+                    cSQLString = cSQLString & insertHeader
                     For y As Integer = 0 To ColumnName.Length - 1
 
                         If Col_DataType(y) = StringTable.ReadString(107892) Then
@@ -457,30 +457,30 @@ Partial Friend Class ClickHandlers
 
                 command.Connection = DictionaryAddIn.Connection
                 command.CommandText = StringTable.ReadString(910211)
-                cValue = command.ExecuteNonQuery
+                rowsAffected = command.ExecuteNonQuery
 
                 command.CommandText = StringTable.ReadString(910425)
-                cValue = command.ExecuteNonQuery
+                rowsAffected = command.ExecuteNonQuery
 
                 command.Connection = DictionaryAddIn.Connection
                 command.CommandType = CommandType.Text
                 command.CommandText = cSQLString
                 ' CommandTimeout value from global variable
                 command.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
-                cValue = command.ExecuteNonQuery
+                rowsAffected = command.ExecuteNonQuery
 
                 command.CommandText = StringTable.ReadString(2794494)
 
                 Dim messageParameter As SqlParameter = command.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                 command.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                 command.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
-                cValue = command.ExecuteNonQuery
-                Dim StrmyNMSQL As String
-                StrmyNMSQL = command.Parameters(StringTable.ReadString(912677)).Value.ToString
+                rowsAffected = command.ExecuteNonQuery
+                Dim resultMessage As String
+                resultMessage = command.Parameters(StringTable.ReadString(912677)).Value.ToString
                 command.CommandText = StringTable.ReadString(910211)
-                cValue = command.ExecuteNonQuery
+                rowsAffected = command.ExecuteNonQuery
 
-                DictionaryAddIn.ShowMessage(StrmyNMSQL.Trim, StringTable.ReadString(2794543), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
+                DictionaryAddIn.ShowMessage(resultMessage.Trim, StringTable.ReadString(2794543), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 
             Catch ex As Exception
                 DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(2789094), 0, 16, "", Color.Red, StringTable.ReadString(12546))

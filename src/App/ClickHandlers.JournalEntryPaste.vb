@@ -30,7 +30,7 @@ Namespace App
             Dim NumEntity As Integer
             Dim Col As Integer = 0
             Dim CtlCount As Integer = 0
-            Dim FirstRowName As String
+            Dim resultMessage As String
             Dim Quantity As Integer = 0
             Dim TimeNow As DateTime = Now
             Dim StopWatchTime As DateTime = Now
@@ -793,7 +793,7 @@ Namespace App
                             SplashThread.Abort()
                         End If
                     End If
-                    FirstRowName = cbRemembered.Parameters(StringTable.ReadString(912677)).Value.ToString()
+                    resultMessage = cbRemembered.Parameters(StringTable.ReadString(912677)).Value.ToString()
                     If DictionaryAddIn.IsProcessing Then
                         If DictionaryAddIn.UseDexWarnings Then
                             Microsoft.Dexterity.Applications.Dynamics.Forms.SyVisualStudioHelper.Functions.DexWarning.Invoke(StringTable.ReadString(2932954))
@@ -801,12 +801,12 @@ Namespace App
                             Dim MsgResult As System.Windows.Forms.DialogResult = daltaDex.advMsgBox.Show(StringTable.ReadString(2932954), StringTable.ReadString(9819), daltaDex.advMsgBox.Buttons.OK, daltaDex.advMsgBox.MsgIcon.Application, daltaDex.advMsgBox.AnimateStyle.FadeIn)
                         End If
                     End If
-                    If FirstRowName.Trim() <> "" Then
+                    If resultMessage.Trim() <> "" Then
                         EplsedTime = Now - TimeNow
                         strMsg = StringTable.ReadString(2933015) & EplsedTime.ToString(StringTable.ReadString(2933040))
                         EplsedTime = Now - StopWatchTime
                         strMsg = strMsg & StringTable.ReadString(2933065) & EplsedTime.ToString(StringTable.ReadString(2933040))
-                        Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(FirstRowName & StringTable.ReadString(92492) & strMsg, StringTable.ReadString(2933088), 0, 0, "", System.Drawing.Color.LimeGreen, StringTable.ReadString(12546))
+                        Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(resultMessage & StringTable.ReadString(92492) & strMsg, StringTable.ReadString(2933088), 0, 0, "", System.Drawing.Color.LimeGreen, StringTable.ReadString(12546))
                         System.Windows.Forms.Clipboard.Clear()
                     End If
                 Catch ex As Exception

@@ -323,12 +323,12 @@ Partial Friend Class ClickHandlers
                 DictionaryAddIn.BypassTriggers = False
             End Try
 
-            Dim _resp = oSqlCommand.Parameters(StringTable.ReadString(912677)).Value.ToString
+            Dim resultMessage = oSqlCommand.Parameters(StringTable.ReadString(912677)).Value.ToString
 
             oSqlCommand.CommandText = StringTable.ReadString(910211)
             QueryResult = oSqlCommand.ExecuteNonQuery()
 
-            Dim bResp = DictionaryAddIn.ShowMessage(_resp.Trim, StringTable.ReadString(3175271), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
+            Dim bResp = DictionaryAddIn.ShowMessage(resultMessage.Trim, StringTable.ReadString(3175271), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 
             Clipboard.Clear()
 
