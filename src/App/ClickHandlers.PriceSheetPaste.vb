@@ -50,93 +50,93 @@ Namespace App
 
                 PriceSheetDefault = DictionaryAddIn.PriceSheetWindow.PriceSheetId.Value.ToString.Trim
 
-                Dim S(0 To 15), X(0 To 15) As String
-                Dim A(0 To 15) As Integer
-                Dim t, u, c As String
+                Dim fieldNames(0 To 15), fieldTypes(0 To 15) As String
+                Dim fieldLengths(0 To 15) As Integer
+                Dim headerToken, u, c As String
                 Dim v As Integer
 
-                S(0) = StringTable.ReadString(787729)
-                S(1) = StringTable.ReadString(787629)
-                S(2) = StringTable.ReadString(3616728)
-                S(3) = StringTable.ReadString(787124)
-                S(4) = StringTable.ReadString(3616745)
-                S(5) = StringTable.ReadString(1053814)
-                S(6) = StringTable.ReadString(3616762)
-                S(7) = StringTable.ReadString(3616779)
-                S(8) = StringTable.ReadString(3616796)
-                S(9) = StringTable.ReadString(3616813)
-                S(10) = StringTable.ReadString(915880)
-                S(11) = StringTable.ReadString(3616830)
-                S(12) = StringTable.ReadString(3616845)
-                S(13) = StringTable.ReadString(3616856)
-                S(14) = StringTable.ReadString(3616873)
-                S(15) = StringTable.ReadString(3616890)
+                fieldNames(0) = StringTable.ReadString(787729)
+                fieldNames(1) = StringTable.ReadString(787629)
+                fieldNames(2) = StringTable.ReadString(3616728)
+                fieldNames(3) = StringTable.ReadString(787124)
+                fieldNames(4) = StringTable.ReadString(3616745)
+                fieldNames(5) = StringTable.ReadString(1053814)
+                fieldNames(6) = StringTable.ReadString(3616762)
+                fieldNames(7) = StringTable.ReadString(3616779)
+                fieldNames(8) = StringTable.ReadString(3616796)
+                fieldNames(9) = StringTable.ReadString(3616813)
+                fieldNames(10) = StringTable.ReadString(915880)
+                fieldNames(11) = StringTable.ReadString(3616830)
+                fieldNames(12) = StringTable.ReadString(3616845)
+                fieldNames(13) = StringTable.ReadString(3616856)
+                fieldNames(14) = StringTable.ReadString(3616873)
+                fieldNames(15) = StringTable.ReadString(3616890)
 
-                X(0) = StringTable.ReadString(95057)
-                X(1) = StringTable.ReadString(107892)
-                X(2) = StringTable.ReadString(95057)
-                X(3) = StringTable.ReadString(95057)
-                X(4) = StringTable.ReadString(107892)
-                X(5) = StringTable.ReadString(107892)
-                X(6) = StringTable.ReadString(95057)
-                X(7) = StringTable.ReadString(95057)
-                X(8) = StringTable.ReadString(95057)
-                X(9) = StringTable.ReadString(107892)
-                X(10) = StringTable.ReadString(95057)
-                X(11) = StringTable.ReadString(107892)
-                X(12) = StringTable.ReadString(107892)
-                X(13) = StringTable.ReadString(107892)
-                X(14) = StringTable.ReadString(107892)
-                X(15) = StringTable.ReadString(107892)
+                fieldTypes(0) = StringTable.ReadString(95057)
+                fieldTypes(1) = StringTable.ReadString(107892)
+                fieldTypes(2) = StringTable.ReadString(95057)
+                fieldTypes(3) = StringTable.ReadString(95057)
+                fieldTypes(4) = StringTable.ReadString(107892)
+                fieldTypes(5) = StringTable.ReadString(107892)
+                fieldTypes(6) = StringTable.ReadString(95057)
+                fieldTypes(7) = StringTable.ReadString(95057)
+                fieldTypes(8) = StringTable.ReadString(95057)
+                fieldTypes(9) = StringTable.ReadString(107892)
+                fieldTypes(10) = StringTable.ReadString(95057)
+                fieldTypes(11) = StringTable.ReadString(107892)
+                fieldTypes(12) = StringTable.ReadString(107892)
+                fieldTypes(13) = StringTable.ReadString(107892)
+                fieldTypes(14) = StringTable.ReadString(107892)
+                fieldTypes(15) = StringTable.ReadString(107892)
 
 
-                A(0) = 16
-                A(1) = 21
-                A(2) = 1
-                A(3) = 32
-                A(4) = 4
-                A(5) = 4
-                A(6) = 10
-                A(7) = 2
-                A(8) = 20
-                A(9) = 2
-                A(10) = 10
-                A(11) = 21
-                A(12) = 21
-                A(13) = 21
-                A(14) = 21
-                A(15) = 21
+                fieldLengths(0) = 16
+                fieldLengths(1) = 21
+                fieldLengths(2) = 1
+                fieldLengths(3) = 32
+                fieldLengths(4) = 4
+                fieldLengths(5) = 4
+                fieldLengths(6) = 10
+                fieldLengths(7) = 2
+                fieldLengths(8) = 20
+                fieldLengths(9) = 2
+                fieldLengths(10) = 10
+                fieldLengths(11) = 21
+                fieldLengths(12) = 21
+                fieldLengths(13) = 21
+                fieldLengths(14) = 21
+                fieldLengths(15) = 21
 
 
                 For v = 0 To dtXMLPrices.Columns.Count - 1
 
-                    t = CStr(LookupHandlers.ExtractAlphanumericToken(dtXMLPrices.Rows(0).Item(v).ToString))
+                    headerToken = CStr(LookupHandlers.ExtractAlphanumericToken(dtXMLPrices.Rows(0).Item(v).ToString))
 
-                    If StringTable.ReadString(3616907).Contains(t) And t.Length > 2 Then
+                    If StringTable.ReadString(3616907).Contains(headerToken) And headerToken.Length > 2 Then
                         dtXMLPrices.Columns.Item(v).ColumnName = StringTable.ReadString(787729)
-                    ElseIf StringTable.ReadString(3616976).Contains(t) And t.Length > 2 Then
+                    ElseIf StringTable.ReadString(3616976).Contains(headerToken) And headerToken.Length > 2 Then
                         dtXMLPrices.Columns.Item(v).ColumnName = StringTable.ReadString(787629)
-                    ElseIf StringTable.ReadString(3617029).Contains(t) And t.Length > 2 Then
+                    ElseIf StringTable.ReadString(3617029).Contains(headerToken) And headerToken.Length > 2 Then
                         dtXMLPrices.Columns.Item(v).ColumnName = StringTable.ReadString(3616728)
-                    ElseIf StringTable.ReadString(3617086).Contains(t) And t.Length > 2 Then
+                    ElseIf StringTable.ReadString(3617086).Contains(headerToken) And headerToken.Length > 2 Then
                         dtXMLPrices.Columns.Item(v).ColumnName = StringTable.ReadString(787124)
-                    ElseIf StringTable.ReadString(3617216).Contains(t) And t.Length > 2 Then
+                    ElseIf StringTable.ReadString(3617216).Contains(headerToken) And headerToken.Length > 2 Then
                         dtXMLPrices.Columns.Item(v).ColumnName = StringTable.ReadString(1053814)
-                    ElseIf StringTable.ReadString(3617249).Contains(t) And t.Length > 2 Then
+                    ElseIf StringTable.ReadString(3617249).Contains(headerToken) And headerToken.Length > 2 Then
                         dtXMLPrices.Columns.Item(v).ColumnName = StringTable.ReadString(3616779)
-                    ElseIf StringTable.ReadString(3617300).Contains(t) And t.Length > 2 Then
+                    ElseIf StringTable.ReadString(3617300).Contains(headerToken) And headerToken.Length > 2 Then
                         dtXMLPrices.Columns.Item(v).ColumnName = StringTable.ReadString(3616813)
-                    ElseIf StringTable.ReadString(3617377).Contains(t) And t.Length > 2 Then
+                    ElseIf StringTable.ReadString(3617377).Contains(headerToken) And headerToken.Length > 2 Then
                         dtXMLPrices.Columns.Item(v).ColumnName = StringTable.ReadString(3616745)
-                    ElseIf StringTable.ReadString(3617539).Contains(t) And t.Length > 2 Then
+                    ElseIf StringTable.ReadString(3617539).Contains(headerToken) And headerToken.Length > 2 Then
                         dtXMLPrices.Columns.Item(v).ColumnName = StringTable.ReadString(3616762)
-                    ElseIf StringTable.ReadString(3617580).Contains(t) And t.Length > 2 Then
+                    ElseIf StringTable.ReadString(3617580).Contains(headerToken) And headerToken.Length > 2 Then
                         dtXMLPrices.Columns.Item(v).ColumnName = StringTable.ReadString(915880)
-                    ElseIf StringTable.ReadString(3617605).Contains(t) And t.Length > 2 Then
+                    ElseIf StringTable.ReadString(3617605).Contains(headerToken) And headerToken.Length > 2 Then
                         dtXMLPrices.Columns.Item(v).ColumnName = StringTable.ReadString(3616830)
-                    ElseIf StringTable.ReadString(3617686).Contains(t) And t.Length > 2 Then
+                    ElseIf StringTable.ReadString(3617686).Contains(headerToken) And headerToken.Length > 2 Then
                         dtXMLPrices.Columns.Item(v).ColumnName = StringTable.ReadString(3616845)
-                    ElseIf StringTable.ReadString(3617751).Contains(t) And t.Length > 2 Then
+                    ElseIf StringTable.ReadString(3617751).Contains(headerToken) And headerToken.Length > 2 Then
                         dtXMLPrices.Columns.Item(v).ColumnName = StringTable.ReadString(3616856)
                     End If
 
@@ -147,9 +147,9 @@ Namespace App
                     Exit Sub
                 End If
 
-                For v = 0 To S.Length - 1
-                    If dtXMLPrices.Columns.IndexOf(S(v)) = -1 Then
-                        Dim Cols As DataColumn = dtXMLPrices.Columns.Add(S(v))
+                For v = 0 To fieldNames.Length - 1
+                    If dtXMLPrices.Columns.IndexOf(fieldNames(v)) = -1 Then
+                        Dim Cols As DataColumn = dtXMLPrices.Columns.Add(fieldNames(v))
                     End If
                 Next
 
@@ -162,54 +162,54 @@ Namespace App
                     SQLInsert = SQLInsert & StringTable.ReadString(3619234)
 
 
-                    For v = 0 To S.Length - 1
-                        SQLInsert = SQLInsert & S(v).ToString.Trim & StringTable.ReadString(798982)
+                    For v = 0 To fieldNames.Length - 1
+                        SQLInsert = SQLInsert & fieldNames(v).ToString.Trim & StringTable.ReadString(798982)
                     Next
 
                     SQLInsert = Mid(SQLInsert, 1, Len(SQLInsert) - 2)
                     SQLInsert = SQLInsert & StringTable.ReadString(892211)
 
-                    For v = 0 To S.Length - 1
-                        If S(v) = StringTable.ReadString(1053814) Then
-                            If Left(dtXMLPrices.Rows(r).Item(S(v)).ToString.ToUpper.Trim, 1) = StringTable.ReadString(107892) Or Left(dtXMLPrices.Rows(r).Item(S(v)).ToString.ToUpper.Trim, 1) = StringTable.ReadString(782546) Or Left(dtXMLPrices.Rows(r).Item(S(v)).ToString.ToUpper.Trim, 1) = StringTable.ReadString(13378) Then
-                                dtXMLPrices.Rows(r).Item(S(v)) = StringTable.ReadString(13378)
+                    For v = 0 To fieldNames.Length - 1
+                        If fieldNames(v) = StringTable.ReadString(1053814) Then
+                            If Left(dtXMLPrices.Rows(r).Item(fieldNames(v)).ToString.ToUpper.Trim, 1) = StringTable.ReadString(107892) Or Left(dtXMLPrices.Rows(r).Item(fieldNames(v)).ToString.ToUpper.Trim, 1) = StringTable.ReadString(782546) Or Left(dtXMLPrices.Rows(r).Item(fieldNames(v)).ToString.ToUpper.Trim, 1) = StringTable.ReadString(13378) Then
+                                dtXMLPrices.Rows(r).Item(fieldNames(v)) = StringTable.ReadString(13378)
                             Else
-                                dtXMLPrices.Rows(r).Item(S(v)) = StringTable.ReadString(13381)
+                                dtXMLPrices.Rows(r).Item(fieldNames(v)) = StringTable.ReadString(13381)
                             End If
                         End If
 
-                        If X(v) = StringTable.ReadString(107892) Then
+                        If fieldTypes(v) = StringTable.ReadString(107892) Then
 
-                            Result = CStr(LookupHandlers.FormatAmount2(dtXMLPrices.Rows(r).Item(S(v)).ToString.Trim, StringTable.ReadString(841564), 2))
+                            Result = CStr(LookupHandlers.FormatAmount2(dtXMLPrices.Rows(r).Item(fieldNames(v)).ToString.Trim, StringTable.ReadString(841564), 2))
 
                         End If
 
-                        If X(v) = StringTable.ReadString(107705) Then
+                        If fieldTypes(v) = StringTable.ReadString(107705) Then
 
-                            If dtXMLPrices.Rows(r).Item(S(v)).ToString.Trim = "" Then
+                            If dtXMLPrices.Rows(r).Item(fieldNames(v)).ToString.Trim = "" Then
                                 Result = StringTable.ReadString(841564)
                             Else
-                                Result = StringTable.ReadString(928979) & LookupHandlers.FormatDate(dtXMLPrices.Rows(r).Item(S(v)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)
+                                Result = StringTable.ReadString(928979) & LookupHandlers.FormatDate(dtXMLPrices.Rows(r).Item(fieldNames(v)).ToString.Trim, StringTable.ReadString(95327)) & StringTable.ReadString(892273)
                             End If
 
                         Else
-                            If dtXMLPrices.Rows(r).Item(S(v)).ToString.Trim = "" Then
+                            If dtXMLPrices.Rows(r).Item(fieldNames(v)).ToString.Trim = "" Then
                                 Result = StringTable.ReadString(841564)
                             Else
-                                Result = LookupHandlers.ExtractLeadingSegment(dtXMLPrices.Rows(r).Item(S(v)).ToString.Trim, A(v), "")
+                                Result = LookupHandlers.ExtractLeadingSegment(dtXMLPrices.Rows(r).Item(fieldNames(v)).ToString.Trim, fieldLengths(v), "")
                             End If
                         End If
 
-                        If S(v) = (StringTable.ReadString(787729)) And (Result.ToString.Trim = "" Or Result.ToString.Trim = StringTable.ReadString(841564)) Then
+                        If fieldNames(v) = (StringTable.ReadString(787729)) And (Result.ToString.Trim = "" Or Result.ToString.Trim = StringTable.ReadString(841564)) Then
                             Result = DictionaryAddIn.PriceSheetWindow.PriceSheetId.Value.ToString.Trim
                         End If
 
-                        If S(v) = (StringTable.ReadString(3616728)) And Result <> StringTable.ReadString(841564) Then
+                        If fieldNames(v) = (StringTable.ReadString(3616728)) And Result <> StringTable.ReadString(841564) Then
                             Result = Left(Result.ToUpper.Trim, 1)
                         End If
 
 
-                        If S(v) = (StringTable.ReadString(3616779)) Then
+                        If fieldNames(v) = (StringTable.ReadString(3616779)) Then
                             u = Result.Replace(StringTable.ReadString(108849), "").ToUpper
                             Select Case u
 
@@ -232,7 +232,7 @@ Namespace App
                         End If
 
 
-                        If S(v) = (StringTable.ReadString(3616813)) Then
+                        If fieldNames(v) = (StringTable.ReadString(3616813)) Then
                             c = Result.Replace(StringTable.ReadString(108849), "").ToUpper
                             Select Case c
 
@@ -255,9 +255,9 @@ Namespace App
 
                         If Result = StringTable.ReadString(841564) Then
                             SQLInsert = SQLInsert & Result & StringTable.ReadString(798982)
-                        ElseIf X(v) = StringTable.ReadString(107892) Then
+                        ElseIf fieldTypes(v) = StringTable.ReadString(107892) Then
                             SQLInsert = CStr(SQLInsert + LookupHandlers.FormatAmount2(Result, StringTable.ReadString(13378), 2) + StringTable.ReadString(798982))
-                        ElseIf X(v) = StringTable.ReadString(107705) Then
+                        ElseIf fieldTypes(v) = StringTable.ReadString(107705) Then
                             SQLInsert = SQLInsert & Result & StringTable.ReadString(798982)
                         Else
                             SQLInsert = SQLInsert & StringTable.ReadString(18808) & LookupHandlers.ExtractLeadingSegment(Result, 100, "").Replace("'", "''") & StringTable.ReadString(827095)
