@@ -10,12 +10,12 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
         Dim VendId As String
         Dim vNDAddIdx As Integer
-        Dim vNDAddIdx2 As String
-        Dim VndAddress As String
+        Dim HeaderName As String
+        Dim CellText As String
         Dim sqlTGP As New SqlCommand
         Dim SqlString As String
         Dim dTable As New DataTable
-        Dim Here As String
+        Dim CellValue As String
         Dim RowIdx As Integer
         CO_advTitaniumGP_TitaniumGP.CO_TemplateExtended = False
 
@@ -158,27 +158,27 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                     For vNDAddIdx = 0 To dTable.Columns.Count - 1
 
-                        vNDAddIdx2 = CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(dTable.Rows(0).Item(vNDAddIdx).ToString)
+                        HeaderName = CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(dTable.Rows(0).Item(vNDAddIdx).ToString)
 
-                        If ("ADRSCODE|").Contains(vNDAddIdx2) And vNDAddIdx2.Length > 0 Then
+                        If ("ADRSCODE|").Contains(HeaderName) And HeaderName.Length > 0 Then
                             dTable.Columns(vNDAddIdx).ColumnName = "ADRSCODE"
-                        ElseIf ("ADDRESS1|Street 1|Street Addr 1|Street Address1|Address 1|VADDCDPR|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|NAME|City|Zip|Country|BUYER|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|").Contains(vNDAddIdx2) And vNDAddIdx2.Length > 0 Then
+                        ElseIf ("ADDRESS1|Street 1|Street Addr 1|Street Address1|Address 1|VADDCDPR|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|NAME|City|Zip|Country|BUYER|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|").Contains(HeaderName) And HeaderName.Length > 0 Then
                             dTable.Columns(vNDAddIdx).ColumnName = "ADDRESS1"
-                        ElseIf ("ADDRESS2|Street 2|Street Addr 2|Street Address2|Address 2|State|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|NAME|City|Zip|Country|BUYER|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|").Contains(vNDAddIdx2) And vNDAddIdx2.Length > 0 Then
+                        ElseIf ("ADDRESS2|Street 2|Street Addr 2|Street Address2|Address 2|State|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|NAME|City|Zip|Country|BUYER|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|").Contains(HeaderName) And HeaderName.Length > 0 Then
                             dTable.Columns(vNDAddIdx).ColumnName = "ADDRESS2"
-                        ElseIf ("CITY|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|NAME|Zip|Country|BUYER|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|").Contains(vNDAddIdx2) And vNDAddIdx2.Length > 0 Then
+                        ElseIf ("CITY|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|NAME|Zip|Country|BUYER|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|").Contains(HeaderName) And HeaderName.Length > 0 Then
                             dTable.Columns(vNDAddIdx).ColumnName = "CITY"
-                        ElseIf ("STATE|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|NAME|City|ZIP|Country|BUYER|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|").Contains(vNDAddIdx2) And vNDAddIdx2.Length > 0 Then
+                        ElseIf ("STATE|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|NAME|City|ZIP|Country|BUYER|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|").Contains(HeaderName) And HeaderName.Length > 0 Then
                             dTable.Columns(vNDAddIdx).ColumnName = "STATE"
-                        ElseIf ("ZIP|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|NAME|City|state|Country|BUYER|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|").Contains(vNDAddIdx2) And vNDAddIdx2.Length > 0 Then
+                        ElseIf ("ZIP|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|NAME|City|state|Country|BUYER|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|").Contains(HeaderName) And HeaderName.Length > 0 Then
                             dTable.Columns(vNDAddIdx).ColumnName = "ZIP"
-                        ElseIf ("COUNTRY|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|NAME|City|ZIP|state|BUYER|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|").Contains(vNDAddIdx2) And vNDAddIdx2.Length > 0 Then
+                        ElseIf ("COUNTRY|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|NAME|City|ZIP|state|BUYER|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|").Contains(HeaderName) And HeaderName.Length > 0 Then
                             dTable.Columns(vNDAddIdx).ColumnName = "COUNTRY"
-                        ElseIf ("BUYER|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|address1|City|ZIP|state|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|Street 1|Street Addr 1|Street Address1|Address 1|").Contains(vNDAddIdx2) And vNDAddIdx2.Length > 0 Then
+                        ElseIf ("BUYER|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|address1|City|ZIP|state|Phone 1|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|Street 1|Street Addr 1|Street Address1|Address 1|").Contains(HeaderName) And HeaderName.Length > 0 Then
                             dTable.Columns(vNDAddIdx).ColumnName = "BUYER"
-                        ElseIf ("Phone 1|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|address1|City|ZIP|state|BUYER|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|Street 1|Street Addr 1|Street Address1|Address 1|").Contains(vNDAddIdx2) And vNDAddIdx2.Length > 0 Then
+                        ElseIf ("Phone 1|Segment1|UDF21ST2|UDF22ND2|UDF23RD2|UDF24TH2|UDF25TH2|COMMENT1|COMMENT2|VendID|VENDNAM|VendName|ADRSCODE|address1|City|ZIP|state|BUYER|Phone 2|Fax Number|VENDGRUP|USER2|Segment2|Segment3|Segment4|Segment5|Segment6|Segment7|Segment8|Segment9|Segment10|Segment11|Segment12|Segment13|Segment14|Segment15|Segment16|Segment17|Segment18|Segment19|Segment20|Contact Person|LOCNCODE|SHIPMTHD|DEX_ROW_ID|Street 1|Street Addr 1|Street Address1|Address 1|").Contains(HeaderName) And HeaderName.Length > 0 Then
                             dTable.Columns(vNDAddIdx).ColumnName = "PHONE1"
-                        ElseIf ("USER2|Segment1|COMMENT1|COMMENT2|UDF23RD2|UDF24TH2|UDF25TH2|Segment22|Segment23|Segment24|Segment25|Segment26|Segment27|Segment28|Segment29|Segment30|VENDGRUP|VadCdPr|ADRSCODE|BUYER|NAME|Street 1|VendorID|VENDNAM|CUSTNMBR|CSTPONMB|ADRSCODE|ADDRESS1|ADDRESS2|ADDRESS3|CITY|STATE|ZIP|COUNTRY|CURNCYID|PYMTRMID|ORDDATE|DUEDATE|SLPRSNID|SHIPMTHD|TAXSCHID|SUBTOTAL|gTxAmount|DOCAMNT|CURTRXAM|DEX_ROW_I|CNTCPRSN|PHONE1|PHONE2|FAX|DEX_ROW_ID|").Contains(vNDAddIdx2) And vNDAddIdx2.Length > 0 Then
+                        ElseIf ("USER2|Segment1|COMMENT1|COMMENT2|UDF23RD2|UDF24TH2|UDF25TH2|Segment22|Segment23|Segment24|Segment25|Segment26|Segment27|Segment28|Segment29|Segment30|VENDGRUP|VadCdPr|ADRSCODE|BUYER|NAME|Street 1|VendorID|VENDNAM|CUSTNMBR|CSTPONMB|ADRSCODE|ADDRESS1|ADDRESS2|ADDRESS3|CITY|STATE|ZIP|COUNTRY|CURNCYID|PYMTRMID|ORDDATE|DUEDATE|SLPRSNID|SHIPMTHD|TAXSCHID|SUBTOTAL|gTxAmount|DOCAMNT|CURTRXAM|DEX_ROW_I|CNTCPRSN|PHONE1|PHONE2|FAX|DEX_ROW_ID|").Contains(HeaderName) And HeaderName.Length > 0 Then
                             dTable.Columns(vNDAddIdx).ColumnName = "DOCAMNT"
                         End If
                     Next
@@ -200,18 +200,18 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             For vNDAddIdx = 0 To VFields.Length - 1
 
                                 If VFields(vNDAddIdx) = "SHIPMTHD" Then
-                                    VndAddress = Replace(dTable.Rows(RowIdx).Item(VFields(vNDAddIdx)).ToString.ToUpper.Trim, "CODE:", "")
-                                    If VndAddress <> "&lt;BLANK&gt;" And VndAddress <> "" And VndAddress <> "<BLANK>" Then
-                                        dTable.Rows(RowIdx).Item(VFields(vNDAddIdx)) = VndAddress
+                                    CellText = Replace(dTable.Rows(RowIdx).Item(VFields(vNDAddIdx)).ToString.ToUpper.Trim, "CODE:", "")
+                                    If CellText <> "&lt;BLANK&gt;" And CellText <> "" And CellText <> "<BLANK>" Then
+                                        dTable.Rows(RowIdx).Item(VFields(vNDAddIdx)) = CellText
                                     Else
                                         dTable.Rows(RowIdx).Item(VFields(vNDAddIdx)) = ""
                                     End If
                                 End If
 
                                 If VFields(vNDAddIdx) = "ADRSCODE" Then
-                                    VndAddress = Replace(dTable.Rows(RowIdx).Item(VFields(vNDAddIdx)).ToString.ToUpper.Trim, "CODE:", "")
-                                    If VndAddress <> "&lt;BLANK&gt;" And VndAddress <> "" And VndAddress <> "<BLANK>" Then
-                                        dTable.Rows(RowIdx).Item(VFields(vNDAddIdx)) = VndAddress
+                                    CellText = Replace(dTable.Rows(RowIdx).Item(VFields(vNDAddIdx)).ToString.ToUpper.Trim, "CODE:", "")
+                                    If CellText <> "&lt;BLANK&gt;" And CellText <> "" And CellText <> "<BLANK>" Then
+                                        dTable.Rows(RowIdx).Item(VFields(vNDAddIdx)) = CellText
                                     Else
                                         dTable.Rows(RowIdx).Item(VFields(vNDAddIdx)) = ""
                                     End If
@@ -221,58 +221,58 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                                     dTable.Rows(RowIdx).Item(VFields(vNDAddIdx)) = dTable.Rows(RowIdx).Item(VFields(vNDAddIdx)).ToString.ToUpper.Trim
                                 End If
 
-                                Here = dTable.Rows(RowIdx).Item(VFields(vNDAddIdx)).ToString.Trim
+                                CellValue = dTable.Rows(RowIdx).Item(VFields(vNDAddIdx)).ToString.Trim
 
                                 If VFields(vNDAddIdx) = "DOCAMNT" Then
-                                    If Here <> "" = True Then
-                                        VndAddress = Here.Replace(vbTab, "").Replace(vbCrLf, "").ToUpper.Trim
+                                    If CellValue <> "" = True Then
+                                        CellText = CellValue.Replace(vbTab, "").Replace(vbCrLf, "").ToUpper.Trim
                                         Select Case True
-                                            Case VndAddress.Contains("US")
-                                                Here = "UPS_2DAY"
-                                            Case VndAddress.Contains("X")
-                                                Here = "USPRPRTY"
-                                            Case VndAddress.Contains("U")
-                                                Here = "UPS_2DAY"
-                                            Case VndAddress.Contains("P")
-                                                Here = "0"
-                                            Case VndAddress.Contains("1")
-                                                Here = "UPS_3DSL"
-                                            Case VndAddress.Contains("2")
-                                                Here = "UPS_GNDC"
-                                            Case VndAddress.Contains("3")
-                                                Here = "UPS2DAYC"
-                                            Case VndAddress.Contains("4")
-                                                Here = "UPS2_DAYC"
-                                            Case VndAddress.Contains("5")
-                                                Here = "UPS3_KHR"
-                                            Case VndAddress.Contains("6")
-                                                Here = "UPSMDAY"
-                                            Case VndAddress.Contains("7")
-                                                Here = "UPS_S"
-                                            Case VndAddress.Contains("8")
-                                                Here = "UPSNDAY1"
-                                            Case VndAddress.Contains("9")
-                                                Here = "UPSNDAYP"
-                                            Case VndAddress.Contains("10")
-                                                Here = "UPSNDAYS"
-                                            Case VndAddress.Contains("11")
-                                                Here = "USPRMAIL"
-                                            Case VndAddress.Contains("12")
-                                                Here = "USPRPRTY"
-                                            Case VndAddress.Contains("13")
-                                                Here = "UPSNDAYS"
-                                            Case VndAddress.Contains("14")
-                                                Here = "UPSNDAYS"
-                                            Case VndAddress.Contains("15")
-                                                Here = "UPSSTD"
-                                            Case VndAddress.Contains("16")
-                                                Here = "UPSXPRSS"
-                                            Case VndAddress.Contains("17")
-                                                Here = "WILLCALL"
-                                            Case VndAddress.Contains("18")
-                                                Here = "WILLCALL"
+                                            Case CellText.Contains("US")
+                                                CellValue = "UPS_2DAY"
+                                            Case CellText.Contains("X")
+                                                CellValue = "USPRPRTY"
+                                            Case CellText.Contains("U")
+                                                CellValue = "UPS_2DAY"
+                                            Case CellText.Contains("P")
+                                                CellValue = "0"
+                                            Case CellText.Contains("1")
+                                                CellValue = "UPS_3DSL"
+                                            Case CellText.Contains("2")
+                                                CellValue = "UPS_GNDC"
+                                            Case CellText.Contains("3")
+                                                CellValue = "UPS2DAYC"
+                                            Case CellText.Contains("4")
+                                                CellValue = "UPS2_DAYC"
+                                            Case CellText.Contains("5")
+                                                CellValue = "UPS3_KHR"
+                                            Case CellText.Contains("6")
+                                                CellValue = "UPSMDAY"
+                                            Case CellText.Contains("7")
+                                                CellValue = "UPS_S"
+                                            Case CellText.Contains("8")
+                                                CellValue = "UPSNDAY1"
+                                            Case CellText.Contains("9")
+                                                CellValue = "UPSNDAYP"
+                                            Case CellText.Contains("10")
+                                                CellValue = "UPSNDAYS"
+                                            Case CellText.Contains("11")
+                                                CellValue = "USPRMAIL"
+                                            Case CellText.Contains("12")
+                                                CellValue = "USPRPRTY"
+                                            Case CellText.Contains("13")
+                                                CellValue = "UPSNDAYS"
+                                            Case CellText.Contains("14")
+                                                CellValue = "UPSNDAYS"
+                                            Case CellText.Contains("15")
+                                                CellValue = "UPSSTD"
+                                            Case CellText.Contains("16")
+                                                CellValue = "UPSXPRSS"
+                                            Case CellText.Contains("17")
+                                                CellValue = "WILLCALL"
+                                            Case CellText.Contains("18")
+                                                CellValue = "WILLCALL"
                                             Case Else
-                                                Here = "0"
+                                                CellValue = "0"
                                         End Select
                                     End If
                                 End If
@@ -281,17 +281,17 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                                 Select Case True
 
                                     Case VFields(vNDAddIdx) = "DOCAMNT"
-                                        SqlString = SqlString + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(Here, "Amount", 0) + "|"
+                                        SqlString = SqlString + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(CellValue, "Amount", 0) + "|"
                                     Case VFields(vNDAddIdx) = "USER2"
-                                        If Here <> "" = True Then
-                                            SqlString = SqlString & vbCrLf & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(Here, vbTab) & vbCrLf & "|"
+                                        If CellValue <> "" = True Then
+                                            SqlString = SqlString & vbCrLf & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(CellValue, vbTab) & vbCrLf & "|"
                                         Else
                                             SqlString = SqlString & vbTab & "|"
                                         End If
                                     Case VFields(vNDAddIdx) = "VENDGRUP"
-                                        SqlString = SqlString & CO_advTitaniumGP_tgpFunctions.CO_PrepString(Here, VJustify(vNDAddIdx), vbTab) & "|"
+                                        SqlString = SqlString & CO_advTitaniumGP_tgpFunctions.CO_PrepString(CellValue, VJustify(vNDAddIdx), vbTab) & "|"
                                     Case Else
-                                        SqlString = SqlString & If(Here = "", vbTab, vbCrLf & CO_advTitaniumGP_tgpFunctions.CO_PrepSql(Here, VJustify(vNDAddIdx), "") & vbCrLf) & "|"
+                                        SqlString = SqlString & If(CellValue = "", vbTab, vbCrLf & CO_advTitaniumGP_tgpFunctions.CO_PrepSql(CellValue, VJustify(vNDAddIdx), "") & vbCrLf) & "|"
 
                                 End Select
 
