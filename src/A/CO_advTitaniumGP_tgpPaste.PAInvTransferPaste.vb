@@ -7,7 +7,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
     ''' in the database, then builds one entry macro for all rows and runs it.
     ''' </summary>
     Public Shared Sub CO_PAInvTransferPaste(e As Object, g As EventArgs)
-        Dim tam As Array
+        Dim accountSegments As Array
         Dim opcion() As String
         Dim longitud() As Integer
         Dim tipodato() As String
@@ -23,7 +23,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Dim SQLSelect As String = ""
         Dim dt As New DataTable
         Dim nombre As String
-        Dim comandabc As String
+        Dim macroText As String
         Dim vf As String
         Dim fila As Integer
 
@@ -398,12 +398,12 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 rowindex = AT_M00_Varios_Campos.nCampos_147300
                 col = AT_M00_Varios_Campos.nCampos_147304
 
-                comandabc = ""
+                macroText = ""
 
-                ' comandabc collects the whole macro in memory. Nothing reaches the window until
+                ' macroText collects the whole macro in memory. Nothing reaches the window until
                 ' CO_RunMacroFile runs after the last row.
-                comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1240913
-                comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1240944
+                macroText = macroText & AT_M00_Varios_Campos.nCampos_1240913
+                macroText = macroText & AT_M00_Varios_Campos.nCampos_1240944
                 ' The connection is opened once for all rows. sqlcmd is bound to the shared
                 ' CO_sConn, not to a connection of its own.
                 CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(AT_M00_Varios_Campos.nCampos_147308)
@@ -413,8 +413,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 ' These extra lines go only at the start of the macro and depend on the window's
                 ' current ScrollExpandSwitch value. They are not repeated for each row.
                 If CO_advTitaniumGP_TitaniumGP.CO_tnPAInventoryTransferWindow.ScrollExpandSwitch.Value = AT_M00_Varios_Campos.nCampos_147316 Then
-                    comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1241190
-                    comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1241291
+                    macroText = macroText & AT_M00_Varios_Campos.nCampos_1241190
+                    macroText = macroText & AT_M00_Varios_Campos.nCampos_1241291
                 End If
 
                 ' The start value decides whether the row used for the column names at 332 is also
@@ -455,40 +455,40 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                     ' Every command carries rowindex as text, so all lines for one pasted row
                     ' address the same line of the window.
-                    comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1241540)
+                    macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1241540)
 
                     ' The first value is written when the cell has text, and also when rowindex
                     ' has the value in nCampos_147360. On that row the command is sent even for a
                     ' blank cell.
-                    If dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113339).ToString.Trim <> "" Or rowindex.ToString.Trim = AT_M00_Varios_Campos.nCampos_147360 Then comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1241667, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113339).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
-                    comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1241797)
+                    If dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113339).ToString.Trim <> "" Or rowindex.ToString.Trim = AT_M00_Varios_Campos.nCampos_147360 Then macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1241667, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113339).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
+                    macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1241797)
 
-                    If dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113364).ToString.Trim <> "" Then comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1241929, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113364).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
-                    comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242063)
-                    comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242178, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_83541).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
-                    comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242295)
+                    If dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113364).ToString.Trim <> "" Then macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1241929, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113364).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
+                    macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242063)
+                    macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242178, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_83541).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
+                    macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242295)
                     ' The condition reads one column but writes another column's value. Both are
                     ' columns added or renamed above, so the read never throws.
-                    If dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113339).ToString.Trim <> "" Then comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242400, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_204912).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
-                    comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242507)
+                    If dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113339).ToString.Trim <> "" Then macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242400, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_204912).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
+                    macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242507)
                     ' importe.ToString uses the current culture, so the decimal separator written
                     ' into the macro follows the regional settings of the machine running the
                     ' paste.
-                    comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242602, importe.ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
-                    comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242699)
-                    If dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113458).ToString.Trim <> "" Then comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242816, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113458).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
-                    comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242935)
+                    macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242602, importe.ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
+                    macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242699)
+                    If dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113458).ToString.Trim <> "" Then macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242816, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113458).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
+                    macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242935)
 
                     vf = dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113400).ToString.ToUpper.Trim
                     ' vf is compared in upper case and after trimming, so the spreadsheet may use
                     ' any casing. A blank cell is handled the same as nCampos_1119285.
                     Select Case vf
                         Case "", AT_M00_Varios_Campos.nCampos_1119285
-                            comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_1243077, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242935)
+                            macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_1243077, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242935)
                         Case AT_M00_Varios_Campos.nCampos_1243110
-                            comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_1243077, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1243117)
+                            macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_1243077, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1243117)
                         Case AT_M00_Varios_Campos.nCampos_1243259
-                            comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_1243077, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1243266)
+                            macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_1243077, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1243266)
                         Case Else
                             ' Exit Sub here comes before CO_RunMacroFile, so one unrecognised
                             ' value in any row cancels the whole paste. Rows already built are not
@@ -500,49 +500,49 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     ' equals this constant. The next block handles a second secuencia value. When
                     ' secuencia matches neither, the bin cell is ignored.
                     If dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1240297).ToString.Trim <> "" And secuencia = AT_M00_Varios_Campos.nCampos_147632 Then
-                        comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242699)
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1243512
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1243595
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1243682
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_363936
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_364011
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1243922
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_364228
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1243682
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_364273
+                        macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242699)
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1243512
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1243595
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1243682
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_363936
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_364011
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1243922
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_364228
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1243682
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_364273
                         ' The bin value is placed in the macro text exactly as trimmed from the
                         ' cell. importe, not the raw cell, is used for the quantity line below.
-                        comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_364334, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1240297).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_362072
-                        comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_362137, importe.ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_362204
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_362271
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1244072
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1244404
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1244646
+                        macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_364334, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1240297).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_362072
+                        macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_362137, importe.ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_362204
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_362271
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1244072
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1244404
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1244646
                     End If
 
                     ' This variant differs from the one above in its lead-in lines and in the line
                     ' carrying the bin value. The row addressing and the closing lines are the
                     ' same.
                     If dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1240297).ToString.Trim <> "" And secuencia = AT_M00_Varios_Campos.nCampos_147648 Then
-                        comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242699)
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1243512
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1243595
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1244892
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_363936
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_364011
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1243922
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_364228
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1244892
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1245138
-                        comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_505102, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1240297).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1245205
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_362204
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_362271
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1245296
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1244404
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1244646
+                        macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242699)
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1243512
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1243595
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1244892
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_363936
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_364011
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1243922
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_364228
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1244892
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1245138
+                        macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_505102, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1240297).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1245205
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_362204
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_362271
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1245296
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1244404
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1244646
                     End If
 
                     If AT_M00_Varios_Campos.nCampos_147652 Then
@@ -551,26 +551,26 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         ' for it.
                         If dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1240316).ToString.Trim.Contains(AT_M00_Varios_Campos.nCampos_9728) Then
                             Dim s As String = dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1240316).ToString.Trim
-                            tam = s.Split(ChrW(AT_M00_Varios_Campos.nCampos_147664))
+                            accountSegments = s.Split(ChrW(AT_M00_Varios_Campos.nCampos_147664))
                             ' The number of parts must equal CO_aNumSegments plus a fixed count.
                             ' On a mismatch only a message is shown. The row goes on without
                             ' segment commands for this column, and the remaining rows are still
                             ' built and run.
-                            If tam.Length <> CO_advTitaniumGP_TitaniumGP.CO_aNumSegments + AT_M00_Varios_Campos.nCampos_147668 Then
+                            If accountSegments.Length <> CO_advTitaniumGP_TitaniumGP.CO_aNumSegments + AT_M00_Varios_Campos.nCampos_147668 Then
                                 CO_advTitaniumGP_TitaniumGP.CO_advMessage(String.Concat(AT_M00_Varios_Campos.nCampos_1245634, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1240316).ToString.Trim), AT_M00_Varios_Campos.nCampos_1245713, AT_M00_Varios_Campos.nCampos_147676, AT_M00_Varios_Campos.nCampos_147680, "", System.Drawing.Color.Red, AT_M00_Varios_Campos.nCampos_16354)
                             Else
-                                comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1245768)
+                                macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1245768)
                                 ' contador is written into the macro as the segment number, while
                                 ' the array is read at contador minus a fixed offset. The loop
                                 ' bounds and that offset must change together, or the last segment
                                 ' reads past the array.
-                                For contador = AT_M00_Varios_Campos.nCampos_147684 To tam.Length
+                                For contador = AT_M00_Varios_Campos.nCampos_147684 To accountSegments.Length
 
                                     ' Each segment produces two macro lines. The first addresses
                                     ' segment number contador on the current row, and the second
                                     ' sets its text to the matching split part.
-                                    comandabc = comandabc & AT_M00_Varios_Campos.nCampos_330205 & rowindex.ToString.Trim & AT_M00_Varios_Campos.nCampos_1245887 & contador.ToString.Trim & AT_M00_Varios_Campos.nCampos_1246059
-                                    comandabc = String.Concat(String.Concat(String.Concat(String.Concat(String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330323), rowindex.ToString.Trim), AT_M00_Varios_Campos.nCampos_1245887), contador.ToString.Trim), AT_M00_Varios_Campos.nCampos_1246074) & tam(contador - AT_M00_Varios_Campos.nCampos_147724) & AT_M00_Varios_Campos.nCampos_330443
+                                    macroText = macroText & AT_M00_Varios_Campos.nCampos_330205 & rowindex.ToString.Trim & AT_M00_Varios_Campos.nCampos_1245887 & contador.ToString.Trim & AT_M00_Varios_Campos.nCampos_1246059
+                                    macroText = String.Concat(String.Concat(String.Concat(String.Concat(String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330323), rowindex.ToString.Trim), AT_M00_Varios_Campos.nCampos_1245887), contador.ToString.Trim), AT_M00_Varios_Campos.nCampos_1246074) & accountSegments(contador - AT_M00_Varios_Campos.nCampos_147724) & AT_M00_Varios_Campos.nCampos_330443
                                 Next
                             End If
 
@@ -580,14 +580,14 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         ' segments.
                         If dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1240329).ToString.Trim.Contains(AT_M00_Varios_Campos.nCampos_9728) Then
                             Dim s As String = dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1240329).ToString.Trim
-                            tam = s.Split(ChrW(AT_M00_Varios_Campos.nCampos_147740))
-                            If tam.Length <> CO_advTitaniumGP_TitaniumGP.CO_aNumSegments + AT_M00_Varios_Campos.nCampos_147744 Then
+                            accountSegments = s.Split(ChrW(AT_M00_Varios_Campos.nCampos_147740))
+                            If accountSegments.Length <> CO_advTitaniumGP_TitaniumGP.CO_aNumSegments + AT_M00_Varios_Campos.nCampos_147744 Then
                                 CO_advTitaniumGP_TitaniumGP.CO_advMessage(String.Concat(AT_M00_Varios_Campos.nCampos_1245634, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1240329).ToString.Trim), AT_M00_Varios_Campos.nCampos_1245713, AT_M00_Varios_Campos.nCampos_147752, AT_M00_Varios_Campos.nCampos_147756, "", System.Drawing.Color.Red, AT_M00_Varios_Campos.nCampos_16354)
                             Else
-                                For contador = AT_M00_Varios_Campos.nCampos_147760 To tam.Length
+                                For contador = AT_M00_Varios_Campos.nCampos_147760 To accountSegments.Length
 
-                                    comandabc = comandabc & AT_M00_Varios_Campos.nCampos_330205 & rowindex.ToString.Trim & AT_M00_Varios_Campos.nCampos_1245887 & contador.ToString.Trim & AT_M00_Varios_Campos.nCampos_1246091
-                                    comandabc = String.Concat(String.Concat(String.Concat(String.Concat(String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330323), rowindex.ToString.Trim), AT_M00_Varios_Campos.nCampos_1245887), contador.ToString.Trim), AT_M00_Varios_Campos.nCampos_1246106) & tam(contador - AT_M00_Varios_Campos.nCampos_147800) & AT_M00_Varios_Campos.nCampos_330443
+                                    macroText = macroText & AT_M00_Varios_Campos.nCampos_330205 & rowindex.ToString.Trim & AT_M00_Varios_Campos.nCampos_1245887 & contador.ToString.Trim & AT_M00_Varios_Campos.nCampos_1246091
+                                    macroText = String.Concat(String.Concat(String.Concat(String.Concat(String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330323), rowindex.ToString.Trim), AT_M00_Varios_Campos.nCampos_1245887), contador.ToString.Trim), AT_M00_Varios_Campos.nCampos_1246106) & accountSegments(contador - AT_M00_Varios_Campos.nCampos_147800) & AT_M00_Varios_Campos.nCampos_330443
                                 Next
                             End If
 
@@ -595,22 +595,22 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                         ' This is appended once per row whenever the flag above is set, even when
                         ' both account cells were skipped or rejected.
-                        comandabc = comandabc & AT_M00_Varios_Campos.nCampos_1246123
+                        macroText = macroText & AT_M00_Varios_Campos.nCampos_1246123
                     End If
 
                     ' rowindex advances once per pasted row, and the macro moves to the new line.
                     ' The next row's commands then land on a fresh line instead of overwriting
                     ' this one.
                     rowindex = rowindex + AT_M00_Varios_Campos.nCampos_147808
-                    comandabc = String.Concat(comandabc, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1241540)
+                    macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1241540)
 
                 Next
                 ' With CO_DebugEnabled set, the macro text is only shown and never run. The
                 ' clipboard is kept, so the same paste can be repeated without debugging.
                 If CO_advTitaniumGP_TitaniumGP.CO_DebugEnabled = True Then
-                    CO_advTitaniumGP_TitaniumGP.CO_advMessage(comandabc, AT_M00_Varios_Campos.nCampos_1246234, AT_M00_Varios_Campos.nCampos_147816, AT_M00_Varios_Campos.nCampos_147820, "", , AT_M00_Varios_Campos.nCampos_16354)
+                    CO_advTitaniumGP_TitaniumGP.CO_advMessage(macroText, AT_M00_Varios_Campos.nCampos_1246234, AT_M00_Varios_Campos.nCampos_147816, AT_M00_Varios_Campos.nCampos_147820, "", , AT_M00_Varios_Campos.nCampos_16354)
                 Else
-                    CO_advTitaniumGP_tgpFunctions.CO_RunMacroFile(comandabc)
+                    CO_advTitaniumGP_tgpFunctions.CO_RunMacroFile(macroText)
                     ' The clipboard is cleared only after CO_RunMacroFile returns. Any exception
                     ' or early Exit Sub before this point leaves the copied rows in place.
                     System.Windows.Forms.Clipboard.Clear()
