@@ -24,8 +24,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Dim iTrack As Integer
         Dim iRow As Integer
         Dim r As Integer
-        Dim rX As Integer
-        Dim rY As Integer
+        Dim iFillRow As Integer
+        Dim iSqlRow As Integer
         Dim oRow As Object
 
         Dim bItems As Boolean = False
@@ -231,17 +231,17 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             dt.Rows(0).Delete()
 
 
-            For rX = 0 To dt.Rows.Count - 1
+            For iFillRow = 0 To dt.Rows.Count - 1
 
                 For r = 0 To sCol.Length - 1
 
-                    Item = dt.Rows(rX)(sCol(r)).ToString.Trim
+                    Item = dt.Rows(iFillRow)(sCol(r)).ToString.Trim
 
-                    If sCol(r) = "TRXLOCTN" And Item.Trim = "" Then dt.Rows(rX)(sCol(r)) = FromBin.Trim
-                    If sCol(r) = "INTRANLO" And Item.Trim = "" Then dt.Rows(rX)(sCol(r)) = ToBin.Trim
-                    If sCol(r) = "TOLOCN" And Item.Trim = "" Then dt.Rows(rX)(sCol(r)) = TransToBin.Trim
-                    If sCol(r) = "" And Item.Trim = "" Then dt.Rows(rX)(sCol(r)) = ""
-                    If sCol(r) = "TRXQTY" And IsNumeric(Item) = False Then dt.Rows(rX)(sCol(r)) = "0"
+                    If sCol(r) = "TRXLOCTN" And Item.Trim = "" Then dt.Rows(iFillRow)(sCol(r)) = FromBin.Trim
+                    If sCol(r) = "INTRANLO" And Item.Trim = "" Then dt.Rows(iFillRow)(sCol(r)) = ToBin.Trim
+                    If sCol(r) = "TOLOCN" And Item.Trim = "" Then dt.Rows(iFillRow)(sCol(r)) = TransToBin.Trim
+                    If sCol(r) = "" And Item.Trim = "" Then dt.Rows(iFillRow)(sCol(r)) = ""
+                    If sCol(r) = "TRXQTY" And IsNumeric(Item) = False Then dt.Rows(iFillRow)(sCol(r)) = "0"
 
                 Next
 
@@ -252,7 +252,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             sSQL &= ""
             sSQL &= ""
 
-            For rY = 0 To dt.Rows.Count - 1
+            For iSqlRow = 0 To dt.Rows.Count - 1
 
                 sSQL &= ""
 
@@ -265,20 +265,20 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 For r = 0 To sCol.Length - 1
 
                     If sType(r) = "2" Then
-                        Item = CO_PrepAmount(dt.Rows(rY)(sCol(r)).ToString.Trim, "", 2)
+                        Item = CO_PrepAmount(dt.Rows(iSqlRow)(sCol(r)).ToString.Trim, "", 2)
                     ElseIf sType(r) = "3" Then
-                        Item = If(dt.Rows(rY)(sCol(r)).ToString.Trim = "", "", "" & CO_PrepDate(dt.Rows(rY)(sCol(r)).ToString.Trim, "") & "")
+                        Item = If(dt.Rows(iSqlRow)(sCol(r)).ToString.Trim = "", "", "" & CO_PrepDate(dt.Rows(iSqlRow)(sCol(r)).ToString.Trim, "") & "")
                     ElseIf sType(r) = "1" Then
-                        Item = If(dt.Rows(rY)(sCol(r)).ToString.Trim = "", "", CO_PrepString(dt.Rows(rY)(sCol(r)).ToString.Trim, iLen(r), ""))
+                        Item = If(dt.Rows(iSqlRow)(sCol(r)).ToString.Trim = "", "", CO_PrepString(dt.Rows(iSqlRow)(sCol(r)).ToString.Trim, iLen(r), ""))
                     Else
-                        Item = If(dt.Rows(rY)(sCol(r)).ToString.Trim = "", "", CO_PrepSql(dt.Rows(rY)(sCol(r)).ToString.Trim, iLen(r), ""))
+                        Item = If(dt.Rows(iSqlRow)(sCol(r)).ToString.Trim = "", "", CO_PrepSql(dt.Rows(iSqlRow)(sCol(r)).ToString.Trim, iLen(r), ""))
                     End If
 
-                    If sCol(r) = "TRXLOCTN" And (Item.ToString.Trim = "" Or Item.ToString.Trim = "") Then dt.Rows(rY)(sCol(r)) = FromBin.Trim
-                    If sCol(r) = "INTRANLO" And (Item.ToString.Trim = "" Or Item.ToString.Trim = "") Then dt.Rows(rY)(sCol(r)) = ToBin.Trim
-                    If sCol(r) = "TOLOCN" And (Item.ToString.Trim = "" Or Item.ToString.Trim = "") Then dt.Rows(rY)(sCol(r)) = TransToBin.Trim
-                    If sCol(r) = "" And (Item.ToString.Trim = "" Or Item.ToString.Trim = "") Then dt.Rows(rY)(sCol(r)) = ""
-                    If sCol(r) = "TRXQTY" And IsNumeric(Item) = False Then dt.Rows(rY)(sCol(r)) = "0"
+                    If sCol(r) = "TRXLOCTN" And (Item.ToString.Trim = "" Or Item.ToString.Trim = "") Then dt.Rows(iSqlRow)(sCol(r)) = FromBin.Trim
+                    If sCol(r) = "INTRANLO" And (Item.ToString.Trim = "" Or Item.ToString.Trim = "") Then dt.Rows(iSqlRow)(sCol(r)) = ToBin.Trim
+                    If sCol(r) = "TOLOCN" And (Item.ToString.Trim = "" Or Item.ToString.Trim = "") Then dt.Rows(iSqlRow)(sCol(r)) = TransToBin.Trim
+                    If sCol(r) = "" And (Item.ToString.Trim = "" Or Item.ToString.Trim = "") Then dt.Rows(iSqlRow)(sCol(r)) = ""
+                    If sCol(r) = "TRXQTY" And IsNumeric(Item) = False Then dt.Rows(iSqlRow)(sCol(r)) = "0"
 
                     If Item = "" Then
                         sSQL = sSQL & Item & ""
