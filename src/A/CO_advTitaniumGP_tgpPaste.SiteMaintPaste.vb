@@ -130,84 +130,84 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     eValues(29) = ePaste_Num.CO_Max_SiteField29
                     eValues(30) = ePaste_Num.CO_Max_SiteField30
 
-                    Dim m As Integer
+                    Dim iCol As Integer
                     Dim eRow As Integer
 
-                    Dim eUCase As String
-                    For m = 0 To eDT.Columns.Count - 1
-                        eUCase = vbNewLine & UCase(Replace(Replace(eDT.Rows(0)(m).ToString.ToUpper.TrimEnd, vbTab, ""), vbNewLine, "")) & vbNewLine
-                        eUCase = CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(eDT.Rows(0)(m).ToString)
-                        If CO_advTitaniumGP_TitaniumGP.CO_cwID.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteID
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwDescription.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteDescription
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwAddress1.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteAddress1
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwAddress2.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteAddress2
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwAddress3.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteAddress3
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwCity.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flCity
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwState.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flState
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwZIP.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flZip
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwCountry.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flCountry
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwContact.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flContactPerson
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwPhone1.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flTelephone1
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwPhone2.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flTelephone2
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwPhone3.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flTelephone3
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwFax.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flFax
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwCommentID1.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flCommentID1
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwCommentID2.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flCommentID2
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField16.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField16
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField17.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField17
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField18.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField18
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField19.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField19
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField20.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField20
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField21.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField21
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField22.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField22
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField23.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField23
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField24.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField24
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField25.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField25
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField26.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField26
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField27.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField27
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField28.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField28
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField29.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField29
-                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField30.Contains(eUCase) And eUCase.Length > 2 Then
-                            eDT.Columns(m).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField30
+                    Dim HeaderName As String
+                    For iCol = 0 To eDT.Columns.Count - 1
+                        HeaderName = vbNewLine & UCase(Replace(Replace(eDT.Rows(0)(iCol).ToString.ToUpper.TrimEnd, vbTab, ""), vbNewLine, "")) & vbNewLine
+                        HeaderName = CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(eDT.Rows(0)(iCol).ToString)
+                        If CO_advTitaniumGP_TitaniumGP.CO_cwID.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteID
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwDescription.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteDescription
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwAddress1.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteAddress1
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwAddress2.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteAddress2
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwAddress3.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteAddress3
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwCity.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flCity
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwState.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flState
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwZIP.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flZip
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwCountry.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flCountry
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwContact.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flContactPerson
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwPhone1.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flTelephone1
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwPhone2.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flTelephone2
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwPhone3.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flTelephone3
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwFax.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flFax
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwCommentID1.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flCommentID1
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwCommentID2.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flCommentID2
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField16.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField16
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField17.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField17
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField18.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField18
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField19.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField19
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField20.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField20
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField21.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField21
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField22.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField22
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField23.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField23
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField24.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField24
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField25.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField25
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField26.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField26
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField27.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField27
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField28.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField28
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField29.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField29
+                        ElseIf CO_advTitaniumGP_TitaniumGP.CO_cwSiteField30.Contains(HeaderName) And HeaderName.Length > 2 Then
+                            eDT.Columns(iCol).ColumnName = CO_advTitaniumGP_TitaniumGP.CO_flSiteField30
                         End If
                     Next
 
                     If eDT.Columns.IndexOf(CO_advTitaniumGP_TitaniumGP.CO_flSiteID) = -1 Then
                         Call CO_advTitaniumGP_TitaniumGP.CO_advMessage(CO_advTitaniumGP_TitaniumGP.CO_MsgNotDeterminedColumn, CO_advTitaniumGP_TitaniumGP.CO_MsgCloseSitemaint & ":" & CO_advTitaniumGP_TitaniumGP.CO_sWNSiteMaintenance, ePaste_Template.CO_advTemplate_12_0_plus, ePaste_Template.CO_advTemplate_15_5_plus)
                     Else
-                        For m = 0 To eFields.Length - 1
-                            If eDT.Columns.IndexOf(eFields(m)) = -1 Then
-                                eDT.Columns.Add(eFields(m))
+                        For iCol = 0 To eFields.Length - 1
+                            If eDT.Columns.IndexOf(eFields(iCol)) = -1 Then
+                                eDT.Columns.Add(eFields(iCol))
                             End If
                         Next
                         sqlstring = CO_advTitaniumGP_TitaniumGP.CO_sqlPasteBegin
@@ -215,20 +215,20 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         sqlstring &= CO_advTitaniumGP_TitaniumGP.CO_sqlSiteTempColumns
                         For eRow = 1 To eDT.Rows.Count - 1
                             sqlstring &= CO_advTitaniumGP_TitaniumGP.CO_sqlSiteInsertInto
-                            For m = 0 To eFields.Length - 1
-                                sqlstring &= eFields(m).ToString.Trim & ","
+                            For iCol = 0 To eFields.Length - 1
+                                sqlstring &= eFields(iCol).ToString.Trim & ","
                             Next
                             sqlstring = Mid(sqlstring, 1, Len(sqlstring) - 1) & CO_advTitaniumGP_TitaniumGP.CO_sqlValues
 
-                            For m = 0 To eFields.Length - 1
-                                If eColumns(m) = CO_advTitaniumGP_TitaniumGP.CO_tyAmount Then
-                                    sqlstring = sqlstring + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(eDT.Rows(eRow).Item(eFields(m)).ToString.Trim, CO_advTitaniumGP_TitaniumGP.CO_sqlEmptyValue, 2) + ","
-                                ElseIf eColumns(m) = CO_advTitaniumGP_TitaniumGP.CO_tyDate Then
-                                    sqlstring &= If(eDT.Rows(eRow).Item(eFields(m)).ToString.Trim = "", CO_advTitaniumGP_TitaniumGP.CO_sqlEmptyValue, CO_advTitaniumGP_TitaniumGP.CO_sqlDateOpen & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(eDT.Rows(eRow).Item(eFields(m)).ToString.Trim, CO_advTitaniumGP_TitaniumGP.CO_sqlDateFormat) & CO_advTitaniumGP_TitaniumGP.CO_sqlDateClose) & ","
-                                ElseIf eColumns(m) = CO_advTitaniumGP_TitaniumGP.CO_tyString Then
-                                    sqlstring &= CO_advTitaniumGP_tgpFunctions.CO_PrepString(eDT.Rows(eRow).Item(eFields(m)).ToString.Trim, eValues(m), CO_advTitaniumGP_TitaniumGP.CO_sqlEmptyValue) & ","
+                            For iCol = 0 To eFields.Length - 1
+                                If eColumns(iCol) = CO_advTitaniumGP_TitaniumGP.CO_tyAmount Then
+                                    sqlstring = sqlstring + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(eDT.Rows(eRow).Item(eFields(iCol)).ToString.Trim, CO_advTitaniumGP_TitaniumGP.CO_sqlEmptyValue, 2) + ","
+                                ElseIf eColumns(iCol) = CO_advTitaniumGP_TitaniumGP.CO_tyDate Then
+                                    sqlstring &= If(eDT.Rows(eRow).Item(eFields(iCol)).ToString.Trim = "", CO_advTitaniumGP_TitaniumGP.CO_sqlEmptyValue, CO_advTitaniumGP_TitaniumGP.CO_sqlDateOpen & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(eDT.Rows(eRow).Item(eFields(iCol)).ToString.Trim, CO_advTitaniumGP_TitaniumGP.CO_sqlDateFormat) & CO_advTitaniumGP_TitaniumGP.CO_sqlDateClose) & ","
+                                ElseIf eColumns(iCol) = CO_advTitaniumGP_TitaniumGP.CO_tyString Then
+                                    sqlstring &= CO_advTitaniumGP_tgpFunctions.CO_PrepString(eDT.Rows(eRow).Item(eFields(iCol)).ToString.Trim, eValues(iCol), CO_advTitaniumGP_TitaniumGP.CO_sqlEmptyValue) & ","
                                 Else
-                                    sqlstring &= If(eDT.Rows(eRow).Item(eFields(m)).ToString.Trim = "", CO_advTitaniumGP_TitaniumGP.CO_sqlEmptyValue, CO_advTitaniumGP_TitaniumGP.CO_sqlQuote & CO_advTitaniumGP_tgpFunctions.CO_PrepSql(eDT.Rows(eRow).Item(eFields(m)).ToString.Trim, eValues(m), "") & CO_advTitaniumGP_TitaniumGP.CO_sqlQuote) & ","
+                                    sqlstring &= If(eDT.Rows(eRow).Item(eFields(iCol)).ToString.Trim = "", CO_advTitaniumGP_TitaniumGP.CO_sqlEmptyValue, CO_advTitaniumGP_TitaniumGP.CO_sqlQuote & CO_advTitaniumGP_tgpFunctions.CO_PrepSql(eDT.Rows(eRow).Item(eFields(iCol)).ToString.Trim, eValues(iCol), "") & CO_advTitaniumGP_TitaniumGP.CO_sqlQuote) & ","
                                 End If
                             Next
                             sqlstring = Mid(sqlstring, 1, Len(sqlstring) - 1) & CO_advTitaniumGP_TitaniumGP.CO_sqlRowEnd
