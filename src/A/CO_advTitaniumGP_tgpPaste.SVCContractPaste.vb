@@ -6,7 +6,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
     Public Shared Sub CO_SVCContractPaste(ByVal e As Object, ByVal g As System.EventArgs)
         Dim dt As New DataTable
         Dim o, x As Integer
-        Dim va As String
+        Dim sCellValue As String
         Dim sCol As String
         Dim sVal As String
         Dim iRow As Integer
@@ -33,13 +33,13 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 CO_advTitaniumGP_TitaniumGP.CO_advMessage(_SVCContractUnsaved, _SVCContractTitle, _MessageType, _MessageType9, "", Nothing, _MessageType10)
             Else
                 Try
-                    ' sRet, sRi and iRet are parallel: the same index gives the target column
+                    ' sRet, sColumnTypes and iRet are parallel: the same index gives the target column
                     ' name, its type class and its length. An entry added to one must be added at
                     ' the same index in the other two, and sRet order is the column order of the
                     ' insert. VB array bounds are inclusive, so each array runs from _Zero through
                     ' _Forty.
                     Dim sRet(_Forty) As String
-                    Dim sRi(_Forty) As String
+                    Dim sColumnTypes(_Forty) As String
                     Dim iRet(_Forty) As Integer
                     sRet(_Zero) = _SVCContract1
                     sRet(_One) = _SVCContract2
@@ -83,47 +83,47 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     sRet(_ThirtyNine) = _SVCContract40
                     sRet(_Forty) = _SVCContract41
 
-                    sRi(_Zero) = _sConstantNumeric
-                    sRi(_One) = _sConstantString
-                    sRi(_Two) = _sConstantString
-                    sRi(_Three) = _sConstantNumeric
-                    sRi(_Four) = _sConstantString
-                    sRi(_Five) = _sConstantString
-                    sRi(_Six) = _sConstantString
-                    sRi(_Seven) = _sConstantNumeric
-                    sRi(_Eight) = _sConstantNumeric
-                    sRi(_Nine) = _sConstantNumeric
-                    sRi(_Ten) = _sConstantNumeric
-                    sRi(_Eleven) = _sConstantNumeric
-                    sRi(_Twelve) = _sConstantNumeric
-                    sRi(_Thirteen) = _sConstantString
-                    sRi(_Fourteen) = _sConstantString
-                    sRi(_Fifteen) = _sConstantDateTime
-                    sRi(_Sixteen) = _sConstantDateTime
-                    sRi(_Seventeen) = _sConstantNumeric
-                    sRi(_Eighteen) = _sConstantNumeric
-                    sRi(_Nineteen) = _sConstantString
-                    sRi(_Twenty) = _sConstantString
-                    sRi(_TwentyOne) = _sConstantString
-                    sRi(_TwentyTwo) = _sConstantString
-                    sRi(_TwentyThree) = _sConstantString
-                    sRi(_TwentyFour) = _sConstantDateTime
-                    sRi(_TwentyFive) = _sConstantString
-                    sRi(_TwentySix) = _sConstantNumeric
-                    sRi(_TwentySeven) = _sConstantNumeric
-                    sRi(_TwentyEight) = _sConstantNumeric
-                    sRi(_TwentyNine) = _sConstantNumeric
-                    sRi(_Thirty) = _sConstantNumeric
-                    sRi(_ThirtyOne) = _sConstantNumeric
-                    sRi(_ThirtyTwo) = _sConstantDateTime
-                    sRi(_ThirtyThree) = _sConstantNumeric
-                    sRi(_ThirtyFour) = _sConstantString
-                    sRi(_ThirtyFive) = _sConstantNumeric
-                    sRi(_ThirtySix) = _sConstantString
-                    sRi(_ThirtySeven) = _sConstantNumeric
-                    sRi(_ThirtyEight) = _sConstantNumeric
-                    sRi(_ThirtyNine) = _sConstantNumeric
-                    sRi(_Forty) = _sConstantNumeric
+                    sColumnTypes(_Zero) = _sConstantNumeric
+                    sColumnTypes(_One) = _sConstantString
+                    sColumnTypes(_Two) = _sConstantString
+                    sColumnTypes(_Three) = _sConstantNumeric
+                    sColumnTypes(_Four) = _sConstantString
+                    sColumnTypes(_Five) = _sConstantString
+                    sColumnTypes(_Six) = _sConstantString
+                    sColumnTypes(_Seven) = _sConstantNumeric
+                    sColumnTypes(_Eight) = _sConstantNumeric
+                    sColumnTypes(_Nine) = _sConstantNumeric
+                    sColumnTypes(_Ten) = _sConstantNumeric
+                    sColumnTypes(_Eleven) = _sConstantNumeric
+                    sColumnTypes(_Twelve) = _sConstantNumeric
+                    sColumnTypes(_Thirteen) = _sConstantString
+                    sColumnTypes(_Fourteen) = _sConstantString
+                    sColumnTypes(_Fifteen) = _sConstantDateTime
+                    sColumnTypes(_Sixteen) = _sConstantDateTime
+                    sColumnTypes(_Seventeen) = _sConstantNumeric
+                    sColumnTypes(_Eighteen) = _sConstantNumeric
+                    sColumnTypes(_Nineteen) = _sConstantString
+                    sColumnTypes(_Twenty) = _sConstantString
+                    sColumnTypes(_TwentyOne) = _sConstantString
+                    sColumnTypes(_TwentyTwo) = _sConstantString
+                    sColumnTypes(_TwentyThree) = _sConstantString
+                    sColumnTypes(_TwentyFour) = _sConstantDateTime
+                    sColumnTypes(_TwentyFive) = _sConstantString
+                    sColumnTypes(_TwentySix) = _sConstantNumeric
+                    sColumnTypes(_TwentySeven) = _sConstantNumeric
+                    sColumnTypes(_TwentyEight) = _sConstantNumeric
+                    sColumnTypes(_TwentyNine) = _sConstantNumeric
+                    sColumnTypes(_Thirty) = _sConstantNumeric
+                    sColumnTypes(_ThirtyOne) = _sConstantNumeric
+                    sColumnTypes(_ThirtyTwo) = _sConstantDateTime
+                    sColumnTypes(_ThirtyThree) = _sConstantNumeric
+                    sColumnTypes(_ThirtyFour) = _sConstantString
+                    sColumnTypes(_ThirtyFive) = _sConstantNumeric
+                    sColumnTypes(_ThirtySix) = _sConstantString
+                    sColumnTypes(_ThirtySeven) = _sConstantNumeric
+                    sColumnTypes(_ThirtyEight) = _sConstantNumeric
+                    sColumnTypes(_ThirtyNine) = _sConstantNumeric
+                    sColumnTypes(_Forty) = _sConstantNumeric
 
                     iRet(_Zero) = _SVCLength1
                     iRet(_One) = _SVCLength2
@@ -296,104 +296,104 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         For o = _Zero To sRet.Length - _One
                             ' The numeric test is its own If and not part of the date If/Else
                             ' below, so for numeric fields the Else branch also runs and replaces
-                            ' va. The amount formatting that reaches the script is the
+                            ' sCellValue. The amount formatting that reaches the script is the
                             ' CO_PrepAmount call with _sAmountFormat, made when the value is
                             ' appended.
-                            If sRi(o) = _sConstantNumeric Then
-                                va = CStr(CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(dt.Rows(iRow).Item(sRet(o)).ToString.Trim, _sNullValue, _One))
+                            If sColumnTypes(o) = _sConstantNumeric Then
+                                sCellValue = CStr(CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(dt.Rows(iRow).Item(sRet(o)).ToString.Trim, _sNullValue, _One))
                             End If
-                            If sRi(o) = _sConstantDateTime Then
+                            If sColumnTypes(o) = _sConstantDateTime Then
                                 ' A blank cell becomes _sNullValue. Otherwise the date from
                                 ' CO_PrepDate is wrapped in _sDateOpen and _sDateClose.
-                                va = If(dt.Rows(iRow).Item(sRet(o)).ToString.Trim = _zTextType, _sNullValue, _sDateOpen & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(dt.Rows(iRow).Item(sRet(o)).ToString.Trim, _sDateFormat) & _sDateClose)
+                                sCellValue = If(dt.Rows(iRow).Item(sRet(o)).ToString.Trim = _zTextType, _sNullValue, _sDateOpen & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(dt.Rows(iRow).Item(sRet(o)).ToString.Trim, _sDateFormat) & _sDateClose)
                             Else
                                 ' iRet(o) is passed as the length for this field.
-                                va = If(dt.Rows(iRow).Item(sRet(o)).ToString.Trim = _zTextType, _sNullValue, CO_advTitaniumGP_tgpFunctions.CO_PrepSql(dt.Rows(iRow).Item(sRet(o)).ToString.Trim, iRet(o), _zTextType))
+                                sCellValue = If(dt.Rows(iRow).Item(sRet(o)).ToString.Trim = _zTextType, _sNullValue, CO_advTitaniumGP_tgpFunctions.CO_PrepSql(dt.Rows(iRow).Item(sRet(o)).ToString.Trim, iRet(o), _zTextType))
                             End If
                             ' Lookups compare the text after removing _cdataFld, upper-casing and
                             ' trimming, so the _SVCValue constants only match in that form. A
                             ' value that matches nothing passes through unchanged.
                             If sRet(o) = _SVCContract1 Then
-                                Dim field_value As String = va.Replace(_cdataFld, _zTextType).ToUpper.Trim
+                                Dim field_value As String = sCellValue.Replace(_cdataFld, _zTextType).ToUpper.Trim
                                 If field_value = _SVCValue1 OrElse field_value = _SVCValue2 Then
-                                    va = CStr(_SVCCode1)
+                                    sCellValue = CStr(_SVCCode1)
                                 ElseIf field_value = _SVCValue3 OrElse field_value = _SVCValue4 OrElse field_value = _SVCValue5 OrElse field_value = _SVCValue6 Then
-                                    va = CStr(_SVCCode2)
+                                    sCellValue = CStr(_SVCCode2)
                                 ElseIf field_value = _SVCValue7 OrElse field_value = _SVCValue8 OrElse field_value = _SVCValue9 Then
-                                    va = CStr(_SVCCode3)
+                                    sCellValue = CStr(_SVCCode3)
                                 ElseIf field_value = _SVCValue10 OrElse field_value = _SVCValue11 OrElse field_value = _SVCValue12 OrElse field_value = _SVCValue13 Then
-                                    va = CStr(_SVCCode4)
+                                    sCellValue = CStr(_SVCCode4)
                                 End If
                             End If
                             If sRet(o) = _SVCContract29 Then
-                                Dim fParsed As String = va.Replace(_cdataFld, _zTextType).ToUpper.Trim
+                                Dim fParsed As String = sCellValue.Replace(_cdataFld, _zTextType).ToUpper.Trim
                                 ' Text equal to the type marker _sConstantDateTime is also
                                 ' accepted here as an input for this code.
                                 If fParsed = _SVCValue14 OrElse fParsed = _sConstantDateTime Then
-                                    va = CStr(_SVCCode5)
+                                    sCellValue = CStr(_SVCCode5)
                                 ElseIf fParsed = _SVCValue15 OrElse fParsed = _SVCValue16 Then
-                                    va = CStr(_SVCCode6)
+                                    sCellValue = CStr(_SVCCode6)
                                 ElseIf fParsed = _SVCValue17 OrElse fParsed = _SVCValue18 Then
-                                    va = CStr(_SVCCode7)
+                                    sCellValue = CStr(_SVCCode7)
                                 End If
                             End If
                             If sRet(o) = _SVCContract19 Then
-                                Dim fParsed As String = va.Replace(_cdataFld, _zTextType).ToUpper.Trim
+                                Dim fParsed As String = sCellValue.Replace(_cdataFld, _zTextType).ToUpper.Trim
                                 If fParsed = _SVCValue14 OrElse fParsed = _sConstantDateTime Then
-                                    va = CStr(_SVCCode8)
+                                    sCellValue = CStr(_SVCCode8)
                                 ElseIf fParsed = _SVCValue15 OrElse fParsed = _SVCValue16 Then
-                                    va = CStr(_SVCCode9)
+                                    sCellValue = CStr(_SVCCode9)
                                 ElseIf fParsed = _SVCValue17 OrElse fParsed = _SVCValue18 Then
-                                    va = CStr(_SVCCode10)
+                                    sCellValue = CStr(_SVCCode10)
                                 End If
                             End If
                             If sRet(o) = _SVCContract40 Then
-                                Dim fParsed As String = va.Replace(_cdataFld, _zTextType).ToUpper.Trim
+                                Dim fParsed As String = sCellValue.Replace(_cdataFld, _zTextType).ToUpper.Trim
                                 If fParsed = _SVCValue19 OrElse fParsed = _SVCValue20 Then
-                                    va = CStr(_SVCCode11)
+                                    sCellValue = CStr(_SVCCode11)
                                 ElseIf fParsed = _SVCValue21 OrElse fParsed = _SVCValue22 Then
-                                    va = CStr(_SVCCode12)
+                                    sCellValue = CStr(_SVCCode12)
                                 End If
                             End If
                             If sRet(o) = _SVCContract28 Then
-                                Dim fParsed As String = va.Replace(_cdataFld, _zTextType).ToUpper.Trim
+                                Dim fParsed As String = sCellValue.Replace(_cdataFld, _zTextType).ToUpper.Trim
                                 If fParsed = _SVCValue14 OrElse fParsed = _sConstantDateTime Then
-                                    va = CStr(_SVCCode13)
+                                    sCellValue = CStr(_SVCCode13)
                                 ElseIf fParsed = _SVCValue23 OrElse fParsed = _SVCValue24 Then
-                                    va = CStr(_SVCCode14)
+                                    sCellValue = CStr(_SVCCode14)
                                 ElseIf fParsed = _SVCValue15 OrElse fParsed = _SVCValue16 Then
-                                    va = CStr(_SVCCode15)
+                                    sCellValue = CStr(_SVCCode15)
                                 ElseIf fParsed = _SVCValue17 OrElse fParsed = _SVCValue18 Then
-                                    va = CStr(_SVCCode16)
+                                    sCellValue = CStr(_SVCCode16)
                                 End If
                             End If
                             If sRet(o) = _SVCContract34 Then
                                 ' Unlike the other lookups, this field also has _doubleSinglequote
                                 ' removed before comparing, and the marker _sConstantString is
                                 ' accepted as an input.
-                                Dim fParsed As String = va.Replace(_cdataFld, _zTextType).Replace(_doubleSinglequote, _zTextType).ToUpper.Trim
+                                Dim fParsed As String = sCellValue.Replace(_cdataFld, _zTextType).Replace(_doubleSinglequote, _zTextType).ToUpper.Trim
                                 If fParsed = _SVCValue25 OrElse fParsed = _sConstantString OrElse fParsed = _SVCValue26 Then
-                                    va = CStr(_SVCCode17)
+                                    sCellValue = CStr(_SVCCode17)
                                 ElseIf fParsed = _SVCValue27 OrElse fParsed = _SVCValue28 OrElse fParsed = _SVCValue29 Then
-                                    va = CStr(_SVCCode18)
+                                    sCellValue = CStr(_SVCCode18)
                                 ElseIf fParsed = _SVCValue30 OrElse fParsed = _SVCValue8 Then
-                                    va = CStr(_SVCCode19)
+                                    sCellValue = CStr(_SVCCode19)
                                 ElseIf fParsed = _SVCValue31 OrElse fParsed = _SVCValue16 Then
-                                    va = CStr(_SVCCode20)
+                                    sCellValue = CStr(_SVCCode20)
                                 End If
                             End If
                             ' A null literal goes in bare. Numbers get the _sAmountFormat
                             ' formatting, and dates are already wrapped. Everything else,
                             ' including codes mapped above for string fields, is quoted and passed
                             ' through CO_PrepSql with _SqlTextLength.
-                            If va = _sNullValue Then
-                                sLTdt = sLTdt & va & _nOft_Comma
-                            ElseIf sRi(o) = _sConstantNumeric Then
-                                sLTdt = sLTdt + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(va, _sAmountFormat, _TwentyTwo) + _nOft_Comma
-                            ElseIf sRi(o) = _sConstantDateTime Then
-                                sLTdt = sLTdt & va & _nOft_Comma
+                            If sCellValue = _sNullValue Then
+                                sLTdt = sLTdt & sCellValue & _nOft_Comma
+                            ElseIf sColumnTypes(o) = _sConstantNumeric Then
+                                sLTdt = sLTdt + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(sCellValue, _sAmountFormat, _TwentyTwo) + _nOft_Comma
+                            ElseIf sColumnTypes(o) = _sConstantDateTime Then
+                                sLTdt = sLTdt & sCellValue & _nOft_Comma
                             Else
-                                sLTdt = sLTdt & _nOft_Quote & CO_advTitaniumGP_tgpFunctions.CO_PrepSql(va, _SqlTextLength, _zTextType) & _nOft_Quotes
+                                sLTdt = sLTdt & _nOft_Quote & CO_advTitaniumGP_tgpFunctions.CO_PrepSql(sCellValue, _SqlTextLength, _zTextType) & _nOft_Quotes
                             End If
                         Next
                         ' Like the cut after the column list, this Mid works on the whole
