@@ -10,7 +10,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Dim Sqlcmd As New SqlClient.SqlCommand
         Dim cSQL As String
         Dim cValues As String
-        Dim Fx() As String
+        Dim FieldNames() As String
         Dim Tp() As Integer
         Dim Ct() As String
         Dim rCnt As Integer
@@ -45,20 +45,20 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 GoTo lExit
             End If
             Try
-                ReDim Fx(10)
+                ReDim FieldNames(10)
                 ReDim Ct(10)
                 ReDim Tp(10)
-                Fx(0) = "ITEMNMBR"
-                Fx(1) = "ITEMDESC"
-                Fx(2) = "UNITCOST"
-                Fx(3) = "UOFM"
-                Fx(4) = "UNITDESC"
-                Fx(5) = "FREIGHT"
-                Fx(6) = "MISCHRG"
-                Fx(7) = "TAXAMNT"
-                Fx(8) = "TRDISAMT"
-                Fx(9) = "QUANTITY"
-                Fx(10) = "ITEMTYPE"
+                FieldNames(0) = "ITEMNMBR"
+                FieldNames(1) = "ITEMDESC"
+                FieldNames(2) = "UNITCOST"
+                FieldNames(3) = "UOFM"
+                FieldNames(4) = "UNITDESC"
+                FieldNames(5) = "FREIGHT"
+                FieldNames(6) = "MISCHRG"
+                FieldNames(7) = "TAXAMNT"
+                FieldNames(8) = "TRDISAMT"
+                FieldNames(9) = "QUANTITY"
+                FieldNames(10) = "ITEMTYPE"
                 Ct(0) = "Text"
                 Ct(1) = "Text"
                 Ct(2) = "Numeric"
@@ -111,29 +111,29 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     CO_advTitaniumGP_TitaniumGP.CO_advMessage("Please Use ITEMNMBR/ITEMDESC Column Headers", "Item Currency", eMsgBoxStyle.OkCancel, eMsgBox.advinfo, "")
                     GoTo lExit
                 Else
-                    For Fld = 0 To Fx.Length - 1
-                        If rDt.Columns.IndexOf(Fx(Fld)) = -1 Then
-                            rDt.Columns.Add(Fx(Fld))
+                    For Fld = 0 To FieldNames.Length - 1
+                        If rDt.Columns.IndexOf(FieldNames(Fld)) = -1 Then
+                            rDt.Columns.Add(FieldNames(Fld))
                         End If
                     Next
                     cSQL = "Insert POP10300" & tcr
                     cSQL = cSQL & "("
                     cSQL = cSQL & "CURRNIDX"
                     cValues = ", "
-                    For Fld = 0 To Fx.Length - 1
-                        cValues = cValues & Fx(Fld).ToString.Trim & ", "
+                    For Fld = 0 To FieldNames.Length - 1
+                        cValues = cValues & FieldNames(Fld).ToString.Trim & ", "
                     Next
                     cValues = cSQL & Mid(cValues, 1, Len(cValues) - 2) & ")" & tcr & "Values ("
                     cSQL = ""
                     For rCnt = 1 To rDt.Rows.Count - 1
                         cSQL = cSQL & cValues
-                        For Fld = 0 To Fx.Length - 1
+                        For Fld = 0 To FieldNames.Length - 1
                             If Ct(Fld) = "Numeric" Then
-                                cSQL = cSQL + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(rDt.Rows(rCnt).Item(Fx(Fld)).ToString.Trim, "NULL", 2) + ", "
+                                cSQL = cSQL + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(rDt.Rows(rCnt).Item(FieldNames(Fld)).ToString.Trim, "NULL", 2) + ", "
                             ElseIf Ct(Fld) = "Date" Then
-                                cSQL = cSQL & If(rDt.Rows(rCnt).Item(Fx(Fld)).ToString.Trim = "", "NULL", "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(rDt.Rows(rCnt).Item(Fx(Fld)).ToString.Trim, "yyyy-MM-dd") & "'") & ", "
+                                cSQL = cSQL & If(rDt.Rows(rCnt).Item(FieldNames(Fld)).ToString.Trim = "", "NULL", "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(rDt.Rows(rCnt).Item(FieldNames(Fld)).ToString.Trim, "yyyy-MM-dd") & "'") & ", "
                             Else
-                                cSQL = cSQL & If(rDt.Rows(rCnt).Item(Fx(Fld)).ToString.Trim = "", "NULL", "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepSql(rDt.Rows(rCnt).Item(Fx(Fld)).ToString.Trim, Tp(Fld), "") & "'") & ", "
+                                cSQL = cSQL & If(rDt.Rows(rCnt).Item(FieldNames(Fld)).ToString.Trim = "", "NULL", "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepSql(rDt.Rows(rCnt).Item(FieldNames(Fld)).ToString.Trim, Tp(Fld), "") & "'") & ", "
                             End If
                         Next
                         cSQL = Mid(cSQL, 1, Len(cSQL) - 2) & ");" & tcr
