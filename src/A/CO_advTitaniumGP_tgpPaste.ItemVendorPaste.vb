@@ -15,7 +15,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Dim intColumnMaxLength() As Integer
         Dim strDataTypeList() As String
         Dim ii As Integer
-        Dim iii As Integer
+        Dim iCol As Integer
 
         Dim pdUserColor As System.Drawing.Color
 
@@ -252,23 +252,23 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             Next
                             strSqlInsert = Mid(strSqlInsert, 1, Len(strSqlInsert) - 1) & "),("
 
-                            For iii = 0 To strColumnList.Length - 1
-                                If strDataTypeList(iii) = "adNum" Then
-                                    strSqlInsert = strSqlInsert + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(tblClipboard.Rows(i).Item(strColumnList(iii)).ToString.Trim, "Nothing", 2) + ","
+                            For iCol = 0 To strColumnList.Length - 1
+                                If strDataTypeList(iCol) = "adNum" Then
+                                    strSqlInsert = strSqlInsert + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(tblClipboard.Rows(i).Item(strColumnList(iCol)).ToString.Trim, "Nothing", 2) + ","
 
-                                ElseIf strDataTypeList(iii) = "adDT" Then
-                                    If tblClipboard.Rows(i).Item(strColumnList(iii)).ToString.Trim <> "" Then
-                                        strSqlInsert += "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(tblClipboard.Rows(i).Item(strColumnList(iii)).ToString.Trim, "Nothing") & "'" & ","
+                                ElseIf strDataTypeList(iCol) = "adDT" Then
+                                    If tblClipboard.Rows(i).Item(strColumnList(iCol)).ToString.Trim <> "" Then
+                                        strSqlInsert += "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(tblClipboard.Rows(i).Item(strColumnList(iCol)).ToString.Trim, "Nothing") & "'" & ","
                                     Else
                                         strSqlInsert += "Nothing,"
                                     End If
 
-                                ElseIf strDataTypeList(iii) = "adDBl" Then
-                                    strSqlInsert += CO_advTitaniumGP_tgpFunctions.CO_PrepString(tblClipboard.Rows(i).Item(strColumnList(iii)).ToString.Trim, intColumnMaxLength(iii), "Nothing") & ","
+                                ElseIf strDataTypeList(iCol) = "adDBl" Then
+                                    strSqlInsert += CO_advTitaniumGP_tgpFunctions.CO_PrepString(tblClipboard.Rows(i).Item(strColumnList(iCol)).ToString.Trim, intColumnMaxLength(iCol), "Nothing") & ","
 
                                 Else
-                                    If tblClipboard.Rows(i).Item(strColumnList(iii)).ToString.Trim <> "" Then
-                                        strSqlInsert += "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepSql(tblClipboard.Rows(i).Item(strColumnList(iii)).ToString.Trim, intColumnMaxLength(iii), "") & "'" & ","
+                                    If tblClipboard.Rows(i).Item(strColumnList(iCol)).ToString.Trim <> "" Then
+                                        strSqlInsert += "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepSql(tblClipboard.Rows(i).Item(strColumnList(iCol)).ToString.Trim, intColumnMaxLength(iCol), "") & "'" & ","
                                     Else
                                         strSqlInsert += "Nothing,"
                                     End If
