@@ -293,7 +293,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                                 sSql = "set nocount on"
                                 sSql &= vbCrLf & "declare @RESULT char(45)"
                                 sSql &= vbCrLf & "-----"
-                                Dim tmpX As String = ""
+                                Dim sSqlValue As String = ""
                                 For i As Integer = 1 To imported.Rows.Count - 1
                                     sSql &= vbCrLf & "insert into #POPInvoices ("
                                     For j As Integer = 0 To arrColumns.Length - 1
@@ -322,18 +322,18 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                                             ' value that cannot be parsed throws here, before the
                                             ' connection is opened, so the database is untouched
                                             ' and the Catch shows the message.
-                                            tmpX = Decimal.Parse(CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(imported.Rows(i)(arrColumns(k)).ToString.Trim, "0", 2), NumberStyles.Number Or NumberStyles.AllowExponent, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
+                                            sSqlValue = Decimal.Parse(CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(imported.Rows(i)(arrColumns(k)).ToString.Trim, "0", 2), NumberStyles.Number Or NumberStyles.AllowExponent, CultureInfo.InvariantCulture).ToString(CultureInfo.InvariantCulture)
                                         ElseIf arrType(k) = "3" Then
-                                            tmpX = If(imported.Rows(i)(arrColumns(k)).ToString.Trim = "", "null", "convert(datetime, '" & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(imported.Rows(i)(arrColumns(k)).ToString.Trim, "MM/dd/yyyy") & "')")
+                                            sSqlValue = If(imported.Rows(i)(arrColumns(k)).ToString.Trim = "", "null", "convert(datetime, '" & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(imported.Rows(i)(arrColumns(k)).ToString.Trim, "MM/dd/yyyy") & "')")
                                         Else
-                                            tmpX = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(imported.Rows(i)(arrColumns(k)).ToString.Trim, arrLength(k), "")
+                                            sSqlValue = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(imported.Rows(i)(arrColumns(k)).ToString.Trim, arrLength(k), "")
                                         End If
                                         If arrType(k) = "4" Then
-                                            sSql = sSql & tmpX & ","
+                                            sSql = sSql & sSqlValue & ","
                                         ElseIf arrType(k) = "3" Then
-                                            sSql = sSql & "" & tmpX & ","
+                                            sSql = sSql & "" & sSqlValue & ","
                                         Else
-                                            sSql = sSql & "'" & tmpX & "',"
+                                            sSql = sSql & "'" & sSqlValue & "',"
                                         End If
                                     Next
                                     ' Same trailing-comma trim for the values list, which closes
