@@ -11,13 +11,13 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
         Dim Com1 As New SqlClient.SqlCommand
         Dim MyDataSet1 As New DataSet
-        Dim Dt1 As New DataTable
+        Dim dtClipboard As New DataTable
         Dim DtPrn As New DataTable
         Dim DtLn As New DataTable
         If CO_EnabledCopyPaste = True And CO_rFeatureCopyPaste = True Then
             CO_advMessage(CO_sTitaniumGP & vbCrLf & CO_tSORD00038, CO_sTOTEdition, CO_OKButtonNumber0, CO_NoButtonNumber2)
 
-        ElseIf Not CO_Clipboard2DataTable(Dt1) Then
+        ElseIf Not CO_Clipboard2DataTable(dtClipboard) Then
             If CO_advTemplate("This paste function requires a specific set of fields. Please add the Manufacturing Component Transaction Entry Document Number field and add whichever other fields you want, then save it as " & CO_sWNManufacturingComponent, "Right-Click menu for Template:  " & CO_sWNManufacturingComponent & "", CO_OKButtonNumber0, CO_BackButtonNumber1, CO_CancelButtonNumber5) Then
                 CO_GetStockCountEntryTemplate()
             End If
@@ -69,38 +69,38 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 aLengths(5) = 40
                 aLengths(6) = 4
 
-                For j = 0 To Dt1.Columns.Count - 1
-                    Dim st As String = CO_FixColumnName(Dt1.Rows(0)(j).ToString)
+                For j = 0 To dtClipboard.Columns.Count - 1
+                    Dim HeaderName As String = CO_FixColumnName(dtClipboard.Rows(0)(j).ToString)
 
-                    If CO_tFirstSerialLotFields.Contains(st) And st.Length > 4 Then
-                        Dt1.Columns(j).ColumnName = CO_tItemPaste
+                    If CO_tFirstSerialLotFields.Contains(HeaderName) And HeaderName.Length > 4 Then
+                        dtClipboard.Columns(j).ColumnName = CO_tItemPaste
 
-                    ElseIf CO_tAditionalSerialLotFields.Contains(st) And st.Length > 4 Then
+                    ElseIf CO_tAditionalSerialLotFields.Contains(HeaderName) And HeaderName.Length > 4 Then
                         'serial lot expiration date
-                        Dt1.Columns(j).ColumnName = CO_tLodExpn
+                        dtClipboard.Columns(j).ColumnName = CO_tLodExpn
 
-                    ElseIf CO_tStockLocationFields.Contains(st) And st.Length > 4 Then
-                        Dt1.Columns(j).ColumnName = CO_tLocnCode
+                    ElseIf CO_tStockLocationFields.Contains(HeaderName) And HeaderName.Length > 4 Then
+                        dtClipboard.Columns(j).ColumnName = CO_tLocnCode
 
-                    ElseIf CO_tQuantityFields.Contains(st) And st.Length > 4 Then
-                        Dt1.Columns(j).ColumnName = CO_tLotQUAN
+                    ElseIf CO_tQuantityFields.Contains(HeaderName) And HeaderName.Length > 4 Then
+                        dtClipboard.Columns(j).ColumnName = CO_tLotQUAN
 
-                    ElseIf CO_tFirstSerialLotFieldsItems.Contains(st) And st.Length > 4 Then
-                        Dt1.Columns(j).ColumnName = CO_SERLNMBR
+                    ElseIf CO_tFirstSerialLotFieldsItems.Contains(HeaderName) And HeaderName.Length > 4 Then
+                        dtClipboard.Columns(j).ColumnName = CO_SERLNMBR
 
-                    ElseIf CO_tQtyPasteFields.Contains(st) And st.Length > 4 Then
+                    ElseIf CO_tQtyPasteFields.Contains(HeaderName) And HeaderName.Length > 4 Then
                         'qty
-                        Dt1.Columns(j).ColumnName = CO_tQuantity
+                        dtClipboard.Columns(j).ColumnName = CO_tQuantity
 
                     End If
 
                 Next
 
-                If Dt1.Columns.IndexOf(CO_tItemPaste) = -1 Then
+                If dtClipboard.Columns.IndexOf(CO_tItemPaste) = -1 Then
                     Dim bMissing As Boolean = CO_advMessage("Required ITEM column is missing from the pasted data.", "Right-Click menu for Template:  " & CO_sWNManufacturingComponent & "")
                 Else
                     Dim sPrpLst As String = ""
-                    sPrpLst = CO_UnmatchedColumns(Dt1, aFields)
+                    sPrpLst = CO_UnmatchedColumns(dtClipboard, aFields)
                     If sPrpLst <> "" Then
                         Dim sDefLot As Short
                         sDefLot = CO_advInput(sPrpLst, "Pasting " & CO_sWNManufacturingComponent)
@@ -112,8 +112,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                     Dim i As Integer
                     For i = 0 To aFields.Length - 1
-                        If Dt1.Columns.IndexOf(aFields(i)) = -1 Then
-                            Dt1.Columns.Add(aFields(i))
+                        If dtClipboard.Columns.IndexOf(aFields(i)) = -1 Then
+                            dtClipboard.Columns.Add(aFields(i))
 
                         End If
                     Next
@@ -121,22 +121,22 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 
                     Try
                         Dim sFM As String = ""
-                        For j = 0 To Dt1.Rows.Count - 1
+                        For j = 0 To dtClipboard.Rows.Count - 1
                             For i = 0 To aFields.Length - 1
 
                                 If aTypes(i) = "Decimal" Then
-                                    sFM = CO_PrepAmount(Dt1.Rows(j)(aFields(i)).ToString.Trim, CO_CurrDecimalSeparator)
+                                    sFM = CO_PrepAmount(dtClipboard.Rows(j)(aFields(i)).ToString.Trim, CO_CurrDecimalSeparator)
 
                                 ElseIf aTypes(i) = CO_Date Then
 
-                                    If Dt1.Rows(j)(aFields(i)).ToString.Trim <> "" Then
-                                        sFM = CO_Text & CO_PrepDate(Dt1.Rows(j)(aFields(i)).ToString.Trim, CO_DefaultDate) & CO_Text
+                                    If dtClipboard.Rows(j)(aFields(i)).ToString.Trim <> "" Then
+                                        sFM = CO_Text & CO_PrepDate(dtClipboard.Rows(j)(aFields(i)).ToString.Trim, CO_DefaultDate) & CO_Text
                                     Else
                                         sFM = ""
 
                                     End If
                                 Else
-                                    sFM = Dt1.Rows(j)(aFields(i)).ToString.Trim
+                                    sFM = dtClipboard.Rows(j)(aFields(i)).ToString.Trim
                                 End If
 
                             Next i
@@ -158,7 +158,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         Dim Line As Object
                         Dim DocLine As Object
                         For Each Entr In DtPrn.Rows
-                            For Each Line In Dt1.Rows
+                            For Each Line In dtClipboard.Rows
                                 If Entr(CO_tItemPaste).ToString.ToUpper.Trim = Line(CO_tItemPaste).ToString.ToUpper.Trim Then
                                     Entr("DEX_ROW_ID") = Line("DEX_ROW_ID")
                                     If IsDBNull(Line("NAMEWASTED")) = False Then
