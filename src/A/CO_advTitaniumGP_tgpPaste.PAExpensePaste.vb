@@ -18,7 +18,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Dim myValue As String
         Dim T As Integer
         Dim myDT As New DataTable
-        Dim myWork As String
+        Dim sColumnValue As String
         Dim myColName As String
         Dim cmd As New SqlCommand
         Dim UI_sqlString As String = ""
@@ -416,59 +416,59 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     UI_sqlString = Mid(UI_sqlString, 1, Len(UI_sqlString) - 2) & ") VALUES (" & Right("00000" & RTrim(LTrim(rowIdx)), 5) & ", "
 
                     For T = 0 To UpdateColLst.Length - 1
-                        ' myWork stays empty unless a mapping below sets it. An empty value falls
+                        ' sColumnValue stays empty unless a mapping below sets it. An empty value falls
                         ' back to the pasted cell on the line that follows the mappings.
-                        myWork = ""
+                        sColumnValue = ""
                         If UpdateColLst(T) = "ExpenseType" Then
                             ' Quotes and apostrophes are stripped and the text is upper-cased
                             ' before matching, so 'Std' matches STD. Any other text takes the type
                             ' from the window.
                             Select Case UCase(Replace(Replace(myDT.Rows(rowIdx)(UpdateColLst(T)).ToString.Trim, Chr(34), ""), Chr(39), ""))
                                 Case "STANDARD", "STD", "S", "1"
-                                    myWork = "1"
+                                    sColumnValue = "1"
                                 Case "REVERSING", "REV", "R", "2"
-                                    myWork = "2"
+                                    sColumnValue = "2"
                                 Case Else
-                                    myWork = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaEmplExpenseTrxType.Value.ToString.Trim
+                                    sColumnValue = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaEmplExpenseTrxType.Value.ToString.Trim
                             End Select
                         End If
                         ' A blank cell takes the window's document number. A non-blank cell leaves
-                        ' myWork empty, so the cell is copied as pasted, not in the stripped
+                        ' sColumnValue empty, so the cell is copied as pasted, not in the stripped
                         ' upper-case form used for matching.
                         If UpdateColLst(T) = "DocumentNo" Then
                             Select Case UCase(Replace(Replace(myDT.Rows(rowIdx)(UpdateColLst(T)).ToString.Trim, Chr(34), ""), Chr(39), ""))
                                 Case ""
-                                    myWork = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaEmplExpenseDocumentNo.Value.Trim
+                                    sColumnValue = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaEmplExpenseDocumentNo.Value.Trim
                             End Select
                         End If
                         If UpdateColLst(T) = "ReferenceDocumentNo" Then
                             Select Case UCase(Replace(Replace(myDT.Rows(rowIdx)(UpdateColLst(T)).ToString.Trim, Chr(34), ""), Chr(39), ""))
                                 Case ""
-                                    myWork = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaReferenceDocumentNo.Value.Trim
+                                    sColumnValue = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaReferenceDocumentNo.Value.Trim
                             End Select
                         End If
                         If UpdateColLst(T) = "ActDate" Then
                             Select Case UCase(Replace(Replace(myDT.Rows(rowIdx)(UpdateColLst(T)).ToString.Trim, Chr(34), ""), Chr(39), ""))
                                 Case ""
-                                    myWork = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaDocumentDate.Value.ToShortDateString
+                                    sColumnValue = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaDocumentDate.Value.ToShortDateString
                             End Select
                         End If
                         If UpdateColLst(T) = "EmployeeId" Then
                             Select Case UCase(Replace(Replace(myDT.Rows(rowIdx)(UpdateColLst(T)).ToString.Trim, Chr(34), ""), Chr(39), ""))
                                 Case ""
-                                    myWork = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.EmployeeId.Value.Trim
+                                    sColumnValue = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.EmployeeId.Value.Trim
                             End Select
                         End If
-                        ' A blank cell gives 3. Text not listed here leaves myWork empty, so the
+                        ' A blank cell gives 3. Text not listed here leaves sColumnValue empty, so the
                         ' raw cell text goes to CO_PrepAmount.
                         If UpdateColLst(T) = "TaxOption" Then
                             Select Case UCase(Replace(Replace(myDT.Rows(rowIdx)(UpdateColLst(T)).ToString.Trim, Chr(34), ""), Chr(39), ""))
                                 Case "TAXABLE", "TAX", "T"
-                                    myWork = "1"
+                                    sColumnValue = "1"
                                 Case "NON-TAXABLE", "NON TAXABLE", "NONTAXABLE", "NT", "NO TAX", "NOTAX"
-                                    myWork = "2"
+                                    sColumnValue = "2"
                                 Case "BASED ON VENDOR", "BASED ON EMPLOYEE", ""
-                                    myWork = "3"
+                                    sColumnValue = "3"
                             End Select
                         End If
                         ' A blank cell gives 1, the same as BILLABLE. Unlisted text passes through
@@ -476,30 +476,30 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         If UpdateColLst(T) = "BillingStatus" Then
                             Select Case UCase(Replace(Replace(myDT.Rows(rowIdx)(UpdateColLst(T)).ToString.Trim, Chr(34), ""), Chr(39), ""))
                                 Case "BILLABLE"
-                                    myWork = "1"
+                                    sColumnValue = "1"
                                 Case "NON-BILLABLE", "NON BILLABLE", "NONBILLABLE", "NB", "U"
-                                    myWork = "2"
+                                    sColumnValue = "2"
                                 Case "NO", "FALSE", "N"
-                                    myWork = "3"
+                                    sColumnValue = "3"
                                 Case ""
-                                    myWork = "1"
+                                    sColumnValue = "1"
                             End Select
                         End If
                         ' A blank cell gives 1, the same as REIMBURSABLE.
                         If UpdateColLst(T) = "Reimbursable" Then
                             Select Case UCase(Replace(Replace(myDT.Rows(rowIdx)(UpdateColLst(T)).ToString.Trim, Chr(34), ""), Chr(39), ""))
                                 Case "REIMBURSABLE", "R"
-                                    myWork = "1"
+                                    sColumnValue = "1"
                                 Case "NO", "FALSE", "N"
-                                    myWork = "2"
+                                    sColumnValue = "2"
                                 Case ""
-                                    myWork = "1"
+                                    sColumnValue = "1"
                             End Select
                         End If
                         If UpdateColLst(T) = "CurrencyId" Then
                             Select Case UCase(Replace(Replace(myDT.Rows(rowIdx)(UpdateColLst(T)).ToString.Trim, Chr(34), ""), Chr(39), ""))
                                 Case ""
-                                    myWork = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.CurrencyId.Value.Trim
+                                    sColumnValue = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.CurrencyId.Value.Trim
                             End Select
                         End If
                         ' Select Case takes the first Case that matches, so CREDIT and CR give 2.
@@ -507,50 +507,50 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         If UpdateColLst(T) = "LineType" Then
                             Select Case UCase(Replace(Replace(myDT.Rows(rowIdx)(UpdateColLst(T)).ToString.Trim, Chr(34), ""), Chr(39), ""))
                                 Case "STANDARD", "STD", "S", "1"
-                                    myWork = "1"
+                                    sColumnValue = "1"
                                 Case "CREDIT", "CR", "C", "2"
-                                    myWork = "2"
+                                    sColumnValue = "2"
                                 Case "CREDIT", "CR", "ADJUSTMENT", "3"
-                                    myWork = "3"
+                                    sColumnValue = "3"
                                 Case Else
-                                    myWork = "1"
+                                    sColumnValue = "1"
                             End Select
                         End If
 
                         ' This keeps the Trim on the next line from failing if a window value
                         ' comes back as Nothing.
-                        If myWork Is Nothing Then myWork = ""
-                        If myWork.Trim = "" Then myWork = myDT.Rows(rowIdx)(UpdateColLst(T)).ToString.Trim
+                        If sColumnValue Is Nothing Then sColumnValue = ""
+                        If sColumnValue.Trim = "" Then sColumnValue = myDT.Rows(rowIdx)(UpdateColLst(T)).ToString.Trim
                         ' A blank date becomes the bare literal NULL. A non-blank date is quoted
                         ' here.
                         If UpdateColFormatLst(T) = "N" Then
-                            myWork = CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(myWork, "4", 0)
+                            sColumnValue = CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(sColumnValue, "4", 0)
                         Else
                             If UpdateColFormatLst(T) = "D" Then
-                                myWork = If(myWork = "", "NULL", "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(myWork) & "'")
+                                sColumnValue = If(sColumnValue = "", "NULL", "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(sColumnValue) & "'")
                             Else
                                 If UpdateColFormatLst(T) = "T" Then
-                                    myWork = If(myWork = "", "'1900-01-01'", "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(myWork) & "'")
+                                    sColumnValue = If(sColumnValue = "", "'1900-01-01'", "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(sColumnValue) & "'")
                                 Else
-                                    myWork = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(myWork, UpdateColTypeLst(T), "")
+                                    sColumnValue = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(sColumnValue, UpdateColTypeLst(T), "")
                                 End If
                             End If
                         End If
                         ' NULL, N values and D values are written as they stand, and D values are
                         ' already quoted. All other values get their single quotes on this line.
-                        If myWork = "NULL" Then
-                            UI_sqlString = UI_sqlString & myWork & ", "
+                        If sColumnValue = "NULL" Then
+                            UI_sqlString = UI_sqlString & sColumnValue & ", "
                         Else
                             If UpdateColFormatLst(T) = "N" Then
-                                UI_sqlString = UI_sqlString & myWork & ", "
+                                UI_sqlString = UI_sqlString & sColumnValue & ", "
                             Else
                                 If UpdateColFormatLst(T) = "D" Then
-                                    UI_sqlString = UI_sqlString & myWork & ", "
+                                    UI_sqlString = UI_sqlString & sColumnValue & ", "
                                 Else
                                     If UpdateColFormatLst(T) = "T" Then
-                                        UI_sqlString = UI_sqlString & myWork & ", "
+                                        UI_sqlString = UI_sqlString & sColumnValue & ", "
                                     Else
-                                        UI_sqlString = UI_sqlString & "'" & myWork & "', "
+                                        UI_sqlString = UI_sqlString & "'" & sColumnValue & "', "
                                     End If
                                 End If
                             End If
