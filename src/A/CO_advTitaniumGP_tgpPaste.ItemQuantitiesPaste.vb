@@ -7,7 +7,7 @@ Namespace A
         Public Shared Sub CO_ItemQuantitiesPaste(ByVal e As Object, ByVal g As System.EventArgs)
 
             'sql command for data inserts
-            Dim a As New SqlClient.SqlCommand
+            Dim cmdQuantities As New SqlClient.SqlCommand
             Dim dt As New DataTable
 
             CO_advTitaniumGP_TitaniumGP.CO_TemplateExtended = False
@@ -107,53 +107,53 @@ Namespace A
 
                                 For itemProcessing = 0 To dt.Columns.Count - 1
 
-                                    Dim ss As String = CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(dt.Rows(0)(itemProcessing).ToString)
+                                    Dim HeaderName As String = CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(dt.Rows(0)(itemProcessing).ToString)
 
-                                    If sAdvItmQtyNUM.Contains(ss) And ss.Length > 1 Then
+                                    If sAdvItmQtyNUM.Contains(HeaderName) And HeaderName.Length > 1 Then
 
                                         dt.Columns(itemProcessing).ColumnName = "ITEMNMBR"
 
-                                    ElseIf sAdvItmQtySITENUM.Contains(ss) And ss.Length > 1 Then
+                                    ElseIf sAdvItmQtySITENUM.Contains(HeaderName) And HeaderName.Length > 1 Then
 
                                         dt.Columns(itemProcessing).ColumnName = "LOCNCODE"
 
-                                    ElseIf sAdvItmQtyPostPeriod.Contains(ss) And ss.Length > 1 Then
+                                    ElseIf sAdvItmQtyPostPeriod.Contains(HeaderName) And HeaderName.Length > 1 Then
 
                                         dt.Columns(itemProcessing).ColumnName = "POSTPRD"
 
-                                    ElseIf sAdvItmQtyPostYear.Contains(ss) And ss.Length > 1 Then
+                                    ElseIf sAdvItmQtyPostYear.Contains(HeaderName) And HeaderName.Length > 1 Then
 
                                         dt.Columns(itemProcessing).ColumnName = "POSTYR"
 
-                                    ElseIf sAdvItmQtyDocNUM.Contains(ss) And ss.Length > 1 Then
+                                    ElseIf sAdvItmQtyDocNUM.Contains(HeaderName) And HeaderName.Length > 1 Then
 
                                         dt.Columns(itemProcessing).ColumnName = "DOCNUMBR"
 
-                                    ElseIf sAdvItmQtyDocDate.Contains(ss) And ss.Length > 1 Then
+                                    ElseIf sAdvItmQtyDocDate.Contains(HeaderName) And HeaderName.Length > 1 Then
 
                                         dt.Columns(itemProcessing).ColumnName = "DOCDATE"
 
-                                    ElseIf sAdvItmQtyPostDate.Contains(ss) And ss.Length > 1 Then
+                                    ElseIf sAdvItmQtyPostDate.Contains(HeaderName) And HeaderName.Length > 1 Then
 
                                         dt.Columns(itemProcessing).ColumnName = "GLPOSTDT"
 
-                                    ElseIf sAdvItmQtyTRXTYPE.Contains(ss) And ss.Length > 1 Then
+                                    ElseIf sAdvItmQtyTRXTYPE.Contains(HeaderName) And HeaderName.Length > 1 Then
 
                                         dt.Columns(itemProcessing).ColumnName = "TRXTYPE"
 
-                                    ElseIf sAdvItmQtyADJTYPE.Contains(ss) And ss.Length > 1 Then
+                                    ElseIf sAdvItmQtyADJTYPE.Contains(HeaderName) And HeaderName.Length > 1 Then
 
                                         dt.Columns(itemProcessing).ColumnName = "ADJTYPE"
 
-                                    ElseIf sAdvItmQtyCREDITACCT.Contains(ss) And ss.Length > 1 Then
+                                    ElseIf sAdvItmQtyCREDITACCT.Contains(HeaderName) And HeaderName.Length > 1 Then
 
                                         dt.Columns(itemProcessing).ColumnName = "CRDTNMBR"
 
-                                    ElseIf sAdvItmQtyDEBITACCT.Contains(ss) And ss.Length > 1 Then
+                                    ElseIf sAdvItmQtyDEBITACCT.Contains(HeaderName) And HeaderName.Length > 1 Then
 
                                         dt.Columns(itemProcessing).ColumnName = "DBTNMBR"
 
-                                    ElseIf sAdvItmQtyLONGDESC.Contains(ss) And ss.Length > 1 Then
+                                    ElseIf sAdvItmQtyLONGDESC.Contains(HeaderName) And HeaderName.Length > 1 Then
 
                                         dt.Columns(itemProcessing).ColumnName = "LNITMSEQ"
 
@@ -217,35 +217,35 @@ Namespace A
                                     'open connection 
                                     CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(False)
 
-                                    a.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
+                                    cmdQuantities.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
 
-                                    a.CommandTimeout = CO_advTitaniumGP_TitaniumGP.CO_TGPSQLTimeout
+                                    cmdQuantities.CommandTimeout = CO_advTitaniumGP_TitaniumGP.CO_TGPSQLTimeout
 
                                     'drop temp item quantities table
-                                    a.CommandType = CommandType.Text
-                                    a.CommandText = sDROPClipboardTempTable
-                                    a.ExecuteNonQuery()
+                                    cmdQuantities.CommandType = CommandType.Text
+                                    cmdQuantities.CommandText = sDROPClipboardTempTable
+                                    cmdQuantities.ExecuteNonQuery()
 
 
                                     'create temp item quantities table
-                                    a.CommandText = sCreateClipboardTempTable
-                                    a.ExecuteNonQuery()
+                                    cmdQuantities.CommandText = sCreateClipboardTempTable
+                                    cmdQuantities.ExecuteNonQuery()
 
 
-                                    a.CommandText = sTitaniumSQL
+                                    cmdQuantities.CommandText = sTitaniumSQL
 
                                     'sqlParameterized
-                                    Dim oSqlParam As System.Data.SqlClient.SqlParameter = a.Parameters.Add("@Message", SqlDbType.VarChar, 50)
-                                    a.Parameters("@Message").Direction = ParameterDirection.Output
+                                    Dim oSqlParam As System.Data.SqlClient.SqlParameter = cmdQuantities.Parameters.Add("@Message", SqlDbType.VarChar, 50)
+                                    cmdQuantities.Parameters("@Message").Direction = ParameterDirection.Output
 
                                     'execute sql query
-                                    a.ExecuteNonQuery()
+                                    cmdQuantities.ExecuteNonQuery()
 
-                                    Dim msg As String = a.Parameters("@Message").Value.ToString
+                                    Dim msg As String = cmdQuantities.Parameters("@Message").Value.ToString
 
                                     'drop temp item quantities table
-                                    a.CommandText = sDROPClipboardTempTable
-                                    a.ExecuteNonQuery()
+                                    cmdQuantities.CommandText = sDROPClipboardTempTable
+                                    cmdQuantities.ExecuteNonQuery()
 
                                     CO_advTitaniumGP_TitaniumGP.CO_advMessage("Copy/Paste into Temp Table: " & msg.Trim, "to Temp TAble", CO_advTitaniumGP_TitaniumGP.CO_ITIME, CO_advTitaniumGP_TitaniumGP.CO_ITIME, "", Drawing.Color.LimeGreen, "7079")
                                     System.Windows.Forms.Clipboard.Clear()
