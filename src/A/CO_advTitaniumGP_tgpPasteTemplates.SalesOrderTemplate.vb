@@ -26,7 +26,7 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
             Dim x As Exception
 
 
-            sSQL = CStr("exec adm_GetSalesOrderHTMLTemplate")
+            sSQL = "exec adm_GetSalesOrderHTMLTemplate"
             CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(True)
 
             cmdLocal.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
