@@ -23,7 +23,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Dim I As Integer
         Dim iDateFormat As Integer
         Dim iColIndex As Integer
-        Dim dWork As Decimal
+        Dim dFieldValue As Decimal
         Dim sColName As String
         Dim bEmployee, bHoursWorked, bHoursWorked1, bHoursWorked2, bHoursWorked3, bHoursWorkedRate, bAttendanceCode, bMBRA_Comment As Boolean
         Dim sCmd As System.Data.SqlClient.SqlCommand
@@ -353,8 +353,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         ' Val reads the leading number, and the value is typed without a decimal
                         ' point: 7.5 hours becomes 750. Thousands separators are removed first, as
                         ' in the check above.
-                        dWork = Val(dtrDate("TAAT_Hours").ToString.Replace(",", "")) * 100
-                        sCmdText = sCmdText & "  TypeTo field 'Daily Hours' , '" & dWork.ToString & "'" & vbNewLine
+                        dFieldValue = Val(dtrDate("TAAT_Hours").ToString.Replace(",", "")) * 100
+                        sCmdText = sCmdText & "  TypeTo field 'Daily Hours' , '" & dFieldValue.ToString & "'" & vbNewLine
                     End If
                 End If
                 If Not dtrDate("TAAT_Task").ToString.Trim = "" Then
@@ -380,25 +380,25 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     End If
                     sCmdText &= "  MoveTo field 'Hours' " & vbNewLine
                     If Not dtrDate("TAAT_Hours").ToString.Trim = "" Then
-                        dWork = Val(dtrDate("TAAT_Hours").ToString.Replace(",", "")) * 100
-                        sCmdText = sCmdText & "  TypeTo field 'Hours' , '" & dWork.ToString & "'" & vbNewLine
+                        dFieldValue = Val(dtrDate("TAAT_Hours").ToString.Replace(",", "")) * 100
+                        sCmdText = sCmdText & "  TypeTo field 'Hours' , '" & dFieldValue.ToString & "'" & vbNewLine
                     End If
                     sCmdText &= "  MoveTo field 'Rate' " & vbNewLine
                     If Not dtrDate("TAAT_Transaction_Rate").ToString.Trim = "" Then
                         ' Rate and Total Incentive are typed unscaled (12.5 stays 12.5), while
                         ' Hours and Total Bonus are multiplied by 100.
-                        dWork = Val(dtrDate("TAAT_Transaction_Rate").ToString.Replace(",", ""))
-                        sCmdText = sCmdText & "  TypeTo field 'Rate' , '" & dWork.ToString & "'" & vbNewLine
+                        dFieldValue = Val(dtrDate("TAAT_Transaction_Rate").ToString.Replace(",", ""))
+                        sCmdText = sCmdText & "  TypeTo field 'Rate' , '" & dFieldValue.ToString & "'" & vbNewLine
                     End If
                     sCmdText &= "  MoveTo field 'Total Incentive' " & vbNewLine
                     If Not dtrDate("TAAT_Total_Incentive").ToString.Trim = "" Then
-                        dWork = Val(dtrDate("TAAT_Total_Incentive").ToString.Replace(",", ""))
-                        sCmdText = sCmdText & "  TypeTo field 'Total Incentive' , '" & dWork.ToString & "'" & vbNewLine
+                        dFieldValue = Val(dtrDate("TAAT_Total_Incentive").ToString.Replace(",", ""))
+                        sCmdText = sCmdText & "  TypeTo field 'Total Incentive' , '" & dFieldValue.ToString & "'" & vbNewLine
                     End If
                     sCmdText &= "  MoveTo field 'Total Bonus' " & vbNewLine
                     If Not dtrDate("TAAT_Total_Bonus").ToString.Trim = "" Then
-                        dWork = Val(dtrDate("TAAT_Total_Bonus").ToString.Replace(",", "")) * 100
-                        sCmdText = sCmdText & "  TypeTo field 'Total Bonus' , '" & dWork.ToString & "'" & vbNewLine
+                        dFieldValue = Val(dtrDate("TAAT_Total_Bonus").ToString.Replace(",", "")) * 100
+                        sCmdText = sCmdText & "  TypeTo field 'Total Bonus' , '" & dFieldValue.ToString & "'" & vbNewLine
                     End If
                 End If
                 sCmdText &= "  MoveTo field 'Transaction Type' " & vbNewLine
