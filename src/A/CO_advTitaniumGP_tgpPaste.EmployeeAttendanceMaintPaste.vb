@@ -36,7 +36,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
     Dim cols As Integer
     Dim rec As Integer
     Dim sDelimiter As String
-    Dim FCY As Decimal
+    Dim dScaledAmount As Decimal
     Dim myColor As Color
 
     If CO_advTitaniumGP_TitaniumGP.CO_EnabledCopyPaste = False And CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = False Then
@@ -289,9 +289,9 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         End If
         '---
         If oRec(CO_sQLAmount).ToString.Trim <> "" Then
-          FCY = Val(oRec(CO_sQLAmount).ToString.Replace(CO_Comma, "")) * 100
+          dScaledAmount = Val(oRec(CO_sQLAmount).ToString.Replace(CO_Comma, "")) * 100
           CO_SQL = CO_SQL + CO_MacroAmountFocus
-          CO_SQL = CO_SQL & CO_MacroAmountSet & FCY.ToString & CO_MacroLineEnd
+          CO_SQL = CO_SQL & CO_MacroAmountSet & dScaledAmount.ToString & CO_MacroLineEnd
         End If
         CO_SQL = CO_SQL + CO_MacroSave
         CO_SQL = CO_SQL + CO_MacroClear
