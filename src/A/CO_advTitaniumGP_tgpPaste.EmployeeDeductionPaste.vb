@@ -556,8 +556,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 End Try
             End If
         Catch Ex As Exception
-            Dim reserrfunc() As Object = {e, g, ArrayToReturn, iFldLenght, sFldType, sDta, oDS, sfieldname, oSQLcommand, sSqlCmdString, sResRowCode, CurrentVal, iCol, iNewCol, iRow, iName, iField, oEx}
-            CO_ErrorHandler(Ex, reserrfunc)
+            Dim errorContext() As Object = {e, g, ArrayToReturn, iFldLenght, sFldType, sDta, oDS, sfieldname, oSQLcommand, sSqlCmdString, sResRowCode, CurrentVal, iCol, iNewCol, iRow, iName, iField, oEx}
+            CO_ErrorHandler(Ex, errorContext)
             Throw
         End Try
     End Sub
