@@ -12,7 +12,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         Dim cValues As String
         Dim FieldNames() As String
         Dim Tp() As Integer
-        Dim Ct() As String
+        Dim FieldTypes() As String
         Dim rCnt As Integer
         Dim eMsg As System.Exception
         rDt = New DataTable
@@ -46,7 +46,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
             End If
             Try
                 ReDim FieldNames(10)
-                ReDim Ct(10)
+                ReDim FieldTypes(10)
                 ReDim Tp(10)
                 FieldNames(0) = "ITEMNMBR"
                 FieldNames(1) = "ITEMDESC"
@@ -59,17 +59,17 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 FieldNames(8) = "TRDISAMT"
                 FieldNames(9) = "QUANTITY"
                 FieldNames(10) = "ITEMTYPE"
-                Ct(0) = "Text"
-                Ct(1) = "Text"
-                Ct(2) = "Numeric"
-                Ct(3) = "Text"
-                Ct(4) = "Text"
-                Ct(5) = "Numeric"
-                Ct(6) = "Numeric"
-                Ct(7) = "Numeric"
-                Ct(8) = "Numeric"
-                Ct(9) = "Text"
-                Ct(10) = "Text"
+                FieldTypes(0) = "Text"
+                FieldTypes(1) = "Text"
+                FieldTypes(2) = "Numeric"
+                FieldTypes(3) = "Text"
+                FieldTypes(4) = "Text"
+                FieldTypes(5) = "Numeric"
+                FieldTypes(6) = "Numeric"
+                FieldTypes(7) = "Numeric"
+                FieldTypes(8) = "Numeric"
+                FieldTypes(9) = "Text"
+                FieldTypes(10) = "Text"
                 Tp(0) = 64
                 Tp(1) = 0
                 Tp(2) = 4
@@ -128,9 +128,9 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     For rCnt = 1 To rDt.Rows.Count - 1
                         cSQL = cSQL & cValues
                         For Fld = 0 To FieldNames.Length - 1
-                            If Ct(Fld) = "Numeric" Then
+                            If FieldTypes(Fld) = "Numeric" Then
                                 cSQL = cSQL + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(rDt.Rows(rCnt).Item(FieldNames(Fld)).ToString.Trim, "NULL", 2) + ", "
-                            ElseIf Ct(Fld) = "Date" Then
+                            ElseIf FieldTypes(Fld) = "Date" Then
                                 cSQL = cSQL & If(rDt.Rows(rCnt).Item(FieldNames(Fld)).ToString.Trim = "", "NULL", "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(rDt.Rows(rCnt).Item(FieldNames(Fld)).ToString.Trim, "yyyy-MM-dd") & "'") & ", "
                             Else
                                 cSQL = cSQL & If(rDt.Rows(rCnt).Item(FieldNames(Fld)).ToString.Trim = "", "NULL", "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepSql(rDt.Rows(rCnt).Item(FieldNames(Fld)).ToString.Trim, Tp(Fld), "") & "'") & ", "
