@@ -27,7 +27,7 @@ Namespace App
                 If DictionaryAddIn.BinTransferForm IsNot Nothing Then
                     ' In SaveForm calls the first key slot is left empty and the document number
                     ' goes in the second. This is one position later than in OpenSpecs.
-                    Dim o As Object = SaveForm(DictionaryAddIn.BinTransferForm, True, "", DictionaryAddIn.BinTransferWindow.BinTransferDocumentNumber.Value.ToString(), "", "", "", "", "")
+                    Dim binTransferSaved As Object = SaveForm(DictionaryAddIn.BinTransferForm, True, "", DictionaryAddIn.BinTransferWindow.BinTransferDocumentNumber.Value.ToString(), "", "", "", "", "")
                 End If
             End If
             OpenSpecs(DictionaryAddIn.BinTransferForm, False, DictionaryAddIn.BinTransferWindow.BinTransferDocumentNumber.Value.ToString(), DictionaryAddIn.BinTransferWindow.ItemNumber.Value.ToString(), DictionaryAddIn.BinTransferWindow.LocationCode.Value.ToString(), DictionaryAddIn.BinTransferWindow.LocalFromBin.Value.ToString(), DictionaryAddIn.BinTransferWindow.LocalToBin.Value.ToString(), "", "")
@@ -36,8 +36,8 @@ Namespace App
         Public Shared Sub SubmitBinTransferPair(sender As Object, e As EventArgs)
             ' Both companion forms are saved under the same bin transfer document number, so the
             ' lot selections stay grouped with their transfer. The returned values are not used.
-            Dim o As Object = SaveForm(DictionaryAddIn.BinTransferForm, True, "", DictionaryAddIn.BinTransferWindow.BinTransferDocumentNumber.Value.ToString(), "", "", "", "", "")
-            Dim u As Object = SaveForm(DictionaryAddIn.LotSelectionForm, True, "", DictionaryAddIn.BinTransferWindow.BinTransferDocumentNumber.Value.ToString(), "", "", "", "", "")
+            Dim binTransferSaved As Object = SaveForm(DictionaryAddIn.BinTransferForm, True, "", DictionaryAddIn.BinTransferWindow.BinTransferDocumentNumber.Value.ToString(), "", "", "", "", "")
+            Dim lotSelectionSaved As Object = SaveForm(DictionaryAddIn.LotSelectionForm, True, "", DictionaryAddIn.BinTransferWindow.BinTransferDocumentNumber.Value.ToString(), "", "", "", "", "")
         End Sub
 
         Public Shared Sub TransferBinDetailPosted(sender As Object, e As EventArgs)
@@ -153,7 +153,7 @@ Namespace App
             ' This saves with the flag set to False, unlike the bin transfer saves. The keys are
             ' the stock count ID and the trimmed item, shifted one slot as in the other SaveForm
             ' calls.
-            Dim r As Object = SaveForm(DictionaryAddIn.StockCountForm, False, "", DictionaryAddIn.StockCountWindow.StockCountId.Value.ToString(), DictionaryAddIn.StockCountWindow.LineScroll.ItemNumber.Value.ToString().Trim(), "", "", "", "")
+            Dim stockCountSaved As Object = SaveForm(DictionaryAddIn.StockCountForm, False, "", DictionaryAddIn.StockCountWindow.StockCountId.Value.ToString(), DictionaryAddIn.StockCountWindow.LineScroll.ItemNumber.Value.ToString().Trim(), "", "", "", "")
         End Sub
 
         Public Shared Sub LookupItem(sender As Object, e As EventArgs)

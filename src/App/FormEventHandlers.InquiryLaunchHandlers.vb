@@ -82,28 +82,28 @@ Partial Friend Class FormEventHandlers
     End Sub
 
     Shared Sub LaunchPmDistributionLookup(ByVal sender As Object, ByVal e As EventArgs)
-        Dim lo As String = LookupHandlers.FormatAccountNumber(DictionaryAddIn.PmDistributionWindow.DistributionScroll.DistributionAccountNumber.Value)
+        Dim accountNumber As String = LookupHandlers.FormatAccountNumber(DictionaryAddIn.PmDistributionWindow.DistributionScroll.DistributionAccountNumber.Value)
         ' The account is formatted first. If what remains is blank after taking out the text of
         ' string entries 108101 and 96365 and trimming, no usable account was formatted, so the
         ' scroll's account string is used in its place.
-        If lo.Replace(StringTable.ReadString(108101), "").Replace(StringTable.ReadString(96365), "").Trim = "" Then
-            lo = DictionaryAddIn.PmDistributionWindow.DistributionScroll.AccountNumberString.Value
+        If accountNumber.Replace(StringTable.ReadString(108101), "").Replace(StringTable.ReadString(96365), "").Trim = "" Then
+            accountNumber = DictionaryAddIn.PmDistributionWindow.DistributionScroll.AccountNumberString.Value
         End If
         ' The sequence number comes from the current record of the form's PmDistributionWorkOpen
         ' table, not from the scroll row. Both must point at the same distribution line.
-        OpenSpecs(DictionaryAddIn.PmDistributionKey, False, DictionaryAddIn.PmDistributionWindow.DocumentType.Value.ToString(), DictionaryAddIn.PmDistributionWindow.VoucherNumber.Value.ToString(), lo, DictionaryAddIn.PmDistributionForm.Tables.PmDistributionWorkOpen.DistributionSequenceNumber.Value.ToString(), "", "", "")
+        OpenSpecs(DictionaryAddIn.PmDistributionKey, False, DictionaryAddIn.PmDistributionWindow.DocumentType.Value.ToString(), DictionaryAddIn.PmDistributionWindow.VoucherNumber.Value.ToString(), accountNumber, DictionaryAddIn.PmDistributionForm.Tables.PmDistributionWorkOpen.DistributionSequenceNumber.Value.ToString(), "", "", "")
     End Sub
 
     Shared Sub LaunchPayablesFileLookup(ByVal sender As Object, ByVal e As EventArgs)
-        Dim lo As String = LookupHandlers.FormatAccountNumber(DictionaryAddIn.PayablesDistributionWindow.DistributionScroll.DistributionAccountNumber.Value)
+        Dim accountNumber As String = LookupHandlers.FormatAccountNumber(DictionaryAddIn.PayablesDistributionWindow.DistributionScroll.DistributionAccountNumber.Value)
         ' Same rule as LaunchPmDistributionLookup: if nothing is left after removing the two
         ' string-table texts and trimming, the scroll's account string is used.
-        If lo.Replace(StringTable.ReadString(108101), "").Replace(StringTable.ReadString(96365), "").Trim = "" Then
-            lo = DictionaryAddIn.PayablesDistributionWindow.DistributionScroll.AccountNumberString.Value
+        If accountNumber.Replace(StringTable.ReadString(108101), "").Replace(StringTable.ReadString(96365), "").Trim = "" Then
+            accountNumber = DictionaryAddIn.PayablesDistributionWindow.DistributionScroll.AccountNumberString.Value
         End If
         ' Only the file type goes through ParseKeyword. Voucher and account are passed as they
         ' stand.
-        OpenSpecs(DictionaryAddIn.PayablesFileKey, False, ParseKeyword(DictionaryAddIn.PayablesDistributionWindow.PayablesFileType.Value.ToString()), DictionaryAddIn.PayablesDistributionWindow.VoucherNumber.Value.ToString(), lo, "", "", "", "")
+        OpenSpecs(DictionaryAddIn.PayablesFileKey, False, ParseKeyword(DictionaryAddIn.PayablesDistributionWindow.PayablesFileType.Value.ToString()), DictionaryAddIn.PayablesDistributionWindow.VoucherNumber.Value.ToString(), accountNumber, "", "", "", "")
     End Sub
 
     Shared Sub LaunchBatchVendorLookup(ByVal sender As Object, ByVal e As EventArgs)

@@ -68,7 +68,7 @@ Namespace App
       ' Saves the same transfer line values before opening the form with them. SaveElasticData
       ' takes six values after the form while OpenSpecs takes seven, so the number of trailing
       ' blanks differs.
-      Dim aa As Object = SaveElasticData(DictionaryAddIn.TransferForm, DictionaryAddIn.TransferEntryWindow.OrderDocumentId.Value.ToString, DictionaryAddIn.TransferEntryWindow.TransferFromLocation.Value.ToString, DictionaryAddIn.TransferEntryWindow.LocationCode.Value.ToString, DictionaryAddIn.TransferEntryWindow.SvcTransferEntryScroll.ItemNumber.Value.ToString, DictionaryAddIn.TransferEntryWindow.SvcTransferEntryScroll.LineItemSequence.Value.ToString, "")
+      Dim transferSaved As Object = SaveElasticData(DictionaryAddIn.TransferForm, DictionaryAddIn.TransferEntryWindow.OrderDocumentId.Value.ToString, DictionaryAddIn.TransferEntryWindow.TransferFromLocation.Value.ToString, DictionaryAddIn.TransferEntryWindow.LocationCode.Value.ToString, DictionaryAddIn.TransferEntryWindow.SvcTransferEntryScroll.ItemNumber.Value.ToString, DictionaryAddIn.TransferEntryWindow.SvcTransferEntryScroll.LineItemSequence.Value.ToString, "")
       OpenSpecs(DictionaryAddIn.TransferForm, False, DictionaryAddIn.TransferEntryWindow.OrderDocumentId.Value.ToString, DictionaryAddIn.TransferEntryWindow.TransferFromLocation.Value.ToString, DictionaryAddIn.TransferEntryWindow.LocationCode.Value.ToString, DictionaryAddIn.TransferEntryWindow.SvcTransferEntryScroll.ItemNumber.Value.ToString, DictionaryAddIn.TransferEntryWindow.SvcTransferEntryScroll.LineItemSequence.Value.ToString, "", "")
     End Sub
 
@@ -104,7 +104,7 @@ Namespace App
       End If
       ' Unlike QueryTransferEntry, this passes True, leaves the first value blank and sends no
       ' item or line sequence. Only the document id and the two locations go to the form.
-      Dim aa As Object = SaveForm(DictionaryAddIn.TransferForm, True, "", DictionaryAddIn.TransferOrderDocumentId, DictionaryAddIn.TransferEntryWindow.TransferFromLocation.Value.ToString, DictionaryAddIn.TransferEntryWindow.LocationCode.Value.ToString, "", "", "")
+      Dim transferSaved As Object = SaveForm(DictionaryAddIn.TransferForm, True, "", DictionaryAddIn.TransferOrderDocumentId, DictionaryAddIn.TransferEntryWindow.TransferFromLocation.Value.ToString, DictionaryAddIn.TransferEntryWindow.LocationCode.Value.ToString, "", "", "")
       ' Cleared only after SaveForm returns, so the next apply falls back to the window again
       ' unless CopyOrderDocumentId runs first.
       DictionaryAddIn.TransferOrderDocumentId = ""
@@ -113,7 +113,7 @@ Namespace App
     Public Shared Sub QueryTransferEntry(sender As Object, e As EventArgs)
       ' Reads the item number and line sequence from the scroll's current row, so the result
       ' depends on which line is selected when this runs.
-      Dim z As Object = SaveForm(DictionaryAddIn.TransferForm, False, "", DictionaryAddIn.TransferEntryWindow.OrderDocumentId.Value.ToString, DictionaryAddIn.TransferEntryWindow.TransferFromLocation.Value.ToString, DictionaryAddIn.TransferEntryWindow.LocationCode.Value.ToString, DictionaryAddIn.TransferEntryWindow.SvcTransferEntryScroll.ItemNumber.Value.ToString, DictionaryAddIn.TransferEntryWindow.SvcTransferEntryScroll.LineItemSequence.Value.ToString, "")
+      Dim transferSaved As Object = SaveForm(DictionaryAddIn.TransferForm, False, "", DictionaryAddIn.TransferEntryWindow.OrderDocumentId.Value.ToString, DictionaryAddIn.TransferEntryWindow.TransferFromLocation.Value.ToString, DictionaryAddIn.TransferEntryWindow.LocationCode.Value.ToString, DictionaryAddIn.TransferEntryWindow.SvcTransferEntryScroll.ItemNumber.Value.ToString, DictionaryAddIn.TransferEntryWindow.SvcTransferEntryScroll.LineItemSequence.Value.ToString, "")
     End Sub
 
     Public Shared Sub CloseLookupWindow(sender As Object, e As EventArgs)

@@ -143,11 +143,11 @@ Namespace App
         Public Shared Sub ExportJournalLineValue(ByVal sender As Object, ByVal e As System.EventArgs)
             ' SaveForm takes an extra empty argument before the keys, so each key sits one
             ' position later than it does in OpenSpecs.
-            Dim lq As Object = SaveForm(DictionaryAddIn.JournalEntryElastic, False, "", DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.AccountIndex.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.SequenceLine.Value.ToString, "", "", "")
+            Dim journalEntrySaved As Object = SaveForm(DictionaryAddIn.JournalEntryElastic, False, "", DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.AccountIndex.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.SequenceLine.Value.ToString, "", "", "")
         End Sub
         Public Shared Sub ValidateJournalLine(ByVal sender As Object, ByVal e As System.EventArgs)
             ' Sends the same SaveForm call and keys as ExportJournalLineValue.
-            Dim lq As Object = SaveForm(DictionaryAddIn.JournalElasticForm, False, "", DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.AccountIndex.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.SequenceLine.Value.ToString, "", "", "")
+            Dim journalSaved As Object = SaveForm(DictionaryAddIn.JournalElasticForm, False, "", DictionaryAddIn.JournalEntryWindow.JournalEntry.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.AccountIndex.Value.ToString, DictionaryAddIn.JournalEntryWindow.TransactionScroll.SequenceLine.Value.ToString, "", "", "")
         End Sub
     End Class
 End Namespace

@@ -28,7 +28,7 @@ Partial Friend Class FormEventHandlers
     Public Shared Sub SelectCheckbookTransaction(ByVal sender As Object, ByVal e As System.EventArgs)
         ' SaveForm's first text slot is left empty and the keys start in the second slot, one
         ' position later than in OpenSpecs. Keep that offset when adding or moving keys.
-        Dim x As Object = SaveForm(DictionaryAddIn.CheckbookTransactionForm, True, "", DictionaryAddIn.CheckbookTransactionWindow.CheckbookId.Value.ToString, DictionaryAddIn.CheckbookTransactionWindow.CmTrxNumber.Value.ToString, LookupHandlers.GetSqlColumnText(LookupHandlers.FormatAccountNumber(DictionaryAddIn.CheckbookTransactionWindow.CmTrxDistributions.AccountNumber.Value)), CStr(CInt(DictionaryAddIn.CheckbookTransactionWindow.CmTrxDistributions.DistributionSequenceNumber)), "", "")
+        Dim checkbookTransactionSaved As Object = SaveForm(DictionaryAddIn.CheckbookTransactionForm, True, "", DictionaryAddIn.CheckbookTransactionWindow.CheckbookId.Value.ToString, DictionaryAddIn.CheckbookTransactionWindow.CmTrxNumber.Value.ToString, LookupHandlers.GetSqlColumnText(LookupHandlers.FormatAccountNumber(DictionaryAddIn.CheckbookTransactionWindow.CmTrxDistributions.AccountNumber.Value)), CStr(CInt(DictionaryAddIn.CheckbookTransactionWindow.CmTrxDistributions.DistributionSequenceNumber)), "", "")
     End Sub
 
     Public Shared Sub ShowCustomer(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -36,7 +36,7 @@ Partial Friend Class FormEventHandlers
     End Sub
 
     Public Shared Sub SelectCustomer(ByVal sender As Object, ByVal e As System.EventArgs)
-        Dim n As Object = SaveForm(DictionaryAddIn.FirstGridForm, False, "", DictionaryAddIn.CustomerWindow.CustomerNumber.Value.ToString, "", "", "", "", "")
+        Dim customerSaved As Object = SaveForm(DictionaryAddIn.FirstGridForm, False, "", DictionaryAddIn.CustomerWindow.CustomerNumber.Value.ToString, "", "", "", "", "")
     End Sub
 
     Public Shared Sub ShowItem(ByVal sender As Object, ByVal e As System.EventArgs)
