@@ -210,7 +210,7 @@ Partial Friend Class FormEventHandlers
                 ' Every key is read from PurchasingWindow after the dialog has closed. The record
                 ' opened is whatever PO, vendor, item, line and ordinal the window holds at that
                 ' moment.
-                Dim asdf = SaveForm(DictionaryAddIn.PoForm, False, "", DictionaryAddIn.PurchasingWindow.PoNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.VendorId.Value.ToString, DictionaryAddIn.PurchasingWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.Ord.Value.ToString, "")
+                Dim poSaved = SaveForm(DictionaryAddIn.PoForm, False, "", DictionaryAddIn.PurchasingWindow.PoNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.VendorId.Value.ToString, DictionaryAddIn.PurchasingWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.Ord.Value.ToString, "")
             End If
         End If
     End Sub
@@ -222,7 +222,7 @@ Partial Friend Class FormEventHandlers
 
         If e.Message.Contains(StringTable.ReadString(781688)) Then   'Line Numbers (Selection List)
             If e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button1 Then
-                Dim asdf = SaveForm(DictionaryAddIn.PoForm, False, "", DictionaryAddIn.PurchasingWindow.PoNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.VendorId.Value.ToString, DictionaryAddIn.PurchasingWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.Ord.Value.ToString, "")
+                Dim poSaved = SaveForm(DictionaryAddIn.PoForm, False, "", DictionaryAddIn.PurchasingWindow.PoNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.VendorId.Value.ToString, DictionaryAddIn.PurchasingWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PurchasingWindow.Ord.Value.ToString, "")
             End If
         End If
     End Sub
