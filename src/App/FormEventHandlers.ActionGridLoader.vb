@@ -14,8 +14,8 @@ Partial Class FormEventHandlers
     ''' ancestor. Each stage has its own Try, so a failure shows a message and leaves the grid in
     ''' whatever state it had reached.
     ''' </summary>
-    Public Shared Sub OnLoadGrid(ByVal choost As Object, ByVal f As EventArgs)
-        Dim tgpcm As New SqlCommand
+    Public Shared Sub OnLoadGrid(ByVal sender As Object, ByVal e As EventArgs)
+        Dim command As New SqlCommand
         Dim strSQL As String
         Dim rw As iGRow
         Dim ds As New DataSet
@@ -33,7 +33,7 @@ Partial Class FormEventHandlers
         ' Returns before any control is touched, so the grid keeps its earlier contents when the
         ' add-in may not proceed.
         If Not LookupHandlers.IsConnectionReady() Then
-            Dim ao As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(807242), StringTable.ReadString(807550), 0, 0, "", Color.Gold, StringTable.ReadString(12546))
+            Dim shown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(807242), StringTable.ReadString(807550), 0, 0, "", Color.Gold, StringTable.ReadString(12546))
             Exit Sub
         End If
         imgList.Images.Add(ImageResources.TGPR_attachments)
@@ -59,31 +59,31 @@ Partial Class FormEventHandlers
         Try
             ' Ancestors are tested from farthest to nearest, and each match overwrites the last,
             ' so the closest frmElastic wins.
-            If choost.Parent.Parent IsNot Nothing AndAlso choost.Parent.Parent.Parent IsNot Nothing AndAlso choost.Parent.Parent.Parent.Parent IsNot Nothing AndAlso choost.Parent.Parent.Parent.Parent.Parent IsNot Nothing Then
-                If choost.Parent.Parent.Parent.Parent.Parent.GetType() Is GetType(daltaDex.frmElastic) Then
-                    parentForm = choost.Parent.Parent.Parent.Parent.Parent
+            If sender.Parent.Parent IsNot Nothing AndAlso sender.Parent.Parent.Parent IsNot Nothing AndAlso sender.Parent.Parent.Parent.Parent IsNot Nothing AndAlso sender.Parent.Parent.Parent.Parent.Parent IsNot Nothing Then
+                If sender.Parent.Parent.Parent.Parent.Parent.GetType() Is GetType(daltaDex.frmElastic) Then
+                    parentForm = sender.Parent.Parent.Parent.Parent.Parent
                 End If
             End If
-            If choost.Parent.Parent IsNot Nothing AndAlso choost.Parent.Parent.Parent IsNot Nothing AndAlso choost.Parent.Parent.Parent.Parent IsNot Nothing Then
-                If choost.Parent.Parent.Parent.Parent.GetType() Is GetType(daltaDex.frmElastic) Then
-                    parentForm = choost.Parent.Parent.Parent.Parent
+            If sender.Parent.Parent IsNot Nothing AndAlso sender.Parent.Parent.Parent IsNot Nothing AndAlso sender.Parent.Parent.Parent.Parent IsNot Nothing Then
+                If sender.Parent.Parent.Parent.Parent.GetType() Is GetType(daltaDex.frmElastic) Then
+                    parentForm = sender.Parent.Parent.Parent.Parent
                 End If
             End If
-            If choost.Parent.Parent IsNot Nothing AndAlso choost.Parent.Parent.Parent IsNot Nothing Then
-                If choost.Parent.Parent.Parent.GetType() Is GetType(daltaDex.frmElastic) Then
-                    parentForm = choost.Parent.Parent.Parent
+            If sender.Parent.Parent IsNot Nothing AndAlso sender.Parent.Parent.Parent IsNot Nothing Then
+                If sender.Parent.Parent.Parent.GetType() Is GetType(daltaDex.frmElastic) Then
+                    parentForm = sender.Parent.Parent.Parent
                 End If
             End If
-            If choost.Parent.Parent IsNot Nothing Then
-                If choost.Parent.Parent.GetType() Is GetType(daltaDex.frmElastic) Then
-                    parentForm = choost.Parent.Parent
+            If sender.Parent.Parent IsNot Nothing Then
+                If sender.Parent.Parent.GetType() Is GetType(daltaDex.frmElastic) Then
+                    parentForm = sender.Parent.Parent
                 End If
             End If
             If parentForm Is Nothing Then Exit Sub
             ' Guards the late-bound assignment below; any other control type under that name
             ' leaves the method without changes.
-            If Not choost.Parent.Controls(StringTable.ReadString(801478)).GetType.ToString.Contains(StringTable.ReadString(807575)) Then Exit Sub
-            grid = choost.Parent.Controls(StringTable.ReadString(801478))
+            If Not sender.Parent.Controls(StringTable.ReadString(801478)).GetType.ToString.Contains(StringTable.ReadString(807575)) Then Exit Sub
+            grid = sender.Parent.Controls(StringTable.ReadString(801478))
             grid.Rows.Clear()
             grid.Cols.Clear()
 
@@ -99,12 +99,12 @@ Partial Class FormEventHandlers
             ' DictionaryAddIn.
             DictionaryAddIn.EnsureConnected(False)
             DictionaryAddIn.WriteTrace(StringTable.ReadString(807624), StringTable.ReadString(9819), StringTable.ReadString(109851))
-            lblTitle = choost.Parent.Controls(StringTable.ReadString(801701)).Controls(StringTable.ReadString(801465))
+            lblTitle = sender.Parent.Controls(StringTable.ReadString(801701)).Controls(StringTable.ReadString(801465))
             DictionaryAddIn.WriteTrace(StringTable.ReadString(807673) & If(lblTitle Is Nothing, "", lblTitle.Name), StringTable.ReadString(9819), StringTable.ReadString(109851))
-            Dim dd10 = DictionaryAddIn.WriteTrace(StringTable.ReadString(807673) & If(lblTitle Is Nothing, "", lblTitle.Name), StringTable.ReadString(9819), StringTable.ReadString(109851))
+            Dim titleTraced = DictionaryAddIn.WriteTrace(StringTable.ReadString(807673) & If(lblTitle Is Nothing, "", lblTitle.Name), StringTable.ReadString(9819), StringTable.ReadString(109851))
 
             If lblTitle IsNot Nothing Then lblTitle.Text = StringTable.ReadString(807706) & parentForm.GPTable1 & StringTable.ReadString(807721) & parentForm.Key1
-            Dim dd6 = DictionaryAddIn.WriteTrace(StringTable.ReadString(807673) & parentForm.GPTable1, StringTable.ReadString(9819), StringTable.ReadString(109851))
+            Dim tableTraced = DictionaryAddIn.WriteTrace(StringTable.ReadString(807673) & parentForm.GPTable1, StringTable.ReadString(9819), StringTable.ReadString(109851))
             grid.Cols.Clear()
             grid.Rows.Clear()
 
@@ -215,11 +215,11 @@ Partial Class FormEventHandlers
                 ' fragment are covered. Two different tokens map to each of Tab2 and Space2.
                 strSQL = strSQL.Replace(StringTable.ReadString(806803), DictionaryAddIn.ServerName2).Replace(StringTable.ReadString(806818), DictionaryAddIn.ServerName2).Replace(StringTable.ReadString(806833), DictionaryAddIn.Space2).Replace(StringTable.ReadString(806844), DictionaryAddIn.Tab2).Replace(StringTable.ReadString(801528), DictionaryAddIn.Tab2).Replace(StringTable.ReadString(801600), DictionaryAddIn.Space2)
 
-                tgpcm.CommandType = CommandType.Text
-                tgpcm.CommandText = strSQL
-                tgpcm.Connection = DictionaryAddIn.ReportConnection
+                command.CommandType = CommandType.Text
+                command.CommandText = strSQL
+                command.Connection = DictionaryAddIn.ReportConnection
 
-                da = New SqlDataAdapter(tgpcm)
+                da = New SqlDataAdapter(command)
                 Try
                     ' Fill opens the connection itself if it is closed and returns it to its prior
                     ' state.
@@ -299,12 +299,12 @@ Partial Class FormEventHandlers
                 End Try
 
             Catch ex As Exception
-                Dim bool1 As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(814074), 0, 0, "", Nothing, StringTable.ReadString(12546))
+                Dim errorShown As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(814074), 0, 0, "", Nothing, StringTable.ReadString(12546))
             End Try
         Catch ex As Exception
             ' The message includes the server, space and tab values used for substitution, to help
             ' trace a failure in the earlier stages.
-            Dim bool2 As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(814129) & DictionaryAddIn.ServerName2 & StringTable.ReadString(814228) & DictionaryAddIn.Space2 & StringTable.ReadString(814245) & DictionaryAddIn.Tab2 & StringTable.ReadString(814268) & ex.Message, StringTable.ReadString(801824), 0, 0, "", Nothing, StringTable.ReadString(12546))
+            Dim serverErrorShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(814129) & DictionaryAddIn.ServerName2 & StringTable.ReadString(814228) & DictionaryAddIn.Space2 & StringTable.ReadString(814245) & DictionaryAddIn.Tab2 & StringTable.ReadString(814268) & ex.Message, StringTable.ReadString(801824), 0, 0, "", Nothing, StringTable.ReadString(12546))
         End Try
     End Sub
 
