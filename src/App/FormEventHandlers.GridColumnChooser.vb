@@ -18,7 +18,7 @@ Partial Friend Class FormEventHandlers
 
 #Region "Column Chooser"
     Private Shared Sub OnColumnChooserClick(sender As Object, e As EventArgs)
-        Dim r1 As DialogResult = fColumnChooser.ShowAllColumnsDialog()
+        Dim answer As DialogResult = fColumnChooser.ShowAllColumnsDialog()
     End Sub
 
     Private Shared Sub OnColumnChooserClosed(sender As Object, e As EventArgs)

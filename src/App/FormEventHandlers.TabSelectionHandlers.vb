@@ -11,17 +11,17 @@ Partial Class FormEventHandlers
             If sender.GetType() Is GetType(TabControl) Then
                 Select Case True
                     Case Else
-                        Dim tc As TabControl = sender
+                        Dim tabs As TabControl = sender
                         ' Frm is resolved at run time because sender is typed Object; if it is
                         ' missing, the catch below reports it.
-                        Dim T As frmElastic = sender.Frm
-                        If tc.SelectedTab.Name.ToString = "TabCountries" Then
+                        Dim elasticForm As frmElastic = sender.Frm
+                        If tabs.SelectedTab.Name.ToString = "TabCountries" Then
 
                         End If
                 End Select
             End If
         Catch ex As Exception
-            Dim r = MessageBox.Show("Error: " & ex.Message)
+            Dim answer = MessageBox.Show("Error: " & ex.Message)
         End Try
 
     End Sub
@@ -32,19 +32,19 @@ Partial Class FormEventHandlers
                 Select Case True
                     Case Else
 
-                        Dim tc As TabControl = sender
-                        Dim T As frmElastic = sender.Frm
+                        Dim tabs As TabControl = sender
+                        Dim elasticForm As frmElastic = sender.Frm
                         ' Pending edits are saved first so the reload below does not overwrite
                         ' them.
-                        If T.AmIChanged Then
-                            Dim r = SaveFormData(T, T.Key1, T.Key2, T.Key3, T.Key4, T.Key5, T.Key6)
+                        If elasticForm.AmIChanged Then
+                            Dim saved = SaveFormData(elasticForm, elasticForm.Key1, elasticForm.Key2, elasticForm.Key3, elasticForm.Key4, elasticForm.Key5, elasticForm.Key6)
                         End If
 
-                        LoadElasticData(T, True, T.Key1, T.Key2, T.Key3, T.Key4, T.Key5, T.Key6, tc.SelectedTab.Name.ToString)
+                        LoadElasticData(elasticForm, True, elasticForm.Key1, elasticForm.Key2, elasticForm.Key3, elasticForm.Key4, elasticForm.Key5, elasticForm.Key6, tabs.SelectedTab.Name.ToString)
                 End Select
             End If
         Catch ex As Exception
-            Dim r = MessageBox.Show("Error: " & ex.Message)
+            Dim answer = MessageBox.Show("Error: " & ex.Message)
         End Try
 
     End Sub
@@ -55,16 +55,16 @@ Partial Class FormEventHandlers
                 Select Case True
                     Case Else
 
-                        Dim tc As TabControl = sender
-                        Dim T As frmElastic = sender.Frm
+                        Dim tabs As TabControl = sender
+                        Dim elasticForm As frmElastic = sender.Frm
                         ' Saves every time, even when nothing changed.
-                        Dim r = SaveFormData(T, T.Key1, T.Key2, T.Key3, T.Key4, T.Key5, T.Key6)
-                        PopulateControlsFromKeys(T, tc.SelectedTab.Name.ToString)
+                        Dim saved = SaveFormData(elasticForm, elasticForm.Key1, elasticForm.Key2, elasticForm.Key3, elasticForm.Key4, elasticForm.Key5, elasticForm.Key6)
+                        PopulateControlsFromKeys(elasticForm, tabs.SelectedTab.Name.ToString)
                 End Select
             End If
         Catch ex As Exception
             ' e.Cancel is never set, so the tab switch goes ahead even after an error.
-            Dim r = MessageBox.Show("Error: " & ex.Message)
+            Dim answer = MessageBox.Show("Error: " & ex.Message)
         End Try
 
     End Sub
