@@ -47,37 +47,37 @@ Namespace App
                 ' The container is attached to the page before anything else can fail, so an
                 ' exception later leaves an empty or partial container on the page.
                 page.Controls.Add(container)
-                Dim package As New daltaDex.advFiles
+                Dim filesControl As New daltaDex.advFiles
                 ''
-                package.Tag = windowName & "_TabPage"
-                package.btnScanner.Tag = package.Tag
+                filesControl.Tag = windowName & "_TabPage"
+                filesControl.btnScanner.Tag = filesControl.Tag
                 ''
-                package.GPWindowName = windowName
-                package.GPTarget = ""
-                package.AllowDrop = True
-                package.SQLScript = ""
-                package.MainForm = True
-                AddHandler package.advAddFile, AddressOf SaveFileToDatabase
-                AddHandler package.advRenameFile, AddressOf RenameSelectedItems
-                AddHandler package.advDeleteFile, AddressOf DeleteSelectedItems
-                AddHandler package.advSaveAs, AddressOf SaveAttachment
-                AddHandler package.advCategory, AddressOf EditSelectedItems
-                AddHandler package.advOpenFile, AddressOf OpenAttachment
-                AddHandler package.advFileInfo, AddressOf ShowFirstItemDetails
-                AddHandler package.advFillWindow, AddressOf BringPanelToFront
-                AddHandler package.advDontFillWindow, AddressOf AnchorControlOnLoad
+                filesControl.GPWindowName = windowName
+                filesControl.GPTarget = ""
+                filesControl.AllowDrop = True
+                filesControl.SQLScript = ""
+                filesControl.MainForm = True
+                AddHandler filesControl.advAddFile, AddressOf SaveFileToDatabase
+                AddHandler filesControl.advRenameFile, AddressOf RenameSelectedItems
+                AddHandler filesControl.advDeleteFile, AddressOf DeleteSelectedItems
+                AddHandler filesControl.advSaveAs, AddressOf SaveAttachment
+                AddHandler filesControl.advCategory, AddressOf EditSelectedItems
+                AddHandler filesControl.advOpenFile, AddressOf OpenAttachment
+                AddHandler filesControl.advFileInfo, AddressOf ShowFirstItemDetails
+                AddHandler filesControl.advFillWindow, AddressOf BringPanelToFront
+                AddHandler filesControl.advDontFillWindow, AddressOf AnchorControlOnLoad
                 If DictionaryAddIn.UseScanner Then
-                    AddHandler package.advScanner, AddressOf OpenFileView
+                    AddHandler filesControl.advScanner, AddressOf OpenFileView
                 End If
                 ''
-                package.Left = 1
+                filesControl.Left = 1
                 ' 68 sits just below the visible bottom edge of the title label, which is placed
                 ' at Top -20 with Height 87, i.e. -20 + 87 = 67.
-                package.Top = 68
-                package.Width = container.Width - 15
-                package.Height = container.Height - 70
-                package.Visible = True
-                package.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
+                filesControl.Top = 68
+                filesControl.Width = container.Width - 15
+                filesControl.Height = container.Height - 70
+                filesControl.Visible = True
+                filesControl.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
                 ''
                 ''Read Stored Column Order
                 ''
@@ -100,31 +100,31 @@ Namespace App
                             ' The stored order is applied before the extra field columns are added
                             ' below, so stored indices can only refer to the base columns. An
                             ' index past the column count throws.
-                            package.nListView.Columns(CInt(stC1)).DisplayIndex = CInt(stC2)
+                            filesControl.nListView.Columns(CInt(stC1)).DisplayIndex = CInt(stC2)
                         End If
                     Next
                 End If
 
-                Dim com As New SqlCommand
+                Dim command As New SqlCommand
                 Dim rdr As SqlDataReader
-                com.CommandText =
+                command.CommandText =
                                            "SELECT Campo FROM dbo.ZLandeNoCategory " _
                                          & "WHERE DocType = 'ZADVRECORDFIELDS'"
-                com.Connection = DictionaryAddIn.FourthConnection
-                com.CommandType = CommandType.Text
-                rdr = com.ExecuteReader
+                command.Connection = DictionaryAddIn.FourthConnection
+                command.CommandType = CommandType.Text
+                rdr = command.ExecuteReader
                 Try
                     ' Each returned field name becomes one more list column. HasExtraFields stays
                     ' False when the query returns no rows.
                     Do While rdr.Read()
-                        package.nListView.Columns.Add(rdr.Item(0))
-                        package.HasExtraFields = True
+                        filesControl.nListView.Columns.Add(rdr.Item(0))
+                        filesControl.HasExtraFields = True
                     Loop
                 Finally
                     rdr.Close()
                 End Try
                 ''
-                container.Controls.Add(package)
+                container.Controls.Add(filesControl)
                 ''
                 Dim lblAxT As New Label
                 ''
@@ -154,7 +154,7 @@ Namespace App
                 ''
             Catch ex As Exception
                 ' The ShowMessage result is not used. This branch only reports the error.
-                Dim t As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(801757) & ex.Message, StringTable.ReadString(801824), 0, 0, "", Nothing, StringTable.ReadString(12546))
+                Dim shown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(801757) & ex.Message, StringTable.ReadString(801824), 0, 0, "", Nothing, StringTable.ReadString(12546))
             End Try
 
 
@@ -166,11 +166,11 @@ Namespace App
         ''' </summary>
         Private Shared Sub OnGridKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
             ''
-            Dim gr As TenTec.Windows.iGridLib.iGrid = CType(sender, TenTec.Windows.iGridLib.iGrid)
+            Dim grid As TenTec.Windows.iGridLib.iGrid = CType(sender, TenTec.Windows.iGridLib.iGrid)
             ''
             If e.KeyCode = Keys.C Then
                 If e.Modifiers = Keys.Control Then
-                    Dim helper As New ClipboardHelper(gr)
+                    Dim helper As New ClipboardHelper(grid)
                     helper.CopySelectedCellsToClipboard()
                 End If
             End If
@@ -178,17 +178,17 @@ Namespace App
 
         Private Shared Sub OnCellClickLoadGrid(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellClickEventArgs)
             If Not DictionaryAddIn.GridEnabled Then Exit Sub
-            Dim sender1 As TenTec.Windows.iGridLib.iGrid = CType(sender, TenTec.Windows.iGridLib.iGrid)
+            Dim clickedGrid As TenTec.Windows.iGridLib.iGrid = CType(sender, TenTec.Windows.iGridLib.iGrid)
             ''
-            Dim cell As TenTec.Windows.iGridLib.iGCell = sender1.Rows(e.RowIndex).Cells(e.ColIndex)
-            Dim iG As TenTec.Windows.iGridLib.iGrid = CType(sender.InnerGrid, TenTec.Windows.iGridLib.iGrid)
-            Dim sender1row As TenTec.Windows.iGridLib.iGRow = sender1.Rows(e.RowIndex)
+            Dim cell As TenTec.Windows.iGridLib.iGCell = clickedGrid.Rows(e.RowIndex).Cells(e.ColIndex)
+            Dim innerGrid As TenTec.Windows.iGridLib.iGrid = CType(sender.InnerGrid, TenTec.Windows.iGridLib.iGrid)
+            Dim clickedRow As TenTec.Windows.iGridLib.iGRow = clickedGrid.Rows(e.RowIndex)
             ' Only cell values longer than 9 characters that start with "INSERITO" load detail
             ' rows. Any other click does nothing.
             If cell.Value IsNot Nothing AndAlso cell.Value.ToString.Trim.Length > 9 Then
                 If cell.Value.ToString.Substring(0, 8) = "INSERITO" Then
                     DictionaryAddIn.EnsureConnected(False)
-                    Dim centinello1 = LookupHandlers.LoadSecondaryStatus()
+                    Dim secondaryStatus = LookupHandlers.LoadSecondaryStatus()
                     ''
                     Dim sqlText As String = "SELECT i.[Sequenza],a.[Titolo],a.[Descrizione],i.[Comand] FROM dbo.ZLandeNoAccount a, dbo.ZLandeNoAccountInfo i " _
                                                   & "WHERE a.[DataBase] = @advdb AND a.[Company] = @company AND a.[ContabId] = @contab " _
@@ -200,33 +200,33 @@ Namespace App
                                      .Replace("@contab", "" & DictionaryAddIn.Space2 & "") _
                                      .Replace("@azienda", "" & DictionaryAddIn.Tab2 & "")
 
-                    Dim com As SqlCommand = New SqlCommand(sqlText, DictionaryAddIn.Connection)
+                    Dim command As SqlCommand = New SqlCommand(sqlText, DictionaryAddIn.Connection)
                     ''
                     If sqlText.Contains("@IDRec") Then
-                        Dim param As SqlParameter = com.Parameters.AddWithValue("@IDRec", sender1row.Cells("id").Value)
+                        Dim param As SqlParameter = command.Parameters.AddWithValue("@IDRec", clickedRow.Cells("id").Value)
                     End If
                     ''
                     Dim ds As DataSet = New DataSet
-                    Dim sqlDat As SqlDataAdapter = New SqlDataAdapter(com)
+                    Dim sqlDat As SqlDataAdapter = New SqlDataAdapter(command)
                     ''
-                    iG.Cols.Clear()
-                    iG.Rows.Clear()
+                    innerGrid.Cols.Clear()
+                    innerGrid.Rows.Clear()
                     Try
                         ds.Clear()
                         Dim Count As Integer = sqlDat.Fill(ds)
                         '' Errore di caricamento a causa delle righe vuote in griglia con le formule. Assegnato il BackGround Image a Nothing
-                        iG.BeginUpdate()
-                        iG.BackgroundImage = Nothing
-                        iG.FillWithData(ds.Tables(0))
-                        iG.AutoResizeCols = True
-                        For Each col As TenTec.Windows.iGridLib.iGCol In iG.Cols
+                        innerGrid.BeginUpdate()
+                        innerGrid.BackgroundImage = Nothing
+                        innerGrid.FillWithData(ds.Tables(0))
+                        innerGrid.AutoResizeCols = True
+                        For Each col As TenTec.Windows.iGridLib.iGCol In innerGrid.Cols
                             col.AutoWidth()
                         Next
-                        iG.EndUpdate()
-                        iG.Visible = True
-                        iG.Select()
+                        innerGrid.EndUpdate()
+                        innerGrid.Visible = True
+                        innerGrid.Select()
                     Catch ex As Exception
-                        Dim t As Boolean = DictionaryAddIn.ShowMessage(ex.Message & vbCrLf, "GPGrid_CellClick", 0, 0, "", Nothing, StringTable.ReadString(12546))
+                        Dim shown As Boolean = DictionaryAddIn.ShowMessage(ex.Message & vbCrLf, "GPGrid_CellClick", 0, 0, "", Nothing, StringTable.ReadString(12546))
                     End Try
 
                 End If
@@ -237,22 +237,22 @@ Namespace App
         Private Shared Sub ConfigureGridColumns(sender As Object, e As EventArgs)
             ' Senders that are not an iGrid are ignored.
             If sender.GetType Is GetType(TenTec.Windows.iGridLib.iGrid) Then
-                Dim gr As TenTec.Windows.iGridLib.iGrid = CType(sender, TenTec.Windows.iGridLib.iGrid)
+                Dim grid As TenTec.Windows.iGridLib.iGrid = CType(sender, TenTec.Windows.iGridLib.iGrid)
                 ''
-                gr.AutoWidthColMode = TenTec.Windows.iGridLib.iGAutoWidthColMode.HeaderAndCells
-                gr.Cols.AutoWidth()
-                gr.SearchAsType.Mode = TenTec.Windows.iGridLib.iGSearchAsTypeMode.Filter
-                gr.SelectionMode = TenTec.Windows.iGridLib.iGSelectionMode.MultiExtended
-                gr.AutoWidthColMode = TenTec.Windows.iGridLib.iGAutoWidthColMode.Cells
+                grid.AutoWidthColMode = TenTec.Windows.iGridLib.iGAutoWidthColMode.HeaderAndCells
+                grid.Cols.AutoWidth()
+                grid.SearchAsType.Mode = TenTec.Windows.iGridLib.iGSearchAsTypeMode.Filter
+                grid.SelectionMode = TenTec.Windows.iGridLib.iGSelectionMode.MultiExtended
+                grid.AutoWidthColMode = TenTec.Windows.iGridLib.iGAutoWidthColMode.Cells
                 ''
-                For ni As Integer = 0 To gr.Cols.Count - 1
-                    gr.Cols(ni).AutoWidth()
+                For columnIndex As Integer = 0 To grid.Cols.Count - 1
+                    grid.Cols(columnIndex).AutoWidth()
                     ' Each width is capped at 350 and given a floor of 50, so a long value cannot
                     ' push out the other columns and an empty column stays clickable.
-                    If gr.Cols(ni).Width > 350 Then
-                        gr.Cols(ni).Width = 350
+                    If grid.Cols(columnIndex).Width > 350 Then
+                        grid.Cols(columnIndex).Width = 350
                     End If
-                    gr.Cols(ni).MinWidth = 50
+                    grid.Cols(columnIndex).MinWidth = 50
                 Next
             End If
         End Sub
@@ -262,15 +262,15 @@ Namespace App
         ''' ds.Clear, and it sizes the inner grid's own columns.
         ''' </summary>
         Private Sub OnCellClickReloadGrid(ByVal sender As Object, ByVal e As TenTec.Windows.iGridLib.iGCellClickEventArgs)
-            Dim sender1 As TenTec.Windows.iGridLib.iGrid = CType(sender, TenTec.Windows.iGridLib.iGrid)
+            Dim clickedGrid As TenTec.Windows.iGridLib.iGrid = CType(sender, TenTec.Windows.iGridLib.iGrid)
             ''
-            Dim cell As TenTec.Windows.iGridLib.iGCell = sender1.Rows(e.RowIndex).Cells(e.ColIndex)
-            Dim iG As TenTec.Windows.iGridLib.iGrid = CType(sender.InnerGrid, TenTec.Windows.iGridLib.iGrid)
-            Dim sender1row As TenTec.Windows.iGridLib.iGRow = sender1.Rows(e.RowIndex)
+            Dim cell As TenTec.Windows.iGridLib.iGCell = clickedGrid.Rows(e.RowIndex).Cells(e.ColIndex)
+            Dim innerGrid As TenTec.Windows.iGridLib.iGrid = CType(sender.InnerGrid, TenTec.Windows.iGridLib.iGrid)
+            Dim clickedRow As TenTec.Windows.iGridLib.iGRow = clickedGrid.Rows(e.RowIndex)
             If cell.Value IsNot Nothing AndAlso cell.Value.ToString.Trim.Length > 9 Then
                 If cell.Value.ToString.Substring(0, 8) = "INSERITO" Then
                     DictionaryAddIn.EnsureConnected(False)
-                    Dim centinello1 = LookupHandlers.LoadSecondaryStatus()
+                    Dim secondaryStatus = LookupHandlers.LoadSecondaryStatus()
                     ''
                     Dim sqlText As String = "SELECT i.[Sequenza],a.[Titolo],a.[Descrizione],i.[Comand] FROM dbo.ZLandeNoAccount a, dbo.ZLandeNoAccountInfo i " _
                                                   & "WHERE a.[DataBase] = @advdb AND a.[Company] = @company AND a.[ContabId] = @contab " _
@@ -282,29 +282,29 @@ Namespace App
                                      .Replace("@contab", "" & DictionaryAddIn.Space2 & "") _
                                      .Replace("@azienda", "" & DictionaryAddIn.Tab2 & "")
 
-                    Dim com As SqlCommand = New SqlCommand(sqlText, DictionaryAddIn.Connection)
+                    Dim command As SqlCommand = New SqlCommand(sqlText, DictionaryAddIn.Connection)
                     ''
                     If sqlText.Contains("@IDRec") Then
-                        Dim param As SqlParameter = com.Parameters.AddWithValue("@IDRec", sender1row.Cells("id").Value)
+                        Dim param As SqlParameter = command.Parameters.AddWithValue("@IDRec", clickedRow.Cells("id").Value)
                     End If
                     ''
                     Dim ds As DataSet = New DataSet
-                    Dim sqlDat As SqlDataAdapter = New SqlDataAdapter(com)
+                    Dim sqlDat As SqlDataAdapter = New SqlDataAdapter(command)
                     ''
-                    iG.Cols.Clear()
-                    iG.Rows.Clear()
+                    innerGrid.Cols.Clear()
+                    innerGrid.Rows.Clear()
                     Try
                         Dim Count As Integer = sqlDat.Fill(ds)
-                        iG.BeginUpdate()
-                        iG.BackgroundImage = Nothing
-                        iG.FillWithData(ds.Tables(0))
-                        iG.AutoResizeCols = True
-                        For Each col As TenTec.Windows.iGridLib.iGCol In iG.Cols
+                        innerGrid.BeginUpdate()
+                        innerGrid.BackgroundImage = Nothing
+                        innerGrid.FillWithData(ds.Tables(0))
+                        innerGrid.AutoResizeCols = True
+                        For Each col As TenTec.Windows.iGridLib.iGCol In innerGrid.Cols
                             col.AutoWidth()
                         Next
-                        iG.EndUpdate()
-                        iG.Visible = True
-                        iG.Select()
+                        innerGrid.EndUpdate()
+                        innerGrid.Visible = True
+                        innerGrid.Select()
                     Catch ex As Exception
                         DictionaryAddIn.ShowMessage(ex.Message & vbCrLf, "GPGrid_CellClick", 0, 0, "", Nothing, StringTable.ReadString(12546))
                     End Try
@@ -325,7 +325,7 @@ Namespace App
         ''' Each call toggles the layout. With no merged cells it merges SEQUENZA, NOMECAMPO and
         ''' MERGED_COL, and otherwise it unmerges them. All three columns must exist.
         ''' </summary>
-        Private Shared Sub ApplyMergedCellLayout(ByVal gr As TenTec.Windows.iGridLib.iGrid)
+        Private Shared Sub ApplyMergedCellLayout(ByVal grid As TenTec.Windows.iGridLib.iGrid)
 
 
             ''
@@ -334,24 +334,24 @@ Namespace App
             Try
 
                 ''
-                If gr.MergedCells.Count = 0 Then
+                If grid.MergedCells.Count = 0 Then
                     ''
-                    gr.GroupBox.Visible = False
+                    grid.GroupBox.Visible = False
                     ' The even-row colour is removed while cells are merged and restored at the
                     ' unmerge step below.
-                    gr.BackColorEvenRows = Nothing
-                    gr.Cols("MERGED_COL").Visible = True
-                    Dim mcols(2) As String
-                    mcols(0) = "SEQUENZA"
-                    mcols(1) = "NOMECAMPO"
-                    mcols(2) = "MERGED_COL"
-                    gr.MergeCellsInCols(mcols, mergeStyle)
-                    gr.Cols(0).CellStyle.FitContentsInViewport = CType(2, TenTec.Windows.iGridLib.iGCellFitContentsInViewport)
+                    grid.BackColorEvenRows = Nothing
+                    grid.Cols("MERGED_COL").Visible = True
+                    Dim mergedColumns(2) As String
+                    mergedColumns(0) = "SEQUENZA"
+                    mergedColumns(1) = "NOMECAMPO"
+                    mergedColumns(2) = "MERGED_COL"
+                    grid.MergeCellsInCols(mergedColumns, mergeStyle)
+                    grid.Cols(0).CellStyle.FitContentsInViewport = CType(2, TenTec.Windows.iGridLib.iGCellFitContentsInViewport)
                     Dim stMerged As String = ""
-                    For Each row As Object In gr.Rows
+                    For Each row As Object In grid.Rows
                         ' A row whose cell at index 1 is in the merged set starts a new group, and
                         ' its text becomes the value the following rows are compared against.
-                        If gr.MergedCells.Contains(CType(CallByName(row, StringTable.ReadString(798861), CallType.Get, 1), TenTec.Windows.iGridLib.iGCell)) Then
+                        If grid.MergedCells.Contains(CType(CallByName(row, StringTable.ReadString(798861), CallType.Get, 1), TenTec.Windows.iGridLib.iGCell)) Then
                             stMerged = CallByName(row, StringTable.ReadString(798861), CallType.Get, 1).Text
                         End If
                         ' Rows matching the current group text get 22 and all other rows get 44,
@@ -363,18 +363,18 @@ Namespace App
                         End If
                     Next
                 Else
-                    gr.GroupBox.Visible = True
-                    gr.BackColorEvenRows = SystemColors.InactiveBorder
-                    gr.Cols("MERGED_COL").Visible = False
+                    grid.GroupBox.Visible = True
+                    grid.BackColorEvenRows = SystemColors.InactiveBorder
+                    grid.Cols("MERGED_COL").Visible = False
                     ' Row heights are recomputed after unmerging because merged rows keep the
                     ' heights set in the merge branch.
-                    gr.UnmergeAllCells()
-                    For Each row As TenTec.Windows.iGridLib.iGRow In gr.Rows
+                    grid.UnmergeAllCells()
+                    For Each row As TenTec.Windows.iGridLib.iGRow In grid.Rows
                         row.AutoHeight()
                     Next
                 End If
                 ''
-                AutoWidthColumns(gr)
+                AutoWidthColumns(grid)
 
             Catch ex As Exception
                 DictionaryAddIn.ShowMessage(StringTable.ReadString(807039) & ex.Message, StringTable.ReadString(807080), 0, 0, "", Nothing, StringTable.ReadString(12546))
