@@ -6,13 +6,13 @@ Namespace App
 Partial Friend Class FormEventHandlers
 
     Public Shared Sub LoadAddressSuggestions2(ByVal sender As System.Object, ByVal e As System.EventArgs)
-            Dim strError As String = ""
+            Dim stepName As String = ""
             Try
 
-                ' strError records the stage reached, so the catch block can report where the
+                ' stepName records the stage reached, so the catch block can report where the
                 ' failure happened along with ex.Message. It is replaced again before the grid is
                 ' built.
-                strError = StringTable.ReadString(799223)
+                stepName = StringTable.ReadString(799223)
 
                 ' The query text is read from UserAddressWindow. The click handler compares with
                 ' and writes to AddressMaintenanceWindow.
@@ -35,7 +35,7 @@ Partial Friend Class FormEventHandlers
                 ' the password.
                 addressCheckContainer.Credentials = New System.Net.NetworkCredential(melissaLicenseKey, LookupHandlers.LookupValue2(StringTable.ReadString(799270), StringTable.ReadString(785382), DictionaryAddIn.ClientName, "", False, False).ToString())
 
-                strError = StringTable.ReadString(799291)
+                stepName = StringTable.ReadString(799291)
                 Dim ogvStyle As New DataGridViewCellStyle
 
                 ' The grid is reached through four nested control names. If any name is missing,
@@ -73,10 +73,10 @@ Partial Friend Class FormEventHandlers
 
                 ' If the service call or any address field throws partway through the loop, the
                 ' rows added so far stay in the grid.
-                Dim Result = From address In addressCheckContainer.SuggestAddresses(strAddress, 3, 0)
+                Dim suggestedAddresses = From address In addressCheckContainer.SuggestAddresses(strAddress, 3, 0)
                              Select address
 
-                For Each address In Result
+                For Each address In suggestedAddresses
 
                     Dim Row As DataGridViewRow = New DataGridViewRow()
                     ' CreateCells gives the row one cell per grid column, and Cells(0) needs that.
@@ -133,13 +133,13 @@ Partial Friend Class FormEventHandlers
 
 
                     Row.Height = 60
-                    Dim int As Integer = dgr.Rows.Add(Row)
+                    Dim rowIndex As Integer = dgr.Rows.Add(Row)
                     Row = Nothing
 
                 Next
 
             Catch ex As Exception
-                DictionaryAddIn.ShowMessage(StringTable.ReadString(797930) + ex.Message + StringTable.ReadString(87886) + strError, StringTable.ReadString(801019), 0, 0, "", Nothing, StringTable.ReadString(12546))
+                DictionaryAddIn.ShowMessage(StringTable.ReadString(797930) + ex.Message + StringTable.ReadString(87886) + stepName, StringTable.ReadString(801019), 0, 0, "", Nothing, StringTable.ReadString(12546))
             End Try
     End Sub
 
@@ -153,12 +153,12 @@ Partial Friend Class FormEventHandlers
                 Exit Sub
             End If
 
-            Dim obj As Object = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
+            Dim cellValue As Object = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
             Dim xmlDoc As XmlDocument = New XmlDocument
             ' With no resolver, parsing the Tag never fetches external DTDs or entities.
             xmlDoc.XmlResolver = Nothing
             ' An empty or DBNull cell is ignored.
-            If (obj Is Nothing OrElse obj.GetType() Is GetType(System.DBNull)) Then
+            If (cellValue Is Nothing OrElse cellValue.GetType() Is GetType(System.DBNull)) Then
                 Exit Sub
             End If
 

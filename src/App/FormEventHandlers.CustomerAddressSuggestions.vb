@@ -24,37 +24,37 @@ Friend Partial Class FormEventHandlers
             ' The endpoint, user and password all come from lookups keyed by
             ' DictionaryAddIn.ClientName. Credentials must be set before SuggestAddresses sends
             ' its first request.
-            Dim ServicePoint1 As daltaDex.MelissaData.AddressCheckContainer = New daltaDex.MelissaData.AddressCheckContainer(New Uri(LookupHandlers.LookupValue2(sServerName, sLoginName, DictionaryAddIn.ClientName, "", False, False)))
+            Dim addressService As daltaDex.MelissaData.AddressCheckContainer = New daltaDex.MelissaData.AddressCheckContainer(New Uri(LookupHandlers.LookupValue2(sServerName, sLoginName, DictionaryAddIn.ClientName, "", False, False)))
             Dim strServiceUser As String = LookupHandlers.LookupValue2(StringTable.ReadString(799261), StringTable.ReadString(785382), DictionaryAddIn.ClientName, "", False, False)
-            ServicePoint1.Credentials = New System.Net.NetworkCredential(strServiceUser, LookupHandlers.LookupValue2(StringTable.ReadString(799270), StringTable.ReadString(785382), DictionaryAddIn.ClientName, "", False, False).ToString)
+            addressService.Credentials = New System.Net.NetworkCredential(strServiceUser, LookupHandlers.LookupValue2(StringTable.ReadString(799270), StringTable.ReadString(785382), DictionaryAddIn.ClientName, "", False, False).ToString)
 
             Dim dgvBoxStyle As New DataGridViewCellStyle()
             ' If any control in this chain is missing, the lookup fails and the handler below
             ' reports it.
-            Dim dgvResaultBox As daltaDex.advDataGridView = CType(DictionaryAddIn.ThirdGridForm.Controls(StringTable.ReadString(783426)).Controls(StringTable.ReadString(786431)).Controls(StringTable.ReadString(797808)).Controls(StringTable.ReadString(797844)), daltaDex.advDataGridView)
+            Dim resultGrid As daltaDex.advDataGridView = CType(DictionaryAddIn.ThirdGridForm.Controls(StringTable.ReadString(783426)).Controls(StringTable.ReadString(786431)).Controls(StringTable.ReadString(797808)).Controls(StringTable.ReadString(797844)), daltaDex.advDataGridView)
             ' The grid is rebuilt on every call, so results from an earlier check never mix with
             ' these.
-            dgvResaultBox.Rows.Clear()
-            dgvResaultBox.Columns.Clear()
-            dgvResaultBox.Columns.Add(StringTable.ReadString(18631), StringTable.ReadString(799362))
+            resultGrid.Rows.Clear()
+            resultGrid.Columns.Clear()
+            resultGrid.Columns.Add(StringTable.ReadString(18631), StringTable.ReadString(799362))
             ' The single column spans the grid less 10 pixels. For example, a 400-pixel grid gives
             ' a 390-pixel column.
-            dgvResaultBox.Columns(0).Width = dgvResaultBox.Width - 10
-            dgvResaultBox.RowTemplate.Height = 50
+            resultGrid.Columns(0).Width = resultGrid.Width - 10
+            resultGrid.RowTemplate.Height = 50
 
             dgvBoxStyle.BackColor = Color.FromArgb(235, 248, 252)
-            dgvResaultBox.AlternatingRowsDefaultCellStyle = dgvBoxStyle
-            dgvResaultBox.Font = New System.Drawing.Font(StringTable.ReadString(17123), 9, FontStyle.Regular)
-            dgvResaultBox.RowHeadersVisible = False
+            resultGrid.AlternatingRowsDefaultCellStyle = dgvBoxStyle
+            resultGrid.Font = New System.Drawing.Font(StringTable.ReadString(17123), 9, FontStyle.Regular)
+            resultGrid.RowHeadersVisible = False
             ' Wrapping lets the multi-part summary use the full height of the tall rows.
-            dgvResaultBox.DefaultCellStyle.WrapMode = DataGridViewTriState.[True]
+            resultGrid.DefaultCellStyle.WrapMode = DataGridViewTriState.[True]
 
 
             ' If the service call fails or a suggestion field is Nothing, the loop stops. Rows
             ' added before that stay in the grid, and the error is shown below.
-            For Each objStandardAddress In (From suggestion In ServicePoint1.SuggestAddresses(strAddressValidate, 3, 0) Select suggestion)
+            For Each objStandardAddress In (From suggestion In addressService.SuggestAddresses(strAddressValidate, 3, 0) Select suggestion)
                 Dim row = New DataGridViewRow()
-                row.CreateCells(dgvResaultBox)
+                row.CreateCells(resultGrid)
                 ' The Plus4 separator is added only when Plus4 has text, so a blank Plus4 leaves
                 ' the ZIP code on its own.
                 Dim AddressSum As String = (objStandardAddress.AddressLine.ToString.Trim + StringTable.ReadString(87886) + objStandardAddress.City.ToString.Trim + StringTable.ReadString(798982) + objStandardAddress.State.ToString.Trim + StringTable.ReadString(87886) + objStandardAddress.ZipCode.ToString.Trim + IIf(objStandardAddress.Plus4.ToString.Trim = "", "", StringTable.ReadString(108101)) + objStandardAddress.Plus4.ToString.Trim + StringTable.ReadString(798982) + objStandardAddress.Country.ToString.Trim)
@@ -95,7 +95,7 @@ Friend Partial Class FormEventHandlers
                 ' Rows are built with New, not from the template, so this height of 60 wins over
                 ' the template's 50.
                 row.Height = 60
-                Dim rowIndex As Integer = dgvResaultBox.Rows.Add(row)
+                Dim rowIndex As Integer = resultGrid.Rows.Add(row)
                 row = Nothing
             Next
         Catch ex As Exception
