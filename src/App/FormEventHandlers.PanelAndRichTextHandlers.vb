@@ -3,7 +3,7 @@ Imports System.Runtime.InteropServices
 Namespace App
 Partial Class FormEventHandlers
     '--------------------------------------------------------------------------------------------------------------------------------------------
-    ' VOL2-41 PLUS List-view file-icons
+    ' List-view file icons
     '--------------------------------------------------------------------------------------------------------------------------------------------
 
     Public Shared Sub BringPanelToFront(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -196,7 +196,7 @@ Partial Class FormEventHandlers
 
     Public Shared Sub AddFileToList(ByVal sender As Object, ByVal e As System.EventArgs)
         '
-        'VOL2-41 PLUS List-view file-icons 
+        'List-view file icons
         '
         Try
             Dim tabParameters(2) As String
@@ -207,7 +207,7 @@ Partial Class FormEventHandlers
 
             frm.TopMost = False
             '--------------------------------------------------------------------------------------------------------------------------------------------
-            'VOL2-41 PLUS List-view file-icons
+            'List-view file icons
             FileList = DirectCast(frm.Controls(StringTable.ReadString(783426)).Controls(tabParameters(1)).Controls(0).Controls(tabParameters(2)), daltaDex.advListView)
             ' Size and colour depth are set before any icon is added to the list.
             FileList.FileIcons.ImageSize = New System.Drawing.Size(25, 25)
