@@ -266,7 +266,7 @@ Namespace App
                             If IsDBNull(reader(0)) Then
                                 newValue = ""
                             Else
-                                newValue = CType(reader(0).ToString.Trim, String)
+                                newValue = reader(0).ToString.Trim
                                 ' changed is set only for a non-NULL value, so a NULL result never
                                 ' marks the form as changed here.
                                 changed = True
@@ -312,7 +312,7 @@ Namespace App
                             If IsDBNull(reader(0)) Then
                                 newValue = ""
                             Else
-                                newValue = CType(reader(0).ToString.Trim, String)
+                                newValue = reader(0).ToString.Trim
                                 changed = True
                             End If
                         End If

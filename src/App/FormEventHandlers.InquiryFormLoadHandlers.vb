@@ -19,7 +19,7 @@ Namespace App
                 ShowElasticWindow(DictionaryAddIn.TransferLookupTitle, DictionaryAddIn.TransferLookupGrid)
                 ' OpenSpecs takes the grid, False, then seven key values. Unused key slots are
                 ' passed as "". Here the transfer key comes first and the checkbook ID second.
-                OpenSpecs(DictionaryAddIn.TransferLookupGrid, False, DirectCast(DirectCast(DictionaryAddIn.TransferWindow.CmXfrTransfer, Microsoft.Dexterity.Applications.DynamicsDictionary.CmXfrTransferComposite).Value.ToString, String), DirectCast(DictionaryAddIn.TransferWindow.CheckbookId, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.ToString, "", "", "", "", "")
+                OpenSpecs(DictionaryAddIn.TransferLookupGrid, False, DirectCast(DictionaryAddIn.TransferWindow.CmXfrTransfer, Microsoft.Dexterity.Applications.DynamicsDictionary.CmXfrTransferComposite).Value.ToString, DirectCast(DictionaryAddIn.TransferWindow.CheckbookId, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.ToString, "", "", "", "", "")
 
             Catch ex As Exception
                 DictionaryAddIn.WriteSessionLog("DEX_SQL_LENGTH", "OnTransferFormLoaded", "", ex.Message)
