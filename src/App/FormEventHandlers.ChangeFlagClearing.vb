@@ -2,7 +2,7 @@ Imports Microsoft.Dexterity.Bridge
 
 Namespace App
     Partial Friend Class FormEventHandlers
-        Public Shared Sub HandleFormEvent(sender As System.Object,
+        Public Shared Sub ClearSenderWindowChangedFlags(sender As System.Object,
             e As System.EventArgs)
 
             ' Any exception in the name lookup, a cast or a flag clear ends the handler here. The
@@ -167,7 +167,7 @@ Namespace App
                 End If
 
                 If DictionaryAddIn.AnalyticalAccountingEnabled Then
-                    ClearChangedFlag2(CurWindow)
+                    ClearAnalyticalAccountingChangedFlag(CurWindow)
                 End If
 
                 If DictionaryAddIn.TabsEnabled Then
@@ -185,9 +185,9 @@ Namespace App
         ''' <summary>
         ''' Clears the changed flag for the optional module's window when its key matches. Any other
         ''' key does nothing. Errors are caught here, so a failure does not stop the later tab and
-        ''' panel steps in HandleFormEvent.
+        ''' panel steps in ClearSenderWindowChangedFlags.
         ''' </summary>
-        Public Shared Sub ClearChangedFlag2(WindowsCalled As String)
+        Public Shared Sub ClearAnalyticalAccountingChangedFlag(WindowsCalled As String)
 
             ' Catches exceptions inside this method so a bad proxy cast or clear stays local and
             ' never propagates to the caller.

@@ -3,7 +3,7 @@ Partial Friend Class FormEventHandlers
     ''' <summary>
     ''' Returns a boxed Boolean: False when no form matches formName, otherwise SaveForm's result.
     ''' </summary>
-    Public Shared Function EvaluateControlState(ByVal formName As String, ByVal flag As Boolean, Optional ByVal value1 As String = "", Optional ByVal value2 As String = "", Optional ByVal value3 As String = "", Optional ByVal value4 As String = "", Optional ByVal value5 As String = "", Optional ByVal value6 As String = "", Optional ByVal value7 As String = "") As Object
+    Public Shared Function SaveFormByName(ByVal formName As String, ByVal flag As Boolean, Optional ByVal value1 As String = "", Optional ByVal value2 As String = "", Optional ByVal value3 As String = "", Optional ByVal value4 As String = "", Optional ByVal value5 As String = "", Optional ByVal value6 As String = "", Optional ByVal value7 As String = "") As Object
         Dim result As Boolean = False
         Dim form As daltaDex.frmElastic = ResolveForm(formName)
         If Not form Is Nothing Then

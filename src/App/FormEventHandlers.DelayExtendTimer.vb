@@ -353,10 +353,10 @@ Partial Friend Class FormEventHandlers
                             If strippedAccount.Trim() = "" Then accountNumber = CType(DictionaryAddIn.PayablesInquiryDistributionWindow.DistributionScroll.AccountNumberString, FieldReadWrite(Of String)).Value
 
                             ' The first key is the document type description converted by
-                            ' ParseKeyword, not a numeric type read from a field. The sequence
+                            ' ParseDocumentType, not a numeric type read from a field. The sequence
                             ' number again comes from the PmDistributionWorkOpen buffer on
                             ' PayablesDistributionForm.
-                            OpenSpecs(DictionaryAddIn.PayablesInquiryDistributionElastic, False, ParseKeyword(CType(DictionaryAddIn.PayablesInquiryDistributionWindow.LocalDocumentTypeDescription, FieldReadWrite(Of String)).Value.ToString()), CType(DictionaryAddIn.PayablesInquiryDistributionWindow.VoucherNumber, FieldReadWrite(Of String)).Value.ToString(), accountNumber, CStr(DictionaryAddIn.PayablesDistributionForm.Tables.PmDistributionWorkOpen.DistributionSequenceNumber.Value), "", "", "")
+                            OpenSpecs(DictionaryAddIn.PayablesInquiryDistributionElastic, False, ParseDocumentType(CType(DictionaryAddIn.PayablesInquiryDistributionWindow.LocalDocumentTypeDescription, FieldReadWrite(Of String)).Value.ToString()), CType(DictionaryAddIn.PayablesInquiryDistributionWindow.VoucherNumber, FieldReadWrite(Of String)).Value.ToString(), accountNumber, CStr(DictionaryAddIn.PayablesDistributionForm.Tables.PmDistributionWorkOpen.DistributionSequenceNumber.Value), "", "", "")
                         End If
 
                     Case DictionaryAddIn.MessageKey06

@@ -28,11 +28,11 @@ Partial Friend Class FormEventHandlers
                 Case StringTable.ReadString(778447)
                     ' Account and customer deletions re-evaluate the form rather than save it. The
                     ' account key is formatted before use.
-                    EvaluateControlState(DictionaryAddIn.AccountGridForm.pScreenTitle, False, "", LookupHandlers.FormatAccountNumber(DictionaryAddIn.AccountWindow.AccountNumberCs.Value).ToString(), "", "", "", "", "")
+                    SaveFormByName(DictionaryAddIn.AccountGridForm.pScreenTitle, False, "", LookupHandlers.FormatAccountNumber(DictionaryAddIn.AccountWindow.AccountNumberCs.Value).ToString(), "", "", "", "", "")
                 Case StringTable.ReadString(778478)
                     SaveForm(DictionaryAddIn.SecondGridForm, False, "", DictionaryAddIn.CustomerAddressWindow.CustomerNumber.Value.ToString(), DictionaryAddIn.CustomerAddressWindow.AddressCode.Value.ToString(), "", "", "", "")
                 Case StringTable.ReadString(778521)
-                    EvaluateControlState(DictionaryAddIn.FirstGridForm.pScreenTitle, False, "", DictionaryAddIn.CustomerWindow.CustomerNumber.Value.ToString(), "", "", "", "", "")
+                    SaveFormByName(DictionaryAddIn.FirstGridForm.pScreenTitle, False, "", DictionaryAddIn.CustomerWindow.CustomerNumber.Value.ToString(), "", "", "", "", "")
                 Case StringTable.ReadString(778554)
                     SaveForm(DictionaryAddIn.CustomerItemGridForm, False, "", DictionaryAddIn.CustomerItemWindow.CustomerNumber.Value.ToString(), DictionaryAddIn.CustomerItemWindow.ItemNumber.Value.ToString(), "", "", "", "")
                 Case StringTable.ReadString(778593)

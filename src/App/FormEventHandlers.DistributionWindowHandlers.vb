@@ -11,7 +11,7 @@ Partial Friend Class FormEventHandlers
         Try
             ' Keys are positional: document type, voucher number, then vendor ID. Unused slots are
             ' passed as empty strings so the argument count stays fixed.
-            Dim result As Object = EvaluateControlState(DictionaryAddIn.PmDistributionKey, False, "", DictionaryAddIn.PmTransactionEntryWindow.DocumentType.Value.ToString, DictionaryAddIn.PmTransactionEntryWindow.VoucherNumberWork.Value.ToString, DictionaryAddIn.PmTransactionEntryWindow.VendorId.Value.ToString, "", "", "")
+            Dim result As Object = SaveFormByName(DictionaryAddIn.PmDistributionKey, False, "", DictionaryAddIn.PmTransactionEntryWindow.DocumentType.Value.ToString, DictionaryAddIn.PmTransactionEntryWindow.VoucherNumberWork.Value.ToString, DictionaryAddIn.PmTransactionEntryWindow.VendorId.Value.ToString, "", "", "")
         Catch ex As Exception
             ' A failure is shown to the user rather than raised, so an error here does not escape
             ' into the host's delete procedure.
@@ -22,7 +22,7 @@ Partial Friend Class FormEventHandlers
     Public Shared Sub ValidatePoNumber(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
         Try
             ' Only the PO number is known at this point, so every other key slot is empty.
-            Dim result As Object = EvaluateControlState(DictionaryAddIn.PoDistributionKey, False, "", DictionaryAddIn.PoEntryWindow.PoNumber.Value.ToString, "", "", "", "", "")
+            Dim result As Object = SaveFormByName(DictionaryAddIn.PoDistributionKey, False, "", DictionaryAddIn.PoEntryWindow.PoNumber.Value.ToString, "", "", "", "", "")
         Catch ex As Exception
             Dim shown As Boolean = DictionaryAddIn.ShowMessage("Call DELDISTFORPO" & ex.Message, "POP30300_Default_Item_Int_Before", 0, 0, "", Nothing, StringTable.ReadString(12546))
         End Try
@@ -40,7 +40,7 @@ Partial Friend Class FormEventHandlers
         Try
             ' Key order is PO number, vendor, item number, line number, then Ord. The values come
             ' from the line scroll's current row, so they describe the line that has focus.
-            Dim result As Object = EvaluateControlState(DictionaryAddIn.PoDistributionKey, False, "", DictionaryAddIn.PoEntryWindow.PoNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.VendorId.Value.ToString, DictionaryAddIn.PoEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.Ord.Value.ToString, "")
+            Dim result As Object = SaveFormByName(DictionaryAddIn.PoDistributionKey, False, "", DictionaryAddIn.PoEntryWindow.PoNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.VendorId.Value.ToString, DictionaryAddIn.PoEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.LineScroll.LineNumber.Value.ToString, DictionaryAddIn.PoEntryWindow.Ord.Value.ToString, "")
         Catch ex As Exception
             ' Errors are logged without a message box, so deleting a line never prompts the user.
             DictionaryAddIn.WriteSessionLog("DeleteDistrForPO", "", "", ex.Message)

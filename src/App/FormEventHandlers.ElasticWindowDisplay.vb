@@ -51,7 +51,7 @@ Namespace App
                     intWidth = pElasticForm.ElasticWidth
                 End If
 
-                If IsFormVisible(pElasticForm) Or IsValidSerial(pScreenTitle) Then Exit Sub
+                If IsFormVisible(pElasticForm) Or IsScreenFlagSet(pScreenTitle) Then Exit Sub
 
                 ' Exit Sub inside this Try still runs the outer Finally, which clears ElasticOpen
                 ' only for the call that set it.

@@ -62,11 +62,11 @@ Partial Friend Class FormEventHandlers
         ' Same caption and result as LaunchVoucherLookup.
         DictionaryAddIn.LookupTitle = StringTable.ReadString(781284)
         DictionaryAddIn.LookupResult = DictionaryAddIn.PmTransactionEntryWindow.VoucherNumberWork.Value.ToString.Trim
-        ' EvaluateControlState takes an empty third argument before the document type and voucher
+        ' SaveFormByName takes an empty third argument before the document type and voucher
         ' number, so its argument slots differ from those of OpenSpecs. The voucher key is
         ' evaluated before the distribution key.
-        Dim result As Object = EvaluateControlState(DictionaryAddIn.VoucherKey, False, "", DictionaryAddIn.PmTransactionEntryWindow.DocumentType.Value.ToString(), DictionaryAddIn.PmTransactionEntryWindow.VoucherNumberWork.Value.ToString(), "", "", "", "")
-        EvaluateControlState(DictionaryAddIn.PmDistributionKey, False, "", DictionaryAddIn.PmTransactionEntryWindow.DocumentType.Value.ToString(), DictionaryAddIn.PmTransactionEntryWindow.VoucherNumberWork.Value.ToString(), "", "", "", "")
+        Dim result As Object = SaveFormByName(DictionaryAddIn.VoucherKey, False, "", DictionaryAddIn.PmTransactionEntryWindow.DocumentType.Value.ToString(), DictionaryAddIn.PmTransactionEntryWindow.VoucherNumberWork.Value.ToString(), "", "", "", "")
+        SaveFormByName(DictionaryAddIn.PmDistributionKey, False, "", DictionaryAddIn.PmTransactionEntryWindow.DocumentType.Value.ToString(), DictionaryAddIn.PmTransactionEntryWindow.VoucherNumberWork.Value.ToString(), "", "", "", "")
     End Sub
 
     Shared Sub LaunchVendorVoucherInquiry(ByVal sender As Object, ByVal e As EventArgs)
@@ -101,9 +101,9 @@ Partial Friend Class FormEventHandlers
         If accountNumber.Replace(StringTable.ReadString(108101), "").Replace(StringTable.ReadString(96365), "").Trim = "" Then
             accountNumber = DictionaryAddIn.PayablesDistributionWindow.DistributionScroll.AccountNumberString.Value
         End If
-        ' Only the file type goes through ParseKeyword. Voucher and account are passed as they
+        ' Only the file type goes through ParseDocumentType. Voucher and account are passed as they
         ' stand.
-        OpenSpecs(DictionaryAddIn.PayablesFileKey, False, ParseKeyword(DictionaryAddIn.PayablesDistributionWindow.PayablesFileType.Value.ToString()), DictionaryAddIn.PayablesDistributionWindow.VoucherNumber.Value.ToString(), accountNumber, "", "", "", "")
+        OpenSpecs(DictionaryAddIn.PayablesFileKey, False, ParseDocumentType(DictionaryAddIn.PayablesDistributionWindow.PayablesFileType.Value.ToString()), DictionaryAddIn.PayablesDistributionWindow.VoucherNumber.Value.ToString(), accountNumber, "", "", "", "")
     End Sub
 
     Shared Sub LaunchBatchVendorLookup(ByVal sender As Object, ByVal e As EventArgs)

@@ -6,7 +6,7 @@ Namespace App
         ''' Any exception is swallowed, and Finally returns whatever index was set before it, so a
         ''' numeric string too large for CInt gives 0.
         ''' </summary>
-        Public Shared Function ParseCount(CheckBoxValue As String) As Integer
+        Public Shared Function ParseOptionIndex(CheckBoxValue As String) As Integer
             Dim IntCheckBoxValue As Integer = 0
             Try
                 ' Only trailing blanks are removed. Leading blanks stay and can stop the text
@@ -44,7 +44,7 @@ Namespace App
                 End If
             Catch ex As Exception
             Finally
-                ParseCount = IntCheckBoxValue
+                ParseOptionIndex = IntCheckBoxValue
             End Try
 
         End Function
@@ -52,7 +52,7 @@ Namespace App
         ''' There is no Try here, so a Nothing argument throws. Input is upper-cased and trimmed, so
         ''' the string table entries only match if they are stored that way.
         ''' </summary>
-        Public Shared Function ParseKeyword(MapViewStr As String) As Integer
+        Public Shared Function ParseDocumentType(MapViewStr As String) As Integer
             Dim MapViewInt As Integer
             MapViewInt = 0
             Select Case MapViewStr.ToUpper.Trim

@@ -11,7 +11,7 @@ Partial Friend Class FormEventHandlers
     ''' matching Case return False. Any exception raised while reading a key or flag is swallowed,
     ''' and the result also stays False.
     ''' </summary>
-    Public Shared Function IsValidSerial(ByVal value As String) As Boolean
+    Public Shared Function IsScreenFlagSet(ByVal value As String) As Boolean
         Dim result As Boolean = False
         ' Every "#" is removed before matching, so "#Key" and "Key" look up the same flag.
         ' HandleDecimalValidating strips its value the same way.

@@ -136,9 +136,9 @@ Namespace App
             Dim DistAcctNumber As String = LookupHandlers.FormatAccountNumber(DictionaryAddIn.VendorPaymApplHistQueue.DistributionScroll.DistributionAccountNumber.Value)
             If (DistAcctNumber.Replace(StringTable.ReadString(108101), "").Replace(StringTable.ReadString(96365), "").Trim = "") Then DistAcctNumber = DictionaryAddIn.VendorPaymApplHistQueue.DistributionScroll.AccountNumberString.Value
             ' This window gives a document type description rather than a type value, so it goes
-            ' through ParseKeyword first. The result is converted with CStr and passed as the
+            ' through ParseDocumentType first. The result is converted with CStr and passed as the
             ' first key.
-            OpenSpecs(DictionaryAddIn.VendorPaymApplHistQueueNa, False, CStr(ParseKeyword(DictionaryAddIn.VendorPaymApplHistQueue.LocalDocumentTypeDescription.Value.ToString)), DictionaryAddIn.VendorPaymApplHistQueue.VoucherNumber.Value.ToString, DistAcctNumber, DictionaryAddIn.VendorPaymApplHistQueue.DistributionScroll.DistributionSequenceNumber.Value.ToString, "", "", "")
+            OpenSpecs(DictionaryAddIn.VendorPaymApplHistQueueNa, False, CStr(ParseDocumentType(DictionaryAddIn.VendorPaymApplHistQueue.LocalDocumentTypeDescription.Value.ToString)), DictionaryAddIn.VendorPaymApplHistQueue.VoucherNumber.Value.ToString, DistAcctNumber, DictionaryAddIn.VendorPaymApplHistQueue.DistributionScroll.DistributionSequenceNumber.Value.ToString, "", "", "")
 
         End Sub
 
