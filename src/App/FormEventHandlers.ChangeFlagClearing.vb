@@ -187,12 +187,12 @@ Namespace App
         ''' key does nothing. Errors are caught here, so a failure does not stop the later tab and
         ''' panel steps in ClearSenderWindowChangedFlags.
         ''' </summary>
-        Public Shared Sub ClearAnalyticalAccountingChangedFlag(WindowsCalled As String)
+        Public Shared Sub ClearAnalyticalAccountingChangedFlag(screenName As String)
 
             ' Catches exceptions inside this method so a bad proxy cast or clear stays local and
             ' never propagates to the caller.
             Try
-                Select Case WindowsCalled
+                Select Case screenName
                     ' Only this one key is handled. A new window for this module needs its own
                     ' Case with its proxy.
                     Case DictionaryAddIn.Choice06

@@ -6,45 +6,45 @@ Namespace App
         ''' Any exception is swallowed, and Finally returns whatever index was set before it, so a
         ''' numeric string too large for CInt gives 0.
         ''' </summary>
-        Public Shared Function ParseOptionIndex(CheckBoxValue As String) As Integer
-            Dim IntCheckBoxValue As Integer = 0
+        Public Shared Function ParseOptionIndex(optionText As String) As Integer
+            Dim optionIndex As Integer = 0
             Try
                 ' Only trailing blanks are removed. Leading blanks stay and can stop the text
                 ' cases from matching.
-                CheckBoxValue = RTrim(CheckBoxValue)
-                If IsNumeric(CheckBoxValue) Then
+                optionText = RTrim(optionText)
+                If IsNumeric(optionText) Then
                     ' Val accepts fractions and CInt rounds them, so "2.7" becomes 3.
-                    IntCheckBoxValue = CInt(Val(CheckBoxValue))
+                    optionIndex = CInt(Val(optionText))
                     ' Numbers above 2 shift down by one: "3" gives 2 and "5" gives 4. "1" and "2"
                     ' are returned as typed, and 0 or negatives pass through unchanged.
-                    If IntCheckBoxValue > 2 Then IntCheckBoxValue = IntCheckBoxValue - 1
+                    If optionIndex > 2 Then optionIndex = optionIndex - 1
                 Else
-                    Select Case CheckBoxValue
+                    Select Case optionText
                         Case StringTable.ReadString(782307)
-                            IntCheckBoxValue = 1
+                            optionIndex = 1
                         Case StringTable.ReadString(782336)
-                            IntCheckBoxValue = 2
+                            optionIndex = 2
                         Case StringTable.ReadString(782373)
-                            IntCheckBoxValue = 3
+                            optionIndex = 3
                         Case StringTable.ReadString(782394)
-                            IntCheckBoxValue = 4
+                            optionIndex = 4
                         Case StringTable.ReadString(782423)
-                            IntCheckBoxValue = 5
+                            optionIndex = 5
                         Case StringTable.ReadString(782456)
-                            IntCheckBoxValue = 6
+                            optionIndex = 6
                         Case StringTable.ReadString(782473)
-                            IntCheckBoxValue = 7
+                            optionIndex = 7
                         Case StringTable.ReadString(782496)
-                            IntCheckBoxValue = 8
+                            optionIndex = 8
                         Case StringTable.ReadString(782509)
-                            IntCheckBoxValue = 9
+                            optionIndex = 9
                         Case Else
-                            IntCheckBoxValue = 0
+                            optionIndex = 0
                     End Select
                 End If
             Catch ex As Exception
             Finally
-                ParseOptionIndex = IntCheckBoxValue
+                ParseOptionIndex = optionIndex
             End Try
 
         End Function
@@ -52,28 +52,28 @@ Namespace App
         ''' There is no Try here, so a Nothing argument throws. Input is upper-cased and trimmed, so
         ''' the string table entries only match if they are stored that way.
         ''' </summary>
-        Public Shared Function ParseDocumentType(MapViewStr As String) As Integer
-            Dim MapViewInt As Integer
-            MapViewInt = 0
-            Select Case MapViewStr.ToUpper.Trim
+        Public Shared Function ParseDocumentType(documentTypeText As String) As Integer
+            Dim documentType As Integer
+            documentType = 0
+            Select Case documentTypeText.ToUpper.Trim
                 ' Each group also lists its own numeric entry, so typing the number directly
                 ' returns that same number.
                 Case StringTable.ReadString(782524), StringTable.ReadString(782539), StringTable.ReadString(782546), StringTable.ReadString(13381)
                     ' The result is parsed from the string table, so that entry must be numeric or
                     ' CInt throws.
-                    MapViewInt = CInt(StringTable.ReadString(13381))
+                    documentType = CInt(StringTable.ReadString(13381))
                 Case StringTable.ReadString(782549), StringTable.ReadString(782576), StringTable.ReadString(95054), StringTable.ReadString(13384)
-                    MapViewInt = CInt(StringTable.ReadString(13384))
+                    documentType = CInt(StringTable.ReadString(13384))
                 Case StringTable.ReadString(782581), StringTable.ReadString(782620), StringTable.ReadString(782647), StringTable.ReadString(13387)
-                    MapViewInt = CInt(StringTable.ReadString(13387))
+                    documentType = CInt(StringTable.ReadString(13387))
                 Case StringTable.ReadString(782656), StringTable.ReadString(782669), StringTable.ReadString(782684), StringTable.ReadString(782691), StringTable.ReadString(13390)
-                    MapViewInt = CInt(StringTable.ReadString(13390))
+                    documentType = CInt(StringTable.ReadString(13390))
                 Case StringTable.ReadString(782694), StringTable.ReadString(782715), StringTable.ReadString(782728), StringTable.ReadString(13393)
-                    MapViewInt = CInt(StringTable.ReadString(13393))
+                    documentType = CInt(StringTable.ReadString(13393))
 
             End Select
             ' Text that matches no group returns 0.
-            Return MapViewInt
+            Return documentType
         End Function
 
         Public Shared Sub ExportProductionDocument()
