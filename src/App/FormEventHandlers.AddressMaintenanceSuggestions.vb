@@ -5,7 +5,7 @@ Imports daltaDex.MelissaData
 Namespace App
 Partial Friend Class FormEventHandlers
 
-    Public Shared Sub LoadAddressSuggestions2(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Shared Sub LoadAddressMaintenanceSuggestions(ByVal sender As System.Object, ByVal e As System.EventArgs)
             Dim stepName As String = ""
             Try
 

@@ -11,7 +11,7 @@ Friend Partial Class FormEventHandlers
     ''' fills the result grid, one row per suggestion. The display text, tooltip and Tag are built
     ''' from the same suggestion.
     ''' </summary>
-    Public Shared Sub LoadAddressSuggestions3(sender As Object, e As EventArgs)
+    Public Shared Sub LoadCustomerAddressSuggestions(sender As Object, e As EventArgs)
         Dim strCurrentName As String = ""
         Try
 

@@ -70,10 +70,10 @@ Namespace App
                         AddHandler btnREFRESH.Click, AddressOf LoadSuggestions
                         AddHandler MyGrid.CellContentClick, AddressOf ImportAddressFromCell
                     Case DictionaryAddIn.MessageKey02
-                        AddHandler btnREFRESH.Click, AddressOf LoadAddressSuggestions2
+                        AddHandler btnREFRESH.Click, AddressOf LoadAddressMaintenanceSuggestions
                         AddHandler MyGrid.CellContentClick, AddressOf HandleSuggestionCellClick
                     Case DictionaryAddIn.MessageKey51
-                        AddHandler btnREFRESH.Click, AddressOf LoadAddressSuggestions3
+                        AddHandler btnREFRESH.Click, AddressOf LoadCustomerAddressSuggestions
                         AddHandler MyGrid.CellContentClick, AddressOf OnSuggestionCellClick
                     Case DictionaryAddIn.MessageKey49
                         AddHandler btnREFRESH.Click, AddressOf LoadAddressSuggestions
