@@ -65,11 +65,11 @@ Partial Friend Class FormEventHandlers
             End If
         Catch ex As Exception
         End Try
-        Dim lKey As String = StringTable.ReadString(779973)
+        Dim settingKey As String = StringTable.ReadString(779973)
         ' VB's And evaluates both sides, so the lookup always runs even when the panel is already
         ' visible. The extend is scheduled only when the setting matches and the panel is hidden,
         ' which stops a second schedule for a panel already on screen.
-        If LookupHandlers.LookupValue2(lKey, DictionaryAddIn.ScreenTitleSkipAm, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ManufactureOrderElastic) Then
+        If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipAm, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ManufactureOrderElastic) Then
             ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAm, DictionaryAddIn.ManufactureOrderElastic)
         End If
     End Sub
@@ -101,7 +101,7 @@ Partial Friend Class FormEventHandlers
                 cmd.CommandText = StringTable.ReadString(780967) & DictionaryAddIn.WoEntryWindow.ManufactureOrder.Value.ToString.Replace("'", "''") & StringTable.ReadString(781251) & CallByName(sender, StringTable.ReadString(111830), CallType.Get).ToString.Replace("'", "''") & StringTable.ReadString(121241)
                 ' The command must run first; if it throws, the catch skips the panel reload and
                 ' the status text below. The affected-row count is not checked.
-                Dim iResults As Integer = cmd.ExecuteNonQuery()
+                Dim rowsUpdated As Integer = cmd.ExecuteNonQuery()
                 ' This is the only call here that passes True to OpenSpecs, and it runs only after
                 ' the update command.
                 OpenSpecs(DictionaryAddIn.ManufactureOrderElastic, True, DictionaryAddIn.WoEntryWindow.ManufactureOrder.Value.ToString, DictionaryAddIn.WoEntryWindow.ItemNumber.Value.ToString, "", "", "", "", "")
@@ -192,8 +192,8 @@ Partial Friend Class FormEventHandlers
             End If
         Catch ex As Exception
         End Try
-        Dim lKey As String = StringTable.ReadString(779973)
-        If LookupHandlers.LookupValue2(lKey, DictionaryAddIn.ScreenTitleSkipAn, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ItemElastic) Then
+        Dim settingKey As String = StringTable.ReadString(779973)
+        If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipAn, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ItemElastic) Then
             ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAn, DictionaryAddIn.ItemElastic)
         End If
     End Sub
@@ -229,8 +229,8 @@ Partial Friend Class FormEventHandlers
             End If
         Catch ex As Exception
         End Try
-        Dim lKey As String = StringTable.ReadString(779973)
-        If LookupHandlers.LookupValue2(lKey, DictionaryAddIn.ScreenTitleSkipAo, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ItemCopyElastic) Then
+        Dim settingKey As String = StringTable.ReadString(779973)
+        If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipAo, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ItemCopyElastic) Then
             ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAo, DictionaryAddIn.ItemCopyElastic)
         End If
     End Sub

@@ -33,7 +33,7 @@ Namespace App
                 Dim sButton As System.Windows.Forms.Button
                 Dim nHTextBoxLabel As Integer
                 Dim nHTextBoxText As Integer
-                Dim A_Form0 As daltaDex.frmElastic
+                Dim screenForm As daltaDex.frmElastic
                 Dim srcTable As System.Data.DataTable
                 Dim NextLine As String()
 
@@ -72,15 +72,15 @@ Namespace App
                 Dim nColumnCounter As Integer = 0
                 Dim PDfields As String = ""
                 Dim bHasLabel As Boolean = False
-                Dim C_NextTab As New ToolTip
+                Dim buttonToolTip As New ToolTip
 
                 ' Each build appends timestamped entries to the shared log text, so the text grows
                 ' with every call.
                 DictionaryAddIn.LogText = DictionaryAddIn.LogText + StringTable.ReadString(786825) + Now.ToString + StringTable.ReadString(87886)
 
-                A_Form0 = ResolveForm(pScreenTitle)
-                If A_Form0 IsNot Nothing Then
-                    nElasticPanelWidth = A_Form0.ElasticWidth
+                screenForm = ResolveForm(pScreenTitle)
+                If screenForm IsNot Nothing Then
+                    nElasticPanelWidth = screenForm.ElasticWidth
                 End If
                 ' Falls back to the value stored for the screen title when no form is found or its
                 ' ElasticWidth is 0. If that value is also 0, every width derived below starts at
@@ -90,7 +90,7 @@ Namespace App
                 End If
                 ' The form is only consulted for its width, and the reference is dropped straight
                 ' away.
-                A_Form0 = Nothing
+                screenForm = Nothing
                 ' Two layout columns come from the panel width. The text column starts at 30
                 ' percent, and the default control width is what remains after 37 percent. For a
                 ' width of 600, nHTextBoxText is 180 and nHTextBoxLabel is 600 - 222 = 378. Int
@@ -1478,7 +1478,7 @@ Namespace App
                                     sButton.Name = StringTable.ReadString(792328)
                                     sButton.Tag = pScreenTitle + StringTable.ReadString(18986) + Replace(RTrim(sTableName), StringTable.ReadString(786182) + RTrim(Replace(pScreenTitle, StringTable.ReadString(108849), "")) + StringTable.ReadString(113195), "") + StringTable.ReadString(18986) + Replace(myReader2(StringTable.ReadString(791171)), StringTable.ReadString(108849), "")
                                     sButton.Image = ImageResources.Toolbar_Open
-                                    C_NextTab.SetToolTip(sButton, StringTable.ReadString(792673))
+                                    buttonToolTip.SetToolTip(sButton, StringTable.ReadString(792673))
                                     If ExistKeyRows Then
                                         sButton.Enabled = False
                                     Else
@@ -1496,7 +1496,7 @@ Namespace App
                                     sButton.Tag = pScreenTitle + StringTable.ReadString(18986) + Replace(RTrim(sTableName), StringTable.ReadString(786182) + RTrim(Replace(pScreenTitle, StringTable.ReadString(108849), "")) + StringTable.ReadString(113195), "") + StringTable.ReadString(18986) + Replace(myReader2(StringTable.ReadString(791171)), StringTable.ReadString(108849), "")
                                     sButton.Image = ImageResources.tab_arrow_right
                                     AddHandler sButton.Click, AddressOf ShowPicturePreview
-                                    C_NextTab.SetToolTip(sButton, StringTable.ReadString(792722))
+                                    buttonToolTip.SetToolTip(sButton, StringTable.ReadString(792722))
                                     nPanel.Controls.Add(sButton)
 
                                     sButton = New System.Windows.Forms.Button
@@ -1513,7 +1513,7 @@ Namespace App
                                     Else
                                         AddHandler sButton.Click, AddressOf ClearPicturePreview
                                     End If
-                                    C_NextTab.SetToolTip(sButton, StringTable.ReadString(792775))
+                                    buttonToolTip.SetToolTip(sButton, StringTable.ReadString(792775))
                                     nPanel.Controls.Add(sButton)
 
                                     ' The scan button follows the others, 30 pixels below the
@@ -1560,7 +1560,7 @@ Namespace App
                                     sButton.Name = StringTable.ReadString(792328)
                                     sButton.Tag = pScreenTitle + StringTable.ReadString(18986) + Replace(RTrim(sTableName), StringTable.ReadString(786182) + RTrim(Replace(pScreenTitle, StringTable.ReadString(108849), "")) + StringTable.ReadString(113195), "") + StringTable.ReadString(18986) + Replace(myReader2(StringTable.ReadString(791171)), StringTable.ReadString(108849), "")
                                     sButton.Image = ImageResources.Toolbar_Open
-                                    C_NextTab.SetToolTip(sButton, StringTable.ReadString(792800))
+                                    buttonToolTip.SetToolTip(sButton, StringTable.ReadString(792800))
                                     If ExistKeyRows Then
                                         sButton.Enabled = False
                                     Else
@@ -1579,7 +1579,7 @@ Namespace App
                                     sButton.Tag = pScreenTitle + StringTable.ReadString(18986) + Replace(RTrim(sTableName), StringTable.ReadString(786182) + RTrim(Replace(pScreenTitle, StringTable.ReadString(108849), "")) + StringTable.ReadString(113195), "") + StringTable.ReadString(18986) + Replace(myReader2(StringTable.ReadString(791171)), StringTable.ReadString(108849), "")
                                     sButton.Image = ImageResources.tab_arrow_right
                                     AddHandler sButton.Click, AddressOf ShowPicturePreview
-                                    C_NextTab.SetToolTip(sButton, StringTable.ReadString(792827))
+                                    buttonToolTip.SetToolTip(sButton, StringTable.ReadString(792827))
                                     nPanel.Controls.Add(sButton)
 
                                     sButton = New System.Windows.Forms.Button
@@ -1597,7 +1597,7 @@ Namespace App
                                     Else
                                         AddHandler sButton.Click, AddressOf ClearPicturePreview
                                     End If
-                                    C_NextTab.SetToolTip(sButton, StringTable.ReadString(792880))
+                                    buttonToolTip.SetToolTip(sButton, StringTable.ReadString(792880))
                                     nPanel.Controls.Add(sButton)
 
                                     ' Here the scan button ignores the overrides. It sits at
