@@ -448,37 +448,37 @@ Partial Friend Class DictionaryAddIn
     Friend Shared CheckedLookupForm As daltaDex.frmElastic
     Friend Shared CheckSharingSetupDefinition
     Friend Shared CheckSharingSetupForm
-    Friend Shared ChildForm01
-    Friend Shared ChildForm02
-    Friend Shared ChildForm03
-    Friend Shared ChildForm04
-    Friend Shared ChildForm05
-    Friend Shared ChildForm06
-    Friend Shared ChildForm07
-    Friend Shared ChildForm08
-    Friend Shared ChildForm09
-    Friend Shared ChildForm10
-    Friend Shared ChildForm11
-    Friend Shared ChildForm12
-    Friend Shared ChildForm13
-    Friend Shared ChildForm14
-    Friend Shared ChildForm15
-    Friend Shared ChildForm16
-    Friend Shared ChildForm17
-    Friend Shared ChildForm18
-    Friend Shared ChildForm19
-    Friend Shared ChildForm20
-    Friend Shared ChildForm21
-    Friend Shared ChildForm23
-    Friend Shared ChildForm24
-    Friend Shared ChildForm25
-    Friend Shared ChildForm26
-    Friend Shared ChildForm27
-    Friend Shared ChildForm28
-    Friend Shared ChildForm29
-    Friend Shared ChildForm30
-    Friend Shared ChildForm31
-    Friend Shared ChildForm32
+    Friend Shared PmEditCheckBatchCompanion
+    Friend Shared PmTransactionEntryZoomCompanion
+    Friend Shared PmManualPaymentsZoomCompanion
+    Friend Shared PopPoEntryCompanion
+    Friend Shared PopInquiryPoEntryCompanion
+    Friend Shared PopRequisitionEntryCompanion
+    Friend Shared PopRequisitionInquiryZoomCompanion
+    Friend Shared PopReceivingsEntryCompanion
+    Friend Shared PopInquiryReceivingsEntryCompanion
+    Friend Shared PorReturnsEntryCompanion
+    Friend Shared PopLotEntryCompanion
+    Friend Shared PopSerialEntryCompanion
+    Friend Shared PopInquirySerialLotCompanion
+    Friend Shared PopDistributionEntryCompanion
+    Friend Shared PopInvoiceEntryCompanion
+    Friend Shared PopInquiryInvoiceEntryCompanion
+    Friend Shared IvItemInquiryCompanion
+    Friend Shared IvLotNumberInquiryCompanion
+    Friend Shared IvSerialNumberInquiryCompanion
+    Friend Shared IvItemQtysLocsCompanion
+    Friend Shared IvLocationSetupCompanion
+    Friend Shared IvSiteBinMntCompanion
+    Friend Shared IvRpItemSiteMntCompanion
+    Friend Shared IvItemVendorsCompanion
+    Friend Shared SopPriceSheetMaintenanceCompanion
+    Friend Shared IvItemPriceListMntCompanion
+    Friend Shared IvStockCountEntryCompanion
+    Friend Shared BmBillMaintenanceCompanion
+    Friend Shared CnCustomerNotesCompanion
+    Friend Shared BmTrxEntryCompanion
+    Friend Shared BmTrxInquiryCompanion
     Friend Shared Choice03Enabled
     Friend Shared Choice04Enabled
     Friend Shared Choice05Enabled
@@ -1148,38 +1148,38 @@ Partial Friend Class DictionaryAddIn
     Friend Shared IsImporting As Boolean
     Friend Shared IsLocked As Boolean
     Friend Shared IsOffline As Boolean
-    Friend Shared IsOpen01 As Boolean
-    Friend Shared IsOpen02 As Boolean
-    Friend Shared IsOpen03 As Boolean
-    Friend Shared IsOpen04 As Boolean
-    Friend Shared IsOpen05 As Boolean
-    Friend Shared IsOpen06 As Boolean
-    Friend Shared IsOpen07 As Boolean
-    Friend Shared IsOpen08 As Boolean
-    Friend Shared IsOpen09 As Boolean
-    Friend Shared IsOpen10 As Boolean
-    Friend Shared IsOpen11 As Boolean
-    Friend Shared IsOpen12 As Boolean
-    Friend Shared IsOpen13 As Boolean
-    Friend Shared IsOpen14 As Boolean
-    Friend Shared IsOpen15 As Boolean
-    Friend Shared IsOpen16 As Boolean
-    Friend Shared IsOpen17 As Boolean
-    Friend Shared IsOpen18 As Boolean
-    Friend Shared IsOpen19 As Boolean
-    Friend Shared IsOpen20 As Boolean
-    Friend Shared IsOpen21 As Boolean
-    Friend Shared IsOpen22 As Boolean
-    Friend Shared IsOpen23 As Boolean
-    Friend Shared IsOpen24 As Boolean
-    Friend Shared IsOpen25 As Boolean
-    Friend Shared IsOpen26 As Boolean
-    Friend Shared IsOpen27 As Boolean
-    Friend Shared IsOpen28 As Boolean
-    Friend Shared IsOpen29 As Boolean
-    Friend Shared IsOpen30 As Boolean
-    Friend Shared IsOpen31 As Boolean
-    Friend Shared IsOpen32 As Boolean
+    Friend Shared PmEditCheckBatchCompanionOpen As Boolean
+    Friend Shared PmTransactionEntryZoomCompanionOpen As Boolean
+    Friend Shared PmManualPaymentsZoomCompanionOpen As Boolean
+    Friend Shared PopPoEntryCompanionOpen As Boolean
+    Friend Shared PopInquiryPoEntryCompanionOpen As Boolean
+    Friend Shared PopRequisitionEntryCompanionOpen As Boolean
+    Friend Shared PopRequisitionInquiryZoomCompanionOpen As Boolean
+    Friend Shared PopReceivingsEntryCompanionOpen As Boolean
+    Friend Shared PopInquiryReceivingsEntryCompanionOpen As Boolean
+    Friend Shared PorReturnsEntryCompanionOpen As Boolean
+    Friend Shared PopLotEntryCompanionOpen As Boolean
+    Friend Shared PopSerialEntryCompanionOpen As Boolean
+    Friend Shared PopInquirySerialLotCompanionOpen As Boolean
+    Friend Shared PopDistributionEntryCompanionOpen As Boolean
+    Friend Shared PopInvoiceEntryCompanionOpen As Boolean
+    Friend Shared PopInquiryInvoiceEntryCompanionOpen As Boolean
+    Friend Shared IvItemInquiryCompanionOpen As Boolean
+    Friend Shared IvLotNumberInquiryCompanionOpen As Boolean
+    Friend Shared IvSerialNumberInquiryCompanionOpen As Boolean
+    Friend Shared IvItemQtysLocsCompanionOpen As Boolean
+    Friend Shared IvLocationSetupCompanionOpen As Boolean
+    Friend Shared IvItemMaintenanceCompanionOpen As Boolean
+    Friend Shared IvSiteBinMntCompanionOpen As Boolean
+    Friend Shared IvRpItemSiteMntCompanionOpen As Boolean
+    Friend Shared IvItemVendorsCompanionOpen As Boolean
+    Friend Shared SopPriceSheetMaintenanceCompanionOpen As Boolean
+    Friend Shared IvItemPriceListMntCompanionOpen As Boolean
+    Friend Shared IvStockCountEntryCompanionOpen As Boolean
+    Friend Shared BmBillMaintenanceCompanionOpen As Boolean
+    Friend Shared CnCustomerNotesCompanionOpen As Boolean
+    Friend Shared BmTrxEntryCompanionOpen As Boolean
+    Friend Shared BmTrxInquiryCompanionOpen As Boolean
     Friend Shared ItemAnExportForm As daltaDex.frmElastic
     Friend Shared ItemAnWindow
     Friend Shared ItemAoExportForm As daltaDex.frmElastic
@@ -1843,34 +1843,34 @@ Partial Friend Class DictionaryAddIn
     Friend Shared SixthModuleEnabled As Boolean
     Friend Shared SixthOwnerForm As daltaDex.frmElastic
     Friend Shared SkipBomRevisionClose As Boolean
-    Friend Shared SkipClose01 As Boolean
-    Friend Shared SkipClose02 As Boolean
-    Friend Shared SkipClose03 As Boolean
-    Friend Shared SkipClose04 As Boolean
-    Friend Shared SkipClose05 As Boolean
-    Friend Shared SkipClose06 As Boolean
-    Friend Shared SkipClose07 As Boolean
-    Friend Shared SkipClose08 As Boolean
-    Friend Shared SkipClose09 As Boolean
-    Friend Shared SkipClose10 As Boolean
-    Friend Shared SkipClose11 As Boolean
-    Friend Shared SkipClose12 As Boolean
-    Friend Shared SkipClose13 As Boolean
-    Friend Shared SkipClose14 As Boolean
-    Friend Shared SkipClose19 As Boolean
-    Friend Shared SkipClose20 As Boolean
-    Friend Shared SkipClose21 As Boolean
-    Friend Shared SkipClose22 As Boolean
-    Friend Shared SkipClose23 As Boolean
-    Friend Shared SkipClose24 As Boolean
-    Friend Shared SkipClose25 As Boolean
-    Friend Shared SkipClose26 As Boolean
-    Friend Shared SkipClose27 As Boolean
-    Friend Shared SkipClose28 As Boolean
-    Friend Shared SkipClose29 As Boolean
-    Friend Shared SkipClose30 As Boolean
-    Friend Shared SkipClose31 As Boolean
-    Friend Shared SkipClose32 As Boolean
+    Friend Shared SkipPmEditCheckBatchClose As Boolean
+    Friend Shared SkipPmTransactionEntryZoomClose As Boolean
+    Friend Shared SkipPmManualPaymentsZoomClose As Boolean
+    Friend Shared SkipPopPoEntryClose As Boolean
+    Friend Shared SkipPopInquiryPoEntryClose As Boolean
+    Friend Shared SkipPopRequisitionEntryClose As Boolean
+    Friend Shared SkipPopRequisitionInquiryZoomClose As Boolean
+    Friend Shared SkipPopReceivingsEntryClose As Boolean
+    Friend Shared SkipPopInquiryReceivingsEntryClose As Boolean
+    Friend Shared SkipPorReturnsEntryClose As Boolean
+    Friend Shared SkipPopLotEntryClose As Boolean
+    Friend Shared SkipPopSerialEntryClose As Boolean
+    Friend Shared SkipPopInquirySerialLotClose As Boolean
+    Friend Shared SkipPopDistributionEntryClose As Boolean
+    Friend Shared SkipIvSerialNumberInquiryClose As Boolean
+    Friend Shared SkipIvItemQtysLocsClose As Boolean
+    Friend Shared SkipIvLocationSetupClose As Boolean
+    Friend Shared SkipIvItemMaintenanceClose As Boolean
+    Friend Shared SkipIvSiteBinMntClose As Boolean
+    Friend Shared SkipIvRpItemSiteMntClose As Boolean
+    Friend Shared SkipIvItemVendorsClose As Boolean
+    Friend Shared SkipSopPriceSheetMaintenanceClose As Boolean
+    Friend Shared SkipIvItemPriceListMntClose As Boolean
+    Friend Shared SkipIvStockCountEntryClose As Boolean
+    Friend Shared SkipBmBillMaintenanceClose As Boolean
+    Friend Shared SkipCnCustomerNotesClose As Boolean
+    Friend Shared SkipBmTrxEntryClose As Boolean
+    Friend Shared SkipBmTrxInquiryClose As Boolean
     Friend Shared SkipComponentBomClose As Boolean
     Friend Shared SkipCurrentFormClose As Boolean
     Friend Shared SkipDatabase As Boolean

@@ -9,270 +9,270 @@ Partial Friend Class FormEventHandlers
     Public Shared Sub HandleFormClosing01(ByVal sender As Object, ByVal e As System.EventArgs)
         ' The skip flag works once. It is cleared before leaving, so only this one close is
         ' ignored and the next close of this window runs the full cleanup. While the close is
-        ' skipped, ChildForm01 stays open and IsOpen01 stays True.
-        If DictionaryAddIn.SkipClose01 Then
-            DictionaryAddIn.SkipClose01 = False
+        ' skipped, PmEditCheckBatchCompanion stays open and PmEditCheckBatchCompanionOpen stays True.
+        If DictionaryAddIn.SkipPmEditCheckBatchClose Then
+            DictionaryAddIn.SkipPmEditCheckBatchClose = False
             Exit Sub
         End If
         ' This guard covers a window that closes with no companion form, and a repeat call after
         ' the field was already cleared. Calling Close on Nothing would raise a
         ' NullReferenceException.
-        If DictionaryAddIn.ChildForm01 IsNot Nothing Then
+        If DictionaryAddIn.PmEditCheckBatchCompanion IsNot Nothing Then
             ' CType raises an InvalidCastException if the stored object is not a Form, so
-            ' ChildForm01 may only ever hold a Form.
-            CType(DictionaryAddIn.ChildForm01, System.Windows.Forms.Form).Close()
+            ' PmEditCheckBatchCompanion may only ever hold a Form.
+            CType(DictionaryAddIn.PmEditCheckBatchCompanion, System.Windows.Forms.Form).Close()
             ' This has to come after Close. Clearing the field first would drop the only reference
             ' here and leave the form open. Once the field is cleared, a repeat call takes the
             ' Nothing path and does not close the same form again. If Close throws, this line and
-            ' the IsOpen01 reset are not reached, so the window still counts as open.
-            DictionaryAddIn.ChildForm01 = Nothing
+            ' the PmEditCheckBatchCompanionOpen reset are not reached, so the window still counts as open.
+            DictionaryAddIn.PmEditCheckBatchCompanion = Nothing
         End If
-        ' This runs whether or not a companion form existed, so IsOpen01 is False after every
+        ' This runs whether or not a companion form existed, so PmEditCheckBatchCompanionOpen is False after every
         ' close that is not skipped.
-        DictionaryAddIn.IsOpen01 = False
+        DictionaryAddIn.PmEditCheckBatchCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing02(ByVal sender As Object, ByVal e As System.EventArgs)
         ' As in handler 01, the flag is cleared before leaving, so it suppresses exactly one close
         ' of this window.
-        If DictionaryAddIn.SkipClose02 Then
-            DictionaryAddIn.SkipClose02 = False
+        If DictionaryAddIn.SkipPmTransactionEntryZoomClose Then
+            DictionaryAddIn.SkipPmTransactionEntryZoomClose = False
             Exit Sub
         End If
         ' The companion form is closed before the field is cleared, and the field is checked for
         ' Nothing first, so a second close of this window does not reach Close.
-        If DictionaryAddIn.ChildForm02 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm02, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm02 = Nothing
+        If DictionaryAddIn.PmTransactionEntryZoomCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PmTransactionEntryZoomCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PmTransactionEntryZoomCompanion = Nothing
         End If
         ' This is reached only when the skip flag was not set, and it is reset even when no
         ' companion form was open.
-        DictionaryAddIn.IsOpen02 = False
+        DictionaryAddIn.PmTransactionEntryZoomCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing03(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose03 Then
-            DictionaryAddIn.SkipClose03 = False
+        If DictionaryAddIn.SkipPmManualPaymentsZoomClose Then
+            DictionaryAddIn.SkipPmManualPaymentsZoomClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm03 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm03, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm03 = Nothing
+        If DictionaryAddIn.PmManualPaymentsZoomCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PmManualPaymentsZoomCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PmManualPaymentsZoomCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen03 = False
+        DictionaryAddIn.PmManualPaymentsZoomCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing04(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose04 Then
-            DictionaryAddIn.SkipClose04 = False
+        If DictionaryAddIn.SkipPopPoEntryClose Then
+            DictionaryAddIn.SkipPopPoEntryClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm04 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm04, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm04 = Nothing
+        If DictionaryAddIn.PopPoEntryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PopPoEntryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PopPoEntryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen04 = False
+        DictionaryAddIn.PopPoEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing05(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose05 Then
-            DictionaryAddIn.SkipClose05 = False
+        If DictionaryAddIn.SkipPopInquiryPoEntryClose Then
+            DictionaryAddIn.SkipPopInquiryPoEntryClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm05 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm05, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm05 = Nothing
+        If DictionaryAddIn.PopInquiryPoEntryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PopInquiryPoEntryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PopInquiryPoEntryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen05 = False
+        DictionaryAddIn.PopInquiryPoEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing06(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose06 Then
-            DictionaryAddIn.SkipClose06 = False
+        If DictionaryAddIn.SkipPopRequisitionEntryClose Then
+            DictionaryAddIn.SkipPopRequisitionEntryClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm06 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm06, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm06 = Nothing
+        If DictionaryAddIn.PopRequisitionEntryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PopRequisitionEntryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PopRequisitionEntryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen06 = False
+        DictionaryAddIn.PopRequisitionEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing07(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose07 Then
-            DictionaryAddIn.SkipClose07 = False
+        If DictionaryAddIn.SkipPopRequisitionInquiryZoomClose Then
+            DictionaryAddIn.SkipPopRequisitionInquiryZoomClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm07 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm07, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm07 = Nothing
+        If DictionaryAddIn.PopRequisitionInquiryZoomCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PopRequisitionInquiryZoomCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PopRequisitionInquiryZoomCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen07 = False
+        DictionaryAddIn.PopRequisitionInquiryZoomCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing08(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose08 Then
-            DictionaryAddIn.SkipClose08 = False
+        If DictionaryAddIn.SkipPopReceivingsEntryClose Then
+            DictionaryAddIn.SkipPopReceivingsEntryClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm08 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm08, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm08 = Nothing
+        If DictionaryAddIn.PopReceivingsEntryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PopReceivingsEntryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PopReceivingsEntryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen08 = False
+        DictionaryAddIn.PopReceivingsEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing09(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose09 Then
-            DictionaryAddIn.SkipClose09 = False
+        If DictionaryAddIn.SkipPopInquiryReceivingsEntryClose Then
+            DictionaryAddIn.SkipPopInquiryReceivingsEntryClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm09 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm09, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm09 = Nothing
+        If DictionaryAddIn.PopInquiryReceivingsEntryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PopInquiryReceivingsEntryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PopInquiryReceivingsEntryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen09 = False
+        DictionaryAddIn.PopInquiryReceivingsEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing10(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose10 Then
-            DictionaryAddIn.SkipClose10 = False
+        If DictionaryAddIn.SkipPorReturnsEntryClose Then
+            DictionaryAddIn.SkipPorReturnsEntryClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm10 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm10, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm10 = Nothing
+        If DictionaryAddIn.PorReturnsEntryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PorReturnsEntryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PorReturnsEntryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen10 = False
+        DictionaryAddIn.PorReturnsEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing11(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose11 Then
-            DictionaryAddIn.SkipClose11 = False
+        If DictionaryAddIn.SkipPopLotEntryClose Then
+            DictionaryAddIn.SkipPopLotEntryClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm11 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm11, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm11 = Nothing
+        If DictionaryAddIn.PopLotEntryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PopLotEntryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PopLotEntryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen11 = False
+        DictionaryAddIn.PopLotEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing12(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose12 Then
-            DictionaryAddIn.SkipClose12 = False
+        If DictionaryAddIn.SkipPopSerialEntryClose Then
+            DictionaryAddIn.SkipPopSerialEntryClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm12 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm12, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm12 = Nothing
+        If DictionaryAddIn.PopSerialEntryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PopSerialEntryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PopSerialEntryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen12 = False
+        DictionaryAddIn.PopSerialEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing13(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose13 Then
-            DictionaryAddIn.SkipClose13 = False
+        If DictionaryAddIn.SkipPopInquirySerialLotClose Then
+            DictionaryAddIn.SkipPopInquirySerialLotClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm13 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm13, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm13 = Nothing
+        If DictionaryAddIn.PopInquirySerialLotCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PopInquirySerialLotCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PopInquirySerialLotCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen13 = False
+        DictionaryAddIn.PopInquirySerialLotCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing14(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose14 Then
-            DictionaryAddIn.SkipClose14 = False
+        If DictionaryAddIn.SkipPopDistributionEntryClose Then
+            DictionaryAddIn.SkipPopDistributionEntryClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm14 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm14, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm14 = Nothing
+        If DictionaryAddIn.PopDistributionEntryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PopDistributionEntryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PopDistributionEntryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen14 = False
+        DictionaryAddIn.PopDistributionEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing15(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' Handlers 15 to 18 have no skip check. Every call closes ChildForm15 if it is set and
-        ' resets IsOpen15.
-        If DictionaryAddIn.ChildForm15 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm15, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm15 = Nothing
+        ' Handlers 15 to 18 have no skip check. Every call closes PopInvoiceEntryCompanion if it is set and
+        ' resets PopInvoiceEntryCompanionOpen.
+        If DictionaryAddIn.PopInvoiceEntryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PopInvoiceEntryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PopInvoiceEntryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen15 = False
+        DictionaryAddIn.PopInvoiceEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing16(ByVal sender As Object, ByVal e As System.EventArgs)
         ' As in handler 15, there is no skip flag here, so every close of this window runs the
         ' cleanup.
-        If DictionaryAddIn.ChildForm16 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm16, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm16 = Nothing
+        If DictionaryAddIn.PopInquiryInvoiceEntryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.PopInquiryInvoiceEntryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.PopInquiryInvoiceEntryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen16 = False
+        DictionaryAddIn.PopInquiryInvoiceEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing17(ByVal sender As Object, ByVal e As System.EventArgs)
         ' As in handler 15, there is no skip flag here, so every close of this window runs the
         ' cleanup.
-        If DictionaryAddIn.ChildForm17 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm17, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm17 = Nothing
+        If DictionaryAddIn.IvItemInquiryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.IvItemInquiryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.IvItemInquiryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen17 = False
+        DictionaryAddIn.IvItemInquiryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing18(ByVal sender As Object, ByVal e As System.EventArgs)
         ' As in handler 15, there is no skip flag here, so every close of this window runs the
         ' cleanup.
-        If DictionaryAddIn.ChildForm18 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm18, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm18 = Nothing
+        If DictionaryAddIn.IvLotNumberInquiryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.IvLotNumberInquiryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.IvLotNumberInquiryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen18 = False
+        DictionaryAddIn.IvLotNumberInquiryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing19(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose19 Then
-            DictionaryAddIn.SkipClose19 = False
+        If DictionaryAddIn.SkipIvSerialNumberInquiryClose Then
+            DictionaryAddIn.SkipIvSerialNumberInquiryClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm19 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm19, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm19 = Nothing
+        If DictionaryAddIn.IvSerialNumberInquiryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.IvSerialNumberInquiryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.IvSerialNumberInquiryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen19 = False
+        DictionaryAddIn.IvSerialNumberInquiryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing20(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose20 Then
-            DictionaryAddIn.SkipClose20 = False
+        If DictionaryAddIn.SkipIvItemQtysLocsClose Then
+            DictionaryAddIn.SkipIvItemQtysLocsClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm20 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm20, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm20 = Nothing
+        If DictionaryAddIn.IvItemQtysLocsCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.IvItemQtysLocsCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.IvItemQtysLocsCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen20 = False
+        DictionaryAddIn.IvItemQtysLocsCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing21(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose21 Then
-            DictionaryAddIn.SkipClose21 = False
+        If DictionaryAddIn.SkipIvLocationSetupClose Then
+            DictionaryAddIn.SkipIvLocationSetupClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm21 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm21, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm21 = Nothing
+        If DictionaryAddIn.IvLocationSetupCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.IvLocationSetupCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.IvLocationSetupCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen21 = False
+        DictionaryAddIn.IvLocationSetupCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing22(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose22 Then
-            DictionaryAddIn.SkipClose22 = False
+        If DictionaryAddIn.SkipIvItemMaintenanceClose Then
+            DictionaryAddIn.SkipIvItemMaintenanceClose = False
             Exit Sub
         End If
         ' In this slot the companion form is held in FifthGridForm, while the skip and open flags
@@ -280,130 +280,130 @@ Partial Friend Class FormEventHandlers
         If DictionaryAddIn.FifthGridForm IsNot Nothing Then
             CType(DictionaryAddIn.FifthGridForm, System.Windows.Forms.Form).Close()
             ' Clearing FifthGridForm means a repeat close of this window finds Nothing and only
-            ' resets IsOpen22.
+            ' resets IvItemMaintenanceCompanionOpen.
             DictionaryAddIn.FifthGridForm = Nothing
         End If
-        DictionaryAddIn.IsOpen22 = False
+        DictionaryAddIn.IvItemMaintenanceCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing23(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose23 Then
-            DictionaryAddIn.SkipClose23 = False
+        If DictionaryAddIn.SkipIvSiteBinMntClose Then
+            DictionaryAddIn.SkipIvSiteBinMntClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm23 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm23, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm23 = Nothing
+        If DictionaryAddIn.IvSiteBinMntCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.IvSiteBinMntCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.IvSiteBinMntCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen23 = False
+        DictionaryAddIn.IvSiteBinMntCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing24(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose24 Then
-            DictionaryAddIn.SkipClose24 = False
+        If DictionaryAddIn.SkipIvRpItemSiteMntClose Then
+            DictionaryAddIn.SkipIvRpItemSiteMntClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm24 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm24, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm24 = Nothing
+        If DictionaryAddIn.IvRpItemSiteMntCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.IvRpItemSiteMntCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.IvRpItemSiteMntCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen24 = False
+        DictionaryAddIn.IvRpItemSiteMntCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing25(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose25 Then
-            DictionaryAddIn.SkipClose25 = False
+        If DictionaryAddIn.SkipIvItemVendorsClose Then
+            DictionaryAddIn.SkipIvItemVendorsClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm25 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm25, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm25 = Nothing
+        If DictionaryAddIn.IvItemVendorsCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.IvItemVendorsCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.IvItemVendorsCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen25 = False
+        DictionaryAddIn.IvItemVendorsCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing26(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose26 Then
-            DictionaryAddIn.SkipClose26 = False
+        If DictionaryAddIn.SkipSopPriceSheetMaintenanceClose Then
+            DictionaryAddIn.SkipSopPriceSheetMaintenanceClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm26 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm26, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm26 = Nothing
+        If DictionaryAddIn.SopPriceSheetMaintenanceCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.SopPriceSheetMaintenanceCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.SopPriceSheetMaintenanceCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen26 = False
+        DictionaryAddIn.SopPriceSheetMaintenanceCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing27(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose27 Then
-            DictionaryAddIn.SkipClose27 = False
+        If DictionaryAddIn.SkipIvItemPriceListMntClose Then
+            DictionaryAddIn.SkipIvItemPriceListMntClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm27 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm27, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm27 = Nothing
+        If DictionaryAddIn.IvItemPriceListMntCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.IvItemPriceListMntCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.IvItemPriceListMntCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen27 = False
+        DictionaryAddIn.IvItemPriceListMntCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing28(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose28 Then
-            DictionaryAddIn.SkipClose28 = False
+        If DictionaryAddIn.SkipIvStockCountEntryClose Then
+            DictionaryAddIn.SkipIvStockCountEntryClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm28 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm28, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm28 = Nothing
+        If DictionaryAddIn.IvStockCountEntryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.IvStockCountEntryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.IvStockCountEntryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen28 = False
+        DictionaryAddIn.IvStockCountEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing29(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose29 Then
-            DictionaryAddIn.SkipClose29 = False
+        If DictionaryAddIn.SkipBmBillMaintenanceClose Then
+            DictionaryAddIn.SkipBmBillMaintenanceClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm29 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm29, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm29 = Nothing
+        If DictionaryAddIn.BmBillMaintenanceCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.BmBillMaintenanceCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.BmBillMaintenanceCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen29 = False
+        DictionaryAddIn.BmBillMaintenanceCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing30(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose30 Then
-            DictionaryAddIn.SkipClose30 = False
+        If DictionaryAddIn.SkipCnCustomerNotesClose Then
+            DictionaryAddIn.SkipCnCustomerNotesClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm30 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm30, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm30 = Nothing
+        If DictionaryAddIn.CnCustomerNotesCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.CnCustomerNotesCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.CnCustomerNotesCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen30 = False
+        DictionaryAddIn.CnCustomerNotesCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing31(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose31 Then
-            DictionaryAddIn.SkipClose31 = False
+        If DictionaryAddIn.SkipBmTrxEntryClose Then
+            DictionaryAddIn.SkipBmTrxEntryClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm31 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm31, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm31 = Nothing
+        If DictionaryAddIn.BmTrxEntryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.BmTrxEntryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.BmTrxEntryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen31 = False
+        DictionaryAddIn.BmTrxEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub HandleFormClosing32(ByVal sender As Object, ByVal e As System.EventArgs)
-        If DictionaryAddIn.SkipClose32 Then
-            DictionaryAddIn.SkipClose32 = False
+        If DictionaryAddIn.SkipBmTrxInquiryClose Then
+            DictionaryAddIn.SkipBmTrxInquiryClose = False
             Exit Sub
         End If
-        If DictionaryAddIn.ChildForm32 IsNot Nothing Then
-            CType(DictionaryAddIn.ChildForm32, System.Windows.Forms.Form).Close()
-            DictionaryAddIn.ChildForm32 = Nothing
+        If DictionaryAddIn.BmTrxInquiryCompanion IsNot Nothing Then
+            CType(DictionaryAddIn.BmTrxInquiryCompanion, System.Windows.Forms.Form).Close()
+            DictionaryAddIn.BmTrxInquiryCompanion = Nothing
         End If
-        DictionaryAddIn.IsOpen32 = False
+        DictionaryAddIn.BmTrxInquiryCompanionOpen = False
     End Sub
 
 End Class
