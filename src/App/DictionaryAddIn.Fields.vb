@@ -1930,34 +1930,34 @@ Partial Friend Class DictionaryAddIn
     Friend Shared SubAccountsForm
     Friend Shared SubAccountsKey
     Friend Shared SummaryWindow
-    Friend Shared SuppressClose01 As Boolean
-    Friend Shared SuppressClose02 As Boolean
-    Friend Shared SuppressClose03 As Boolean
-    Friend Shared SuppressClose04 As Boolean
+    Friend Shared SkipGlAccountMaintenanceClose As Boolean
+    Friend Shared SkipGlSegmentMaintenanceClose As Boolean
+    Friend Shared SkipGlTransactionEntryClose As Boolean
+    Friend Shared SkipGlBusinessFormEntryClose As Boolean
     Friend Shared SuppressClose05 As Boolean
     Friend Shared SuppressClose06 As Boolean
-    Friend Shared SuppressClose07 As Boolean
-    Friend Shared SuppressClose08 As Boolean
-    Friend Shared SuppressClose09 As Boolean
-    Friend Shared SuppressClose10 As Boolean
-    Friend Shared SuppressClose11 As Boolean
-    Friend Shared SuppressClose12 As Boolean
-    Friend Shared SuppressClose13 As Boolean
-    Friend Shared SuppressClose14 As Boolean
-    Friend Shared SuppressClose15 As Boolean
-    Friend Shared SuppressClose16 As Boolean
-    Friend Shared SuppressClose17 As Boolean
-    Friend Shared SuppressClose18 As Boolean
-    Friend Shared SuppressClose19 As Boolean
-    Friend Shared SuppressClose20 As Boolean
-    Friend Shared SuppressClose21 As Boolean
+    Friend Shared SkipCmTransactionEntryClose As Boolean
+    Friend Shared SkipGlJournalEntryInquiryClose As Boolean
+    Friend Shared SkipGlZoomHistoryTransactionsClose As Boolean
+    Friend Shared SkipRmCustomerMaintenanceClose As Boolean
+    Friend Shared SkipRmCustomerInquiryClose As Boolean
+    Friend Shared SkipRmCustomerAddressClose As Boolean
+    Friend Shared SkipSopCustomerItemMntClose As Boolean
+    Friend Shared SkipSopProspectMaintenanceClose As Boolean
+    Friend Shared SkipRmSalespersonClose As Boolean
+    Friend Shared SkipRmSalesTerritoryClose As Boolean
+    Friend Shared SkipSopLotEntryClose As Boolean
+    Friend Shared SkipSopSerialEntryClose As Boolean
+    Friend Shared SkipSopInquiryClose As Boolean
+    Friend Shared SkipRmSalesEntryClose As Boolean
+    Friend Shared SkipSvcTransferEntryClose As Boolean
     Friend Shared SuppressClose25 As Boolean
-    Friend Shared SuppressClose26 As Boolean
-    Friend Shared SuppressClose27 As Boolean
+    Friend Shared SkipPmVendorInquiryClose As Boolean
+    Friend Shared SkipPmVendorAddressClose As Boolean
     Friend Shared SuppressClose28 As Boolean
-    Friend Shared SuppressClose29 As Boolean
-    Friend Shared SuppressClose30 As Boolean
-    Friend Shared SuppressClose31 As Boolean
+    Friend Shared SkipPmTransactionEntryClose As Boolean
+    Friend Shared SkipPmTransactionEntryDistributionClose As Boolean
+    Friend Shared SkipPmDistributionZoomClose As Boolean
     Friend Shared SuppressLicenseForm As Boolean
     Friend Shared SyncSetupDefinition
     Friend Shared SyncSetupForm
@@ -2107,52 +2107,52 @@ Partial Friend Class DictionaryAddIn
     Friend Shared VoucherInquiryWindow
     Friend Shared VoucherKey
     Friend Shared VoucherWindow
-    Friend Shared Window01
-    Friend Shared Window01Open As Boolean
-    Friend Shared Window02
-    Friend Shared Window02Open As Boolean
-    Friend Shared Window03
-    Friend Shared Window03Open As Boolean
-    Friend Shared Window04
-    Friend Shared Window04Open As Boolean
+    Friend Shared GlAccountMaintenanceCompanion
+    Friend Shared GlAccountMaintenanceCompanionOpen As Boolean
+    Friend Shared GlSegmentMaintenanceCompanion
+    Friend Shared GlSegmentMaintenanceCompanionOpen As Boolean
+    Friend Shared GlTransactionEntryCompanion
+    Friend Shared GlTransactionEntryCompanionOpen As Boolean
+    Friend Shared GlBusinessFormEntryCompanion
+    Friend Shared GlBusinessFormEntryCompanionOpen As Boolean
     Friend Shared Window05
     Friend Shared Window05Open As Boolean
-    Friend Shared Window07
-    Friend Shared Window07Open As Boolean
-    Friend Shared Window08
-    Friend Shared Window08Open As Boolean
-    Friend Shared Window09
-    Friend Shared Window09Open As Boolean
-    Friend Shared Window10
-    Friend Shared Window10Open As Boolean
-    Friend Shared Window11
-    Friend Shared Window11Open As Boolean
-    Friend Shared Window12
-    Friend Shared Window12Open As Boolean
-    Friend Shared Window14
-    Friend Shared Window14Open As Boolean
-    Friend Shared Window15
-    Friend Shared Window15Open As Boolean
-    Friend Shared Window16
-    Friend Shared Window16Open As Boolean
-    Friend Shared Window17
-    Friend Shared Window17Open As Boolean
-    Friend Shared Window18
-    Friend Shared Window18Open As Boolean
-    Friend Shared Window19
-    Friend Shared Window19Open As Boolean
-    Friend Shared Window20
-    Friend Shared Window20Open As Boolean
-    Friend Shared Window21
-    Friend Shared Window21Open As Boolean
-    Friend Shared Window26 As daltaDex.frmElastic
-    Friend Shared Window26Open As Boolean
-    Friend Shared Window27
-    Friend Shared Window27Open As Boolean
+    Friend Shared CmTransactionEntryCompanion
+    Friend Shared CmTransactionEntryCompanionOpen As Boolean
+    Friend Shared GlJournalEntryInquiryCompanion
+    Friend Shared GlJournalEntryInquiryCompanionOpen As Boolean
+    Friend Shared GlZoomHistoryTransactionsCompanion
+    Friend Shared GlZoomHistoryTransactionsCompanionOpen As Boolean
+    Friend Shared RmCustomerMaintenanceCompanion
+    Friend Shared RmCustomerMaintenanceCompanionOpen As Boolean
+    Friend Shared RmCustomerInquiryCompanion
+    Friend Shared RmCustomerInquiryCompanionOpen As Boolean
+    Friend Shared RmCustomerAddressCompanion
+    Friend Shared RmCustomerAddressCompanionOpen As Boolean
+    Friend Shared SopProspectMaintenanceCompanion
+    Friend Shared SopProspectMaintenanceCompanionOpen As Boolean
+    Friend Shared RmSalespersonCompanion
+    Friend Shared RmSalespersonCompanionOpen As Boolean
+    Friend Shared RmSalesTerritoryCompanion
+    Friend Shared RmSalesTerritoryCompanionOpen As Boolean
+    Friend Shared SopLotEntryCompanion
+    Friend Shared SopLotEntryCompanionOpen As Boolean
+    Friend Shared SopSerialEntryCompanion
+    Friend Shared SopSerialEntryCompanionOpen As Boolean
+    Friend Shared SopInquiryCompanion
+    Friend Shared SopInquiryCompanionOpen As Boolean
+    Friend Shared RmSalesEntryCompanion
+    Friend Shared RmSalesEntryCompanionOpen As Boolean
+    Friend Shared SvcTransferEntryCompanion
+    Friend Shared SvcTransferEntryCompanionOpen As Boolean
+    Friend Shared PmVendorInquiryCompanion As daltaDex.frmElastic
+    Friend Shared PmVendorInquiryCompanionOpen As Boolean
+    Friend Shared PmVendorAddressCompanion
+    Friend Shared PmVendorAddressCompanionOpen As Boolean
     Friend Shared Window28 As daltaDex.frmElastic
     Friend Shared Window28Open As Boolean
-    Friend Shared Window29
-    Friend Shared Window29Open As Boolean
+    Friend Shared PmTransactionEntryCompanion
+    Friend Shared PmTransactionEntryCompanionOpen As Boolean
     Friend Shared window_BinTransfer
     Friend Shared window_IvTransactionInquiry
     Friend Shared window_IvTransfer

@@ -13,32 +13,32 @@ Partial Friend Class FormEventHandlers
     ''' </summary>
     Public Shared Sub CloseFormHandler01(ByVal sender As Object, ByVal e As EventArgs)
         ' The skip flag is one-shot. It is cleared as it is read, so only this one close is
-        ' skipped, and Window01 and Window01Open keep their current values.
-        If DictionaryAddIn.SuppressClose01 Then DictionaryAddIn.SuppressClose01 = False : Return
+        ' skipped, and GlAccountMaintenanceCompanion and GlAccountMaintenanceCompanionOpen keep their current values.
+        If DictionaryAddIn.SkipGlAccountMaintenanceClose Then DictionaryAddIn.SkipGlAccountMaintenanceClose = False : Return
         ' Close runs before the field is set to Nothing. A second call then finds Nothing and does
         ' not call Close again on a form that is already closed.
-        If DictionaryAddIn.Window01 IsNot Nothing Then CType(DictionaryAddIn.Window01, Form).Close() : DictionaryAddIn.Window01 = Nothing
+        If DictionaryAddIn.GlAccountMaintenanceCompanion IsNot Nothing Then CType(DictionaryAddIn.GlAccountMaintenanceCompanion, Form).Close() : DictionaryAddIn.GlAccountMaintenanceCompanion = Nothing
         ' The open flag is cleared even when no form was held, so it always ends False after a
         ' close that is not skipped.
-        DictionaryAddIn.Window01Open = False
+        DictionaryAddIn.GlAccountMaintenanceCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler02(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose02 Then DictionaryAddIn.SuppressClose02 = False : Return
-        If DictionaryAddIn.Window02 IsNot Nothing Then CType(DictionaryAddIn.Window02, Form).Close() : DictionaryAddIn.Window02 = Nothing
-        DictionaryAddIn.Window02Open = False
+        If DictionaryAddIn.SkipGlSegmentMaintenanceClose Then DictionaryAddIn.SkipGlSegmentMaintenanceClose = False : Return
+        If DictionaryAddIn.GlSegmentMaintenanceCompanion IsNot Nothing Then CType(DictionaryAddIn.GlSegmentMaintenanceCompanion, Form).Close() : DictionaryAddIn.GlSegmentMaintenanceCompanion = Nothing
+        DictionaryAddIn.GlSegmentMaintenanceCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler03(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose03 Then DictionaryAddIn.SuppressClose03 = False : Return
-        If DictionaryAddIn.Window03 IsNot Nothing Then CType(DictionaryAddIn.Window03, Form).Close() : DictionaryAddIn.Window03 = Nothing
-        DictionaryAddIn.Window03Open = False
+        If DictionaryAddIn.SkipGlTransactionEntryClose Then DictionaryAddIn.SkipGlTransactionEntryClose = False : Return
+        If DictionaryAddIn.GlTransactionEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.GlTransactionEntryCompanion, Form).Close() : DictionaryAddIn.GlTransactionEntryCompanion = Nothing
+        DictionaryAddIn.GlTransactionEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler04(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose04 Then DictionaryAddIn.SuppressClose04 = False : Return
-        If DictionaryAddIn.Window04 IsNot Nothing Then CType(DictionaryAddIn.Window04, Form).Close() : DictionaryAddIn.Window04 = Nothing
-        DictionaryAddIn.Window04Open = False
+        If DictionaryAddIn.SkipGlBusinessFormEntryClose Then DictionaryAddIn.SkipGlBusinessFormEntryClose = False : Return
+        If DictionaryAddIn.GlBusinessFormEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.GlBusinessFormEntryCompanion, Form).Close() : DictionaryAddIn.GlBusinessFormEntryCompanion = Nothing
+        DictionaryAddIn.GlBusinessFormEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler05(ByVal sender As Object, ByVal e As EventArgs)
@@ -61,93 +61,93 @@ Partial Friend Class FormEventHandlers
     End Sub
 
     Public Shared Sub CloseFormHandler07(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose07 Then DictionaryAddIn.SuppressClose07 = False : Return
-        If DictionaryAddIn.Window07 IsNot Nothing Then CType(DictionaryAddIn.Window07, Form).Close() : DictionaryAddIn.Window07 = Nothing
-        DictionaryAddIn.Window07Open = False
+        If DictionaryAddIn.SkipCmTransactionEntryClose Then DictionaryAddIn.SkipCmTransactionEntryClose = False : Return
+        If DictionaryAddIn.CmTransactionEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.CmTransactionEntryCompanion, Form).Close() : DictionaryAddIn.CmTransactionEntryCompanion = Nothing
+        DictionaryAddIn.CmTransactionEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler08(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose08 Then DictionaryAddIn.SuppressClose08 = False : Return
-        If DictionaryAddIn.Window08 IsNot Nothing Then CType(DictionaryAddIn.Window08, Form).Close() : DictionaryAddIn.Window08 = Nothing
-        DictionaryAddIn.Window08Open = False
+        If DictionaryAddIn.SkipGlJournalEntryInquiryClose Then DictionaryAddIn.SkipGlJournalEntryInquiryClose = False : Return
+        If DictionaryAddIn.GlJournalEntryInquiryCompanion IsNot Nothing Then CType(DictionaryAddIn.GlJournalEntryInquiryCompanion, Form).Close() : DictionaryAddIn.GlJournalEntryInquiryCompanion = Nothing
+        DictionaryAddIn.GlJournalEntryInquiryCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler09(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose09 Then DictionaryAddIn.SuppressClose09 = False : Return
-        If DictionaryAddIn.Window09 IsNot Nothing Then CType(DictionaryAddIn.Window09, Form).Close() : DictionaryAddIn.Window09 = Nothing
-        DictionaryAddIn.Window09Open = False
+        If DictionaryAddIn.SkipGlZoomHistoryTransactionsClose Then DictionaryAddIn.SkipGlZoomHistoryTransactionsClose = False : Return
+        If DictionaryAddIn.GlZoomHistoryTransactionsCompanion IsNot Nothing Then CType(DictionaryAddIn.GlZoomHistoryTransactionsCompanion, Form).Close() : DictionaryAddIn.GlZoomHistoryTransactionsCompanion = Nothing
+        DictionaryAddIn.GlZoomHistoryTransactionsCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler10(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose10 Then DictionaryAddIn.SuppressClose10 = False : Return
-        If DictionaryAddIn.Window10 IsNot Nothing Then CType(DictionaryAddIn.Window10, Form).Close() : DictionaryAddIn.Window10 = Nothing
-        DictionaryAddIn.Window10Open = False
+        If DictionaryAddIn.SkipRmCustomerMaintenanceClose Then DictionaryAddIn.SkipRmCustomerMaintenanceClose = False : Return
+        If DictionaryAddIn.RmCustomerMaintenanceCompanion IsNot Nothing Then CType(DictionaryAddIn.RmCustomerMaintenanceCompanion, Form).Close() : DictionaryAddIn.RmCustomerMaintenanceCompanion = Nothing
+        DictionaryAddIn.RmCustomerMaintenanceCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler11(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose11 Then DictionaryAddIn.SuppressClose11 = False : Return
-        If DictionaryAddIn.Window11 IsNot Nothing Then CType(DictionaryAddIn.Window11, Form).Close() : DictionaryAddIn.Window11 = Nothing
-        DictionaryAddIn.Window11Open = False
+        If DictionaryAddIn.SkipRmCustomerInquiryClose Then DictionaryAddIn.SkipRmCustomerInquiryClose = False : Return
+        If DictionaryAddIn.RmCustomerInquiryCompanion IsNot Nothing Then CType(DictionaryAddIn.RmCustomerInquiryCompanion, Form).Close() : DictionaryAddIn.RmCustomerInquiryCompanion = Nothing
+        DictionaryAddIn.RmCustomerInquiryCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler12(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose12 Then DictionaryAddIn.SuppressClose12 = False : Return
-        If DictionaryAddIn.Window12 IsNot Nothing Then CType(DictionaryAddIn.Window12, Form).Close() : DictionaryAddIn.Window12 = Nothing
-        DictionaryAddIn.Window12Open = False
+        If DictionaryAddIn.SkipRmCustomerAddressClose Then DictionaryAddIn.SkipRmCustomerAddressClose = False : Return
+        If DictionaryAddIn.RmCustomerAddressCompanion IsNot Nothing Then CType(DictionaryAddIn.RmCustomerAddressCompanion, Form).Close() : DictionaryAddIn.RmCustomerAddressCompanion = Nothing
+        DictionaryAddIn.RmCustomerAddressCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler13(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose13 Then DictionaryAddIn.SuppressClose13 = False : Return
+        If DictionaryAddIn.SkipSopCustomerItemMntClose Then DictionaryAddIn.SkipSopCustomerItemMntClose = False : Return
         If DictionaryAddIn.SecondGrid IsNot Nothing Then CType(DictionaryAddIn.SecondGrid, Form).Close() : DictionaryAddIn.SecondGrid = Nothing
         DictionaryAddIn.SecondGridOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler14(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose14 Then DictionaryAddIn.SuppressClose14 = False : Return
-        If DictionaryAddIn.Window14 IsNot Nothing Then CType(DictionaryAddIn.Window14, Form).Close() : DictionaryAddIn.Window14 = Nothing
-        DictionaryAddIn.Window14Open = False
+        If DictionaryAddIn.SkipSopProspectMaintenanceClose Then DictionaryAddIn.SkipSopProspectMaintenanceClose = False : Return
+        If DictionaryAddIn.SopProspectMaintenanceCompanion IsNot Nothing Then CType(DictionaryAddIn.SopProspectMaintenanceCompanion, Form).Close() : DictionaryAddIn.SopProspectMaintenanceCompanion = Nothing
+        DictionaryAddIn.SopProspectMaintenanceCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler15(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose15 Then DictionaryAddIn.SuppressClose15 = False : Return
-        If DictionaryAddIn.Window15 IsNot Nothing Then CType(DictionaryAddIn.Window15, Form).Close() : DictionaryAddIn.Window15 = Nothing
-        DictionaryAddIn.Window15Open = False
+        If DictionaryAddIn.SkipRmSalespersonClose Then DictionaryAddIn.SkipRmSalespersonClose = False : Return
+        If DictionaryAddIn.RmSalespersonCompanion IsNot Nothing Then CType(DictionaryAddIn.RmSalespersonCompanion, Form).Close() : DictionaryAddIn.RmSalespersonCompanion = Nothing
+        DictionaryAddIn.RmSalespersonCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler16(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose16 Then DictionaryAddIn.SuppressClose16 = False : Return
-        If DictionaryAddIn.Window16 IsNot Nothing Then CType(DictionaryAddIn.Window16, Form).Close() : DictionaryAddIn.Window16 = Nothing
-        DictionaryAddIn.Window16Open = False
+        If DictionaryAddIn.SkipRmSalesTerritoryClose Then DictionaryAddIn.SkipRmSalesTerritoryClose = False : Return
+        If DictionaryAddIn.RmSalesTerritoryCompanion IsNot Nothing Then CType(DictionaryAddIn.RmSalesTerritoryCompanion, Form).Close() : DictionaryAddIn.RmSalesTerritoryCompanion = Nothing
+        DictionaryAddIn.RmSalesTerritoryCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler17(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose17 Then DictionaryAddIn.SuppressClose17 = False : Return
-        If DictionaryAddIn.Window17 IsNot Nothing Then CType(DictionaryAddIn.Window17, Form).Close() : DictionaryAddIn.Window17 = Nothing
-        DictionaryAddIn.Window17Open = False
+        If DictionaryAddIn.SkipSopLotEntryClose Then DictionaryAddIn.SkipSopLotEntryClose = False : Return
+        If DictionaryAddIn.SopLotEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.SopLotEntryCompanion, Form).Close() : DictionaryAddIn.SopLotEntryCompanion = Nothing
+        DictionaryAddIn.SopLotEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler18(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose18 Then DictionaryAddIn.SuppressClose18 = False : Return
-        If DictionaryAddIn.Window18 IsNot Nothing Then CType(DictionaryAddIn.Window18, Form).Close() : DictionaryAddIn.Window18 = Nothing
-        DictionaryAddIn.Window18Open = False
+        If DictionaryAddIn.SkipSopSerialEntryClose Then DictionaryAddIn.SkipSopSerialEntryClose = False : Return
+        If DictionaryAddIn.SopSerialEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.SopSerialEntryCompanion, Form).Close() : DictionaryAddIn.SopSerialEntryCompanion = Nothing
+        DictionaryAddIn.SopSerialEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler19(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose19 Then DictionaryAddIn.SuppressClose19 = False : Return
-        If DictionaryAddIn.Window19 IsNot Nothing Then CType(DictionaryAddIn.Window19, Form).Close() : DictionaryAddIn.Window19 = Nothing
-        DictionaryAddIn.Window19Open = False
+        If DictionaryAddIn.SkipSopInquiryClose Then DictionaryAddIn.SkipSopInquiryClose = False : Return
+        If DictionaryAddIn.SopInquiryCompanion IsNot Nothing Then CType(DictionaryAddIn.SopInquiryCompanion, Form).Close() : DictionaryAddIn.SopInquiryCompanion = Nothing
+        DictionaryAddIn.SopInquiryCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler20(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose20 Then DictionaryAddIn.SuppressClose20 = False : Return
-        If DictionaryAddIn.Window20 IsNot Nothing Then CType(DictionaryAddIn.Window20, Form).Close() : DictionaryAddIn.Window20 = Nothing
-        DictionaryAddIn.Window20Open = False
+        If DictionaryAddIn.SkipRmSalesEntryClose Then DictionaryAddIn.SkipRmSalesEntryClose = False : Return
+        If DictionaryAddIn.RmSalesEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.RmSalesEntryCompanion, Form).Close() : DictionaryAddIn.RmSalesEntryCompanion = Nothing
+        DictionaryAddIn.RmSalesEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler21(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose21 Then DictionaryAddIn.SuppressClose21 = False : Return
-        If DictionaryAddIn.Window21 IsNot Nothing Then CType(DictionaryAddIn.Window21, Form).Close() : DictionaryAddIn.Window21 = Nothing
-        DictionaryAddIn.Window21Open = False
+        If DictionaryAddIn.SkipSvcTransferEntryClose Then DictionaryAddIn.SkipSvcTransferEntryClose = False : Return
+        If DictionaryAddIn.SvcTransferEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.SvcTransferEntryCompanion, Form).Close() : DictionaryAddIn.SvcTransferEntryCompanion = Nothing
+        DictionaryAddIn.SvcTransferEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub SuppressNextClose(ByVal sender As Object, ByVal e As EventArgs)
@@ -194,16 +194,16 @@ Partial Friend Class FormEventHandlers
     Public Shared Sub CloseFormHandler26(ByVal sender As Object, ByVal e As EventArgs)
         ' As in CloseWindowAndResetPending, the elastic window keyed by WindowKey26 is closed
         ' before the skip check, so it closes even when the close is skipped.
-        CloseElasticWindow(DictionaryAddIn.WindowKey26, DictionaryAddIn.Window26)
-        If DictionaryAddIn.SuppressClose26 Then DictionaryAddIn.SuppressClose26 = False : Return
-        If DictionaryAddIn.Window26 IsNot Nothing Then CType(DictionaryAddIn.Window26, Form).Close() : DictionaryAddIn.Window26 = Nothing
-        DictionaryAddIn.Window26Open = False
+        CloseElasticWindow(DictionaryAddIn.WindowKey26, DictionaryAddIn.PmVendorInquiryCompanion)
+        If DictionaryAddIn.SkipPmVendorInquiryClose Then DictionaryAddIn.SkipPmVendorInquiryClose = False : Return
+        If DictionaryAddIn.PmVendorInquiryCompanion IsNot Nothing Then CType(DictionaryAddIn.PmVendorInquiryCompanion, Form).Close() : DictionaryAddIn.PmVendorInquiryCompanion = Nothing
+        DictionaryAddIn.PmVendorInquiryCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler27(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose27 Then DictionaryAddIn.SuppressClose27 = False : Return
-        If DictionaryAddIn.Window27 IsNot Nothing Then CType(DictionaryAddIn.Window27, Form).Close() : DictionaryAddIn.Window27 = Nothing
-        DictionaryAddIn.Window27Open = False
+        If DictionaryAddIn.SkipPmVendorAddressClose Then DictionaryAddIn.SkipPmVendorAddressClose = False : Return
+        If DictionaryAddIn.PmVendorAddressCompanion IsNot Nothing Then CType(DictionaryAddIn.PmVendorAddressCompanion, Form).Close() : DictionaryAddIn.PmVendorAddressCompanion = Nothing
+        DictionaryAddIn.PmVendorAddressCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler28(ByVal sender As Object, ByVal e As EventArgs)
@@ -216,19 +216,19 @@ Partial Friend Class FormEventHandlers
     End Sub
 
     Public Shared Sub CloseFormHandler29(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose29 Then DictionaryAddIn.SuppressClose29 = False : Return
-        If DictionaryAddIn.Window29 IsNot Nothing Then CType(DictionaryAddIn.Window29, Form).Close() : DictionaryAddIn.Window29 = Nothing
-        DictionaryAddIn.Window29Open = False
+        If DictionaryAddIn.SkipPmTransactionEntryClose Then DictionaryAddIn.SkipPmTransactionEntryClose = False : Return
+        If DictionaryAddIn.PmTransactionEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.PmTransactionEntryCompanion, Form).Close() : DictionaryAddIn.PmTransactionEntryCompanion = Nothing
+        DictionaryAddIn.PmTransactionEntryCompanionOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler30(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose30 Then DictionaryAddIn.SuppressClose30 = False : Return
+        If DictionaryAddIn.SkipPmTransactionEntryDistributionClose Then DictionaryAddIn.SkipPmTransactionEntryDistributionClose = False : Return
         If DictionaryAddIn.ThirdGrid IsNot Nothing Then CType(DictionaryAddIn.ThirdGrid, Form).Close() : DictionaryAddIn.ThirdGrid = Nothing
         DictionaryAddIn.ThirdGridOpen = False
     End Sub
 
     Public Shared Sub CloseFormHandler31(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose31 Then DictionaryAddIn.SuppressClose31 = False : Return
+        If DictionaryAddIn.SkipPmDistributionZoomClose Then DictionaryAddIn.SkipPmDistributionZoomClose = False : Return
         If DictionaryAddIn.FourthGrid IsNot Nothing Then CType(DictionaryAddIn.FourthGrid, Form).Close() : DictionaryAddIn.FourthGrid = Nothing
         DictionaryAddIn.FourthGridOpen = False
     End Sub
