@@ -146,32 +146,32 @@ Partial Friend Class DictionaryAddIn
     Friend Shared AlternateWindowName
     Friend Shared AnalysisDimensionsElastic As daltaDex.frmElastic
     Friend Shared AnalysisDimensionsForm
-    Friend Shared AnswerFlag01 As Boolean
-    Friend Shared AnswerFlag02 As Boolean
-    Friend Shared AnswerFlag03 As Boolean
-    Friend Shared AnswerFlag04 As Boolean
-    Friend Shared AnswerFlag05 As Boolean
-    Friend Shared AnswerFlag06 As Boolean
-    Friend Shared AnswerFlag07 As Boolean
-    Friend Shared AnswerFlag08 As Boolean
-    Friend Shared AnswerFlag09 As Boolean
-    Friend Shared AnswerFlag10 As Boolean
-    Friend Shared AnswerFlag11 As Boolean
-    Friend Shared AnswerFlag12 As Boolean
-    Friend Shared AnswerFlag13 As Boolean
-    Friend Shared AnswerFlag14 As Boolean
-    Friend Shared AnswerFlag15 As Boolean
-    Friend Shared AnswerFlag16 As Boolean
-    Friend Shared AnswerFlag17 As Boolean
-    Friend Shared AnswerFlag18 As Boolean
-    Friend Shared AnswerFlag19 As Boolean
-    Friend Shared AnswerFlag20 As Boolean
-    Friend Shared AnswerFlag21 As Boolean
-    Friend Shared AnswerFlag22 As Boolean
-    Friend Shared AnswerFlag23 As Boolean
-    Friend Shared AnswerFlag24 As Boolean
-    Friend Shared AnswerFlag25 As Boolean
-    Friend Shared AnswerFlag26 As Boolean
+    Friend Shared RmCustomerAddressPromptConfirmed As Boolean
+    Friend Shared RmSalespersonPromptConfirmed As Boolean
+    Friend Shared RmSalesTerritoryPromptConfirmed As Boolean
+    Friend Shared RmSalesEntryPromptConfirmed As Boolean
+    Friend Shared PmVendorMaintenancePromptConfirmed As Boolean
+    Friend Shared PmVendorInquiryPromptConfirmed As Boolean
+    Friend Shared PmVendorAddressPromptConfirmed As Boolean
+    Friend Shared PmTransactionEntryPromptConfirmed As Boolean
+    Friend Shared PopReceivingsEntryPromptConfirmed As Boolean
+    Friend Shared IvItemMaintenancePromptConfirmed As Boolean
+    Friend Shared IvItemInquiryPromptConfirmed As Boolean
+    Friend Shared IvLocationSetupPromptConfirmed As Boolean
+    Friend Shared IvSiteBinMntPromptConfirmed As Boolean
+    Friend Shared IvRpItemSiteMntPromptConfirmed As Boolean
+    Friend Shared IvTransactionEntryPromptConfirmed As Boolean
+    Friend Shared SopEntryPromptConfirmed As Boolean
+    Friend Shared IvTransferEntryPromptConfirmed As Boolean
+    Friend Shared IvBinToBinTransferEntryPromptConfirmed As Boolean
+    Friend Shared IvBinToBinLotEntryPromptConfirmed As Boolean
+    Friend Shared IvBinToBinSerialEntryPromptConfirmed As Boolean
+    Friend Shared IvBinToBinTransferInquiryPromptConfirmed As Boolean
+    Friend Shared IvBinToBinLotInquiryPromptConfirmed As Boolean
+    Friend Shared IvBinToBinSerialInquiryPromptConfirmed As Boolean
+    Friend Shared UprInquiryEmployeePromptConfirmed As Boolean
+    Friend Shared SyCompanyOptionsPromptConfirmed As Boolean
+    Friend Shared UprEmployeeMntPromptConfirmed As Boolean
     Friend Shared ApplicantElasticForm As daltaDex.frmElastic
     Friend Shared ApplicantForm As daltaDex.frmElastic
     Friend Shared ApplicantGridForm As daltaDex.frmElastic

@@ -11,11 +11,11 @@ Partial Friend Class FormEventHandlers
         ' And does not short-circuit, so Contains runs even when Response is not Button3. The flag
         ' is set only when both the message text matches and Button3 was pressed.
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag01 = True
+            DictionaryAddIn.RmCustomerAddressPromptConfirmed = True
         Else
             ' Any other dialog or button clears the flag, so it only reflects the most recent
             ' dialog this handler saw, not whether the prompt was ever confirmed.
-            DictionaryAddIn.AnswerFlag01 = False
+            DictionaryAddIn.RmCustomerAddressPromptConfirmed = False
         End If
     End Sub
 
@@ -39,18 +39,18 @@ Partial Friend Class FormEventHandlers
 
     Public Shared Sub RecordYesAnswer02(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag02 = True
+            DictionaryAddIn.RmSalespersonPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag02 = False
+            DictionaryAddIn.RmSalespersonPromptConfirmed = False
         End If
     End Sub
 
     Public Shared Sub RecordYesAnswer03(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag03 = True
+            DictionaryAddIn.RmSalesTerritoryPromptConfirmed = True
         Else
-            DictionaryAddIn.AnswerFlag03 = False
+            DictionaryAddIn.RmSalesTerritoryPromptConfirmed = False
         End If
 
     End Sub
@@ -71,77 +71,77 @@ Partial Friend Class FormEventHandlers
 
     Public Shared Sub RecordYesAnswer04(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag04 = True
+            DictionaryAddIn.RmSalesEntryPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag04 = False
+            DictionaryAddIn.RmSalesEntryPromptConfirmed = False
         End If
     End Sub
 
 
     Public Shared Sub RecordYesAnswer05(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag05 = True
+            DictionaryAddIn.PmVendorMaintenancePromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag05 = False
+            DictionaryAddIn.PmVendorMaintenancePromptConfirmed = False
         End If
     End Sub
 
     Public Shared Sub RecordYesAnswer06(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag06 = True
+            DictionaryAddIn.PmVendorInquiryPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag06 = False
+            DictionaryAddIn.PmVendorInquiryPromptConfirmed = False
         End If
     End Sub
 
     Public Shared Sub RecordYesAnswer07(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag07 = True
+            DictionaryAddIn.PmVendorAddressPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag07 = False
+            DictionaryAddIn.PmVendorAddressPromptConfirmed = False
         End If
 
     End Sub
 
     Public Shared Sub RecordYesAnswer08(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag08 = True
+            DictionaryAddIn.PmTransactionEntryPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag08 = False
+            DictionaryAddIn.PmTransactionEntryPromptConfirmed = False
         End If
 
     End Sub
 
     Public Shared Sub RecordYesAnswer09(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag09 = True
+            DictionaryAddIn.PopReceivingsEntryPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag09 = False
+            DictionaryAddIn.PopReceivingsEntryPromptConfirmed = False
         End If
     End Sub
 
     Public Shared Sub RecordYesAnswer10(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag10 = True
+            DictionaryAddIn.IvItemMaintenancePromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag10 = False
+            DictionaryAddIn.IvItemMaintenancePromptConfirmed = False
         End If
 
     End Sub
 
     Public Shared Sub RecordYesAnswer11(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag11 = True
+            DictionaryAddIn.IvItemInquiryPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag11 = False
+            DictionaryAddIn.IvItemInquiryPromptConfirmed = False
         End If
 
     End Sub
@@ -149,35 +149,35 @@ Partial Friend Class FormEventHandlers
 
     Public Shared Sub RecordYesAnswer12(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag12 = True
+            DictionaryAddIn.IvLocationSetupPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag12 = False
+            DictionaryAddIn.IvLocationSetupPromptConfirmed = False
         End If
 
     End Sub
     Public Shared Sub RecordYesAnswer13(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag13 = True
+            DictionaryAddIn.IvSiteBinMntPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag13 = False
+            DictionaryAddIn.IvSiteBinMntPromptConfirmed = False
         End If
     End Sub
     Public Shared Sub RecordYesAnswer14(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag14 = True
+            DictionaryAddIn.IvRpItemSiteMntPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag14 = False
+            DictionaryAddIn.IvRpItemSiteMntPromptConfirmed = False
         End If
     End Sub
     Public Shared Sub RecordYesAnswer15(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag15 = True
+            DictionaryAddIn.IvTransactionEntryPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag15 = False
+            DictionaryAddIn.IvTransactionEntryPromptConfirmed = False
         End If
     End Sub
 
@@ -229,100 +229,100 @@ Partial Friend Class FormEventHandlers
 
     Public Shared Sub RecordYesAnswer16(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag16 = True
+            DictionaryAddIn.SopEntryPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag16 = False
+            DictionaryAddIn.SopEntryPromptConfirmed = False
         End If
     End Sub
     Public Shared Sub RecordYesAnswer17(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag17 = True
+            DictionaryAddIn.IvTransferEntryPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag17 = False
+            DictionaryAddIn.IvTransferEntryPromptConfirmed = False
         End If
 
     End Sub
 
     Public Shared Sub RecordYesAnswer18(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag18 = True
+            DictionaryAddIn.IvBinToBinTransferEntryPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag18 = False
+            DictionaryAddIn.IvBinToBinTransferEntryPromptConfirmed = False
         End If
 
     End Sub
     Public Shared Sub RecordYesAnswer19(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag19 = True
+            DictionaryAddIn.IvBinToBinLotEntryPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag19 = False
+            DictionaryAddIn.IvBinToBinLotEntryPromptConfirmed = False
         End If
     End Sub
     Public Shared Sub RecordYesAnswer20(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag20 = True
+            DictionaryAddIn.IvBinToBinSerialEntryPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag20 = False
+            DictionaryAddIn.IvBinToBinSerialEntryPromptConfirmed = False
         End If
     End Sub
 
     Public Shared Sub RecordYesAnswer21(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag21 = True
+            DictionaryAddIn.IvBinToBinTransferInquiryPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag21 = False
+            DictionaryAddIn.IvBinToBinTransferInquiryPromptConfirmed = False
         End If
 
     End Sub
     Public Shared Sub RecordYesAnswer22(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag22 = True
+            DictionaryAddIn.IvBinToBinLotInquiryPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag22 = False
+            DictionaryAddIn.IvBinToBinLotInquiryPromptConfirmed = False
         End If
 
     End Sub
     Public Shared Sub RecordYesAnswer23(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag23 = True
+            DictionaryAddIn.IvBinToBinSerialInquiryPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag23 = False
+            DictionaryAddIn.IvBinToBinSerialInquiryPromptConfirmed = False
         End If
     End Sub
     Public Shared Sub RecordYesAnswer24(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag24 = True
+            DictionaryAddIn.UprInquiryEmployeePromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag24 = False
+            DictionaryAddIn.UprInquiryEmployeePromptConfirmed = False
         End If
     End Sub
     Public Shared Sub RecordYesAnswer25(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag25 = True
+            DictionaryAddIn.SyCompanyOptionsPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag25 = False
+            DictionaryAddIn.SyCompanyOptionsPromptConfirmed = False
         End If
     End Sub
     Public Shared Sub RecordYesAnswer26(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
-            DictionaryAddIn.AnswerFlag26 = True
+            DictionaryAddIn.UprEmployeeMntPromptConfirmed = True
 
         Else
-            DictionaryAddIn.AnswerFlag26 = False
+            DictionaryAddIn.UprEmployeeMntPromptConfirmed = False
         End If
     End Sub
     ''' <summary>
-    ''' Clears AnswerFlag16 before the dialog opens. If the dialog is cancelled before the
+    ''' Clears SopEntryPromptConfirmed before the dialog opens. If the dialog is cancelled before the
     ''' after-dialog handler runs, no earlier confirmation is left behind.
     ''' </summary>
     Public Shared Sub BeforeDialogResetTopMostAndFlag(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
@@ -331,7 +331,7 @@ Partial Friend Class FormEventHandlers
         If IsFormVisible(DictionaryAddIn.SixthGridForm) Then
             DirectCast(DictionaryAddIn.SixthGridForm, Form).TopMost = False
         End If
-        DictionaryAddIn.AnswerFlag16 = False
+        DictionaryAddIn.SopEntryPromptConfirmed = False
     End Sub
     Public Shared Sub BeforeDialogClearTopMostB(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
 
