@@ -28,7 +28,7 @@ Namespace App
                 Return
             End If
 
-            If DictionaryAddIn.Window5.IsChanged Then
+            If DictionaryAddIn.PaRmApplyDocumentWindow.IsChanged Then
                 DictionaryAddIn.ShowMessage("There are unsaved changes in the current window. Please save before running a Batch Upload.", "Action Denied", 0, 16, "", Color.Empty, StringTable.ReadString(12546))
                 Return
             End If
@@ -228,12 +228,12 @@ Namespace App
                 command.CommandText = StringTable.ReadString(910425)
                 Dim deletedRows As Integer = command.ExecuteNonQuery()
                 command.CommandText = sql
-                customerNumber = DictionaryAddIn.Window5.CustomerNumber.Value
+                customerNumber = DictionaryAddIn.PaRmApplyDocumentWindow.CustomerNumber.Value
 
                 If Not customerNumber.Trim = "" Then
-                    documentNumber = DictionaryAddIn.Window5.DocumentNumber.Value
-                    DictionaryAddIn.Window5.CustomerNumber.Value = ""
-                    DictionaryAddIn.Window5.CustomerNumber.RunValidate()
+                    documentNumber = DictionaryAddIn.PaRmApplyDocumentWindow.DocumentNumber.Value
+                    DictionaryAddIn.PaRmApplyDocumentWindow.CustomerNumber.Value = ""
+                    DictionaryAddIn.PaRmApplyDocumentWindow.CustomerNumber.RunValidate()
                 End If
                 Dim userDateParameter As SqlParameter = command.Parameters.Add("@UserDate", Data.SqlDbType.DateTime)
                 command.Parameters("@UserDate").Direction = System.Data.ParameterDirection.Input
@@ -258,24 +258,24 @@ Namespace App
                 Clipboard.Clear()
 
                 If Not customerNumber.Trim = "" Then
-                    DictionaryAddIn.Window5.CustomerNumber.Value = customerNumber
-                    DictionaryAddIn.Window5.CustomerNumber.RunValidate()
+                    DictionaryAddIn.PaRmApplyDocumentWindow.CustomerNumber.Value = customerNumber
+                    DictionaryAddIn.PaRmApplyDocumentWindow.CustomerNumber.RunValidate()
 
                     If Not documentNumber.Trim = "" Then
-                        DictionaryAddIn.Window5.DocumentNumber.Value = documentNumber
-                        DictionaryAddIn.Window5.DocumentNumber.RunValidate()
+                        DictionaryAddIn.PaRmApplyDocumentWindow.DocumentNumber.Value = documentNumber
+                        DictionaryAddIn.PaRmApplyDocumentWindow.DocumentNumber.RunValidate()
                     End If
                 End If
 
             Catch ex As Exception
                 DictionaryAddIn.ShowMessage(ex.Message, "Error", 0, 16, "", Color.Red, StringTable.ReadString(12546))
-                If Not customerNumber.Trim = "" AndAlso DictionaryAddIn.Window5.CustomerNumber.Value.Trim = "" Then
-                    DictionaryAddIn.Window5.CustomerNumber.Value = customerNumber
-                    DictionaryAddIn.Window5.CustomerNumber.RunValidate()
+                If Not customerNumber.Trim = "" AndAlso DictionaryAddIn.PaRmApplyDocumentWindow.CustomerNumber.Value.Trim = "" Then
+                    DictionaryAddIn.PaRmApplyDocumentWindow.CustomerNumber.Value = customerNumber
+                    DictionaryAddIn.PaRmApplyDocumentWindow.CustomerNumber.RunValidate()
 
                     If Not documentNumber.Trim = "" Then
-                        DictionaryAddIn.Window5.DocumentNumber.Value = documentNumber
-                        DictionaryAddIn.Window5.DocumentNumber.RunValidate()
+                        DictionaryAddIn.PaRmApplyDocumentWindow.DocumentNumber.Value = documentNumber
+                        DictionaryAddIn.PaRmApplyDocumentWindow.DocumentNumber.RunValidate()
                     End If
                 End If
             End Try

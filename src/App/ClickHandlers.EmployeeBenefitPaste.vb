@@ -29,7 +29,7 @@ Partial Friend Class ClickHandlers
             Exit Sub
         End If
 
-        If DirectCast(DictionaryAddIn.Window2, Microsoft.Dexterity.Bridge.WindowProxy).IsChanged Then
+        If DirectCast(DictionaryAddIn.PaUprEmployeeMntWindow, Microsoft.Dexterity.Bridge.WindowProxy).IsChanged Then
             DictionaryAddIn.ShowMessage(StringTable.ReadString(1446145), StringTable.ReadString(1599890), 0, 16, "", Nothing, StringTable.ReadString(12546))
             Exit Sub
         End If

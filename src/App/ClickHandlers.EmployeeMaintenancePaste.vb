@@ -47,7 +47,7 @@ Partial Friend Class ClickHandlers
                                                                     StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
             Exit Sub
 
-        ElseIf DictionaryAddIn.Window2.IsChanged = True Then
+        ElseIf DictionaryAddIn.PaUprEmployeeMntWindow.IsChanged = True Then
             Dim shownSave As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(1446145),
                                                                   StringTable.ReadString(1547763), 0, 16, "", Nothing, StringTable.ReadString(12546))
             Exit Sub

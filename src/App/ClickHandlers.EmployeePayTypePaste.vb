@@ -52,7 +52,7 @@ Partial Class ClickHandlers
 
             DictionaryAddIn.EnsureConnected(False)
 
-            If DictionaryAddIn.Window3.IsChanged = True Then
+            If DictionaryAddIn.EmployeePayTypeMntWindow.IsChanged = True Then
                 messageShown = DictionaryAddIn.ShowMessage(StringTable.ReadString(1644235), StringTable.ReadString(1644314), 0, 16, "", Nothing, StringTable.ReadString(12546))
             Else
 

@@ -19,13 +19,13 @@ Namespace App
             ElseIf DictionaryAddIn.IsProcessing Then
                 DictionaryAddIn.ShowMessage(StringTable.ReadString(127045), StringTable.ReadString(126998), 0, 0, "", Nothing, StringTable.ReadString(12546))
             Else
-                Dim receiptNumber As String = DictionaryAddIn.Window4.PopReceiptNumber.Value.ToString
+                Dim receiptNumber As String = DictionaryAddIn.PaPopInvoiceEntryWindow.PopReceiptNumber.Value.ToString
                 Dim token, result As String
                 Dim columnNames(), columnTypes() As String
                 Dim columnSizes() As Integer
                 Dim fieldList As String
 
-                If DictionaryAddIn.Window4.PopReceiptNumber.Value.ToString.Trim = "" Or DictionaryAddIn.Window4.BatchNumber.Value.ToString.Trim = "" Or DictionaryAddIn.Window4.ReceiptDate.Value.ToString.Trim = "" Or DictionaryAddIn.Window4.VendorName.Value.ToString.Trim = "" Or DictionaryAddIn.Window4.VendorId.Value.ToString.Trim = "" Or DictionaryAddIn.Window4.VendorDocumentNumber.Value.ToString.Trim = "" Then
+                If DictionaryAddIn.PaPopInvoiceEntryWindow.PopReceiptNumber.Value.ToString.Trim = "" Or DictionaryAddIn.PaPopInvoiceEntryWindow.BatchNumber.Value.ToString.Trim = "" Or DictionaryAddIn.PaPopInvoiceEntryWindow.ReceiptDate.Value.ToString.Trim = "" Or DictionaryAddIn.PaPopInvoiceEntryWindow.VendorName.Value.ToString.Trim = "" Or DictionaryAddIn.PaPopInvoiceEntryWindow.VendorId.Value.ToString.Trim = "" Or DictionaryAddIn.PaPopInvoiceEntryWindow.VendorDocumentNumber.Value.ToString.Trim = "" Then
                     DictionaryAddIn.ShowMessage(StringTable.ReadString(1021070), StringTable.ReadString(1021380), 0, 0, "", Color.Gold, StringTable.ReadString(12546))
                 Else
                     ReDim columnNames(32)
@@ -230,10 +230,10 @@ Namespace App
                                     sql = Mid(sql, 1, Len(sql) - 2) & StringTable.ReadString(892211)
                                     For colIndex As Integer = 0 To columnNames.Length - 1
                                         If columnNames(colIndex) = StringTable.ReadString(787595) Then
-                                            table.Rows(rowIndex)(columnNames(colIndex)) = DictionaryAddIn.Window4.PopReceiptNumber.Value.ToString.Trim
+                                            table.Rows(rowIndex)(columnNames(colIndex)) = DictionaryAddIn.PaPopInvoiceEntryWindow.PopReceiptNumber.Value.ToString.Trim
                                         End If
                                         If columnNames(colIndex) = StringTable.ReadString(787192) Then
-                                            table.Rows(rowIndex)(columnNames(colIndex)) = DictionaryAddIn.Window4.VendorId.Value.ToString.Trim
+                                            table.Rows(rowIndex)(columnNames(colIndex)) = DictionaryAddIn.PaPopInvoiceEntryWindow.VendorId.Value.ToString.Trim
                                         End If
                                         If columnNames(colIndex) = StringTable.ReadString(916016) Then
                                             If table.Rows(rowIndex)(StringTable.ReadString(916016)).ToString.Trim = "" And table.Rows(rowIndex)(StringTable.ReadString(915889)).ToString.Trim = "" Then
@@ -262,7 +262,7 @@ Namespace App
                                 sql += StringTable.ReadString(1052672)
 
                                 DictionaryAddIn.EnsureConnected(False)
-                                DictionaryAddIn.Window4.SaveButton.RunValidate()
+                                DictionaryAddIn.PaPopInvoiceEntryWindow.SaveButton.RunValidate()
 
                                 cmd.Connection = DictionaryAddIn.Connection
                                 cmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
@@ -284,8 +284,8 @@ Namespace App
                                     cmd.ExecuteNonQuery()
                                 End Try
 
-                                DictionaryAddIn.Window4.PopReceiptNumber.Value = receiptNumber
-                                DictionaryAddIn.Window4.PopReceiptNumber.RunValidate()
+                                DictionaryAddIn.PaPopInvoiceEntryWindow.PopReceiptNumber.Value = receiptNumber
+                                DictionaryAddIn.PaPopInvoiceEntryWindow.PopReceiptNumber.RunValidate()
                                 DictionaryAddIn.ShowMessage(StringTable.ReadString(1052727) & result.Trim, StringTable.ReadString(1052822), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
                                 Clipboard.Clear()
                             Catch ex As Exception

@@ -103,7 +103,7 @@ Partial Friend Class DictionaryAddIn
                 IvItemMaintenance.AddMenuHandler(MenuHandler170, StringTable.ReadString(107653), StringTable.ReadString(5582))
             End If
 
-            ' These read the project accounting windows (Window2, Window4, Window5), which only
+            ' These read the project accounting windows (PaUprEmployeeMntWindow, PaPopInvoiceEntryWindow, PaRmApplyDocumentWindow), which only
             ' InitializeProjectAccountingHandlers sets.
             If ProjectAccountingInstalled And DeferredFlag And FlagBit1 Then
                 MenuHandler169 = New EventHandler(AddressOf ClickHandlers.HandleImport)

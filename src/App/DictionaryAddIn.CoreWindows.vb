@@ -1124,27 +1124,27 @@ Partial Friend Class DictionaryAddIn
                 'Employee Maintenance
                 MenuHandler070 = New EventHandler(AddressOf FormEventHandlers.OnEmployeeLookup)
                 HookedForm071.AddMenuHandler(MenuHandler070, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler Window2.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageSourceValidating
-                AddHandler Window2.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployee
-                AddHandler Window2.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessEmployeeRecord
-                AddHandler Window2.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen20
-                AddHandler Window2.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer26
-                AddHandler Window2.CloseAfterOriginal, AddressOf FormEventHandlers.ClosePreviewForm
+                AddHandler PaUprEmployeeMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageSourceValidating
+                AddHandler PaUprEmployeeMntWindow.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployee
+                AddHandler PaUprEmployeeMntWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessEmployeeRecord
+                AddHandler PaUprEmployeeMntWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen20
+                AddHandler PaUprEmployeeMntWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer26
+                AddHandler PaUprEmployeeMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.ClosePreviewForm
 
                 'Cash Receipts Apply
                 MenuHandler071 = New EventHandler(AddressOf FormEventHandlers.OnAppliedDocumentFormLoaded)
                 HookedForm072.AddMenuHandler(MenuHandler071, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler Window5.RmAppliedDocumentScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowAppliedDocument
-                AddHandler Window5.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFilterForm
+                AddHandler PaRmApplyDocumentWindow.RmAppliedDocumentScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowAppliedDocument
+                AddHandler PaRmApplyDocumentWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFilterForm
 
                 'Purchasing Invoice Entry
-                AddHandler Window4.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent12
-                AddHandler Window4.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReceiptMatch
-                AddHandler Window4.LineScroll.ItemNumber.Change, AddressOf FormEventHandlers.OpenPopReceiptLine
-                AddHandler Window4.LineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptMatch
-                AddHandler Window4.LineScroll.LineLeaveAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptMatchLine
-                AddHandler Window4.LineScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.LookupReceiptMatchLine
-                AddHandler Window4.CloseAfterOriginal, AddressOf FormEventHandlers.CloseOptionsForm
+                AddHandler PaPopInvoiceEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent12
+                AddHandler PaPopInvoiceEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReceiptMatch
+                AddHandler PaPopInvoiceEntryWindow.LineScroll.ItemNumber.Change, AddressOf FormEventHandlers.OpenPopReceiptLine
+                AddHandler PaPopInvoiceEntryWindow.LineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptMatch
+                AddHandler PaPopInvoiceEntryWindow.LineScroll.LineLeaveAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptMatchLine
+                AddHandler PaPopInvoiceEntryWindow.LineScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.LookupReceiptMatchLine
+                AddHandler PaPopInvoiceEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseOptionsForm
 
                 'Purchasing Invoice Inquiry
                 AddHandler PopReceiptScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent13

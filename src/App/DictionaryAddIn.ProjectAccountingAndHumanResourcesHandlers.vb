@@ -50,7 +50,7 @@ Partial Friend Class DictionaryAddIn
                 PorReturnsEntry = ProjectAccounting.Forms.PorReturnsEntry
                 PorReturnsEntryWindow = PorReturnsEntry.PorReturnsEntry
                 PopInvoiceEntry = ProjectAccounting.Forms.PopInvoiceEntry
-                Window4 = PopInvoiceEntry.PopInvoiceEntry
+                PaPopInvoiceEntryWindow = PopInvoiceEntry.PopInvoiceEntry
                 PopInquiryInvoiceEntry = ProjectAccounting.Forms.PopInquiryInvoiceEntry
                 PopReceiptScreen = PopInquiryInvoiceEntry.PopInquiryInvoiceEntry
                 PopSerialEntry = Dynamics.Forms.PopSerialEntry
@@ -76,8 +76,8 @@ Partial Friend Class DictionaryAddIn
                 RmSalesInquiry = Dynamics.Forms.RmSalesInquiry
                 RmSalesInquiryWindow = RmSalesInquiry.RmSalesInquiry
                 RmCashApply = ProjectAccounting.Forms.RmCashApply
-                Window5 = RmCashApply.RmApplyDocument
-                RmAppliedDocumentScroll = Window5.RmAppliedDocumentScroll
+                PaRmApplyDocumentWindow = RmCashApply.RmApplyDocument
+                RmAppliedDocumentScroll = PaRmApplyDocumentWindow.RmAppliedDocumentScroll
                 RmBatchEntry = ProjectAccounting.Forms.RmBatchEntry
                 RmBatchEntryWindow = RmBatchEntry.RmBatchEntry
                 RmCashReceipts = ProjectAccounting.Forms.RmCashReceipts
@@ -89,7 +89,7 @@ Partial Friend Class DictionaryAddIn
                 PaMiscellaneousLogEntryForm = ProjectAccounting.Forms.PaMiscellaneousLogEntry
                 PaMiscellaneousLogEntryWindow = PaMiscellaneousLogEntryForm.PaMiscellaneousLogEntry
                 UprEmployeeMnt = ProjectAccounting.Forms.UprEmployeeMnt
-                Window2 = UprEmployeeMnt.UprEmployeeMnt
+                PaUprEmployeeMntWindow = UprEmployeeMnt.UprEmployeeMnt
                 UprEmployeeMntAddressWindow = UprEmployeeMnt.UprEmployeeMntAddress
                 PaInventoryTransferEntryForm = ProjectAccounting.Forms.PaInventoryTransferEntry
                 PaInventoryTransferEntryWindow = PaInventoryTransferEntryForm.PaInventoryTransferEntry

@@ -110,7 +110,7 @@ Partial Friend Class DictionaryAddIn
                 Case MessageKey36 ' Posted Payables
                     PostedPayablesWindow.IsChanged = True
                 Case ScreenTitleSkipAq 'Hist Trx Services
-                    Window4.IsChanged = True
+                    PaPopInvoiceEntryWindow.IsChanged = True
 
                 Case ScreenTitleSkipAr 'Hist Trx Lines Tab
                     PopReceiptScreen.IsChanged = True
@@ -185,7 +185,7 @@ Partial Friend Class DictionaryAddIn
                     ApplyPurchasesBatchWindow.IsChanged = True
 
                 Case MessageKey10   ' Post Multiple Batches window
-                    Window2.IsChanged = True
+                    PaUprEmployeeMntWindow.IsChanged = True
 
                 Case MessageKey08  ' Apply Prepayment Open Amounts 
                     ApplyPrepaymentWindow.IsChanged = True

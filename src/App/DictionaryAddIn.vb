@@ -954,7 +954,7 @@ Partial Friend Class DictionaryAddIn
     Public Shared PopDistributionEntry As PopDistributionEntryForm
     Public Shared PopDistributionEntryWindow As PopDistributionEntryForm.PopDistributionEntryWindow
     Public Shared PopInvoiceEntry As ProjectAccountingDictionary.PopInvoiceEntryForm
-    Public Shared Window4 As ProjectAccountingDictionary.PopInvoiceEntryForm.PopInvoiceEntryWindow
+    Public Shared PaPopInvoiceEntryWindow As ProjectAccountingDictionary.PopInvoiceEntryForm.PopInvoiceEntryWindow
     Public Shared PopSerialEntry As PopSerialEntryForm          'Serial Entry Form
     Public Shared PopReceiptLineScreen As PopSerialEntryForm.PopSerialEntryWindow
     Public Shared PopLotEntry As PopLotEntryForm            'Lot Entry Form
@@ -1009,7 +1009,7 @@ Partial Friend Class DictionaryAddIn
     Public Shared RmSalesInquiryWindow As RmSalesInquiryForm.RmSalesInquiryWindow
     Public Shared RmCashApply As ProjectAccountingDictionary.RmCashApplyForm             'Cash Receipt Apply Form
 
-    Public Shared Window5 As ProjectAccountingDictionary.RmCashApplyForm.RmApplyDocumentWindow  'Cash Receipt Apply Window
+    Public Shared PaRmApplyDocumentWindow As ProjectAccountingDictionary.RmCashApplyForm.RmApplyDocumentWindow  'Cash Receipt Apply Window
     Public Shared AppliedDocumentScroll As ProjectAccountingDictionary.RmCashApplyForm.RmAppliedDocumentScrollScrollingWindow
     Public Shared RmBatchEntry As ProjectAccountingDictionary.RmBatchEntryForm             'Cash Receipt Batch Form
     Public Shared RmBatchEntryWindow As ProjectAccountingDictionary.RmBatchEntryForm.RmBatchEntryWindow
@@ -1142,7 +1142,7 @@ Partial Friend Class DictionaryAddIn
     Public Shared DimensionCodeWindow As AnalyticalAccountingDictionary.AaTrxDimensionCodeMntForm.MainWindow
 #End Region
     Public Shared UprEmployeeMnt As ProjectAccountingDictionary.UprEmployeeMntForm
-    Public Shared Window2 As ProjectAccountingDictionary.UprEmployeeMntForm.UprEmployeeMntWindow
+    Public Shared PaUprEmployeeMntWindow As ProjectAccountingDictionary.UprEmployeeMntForm.UprEmployeeMntWindow
     Public Shared UprEmployeeMntAddressWindow As ProjectAccountingDictionary.UprEmployeeMntForm.UprEmployeeMntAddressWindow
 
     Public Shared UprEmployeeMntDeduction As UprEmployeeMntDeductionForm = Dynamics.Forms.UprEmployeeMntDeduction
@@ -1150,7 +1150,7 @@ Partial Friend Class DictionaryAddIn
     Public Shared UprEmployeeMntBenefit As UprEmployeeMntBenefitForm = Dynamics.Forms.UprEmployeeMntBenefit
     Public Shared UprEmployeeMntBenefitWindow As UprEmployeeMntBenefitForm.UprEmployeeMntBenefitWindow = UprEmployeeMntBenefit.UprEmployeeMntBenefit
     Public Shared UprEmployeeMntPayType As UprEmployeeMntPayTypeForm = Dynamics.Forms.UprEmployeeMntPayType
-    Public Shared Window3 As UprEmployeeMntPayTypeForm.UprEmployeeMntPayTypeWindow = UprEmployeeMntPayType.UprEmployeeMntPayType
+    Public Shared EmployeePayTypeMntWindow As UprEmployeeMntPayTypeForm.UprEmployeeMntPayTypeWindow = UprEmployeeMntPayType.UprEmployeeMntPayType
     Public Shared UprTrxStandardEntry As UprTrxStandardEntryForm = Dynamics.Forms.UprTrxStandardEntry
     Public Shared UprTrxStandardEntryWindow As UprTrxStandardEntryForm.UprTrxStandardEntryWindow = UprTrxStandardEntry.UprTrxStandardEntry
 #Region "Project Accounting Dictionary"

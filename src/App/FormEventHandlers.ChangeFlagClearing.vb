@@ -58,7 +58,7 @@ Namespace App
                     Case DictionaryAddIn.MessageKey40
                         CType(DictionaryAddIn.ProxyWindow15, WindowProxy).IsChanged = False
                     Case DictionaryAddIn.MessageKey10
-                        CType(DictionaryAddIn.Window2, WindowProxy).IsChanged = False
+                        CType(DictionaryAddIn.PaUprEmployeeMntWindow, WindowProxy).IsChanged = False
                     Case DictionaryAddIn.MessageKey08
                         CType(DictionaryAddIn.ProxyWindow17, WindowProxy).IsChanged = False
                     Case DictionaryAddIn.MessageKey07
@@ -96,7 +96,7 @@ Namespace App
                     Case DictionaryAddIn.MessageKey36
                         CType(DictionaryAddIn.ProxyWindow33, WindowProxy).IsChanged = False
                     Case DictionaryAddIn.ScreenTitleSkipAq
-                        CType(DictionaryAddIn.Window4, WindowProxy).IsChanged = False
+                        CType(DictionaryAddIn.PaPopInvoiceEntryWindow, WindowProxy).IsChanged = False
                     Case DictionaryAddIn.ScreenTitleSkipAr
                         CType(DictionaryAddIn.ProxyWindow35, WindowProxy).IsChanged = False
                     Case DictionaryAddIn.MessageKey17

@@ -75,7 +75,7 @@ Namespace App
         End Sub
 
         Public Shared Sub TransferEmployee(sender As Object, e As EventArgs)
-            OpenSpecs(DictionaryAddIn.EmployeeForm, False, DictionaryAddIn.Window2.EmployeeId.Value.ToString(), "", "", "", "", "", "")
+            OpenSpecs(DictionaryAddIn.EmployeeForm, False, DictionaryAddIn.PaUprEmployeeMntWindow.EmployeeId.Value.ToString(), "", "", "", "", "", "")
         End Sub
 
         Public Shared Sub TransferEmployeeDeduction(sender As Object, e As EventArgs)

@@ -198,8 +198,8 @@ Partial Friend Class FormEventHandlers
                     Case DictionaryAddIn.MessageKey10
                         ShowElasticWindow(DictionaryAddIn.ActiveWindowName, DictionaryAddIn.EmployeeInquiryElastic)
 
-                        If CType(DictionaryAddIn.Window2.EmployeeId, FieldReadWrite(Of String)).Value.ToString().Trim() <> "" Then
-                            OpenSpecs(DictionaryAddIn.EmployeeInquiryElastic, False, CType(DictionaryAddIn.Window2.EmployeeId, FieldReadWrite(Of String)).Value.ToString(), "", "", "", "", "", "")
+                        If CType(DictionaryAddIn.PaUprEmployeeMntWindow.EmployeeId, FieldReadWrite(Of String)).Value.ToString().Trim() <> "" Then
+                            OpenSpecs(DictionaryAddIn.EmployeeInquiryElastic, False, CType(DictionaryAddIn.PaUprEmployeeMntWindow.EmployeeId, FieldReadWrite(Of String)).Value.ToString(), "", "", "", "", "", "")
                         End If
 
                     Case DictionaryAddIn.MessageKey08

@@ -36,7 +36,7 @@ Partial Friend Class FormEventHandlers
                 Case StringTable.ReadString(778554)
                     SaveForm(DictionaryAddIn.CustomerItemGridForm, False, "", DictionaryAddIn.CustomerItemWindow.CustomerNumber.Value.ToString(), DictionaryAddIn.CustomerItemWindow.ItemNumber.Value.ToString(), "", "", "", "")
                 Case StringTable.ReadString(778593)
-                    SaveForm(DictionaryAddIn.EmployeeGridForm, False, "", DictionaryAddIn.Window2.EmployeeId.Value.ToString(), "", "", "", "", "")
+                    SaveForm(DictionaryAddIn.EmployeeGridForm, False, "", DictionaryAddIn.PaUprEmployeeMntWindow.EmployeeId.Value.ToString(), "", "", "", "", "")
                 Case StringTable.ReadString(778610)
                     SaveForm(DictionaryAddIn.InternetAddressGridForm, False, "", DictionaryAddIn.InternetAddressWindow.LocalMasterType.Value.ToString(), DictionaryAddIn.InternetAddressWindow.MasterId.Value.ToString(), DictionaryAddIn.InternetAddressWindow.AddressCode.Value.ToString(), "", "", "")
                 Case StringTable.ReadString(778633)

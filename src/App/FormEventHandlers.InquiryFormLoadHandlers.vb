@@ -164,7 +164,7 @@ Namespace App
                 ShowElasticWindow(DictionaryAddIn.Choice15, DictionaryAddIn.AppliedDocumentLookupGrid)
                 ' Keys are customer, document, applied document. All three are trimmed, and the
                 ' third comes from the current row of the applied-document scroll.
-                OpenSpecs(DictionaryAddIn.AppliedDocumentLookupGrid, False, DirectCast(DictionaryAddIn.Window5.CustomerNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.Trim, DirectCast(DictionaryAddIn.Window5.DocumentNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.Trim, DirectCast(DictionaryAddIn.Window5.RmAppliedDocumentScroll.DocumentNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.Trim, "", "", "", "")
+                OpenSpecs(DictionaryAddIn.AppliedDocumentLookupGrid, False, DirectCast(DictionaryAddIn.PaRmApplyDocumentWindow.CustomerNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.Trim, DirectCast(DictionaryAddIn.PaRmApplyDocumentWindow.DocumentNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.Trim, DirectCast(DictionaryAddIn.PaRmApplyDocumentWindow.RmAppliedDocumentScroll.DocumentNumber, Microsoft.Dexterity.Bridge.FieldReadWrite(Of String)).Value.Trim, "", "", "", "")
 
             Catch ex As Exception
                 DictionaryAddIn.WriteSessionLog("DEX_SQL_LENGTH", "OnAppliedDocumentFormLoaded", "", ex.Message)

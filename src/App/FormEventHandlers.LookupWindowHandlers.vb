@@ -52,7 +52,7 @@ Namespace App
             ' table.
             DictionaryAddIn.EmployeeGridForm.GPTable1 = StringTable.ReadString(779939)
             DictionaryAddIn.EmployeeGridForm.GPTable2 = ""
-            OpenSpecs(DictionaryAddIn.EmployeeGridForm, False, DictionaryAddIn.Window2.EmployeeId.Value.ToString(), "", "", "", "", "", "")
+            OpenSpecs(DictionaryAddIn.EmployeeGridForm, False, DictionaryAddIn.PaUprEmployeeMntWindow.EmployeeId.Value.ToString(), "", "", "", "", "", "")
         End Sub
 
         Public Shared Sub OnDeductionLookup(sender As Object, e As EventArgs)

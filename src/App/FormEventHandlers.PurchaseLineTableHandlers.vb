@@ -71,7 +71,7 @@ Namespace App
         Public Shared Sub ExecuteReceiptMatch(ByVal callingTable As Object, ByVal args As System.EventArgs)
             ' The match window is the only one that fills all six key slots. It adds the purchase
             ' order number and the shipment match value, with the receipt line number last.
-            Call SaveFormData(DictionaryAddIn.ReceiptMatchLineForm, DictionaryAddIn.Window4.PopReceiptNumber.Value.ToString, DictionaryAddIn.Window4.VendorId.Value.ToString, DictionaryAddIn.Window4.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.Window4.LineScroll.PoNumber.Value.ToString, DictionaryAddIn.Window4.LineScroll.MatchedToShipment.Value.ToString, DictionaryAddIn.Window4.LineScroll.ReceiptLineNumber.Value.ToString)
+            Call SaveFormData(DictionaryAddIn.ReceiptMatchLineForm, DictionaryAddIn.PaPopInvoiceEntryWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.VendorId.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.PoNumber.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.MatchedToShipment.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.ReceiptLineNumber.Value.ToString)
             Call ClearForm(DictionaryAddIn.ReceiptMatchLineForm)
         End Sub
         Public Shared Sub ExecuteReceiptLineCheck(ByVal callingTable As Object, ByVal args As System.EventArgs)
@@ -100,10 +100,10 @@ Namespace App
             Call SaveForm(DictionaryAddIn.ReturnLineForm, False, "", DictionaryAddIn.ReturnsEntryWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.VendorId.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.ReturnsScroll.ItemNumber.Value.ToString, DictionaryAddIn.ReturnsEntryWindow.ReturnsScroll.ReceiptLineNumber.Value.ToString, "", "")
         End Sub
         Public Shared Sub ExecuteReceiptMatchLine(ByVal callingTable As Object, ByVal args As System.EventArgs)
-            Call SaveFormData(DictionaryAddIn.ReceiptMatchLineForm, DictionaryAddIn.Window4.PopReceiptNumber.Value.ToString, DictionaryAddIn.Window4.VendorId.Value.ToString, DictionaryAddIn.Window4.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.Window4.LineScroll.PoNumber.Value.ToString, DictionaryAddIn.Window4.LineScroll.MatchedToShipment.Value.ToString, DictionaryAddIn.Window4.LineScroll.ReceiptLineNumber.Value.ToString)
+            Call SaveFormData(DictionaryAddIn.ReceiptMatchLineForm, DictionaryAddIn.PaPopInvoiceEntryWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.VendorId.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.PoNumber.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.MatchedToShipment.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.ReceiptLineNumber.Value.ToString)
         End Sub
         Public Shared Sub LookupReceiptMatchLine(ByVal callingTable As Object, ByVal args As System.EventArgs)
-            Call SaveForm(DictionaryAddIn.ReceiptMatchLineForm, False, "", DictionaryAddIn.Window4.PopReceiptNumber.Value.ToString, DictionaryAddIn.Window4.VendorId.Value.ToString, DictionaryAddIn.Window4.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.Window4.LineScroll.PoNumber.Value.ToString, DictionaryAddIn.Window4.LineScroll.MatchedToShipment.Value.ToString, DictionaryAddIn.Window4.LineScroll.ReceiptLineNumber.Value.ToString)
+            Call SaveForm(DictionaryAddIn.ReceiptMatchLineForm, False, "", DictionaryAddIn.PaPopInvoiceEntryWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.VendorId.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.PoNumber.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.MatchedToShipment.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.ReceiptLineNumber.Value.ToString)
         End Sub
     End Class
 End Namespace

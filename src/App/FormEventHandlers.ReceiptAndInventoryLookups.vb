@@ -4,7 +4,7 @@ Partial Friend Class FormEventHandlers
     Public Shared Sub OpenPopReceiptLine(ByVal sender As System.Object, ByVal e As System.EventArgs)
 		' The keys are receipt number, vendor, item, PO number, matched-to-shipment flag and
 		' receipt line number. OpenPopReceiptVendorLine passes the same order from its own window.
-		OpenSpecs(DictionaryAddIn.PopReceiptLineForm, False, DictionaryAddIn.Window4.PopReceiptNumber.Value.ToString(), DictionaryAddIn.Window4.VendorId.Value.ToString(), DictionaryAddIn.Window4.LineScroll.ItemNumber.Value.ToString(), DictionaryAddIn.Window4.LineScroll.PoNumber.Value.ToString(), DictionaryAddIn.Window4.LineScroll.MatchedToShipment.Value.ToString(), DictionaryAddIn.Window4.LineScroll.ReceiptLineNumber.Value.ToString(), "")
+		OpenSpecs(DictionaryAddIn.PopReceiptLineForm, False, DictionaryAddIn.PaPopInvoiceEntryWindow.PopReceiptNumber.Value.ToString(), DictionaryAddIn.PaPopInvoiceEntryWindow.VendorId.Value.ToString(), DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.ItemNumber.Value.ToString(), DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.PoNumber.Value.ToString(), DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.MatchedToShipment.Value.ToString(), DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.ReceiptLineNumber.Value.ToString(), "")
     End Sub
 
     Public Shared Sub OpenPopReceiptVendorLine(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -81,7 +81,7 @@ Partial Friend Class FormEventHandlers
     End Sub
 
     Public Shared Sub ShowAppliedDocument(ByVal sender As Object, ByVal e As System.EventArgs)
-        OpenSpecs(DictionaryAddIn.AppliedDocumentForm, False, DictionaryAddIn.Window5.CustomerNumber.Value.Trim, DictionaryAddIn.Window5.DocumentNumber.Value.Trim, DictionaryAddIn.Window5.RmAppliedDocumentScroll.DocumentNumber.Value.Trim, "", "", "", "")
+        OpenSpecs(DictionaryAddIn.AppliedDocumentForm, False, DictionaryAddIn.PaRmApplyDocumentWindow.CustomerNumber.Value.Trim, DictionaryAddIn.PaRmApplyDocumentWindow.DocumentNumber.Value.Trim, DictionaryAddIn.PaRmApplyDocumentWindow.RmAppliedDocumentScroll.DocumentNumber.Value.Trim, "", "", "", "")
     End Sub
 
     Public Shared Sub ShowRequisitionLine(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -153,7 +153,7 @@ Partial Friend Class FormEventHandlers
         ' This call uses six of the seven key slots. Receipt number and vendor come from the
         ' window header, while item, PoNumber, MatchedToShipment and line number come from the
         ' selected scroll row.
-        OpenSpecs(DictionaryAddIn.ReceiptMatchForm, False, DictionaryAddIn.Window4.PopReceiptNumber.Value.ToString, DictionaryAddIn.Window4.VendorId.Value.ToString, DictionaryAddIn.Window4.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.Window4.LineScroll.PoNumber.Value.ToString, DictionaryAddIn.Window4.LineScroll.MatchedToShipment.Value.ToString, DictionaryAddIn.Window4.LineScroll.ReceiptLineNumber.Value.ToString, "")
+        OpenSpecs(DictionaryAddIn.ReceiptMatchForm, False, DictionaryAddIn.PaPopInvoiceEntryWindow.PopReceiptNumber.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.VendorId.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.ItemNumber.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.PoNumber.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.MatchedToShipment.Value.ToString, DictionaryAddIn.PaPopInvoiceEntryWindow.LineScroll.ReceiptLineNumber.Value.ToString, "")
     End Sub
 
 End Class

@@ -64,7 +64,7 @@ Partial Class FormEventHandlers
 
     Public Shared Sub ProcessEmployeeRecord(ByVal sender as object, ByVal e as System.EventArgs)
         If sender.Success = True Then
-            Dim result As Object = SaveFormData(DictionaryAddIn.EmployeeForm, DictionaryAddIn.Window2.EmployeeId.Value.ToString, "", "", "", "", "")
+            Dim result As Object = SaveFormData(DictionaryAddIn.EmployeeForm, DictionaryAddIn.PaUprEmployeeMntWindow.EmployeeId.Value.ToString, "", "", "", "", "")
             ClearForm(DictionaryAddIn.EmployeeForm)
         End If
     End Sub

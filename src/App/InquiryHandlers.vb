@@ -45,7 +45,7 @@ Namespace App
             CaptureAndShowPreview(DictionaryAddIn.MessageKey35, CInt(DictionaryAddIn.PopReceiptWindow.CurrencyViewButton.Value.ToString().Trim()), DictionaryAddIn.PopReceiptWindow.PopReceiptNumber.Value.ToString())
         End Sub
         Public Shared Sub LookupPopReceiptAlt(ByVal sender As Object, ByVal e As System.EventArgs)
-            CaptureAndShowPreview(DictionaryAddIn.ScreenTitleSkipAq, CInt(DictionaryAddIn.Window4.CurrencyViewButton.Value.ToString().Trim()), DictionaryAddIn.Window4.PopReceiptNumber.Value.ToString())
+            CaptureAndShowPreview(DictionaryAddIn.ScreenTitleSkipAq, CInt(DictionaryAddIn.PaPopInvoiceEntryWindow.CurrencyViewButton.Value.ToString().Trim()), DictionaryAddIn.PaPopInvoiceEntryWindow.PopReceiptNumber.Value.ToString())
         End Sub
         Public Shared Sub LookupInventoryDocument(ByVal sender As Object, ByVal e As System.EventArgs)
             CaptureAndShowPreview(DictionaryAddIn.MessageKey20, 0, DictionaryAddIn.InventoryDocumentWindow.IvDocumentType.Value.ToString(), DictionaryAddIn.InventoryDocumentWindow.IvDocumentNumber.Value.ToString())
@@ -77,7 +77,7 @@ Namespace App
             CaptureAndShowPreview(DictionaryAddIn.ScreenTitleIndexC, 0, DictionaryAddIn.BusinessFormWindow.BusinessFormId.Value.ToString())
         End Sub
         Public Shared Sub LookupCustomerDocument(ByVal sender As Object, ByVal e As System.EventArgs)
-            CaptureAndShowPreview(DictionaryAddIn.Choice15, 0, DictionaryAddIn.Window5.CustomerNumber.Value.ToString(), DictionaryAddIn.Window5.DocumentNumber.Value.ToString())
+            CaptureAndShowPreview(DictionaryAddIn.Choice15, 0, DictionaryAddIn.PaRmApplyDocumentWindow.CustomerNumber.Value.ToString(), DictionaryAddIn.PaRmApplyDocumentWindow.DocumentNumber.Value.ToString())
         End Sub
 
         ''' <summary>
