@@ -3,7 +3,7 @@ Namespace App
 
 #Region "[EVENTS]"
 
-        Public Shared Sub OnImportClick2(sender As Object, e As EventArgs)
+        Public Shared Sub PasteAssetBook(sender As Object, e As EventArgs)
 
             Dim sqlcmd As New SqlClient.SqlCommand
             Dim strSqlCommand As String

@@ -1,6 +1,6 @@
 Namespace App
     Partial Friend Class ClickHandlers
-        Public Shared Sub RunImport(sender As Object, e As System.EventArgs)
+        Public Shared Sub PasteAssetGeneral(sender As Object, e As System.EventArgs)
             Dim startTime As DateTime = Now()
 
             Dim command As New SqlClient.SqlCommand

@@ -3,7 +3,7 @@ Imports Microsoft.Dexterity.Applications
 Namespace App
     Partial Friend Class ClickHandlers
 
-        Public Shared Sub OnImportButtonClick2(sender As Object, e As EventArgs)
+        Public Shared Sub PasteBankTransaction(sender As Object, e As EventArgs)
             Dim sSql As String = ""
             Dim itemSegment As String()
             Dim Cmd As New SqlClient.SqlCommand()

@@ -4,7 +4,7 @@ Imports Microsoft.Dexterity.Applications
 Namespace App
     Partial Friend Class ClickHandlers
 
-        Public Shared Sub ImportSheetToDatabase(ByVal sender As Object, ByVal e As EventArgs)
+        Public Shared Sub PasteBinTransfer(ByVal sender As Object, ByVal e As EventArgs)
 
             Dim CmdInsert As SqlCommand = New SqlCommand()
 

@@ -5,7 +5,7 @@ Partial Friend Class ClickHandlers
 
 #Region "Graphic Grid Events"
 
-  Public Shared Sub RunImport2(ByVal sender As Object, ByVal e As EventArgs)
+  Public Shared Sub PasteBomTransaction(ByVal sender As Object, ByVal e As EventArgs)
     Dim mensajeDeError As String = ""
     Dim strDetalle As String
     Dim strSangria As String

@@ -5,7 +5,7 @@ Namespace App
 
     Partial Friend Class ClickHandlers
 
-        Public Shared Sub HandleImport(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub PasteCashApply(ByVal sender As Object, ByVal e As System.EventArgs)
 
             Dim command As New System.Data.SqlClient.SqlCommand
             Dim sql As String = ""

@@ -4,7 +4,7 @@ Imports Microsoft.Dexterity.Bridge
 Namespace App
     Partial Friend Class ClickHandlers
 
-        Public Shared Sub HandleExportRequest(sender As Object, e As EventArgs)
+        Public Shared Sub PasteCashReceipts(sender As Object, e As EventArgs)
 
             Dim cmd As New SqlClient.SqlCommand
 

@@ -4,7 +4,7 @@ Imports System.Windows.Forms
 
 Namespace App
 Partial Friend Class ClickHandlers
-    Public Shared Sub ExportStockCount2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub PasteComponentTransaction(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim command As SqlCommand = New SqlCommand
         Dim stockDataSet As DataSet = New DataSet
         Dim reader As SqlDataReader

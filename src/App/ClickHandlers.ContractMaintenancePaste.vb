@@ -9,7 +9,7 @@ Namespace App
 
 #Region "EventHandlers"
 
-        Public Shared Sub OnImportClicked(sender As Object, e As EventArgs)
+        Public Shared Sub PasteContractMaintenance(sender As Object, e As EventArgs)
             Dim cmd As New SqlCommand
             Dim strsql2 As String
             Dim dt As New DataTable

@@ -8,7 +8,7 @@ Partial Friend Class ClickHandlers
         End With
         keyForm.Show()
     End Sub
-    Public Shared Sub ImportSheetToSql(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub PasteCustomerItems(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim importCommand As New System.Data.SqlClient.SqlCommand
         Dim sqlText As String
         Dim sheetTable As New System.Data.DataTable

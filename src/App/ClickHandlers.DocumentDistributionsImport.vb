@@ -10,7 +10,7 @@ Imports System.Security.AccessControl
 
 Namespace App
   Partial Class ClickHandlers
-    Public Shared Sub OnExportClicked3(sender As Object, e As EventArgs)
+    Public Shared Sub ImportDocumentDistributions(sender As Object, e As EventArgs)
       Dim comando2 As New SqlCommand()
       Dim sSqlAdiciona As String = ""
       Dim dtClipBoardMatriz As New Data.DataTable

@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 
 Namespace App
 Partial Friend Class ClickHandlers
-    Public Shared Sub ImportRecords2(sender As Object, e As EventArgs)
+    Public Shared Sub PasteEmployeeBenefits(sender As Object, e As EventArgs)
 
         Dim BulkSqlcmd As New SqlCommand
         Dim sCOncatSQL As String = ""

@@ -1,7 +1,7 @@
 Namespace App
 Partial Friend Class ClickHandlers
 
-    Public Shared Sub ExportExpenseDocument(sender As System.Object, e As System.EventArgs)
+    Public Shared Sub PasteExpenseDocument(sender As System.Object, e As System.EventArgs)
         Dim oSqlCmd As New SqlClient.SqlCommand, strLine As String = ""
         Dim dt As New DataTable
         If Not DictionaryAddIn.DeferredFlag And Not DictionaryAddIn.FlagBit1 Then

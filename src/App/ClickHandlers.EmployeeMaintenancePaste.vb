@@ -10,7 +10,7 @@ Partial Friend Class ClickHandlers
     ''' row becomes one insert in a single SQL batch. That batch runs with an output parameter that
     ''' carries the server's result text back for display.
     ''' </summary>
-    Public Shared Sub OnImportClick3(sender As System.Object, e As System.EventArgs)
+    Public Shared Sub PasteEmployeeMaintenance(sender As System.Object, e As System.EventArgs)
 
         Dim importCommand As New SqlCommand
         Dim sqlText As String = ""

@@ -18,7 +18,7 @@ Namespace App
 Partial Class ClickHandlers
 
 
-    Public Shared Sub OnExportClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub PasteEmployeePayTypes(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim myCmd As New SqlCommand
 

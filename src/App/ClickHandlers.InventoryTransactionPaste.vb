@@ -10,7 +10,7 @@ Namespace App
         ''' shows the message it returns. Anything thrown inside the Try is shown to the user after
         ''' the window keys are restored.
         ''' </summary>
-        Public Shared Sub ExportDocuments(sender As Object, e As EventArgs)
+        Public Shared Sub ImportInventoryTransaction(sender As Object, e As EventArgs)
             Dim sqlCommand1 As New SqlCommand
             Dim query As String
             Dim table As New DataTable

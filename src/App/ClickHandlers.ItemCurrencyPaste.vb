@@ -12,7 +12,7 @@ Partial Friend Class ClickHandlers
     Public Shared Sub HandleShown(ByVal sender As Object, ByVal e As EventArgs)
 
     End Sub
-    Public Shared Sub SaveTableToDatabase(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub PasteItemCurrency(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim SQLCmd As New SqlCommand
         Dim sqlScript, insertHeader As String

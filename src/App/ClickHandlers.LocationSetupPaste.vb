@@ -4,7 +4,7 @@ Imports Microsoft.Dexterity.Bridge
 Namespace App
 Partial Friend Class ClickHandlers
 
-    Public Shared Sub OnExportClicked2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub PasteLocationSetup(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim oSqlCommand As New SqlClient.SqlCommand
         Dim SQLStr As String

@@ -4,7 +4,7 @@ Imports Microsoft.Dexterity.Bridge
 Namespace App
     Partial Friend Class ClickHandlers
 
-        Public Shared Sub ExportPayments(sender As Object, e As EventArgs)
+        Public Shared Sub PasteManualPayments(sender As Object, e As EventArgs)
             Dim cmd As New SqlCommand
             Dim sSQL As String = ""
             Dim dt As New DataTable()

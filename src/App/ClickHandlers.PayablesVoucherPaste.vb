@@ -3,7 +3,7 @@ Imports System.Threading
 
 Namespace App
     Partial Friend Class ClickHandlers
-        Public Shared Sub OnImportClick4(sender As Object, e As EventArgs)
+        Public Shared Sub ImportPayablesVouchers(sender As Object, e As EventArgs)
             'Paste Clipboard
             Dim cmd As New SqlCommand
             Dim reader As SqlDataReader

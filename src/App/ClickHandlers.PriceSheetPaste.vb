@@ -4,7 +4,7 @@ Namespace App
 
     Partial Friend Class ClickHandlers
 
-        Public Shared Sub OnExportClicked(sender As Object, e As EventArgs)
+        Public Shared Sub PastePriceSheet(sender As Object, e As EventArgs)
 
             Dim Command As New SqlCommand
             Dim SQLInsert As String

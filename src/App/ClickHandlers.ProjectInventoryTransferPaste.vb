@@ -9,7 +9,7 @@ Namespace App
         ''' here. The only queries run are the per-row settings lookups, and the finished text is
         ''' either shown or handed to the external tool.
         ''' </summary>
-        Public Shared Sub OnExportClick3(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub PasteProjectInventoryTransfer(ByVal sender As Object, ByVal e As System.EventArgs)
             Dim PADS0257CL As New SqlCommand
             Dim PADS0257DR As SqlDataReader
             Dim PADS0257SQL As String = ""

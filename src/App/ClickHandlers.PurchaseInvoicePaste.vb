@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Namespace App
     Partial Friend Class ClickHandlers
 
-        Public Shared Sub ExportPopReceipt(sender As Object, e As EventArgs)
+        Public Shared Sub PastePurchaseInvoice(sender As Object, e As EventArgs)
             Dim cmd As New SqlCommand
             Dim sql As String = ""
             Dim table As New DataTable

@@ -13,7 +13,7 @@ Namespace App
             End With
         End Sub
 
-        Public Shared Sub BuildAndPrintLabels(sender As Object, e As EventArgs)
+        Public Shared Sub PastePurchaseOrderLines(sender As Object, e As EventArgs)
             Dim cmdSq As SqlCommand = New SqlCommand
             Dim sqlStrX As String
             Dim myDtable As New DataTable

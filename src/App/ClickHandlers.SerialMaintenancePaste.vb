@@ -4,7 +4,7 @@ Imports Microsoft.Dexterity.Bridge
 Namespace App
 Partial Friend Class ClickHandlers
 
-    Public Shared Sub OnExportClicked4(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub PasteSerialMaintenance(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim cmd As New SqlCommand
         Dim sql, rowPrefix As String

@@ -1,7 +1,7 @@
 Namespace App
 Partial Friend Class ClickHandlers
 
-    Public Shared Sub OnImportButtonClick(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub ImportSiteTransfer(ByVal sender As Object, ByVal e As EventArgs)
         Dim command As New SqlClient.SqlCommand
         Dim sql As String
         Dim table As New DataTable

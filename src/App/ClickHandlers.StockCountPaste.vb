@@ -9,7 +9,7 @@ Namespace App
         ''' the count id is set, the required headers are found and the field-list prompt, if shown,
         ''' returns 6.
         ''' </summary>
-        Public Shared Sub ExportStockCount(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub PasteStockCount(ByVal sender As Object, ByVal e As System.EventArgs)
             Dim col_val As String
             Dim query_str As String
             Dim row_num As Integer

@@ -19,7 +19,7 @@ Namespace App
     Partial Friend Class ClickHandlers
 
 
-        Public Shared Sub OnExportButtonClick(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub PasteTimesheet(ByVal sender As Object, ByVal e As System.EventArgs)
             Dim Comm As New SqlClient.SqlCommand
             Dim sql As String = ""
             'get clipboard

@@ -5,7 +5,7 @@ Namespace App
 
     Partial Friend Class ClickHandlers
 
-        Public Shared Sub ExportTransferOrder(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        Public Shared Sub PasteServiceTransfer(ByVal sender As System.Object, ByVal e As System.EventArgs)
             Dim MySQL As String = ""
             Dim MyReport As String
             Dim MyReader As SqlDataReader

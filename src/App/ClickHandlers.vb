@@ -17,7 +17,7 @@ Partial Class ClickHandlers
     End Sub
 #End Region
 
-    Public Shared Sub ExportPopReceipts(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Public Shared Sub PasteReceivings(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim Cmd As New System.Data.SqlClient.SqlCommand
         Dim prelimxml As String
         Dim cadxml As String

@@ -46,13 +46,13 @@ Namespace App
                 If FieldServiceEnabled And DeferredFlag And FlagBit1 Then
                     RmaUpdateMenuHandler = AddressOf ClickHandlers.SubmitReturn
                     RmaUpdateForm.AddMenuHandler(RmaUpdateMenuHandler, StringTable.ReadString(107653), StringTable.ReadString(5582))
-                    ContractMaintenanceMenuHandler = AddressOf ClickHandlers.OnImportClicked
+                    ContractMaintenanceMenuHandler = AddressOf ClickHandlers.PasteContractMaintenance
                     ContractMaintenanceForm.AddMenuHandler(ContractMaintenanceMenuHandler, StringTable.ReadString(107653), StringTable.ReadString(5582))
                     ServiceEntryMenuHandler = AddressOf ClickHandlers.OnReturnEvent
                     ServiceEntryForm.AddMenuHandler(ServiceEntryMenuHandler, StringTable.ReadString(107653), StringTable.ReadString(5582))
-                    TransferEntryMenuHandler = AddressOf ClickHandlers.ExportTransferOrder
+                    TransferEntryMenuHandler = AddressOf ClickHandlers.PasteServiceTransfer
                     TransferEntryForm.AddMenuHandler(TransferEntryMenuHandler, StringTable.ReadString(107653), StringTable.ReadString(5582))
-                    SerialMaintenanceMenuHandler = AddressOf ClickHandlers.OnExportClicked4
+                    SerialMaintenanceMenuHandler = AddressOf ClickHandlers.PasteSerialMaintenance
                     SerialMaintenanceForm.AddMenuHandler(SerialMaintenanceMenuHandler, StringTable.ReadString(107653), StringTable.ReadString(5582))
                 End If
 

@@ -61,7 +61,7 @@ Partial Friend Class DictionaryAddIn
             ' true, independently of the flag tests below.
             If DeferredFlag And FlagBit1 Then ' Component Trans
 
-                TMOPREMOVECOMP = New EventHandler(AddressOf ClickHandlers.ExportStockCount2)
+                TMOPREMOVECOMP = New EventHandler(AddressOf ClickHandlers.PasteComponentTransaction)
                 MopComponentTrxEntryForm.AddMenuHandler(TMOPREMOVECOMP, StringTable.ReadString(107653), StringTable.ReadString(5582))
             End If ' Component Trans
 

@@ -104,10 +104,10 @@ Partial Friend Class DictionaryAddIn
             ' operand must not run when an earlier one is false.
             If ProjectAccountingInstalled And DeferredFlag And FlagBit1 Then
 
-                ExpenseEntryClick = New EventHandler(AddressOf ClickHandlers.ExportExpenseDocument)
-                TimesheetEntryClick = New EventHandler(AddressOf ClickHandlers.OnExportButtonClick)      'Booking payroll earnings
+                ExpenseEntryClick = New EventHandler(AddressOf ClickHandlers.PasteExpenseDocument)
+                TimesheetEntryClick = New EventHandler(AddressOf ClickHandlers.PasteTimesheet)      'Booking payroll earnings
                 MiscLogEntryClick = New EventHandler(AddressOf ClickHandlers.ProcessMiscellaneousLog)       'Booking misc
-                InventoryTransferClick = New EventHandler(AddressOf ClickHandlers.OnExportClick3)
+                InventoryTransferClick = New EventHandler(AddressOf ClickHandlers.PasteProjectInventoryTransfer)
 
                 ' All four forms get the same menu entry text, so one form shows only one such
                 ' entry from this block.

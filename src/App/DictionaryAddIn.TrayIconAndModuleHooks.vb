@@ -272,10 +272,10 @@ Partial Friend Class DictionaryAddIn
             ' Uses the form fields assigned in the first block, which shares the
             ' FixedAssetsEnabled condition. Both forms get a menu entry with the same texts.
             If FixedAssetsEnabled And DeferredFlag Then
-                FaGeneralMenuHandler = New EventHandler(AddressOf ClickHandlers.RunImport)
+                FaGeneralMenuHandler = New EventHandler(AddressOf ClickHandlers.PasteAssetGeneral)
                 GeneralMaintenanceForm.AddMenuHandler(FaGeneralMenuHandler, StringTable.ReadString(107653), StringTable.ReadString(5582))
 
-                FaBookMenuHandler = New EventHandler(AddressOf ClickHandlers.OnImportClick2)
+                FaBookMenuHandler = New EventHandler(AddressOf ClickHandlers.PasteAssetBook)
                 BookMaintenanceForm.AddMenuHandler(FaBookMenuHandler, StringTable.ReadString(107653), StringTable.ReadString(5582))
 
             End If

@@ -78,9 +78,9 @@ Friend Class KeyEntryForm
             Case "SPAY"
                 ClickHandlers.ImportJournal(sender, e)
             Case "PAYFAST"
-                ClickHandlers.ExportDocuments(sender, e)
+                ClickHandlers.ImportInventoryTransaction(sender, e)
             Case "SAGEEPAY"
-                ClickHandlers.OnImportButtonClick(sender, e)
+                ClickHandlers.ImportSiteTransfer(sender, e)
             Case "PAYSTACK"
                 ClickHandlers.ImportPages(sender, e)
             Case "YOCO"
@@ -94,9 +94,9 @@ Friend Class KeyEntryForm
             Case "ICAAD"
                 ClickHandlers.HandleImportClick(sender, e)
             Case "ECENTRIC"
-                ClickHandlers.OnImportClick4(sender, e)
+                ClickHandlers.ImportPayablesVouchers(sender, e)
             Case "DEBIT_BONITUM"
-                ClickHandlers.OnExportClicked3(sender, e)
+                ClickHandlers.ImportDocumentDistributions(sender, e)
             Case "NEDSECURE"
                 ClickHandlers.ImportClick(sender, e)
         End Select
