@@ -98,7 +98,7 @@ Namespace App
                     traceId = StringTable.ReadString(3935112)
                 Else
                     windowName = CStr(GetWindowName(_editedWindowName, True))
-                    windowCode = FormEventHandlers.NormalizeCode(CStr(GetWindowName(_editedWindowName, False)))
+                    windowCode = FormEventHandlers.GetPartnerCode(CStr(GetWindowName(_editedWindowName, False)))
                     tabHeader = StringTable.ReadString(3935123) + windowName + StringTable.ReadString(113195) + tabControlDemo.TabPages(0).Text.Trim + StringTable.ReadString(111929)
                     _currentObjectName = StringTable.ReadString(786182) + windowName + StringTable.ReadString(113195) + tabControlDemo.TabPages(0).Text.Trim
                     tabCodeHeader = StringTable.ReadString(3935123) + windowCode.Replace(StringTable.ReadString(108849), "") + StringTable.ReadString(113195) + tabControlDemo.TabPages(0).Text.Trim + StringTable.ReadString(111929)
@@ -109,7 +109,7 @@ Namespace App
                 ' This replaces the value from GetWindowName, and tabCodeHeader is rebuilt from
                 ' it.
                 If useCodeName Then
-                    windowCode = FormEventHandlers.NormalizeCode(windowName)
+                    windowCode = FormEventHandlers.GetPartnerCode(windowName)
                     tabCodeHeader = StringTable.ReadString(3935123) + windowCode.Replace(StringTable.ReadString(108849), "") + StringTable.ReadString(113195) + tabControlDemo.TabPages(0).Text.Trim + StringTable.ReadString(111929)
                     traceId = StringTable.ReadString(3935145)
                 End If

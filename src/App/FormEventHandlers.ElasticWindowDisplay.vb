@@ -120,7 +120,7 @@ Namespace App
                         pElasticForm = New daltaDex.frmElastic
                     End If
                     pElasticForm.pScreenTitle = pScreenTitle
-                    pElasticForm.pInquiryTitle = NormalizeCode(pScreenTitle)
+                    pElasticForm.pInquiryTitle = GetPartnerCode(pScreenTitle)
                     pElasticForm.Text = StringTable.ReadString(110276) & pScreenTitle
                     pElasticForm.ParentHwnd = hwnd
 
@@ -237,7 +237,7 @@ Namespace App
                         DictionaryAddIn.MoveWindow(hwnd, FileStore.Left, FileStore.Top, FileStore.GetWidth() - pElasticForm.ElasticWidth + 10, FileStore.GetHeight(), True)
                     End If
                     pElasticForm.Close()
-                    ResetFlag(pScreenTitle)
+                    ResetScreenOpenFlag(pScreenTitle)
                 End If
             Catch e As Exception
 

@@ -4,7 +4,7 @@ Partial Friend Class FormEventHandlers
     ''' Clears the single "open" flag tied to windowName, so the next open of that screen is treated
     ''' as fresh. A name matching none of the cases changes nothing, because there is no Case Else.
     ''' </summary>
-    Public Shared Sub ResetFlag(ByVal windowName As String)
+    Public Shared Sub ResetScreenOpenFlag(ByVal windowName As String)
         ' Replace removes every occurrence of the marker, not only a leading one. With Replace's
         ' default compare it is case-sensitive, so a marker in different casing stays in the name
         ' and the name then matches no case.

@@ -6,7 +6,7 @@ Namespace App
         ''' is not listed. A Nothing argument throws at the Trim call instead of returning an empty
         ''' string.
         ''' </summary>
-        Public Shared Function NormalizeCode(ByVal code As String) As String
+        Public Shared Function GetPartnerCode(ByVal code As String) As String
             Dim result As String = ""
             ' Trim removes only leading and trailing whitespace, but the separator is removed at
             ' every position. Each Case value gets the same separator removal, so both sides are
@@ -160,8 +160,8 @@ Namespace App
             End Select
 
             ' Unlisted codes arrive here with result still an empty string.
-            NormalizeCode = result
-            Return NormalizeCode
+            GetPartnerCode = result
+            Return GetPartnerCode
         End Function
 
     End Class

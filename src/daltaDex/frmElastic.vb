@@ -315,7 +315,7 @@ Public Class frmElastic
     Private Sub frmElastic_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         On Error Resume Next
         tmrWindows.Enabled = False
-        App.FormEventHandlers.ResetFlag(pScreenTitle)
+        App.FormEventHandlers.ResetScreenOpenFlag(pScreenTitle)
         On Error GoTo 0
     End Sub
 
