@@ -46,7 +46,7 @@ Namespace App
                 Return
             End If
             Dim exporter As New ExcelReportExporter()
-            exporter.ExportReport2(DictionaryAddIn.PurchaseOrderWindow.PoNumber.Value.ToString())
+            exporter.ExportFacilityReport(DictionaryAddIn.PurchaseOrderWindow.PoNumber.Value.ToString())
         End Sub
 
         Public Shared Sub HandlePopReceipt(ByVal sender As Object, ByVal e As EventArgs)

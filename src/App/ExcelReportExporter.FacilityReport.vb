@@ -7,7 +7,7 @@ Namespace App
         ''' company, facility and vendor headers, the usage table, the transaction details and the
         ''' totals; the second sheet repeats the headers and lists the amount columns.
         ''' </summary>
-        Friend Sub ExportReport2(ByVal facilityId As String)
+        Friend Sub ExportFacilityReport(ByVal facilityId As String)
             Dim excelApp As Microsoft.Office.Interop.Excel.Application
             Dim workbook As Microsoft.Office.Interop.Excel.Workbook
             Dim objWorkBuiltInDocProperties As Object
