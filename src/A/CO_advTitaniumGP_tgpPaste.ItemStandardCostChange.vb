@@ -28,7 +28,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
     ''' table, the product must be neither disabled nor the free version, and both the transfer-from
     ''' location and the location code must be filled in on the window.
     ''' </summary>
-    Public Shared Sub CO_ItemStandardCostChange(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_InTransitTransferStagedPaste(ByVal e As Object, ByVal g As EventArgs)
 
 
         Dim CO_Sql As SqlCommand
