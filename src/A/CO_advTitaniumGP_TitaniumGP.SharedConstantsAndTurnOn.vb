@@ -814,8 +814,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnInvTransferWindow.ActivateAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_Focus
                 AddHandler CO_tnInvTransferWindow.IvDocumentNumber.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_DisplayRecord
                 AddHandler CO_tnInvTransferWindow.IvTransferScroll.LineEnterAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_DisplayRecord
-                AddHandler CO_tnInvTransferWindow.IvTransferScroll.LineChangeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTranfer_Line_Update
-                AddHandler CO_tnInvTransferWindow.IvTransferScroll.LineChangeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTranfer_Line_Change
+                AddHandler CO_tnInvTransferWindow.IvTransferScroll.LineChangeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransfer_Line_Update
+                AddHandler CO_tnInvTransferWindow.IvTransferScroll.LineChangeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvTransfer_Line_Change
                 AddHandler CO_tnInvTransferWindow.BeforeModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_BeforeDialog
                 AddHandler CO_tnInvTransferWindow.AfterModalDialog, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_AfterDialog
                 AddHandler CO_tnInvTransferWindow.SaveRecord.Change, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnInvXfer_Save
@@ -955,7 +955,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                 AddHandler CO_tnPOPLotWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseRecLotExtensionWindow
                 AddHandler CO_tnPOPLotWindow.SelectedScroll.LineChangeBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnRecLot_Line_Update
                 AddHandler CO_tnPOPLotWindow.SelectedScroll.LineChangeAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnRecLot_Line_Change
-                AddHandler CO_tnPOPLotWindow.RemoveButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPLotWindows_LotsRemoveOne
+                AddHandler CO_tnPOPLotWindow.RemoveButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPLotWindow_LotsRemoveOne
                 AddHandler CO_tnPOPLotWindow.RemoveAllButton.ClickBeforeOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPLotWindow_LotsRemoveAll
                 AddHandler CO_tnPopSerialWindow.OpenAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_tnPOPSerialWindow_OpenElastic
                 AddHandler CO_tnPopSerialWindow.CloseAfterOriginal, AddressOf CO_advTitaniumGP_tgpElasticWindows.CO_CloseRecSerialExtensionWindow

@@ -300,7 +300,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvTranfer_Line_Update(ByVal e As Object, ByVal g As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvTransfer_Line_Update(ByVal e As Object, ByVal g As System.EventArgs)
 
 		Try			
 			Dim vSaveOK	As	Object
@@ -318,7 +318,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvTranfer_Line_Change(ByVal e As Object, ByVal g	As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvTransfer_Line_Change(ByVal e As Object, ByVal g	As System.EventArgs)
 
 		Try
 

@@ -403,7 +403,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same call and key as the lot remove-all handler.
     ''' </summary>
-    Public Shared Sub CO_tnPOPLotWindows_LotsRemoveOne( _
+    Public Shared Sub CO_tnPOPLotWindow_LotsRemoveOne( _
         ByVal e As Object, _
         ByVal g As EventArgs)
         Try
