@@ -98,13 +98,13 @@ Public Class ACoreTests
     Public Sub TurningTheNotificationOnAgainDisposesTheEarlierTrayIcon()
         AFormsTests.OnWindowThread(Sub()
                                        A.CO_advTitaniumGP_TitaniumGP.CO_TurnOnNotification(False)
-                                       Dim first As System.Windows.Forms.NotifyIcon = A.CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon1
+                                       Dim first As System.Windows.Forms.NotifyIcon = A.CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon
                                        Dim disposed As Boolean = False
                                        AddHandler first.Disposed, Sub() disposed = True
                                        A.CO_advTitaniumGP_TitaniumGP.CO_TurnOnNotification(False)
-                                       Assert.NotSame(first, A.CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon1)
+                                       Assert.NotSame(first, A.CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon)
                                        Assert.True(disposed)
-                                       A.CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon1.Dispose()
+                                       A.CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon.Dispose()
                                    End Sub)
     End Sub
 

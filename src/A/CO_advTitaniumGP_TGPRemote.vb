@@ -306,9 +306,9 @@ Namespace A
                                     CO_sCommand = cmd.Command
 
                                     If CO_advTitaniumGP_TitaniumGP.CO_AmIDisconnected And CO_advTitaniumGP_TitaniumGP.CO_AmILocked And (cmd.Command.Trim = "CloseAllWindows" Or cmd.Command.Trim = "CloseGP") Then
-                                        CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon1.BalloonTipTitle = "TGP Debug"
-                                        CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon1.BalloonTipText = "Using CO_TGPCommand - " & cmd.Command
-                                        CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon1.ShowBalloonTip(2000)
+                                        CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon.BalloonTipTitle = "TGP Debug"
+                                        CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon.BalloonTipText = "Using CO_TGPCommand - " & cmd.Command
+                                        CO_advTitaniumGP_TitaniumGP.CO_NotificationIcon.ShowBalloonTip(2000)
                                     End If
 
                                     If cmd.Command = "SendIAmAlive" Then
@@ -575,9 +575,9 @@ Namespace A
 
             Try
 
-                ' CO_advTitaniumGP_TitaniumGP.CO_NotificationMenu1 is the "MenuStrip" object.
+                ' CO_advTitaniumGP_TitaniumGP.CO_NotificationMenu is the "MenuStrip" object.
 
-                For Each CO_tmpObj In CO_advTitaniumGP_TitaniumGP.CO_NotificationMenu1.Items
+                For Each CO_tmpObj In CO_advTitaniumGP_TitaniumGP.CO_NotificationMenu.Items
 
                     If CO_tmpObj.GetType Is GetType(System.Windows.Forms.ToolStripMenuItem) Then
                         ' we want this one
@@ -620,7 +620,7 @@ Namespace A
 
             Try
 
-                For Each item In CO_advTitaniumGP_TitaniumGP.CO_NotificationMenu1.Items
+                For Each item In CO_advTitaniumGP_TitaniumGP.CO_NotificationMenu.Items
 
                     If item.Text.Contains("TGP Remote Control") Then
                         If CO_advTitaniumGP_TitaniumGP.CO_TGPRemoteControlLoaded = True Then

@@ -178,9 +178,9 @@ Namespace A
                     ' throw, and the Catch swallows it.
                     If Now.DayOfWeek = (Asc(Dynamics.Globals.SiteName.Value.ToString) Mod 7) Then
                         If (CO_advTitaniumGP_tgpFunctions.CO_GetLatestTitaniumGPVersion()) <> "" Then
-                            CO_NotificationIcon1.BalloonTipTitle = "CO_advTitaniumGP"
-                            CO_NotificationIcon1.BalloonTipText = "There's a New Version of TitaniumGP. Contact Northwind Support to update."
-                            CO_NotificationIcon1.ShowBalloonTip(5000)
+                            CO_NotificationIcon.BalloonTipTitle = "CO_advTitaniumGP"
+                            CO_NotificationIcon.BalloonTipText = "There's a New Version of TitaniumGP. Contact Northwind Support to update."
+                            CO_NotificationIcon.ShowBalloonTip(5000)
                         End If
                     End If
                 Else

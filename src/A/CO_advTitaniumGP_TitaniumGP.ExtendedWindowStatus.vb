@@ -7,7 +7,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     ''' left. A name that matches no constant leaves every flag unchanged, and no flag is ever
     ''' cleared here.
     ''' </summary>
-    Public Shared Sub CO_ChangeWindowsExtendedtatus(ByVal windowName As String)
+    Public Shared Sub CO_ChangeWindowsExtendedStatus(ByVal windowName As String)
 
         ' The inner Catch stores its exception in this variable rather than declaring a new one,
         ' so it stays Nothing unless the Select fails.

@@ -120,7 +120,7 @@ CO_ExitInstruction:
     End Sub
     Public Shared Sub CO_NotificationIcon1_Click(ByVal e As Object, ByVal g As System.EventArgs)
         ' The menu opens at the cursor position on a single click.
-        CO_NotificationMenu1.Show(Control.MousePosition)
+        CO_NotificationMenu.Show(Control.MousePosition)
     End Sub
     Public Shared Sub CO_NotificationIcon1_DoubleClick(ByVal e As Object, ByVal g As System.EventArgs)
         Try
@@ -137,7 +137,7 @@ CO_ExitInstruction:
 
     Public Shared Sub CO_NotificationIcon1_Windows(ByVal e As Object, ByVal g As System.EventArgs)
         Try
-            Dim SealTitaniumImage As ToolStripItem = CO_NotificationMenu1.Items("0")
+            Dim SealTitaniumImage As ToolStripItem = CO_NotificationMenu.Items("0")
             ' The list is refreshed first so it reflects the windows open right now.
             CO_RefreshWindowList()
             Dim strwindowList As String = ""
@@ -283,12 +283,12 @@ CO_ExitInstruction:
             ' This has its own Try so that a failure disposing the icon still lets the messenger
             ' thread be stopped.
             Try
-                If CO_NotificationIcon1 IsNot Nothing Then
+                If CO_NotificationIcon IsNot Nothing Then
                     ' Hiding the icon before disposing it removes it from the tray at once.
-                    CO_NotificationIcon1.Visible = CO_tgpFalse
+                    CO_NotificationIcon.Visible = CO_tgpFalse
                     ' The menu is detached so the disposed icon no longer references it.
-                    CO_NotificationIcon1.ContextMenuStrip = Nothing
-                    CO_NotificationIcon1.Dispose()
+                    CO_NotificationIcon.ContextMenuStrip = Nothing
+                    CO_NotificationIcon.Dispose()
                 End If
             Catch ex As Exception
 
@@ -319,10 +319,10 @@ CO_ExitInstruction:
     ''' </summary>
     Public Shared Sub CO_RestartTitaniumGP()
         Try
-            If CO_NotificationIcon1 IsNot Nothing Then
-                CO_NotificationIcon1.Visible = CO_tgpFalse
-                CO_NotificationIcon1.ContextMenuStrip = Nothing
-                CO_NotificationIcon1.Dispose()
+            If CO_NotificationIcon IsNot Nothing Then
+                CO_NotificationIcon.Visible = CO_tgpFalse
+                CO_NotificationIcon.ContextMenuStrip = Nothing
+                CO_NotificationIcon.Dispose()
             End If
         Catch ex As Exception
 

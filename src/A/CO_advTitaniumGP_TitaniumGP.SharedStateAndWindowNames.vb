@@ -174,8 +174,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     ''' the process ends without setting Visible to False or disposing it, the icon can stay in the
     ''' tray until the pointer passes over it.
     ''' </summary>
-    Public Shared CO_NotificationIcon1 As New NotifyIcon
-    Public Shared CO_NotificationMenu1 As New ContextMenuStrip
+    Public Shared CO_NotificationIcon As New NotifyIcon
+    Public Shared CO_NotificationMenu As New ContextMenuStrip
     ''' <summary>
     ''' The handle is fetched once, during shared initialization, and nothing in this file fetches
     ''' it again. If the main window's title or handle changes later, this value does not follow.

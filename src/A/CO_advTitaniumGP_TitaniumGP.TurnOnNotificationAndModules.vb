@@ -17,52 +17,52 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
         ' A new NotifyIcon is created on every call, so its menu, icon and handlers are set again
         ' below. The previous icon is unhooked and disposed first so it does not stay in the tray.
-        If CO_NotificationIcon1 IsNot Nothing Then
-            RemoveHandler CO_NotificationIcon1.DoubleClick, AddressOf CO_NotificationIcon1_DoubleClick
-            RemoveHandler CO_NotificationIcon1.Click, AddressOf CO_NotificationIcon1_Click
-            CO_NotificationIcon1.Dispose()
+        If CO_NotificationIcon IsNot Nothing Then
+            RemoveHandler CO_NotificationIcon.DoubleClick, AddressOf CO_NotificationIcon1_DoubleClick
+            RemoveHandler CO_NotificationIcon.Click, AddressOf CO_NotificationIcon1_Click
+            CO_NotificationIcon.Dispose()
         End If
-        CO_NotificationIcon1 = Nothing
-        CO_NotificationIcon1 = New System.Windows.Forms.NotifyIcon()
+        CO_NotificationIcon = Nothing
+        CO_NotificationIcon = New System.Windows.Forms.NotifyIcon()
 
         Try
             ' The menu is shared and built only while it has no items, so repeated calls keep a
             ' single set of entries. The icon, by contrast, is recreated on every call.
-            If CO_NotificationMenu1.Items.Count = False Then
-                CO_NotificationMenu1.Items.Add("-")
-                CO_NotificationMenu1.Items.Add("Configure", My.Resources.Resources.T, AddressOf CO_NotificationIcon1_Config)
-                CO_NotificationMenu1.Items(0).Font = New Font("Microsoft Sans Serif", 8.25F, FontStyle.Bold)
-                CO_NotificationMenu1.Items.Add("-")
+            If CO_NotificationMenu.Items.Count = False Then
+                CO_NotificationMenu.Items.Add("-")
+                CO_NotificationMenu.Items.Add("Configure", My.Resources.Resources.T, AddressOf CO_NotificationIcon1_Config)
+                CO_NotificationMenu.Items(0).Font = New Font("Microsoft Sans Serif", 8.25F, FontStyle.Bold)
+                CO_NotificationMenu.Items.Add("-")
                 If CO_EnabledSearch = True Then
-                    CO_NotificationMenu1.Items.Add("Search", My.Resources.Resources.Field_Lookup, AddressOf CO_NotificationIcon1_Search)
+                    CO_NotificationMenu.Items.Add("Search", My.Resources.Resources.Field_Lookup, AddressOf CO_NotificationIcon1_Search)
                 End If
                 If CO_EnabledExecute = True Then
-                    CO_NotificationMenu1.Items.Add("Execute", My.Resources.Resources.tab_page_dynamic, AddressOf CO_NotificationIcon1_Execute)
+                    CO_NotificationMenu.Items.Add("Execute", My.Resources.Resources.tab_page_dynamic, AddressOf CO_NotificationIcon1_Execute)
                 End If
-                CO_NotificationMenu1.Items.Add("Windows", CO_advTitaniumGP_My_Resources_Resources.tab_icon_extension, AddressOf CO_NotificationIcon1_Windows)
-                CO_NotificationMenu1.Items.Add("Feedback", My.Resources.Resources.tab_icon_favourites, AddressOf CO_NotificationIcon1_Feedback)
-                CO_NotificationMenu1.Items.Add("Messages", My.Resources.Resources.tab_icon_favourites, AddressOf CO_NotificationIcon1_Messages)
+                CO_NotificationMenu.Items.Add("Windows", CO_advTitaniumGP_My_Resources_Resources.tab_icon_extension, AddressOf CO_NotificationIcon1_Windows)
+                CO_NotificationMenu.Items.Add("Feedback", My.Resources.Resources.tab_icon_favourites, AddressOf CO_NotificationIcon1_Feedback)
+                CO_NotificationMenu.Items.Add("Messages", My.Resources.Resources.tab_icon_favourites, AddressOf CO_NotificationIcon1_Messages)
                 ' The remote-control entry needs the feature flag, new features and enabled all
                 ' set. Its flag image shows whether it is loaded.
                 If CO_rFeatureTGPRemoteControl = True And CO_NewFeaturesOn = True Then
                     If CO_TGPRemoteControlEnabled = True Then
                         If CO_TGPRemoteControlLoaded = True Then
-                            CO_NotificationMenu1.Items.Add("TGP RDA", My.Resources.Resources.tab_flag_green, AddressOf CO_NotificationIcon1_RemoteControl)
+                            CO_NotificationMenu.Items.Add("TGP RDA", My.Resources.Resources.tab_flag_green, AddressOf CO_NotificationIcon1_RemoteControl)
                         Else
-                            CO_NotificationMenu1.Items.Add("TGP RDA", My.Resources.Resources.tab_flag_white, AddressOf CO_NotificationIcon1_RemoteControl)
+                            CO_NotificationMenu.Items.Add("TGP RDA", My.Resources.Resources.tab_flag_white, AddressOf CO_NotificationIcon1_RemoteControl)
                         End If
                     End If
                 End If
-                CO_NotificationMenu1.Items.Add("-")
-                CO_NotificationMenu1.Items.Add("About", My.Resources.Resources.tab_icon_info, AddressOf CO_NotificationIcon1_About)
+                CO_NotificationMenu.Items.Add("-")
+                CO_NotificationMenu.Items.Add("About", My.Resources.Resources.tab_icon_info, AddressOf CO_NotificationIcon1_About)
             End If
 
-            CO_NotificationIcon1.Icon = My.Resources.Resources.T1
+            CO_NotificationIcon.Icon = My.Resources.Resources.T1
             ' A freshly created icon has no strip yet, so this attaches the shared menu.
-            If CO_NotificationIcon1.ContextMenuStrip Is Nothing Then CO_NotificationIcon1.ContextMenuStrip = CO_NotificationMenu1
-            CO_NotificationIcon1.Visible = True
+            If CO_NotificationIcon.ContextMenuStrip Is Nothing Then CO_NotificationIcon.ContextMenuStrip = CO_NotificationMenu
+            CO_NotificationIcon.Visible = True
             If e = True Then
-                CO_NotificationIcon1.BalloonTipIcon = System.Windows.Forms.ToolTipIcon.Info
+                CO_NotificationIcon.BalloonTipIcon = System.Windows.Forms.ToolTipIcon.Info
                 Dim user As String
                 If Dynamics.Globals.UserId.Value.ToUpper.Trim = "MANAGER" Or Dynamics.Globals.UserId.Value.ToUpper.Trim = "SA.DYNAMICS" Then
                     user = "Developer"
@@ -72,8 +72,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                     ' error and shows it in a message box.
                     user = StrConv(Dynamics.Globals.UserName.Value.ToString.Split(Chr(32))(1), VbStrConv.ProperCase)
                 End If
-                CO_NotificationIcon1.BalloonTipTitle = "advTitaniumGP"
-                CO_NotificationIcon1.BalloonTipText = "."
+                CO_NotificationIcon.BalloonTipTitle = "advTitaniumGP"
+                CO_NotificationIcon.BalloonTipText = "."
                 ' The greeting replaces the "." text only when the config lookup for this user
                 ' returns an empty string.
                 If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("CO_Config", "CO_Config", Dynamics.Globals.UserId.Value.ToString, "", False, False) = "" Then
@@ -81,11 +81,11 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                     ' Hours 0 to 11 give morning, 12 to 17 afternoon, and 18 to 23 evening.
                     ' Together they cover the whole day.
                     If dthour < 12 Then
-                        CO_NotificationIcon1.BalloonTipText = "Good Morning " + user
+                        CO_NotificationIcon.BalloonTipText = "Good Morning " + user
                     ElseIf dthour >= 12 And dthour <= 17 Then
-                        CO_NotificationIcon1.BalloonTipText = "Good Afternoon " + user
+                        CO_NotificationIcon.BalloonTipText = "Good Afternoon " + user
                     ElseIf dthour > 17 Then
-                        CO_NotificationIcon1.BalloonTipText = "Good Evening " + user
+                        CO_NotificationIcon.BalloonTipText = "Good Evening " + user
                     End If
 
                 End If
@@ -93,8 +93,8 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
             ' These handlers go on the icon created at the top of this call, so each call wires
             ' its own icon.
-            AddHandler CO_NotificationIcon1.DoubleClick, AddressOf CO_NotificationIcon1_DoubleClick
-            AddHandler CO_NotificationIcon1.Click, AddressOf CO_NotificationIcon1_Click
+            AddHandler CO_NotificationIcon.DoubleClick, AddressOf CO_NotificationIcon1_DoubleClick
+            AddHandler CO_NotificationIcon.Click, AddressOf CO_NotificationIcon1_Click
 
 
         Catch ex As Exception

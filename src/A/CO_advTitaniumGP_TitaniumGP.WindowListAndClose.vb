@@ -113,9 +113,9 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         Dim SQLerror As SqlClient.SqlException
         Try
             Try
-                If CO_NotificationIcon1 Is Nothing = False Then
-                    CO_NotificationIcon1.Visible = True
-                    CO_NotificationIcon1.Dispose()
+                If CO_NotificationIcon Is Nothing = False Then
+                    CO_NotificationIcon.Visible = True
+                    CO_NotificationIcon.Dispose()
                 End If
             Catch ex
             End Try

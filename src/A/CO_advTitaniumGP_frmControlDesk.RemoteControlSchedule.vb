@@ -101,7 +101,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                             ' Every existing status item is relabelled, and a new one is added
                             ' only when none exists, so the menu ends with at least one status
                             ' item.
-                            For Each itm In CO_NotificationMenu1.Items
+                            For Each itm In CO_NotificationMenu.Items
                                 ' This is an exact type test, so separators and classes derived
                                 ' from ToolStripMenuItem are skipped.
                                 If itm.GetType IsNot GetType(ToolStripMenuItem) Then Continue For
@@ -116,7 +116,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                             Next
 
                             If tChangeNotification = False Then
-                                Dim mni As ToolStripItem = CO_NotificationMenu1.Items.Add("No Notifications", My.Resources.tab_flag_green)
+                                Dim mni As ToolStripItem = CO_NotificationMenu.Items.Add("No Notifications", My.Resources.tab_flag_green)
                             End If
 
 
@@ -141,7 +141,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                     Try
                         Dim tChangeNotification As Boolean = False
                         Dim itm As Object
-                        For Each itm In CO_NotificationMenu1.Items
+                        For Each itm In CO_NotificationMenu.Items
                             If itm.GetType IsNot GetType(ToolStripMenuItem) Then Continue For
                             Dim tsmenu As ToolStripMenuItem = CType(itm, ToolStripMenuItem)
                             If (tsmenu.Text = "No Notifications") Or (tsmenu.Text = "Some Notifications") Then
@@ -152,7 +152,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                         Next
 
                         If tChangeNotification = False Then
-                            Dim mni As ToolStripItem = CO_NotificationMenu1.Items.Add("Some Notifications", My.Resources.tab_flag_white)
+                            Dim mni As ToolStripItem = CO_NotificationMenu.Items.Add("Some Notifications", My.Resources.tab_flag_white)
                         End If
 
                         CO_advTitaniumGP_TitaniumGP.CO_advMessage("Remote Control STOPPING", "Remote Control", 0, 0, , Color.Gold, "!")

@@ -158,7 +158,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     End If
                     frmElastic.Show()
                     CO_advTitaniumGP_TitaniumGP.CO_AllowChangeWindowStatus = False
-                    CO_advTitaniumGP_TitaniumGP.CO_ChangeWindowsExtendedtatus(pScreenTitle)
+                    CO_advTitaniumGP_TitaniumGP.CO_ChangeWindowsExtendedStatus(pScreenTitle)
                     CO_oMessage = Nothing
                     ' Focus goes back to the host so typing continues there.
                     If CO_advTitaniumGP_TitaniumGP.CO_GetActiveWindow() <> mhwnd Then
