@@ -85,13 +85,13 @@ Namespace A
             End Try
         End Sub
 
-        Public Shared Sub CO_tmrTGPCommand_Tick(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_tmrTGPCommand_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
 
             Call CO_advTitaniumGP_TGPRemote.CO_TGPCommandProcess()
         End Sub
 
         ' Timer for Day Close in GP
-        Public Shared Sub CO_tmrDayClose_Tick(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_tmrDayClose_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
             Dim ExceptionMessage As Exception
             Try
                 ' The timer fires every 60000 ms, which is one minute.
@@ -120,7 +120,7 @@ Namespace A
         End Sub
 
         '  timer for DayChangeInTGP
-        Public Shared Sub CO_tmrDayChange_Tick(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_tmrDayChange_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
             Dim CO_command As New SqlClient.SqlCommand
             Dim CO_reader As SqlClient.SqlDataReader
             Dim CO_sqlString As String
@@ -161,7 +161,7 @@ Namespace A
         End Sub
 
         ' To update Config of TGP
-        Public Shared Sub CO_tmrTGPCheckUpdates_Tick(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_tmrTGPCheckUpdates_Tick(ByVal sender As Object, ByVal e As System.EventArgs)
 
             Dim CO_Message As String
             Dim ExceptionMessage As Exception

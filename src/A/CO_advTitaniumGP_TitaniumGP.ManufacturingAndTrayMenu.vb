@@ -118,11 +118,11 @@ CO_ExitInstruction:
             MessageBox.Show("CO_TurnOnManufacturing_" & ex.Message, CO_tgpTGP)
         End Try
     End Sub
-    Public Shared Sub CO_NotificationIcon1_Click(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_NotificationIcon1_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         ' The menu opens at the cursor position on a single click.
         CO_NotificationMenu.Show(Control.MousePosition)
     End Sub
-    Public Shared Sub CO_NotificationIcon1_DoubleClick(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_NotificationIcon1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             If CO_tn_MenuCode Is Nothing Then
                 CO_tn_MenuCode = New CO_advTitaniumGP_frmMenuCode
@@ -135,7 +135,7 @@ CO_ExitInstruction:
         End Try
     End Sub
 
-    Public Shared Sub CO_NotificationIcon1_Windows(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_NotificationIcon1_Windows(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim SealTitaniumImage As ToolStripItem = CO_NotificationMenu.Items("0")
             ' The list is refreshed first so it reflects the windows open right now.
@@ -151,7 +151,7 @@ CO_ExitInstruction:
         Catch ex As Exception
         End Try
     End Sub
-    Public Shared Sub CO_NotificationIcon1_Search(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_NotificationIcon1_Search(ByVal sender As Object, ByVal e As System.EventArgs)
         If CO_tn_MenuCode Is Nothing Then
             CO_tn_MenuCode = New CO_advTitaniumGP_frmMenuCode
         End If
@@ -190,18 +190,18 @@ CO_ExitInstruction:
         End If
     End Sub
 
-    Public Shared Sub CO_NotificationIcon1_About(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_NotificationIcon1_About(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim CO_fTitaniumGPAbout As CO_advTitaniumGP_frmAbout = New CO_advTitaniumGP_frmAbout()
         CO_fTitaniumGPAbout.Show()
     End Sub
 
-    Public Shared Sub CO_NotificationIcon1_TitaniumGP(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_NotificationIcon1_TitaniumGP(ByVal sender As Object, ByVal e As System.EventArgs)
         ' The URL is opened through the shell's default handler. The returned process can be
         ' Nothing when an existing process handles the request.
         Dim tnproc As System.Diagnostics.Process = System.Diagnostics.Process.Start(CO_tgpTitaniumURL)
     End Sub
 
-    Public Shared Sub CO_NotificationIcon1_Config(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_NotificationIcon1_Config(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             If CO_fTitaniumGPConfig Is Nothing Then
                 CO_fTitaniumGPConfig = New CO_advTitaniumGP_frmControlDesk
@@ -217,7 +217,7 @@ CO_ExitInstruction:
             Dim CO_r_Message As Boolean = CO_advMessage(CO_tgpError & ex.Message, CO_tgpConfiguration, CO_messagestyleno, CO_buttonOK, "", Nothing, CO_tgpTGP)
         End Try
     End Sub
-    Public Shared Sub CO_NotificationIcon1_Feedback(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_NotificationIcon1_Feedback(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             If CO_fTitaniumGPConfig Is Nothing Then
                 CO_fTitaniumGPConfig = New CO_advTitaniumGP_frmControlDesk
@@ -235,19 +235,19 @@ CO_ExitInstruction:
         End Try
     End Sub
 
-    Public Shared Sub CO_NotificationIcon1_Messages(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_NotificationIcon1_Messages(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim xInstruction As String
             xInstruction = CO_advTitaniumGP_tgpFunctions.CO_xmlTGPInstruction(CO_tgpMessagesSendRecieveMessages, "", "")
         Catch ex As Exception
         End Try
     End Sub
-    Public Shared Sub CO_NotificationIcon1_RemoteControl(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_NotificationIcon1_RemoteControl(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
         Catch ex As Exception
         End Try
     End Sub
-    Public Shared Sub CO_NotificationIcon1_Execute(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_NotificationIcon1_Execute(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim CO_fTitaniumGPSQLExecute As CO_advTitaniumGP_frmSQLExecute
         CO_fTitaniumGPSQLExecute = New CO_advTitaniumGP_frmSQLExecute()
         CO_fTitaniumGPSQLExecute.Show()

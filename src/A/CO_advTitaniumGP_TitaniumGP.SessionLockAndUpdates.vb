@@ -29,35 +29,35 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     ''' fire this event when detecting a lock or signout session as approriate
     ''' </summary>
     ''' <remarks>on the event lock or unlock set CO_AmILocked variable</remarks>
-    Public Shared Sub CO_checkLockUnlock(ByVal e As Object, ByVal g As Microsoft.Win32.SessionSwitchEventArgs)
+    Public Shared Sub CO_checkLockUnlock(ByVal sender As Object, ByVal e As Microsoft.Win32.SessionSwitchEventArgs)
         Try
-            If g.Reason = SessionSwitchReason.SessionLock Then
+            If e.Reason = SessionSwitchReason.SessionLock Then
                 CO_AmIDisconnected = True
             End If
 
-            If g.Reason = SessionSwitchReason.RemoteDisconnect Then
+            If e.Reason = SessionSwitchReason.RemoteDisconnect Then
                 CO_AmIDisconnected = True
                 CO_advTitaniumGP_TGPRemote.CO_GotRemoteDisconnected()
             End If
 
-            If g.Reason = SessionSwitchReason.SessionLock Then
+            If e.Reason = SessionSwitchReason.SessionLock Then
                 CO_AmILocked = True
                 CO_advTitaniumGP_TGPRemote.CO_GotRemoteDisconnected()
             End If
 
-            If g.Reason = SessionSwitchReason.SessionUnlock Then
+            If e.Reason = SessionSwitchReason.SessionUnlock Then
                 CO_AmILocked = False
             End If
 
-            If g.Reason = SessionSwitchReason.SessionLogon Then
+            If e.Reason = SessionSwitchReason.SessionLogon Then
                 CO_MySessionLogon = True
             End If
 
-            If g.Reason = SessionSwitchReason.SessionLogoff Then
+            If e.Reason = SessionSwitchReason.SessionLogoff Then
                 CO_MySessionLogon = True
             End If
 
-            If g.Reason = SessionSwitchReason.RemoteDisconnect Then
+            If e.Reason = SessionSwitchReason.RemoteDisconnect Then
             End If
         Catch ex As Exception
             Throw

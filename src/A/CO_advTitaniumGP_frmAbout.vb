@@ -145,14 +145,14 @@ Public Class CO_advTitaniumGP_frmAbout
         Err.Clear()
     End Sub
 
-    Private Sub CO_Button1_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_Button1.Click
+    Private Sub CO_Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_Button1.Click
         Me.Close()
     End Sub
 
-    Private Sub CO_rtAboutMsg_TextChanged(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_rtAboutMsg.TextChanged
+    Private Sub CO_rtAboutMsg_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_rtAboutMsg.TextChanged
     End Sub
 
-    Private Sub CO_btnLoadLog_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btnLoadLog.Click
+    Private Sub CO_btnLoadLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnLoadLog.Click
         Dim messageColor As System.Drawing.Color
         ' messageColor is never assigned, so the default Color value is passed.
         CO_advTitaniumGP_TitaniumGP.CO_advMessage(" load TGP extensive LOG :: " + CO_advTitaniumGP_TitaniumGP.CO_TGPLoadLog, "TGPaboutExtLog.txt", 0, 0, "", messageColor, "OK")

@@ -10,7 +10,7 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmGrid
     Inherits Microsoft.Dexterity.Shell.DexUIForm
 
-    Private Sub CO_frmGrid_Deactivate(ByVal e As Object, ByVal g As System.EventArgs) Handles Me.Deactivate
+    Private Sub CO_frmGrid_Deactivate(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Deactivate
         Dim ts As TimeSpan = Now() - CO_tStartTime
 
         ' Deactivations within the first second after CO_tStartTime are ignored, so focus changes

@@ -24,7 +24,7 @@ Public Class CO_advTitaniumGP_frmInitialize
     End Sub
 
 #Region "Funciones de Usuario"
-    Private Sub CO_LinkLabel1_LinkClicked(ByVal e As Object, ByVal g As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles CO_linkForgotPassword.LinkClicked
+    Private Sub CO_LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles CO_linkForgotPassword.LinkClicked
         Try
             If CO_TGPPasswordEnabled Then
                 CO_isFormOpened = True
@@ -45,7 +45,7 @@ Public Class CO_advTitaniumGP_frmInitialize
         End Try
     End Sub
 
-    Private Sub CO_btnEmailPassword_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btnEmailPassword.Click
+    Private Sub CO_btnEmailPassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnEmailPassword.Click
         Dim sURI As String = "http://203.0.113.10/TitaniumGP/A_Advanced_Tools/CO_AdvTitaniumGP_EmailFunctions.asmx"
         Dim l_iRegister As Integer = 0
         Dim l_cnx As New SqlClient.SqlConnection
@@ -395,7 +395,7 @@ Public Class CO_advTitaniumGP_frmInitialize
         End Try
     End Function
 
-    Private Sub CO_btnReloadCaptcha_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btnReloadCaptcha.Click
+    Private Sub CO_btnReloadCaptcha_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnReloadCaptcha.Click
         Try
             If CO_iTimesCaptcha > 2 Then
                 Me.Close()
@@ -410,7 +410,7 @@ Public Class CO_advTitaniumGP_frmInitialize
     End Sub
 
 
-    Private Sub CO_frmInitialize_Load(ByVal e As Object, ByVal g As System.EventArgs) Handles MyBase.Load
+    Private Sub CO_frmInitialize_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             If CO_TGPPasswordEnabled Then
                 Me.CO_linkForgotPassword.Text = "Forgot password?"
@@ -424,7 +424,7 @@ Public Class CO_advTitaniumGP_frmInitialize
             Throw
         End Try
     End Sub
-    Private Sub CO_frmInitialize_MouseEnter(ByVal e As Object, ByVal g As System.EventArgs) Handles MyBase.MouseEnter, CO_picTitaniumGPLogo.MouseEnter, CO_linkForgotPassword.MouseEnter
+    Private Sub CO_frmInitialize_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseEnter, CO_picTitaniumGPLogo.MouseEnter, CO_linkForgotPassword.MouseEnter
         Try
             If CO_isFormOpened Then
                 CO_Timer1.Enabled = False
@@ -443,7 +443,7 @@ Public Class CO_advTitaniumGP_frmInitialize
             Throw
         End Try
     End Sub
-    Private Sub CO_Timer1_Tick(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_Timer1.Tick
+    Private Sub CO_Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_Timer1.Tick
         Try
             If CO_isFormOpened Then
                 Me.Opacity = 0.7
@@ -453,7 +453,7 @@ Public Class CO_advTitaniumGP_frmInitialize
             Throw
         End Try
     End Sub
-    Private Sub CO_frmInitialize_Resize(ByVal e As Object, ByVal g As System.EventArgs) Handles MyBase.Resize
+    Private Sub CO_frmInitialize_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         Try
             If Me.Height < CO_picCaptcha.Top + CO_picCaptcha.Height And Me.Height > 21 Then
                 Me.Height = 455

@@ -18,20 +18,20 @@ Partial Public Class CO_advTitaniumGP_frmLog
 
 #Region "Input"
 
-    Private Sub CO_dgvResults_DataError(ByVal e As Object, ByVal g As MSForms.DataGridViewDataErrorEventArgs)
+    Private Sub CO_dgvResults_DataError(ByVal sender As Object, ByVal e As MSForms.DataGridViewDataErrorEventArgs)
         Dim caughtError As Exception
         Dim errorLevel As Integer
         Try
             Try
                 ' A DBNull cell value is an empty cell, so its error is cancelled silently and no
                 ' message is shown.
-                If IsDBNull(e.Rows(g.RowIndex).Cells(g.ColumnIndex).Value) Then
-                    g.Cancel = True
+                If IsDBNull(sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
+                    e.Cancel = True
                     GoTo s
                 End If
 
                 Dim res As Boolean = CO_advMessage( _
-                g.Exception.Message, _
+                e.Exception.Message, _
                 "Error", _
                 1, _
                 0, _
@@ -39,7 +39,7 @@ Partial Public Class CO_advTitaniumGP_frmLog
                 CO_advTitaniumGP_frmLog.ActiveForm.BackColor, _
                 "TXTMSGERRSAVE")
 
-                g.Cancel = True
+                e.Cancel = True
             Catch ex As Exception
                 ' Failures while showing the message are stored with level 1 and not rethrown, so
                 ' they never leave this handler.
@@ -49,24 +49,24 @@ Partial Public Class CO_advTitaniumGP_frmLog
 s:
         Catch ex As Exception
             ' The error is logged with the grid arguments, then rethrown to the caller.
-            tslError_ItemClicked(ex, Me, e, g, caughtError, errorLevel)
+            tslError_ItemClicked(ex, Me, sender, e, caughtError, errorLevel)
             Throw
         End Try
     End Sub
-    Private Sub CO_btnExcel_I_Click(ByVal e As Object, ByVal g As EventArgs) Handles CO_btnExcel_I.Click
+    Private Sub CO_btnExcel_I_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CO_btnExcel_I.Click
         Try
             ' Exports the input grid under the title "CO_Input Log".
             Call Me.CO_GenerateExcel(Me.CO_dgvInputLog, "CO_Input Log")
         Catch ex As Exception
-            tslError_ItemClicked(ex, Me, e, g)
+            tslError_ItemClicked(ex, Me, sender, e)
             Throw
         End Try
     End Sub
-    Private Sub CO_btnExcel_U_Click(ByVal e As Object, ByVal g As EventArgs) Handles CO_btnExcel_U.Click
+    Private Sub CO_btnExcel_U_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CO_btnExcel_U.Click
         Try
             Call Me.CO_GenerateExcel(Me.CO_dgvUndoLog, "CO_Undo Log")
         Catch ex As Exception
-            tslError_ItemClicked(ex, Me, e, g)
+            tslError_ItemClicked(ex, Me, sender, e)
             Throw
         End Try
     End Sub

@@ -9,7 +9,7 @@ Partial Public Class CO_advTitaniumGP_frmLog
     Inherits System.Windows.Forms.Form
 
 #Region "Log Section"
-    Private Sub CO_btnExpand_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btnExpand.Click
+    Private Sub CO_btnExpand_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnExpand.Click
 #If DEBUG Then
         ' Release builds have no handler here, so exceptions reach the caller.
         Try
@@ -22,7 +22,7 @@ Partial Public Class CO_advTitaniumGP_frmLog
 #End If
     End Sub
 
-    Private Sub CO_btnCollapse_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btnCollapse.Click
+    Private Sub CO_btnCollapse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnCollapse.Click
 #If DEBUG Then
         Try
 #End If
@@ -34,7 +34,7 @@ Partial Public Class CO_advTitaniumGP_frmLog
 #End If
     End Sub
 
-    Private Sub CO_btnClearLog_Click(ByVal e As System.Object, ByVal g As System.EventArgs) Handles CO_btnClearLog.Click
+    Private Sub CO_btnClearLog_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnClearLog.Click
 
 #If DEBUG Then
         Try

@@ -178,7 +178,7 @@ Namespace A
         ''' Unchecking the box never resets CO_AgreedOnEULA. Once True, it stays True while this
         ''' window exists.
         ''' </summary>
-        Private Sub CO_chkAgree_CheckedChanged(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_chkAgree.CheckedChanged
+        Private Sub CO_chkAgree_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_chkAgree.CheckedChanged
             Try
                 If CO_chkAgree.Checked = True Then
                     CO_AgreedOnEULA = True
@@ -194,7 +194,7 @@ Namespace A
 
         End Sub
 
-        Private Sub CO_txtProductKey_HandleDestroyed(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_txtProductKey.HandleDestroyed
+        Private Sub CO_txtProductKey_HandleDestroyed(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_txtProductKey.HandleDestroyed
             Try
                 CO_txtProductKey.SelectAll()
             Catch ex As Exception
@@ -203,7 +203,7 @@ Namespace A
 
         End Sub
 
-        Private Sub CO_txtProductKey_MouseDown(ByVal e As Object, ByVal g As System.Windows.Forms.MouseEventArgs) Handles CO_txtProductKey.MouseDown
+        Private Sub CO_txtProductKey_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles CO_txtProductKey.MouseDown
             Try
                 ' Text is selected only when the box already has focus.
                 If CO_txtProductKey.Focused Then CO_txtProductKey.SelectAll()

@@ -6,21 +6,21 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
 #Region "Object: dgvResults_DataError"
 
-    Private Sub CO_dgvResults_DataError(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub CO_dgvResults_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
 
         Try
 
             ' Empty database values skip the warning.
-            If IsDBNull(e.Rows(g.RowIndex).Cells(g.ColumnIndex).Value()) Then
+            If IsDBNull(sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value()) Then
                 'Is the value from the record added?
 
-                g.Cancel = False
+                e.Cancel = False
                 Exit Sub
             Else
             End If
 
-            Dim bResult As Boolean = CO_advMessage(g.Exception.Message, "Invalid Data", vbOKOnly, MsgBoxResult.Ok, "", Nothing)
-            g.Cancel = True
+            Dim bResult As Boolean = CO_advMessage(e.Exception.Message, "Invalid Data", vbOKOnly, MsgBoxResult.Ok, "", Nothing)
+            e.Cancel = True
 
         Catch ex As System.Exception
         End Try
@@ -31,7 +31,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
 #Region "Object: btnCancel"
 
-    Private Sub CO_btnCancel_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btnCancel.Click
+    Private Sub CO_btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnCancel.Click
 
         Dim cancelThread As System.Threading.Thread
         cancelThread = New System.Threading.Thread(AddressOf CO_SQLThread_Cancel)

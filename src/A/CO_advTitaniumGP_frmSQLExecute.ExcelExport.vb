@@ -8,7 +8,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
     ''' Exports each DataGridView in CO_Panel2 that has more than one row to its own sheet by
     ''' pasting through the clipboard. The Excel instance is left open and visible for the user.
     ''' </summary>
-    Private Sub CO_btnExcel_Click(ByVal e As Object, ByVal g As EventArgs) Handles CO_btnExcel.Click
+    Private Sub CO_btnExcel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CO_btnExcel.Click
         Dim sMessage As String = "" : Dim oColumn As DataGridViewColumn : Dim oDocProps As Object
         Dim iCol As Integer : Dim iLastRow As Integer : Dim iSheet As Integer
         Dim oMissing As Object : Dim oSelection As Microsoft.Office.Interop.Excel.Range : Dim oExcel As Microsoft.Office.Interop.Excel.Application

@@ -13,17 +13,17 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_frmSQLExecute
     Inherits Microsoft.Dexterity.Shell.DexUIForm
 
-    Private Sub CO_dvgTGPExecute_RowPostPaint(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewRowPostPaintEventArgs)
-        Using Brush As New System.Drawing.SolidBrush(e.RowHeadersDefaultCellStyle.ForeColor)
+    Private Sub CO_dvgTGPExecute_RowPostPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs)
+        Using Brush As New System.Drawing.SolidBrush(sender.RowHeadersDefaultCellStyle.ForeColor)
             ' Rows are numbered from 1, so RowIndex 0 shows "1", drawn 2 px right and 4 px down
             ' from the row's top-left corner. Mono can hand a row style without a font; the grid's own font stands in.
-            g.Graphics.DrawString((g.RowIndex + 1).ToString(), If(g.InheritedRowStyle.Font, CType(e, DataGridView).Font), Brush, g.RowBounds.Location.X + 2, g.RowBounds.Location.Y + 4)
+            e.Graphics.DrawString((e.RowIndex + 1).ToString(), If(e.InheritedRowStyle.Font, CType(sender, DataGridView).Font), Brush, e.RowBounds.Location.X + 2, e.RowBounds.Location.Y + 4)
         End Using
     End Sub
 
-    Public Sub CO_cn_InfoMessage(ByVal e As Object, ByVal g As System.Data.SqlClient.SqlInfoMessageEventArgs)
+    Public Sub CO_cn_InfoMessage(ByVal sender As Object, ByVal e As System.Data.SqlClient.SqlInfoMessageEventArgs)
         ' Messages accumulate across calls; the Clear button resets the text to empty.
-        CO_cInfoMessage = CO_cInfoMessage + g.Message + vbCrLf
+        CO_cInfoMessage = CO_cInfoMessage + e.Message + vbCrLf
 
         CO_rtResults.Text = CO_cInfoMessage
 
@@ -45,11 +45,11 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
     Public Sub CO_ProgressBarOff()
     End Sub
 
-    Private Sub CO_ParameterChanged(ByVal e As Object, ByVal g As System.EventArgs)
+    Private Sub CO_ParameterChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         CO_IsParameterChanged = True
     End Sub
 
-    Private Sub CO_btnClear_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btnClear.Click
+    Private Sub CO_btnClear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnClear.Click
         ' "Yes" (the default button) keeps every field and returns; "No" falls through and clears
         ' everything.
         If CO_IsParameterChanged = True Then
@@ -196,7 +196,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
     End Sub
 
 
-    Private Sub CO_btnRefreshHistory_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btnRefreshHistory.Click
+    Private Sub CO_btnRefreshHistory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnRefreshHistory.Click
         Dim m_dsList As BindingSource
         Dim m_cmdExecute As SqlCommand
         Dim m_rsSelect As SqlDataReader
@@ -243,7 +243,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
     ''' <summary>
     ''' Clicking the form background shows the procedure tree and list again.
     ''' </summary>
-    Private Sub CO_frmSQLExecute_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles Me.Click
+    Private Sub CO_frmSQLExecute_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Click
         CO_tvSPs.Visible = True
         CO_ListView1.Visible = True
     End Sub

@@ -151,7 +151,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
     End Function
 
 
-    Private Sub CO_tvSPs_AfterSelect(ByVal e As Object, ByVal g As System.Windows.Forms.TreeViewEventArgs) Handles CO_tvSPs.AfterSelect
+    Private Sub CO_tvSPs_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles CO_tvSPs.AfterSelect
         Try
 
 
@@ -166,7 +166,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         End Try
     End Sub
 
-    Private Sub CO_tvSPs_GotFocus(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tvSPs.GotFocus
+    Private Sub CO_tvSPs_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tvSPs.GotFocus
 
         Try
 
@@ -178,7 +178,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         End Try
     End Sub
 
-    Private Sub CO_picShowSPs_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_picShowSPs.Click
+    Private Sub CO_picShowSPs_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picShowSPs.Click
         Try
             ' The width is reset only when the tree was visible, just before it is hidden.
             If CO_tvSPs.Visible = True Then CO_tvSPs.Width = Width - 31
@@ -191,7 +191,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         End Try
     End Sub
 
-    Private Sub CO_picShowSPs_MouseHover(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_picShowSPs.MouseHover
+    Private Sub CO_picShowSPs_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picShowSPs.MouseHover
 
         Try
             CO_picShowSPs.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
@@ -200,7 +200,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         End Try
     End Sub
 
-    Private Sub CO_picShowSPs_MouseLeave(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_picShowSPs.MouseLeave
+    Private Sub CO_picShowSPs_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picShowSPs.MouseLeave
 
         Try
             CO_picShowSPs.BorderStyle = System.Windows.Forms.BorderStyle.None
@@ -209,7 +209,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         End Try
     End Sub
 
-    Private Sub CO_txtSPName_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_txtSPName.Click
+    Private Sub CO_txtSPName_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_txtSPName.Click
 
         Try
             CO_tvSPs.Visible = CO_tvSPs.Visible = False
@@ -244,7 +244,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         End Try
     End Sub
 
-    Private Sub CO_txtSPName_TextChanged(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_txtSPName.TextChanged
+    Private Sub CO_txtSPName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_txtSPName.TextChanged
         Dim i As Integer
         Dim item As ListViewItem
         Dim s As String
@@ -326,7 +326,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
     End Sub
 
-    Private Sub CO_ListView1_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_ListView1.Click
+    Private Sub CO_ListView1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_ListView1.Click
         Try
 
 
@@ -342,7 +342,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         End Try
     End Sub
 
-    Private Sub CO_ListView1_KeyPress(ByVal e As Object, ByVal g As System.Windows.Forms.KeyPressEventArgs) Handles CO_ListView1.KeyPress
+    Private Sub CO_ListView1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles CO_ListView1.KeyPress
         Try
 
 
@@ -352,11 +352,11 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         End Try
     End Sub
 
-    Private Sub CO_ListView1_KeyUp(ByVal e As Object, ByVal g As System.Windows.Forms.KeyEventArgs) Handles CO_ListView1.KeyUp
+    Private Sub CO_ListView1_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CO_ListView1.KeyUp
         Try
 
 
-            If g.KeyCode = Keys.Enter AndAlso CO_ListView1.SelectedItems.Count > 0 Then
+            If e.KeyCode = Keys.Enter AndAlso CO_ListView1.SelectedItems.Count > 0 Then
 
                 CO_txtSPName.Text = CO_ListView1.SelectedItems(0).SubItems(0).Text.ToString()
 
@@ -371,7 +371,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         End Try
     End Sub
 
-    Private Sub CO_ListView1_SelectedIndexChanged(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_ListView1.SelectedIndexChanged
+    Private Sub CO_ListView1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_ListView1.SelectedIndexChanged
         Try
 
 
@@ -382,7 +382,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
     End Sub
 
-    Private Sub CO_tabScript_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tabScript.Click
+    Private Sub CO_tabScript_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tabScript.Click
 
         Try
 

@@ -20,10 +20,10 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
         End Try
     End Sub
 
-    Private Sub CO_tmrSQLExec_Tick(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_tmrSQLExec.Tick
+    Private Sub CO_tmrSQLExec_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_tmrSQLExec.Tick
         Try
         Catch ex As Exception
-            ErrorReporter.ReportException(ex, Me, e, g)
+            ErrorReporter.ReportException(ex, Me, sender, e)
             Throw
         End Try
     End Sub

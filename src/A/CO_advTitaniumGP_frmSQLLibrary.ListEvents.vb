@@ -10,7 +10,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
 #Region "SQLLibrary events"
     Dim CO_sConn As SqlConnection
 
-    Private Sub CO_TreeView_AfterSelect(ByVal e As Object, ByVal g As System.Windows.Forms.TreeViewEventArgs) Handles CO_tvScripts.AfterSelect
+    Private Sub CO_TreeView_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles CO_tvScripts.AfterSelect
         Dim Co_ObjectName As String
         Dim Co_SqlCommand As SqlCommand
         Co_SqlCommand = New SqlCommand
@@ -61,11 +61,11 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
     End Sub
 
 
-    Private Sub CO_txtSQLTitle_TextChanged(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_txtSQLTitle.TextChanged
+    Private Sub CO_txtSQLTitle_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_txtSQLTitle.TextChanged
         Me.CO_SQLLibAppSet.CO_Title = Me.CO_txtSQLTitle.Text
     End Sub
 
-    Private Sub CO_btnVerifyScript_Click(ByVal e As Object, ByVal g As System.EventArgs)
+    Private Sub CO_btnVerifyScript_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim i As Integer
         Dim Co_SqlCommand As SqlCommand = New SqlCommand
         Dim Co_SqlCommString As String
@@ -90,19 +90,19 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
         End Try
     End Sub
 
-    Private Sub CO_lbStoredProcs_SelectedIndexChanged(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_lbStoredProcs.SelectedIndexChanged
+    Private Sub CO_lbStoredProcs_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_lbStoredProcs.SelectedIndexChanged
         If CO_lbStoredProcs.SelectedIndex >= 0 = True Then
             CO_GetSPDescription(Me.CO_lbStoredProcs.SelectedItem.ToString)
         End If
     End Sub
 
-    Private Sub CO_lbActiveSPs_SelectedIndexChanged(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_lbActiveSPs.SelectedIndexChanged
+    Private Sub CO_lbActiveSPs_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_lbActiveSPs.SelectedIndexChanged
         If Me.CO_lbActiveSPs.SelectedIndex >= 0 = True Then
             CO_GetSPDescription(Me.CO_lbActiveSPs.SelectedItem.ToString)
         End If
     End Sub
 
-    Private Sub CO_btnActivate_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btnActivate.Click
+    Private Sub CO_btnActivate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnActivate.Click
         Dim Co_SpName As String
         Dim Co_ListItem As Integer
         Dim Co_SqlCommand As SqlCommand
@@ -130,7 +130,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
         End Try
     End Sub
 
-    Private Sub CO_btnDeactivate_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btnDeactivate.Click
+    Private Sub CO_btnDeactivate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnDeactivate.Click
         Dim Co_SpName As String
         Dim Co_ListItem As Integer
         Dim Co_SqlCommand As SqlCommand

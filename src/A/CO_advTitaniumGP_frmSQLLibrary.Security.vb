@@ -6,7 +6,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
 
     Dim CO_LoadingData As Boolean = True
 
-    Private Sub CO_cmbSecurity_SelectedIndexChanged(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_cmbSecurity.SelectedIndexChanged
+    Private Sub CO_cmbSecurity_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_cmbSecurity.SelectedIndexChanged
 
         Dim CO_dSourceSQL As New SqlCommand
         Dim CO_dSourceReader As SqlDataReader
@@ -107,15 +107,15 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
     ''' Commits a checkbox toggle straight away, so CellValueChanged fires and saves on the click
     ''' itself rather than when the cell loses focus.
     ''' </summary>
-    Private Sub CO_dgvExecSecurity_CurrentCellDirtyStateChanged(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_dgvExecSecurity.CurrentCellDirtyStateChanged
+    Private Sub CO_dgvExecSecurity_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_dgvExecSecurity.CurrentCellDirtyStateChanged
         If CO_dgvExecSecurity.IsCurrentCellDirty = True Then
             Dim blCombo As Boolean = CO_dgvExecSecurity.CommitEdit(DataGridViewDataErrorContexts.Commit)
         End If
     End Sub
 
-    Private Sub CO_dgvExecSecurity_CellValueChanged(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewCellEventArgs) Handles CO_dgvExecSecurity.CellValueChanged
+    Private Sub CO_dgvExecSecurity_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles CO_dgvExecSecurity.CellValueChanged
 
-        If CO_dgvExecSecurity.Columns(g.ColumnIndex).Name = "CO_SY" Then
+        If CO_dgvExecSecurity.Columns(e.ColumnIndex).Name = "CO_SY" Then
 
             Dim CO_dSourceSQL As New SqlCommand
             Dim CO_dSourceReader As SqlDataReader
@@ -141,7 +141,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
                     CO_dSourceSQL.CommandType = CommandType.Text
                     CO_dSourceSQL.CommandText = CO_SQL
                     CO_dSourceSQL.Parameters.AddWithValue("@Security", CO_cmbSecurity.SelectedItem.ToString)
-                    CO_dSourceSQL.Parameters.AddWithValue("@Object", CO_dgvExecSecurity.Rows(g.RowIndex).Cells("CO01501").Value.ToString.Trim)
+                    CO_dSourceSQL.Parameters.AddWithValue("@Object", CO_dgvExecSecurity.Rows(e.RowIndex).Cells("CO01501").Value.ToString.Trim)
                     CO_dSourceReader = CO_dSourceSQL.ExecuteReader
 
                     ' If no row comes back, an empty string is written as the entry.
@@ -154,8 +154,8 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
                     If CO_dSourceReader.Read Then
                         CO_security = _
                                         CO_advTitaniumGP_tgpFunctions.CO_EncData(CO_advTitaniumGP_TitaniumGP.CO_UserID + _
-                                        CO_dgvExecSecurity.Rows(g.RowIndex).Cells("CO01501").Value.ToString.Trim + _
-                                        IIf(CO_dgvExecSecurity.Rows(g.RowIndex).Cells("CO_SY").Value.ToString.Trim = "True", "True", "") + _
+                                        CO_dgvExecSecurity.Rows(e.RowIndex).Cells("CO01501").Value.ToString.Trim + _
+                                        IIf(CO_dgvExecSecurity.Rows(e.RowIndex).Cells("CO_SY").Value.ToString.Trim = "True", "True", "") + _
                                         Strings.Right("          " & CO_dSourceReader.Item("sy00501_Mas_Years").ToString.Trim, 10))
                     End If
                     ' The reader must be closed before the UPDATE runs on the shared connection.
@@ -189,7 +189,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
     ''' Each assignment raises CellValueChanged, so every row is saved one at a time; errors are
     ''' reported to the user.
     ''' </summary>
-    Private Sub CO_btnMark_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btnMark.Click
+    Private Sub CO_btnMark_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnMark.Click
         Dim securitycontrol As DataGridViewRow
         Try
             For Each securitycontrol In CO_dgvExecSecurity.Rows
@@ -200,7 +200,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
         End Try
     End Sub
 
-    Private Sub CO_btnUnmark_Click(ByVal e As Object, ByVal g As System.EventArgs) Handles CO_btnUnmark.Click
+    Private Sub CO_btnUnmark_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnUnmark.Click
         Dim securitycontrol As DataGridViewRow
         Try
             For Each securitycontrol In CO_dgvExecSecurity.Rows

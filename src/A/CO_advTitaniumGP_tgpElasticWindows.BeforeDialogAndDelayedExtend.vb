@@ -11,7 +11,7 @@ Namespace A
 #Region "BeforeDialog: More Window Extensions"
 
         '============================================================================================================
-        Public Shared Sub CO_tnSalesPerson_BeforeDialog(e As Object, g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+        Public Shared Sub CO_tnSalesPerson_BeforeDialog(sender As Object, e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
 
             ' When CompilerErrorCheck is not 0 the check below is compiled out and this handler
             ' does nothing.
@@ -33,7 +33,7 @@ Namespace A
 
             Catch Ex As Exception
 
-                Call EH_CentralCode(Ex, e, g)
+                Call EH_CentralCode(Ex, sender, e)
 
                 ' The central handler runs first, then Throw on its own rethrows with the original
                 ' stack trace so the caller still sees the failure.
@@ -44,7 +44,7 @@ Namespace A
         End Sub
 
         '============================================================================================================
-        Public Shared Sub CO_tnSite_BeforeDialog(e As Object, g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+        Public Shared Sub CO_tnSite_BeforeDialog(sender As Object, e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
 
             Try
 
@@ -62,7 +62,7 @@ Namespace A
 
             Catch Ex As Exception
 
-                Call EH_CentralCode(Ex, e, g)
+                Call EH_CentralCode(Ex, sender, e)
 
                 Throw
 
@@ -71,7 +71,7 @@ Namespace A
         End Sub
 
         '============================================================================================================
-        Public Shared Sub CO_tnItemResourcePlanning_BeforeDialog(e As Object, g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+        Public Shared Sub CO_tnItemResourcePlanning_BeforeDialog(sender As Object, e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
 
             Try
 
@@ -87,7 +87,7 @@ Namespace A
 
             Catch Ex As Exception
 
-                Call EH_CentralCode(Ex, e, g)
+                Call EH_CentralCode(Ex, sender, e)
 
                 Throw
 
@@ -96,7 +96,7 @@ Namespace A
         End Sub
 
         '============================================================================================================
-        Public Shared Sub CO_tnTerritory_BeforeDialog(e As Object, g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+        Public Shared Sub CO_tnTerritory_BeforeDialog(sender As Object, e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
 
             Try
 
@@ -112,7 +112,7 @@ Namespace A
 
             Catch Ex As Exception
 
-                Call EH_CentralCode(Ex, e, g)
+                Call EH_CentralCode(Ex, sender, e)
 
                 Throw
 
@@ -121,7 +121,7 @@ Namespace A
         End Sub
 
         '============================================================================================================
-        Public Shared Sub CO_tnVendor_BeforeDialog(e As Object, g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+        Public Shared Sub CO_tnVendor_BeforeDialog(sender As Object, e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
 
             Try
 
@@ -137,7 +137,7 @@ Namespace A
 
             Catch Ex As Exception
 
-                Call EH_CentralCode(Ex, e, g)
+                Call EH_CentralCode(Ex, sender, e)
 
                 Throw
 
@@ -146,7 +146,7 @@ Namespace A
         End Sub
 
         '============================================================================================================
-        Public Shared Sub CO_tnVendAddr_BeforeDialog(e As Object, g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+        Public Shared Sub CO_tnVendAddr_BeforeDialog(sender As Object, e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
 
             Try
 
@@ -162,7 +162,7 @@ Namespace A
 
             Catch Ex As Exception
 
-                Call EH_CentralCode(Ex, e, g)
+                Call EH_CentralCode(Ex, sender, e)
 
                 Throw
 

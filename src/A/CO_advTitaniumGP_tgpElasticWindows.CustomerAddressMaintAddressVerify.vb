@@ -4,7 +4,7 @@ Imports System.Net
 
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
-  Public Shared Sub CO_btnAddressVerify_CustomerAddressMaint(ByVal e As System.Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_btnAddressVerify_CustomerAddressMaint(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     ' Progress marker appended to any error message: "Start" means the failure came while reading
     ' fields or setting up the service, "166" means it came while building the grid or calling the

@@ -18,7 +18,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Shows the current window address beside the invoice address held in the clicked cell and, on
     ''' Yes, copies the invoice values into the address window fields.
     ''' </summary>
-    Public Shared Sub CO_nDataGridView_CustomerAddressMaint(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewCellEventArgs)
+    Public Shared Sub CO_nDataGridView_CustomerAddressMaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         Dim oTable As Object
         Dim xmlDoc As System.Xml.XmlDocument
         Dim oTableRow As System.Xml.XmlNode
@@ -26,7 +26,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim rgbBkColor As Color
         Try
 
-            oTable = e.Rows(g.RowIndex).Cells(g.ColumnIndex).Value
+            oTable = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
 
             '''Table needs to be serialized into Xml
             xmlDoc = New System.Xml.XmlDocument

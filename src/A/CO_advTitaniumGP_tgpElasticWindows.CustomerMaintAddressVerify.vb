@@ -8,7 +8,7 @@ Imports System.Windows.Forms
 
 Namespace A
     Partial Public Class CO_advTitaniumGP_tgpElasticWindows
-        Public Shared Sub CO_btnAddressVerify_CustomerMaint(ByVal e As Object, ByVal g As EventArgs)
+        Public Shared Sub CO_btnAddressVerify_CustomerMaint(ByVal sender As Object, ByVal e As EventArgs)
 
             ' sSrc records the current step so the error message in the Catch block shows where
             ' the failure happened.

@@ -14,13 +14,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' The grid arrives late-bound as e. Any failure below, including a missing element or bad XML,
     ''' goes to the error message and ends the import.
     ''' </summary>
-    Public Shared Sub CO_nDataGridView_CustomerMaint(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewCellEventArgs)
+    Public Shared Sub CO_nDataGridView_CustomerMaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
 
         Try
 
 
             Dim ItemCheck
-            ItemCheck = e.Rows(g.RowIndex).Cells(g.ColumnIndex).Value
+            ItemCheck = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
             Dim xmlDoc As New XmlDocument
             ' Leaves external references in the cell XML unresolved while parsing.
             xmlDoc.XmlResolver = Nothing
@@ -31,7 +31,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             End If
             Dim root As XmlNode
 
-            xmlDoc.InnerXml = CType(e.Rows(g.RowIndex).Cells(g.ColumnIndex).Value, String)
+            xmlDoc.InnerXml = CType(sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value, String)
 
             root = xmlDoc.DocumentElement
 

@@ -17,7 +17,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' The key is read from the open transaction or transfer window, not from the event arguments,
     ''' so that window must still show the line being deleted.
     ''' </summary>
-    Public Shared Sub CO_TGPDeleteElasticRecord_IvLineDelete(ByVal e As Object, ByVal g As Microsoft.Dexterity.Applications.DynamicsDictionary.IvDeleteLineItemProcedure.InvokeEventArgs)
+    Public Shared Sub CO_TGPDeleteElasticRecord_IvLineDelete(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Applications.DynamicsDictionary.IvDeleteLineItemProcedure.InvokeEventArgs)
 
 
         ' Any exception ends here without a message, so the original line delete is not affected.
@@ -25,7 +25,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             ' The parameter is compared as text with the transaction type constants. Any other
             ' type falls to Case Else, so no extra record is deleted.
-            Select Case g.inParam1.ToString
+            Select Case e.inParam1.ToString
                 Case CO_TRXTYPE_INVENTORY_ADJUSTMENT.ToString
                     ' The key is document type, document number, item number and line sequence.
                     ' When CO_TGP_DEFAULT_SERIES_IV is Nothing the type comes from the window,
@@ -57,7 +57,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_TGPDeleteElasticRecord_SopDocDelete(ByVal e As Object, ByVal g As Microsoft.Dexterity.Applications.DynamicsDictionary.SopDeleteDocumentProcedure.InvokeEventArgs)
+    Public Shared Sub CO_TGPDeleteElasticRecord_SopDocDelete(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Applications.DynamicsDictionary.SopDeleteDocumentProcedure.InvokeEventArgs)
 
 
         Try
@@ -77,7 +77,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' The Try block does no work, so this handler deletes nothing.
     ''' </summary>
-    Public Shared Sub CO_TGPDeleteElasticRecord_SopLineDelete(ByVal e As Object, ByVal g As Microsoft.Dexterity.Applications.DynamicsDictionary.SopDeleteLineProcedure.InvokeEventArgs)
+    Public Shared Sub CO_TGPDeleteElasticRecord_SopLineDelete(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Applications.DynamicsDictionary.SopDeleteLineProcedure.InvokeEventArgs)
 
         Try
 
@@ -90,7 +90,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' The delete goes ahead because g.Cancel is never set here.
     ''' </summary>
-    Public Shared Sub CO_TGPDeleteElasticRecord_PODelete(ByVal e As Object, ByVal g As CancelEventArgs)
+    Public Shared Sub CO_TGPDeleteElasticRecord_PODelete(ByVal sender As Object, ByVal e As CancelEventArgs)
 
 
         Try
@@ -107,7 +107,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_TGPPODeleteElasticRecord_ActionButton(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_TGPPODeleteElasticRecord_ActionButton(ByVal sender As Object, ByVal e As System.EventArgs)
 
 
         Dim locID As Integer
@@ -120,7 +120,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_TGPDeleteElasticRecord_POLineDelete(ByVal e As Object, ByVal g As Microsoft.Dexterity.Applications.DynamicsDictionary.PopPoLineForm.DelForPoFunction.InvokeEventArgs)
+    Public Shared Sub CO_TGPDeleteElasticRecord_POLineDelete(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Applications.DynamicsDictionary.PopPoLineForm.DelForPoFunction.InvokeEventArgs)
 
 
         Try
@@ -139,36 +139,36 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Each posting window keeps only the form opened most recently, because a later open replaces
     ''' it. The cast has no Try, so a sender that is not a DictionaryForm throws to the caller.
     ''' </summary>
-    Public Shared Sub CO_TGPGLSeriesPost_OpenAfterOriginal(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_TGPGLSeriesPost_OpenAfterOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        CO_TGPGLSeriesPost_Sender = CType(e, DictionaryForm)
-
-    End Sub
-
-    Public Shared Sub CO_TGPIVSeriesPost_OpenAfterOriginal(ByVal e As Object, ByVal g As System.EventArgs)
-
-        CO_TGPIVSeriesPost_Sender = CType(e, DictionaryForm)
+        CO_TGPGLSeriesPost_Sender = CType(sender, DictionaryForm)
 
     End Sub
 
-    Public Shared Sub CO_TGPRmSeriesPost_OpenAfterOriginal(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_TGPIVSeriesPost_OpenAfterOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
 
-        CO_TGPRmSeriesPost_Sender = CType(e, DictionaryForm)
-
-    End Sub
-
-    Public Shared Sub CO_TGPPmSeriesPost_OpenAfterOriginal(ByVal e As Object, ByVal g As System.EventArgs)
-
-        CO_TGPPmSeriesPost_Sender = CType(e, DictionaryForm)
+        CO_TGPIVSeriesPost_Sender = CType(sender, DictionaryForm)
 
     End Sub
 
-    Public Shared Sub CO_ActMaintOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_TGPRmSeriesPost_OpenAfterOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        CO_TGPRmSeriesPost_Sender = CType(sender, DictionaryForm)
+
+    End Sub
+
+    Public Shared Sub CO_TGPPmSeriesPost_OpenAfterOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
+
+        CO_TGPPmSeriesPost_Sender = CType(sender, DictionaryForm)
+
+    End Sub
+
+    Public Shared Sub CO_ActMaintOperations(ByVal sender As Object, ByVal e As System.EventArgs)
 
 
         Try
 
-            CO_TGPAccountMaintenance_Sender = CType(e, DictionaryForm)   'Primes the window "form".
+            CO_TGPAccountMaintenance_Sender = CType(sender, DictionaryForm)   'Primes the window "form".
             CO_ExtendWindow(CO_sWNAccountMaintenance, CO_fExtActMaint)
             CO_fExtActMaint.CO_GPTable1 = "GL00108"
             ' The window holds the account in composite form, so it is converted before it is used
@@ -183,12 +183,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_GLSegmentOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_GLSegmentOperations(ByVal sender As Object, ByVal e As System.EventArgs)
 
 
         Try
 
-            CO_TGPGLSegment_Sender = CType(e, DictionaryForm)   'Primes the window "form".
+            CO_TGPGLSegment_Sender = CType(sender, DictionaryForm)   'Primes the window "form".
             CO_ExtendWindow(CO_sWNGLSegment, CO_fExtGLSegment)
             CO_fExtGLSegment.CO_GPTable1 = "GL40000"
             CO_DisplayRecord(CO_fExtGLSegment, CBool(CO_ELASTIC_INQUIRY_ONLY), CO_tnGLSegmentWindow.SegmentId.Value.ToString, CO_tnGLSegmentWindow.SegmentNumber.Value.ToString)
@@ -201,12 +201,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_AATrxDimCodeMntOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_AATrxDimCodeMntOperations(ByVal sender As Object, ByVal e As System.EventArgs)
 
 
         Try
 
-            CO_TGPAATrxDimCodeMnt_Sender = CType(e, DictionaryForm)   'Primes the window "form".
+            CO_TGPAATrxDimCodeMnt_Sender = CType(sender, DictionaryForm)   'Primes the window "form".
             CO_ExtendWindow(CO_sWNAATrxDimCodeMnt, CO_fExtAATrxDimCode)
             ' Both key parts are trimmed, so trailing spaces in the fields are not part of the
             ' key.
@@ -220,12 +220,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_JEOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_JEOperations(ByVal sender As Object, ByVal e As System.EventArgs)
 
 
         Try
 
-            CO_TGPTransactionEntry_Sender = CType(e, DictionaryForm)   'Primes the window "form".
+            CO_TGPTransactionEntry_Sender = CType(sender, DictionaryForm)   'Primes the window "form".
             CO_ExtendWindow(CO_sWNTransactionEntry, CO_fExtJEntry)
             CO_fExtJEntry.CO_GPTable1 = "GL10000"
             CO_fExtJEntry.CO_GPTable2 = "GL10001"
@@ -240,7 +240,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_AccountLookupOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_AccountLookupOperations(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Try
 
@@ -256,11 +256,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_JE_I_Operations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_JE_I_Operations(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Try
 
-            CO_TGPTransactionEntry_I_Sender = CType(e, DictionaryForm)   'Primes the window "form".
+            CO_TGPTransactionEntry_I_Sender = CType(sender, DictionaryForm)   'Primes the window "form".
             CO_ExtendWindow(CO_sWNJEInquiry, CO_fExtJEntry_I)
             CO_fExtJEntry_I.CO_GPTable1 = "GL10000"
             CO_fExtJEntry_I.CO_GPTable2 = "GL10001"
@@ -279,24 +279,24 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_GLBatchOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_GLBatchOperations(ByVal sender As Object, ByVal e As System.EventArgs)
 
 
         Try
 
             ' The menu sender is the host form the menu item was added to.
-            CO_TGPGLBatch_Sender = CType(e, DictionaryForm)
+            CO_TGPGLBatch_Sender = CType(sender, DictionaryForm)
         Catch ex As Exception
 
         End Try
 
     End Sub
 
-    Public Shared Sub CO_CustomerOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CustomerOperations(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Try
 
-            CO_TGPCustomerMaintenance_Sender = CType(e, DictionaryForm)   'Primes the window "form".
+            CO_TGPCustomerMaintenance_Sender = CType(sender, DictionaryForm)   'Primes the window "form".
             CO_ExtendWindow(CO_sWNCustomerMaintenance, CO_fExtCustomer)
             CO_fExtCustomer.CO_GPTable1 = "RM00101"
             CO_fExtCustomer.CO_GPTable2 = "RM00103"
@@ -311,11 +311,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
 
-    Public Shared Sub CO_ItemInquiryOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_ItemInquiryOperations(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Try
 
-            CO_TGPItemInquiry_Sender = CType(e, DictionaryForm)   'Primes the window "form".
+            CO_TGPItemInquiry_Sender = CType(sender, DictionaryForm)   'Primes the window "form".
             CO_ExtendWindow(CO_sWNItemInquiry, CO_fExtItemInquiry)
             CO_fExtItemInquiry.CO_GPTable1 = "IV00101"
             ' Item inquiry uses a single table, so the second table name is empty.
@@ -330,11 +330,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_LotNumberInquiryOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_LotNumberInquiryOperations(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Try
 
-            CO_TGPLotNumberInquiry_Sender = CType(e, DictionaryForm)
+            CO_TGPLotNumberInquiry_Sender = CType(sender, DictionaryForm)
             CO_ExtendWindow(CO_sWNLotNumberInquiry, CO_fExtLotNumberInquiry)
             ' The lot number is trimmed but the item number is passed as it stands.
             CO_DisplayRecord(CO_fExtLotNumberInquiry, CBool(CO_ELASTIC_INQUIRY_ONLY), CO_tnLotNumberInquiryWindow.ItemNumber.Value.ToString, CO_tnLotNumberInquiryWindow.IvLotNumberInquiryScroll.LotNumber.Value.ToString.Trim)

@@ -10,10 +10,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' applied. The sender is stored before the check, so it is updated even when no extension is
     ''' scheduled.
     ''' </summary>
-    Public Shared Sub CO_tnSerialNumberInquiry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnSerialNumberInquiry_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim CO_eWin As Window
-        CO_eWin = TryCast(e, Window)
+        CO_eWin = TryCast(sender, Window)
 
         Try
             ' If e is not a Window, TryCast yields Nothing and reading Parent throws. If the
@@ -36,10 +36,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnVendorInquiry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnVendorInquiry_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim CO_eWin As Window
-        CO_eWin = TryCast(e, Window)
+        CO_eWin = TryCast(sender, Window)
 
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPVendorInquiry_Sender = CType(CO_eWin.Parent, DictionaryForm)
@@ -51,10 +51,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnEmployeeInquiry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnEmployeeInquiry_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim CO_eWin As Window
-        CO_eWin = TryCast(e, Window)
+        CO_eWin = TryCast(sender, Window)
 
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPEmployeeInquiry_Sender = CType(CO_eWin.Parent, DictionaryForm)
@@ -66,10 +66,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnEmployee_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnEmployee_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim CO_eWin As Window
-        CO_eWin = TryCast(e, Window)
+        CO_eWin = TryCast(sender, Window)
 
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPEmployeeMaintenance_Sender = CType(CO_eWin.Parent, DictionaryForm)
@@ -84,10 +84,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnEmployeeDeduction_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnEmployeeDeduction_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim CO_eWin As Window
-        CO_eWin = TryCast(e, Window)
+        CO_eWin = TryCast(sender, Window)
 
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPEmployeeDeduction_Sender = CType(CO_eWin.Parent, DictionaryForm)
@@ -99,10 +99,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnEmployeeBenefit_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnEmployeeBenefit_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim CO_eWin As Window
-        CO_eWin = TryCast(e, Window)
+        CO_eWin = TryCast(sender, Window)
 
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPEmployeeBenefit_Sender = CType(CO_eWin.Parent, DictionaryForm)
@@ -114,10 +114,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnDiscipline_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnDiscipline_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim CO_eWin As Window
-        CO_eWin = TryCast(e, Window)
+        CO_eWin = TryCast(sender, Window)
 
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPHRDiscipline_Sender = CType(CO_eWin.Parent, DictionaryForm)
@@ -129,10 +129,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnApplicant_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnApplicant_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim CO_eWin As Window
-        CO_eWin = TryCast(e, Window)
+        CO_eWin = TryCast(sender, Window)
 
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPHRApplicant_Sender = CType(CO_eWin.Parent, DictionaryForm)
@@ -144,10 +144,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnSyPaymentTerms_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnSyPaymentTerms_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim CO_eWin As Window
-        CO_eWin = TryCast(e, Window)
+        CO_eWin = TryCast(sender, Window)
 
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPSYPaymentTerms_Sender = CType(CO_eWin.Parent, DictionaryForm)
@@ -159,10 +159,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnUserSetup_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnUserSetup_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim CO_eWin As Window
-        CO_eWin = TryCast(e, Window)
+        CO_eWin = TryCast(sender, Window)
 
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPUserSetup_Sender = CType(CO_eWin.Parent, DictionaryForm)
@@ -174,10 +174,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnInvBatch_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnInvBatch_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim CO_eWin As Window
-        CO_eWin = TryCast(e, Window)
+        CO_eWin = TryCast(sender, Window)
 
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPINVBatch_Sender = CType(CO_eWin.Parent, DictionaryForm)
@@ -186,10 +186,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_tnInvTran_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnInvTran_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim CO_eWin As Window
-        CO_eWin = TryCast(e, Window)
+        CO_eWin = TryCast(sender, Window)
 
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPItemTransactionEntry_Sender = CType(CO_eWin.Parent, DictionaryForm)

@@ -4,7 +4,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Runs when the employee window closes. A set cancel flag is used once and cleared, so this
     ''' close leaves the extension form open and the next close goes through.
     ''' </summary>
-    Public Shared Sub CO_CloseEmployeeExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseEmployeeExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             'HR code section
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Employee Then
@@ -25,14 +25,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Catch ex As Exception
             ' The error is logged with the sender and event args, then rethrown. Throw without an
             ' argument keeps the original stack trace.
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub
     ''' <summary>
     ''' Works like the employee close handler, using the deduction form, flag and cancel switch.
     ''' </summary>
-    Public Shared Sub CO_CloseEmployeeDeductionExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseEmployeeDeductionExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             'HR code section
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_EmployeeDeduction Then
@@ -45,14 +45,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 CO_advTitaniumGP_TitaniumGP.CO_IsEmployeeDeductionExtended = False
             End If
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub
     ''' <summary>
     ''' Works like the employee close handler, using the benefit form, flag and cancel switch.
     ''' </summary>
-    Public Shared Sub CO_CloseEmployeeBenefitExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseEmployeeBenefitExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             'HR code section
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_EmployeeBenefit Then
@@ -65,7 +65,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 CO_advTitaniumGP_TitaniumGP.CO_IsEmployeeBenefitExtended = False
             End If
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub
@@ -73,7 +73,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Works like the employee close handler, using the applicant form and the HR application
     ''' flags.
     ''' </summary>
-    Public Shared Sub CO_CloseHRApplicationExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseHRApplicationExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             'HR code section
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_HRApplication Then
@@ -86,14 +86,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 CO_advTitaniumGP_TitaniumGP.CO_IsHRApplicationExtended = False
             End If
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub
     ''' <summary>
     ''' Works like the employee close handler, using the discipline form and flags.
     ''' </summary>
-    Public Shared Sub CO_CloseHRDisciplineExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseHRDisciplineExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             'HR code section
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_HRDiscipline Then
@@ -106,7 +106,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 CO_advTitaniumGP_TitaniumGP.CO_IsHRDisciplineExtended = False
             End If
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub
@@ -114,7 +114,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps as the HR handlers, but any failure is caught by the inner Try and kept in
     ''' customError.
     ''' </summary>
-    Public Shared Sub CO_CloseSYPaymentTermsExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseSYPaymentTermsExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim customError As Exception = Nothing
         Try
             ' Exceptions from closing the form land in the inner Catch and are not rethrown, so
@@ -139,14 +139,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Catch ex As Exception
             ' customError is passed along so the handler receives any earlier inner failure as
             ' well as the current one.
-            CO_advTitaniumGP_Common.handleError(ex, e, g, customError)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e, customError)
             Throw
         End Try
     End Sub
     ''' <summary>
     ''' Same guarded close pattern as payment terms, for the user setup extension form.
     ''' </summary>
-    Public Shared Sub CO_CloseUserSetupExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseUserSetupExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim customError As Exception = Nothing
         Try
             Try
@@ -163,14 +163,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 customError = innerEx
             End Try
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g, customError)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e, customError)
             Throw
         End Try
     End Sub
     ''' <summary>
     ''' Same guarded close pattern, for the account lookup extension form.
     ''' </summary>
-    Public Shared Sub CO_CloseAccountLookupExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseAccountLookupExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim customError As Exception = Nothing
         Try
             Try
@@ -187,14 +187,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 customError = innerEx
             End Try
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g, customError)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e, customError)
             Throw
         End Try
     End Sub
     ''' <summary>
     ''' Same guarded close pattern. The extended flag here is named RMAEntry, not RMAEntryUpdate.
     ''' </summary>
-    Public Shared Sub CO_CloseRMAEntryUpdateExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseRMAEntryUpdateExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim customError As Exception = Nothing
         Try
             Try
@@ -211,14 +211,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 customError = innerEx
             End Try
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g, customError)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e, customError)
             Throw
         End Try
     End Sub
     ''' <summary>
     ''' Same guarded close pattern, for the equipment maintenance extension form.
     ''' </summary>
-    Public Shared Sub CO_CloseEquipmentMaintExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseEquipmentMaintExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim customError As Exception = Nothing
         Try
             Try
@@ -235,14 +235,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 customError = innerEx
             End Try
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g, customError)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e, customError)
             Throw
         End Try
     End Sub
     ''' <summary>
     ''' Same guarded close pattern, for the deferrals extension form.
     ''' </summary>
-    Public Shared Sub CO_CloseDeferralsExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseDeferralsExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim customError As Exception = Nothing
         Try
             Try
@@ -259,7 +259,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 customError = innerEx
             End Try
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g, customError)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e, customError)
             Throw
         End Try
     End Sub
@@ -267,7 +267,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same guarded close pattern. The form field is CO_fExtAATrxDimCode, while the flag and switch
     ''' use AATrxDimCodeMnt.
     ''' </summary>
-    Public Shared Sub CO_CloseAATrxDimCodeMntWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseAATrxDimCodeMntWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim customError As Exception = Nothing
         Try
             Try
@@ -284,7 +284,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 customError = innerEx
             End Try
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g, customError)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e, customError)
             Throw
         End Try
     End Sub
@@ -292,9 +292,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Saves the company extension record only when e.SmartKey is True. e is Object, so SmartKey is
     ''' resolved late at run time.
     ''' </summary>
-    Public Shared Sub CO_tnCompanySetup_Save(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnCompanySetup_Save(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            If e.SmartKey = True Then
+            If sender.SmartKey = True Then
                 'Update the current record.
                 Dim lRecordUpdated As Object = CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtCompany, Microsoft.Dexterity.Applications.Dynamics.Globals.IntercompanyId.Value.ToString, "", "", "", "", "")
                 ' The form is cleared only after the update call returns, so its values are still
@@ -302,7 +302,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtCompany)
             End If
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub
@@ -310,17 +310,17 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Keyed on master type, master ID and address code, in that order, with three empty trailing
     ''' slots.
     ''' </summary>
-    Public Shared Sub CO_tnInternetAddress_Save(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnInternetAddress_Save(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             'This save updates the record that is currently found in the window
-            If e.SmartKey = True Then
+            If sender.SmartKey = True Then
                 'Update the current record.
                 Dim lRecordUpdated As Object = CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtInternetAddress, CO_advTitaniumGP_TitaniumGP.CO_tnInternetAddressWindow.LocalMasterType.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnInternetAddressWindow.MasterId.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnInternetAddressWindow.AddressCode.Value.ToString, "", "", "")
                 ' This clears CO_fExtInternetAddress after the save.
                 CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtInternetAddress)
             End If
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub
@@ -328,9 +328,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Document number and customer number are trimmed before use, and the document type is trimmed
     ''' after ToString. Padded and trimmed keys therefore do not match each other.
     ''' </summary>
-    Public Shared Sub CO_tnReceivables_Save(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnReceivables_Save(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            If e.SmartKey = True Then
+            If sender.SmartKey = True Then
                 'Update the current record.
                 Dim lRecordUpdated As Object = CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtReceivables, CO_advTitaniumGP_TitaniumGP.CO_tnReceivablesWindow.DocumentType.Value.ToString.Trim, CO_advTitaniumGP_TitaniumGP.CO_tnReceivablesWindow.RmDocumentNumberWork.Value.Trim, CO_advTitaniumGP_TitaniumGP.CO_tnReceivablesWindow.CustomerNumber.Value.Trim, "", "", "")
                 ' The form is cleared after the save, so the next record starts with an empty
@@ -338,7 +338,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtReceivables)
             End If
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub
@@ -346,23 +346,23 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Reloads the site extension form whenever the location code changes. Location is the only
     ''' key.
     ''' </summary>
-    Public Shared Sub CO_tnSite_Location_Change(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnSite_Location_Change(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSite, True, CO_advTitaniumGP_TitaniumGP.CO_tnSiteWindow.LocationCode.Value, "", "", "", "", "")
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub
     ''' <summary>
     ''' Same single-key lookup as the site handler, but for the bin maintenance form.
     ''' </summary>
-    Public Shared Sub CO_tnSiteBinMaint_Location_Change(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnSiteBinMaint_Location_Change(ByVal sender As Object, ByVal e As System.EventArgs)
         'This display procedure allows the window populate the current open record
         Try
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSiteBinMaint, True, CO_advTitaniumGP_TitaniumGP.CO_tnSiteBinMaintWindow.LocationCode.Value, "", "", "", "", "")
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub
@@ -370,12 +370,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Both the item number and location code handlers pass both keys, so changing either one
     ''' reloads the record for the full pair.
     ''' </summary>
-    Public Shared Sub CO_tnItemQuantities_Itemnumber_Change(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnItemQuantities_Itemnumber_Change(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             'This saved display routine locates and displays the appropriate record
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtItemQuantities, True, CO_advTitaniumGP_TitaniumGP.CO_tnItemQuantitiesWindow.ItemNumber.Value, CO_advTitaniumGP_TitaniumGP.CO_tnItemQuantitiesWindow.LocationCode.Value, "", "", "", "")
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub
@@ -383,12 +383,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same call as the item number handler, so the lookup does not depend on which field changed
     ''' last.
     ''' </summary>
-    Public Shared Sub CO_tnItemQuantities_LocationCode_Change(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnItemQuantities_LocationCode_Change(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             'This saved display routine locates and displays the appropriate record
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtItemQuantities, True, CO_advTitaniumGP_TitaniumGP.CO_tnItemQuantitiesWindow.ItemNumber.Value, CO_advTitaniumGP_TitaniumGP.CO_tnItemQuantitiesWindow.LocationCode.Value, "", "", "", "")
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub
@@ -396,12 +396,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Keyed on item number and then vendor ID. The delete handler below must pass the keys in this
     ''' same order.
     ''' </summary>
-    Public Shared Sub CO_tnItemVendor_Change(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnItemVendor_Change(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             'This saved display routine locates and displays the appropriate record
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtItemVendor, True, CO_advTitaniumGP_TitaniumGP.CO_tnItemVendorWindow.ItemNumber.Value, CO_advTitaniumGP_TitaniumGP.CO_tnItemVendorWindow.VendorId.Value, "", "", "", "")
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub
@@ -409,11 +409,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Deletes using the same item and vendor keys as the display call above, after a blank modify
     ''' key number.
     ''' </summary>
-    Public Shared Sub CO_tnItemVendor_Delete(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnItemVendor_Delete(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim lRecordDeleted As Object = CO_DeleteRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtItemVendor, True, "", CO_advTitaniumGP_TitaniumGP.CO_tnItemVendorWindow.ItemNumber.Value, CO_advTitaniumGP_TitaniumGP.CO_tnItemVendorWindow.VendorId.Value, "", "", "", "")
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub
@@ -421,12 +421,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' The second key comes from the scroll's ItemNumber field, so the record shown follows the
     ''' current scroll row within the price sheet.
     ''' </summary>
-    Public Shared Sub CO_tnPriceSheet_DisplayRecord(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnPriceSheet_DisplayRecord(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             'This saved display routine locates and displays the appropriate record
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtPriceSheet, True, CO_advTitaniumGP_TitaniumGP.CO_tnPriceSheetWindow.PriceSheetId.Value, CO_advTitaniumGP_TitaniumGP.CO_tnPriceSheetWindow.PriceSheetScroll.ItemNumber.Value, "", "", "", "")
         Catch ex As Exception
-            CO_advTitaniumGP_Common.handleError(ex, e, g)
+            CO_advTitaniumGP_Common.handleError(ex, sender, e)
             Throw
         End Try
     End Sub

@@ -9,7 +9,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Runs when a listed note is chosen on Employee Maintenance. It focuses the open note window
     ''' for g.CO_RowID, or opens one tied to that row.
     ''' </summary>
-    Public Shared Sub CO_btnNoteSelected_EmployeeMaint(ByVal e As Object, ByVal g As CO_advTitaniumGP_NoteSelectedEventArgs)
+    Public Shared Sub CO_btnNoteSelected_EmployeeMaint(ByVal sender As Object, ByVal e As CO_advTitaniumGP_NoteSelectedEventArgs)
         ' Any exception ends the handler with nothing shown, including one raised while reading
         ' window fields.
         Try
@@ -27,7 +27,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 ' CO_RowID from any other screen is focused instead of opening a new window. A row
                 ' ID of 0 also matches windows from the new-note handlers, which all set CO_Record
                 ' to 0.
-                If CO_Note.CO_Record = g.CO_RowID Then
+                If CO_Note.CO_Record = e.CO_RowID Then
                     CO_OpenForm.Focus()
                     ' Leaving here skips the creation below, so a repeated selection of one row
                     ' reuses its window.
@@ -39,7 +39,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note = New CO_advTitaniumGP_frmOneNote()
 
             CO_Note.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
-            CO_Note.CO_Record = g.CO_RowID
+            CO_Note.CO_Record = e.CO_RowID
             CO_Note.CO_Source = CO_advTitaniumGP_TitaniumGP.CO_sWNEmployeeMaintenance
             ' Show is modeless and returns at once. The window stays in Application.OpenForms
             ' while open, and that is the list the loop above searches.
@@ -53,7 +53,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Opens a blank note for the employee on Employee Inquiry. Open forms are not searched, so
     ''' each click adds another window.
     ''' </summary>
-    Public Shared Sub CO_btnNewNote_EmployeeInquiry(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnNewNote_EmployeeInquiry(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
             Dim CO_Note As New CO_advTitaniumGP_frmOneNote()
@@ -76,7 +76,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same lookup as the Employee Maintenance handler, but new windows get the Employee Inquiry
     ''' source.
     ''' </summary>
-    Public Shared Sub CO_btnNoteSelected_EmployeeInquiry(ByVal e As Object, ByVal g As CO_advTitaniumGP_NoteSelectedEventArgs)
+    Public Shared Sub CO_btnNoteSelected_EmployeeInquiry(ByVal sender As Object, ByVal e As CO_advTitaniumGP_NoteSelectedEventArgs)
         Try
 
             Dim CO_Note As CO_advTitaniumGP_frmOneNote
@@ -84,7 +84,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             For Each CO_OpenForm In Application.OpenForms
                 If CO_OpenForm.Name <> "CO_advTitaniumGP_frmOneNote" Then Continue For
                 CO_Note = CO_OpenForm
-                If CO_Note.CO_Record = g.CO_RowID Then
+                If CO_Note.CO_Record = e.CO_RowID Then
                     CO_OpenForm.Focus()
                     Exit Sub
                 End If
@@ -94,7 +94,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note = New CO_advTitaniumGP_frmOneNote()
 
             CO_Note.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
-            CO_Note.CO_Record = g.CO_RowID
+            CO_Note.CO_Record = e.CO_RowID
             CO_Note.CO_Source = CO_advTitaniumGP_TitaniumGP.CO_sWNEmployeeInquiry
             CO_Note.Show()
         Catch ex As Exception
@@ -105,7 +105,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Opens a blank note keyed to the customer number on the customer window.
     ''' </summary>
-    Public Shared Sub CO_btnNewNote_CustomerMaintenance(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnNewNote_CustomerMaintenance(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
             Dim CO_Note As New CO_advTitaniumGP_frmOneNote()
@@ -122,7 +122,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same lookup, with the Customer Maintenance source for new windows.
     ''' </summary>
-    Public Shared Sub CO_btnNoteSelected_CustomerMaintenance(ByVal e As Object, ByVal g As CO_advTitaniumGP_NoteSelectedEventArgs)
+    Public Shared Sub CO_btnNoteSelected_CustomerMaintenance(ByVal sender As Object, ByVal e As CO_advTitaniumGP_NoteSelectedEventArgs)
         Try
 
             Dim CO_Note As CO_advTitaniumGP_frmOneNote
@@ -130,7 +130,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             For Each CO_OpenForm In Application.OpenForms
                 If CO_OpenForm.Name <> "CO_advTitaniumGP_frmOneNote" Then Continue For
                 CO_Note = CO_OpenForm
-                If CO_Note.CO_Record = g.CO_RowID Then
+                If CO_Note.CO_Record = e.CO_RowID Then
                     CO_OpenForm.Focus()
                     Exit Sub
                 End If
@@ -140,7 +140,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note = New CO_advTitaniumGP_frmOneNote()
 
             CO_Note.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
-            CO_Note.CO_Record = g.CO_RowID
+            CO_Note.CO_Record = e.CO_RowID
             CO_Note.CO_Source = CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerMaintenance
             CO_Note.Show()
         Catch ex As Exception
@@ -151,7 +151,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Opens a blank note keyed to the customer number and address code.
     ''' </summary>
-    Public Shared Sub CO_btnNewNote_CustomerAddress(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnNewNote_CustomerAddress(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
             Dim CO_Note As New CO_advTitaniumGP_frmOneNote()
@@ -171,7 +171,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same lookup, with the Customer Address Maintenance source for new windows.
     ''' </summary>
-    Public Shared Sub CO_btnNoteSelected_CustomerAddress(ByVal e As Object, ByVal g As CO_advTitaniumGP_NoteSelectedEventArgs)
+    Public Shared Sub CO_btnNoteSelected_CustomerAddress(ByVal sender As Object, ByVal e As CO_advTitaniumGP_NoteSelectedEventArgs)
         Try
 
             Dim CO_Note As CO_advTitaniumGP_frmOneNote
@@ -179,7 +179,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             For Each CO_OpenForm In Application.OpenForms
                 If CO_OpenForm.Name <> "CO_advTitaniumGP_frmOneNote" Then Continue For
                 CO_Note = CO_OpenForm
-                If CO_Note.CO_Record = g.CO_RowID Then
+                If CO_Note.CO_Record = e.CO_RowID Then
                     CO_OpenForm.Focus()
                     Exit Sub
                 End If
@@ -189,7 +189,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note = New CO_advTitaniumGP_frmOneNote()
 
             CO_Note.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
-            CO_Note.CO_Record = g.CO_RowID
+            CO_Note.CO_Record = e.CO_RowID
             CO_Note.CO_Source = CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerAddressMaintenance
             CO_Note.Show()
         Catch ex As Exception
@@ -200,7 +200,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Opens a blank note keyed to the vendor ID and address code.
     ''' </summary>
-    Public Shared Sub CO_btnNewNote_VendorAddress(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnNewNote_VendorAddress(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
             Dim CO_Note As New CO_advTitaniumGP_frmOneNote()
@@ -220,7 +220,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same lookup, with the Vendor Address Maintenance source for new windows.
     ''' </summary>
-    Public Shared Sub CO_btnNoteSelected_VendorAddress(ByVal e As Object, ByVal g As CO_advTitaniumGP_NoteSelectedEventArgs)
+    Public Shared Sub CO_btnNoteSelected_VendorAddress(ByVal sender As Object, ByVal e As CO_advTitaniumGP_NoteSelectedEventArgs)
         Try
 
             Dim CO_Note As CO_advTitaniumGP_frmOneNote
@@ -228,7 +228,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             For Each CO_OpenForm In Application.OpenForms
                 If CO_OpenForm.Name <> "CO_advTitaniumGP_frmOneNote" Then Continue For
                 CO_Note = CO_OpenForm
-                If CO_Note.CO_Record = g.CO_RowID Then
+                If CO_Note.CO_Record = e.CO_RowID Then
                     CO_OpenForm.Focus()
                     Exit Sub
                 End If
@@ -238,7 +238,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note = New CO_advTitaniumGP_frmOneNote()
 
             CO_Note.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
-            CO_Note.CO_Record = g.CO_RowID
+            CO_Note.CO_Record = e.CO_RowID
             CO_Note.CO_Source = CO_advTitaniumGP_TitaniumGP.CO_sWNVendorAddressMaintenance
             CO_Note.Show()
         Catch ex As Exception
@@ -249,7 +249,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Opens a blank note keyed to the return document ID.
     ''' </summary>
-    Public Shared Sub CO_btnNewNote_RMAEntry(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnNewNote_RMAEntry(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
             Dim CO_Note As New CO_advTitaniumGP_frmOneNote()
@@ -266,7 +266,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Opens a blank note keyed to the equipment ID.
     ''' </summary>
-    Public Shared Sub CO_btnNewNote_EquipmentMaint(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnNewNote_EquipmentMaint(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
             Dim CO_Note As New CO_advTitaniumGP_frmOneNote()
@@ -284,7 +284,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Opens a blank note keyed to the user ID on User Setup. The author field, CO_sUser, is the
     ''' signed-in user.
     ''' </summary>
-    Public Shared Sub CO_btnNewNote_UserSetup(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnNewNote_UserSetup(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
             Dim CO_Note As New CO_advTitaniumGP_frmOneNote()
@@ -301,7 +301,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same lookup, with the return entry source for new windows.
     ''' </summary>
-    Public Shared Sub CO_btnNoteSelected_RMAEntry(ByVal e As Object, ByVal g As CO_advTitaniumGP_NoteSelectedEventArgs)
+    Public Shared Sub CO_btnNoteSelected_RMAEntry(ByVal sender As Object, ByVal e As CO_advTitaniumGP_NoteSelectedEventArgs)
         Try
 
             Dim CO_Note As CO_advTitaniumGP_frmOneNote
@@ -309,7 +309,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             For Each CO_OpenForm In Application.OpenForms
                 If CO_OpenForm.Name <> "CO_advTitaniumGP_frmOneNote" Then Continue For
                 CO_Note = CO_OpenForm
-                If CO_Note.CO_Record = g.CO_RowID Then
+                If CO_Note.CO_Record = e.CO_RowID Then
                     CO_OpenForm.Focus()
                     Exit Sub
                 End If
@@ -319,7 +319,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note = New CO_advTitaniumGP_frmOneNote()
 
             CO_Note.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
-            CO_Note.CO_Record = g.CO_RowID
+            CO_Note.CO_Record = e.CO_RowID
             CO_Note.CO_Source = CO_advTitaniumGP_TitaniumGP.CO_sWNRMAEntry
             CO_Note.Show()
         Catch ex As Exception
@@ -330,7 +330,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same lookup, with the Equipment Maintenance source for new windows.
     ''' </summary>
-    Public Shared Sub CO_btnNoteSelected_EquipmentMaint(ByVal e As Object, ByVal g As CO_advTitaniumGP_NoteSelectedEventArgs)
+    Public Shared Sub CO_btnNoteSelected_EquipmentMaint(ByVal sender As Object, ByVal e As CO_advTitaniumGP_NoteSelectedEventArgs)
         Try
 
             Dim CO_Note As CO_advTitaniumGP_frmOneNote
@@ -338,7 +338,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             For Each CO_OpenForm In Application.OpenForms
                 If CO_OpenForm.Name <> "CO_advTitaniumGP_frmOneNote" Then Continue For
                 CO_Note = CO_OpenForm
-                If CO_Note.CO_Record = g.CO_RowID Then
+                If CO_Note.CO_Record = e.CO_RowID Then
                     CO_OpenForm.Focus()
                     Exit Sub
                 End If
@@ -348,7 +348,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_Note = New CO_advTitaniumGP_frmOneNote()
 
             CO_Note.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
-            CO_Note.CO_Record = g.CO_RowID
+            CO_Note.CO_Record = e.CO_RowID
             CO_Note.CO_Source = CO_advTitaniumGP_TitaniumGP.CO_sWNEquipmentMaintenance
             CO_Note.Show()
         Catch ex As Exception
@@ -360,7 +360,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Opens a blank note keyed to the vendor ID. No selected-note handler for this screen appears
     ''' here.
     ''' </summary>
-    Public Shared Sub CO_btnNewNote_VendorMaint(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnNewNote_VendorMaint(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
             Dim CO_Note As New CO_advTitaniumGP_frmOneNote()

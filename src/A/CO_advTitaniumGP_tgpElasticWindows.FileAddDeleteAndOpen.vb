@@ -11,7 +11,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 #Region "Delegates Files"
 
 
-    Private Shared Sub CO_nFiles_AddFile(ByVal e As Object, ByVal g As System.EventArgs)
+    Private Shared Sub CO_nFiles_AddFile(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim fileBytes As Byte()
         Dim iconBytes As Byte()
         Dim selectedFile As FileInfo
@@ -24,7 +24,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim filePath As String = ""
         Dim reader As SqlDataReader = Nothing
         Try
-            fileItem = e
+            fileItem = sender
             filePath = fileItem.Tag
             ' A path that no longer exists is skipped with no message and no row.
             If Not System.IO.File.Exists(filePath) Then Exit Try
@@ -127,7 +127,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End Try
     End Sub
 
-    Private Shared Sub CO_nFiles_DeleteFile(ByVal e As Object, ByVal g As System.EventArgs)
+    Private Shared Sub CO_nFiles_DeleteFile(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim selectedItems As System.Windows.Forms.ListView.SelectedListViewItemCollection
         Dim item As ListViewItem
         Dim command As SqlCommand = New SqlCommand
@@ -138,7 +138,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim fileName As String = ""
         Dim deleteSql As String
         Try
-            selectedItems = e
+            selectedItems = sender
             For Each item In selectedItems
                 filePath = item.Tag
 
@@ -163,7 +163,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End Try
     End Sub
 
-    Private Shared Sub CO_nFiles_OpenFile(ByVal e As Object, ByVal g As System.EventArgs)
+    Private Shared Sub CO_nFiles_OpenFile(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim fileBytes As Byte()
         Dim fileItem As ListViewItem
         Dim command As SqlCommand = New SqlCommand
@@ -176,7 +176,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim selectSql As String
         Dim outputStream As FileStream
         Try
-            fileItem = e
+            fileItem = sender
             fileName = fileItem.Tag
 
             command = New SqlCommand

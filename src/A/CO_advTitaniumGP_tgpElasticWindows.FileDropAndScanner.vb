@@ -7,7 +7,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     ' Used for New File Upload
 
-    Public Shared Sub CO_FileDrop_DragDrop(ByVal e As Object, ByVal g As DragEventArgs)
+    Public Shared Sub CO_FileDrop_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs)
 
         Dim TempForm As Microsoft.Dexterity.Shell.DexUIForm
         Dim TempFile As System.IO.FileInfo
@@ -33,14 +33,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         Try
 
-            fArray = e.Text.Split("|")
+            fArray = sender.Text.Split("|")
 
             ' Tag names the form; AccessibleName and the name without "ctl" locate the list view
             ' inside the SCROLL panel.
-            TempForm = CO_GetExtForm(e.Tag)
+            TempForm = CO_GetExtForm(sender.Tag)
             TempForm.TopMost = False
             'Patch-Fix to get to the listview
-            CO_TempListView = TempForm.Controls("SCROLL").Controls.Item(e.AccessibleName).Controls(0).Controls(Replace(e.name, "ctl", ""))
+            CO_TempListView = TempForm.Controls("SCROLL").Controls.Item(sender.AccessibleName).Controls(0).Controls(Replace(sender.name, "ctl", ""))
 
             ' Small and large lists share one 16 by 16 list, so every view shows the same icons.
             CO_TempListView.FileIcons.ImageSize = New System.Drawing.Size(16, 16)
@@ -53,9 +53,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             ' Desktop drops carry real paths; mail client drops carry only a descriptor and a
             ' contents stream, which are written out to a temp file below.
-            If g.Data.GetDataPresent(DataFormats.FileDrop, True) Then
+            If e.Data.GetDataPresent(DataFormats.FileDrop, True) Then
 
-                FileArray = CType(g.Data.GetData(DataFormats.FileDrop), String())
+                FileArray = CType(e.Data.GetData(DataFormats.FileDrop), String())
 
                 For Each TempFileString In FileArray
                     ' Loop Through The Files And Create A New Listview Item
@@ -83,9 +83,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             Else
 
-                If (g.Data.GetDataPresent("FileGroupDescriptor")) Then
+                If (e.Data.GetDataPresent("FileGroupDescriptor")) Then
                     'Get the stream 
-                    st = g.Data.GetData("FileGroupDescriptor")
+                    st = e.Data.GetData("FileGroupDescriptor")
                     ReadIon = New Byte(511) {}
 
                     'Read the stream into array 
@@ -115,7 +115,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                     End If
 
                     'Get the file contents stream 
-                    s = g.Data.GetData("FileContents", True)
+                    s = e.Data.GetData("FileContents", True)
 
                     'Size our array accordingly 
                     CO_fileBuf = New Byte(s.Length - 1) {}
@@ -167,7 +167,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_FileDrop_DragEnter(ByVal e As Object, ByVal g As DragEventArgs)
+    Public Shared Sub CO_FileDrop_DragEnter(ByVal sender As Object, ByVal e As DragEventArgs)
 
         Dim oe As Exception
 
@@ -175,14 +175,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             ' Only the two formats handled by CO_FileDrop_DragDrop are accepted; anything else
             ' shows no drop effect.
-            If g.Data.GetDataPresent(DataFormats.FileDrop) Then
+            If e.Data.GetDataPresent(DataFormats.FileDrop) Then
 
-                g.Effect = DragDropEffects.Copy
+                e.Effect = DragDropEffects.Copy
 
-            ElseIf (g.Data.GetDataPresent("FileGroupDescriptor")) Then
-                g.Effect = DragDropEffects.Copy
+            ElseIf (e.Data.GetDataPresent("FileGroupDescriptor")) Then
+                e.Effect = DragDropEffects.Copy
             Else
-                g.Effect = DragDropEffects.None
+                e.Effect = DragDropEffects.None
             End If
 
         Catch oe
@@ -190,7 +190,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_btnPicScanner_Click(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_btnPicScanner_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim CurrentOpenPicture As CO_advTitaniumGP_frmElastic
         Dim FrmScan As CO_advTitaniumGP_frmScan
         Dim FormArray() As String
@@ -201,14 +201,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             FrmScan = New CO_advTitaniumGP_frmScan
 
             If CO_advTitaniumGP_TitaniumGP.CO_ScannerAvailable = False Then
-                e.Enabled = False
+                sender.Enabled = False
                 Exit Sub
             End If
 
             ReDim FormArray(3)
             ' Text holds form key, container, caller and picture box name in parts 0 to 3; fewer
             ' parts throw and reach the Catch.
-            FormArray = e.Text.Split("|")
+            FormArray = sender.Text.Split("|")
 
             FrmScan.CO_CalledFrom = FormArray(2)
 

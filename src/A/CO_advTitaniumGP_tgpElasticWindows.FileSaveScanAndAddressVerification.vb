@@ -8,7 +8,7 @@ Imports Microsoft.Office.Interop
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
-    Private Shared Sub CO_nFiles_SaveFileAs(ByVal e As Object, ByVal g As System.EventArgs)
+    Private Shared Sub CO_nFiles_SaveFileAs(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim eFileData() As Byte
         Dim lItem As ListViewItem
         Dim enQueueScanner As New SqlCommand
@@ -20,10 +20,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Try
             ' e is indexed late-bound, and its first element is expected to be the selected
             ' ListViewItem. A Nothing element ends the handler quietly.
-            If e(0) Is Nothing Then
+            If sender(0) Is Nothing Then
                 Exit Sub
             Else
-                lItem = e(0)
+                lItem = sender(0)
                 eFileType = lItem.Tag
 
                 enQueueScanner = New SqlCommand
@@ -92,7 +92,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End Try
     End Sub
 
-    Private Shared Sub CO_nFiles_Scanner(ByVal e As Object, ByVal g As System.EventArgs)
+    Private Shared Sub CO_nFiles_Scanner(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
 
     ''' <summary>

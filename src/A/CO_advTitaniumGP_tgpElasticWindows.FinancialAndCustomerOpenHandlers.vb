@@ -9,11 +9,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' schedules the window's extension if the current user's configuration enables it. The other
     ''' handlers in this class take the same steps for their own window.
     ''' </summary>
-    Public Shared Sub CO_tnActMaint_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnActMaint_OpenElastic(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim win As DexBridge.Window
         Try
             Try
-                win = TryCast(e, DexBridge.Window)
+                win = TryCast(sender, DexBridge.Window)
 
                 ' If e is not an DexBridge.Window, TryCast gives Nothing and win.Parent throws. If Parent
                 ' is not a DictionaryForm, CType throws. Either way the Sender field keeps its
@@ -50,11 +50,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps for the transaction entry window. The result goes to
     ''' CO_TGPTransactionEntry_Sender, and the config is checked under CO_sWNTransactionEntry.
     ''' </summary>
-    Public Shared Sub CO_tnJE_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnJE_OpenElastic(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim win As DexBridge.Window
         Try
             Try
-                win = TryCast(e, DexBridge.Window)
+                win = TryCast(sender, DexBridge.Window)
 
                 CO_advTitaniumGP_TitaniumGP.CO_TGPTransactionEntry_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
@@ -75,11 +75,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps for the window checked under CO_sWNJEInquiry, recorded in
     ''' CO_TGPJournalEntry_I_Sender.
     ''' </summary>
-    Public Shared Sub CO_tnJE_I_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnJE_I_OpenElastic(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim win As DexBridge.Window
         Try
             Try
-                win = TryCast(e, DexBridge.Window)
+                win = TryCast(sender, DexBridge.Window)
 
                 CO_advTitaniumGP_TitaniumGP.CO_TGPJournalEntry_I_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
@@ -103,11 +103,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same steps for the GL segment window.
     ''' </summary>
-    Public Shared Sub CO_tnGLSegment_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnGLSegment_OpenElastic(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim win As DexBridge.Window
         Try
             Try
-                win = TryCast(e, DexBridge.Window)
+                win = TryCast(sender, DexBridge.Window)
 
                 CO_advTitaniumGP_TitaniumGP.CO_TGPGLSegment_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
@@ -131,11 +131,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same steps for the customer address maintenance window.
     ''' </summary>
-    Public Shared Sub CO_tnCustAddr_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnCustAddr_OpenElastic(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim win As DexBridge.Window
         Try
             Try
-                win = TryCast(e, DexBridge.Window)
+                win = TryCast(sender, DexBridge.Window)
 
                 CO_advTitaniumGP_TitaniumGP.CO_TGPCustomerAddressMaintenance_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
@@ -159,11 +159,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same steps for the customer item maintenance window.
     ''' </summary>
-    Public Shared Sub CO_tnCustomerItem_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnCustomerItem_OpenElastic(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim win As DexBridge.Window
         Try
             Try
-                win = TryCast(e, DexBridge.Window)
+                win = TryCast(sender, DexBridge.Window)
 
                 CO_advTitaniumGP_TitaniumGP.CO_TGPCustomerItemMaintenance_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
@@ -188,11 +188,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps for the customer maintenance window. Here the config check also has its own
     ''' handler.
     ''' </summary>
-    Public Shared Sub CO_tnCustomer_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnCustomer_OpenElastic(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim win As DexBridge.Window
         Try
             Try
-                win = TryCast(e, DexBridge.Window)
+                win = TryCast(sender, DexBridge.Window)
 
                 CO_advTitaniumGP_TitaniumGP.CO_TGPCustomerMaintenance_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
@@ -222,11 +222,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same steps for the customer inquiry window.
     ''' </summary>
-    Public Shared Sub CO_tnCustomerInquiry_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnCustomerInquiry_OpenElastic(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim win As DexBridge.Window
         Try
             Try
-                win = TryCast(e, DexBridge.Window)
+                win = TryCast(sender, DexBridge.Window)
 
                 CO_advTitaniumGP_TitaniumGP.CO_TGPCustomerInquiry_Sender = CType(win.Parent, DexBridge.DictionaryForm)
 
@@ -246,11 +246,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same steps for the item inquiry window.
     ''' </summary>
-    Public Shared Sub CO_tnItemInquiry_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnItemInquiry_OpenElastic(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim win As DexBridge.Window
         Try
             Try
-                win = TryCast(e, DexBridge.Window)
+                win = TryCast(sender, DexBridge.Window)
                 ' A failure here is swallowed without logging, unlike most handlers. The config
                 ' check still runs.
                 CO_advTitaniumGP_TitaniumGP.CO_TGPItemInquiry_Sender = CType(win.Parent, DexBridge.DictionaryForm)
@@ -274,11 +274,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same steps for the lot number inquiry window.
     ''' </summary>
-    Public Shared Sub CO_tnLotNumberInquiry_OpenElastic(ByVal e As System.Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnLotNumberInquiry_OpenElastic(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim win As DexBridge.Window
         Try
             Try
-                win = TryCast(e, DexBridge.Window)
+                win = TryCast(sender, DexBridge.Window)
                 ' A failure here is swallowed without logging, unlike most handlers. The config
                 ' check still runs.
                 CO_advTitaniumGP_TitaniumGP.CO_TGPLotNumberInquiry_Sender = CType(win.Parent, DexBridge.DictionaryForm)

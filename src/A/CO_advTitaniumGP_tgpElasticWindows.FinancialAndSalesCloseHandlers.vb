@@ -12,7 +12,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Handler for the clear-record event on the itemized entry window. The extension form goes to
     ''' the shared clear routine; any error is logged and then rethrown.
     ''' </summary>
-    Public Shared Sub CO_tnJE_I_ClearRecord(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_tnJE_I_ClearRecord(ByVal sender As Object, ByVal e As EventArgs)
         Try
 
             'Clears the extension
@@ -22,7 +22,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' The handler receives the original sender and arguments. The bare Throw that follows
             ' rethrows the same exception with its stack trace, so the caller still sees the
             ' failure after it is logged.
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -38,14 +38,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same pattern as the itemized entry handler, for the extended vendor form.
     ''' </summary>
-    Public Shared Sub CO_tnVendor_ClearRecord(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_tnVendor_ClearRecord(ByVal sender As Object, ByVal e As EventArgs)
         Try
 
             'Clears the extension
             CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtVendor)
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -63,14 +63,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same pattern as the itemized entry handler, for the extended vendor address form.
     ''' </summary>
-    Public Shared Sub CO_tnVendAddr_ClearRecord(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_tnVendAddr_ClearRecord(ByVal sender As Object, ByVal e As EventArgs)
         Try
 
             'Clears the extension
             CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtVendAddr)
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -91,7 +91,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' flag reset. A cancelled close changes nothing but the cancel flag, so the extension stays
     ''' attached.
     ''' </summary>
-    Public Shared Sub CO_CloseCompanyExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseCompanyExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'Close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Company Then
@@ -116,7 +116,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsCompanySetupExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -133,7 +133,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same sequence as the company handler, for the internet address extension.
     ''' </summary>
-    Public Shared Sub CO_CloseInternetAddressExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseInternetAddressExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'Close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_InternetAddress Then
@@ -149,7 +149,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsInternetAddressExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -169,7 +169,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' CO_IsAccountMaintenanceExtended and CO_CancelWindowClose_ActMaint, so a rename must keep all
     ''' three in step.
     ''' </summary>
-    Public Shared Sub CO_CloseActMaintExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseActMaintExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_ActMaint Then
@@ -185,7 +185,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsAccountMaintenanceExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
         End Try
 
@@ -202,7 +202,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same sequence for the GL segment extension. The flag is spelled CO_IsGlSegmentExtended.
     ''' </summary>
-    Public Shared Sub CO_CloseGLSegmentExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseGLSegmentExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_GLSegment Then
@@ -218,7 +218,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsGlSegmentExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
         End Try
 
@@ -236,7 +236,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same sequence. CO_fExtJEntry pairs with CO_IsTransactionEntryExtended and
     ''' CO_CancelWindowClose_JE.
     ''' </summary>
-    Public Shared Sub CO_CloseJEExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseJEExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'Close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_JE Then
@@ -252,7 +252,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsTransactionEntryExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -270,7 +270,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Kept apart from the journal entry close handler: the itemized form has its own cancel flag,
     ''' field and extended flag, so closing one never resets the other.
     ''' </summary>
-    Public Shared Sub CO_CloseJE_I_ExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseJE_I_ExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'Close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_JE_I Then
@@ -286,7 +286,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsTransactionEntry_I_Extended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
         End Try
 
@@ -304,7 +304,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same sequence as the company handler, with one added step: the timer is stopped before the
     ''' form closes.
     ''' </summary>
-    Public Shared Sub CO_CloseCustomerExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseCustomerExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Customer Then
@@ -324,7 +324,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsCustomerMaintenanceExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -342,7 +342,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same sequence as the company handler, for the customer inquiry extension.
     ''' </summary>
-    Public Shared Sub CO_CloseCustomerInquiryExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseCustomerInquiryExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'Close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_CustomerInquiry Then
@@ -358,7 +358,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsCustomerInquiryExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -376,7 +376,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same sequence as the company handler, for the item inquiry extension.
     ''' </summary>
-    Public Shared Sub CO_CloseItemInquiryExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseItemInquiryExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_ItemInquiry Then
@@ -392,7 +392,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsItemInquiryExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -410,7 +410,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same sequence as the company handler, for the lot number inquiry extension.
     ''' </summary>
-    Public Shared Sub CO_CloseLotNumberInquiryExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseLotNumberInquiryExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_LotNumberInquiry Then
@@ -426,7 +426,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsLotNumberInquiryExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -444,7 +444,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same sequence as the company handler, for the serial number inquiry extension.
     ''' </summary>
-    Public Shared Sub CO_CloseSerialNumberInquiryExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseSerialNumberInquiryExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
 
             'close the form
@@ -461,7 +461,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsSerialNumberInquiryExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -479,7 +479,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same sequence as the company handler, for the vendor inquiry extension.
     ''' </summary>
-    Public Shared Sub CO_CloseVendorInquiryExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseVendorInquiryExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_VendorInquiry Then
@@ -495,7 +495,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsVendorInquiryExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -513,7 +513,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same sequence as the company handler, for the employee inquiry extension.
     ''' </summary>
-    Public Shared Sub CO_CloseEmployeeInquiryExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseEmployeeInquiryExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_EmployeeInquiry Then
@@ -529,7 +529,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsEmployeeInquiryExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -547,7 +547,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same sequence. CO_fExtCustAddr pairs with CO_IsCustomerAddressMaintenanceExtended.
     ''' </summary>
-    Public Shared Sub CO_CloseCustAddrExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseCustAddrExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_CustAddr Then
@@ -563,7 +563,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsCustomerAddressMaintenanceExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -581,7 +581,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same sequence. CO_fExtCustomerItem pairs with CO_IsCustomerItemMaintenanceExtended.
     ''' </summary>
-    Public Shared Sub CO_CloseCustomerItemExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseCustomerItemExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_CustomerItem Then
@@ -597,7 +597,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsCustomerItemMaintenanceExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -615,7 +615,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same sequence as the company handler, for the prospects extension.
     ''' </summary>
-    Public Shared Sub CO_CloseProspectsExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseProspectsExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Prospects Then
@@ -631,7 +631,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsProspectsExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -650,7 +650,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same sequence. CO_fExtSalesPrs pairs with CO_CancelWindowClose_SalesPerson and
     ''' CO_IsSalespersonMaintenanceExtended.
     ''' </summary>
-    Public Shared Sub CO_CloseSalesPersonExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseSalesPersonExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_SalesPerson Then
@@ -666,7 +666,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsSalespersonMaintenanceExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -684,7 +684,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same sequence. CO_fExtTerritory pairs with CO_IsSalesTerritoryMaintenanceExtended.
     ''' </summary>
-    Public Shared Sub CO_CloseTerritoryExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseTerritoryExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Territory Then
@@ -700,7 +700,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsSalesTerritoryMaintenanceExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -719,7 +719,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same sequence. CO_fExtReceivables pairs with CO_CancelWindowClose_ReceivablesEntry and
     ''' CO_IsReceivablesEntryExtended.
     ''' </summary>
-    Public Shared Sub CO_CloseReceivablesExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseReceivablesExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_ReceivablesEntry Then
@@ -735,7 +735,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsReceivablesEntryExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try
@@ -753,7 +753,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same sequence as the company handler, for the receivables inquiry extension.
     ''' </summary>
-    Public Shared Sub CO_CloseReceivablesInquiryExtensionWindow(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CloseReceivablesInquiryExtensionWindow(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'close the form
             If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_ReceivablesInquiry Then
@@ -769,7 +769,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_IsReceivablesInquiryExtended = False
 
         Catch Ex As Exception
-            CO_ErrorHandler(Ex, e, g)
+            CO_ErrorHandler(Ex, sender, e)
             Throw
 
         End Try

@@ -27,13 +27,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 #Region " Start Of Inquiry Windows Calls "
     ' Serial Number Inquiry
-    Public Shared Sub CO_SerialNumberInquiryOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_SerialNumberInquiryOperations(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Serial inquiry does not assign CO_GPTable1 or CO_GPTable2. The item number is passed
         ' untrimmed, while the serial number from the scroll is trimmed.
         Try
             ' The sender is stored first. That way it is set even when a later step fails, because
             ' the empty Catch swallows every exception without logging.
-            CO_advTitaniumGP_TitaniumGP.CO_TGPSerialNumberInquiry_Sender = e
+            CO_advTitaniumGP_TitaniumGP.CO_TGPSerialNumberInquiry_Sender = sender
             'Purpose
             '   This function will extend the Window and bring
             '   it to focus.
@@ -54,10 +54,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     ' Vendor Inquiry
-    Public Shared Sub CO_VendorInquiryOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_VendorInquiryOperations(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Errors anywhere in this handler are swallowed without logging.
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPVendorInquiry_Sender = e
+            CO_advTitaniumGP_TitaniumGP.CO_TGPVendorInquiry_Sender = sender
             'Purpose
             '   This function will extend the Window and bring
             '   it to focus.
@@ -81,10 +81,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     ' Employee Inquiry
-    Public Shared Sub CO_EmployeeInquiryOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_EmployeeInquiryOperations(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Errors anywhere in this handler are swallowed without logging.
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPEmployeeInquiry_Sender = e
+            CO_advTitaniumGP_TitaniumGP.CO_TGPEmployeeInquiry_Sender = sender
             'Purpose
             '   This function will extend the Window and bring
             '   it to focus.
@@ -107,9 +107,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     ' Customer Inquiry
-    Public Shared Sub CO_CustomerInquiryOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CustomerInquiryOperations(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPCustomerInquiry_Sender = e
+            CO_advTitaniumGP_TitaniumGP.CO_TGPCustomerInquiry_Sender = sender
             'Purpose
             '   This function will extend the Window and bring
             '   it to focus.
@@ -131,10 +131,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     ' Sales Prospect Inquiry
-    Public Shared Sub CO_ProspectOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_ProspectOperations(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Errors anywhere in this handler are swallowed without logging.
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPProspect_Sender = e
+            CO_advTitaniumGP_TitaniumGP.CO_TGPProspect_Sender = sender
             'Purpose
             '   This function will extend the Window and bring
             '   it to focus.
@@ -160,14 +160,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 #Region " Start Of Transaction Entry Windows Calls "
 
     ' Apply Sales Documents
-    Public Shared Sub CO_ApplySalesDocumentOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_ApplySalesDocumentOperations(ByVal sender As Object, ByVal e As System.EventArgs)
 
         ' Cash apply passes the scrollable flag array, while the inquiries pass the navigate
         ' restriction array. Three keys are sent: customer, document number and the applied
         ' document number from the scroll row.
         Try
             ' Set the sender of this elastic to track who called it
-            CO_advTitaniumGP_TitaniumGP.CO_TGPRMCashApply_Sender = e
+            CO_advTitaniumGP_TitaniumGP.CO_TGPRMCashApply_Sender = sender
 
             ' The sender is stored before the window is extended. Every failure in this method is
             ' swallowed silently.
@@ -185,7 +185,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     ' Sales Transaction Entry
-    Public Shared Sub CO_tnSOPEntry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnSOPEntry_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             ' Only the first open records a sender; later opens keep the stored form. The sender
             ' stored here is the parent DictionaryForm of the raising window, not the window
@@ -193,7 +193,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             If CO_advTitaniumGP_TitaniumGP.CO_TGPSalesTransactionEntry_Sender Is Nothing Then
                 ' If e is not a Dexterity Window, TryCast gives Nothing and reading win.Parent
                 ' throws. The empty Catch then swallows that and the sender stays Nothing.
-                Dim win As Microsoft.Dexterity.Bridge.Window = TryCast(e, Microsoft.Dexterity.Bridge.Window)
+                Dim win As Microsoft.Dexterity.Bridge.Window = TryCast(sender, Microsoft.Dexterity.Bridge.Window)
                 CO_advTitaniumGP_TitaniumGP.CO_TGPSalesTransactionEntry_Sender = CType(win.Parent, DictionaryForm)
             End If
         Catch ex As Exception
@@ -208,10 +208,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     ' Sales Transaction Inquiry
-    Public Shared Sub CO_tnSOPInquiry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnSOPInquiry_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             If CO_advTitaniumGP_TitaniumGP.CO_TGPSalesTransactionInquiry_Sender Is Nothing Then
-                Dim win As Microsoft.Dexterity.Bridge.Window = TryCast(e, Microsoft.Dexterity.Bridge.Window)
+                Dim win As Microsoft.Dexterity.Bridge.Window = TryCast(sender, Microsoft.Dexterity.Bridge.Window)
                 CO_advTitaniumGP_TitaniumGP.CO_TGPSalesTransactionInquiry_Sender = CType(win.Parent, DictionaryForm)
             End If
         Catch ex As Exception
@@ -228,11 +228,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 
     ' Receivables Transaction Entry
-    Public Shared Sub CO_ReceivablesOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_ReceivablesOperations(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Only the sender assignment is guarded, and a failure there is logged. The extend and
         ' display calls below are outside the Try, so their exceptions reach the event caller.
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPReceivablesTransactionEntry_Sender = e
+            CO_advTitaniumGP_TitaniumGP.CO_TGPReceivablesTransactionEntry_Sender = sender
         Catch error_Renamed As Exception
             CO_advTitaniumGP_TitaniumGP.CO_advLogging(CO_advClassFactory.CO_TGPTitaniumGP, CO_advClassFactory.CO_TGPReceivablesTransactionEntry, CO_cStr_Blank, error_Renamed.Message)
         End Try
@@ -253,11 +253,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     ' Receivables Transaction Inquiry
-    Public Shared Sub CO_ReceivablesInquiryOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_ReceivablesInquiryOperations(ByVal sender As Object, ByVal e As System.EventArgs)
         ' This holds the numeric type code derived from the inquiry window's type name.
         Dim varType As Integer
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPReceivablesTransactionInquiry_Sender = e
+            CO_advTitaniumGP_TitaniumGP.CO_TGPReceivablesTransactionInquiry_Sender = sender
         Catch error_Renamed As Exception
             CO_advTitaniumGP_TitaniumGP.CO_advLogging(CO_advClassFactory.CO_TGPTitaniumGP, CO_advClassFactory.CO_TGPReceivablesTransactionInquiry, CO_cStr_Blank, error_Renamed.Message)
         End Try
@@ -300,11 +300,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 
     ' Sales Transaction Entry
-    Public Shared Sub CO_SOPEntryOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_SOPEntryOperations(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Key order is SOP type, SOP number, customer, line item number, line sequence, then a
         ' master number. The master number is looked up from the same type and number.
         Try
-            CO_advTitaniumGP_TitaniumGP.CO_TGPSalesTransactionEntry_Sender = e
+            CO_advTitaniumGP_TitaniumGP.CO_TGPSalesTransactionEntry_Sender = sender
             'Purpose
             '   This function will extend the Window and bring
             '   it to focus.

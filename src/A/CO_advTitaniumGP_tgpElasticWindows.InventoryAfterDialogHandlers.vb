@@ -16,7 +16,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     '=======CUSTOM SECTION END==================
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnInvBatch_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnInvBatch_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         ' This one command object runs both queries, so the @CompanyName parameter added for the
         ' first query is still attached when the second query runs.
         Dim lcmd As New SqlClient.SqlCommand
@@ -37,7 +37,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             Dim lgDataReader As SqlDataReader
             ' The dialog is found by a substring of its text. If the wording of the prompt
             ' changes, this handler does nothing.
-            If g.Message.Contains("Do you want to post this batch to history") Then
+            If e.Message.Contains("Do you want to post this batch to history") Then
 
                 ' Step 2:
                 ' Get the PONbr value using an SQL query that has a matching variable value 
@@ -46,7 +46,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 If CO_tnInvBatchWindow.IsOpen Then
                     ' The answer is set to Yes before any lookup runs, so the batch posts whether
                     ' or not duplicates are found. The message below only warns the user.
-                    g.Response = DialogResponse.Yes
+                    e.Response = DialogResponse.Yes
 
                     Dim gtstrSQLServer As String
                     ' A row comes back only for a company flagged with TIAlwnDupPONum = 1. The
@@ -141,7 +141,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnCustAddr_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnCustAddr_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         're-workaround for the late binding on custom forms by attaching the CO to the window after dialog
         'This CO was used to change the behavior of the X (Close Button) on the window (instead of closing window this will send
@@ -150,7 +150,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Try
             ' VB's And evaluates both sides; neither can fail here. The flag is set only when the
             ' user declines to save. The close handling elsewhere reads this flag.
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 CO_CancelWindowClose_CustAddr = True
             Else
                 ' Any other prompt or answer clears the flag, so it reflects only the most recent
@@ -163,13 +163,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnProspects_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnProspects_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         ' Works the same way as the customer address handler: only a No to the save prompt sets
         ' this window's flag, and any other dialog clears it.
         Try
             'to capture the message and the response of the user.
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 CO_CancelWindowClose_Prospects = True
             Else
                 CO_CancelWindowClose_Prospects = False
@@ -180,21 +180,21 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnSOPBatch_Cancel(ByVal e As Object, ByVal g As System.ComponentModel.CancelEventArgs)
+    Public Shared Sub CO_tnSOPBatch_Cancel(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
 
         ' Every close attempt is cancelled in this handler, whatever the user entered. The message
         ' only tells the user why.
-        g.Cancel = True
+        e.Cancel = True
         System.Windows.Forms.MessageBox.Show("SOP Batches cannot be closed unless a Supervisor Password is entered.")
 
     End Sub
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnCustomerItem_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnCustomerItem_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         Try
             'to capture the message and the response of the user.
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 CO_CancelWindowClose_CustomerItem = True
             Else
                 CO_CancelWindowClose_CustomerItem = False
@@ -204,11 +204,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnEmployee_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnEmployee_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         Try
             'to capture the message and the response of the user.
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 CO_CancelWindowClose_Employee = True
             Else
                 CO_CancelWindowClose_Employee = False
@@ -219,11 +219,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnInvTran_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnInvTran_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         Try
             'capture the message and then return the return the correct response
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 CO_CancelWindowClose_InvTran = True
             Else
                 CO_CancelWindowClose_InvTran = False
@@ -234,11 +234,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnInvXfer_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnInvXfer_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         Try
             'capture the message and then return the return the correct response
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 CO_CancelWindowClose_InvTransfer = True
             Else
                 CO_CancelWindowClose_InvTransfer = False
@@ -249,11 +249,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnIvBinToBin_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnIvBinToBin_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         Try
             'capture the message and then return the return the correct response
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 CO_CancelWindowClose_IvBinToBinTransfer = True
             Else
                 CO_CancelWindowClose_IvBinToBinTransfer = False
@@ -266,11 +266,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same rule as the other bin-to-bin handlers, kept in a separate flag for the inquiry window.
     ''' </summary>
-    Public Shared Sub CO_tnIvBinToBinInquiry_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnIvBinToBinInquiry_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         Try
             'to capture the message and the response of the user.
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 CO_CancelWindowClose_IvBinToBinInquiry = True
             Else
                 CO_CancelWindowClose_IvBinToBinInquiry = False
@@ -281,11 +281,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnIvBinToBinLot_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnIvBinToBinLot_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         Try
             'capture the message and then return the return the correct response
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 CO_CancelWindowClose_IvBinToBinLotTransfer = True
             Else
                 CO_CancelWindowClose_IvBinToBinLotTransfer = False
@@ -296,11 +296,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnIvBinToBinSerial_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnIvBinToBinSerial_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         Try
             'capture the message and then return the return the correct response
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 CO_CancelWindowClose_IvBinToBinSerialTransfer = True
             Else
                 CO_CancelWindowClose_IvBinToBinSerialTransfer = False
@@ -311,11 +311,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnIvBinToBinLotInquiry_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnIvBinToBinLotInquiry_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         Try
             'to capture the message and the response of the user.
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 CO_CancelWindowClose_IvBinToBinLotInquiry = True
             Else
                 CO_CancelWindowClose_IvBinToBinLotInquiry = False
@@ -326,11 +326,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnIvBinToBinSerialInquiry_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnIvBinToBinSerialInquiry_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         Try
             'capture the message and then return the return the correct response
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 CO_CancelWindowClose_IvBinToBinSerialInquiry = True
             Else
                 CO_CancelWindowClose_IvBinToBinSerialInquiry = False
@@ -341,11 +341,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnSiteBinMaint_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnSiteBinMaint_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         Try
             'to capture the message and the response of the user.
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 CO_CancelWindowClose_SiteBinMaint = True
             Else
                 CO_CancelWindowClose_SiteBinMaint = False
@@ -356,11 +356,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnItem_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnItem_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         Try
             'to capture the message and the response of the user.
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 CO_CancelWindowClose_Item = True
             Else
                 CO_CancelWindowClose_Item = False
@@ -371,11 +371,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
     '------------------------------------------------------------------------------------------
-    Public Shared Sub CO_tnPOEntry_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnPOEntry_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
         Try
             'to capture the message and the response of the user.
-            If g.Message.Contains("Do you want to save your changes?") And g.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
+            If e.Message.Contains("Do you want to save your changes?") And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.No Then
                 ' The flag is set before the delete checks below. A delete prompt is a different
                 ' message, so it resets this flag to False.
                 CO_CancelWindowClose_POEntry = True
@@ -385,10 +385,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             'to capture the message and the response of the user.
 
-            If g.Message.Contains("Do you want to delete the selected line?") Then
+            If e.Message.Contains("Do you want to delete the selected line?") Then
                 ' Only the PO number is passed, trimmed. The omitted argument takes its default,
                 ' so records are matched on the PO alone.
-                If g.Response = Microsoft.Dexterity.Bridge.DialogResponse.Yes Then
+                If e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Yes Then
                     ' This call runs after the user confirmed the line delete, so the extra
                     ' records go along with the line.
                     CO_DeleteRecord(CO_fExtPOEntry, False, _
@@ -397,11 +397,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 End If
             End If
 
-            If g.Message.Contains("Do you want to delete this Item Copy?") Then
+            If e.Message.Contains("Do you want to delete this Item Copy?") Then
                 ' Item number and line number are read from the current scroll row, so this must
                 ' run while the confirmed row is still the focused one. These values are passed
                 ' without trimming, unlike the line delete above.
-                If g.Response = Microsoft.Dexterity.Bridge.DialogResponse.Yes Then
+                If e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Yes Then
                     ' An empty string is passed explicitly where the line delete leaves the
                     ' argument out. Matching here also uses vendor, item, line and the Ord value.
                     CO_DeleteRecord(CO_fExtPOEntry, False, "", _

@@ -9,10 +9,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' extended, unlike the transfer handler. The lots window is checked before the serials window,
     ''' and the main inquiry window is the fallback.
     ''' </summary>
-    Public Shared Sub CO_InvTransInqOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_InvTransInqOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             'get sender
-            CO_advTitaniumGP_TitaniumGP.CO_TGPItemTransactionInquiry_Sender = CType(e, DictionaryForm)
+            CO_advTitaniumGP_TitaniumGP.CO_TGPItemTransactionInquiry_Sender = CType(sender, DictionaryForm)
 
             'get window open
             If CO_advTitaniumGP_TitaniumGP.CO_tnInvTransInquiryLotsWindow.IsOpen Then
@@ -48,7 +48,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' The error is shown first, then Throw without an argument rethrows it with its
             ' original stack, so the caller still sees the failure. Every handler here follows
             ' this pattern.
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
@@ -59,14 +59,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Extends whichever transfer window is open. The lots window takes precedence over the serials
     ''' window, and the main transfer entry window is the fallback.
     ''' </summary>
-    Public Shared Sub CO_InvTransferOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_InvTransferOperations(ByVal sender As Object, ByVal e As EventArgs)
         Dim senderError As Exception = Nothing
         Try
             ' The sender cast has its own Try, so a sender that is not a DictionaryForm does not
             ' stop the transfer window from opening. Its exception is kept, and it reaches
             ' CO_ShowError only if a later step also fails.
             Try
-                CO_advTitaniumGP_TitaniumGP.CO_TGPItemTransferEntry_Sender = CType(e, DictionaryForm)
+                CO_advTitaniumGP_TitaniumGP.CO_TGPItemTransferEntry_Sender = CType(sender, DictionaryForm)
             Catch ex As Exception
                 senderError = ex
             End Try
@@ -96,7 +96,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Catch ex As Exception
             ' CO_ShowError also receives the saved sender cast error, which is Nothing when the
             ' cast succeeded.
-            CO_ShowError(ex, e, g, senderError)
+            CO_ShowError(ex, sender, e, senderError)
             Throw
         End Try
     End Sub
@@ -104,21 +104,21 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 #End Region
 
 #Region "Site Bin Operations"
-    Public Shared Sub CO_SiteBinOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_SiteBinOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNSiteBinMaint, CO_advTitaniumGP_TitaniumGP.CO_fExtSiteBinMaint)
             ' The location code comes first, then the bin from the line scroll's current row, and
             ' both are trimmed.
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSiteBinMaint, , CO_advTitaniumGP_TitaniumGP.CO_tnSiteBinMaintWindow.LocationCode.Value.Trim, CO_advTitaniumGP_TitaniumGP.CO_tnSiteBinMaintWindow.LineScroll.Bin.Value.Trim, "", "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
 #End Region
 
 #Region "Employee Operations"
-    Public Shared Sub CO_EmployeeOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_EmployeeOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNEmployeeMaintenance, CO_advTitaniumGP_TitaniumGP.CO_fExtEmployee)
 
@@ -131,116 +131,116 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' passing empty strings for unused ones.
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtEmployee, , CO_advTitaniumGP_TitaniumGP.CO_tnEmployeeWindow.EmployeeId.Value.ToString(), "", "", "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
 #End Region
 
 #Region "Employee Deduction Operations"
-    Public Shared Sub CO_EmployeeDeductionOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_EmployeeDeductionOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNEmployeeDeduction, CO_advTitaniumGP_TitaniumGP.CO_fExtEmployeeDeduction)
             ' The employee ID comes first, then the deduction.
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtEmployeeDeduction, , CO_advTitaniumGP_TitaniumGP.CO_tnEmployeeDeductionWindow.EmployeeId.Value.ToString(), CO_advTitaniumGP_TitaniumGP.CO_tnEmployeeDeductionWindow.Deduction.Value.ToString(), "", "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
 #End Region
 
 #Region "Employee Benefit Operations"
-    Public Shared Sub CO_EmployeeBenefitOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_EmployeeBenefitOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNEmployeeBenefit, CO_advTitaniumGP_TitaniumGP.CO_fExtEmployeeBenefit)
             ' The employee ID comes first, then the benefit.
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtEmployeeBenefit, , CO_advTitaniumGP_TitaniumGP.CO_tnEmployeeBenefitWindow.EmployeeId.Value.ToString(), CO_advTitaniumGP_TitaniumGP.CO_tnEmployeeBenefitWindow.Benefit.Value.ToString(), "", "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
 #End Region
 
 #Region "Applicant Operations"
-    Public Shared Sub CO_ApplicantOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_ApplicantOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNHRApplicant, CO_advTitaniumGP_TitaniumGP.CO_fExtApplicant)
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtApplicant, , CO_advTitaniumGP_TitaniumGP.CO_tnHRApplicantWindow.ApplicantNumber.Value.ToString(), "", "", "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
 #End Region
 
 #Region "Discipline Operations"
-    Public Shared Sub CO_DisciplineOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_DisciplineOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNHRDiscipline, CO_advTitaniumGP_TitaniumGP.CO_fExtDiscipline)
             ' The discipline form is keyed by employee ID alone.
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtDiscipline, , CO_advTitaniumGP_TitaniumGP.CO_tnHRDisciplineWindow.EmpId.Value.ToString(), "", "", "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
 #End Region
 
 #Region "SY Payment Terms Operations"
-    Public Shared Sub CO_SyPaymentTermsOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_SyPaymentTermsOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNSYPaymentTerms, CO_advTitaniumGP_TitaniumGP.CO_fExtSYPaymentTerms)
             ' Among the single key handlers, only the payment terms ID is trimmed. The others pass
             ' the value as read.
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSYPaymentTerms, , CO_advTitaniumGP_TitaniumGP.CO_tnSYPaymentTermsWindow.PaymentTermsId.Value.ToString.Trim, "", "", "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
 #End Region
 
 #Region "User Setup Operations"
-    Public Shared Sub CO_UserSetupOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_UserSetupOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNUserSetup, CO_advTitaniumGP_TitaniumGP.CO_fExtUserSetup)
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtUserSetup, , CO_advTitaniumGP_TitaniumGP.CO_tnUserSetupWindow.UserId.Value.ToString(), "", "", "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
 #End Region
 
 #Region "Collections Management Operations"
-    Public Shared Sub CO_CollMgtOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CollMgtOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNCollectionsMaint, CO_advTitaniumGP_TitaniumGP.CO_fExtCollMgt)
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtCollMgt, , CO_advTitaniumGP_TitaniumGP.CO_tnCollectMgtWindow.CustomerNumber.Value.ToString(), "", "", "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
 #End Region
 
 #Region "Customer Item Operations"
-    Public Shared Sub CO_CustomerItemOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CustomerItemOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerItemMaintenance, CO_advTitaniumGP_TitaniumGP.CO_fExtCustomerItem)
             ' The customer number comes first, then the item number.
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtCustomerItem, , CO_advTitaniumGP_TitaniumGP.CO_tnCustomerItemWindow.CustomerNumber.Value.ToString(), CO_advTitaniumGP_TitaniumGP.CO_tnCustomerItemWindow.ItemNumber.Value.ToString(), "", "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
 #End Region
 
 #Region "Sales Person Operations"
-    Public Shared Sub CO_SalesPersonOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_SalesPersonOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNSalespersonMaintenance, CO_advTitaniumGP_TitaniumGP.CO_fExtSalesPrs)
 
@@ -250,14 +250,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_fExtSalesPrs.CO_GPTable2 = ""
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSalesPrs, , CO_advTitaniumGP_TitaniumGP.CO_tnSalesPersonWindow.SalespersonId.Value.ToString(), "", "", "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
 #End Region
 
 #Region "Territory Operations"
-    Public Shared Sub CO_TerritoryOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_TerritoryOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNSalesTerritoryMaintenance, CO_advTitaniumGP_TitaniumGP.CO_fExtTerritory)
 
@@ -266,14 +266,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_advTitaniumGP_TitaniumGP.CO_fExtTerritory.CO_GPTable2 = ""
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtTerritory, , CO_advTitaniumGP_TitaniumGP.CO_tnTerritoryWindow.SalesTerritory.Value.ToString(), "", "", "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
 #End Region
 
 #Region "Customer Address Operations"
-    Public Shared Sub CO_CustAddrOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CustAddrOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerAddressMaintenance, CO_advTitaniumGP_TitaniumGP.CO_fExtCustAddr)
 
@@ -283,14 +283,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' The customer number comes first, then the address code.
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtCustAddr, , CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.CustomerNumber.Value.ToString(), CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.AddressCode.Value.ToString(), "", "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
 #End Region
 
 #Region "Bill Of Materials Operations"
-    Public Shared Sub CO_BillOfMaterialsOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_BillOfMaterialsOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNBillOfMaterials, CO_advTitaniumGP_TitaniumGP.CO_fExtBOM)
 
@@ -301,21 +301,21 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' current row.
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtBOM, , CO_advTitaniumGP_TitaniumGP.CO_tnBillOfMaterialsWindow.ItemNumber.Value.ToString(), CO_advTitaniumGP_TitaniumGP.CO_tnBillOfMaterialsWindow.BmBillMaintenanceCompEntry.ComponentItemNumber.Value.ToString(), "", "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub
 #End Region
 
 #Region "Assembly Entry Operations"
-    Public Shared Sub CO_AssemblyEntryOperations(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_AssemblyEntryOperations(ByVal sender As Object, ByVal e As EventArgs)
         Try
             CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNAssemblyEntry, CO_advTitaniumGP_TitaniumGP.CO_fExtAssembly)
             ' The transaction ID comes first, then the header item number, then the item number
             ' from the line scroll's current row.
             CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtAssembly, , CO_advTitaniumGP_TitaniumGP.CO_tnAssemblyEntryWindow.TrxId.Value.ToString(), CO_advTitaniumGP_TitaniumGP.CO_tnAssemblyEntryWindow.ItemNumber.Value.ToString(), CO_advTitaniumGP_TitaniumGP.CO_tnAssemblyEntryWindow.LineScroll.ItemNumber.Value.ToString(), "", "", "")
         Catch ex As Exception
-            CO_ShowError(ex, e, g)
+            CO_ShowError(ex, sender, e)
             Throw
         End Try
     End Sub

@@ -8,10 +8,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' opening window in its own shared sender field. It checks the user's permission for that
     ''' window. If access is granted and the window is not yet extended, it queues the extension.
     ''' </summary>
-    Public Shared Sub CO_tnInvTransactionLots_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_tnInvTransactionLots_OpenElastic(ByVal sender As Object, ByVal e As EventArgs)
         ' TryCast yields Nothing when e is not a Window. The Parent access below then throws, and
         ' the empty Catch leaves the stored sender at whatever an earlier open set.
-        Dim win As Window = TryCast(e, Window)
+        Dim win As Window = TryCast(sender, Window)
         Try
             ' The parent is stored before the permission check, so it is recorded even when the
             ' window is not extended.
@@ -36,8 +36,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNInvTransactionLot, CO_advTitaniumGP_TitaniumGP.CO_fExtInvTransactionLot)
         End If
     End Sub
-    Public Shared Sub CO_tnInvTransactionSerials_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim win As Window = TryCast(e, Window)
+    Public Shared Sub CO_tnInvTransactionSerials_OpenElastic(ByVal sender As Object, ByVal e As EventArgs)
+        Dim win As Window = TryCast(sender, Window)
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransactionSerial_Sender = win.Parent
         Catch ex As Exception
@@ -52,8 +52,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNInvTransactionSerial, CO_advTitaniumGP_TitaniumGP.CO_fExtInvTransactionSerial)
         End If
     End Sub
-    Public Shared Sub CO_tnInvTranInq_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim win As Window = TryCast(e, Window)
+    Public Shared Sub CO_tnInvTranInq_OpenElastic(ByVal sender As Object, ByVal e As EventArgs)
+        Dim win As Window = TryCast(sender, Window)
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPItemTransactionInquiry_Sender = win.Parent
         Catch ex As Exception
@@ -66,8 +66,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNItemTransInquiry, CO_advTitaniumGP_TitaniumGP.CO_fExtInvTransInq)
         End If
     End Sub
-    Public Shared Sub CO_tnInvTransactionInqLots_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim win As Window = TryCast(e, Window)
+    Public Shared Sub CO_tnInvTransactionInqLots_OpenElastic(ByVal sender As Object, ByVal e As EventArgs)
+        Dim win As Window = TryCast(sender, Window)
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransactionInquiryLot_Sender = win.Parent
         Catch ex As Exception
@@ -80,8 +80,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNInvTransInquiryLot, CO_advTitaniumGP_TitaniumGP.CO_fExtInvTransInquiryLot)
         End If
     End Sub
-    Public Shared Sub CO_tnInvTransactionInqSerials_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim win As Window = TryCast(e, Window)
+    Public Shared Sub CO_tnInvTransactionInqSerials_OpenElastic(ByVal sender As Object, ByVal e As EventArgs)
+        Dim win As Window = TryCast(sender, Window)
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransactionInquirySerial_Sender = win.Parent
         Catch ex As Exception
@@ -95,8 +95,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnInvXfer_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim win As Window = TryCast(e, Window)
+    Public Shared Sub CO_tnInvXfer_OpenElastic(ByVal sender As Object, ByVal e As EventArgs)
+        Dim win As Window = TryCast(sender, Window)
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPItemTransferEntry_Sender = win.Parent
         Catch ex As Exception
@@ -109,8 +109,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNItemTransferEntry, CO_advTitaniumGP_TitaniumGP.CO_fExtInvTransfer)
         End If
     End Sub
-    Public Shared Sub CO_tnInvTransferLots_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim win As Window = TryCast(e, Window)
+    Public Shared Sub CO_tnInvTransferLots_OpenElastic(ByVal sender As Object, ByVal e As EventArgs)
+        Dim win As Window = TryCast(sender, Window)
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransferLot_Sender = win.Parent
         Catch ex As Exception
@@ -123,8 +123,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNInvTransferLot, CO_advTitaniumGP_TitaniumGP.CO_fExtInvTransferLot)
         End If
     End Sub
-    Public Shared Sub CO_tnInvTransferSerials_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim win As Window = TryCast(e, Window)
+    Public Shared Sub CO_tnInvTransferSerials_OpenElastic(ByVal sender As Object, ByVal e As EventArgs)
+        Dim win As Window = TryCast(sender, Window)
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPInvTransferSerial_Sender = win.Parent
         Catch ex As Exception
@@ -141,8 +141,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' The sender stored here is separate from the one set by the bin-to-bin inquiry handler. Each
     ''' window keeps its own shared field.
     ''' </summary>
-    Public Shared Sub CO_IvBinToBin_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim win As Window = TryCast(e, Window)
+    Public Shared Sub CO_IvBinToBin_OpenElastic(ByVal sender As Object, ByVal e As EventArgs)
+        Dim win As Window = TryCast(sender, Window)
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPIvBinToBinTransfer_Sender = win.Parent
         Catch ex As Exception
@@ -160,7 +160,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Unlike the other handlers, this one and the serials handler below store no parent form. Only
     ''' the permission check and extension run here.
     ''' </summary>
-    Public Shared Sub CO_IvBinToBinLots_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_IvBinToBinLots_OpenElastic(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim I_CheckSecurity As String = "zTitaniumGP_Security"
         If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(I_CheckSecurity, CO_advTitaniumGP_TitaniumGP.CO_sWNIvBinToBinLot, Dynamics.Globals.UserId.Value.ToString, , _
@@ -169,7 +169,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNIvBinToBinLot, CO_advTitaniumGP_TitaniumGP.CO_fExtIvBinToBinLot)
         End If
     End Sub
-    Public Shared Sub CO_IvBinToBinSerials_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_IvBinToBinSerials_OpenElastic(ByVal sender As Object, ByVal e As EventArgs)
 
         Dim I_CheckSecurity As String = "zTitaniumGP_Security"
         If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(I_CheckSecurity, CO_advTitaniumGP_TitaniumGP.CO_sWNIvBinToBinSerial, Dynamics.Globals.UserId.Value.ToString, , _
@@ -178,8 +178,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNIvBinToBinSerial, CO_advTitaniumGP_TitaniumGP.CO_fExtIvBinToBinSerial)
         End If
     End Sub
-    Public Shared Sub CO_IvBinToBinInquiry_OpenElastic(ByVal e As Object, ByVal g As EventArgs)
-        Dim win As Window = TryCast(e, Window)
+    Public Shared Sub CO_IvBinToBinInquiry_OpenElastic(ByVal sender As Object, ByVal e As EventArgs)
+        Dim win As Window = TryCast(sender, Window)
         Try
             CO_advTitaniumGP_TitaniumGP.CO_TGPIvBinToBinInquiry_Sender = win.Parent
         Catch ex As Exception

@@ -12,7 +12,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' matches System.EventHandler so it can be attached to the close event. Neither argument is
     ''' read.
     ''' </summary>
-    Public Shared Sub CO_CloseBillOfMaterialsExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseBillOfMaterialsExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         ' The cancel flag is one-shot. When it is set, this close event only clears it and leaves
         ' the companion window and its open flag alone, so the next close of the screen goes
@@ -51,7 +51,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the Assembly Entry companion, using its own cancel flag, window
     ''' reference and open flag.
     ''' </summary>
-    Public Shared Sub CO_CloseAssemblyEntryExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseAssemblyEntryExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_AssemblyEntry Then
         
@@ -77,7 +77,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the Assembly Inquiry companion, using its own cancel flag, window
     ''' reference and open flag.
     ''' </summary>
-    Public Shared Sub CO_CloseAssemblyInquiryExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseAssemblyInquiryExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_AssemblyInquiry Then
         
@@ -103,7 +103,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the Item Currency companion. A set cancel flag is consumed and nothing
     ''' is closed.
     ''' </summary>
-    Public Shared Sub CO_CloseItemCurrencyExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseItemCurrencyExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_ItemCurrency Then
             CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_ItemCurrency = False
         Else
@@ -119,7 +119,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the Price Sheet companion, using its own cancel flag, window reference
     ''' and open flag.
     ''' </summary>
-    Public Shared Sub CO_ClosePriceSheetExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_ClosePriceSheetExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_PriceSheet Then
         
@@ -145,7 +145,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the Item Price List companion, using its own cancel flag, window
     ''' reference and open flag.
     ''' </summary>
-    Public Shared Sub CO_CloseItemPriceListExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseItemPriceListExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_ItemPriceList Then
         
@@ -171,7 +171,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the Item Vendor companion, using its own cancel flag, window reference
     ''' and open flag.
     ''' </summary>
-    Public Shared Sub CO_CloseItemVendorExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseItemVendorExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_ItemVendor Then
         
@@ -193,7 +193,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
     
-    Public Shared Sub CO_CloseCollMgtExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseCollMgtExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Site Then
             CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Site = False
         Else
@@ -209,7 +209,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the Site Maintenance companion. A set cancel flag is consumed and
     ''' nothing is closed.
     ''' </summary>
-    Public Shared Sub CO_CloseSiteExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseSiteExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Site Then
         
@@ -235,7 +235,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the Item Resource Planning companion, using its own cancel flag, window
     ''' reference and open flag.
     ''' </summary>
-    Public Shared Sub CO_CloseItemResourcePlanningExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseItemResourcePlanningExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_ItemResourcePlanning Then
         
@@ -261,7 +261,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the Item Quantities companion, using its own cancel flag, window
     ''' reference and open flag.
     ''' </summary>
-    Public Shared Sub CO_CloseItemQuantitiesExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseItemQuantitiesExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_ItemQuantities Then
         
@@ -287,7 +287,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the inventory transaction entry companion, using its own cancel flag,
     ''' window reference and open flag.
     ''' </summary>
-    Public Shared Sub CO_CloseInvTranExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseInvTranExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_InvTran Then
         
@@ -313,7 +313,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the transaction lots companion. A set cancel flag is consumed and
     ''' nothing is closed.
     ''' </summary>
-    Public Shared Sub CO_CloseInvTransactionLotsWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseInvTransactionLotsWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_InvTransactionLots Then
         
@@ -335,7 +335,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_CloseInvTransactionSerialsWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseInvTransactionSerialsWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_InvTransactionSerials Then
         
@@ -361,7 +361,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the inventory transaction inquiry companion, using its own cancel flag,
     ''' window reference and open flag.
     ''' </summary>
-    Public Shared Sub CO_CloseInvTranInquiryExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseInvTranInquiryExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_InvTranInq Then
         
@@ -387,7 +387,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the transaction inquiry lots companion. A set cancel flag is consumed
     ''' and nothing is closed.
     ''' </summary>
-    Public Shared Sub CO_CloseInvTransactionInquiryLotsWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseInvTransactionInquiryLotsWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_InvTransInqLots Then
         
@@ -413,7 +413,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the transaction inquiry serials companion. A set cancel flag is
     ''' consumed and nothing is closed.
     ''' </summary>
-    Public Shared Sub CO_CloseInvTransactionInquirySerialsWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseInvTransactionInquirySerialsWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_InvTransInqSerials Then
         
@@ -439,7 +439,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the inventory transfer companion, using its own cancel flag, window
     ''' reference and open flag.
     ''' </summary>
-    Public Shared Sub CO_CloseInvTransferExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseInvTransferExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_InvTransfer Then
             CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_InvTransfer = False
         Else
@@ -456,7 +456,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the transfer lots companion. A set cancel flag is consumed and nothing
     ''' is closed.
     ''' </summary>
-    Public Shared Sub CO_CloseInvTransferLotsWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseInvTransferLotsWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_InvTransferLots Then
         
@@ -482,7 +482,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the transfer serials companion. A set cancel flag is consumed and
     ''' nothing is closed.
     ''' </summary>
-    Public Shared Sub CO_CloseInvTransferSerialsWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseInvTransferSerialsWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_InvTransferSerials Then
         
@@ -508,7 +508,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same close steps for the Site Bin Maintenance companion, using its own cancel flag, window
     ''' reference and open flag.
     ''' </summary>
-    Public Shared Sub CO_CloseSiteBinMaintExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseSiteBinMaintExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         
         If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_SiteBinMaint Then
         

@@ -16,13 +16,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' reach it, then attaches the extended panel. It does this only if the licence and settings
     ''' check approves and the panel is reported as not yet extended.
     ''' </summary>
-    Public Shared Sub CO_tnSite_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnSite_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim win As Window
         ' If e is not a Window, TryCast returns Nothing and reading Parent throws. The empty catch
         ' swallows that and leaves the stored sender as it was, and the check below still runs.
         Try
-            win = TryCast(e, Window)
+            win = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPSiteMaintenance_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
@@ -42,11 +42,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same pattern as the site handler, for the bill of materials window and its panel.
     ''' </summary>
-    Public Shared Sub CO_tnBillOfMaterials_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnBillOfMaterials_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim win As Window
         Try
-            win = TryCast(e, Window)
+            win = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPBillOfMaterials_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
@@ -63,11 +63,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same pattern as the site handler, for the assembly entry window.
     ''' </summary>
-    Public Shared Sub CO_tnAssemblyEntry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnAssemblyEntry_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim win As Window
         Try
-            win = TryCast(e, Window)
+            win = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPAssemblyEntry_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
@@ -84,11 +84,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same pattern as the site handler, for the assembly inquiry window and its own panel.
     ''' </summary>
-    Public Shared Sub CO_tnAssemblyInquiry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnAssemblyInquiry_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim win As Window
         Try
-            win = TryCast(e, Window)
+            win = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPAssemblyInquiry_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
@@ -105,11 +105,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same pattern as the site handler, for the item resource planning window.
     ''' </summary>
-    Public Shared Sub CO_tnItemResourcePlanning_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnItemResourcePlanning_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim win As Window
         Try
-            win = TryCast(e, Window)
+            win = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPItemResourcePlanning_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
@@ -126,11 +126,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same pattern as the site handler, for the sales territory maintenance window.
     ''' </summary>
-    Public Shared Sub CO_tnTerritory_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnTerritory_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim win As Window
         Try
-            win = TryCast(e, Window)
+            win = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPSalesTerritoryMaintenance_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
@@ -147,11 +147,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same pattern as the site handler, for the vendor address maintenance window.
     ''' </summary>
-    Public Shared Sub CO_tnVendAddr_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnVendAddr_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim win As Window
         Try
-            win = TryCast(e, Window)
+            win = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPVendorAddressMaintenance_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
@@ -168,11 +168,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same pattern as the site handler, for the vendor maintenance window.
     ''' </summary>
-    Public Shared Sub CO_tnVendor_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnVendor_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim win As Window
         Try
-            win = TryCast(e, Window)
+            win = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPVendorMaintenance_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
@@ -189,11 +189,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same pattern as the site handler, for the transaction dimension code window.
     ''' </summary>
-    Public Shared Sub CO_tnAATrxDim_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnAATrxDim_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim win As Window
         Try
-            win = TryCast(e, Window)
+            win = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPAATrxDimCodeMnt_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
@@ -210,11 +210,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same pattern as the site handler, for the collections maintenance window.
     ''' </summary>
-    Public Shared Sub CO_tnCollMgt_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnCollMgt_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim win As Window
         Try
-            win = TryCast(e, Window)
+            win = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPCollectionsMaint_Sender = CType(win.Parent, DictionaryForm)
 
         Catch ex As Exception
@@ -232,7 +232,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Attaches the sales inquiry panel and fills it from the document currently shown in the
     ''' inquiry window.
     ''' </summary>
-    Public Shared Sub CO_SOPInquiryOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_SOPInquiryOperations(ByVal sender As Object, ByVal e As System.EventArgs)
 
         ' Unlike the open handlers, no configuration check or extension test runs before this
         ' call.
@@ -252,7 +252,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Attaches the vendor address panel and shows the record for the current vendor id and address
     ''' code.
     ''' </summary>
-    Public Shared Sub CO_VendorAddressOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_VendorAddressOperations(ByVal sender As Object, ByVal e As System.EventArgs)
 
         CO_ExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNVendorAddressMaintenance, CO_advTitaniumGP_TitaniumGP.CO_fExtVendAddr)
         CO_advTitaniumGP_TitaniumGP.CO_fExtVendAddr.CO_GPTable1 = "PM00200"

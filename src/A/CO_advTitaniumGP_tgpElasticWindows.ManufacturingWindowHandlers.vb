@@ -4,11 +4,11 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     '******************* Manufacturing Order Entry *************************
-    Public Shared Sub CO_tnMOEntry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnMOEntry_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim win As Microsoft.Dexterity.Bridge.Window
         Try
             If CO_TGPManufacturingOrderEntry_Sender Is Nothing Then
-                win = TryCast(e, Microsoft.Dexterity.Bridge.Window)
+                win = TryCast(sender, Microsoft.Dexterity.Bridge.Window)
                 ' The sender is captured only once per host form. If e is not a Bridge window,
                 ' TryCast gives Nothing and win.Parent throws. The empty Catch swallows that, so
                 ' the sender stays Nothing and is tried again on the next open.
@@ -26,13 +26,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DelayExtendWindow(CO_sWNMOEntry, CO_fExtMOEntry)
         End If
     End Sub
-    Public Shared Sub CO_tnMOEntry_Change(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnMOEntry_Change(ByVal sender As Object, ByVal e As System.EventArgs)
         ' The second argument is the inverse of the extended flag. Only the order number is passed
         ' as a key, and the other five key slots stay empty.
         CO_DisplayRecord(CO_fExtMOEntry, Not CO_IsMOEntryExtended, CO_tnMFGOrderEntryWindow.ManufactureOrder.Value.ToString, "", "", "", "", "")
     End Sub
 
-    Public Shared Sub CO_CloseMOEntryExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseMOEntryExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         ' A set cancel flag swallows exactly one close. The flag is cleared and the extension
         ' window stays open, so the next close goes through.
         If CO_CancelWindowClose_MOEntry = True Then
@@ -50,18 +50,18 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_IsMOEntryExtended = False
         End If
     End Sub
-    Public Shared Sub CO_MRPItemInquiryOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_MRPItemInquiryOperations(ByVal sender As Object, ByVal e As System.EventArgs)
         ' The extend call runs before the display call, which then reads the same form field and
         ' extended flag.
         CO_ExtendWindow(CO_sWNMRPItemInquiry, CO_fExtMRPItemInquiry)
         CO_DisplayRecord(CO_fExtMRPItemInquiry, Not CO_IsMRPItemInquiryExtended, CO_tnMRPItemInquiryWindow.ItemNumber.Value.ToString, "", "", "", "", "")
     End Sub
 
-    Public Shared Sub CO_tnMRPItemInquiry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnMRPItemInquiry_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim win As Microsoft.Dexterity.Bridge.Window
         Try
             If CO_TGPMRPItemInquiry_Sender Is Nothing Then
-                win = TryCast(e, Microsoft.Dexterity.Bridge.Window)
+                win = TryCast(sender, Microsoft.Dexterity.Bridge.Window)
                 ' Same one-time sender capture as the order entry handler; a failure leaves the
                 ' sender Nothing for a retry.
                 CO_TGPMRPItemInquiry_Sender = CType(win.Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
@@ -74,10 +74,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DelayExtendWindow(CO_sWNMRPItemInquiry, CO_fExtMRPItemInquiry)
         End If
     End Sub
-    Public Shared Sub CO_tnMRPItemInquiry_Change(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnMRPItemInquiry_Change(ByVal sender As Object, ByVal e As System.EventArgs)
         CO_DisplayRecord(CO_fExtMRPItemInquiry, Not CO_IsMRPItemInquiryExtended, CO_tnMRPItemInquiryWindow.ItemNumber.Value.ToString, "", "", "", "", "")
     End Sub
-    Public Shared Sub CO_CloseMRPItemInquiryExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseMRPItemInquiryExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         ' One close is swallowed while the cancel flag is set, as in the order entry handler.
         If CO_CancelWindowCLose_MRPItemInquiry = True Then
             CO_CancelWindowCLose_MRPItemInquiry = False
@@ -92,15 +92,15 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_MRPWorkbenchOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_MRPWorkbenchOperations(ByVal sender As Object, ByVal e As System.EventArgs)
         CO_ExtendWindow(CO_sWNMRPWorkbench, CO_fExtMRPWorkbench)
         CO_DisplayRecord(CO_fExtMRPWorkbench, Not CO_IsMRPWorkbenchExtended, CO_tnMRPWorkbenchWindow.ItemNumber.Value.ToString, "", "", "", "", "")
     End Sub
-    Public Shared Sub CO_tnMRPWorkbench_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnMRPWorkbench_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim win As Microsoft.Dexterity.Bridge.Window
         Try
             If CO_TGPMRPWorkbench_Sender Is Nothing Then
-                win = TryCast(e, Microsoft.Dexterity.Bridge.Window)
+                win = TryCast(sender, Microsoft.Dexterity.Bridge.Window)
                 ' Same one-time sender capture as the order entry handler; a failure leaves the
                 ' sender Nothing for a retry.
                 CO_TGPMRPWorkbench_Sender = CType(win.Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
@@ -113,10 +113,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DelayExtendWindow(CO_sWNMRPWorkbench, CO_fExtMRPWorkbench)
         End If
     End Sub
-    Public Shared Sub CO_tnMRPWorkbench_Change(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnMRPWorkbench_Change(ByVal sender As Object, ByVal e As System.EventArgs)
         CO_DisplayRecord(CO_fExtMRPWorkbench, Not CO_IsMRPWorkbenchExtended, CO_tnMRPWorkbenchWindow.ItemNumber.Value.ToString, "", "", "", "", "")
     End Sub
-    Public Shared Sub CO_CloseMRPWorkbenchExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseMRPWorkbenchExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         ' One close is swallowed while the cancel flag is set, as in the order entry handler.
         If CO_CancelWindowClose_MRPWorkbench = True Then
             CO_CancelWindowClose_MRPWorkbench = False
@@ -131,15 +131,15 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_MFGBOMEntryOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_MFGBOMEntryOperations(ByVal sender As Object, ByVal e As System.EventArgs)
         CO_ExtendWindow(CO_sWNMFGBillOfMaterialsEntry, CO_fExtMFGBOMEntry)
         CO_DisplayRecord(CO_fExtMFGBOMEntry, Not CO_IsMFGBOMEntryExtended, CO_tnMFGBOMEntryWindow.ItemNumber.Value.ToString, "", "", "", "", "")
     End Sub
-    Public Shared Sub CO_tnMFGBOMEntry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnMFGBOMEntry_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim win As Microsoft.Dexterity.Bridge.Window
         Try
             If CO_TGPMFGBOMEntry_Sender Is Nothing Then
-                win = TryCast(e, Microsoft.Dexterity.Bridge.Window)
+                win = TryCast(sender, Microsoft.Dexterity.Bridge.Window)
                 ' Same one-time sender capture as the order entry handler; a failure leaves the
                 ' sender Nothing for a retry.
                 CO_TGPMFGBOMEntry_Sender = CType(win.Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
@@ -152,10 +152,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DelayExtendWindow(CO_sWNMFGBillOfMaterialsEntry, CO_fExtMFGBOMEntry)
         End If
     End Sub
-    Public Shared Sub CO_tnMFGBOMEntry_Change(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnMFGBOMEntry_Change(ByVal sender As Object, ByVal e As System.EventArgs)
         CO_DisplayRecord(CO_fExtMFGBOMEntry, Not CO_IsMFGBOMEntryExtended, CO_tnMFGBOMEntryWindow.ItemNumber.Value.ToString, "", "", "", "", "")
     End Sub
-    Public Shared Sub CO_CloseMFGBOMEntryExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseMFGBOMEntryExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         ' One close is swallowed while the cancel flag is set, as in the order entry handler.
         If CO_CancelWindowClose_MFGBOMEntry = True Then
             CO_CancelWindowClose_MFGBOMEntry = False
@@ -170,15 +170,15 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_MFGBOMViewOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_MFGBOMViewOperations(ByVal sender As Object, ByVal e As System.EventArgs)
         CO_ExtendWindow(CO_sWNMFGBillOfMaterialsView, CO_fExtMFGBOMView)
         CO_DisplayRecord(CO_fExtMFGBOMView, Not CO_IsMFGBOMViewExtended, CO_tnMFGBOMViewWindow.ItemNumber.Value.ToString, "", "", "", "", "")
     End Sub
-    Public Shared Sub CO_tnMFGBOMView_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnMFGBOMView_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim win As Microsoft.Dexterity.Bridge.Window
         Try
             If CO_TGPMFGBOMView_Sender Is Nothing Then
-                win = TryCast(e, Microsoft.Dexterity.Bridge.Window)
+                win = TryCast(sender, Microsoft.Dexterity.Bridge.Window)
                 ' Same one-time sender capture as the order entry handler; a failure leaves the
                 ' sender Nothing for a retry.
                 CO_TGPMFGBOMView_Sender = CType(win.Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
@@ -191,10 +191,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             CO_DelayExtendWindow(CO_sWNMFGBillOfMaterialsView, CO_fExtMFGBOMView)
         End If
     End Sub
-    Public Shared Sub CO_tnMFGBOMView_Change(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnMFGBOMView_Change(ByVal sender As Object, ByVal e As System.EventArgs)
         CO_DisplayRecord(CO_fExtMFGBOMView, Not CO_IsMFGBOMViewExtended, CO_tnMFGBOMViewWindow.ItemNumber.Value.ToString, "", "", "", "", "")
     End Sub
-    Public Shared Sub CO_CloseMFGBOMViewExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CloseMFGBOMViewExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
         ' One close is swallowed while the cancel flag is set, as in the order entry handler.
         If CO_CancelWindowClose_MFGBOMView = True Then
             CO_CancelWindowClose_MFGBOMView = False
@@ -210,14 +210,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_VendorOperations(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_VendorOperations(ByVal sender As Object, ByVal e As System.EventArgs)
         CO_ExtendWindow(CO_sWNVendorMaintenance, CO_fExtVendor)
         ' Only the vendor ID is passed as a key.
         CO_DisplayRecord(CO_fExtVendor, Not CO_IsVendorExtended, CO_tnVendorWindow.VendorId.Value.ToString, "", "", "", "", "")
     End Sub
 
 
-    Public Shared Sub CO_tnInternetAddress_DisplayRecord(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnInternetAddress_DisplayRecord(ByVal sender As Object, ByVal e As System.EventArgs)
         ' This host keys its record on three fields: master type, master ID and address code. The
         ' remaining three slots stay empty.
         CO_DisplayRecord(CO_fExtInternetAddress, Not CO_IsInternetAddressExtended, CO_tnInternetAddressWindow.LocalMasterType.Value.ToString, CO_tnInternetAddressWindow.MasterId.Value.ToString, CO_tnInternetAddressWindow.AddressCode.Value.ToString, "", "", "")

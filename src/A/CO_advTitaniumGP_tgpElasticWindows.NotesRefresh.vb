@@ -161,7 +161,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Opens the note form for the sales document shown in the entry window. The ORKEY lookup is
     ''' the same as in the refresh.
     ''' </summary>
-    Public Shared Sub CO_btnNewNote_SalesTransactionEntry(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnNewNote_SalesTransactionEntry(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim CO_oSql As New SqlClient.SqlCommand
 
         Dim CO_KeyID As String

@@ -19,7 +19,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' Unlike the other save handlers here, this one has no visibility or action-key check, so it
 	''' updates and clears on every call.
 	''' </summary>
-	Public Shared Sub CO_tnPayablesDist_SaveRecord(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnPayablesDist_SaveRecord(ByVal sender As Object, ByVal e As System.EventArgs)
 		' The catch rethrows with a bare Throw, which keeps the original stack trace; any failure
 		' reaches the caller and the lines after the failing call are skipped.
 		Try		
@@ -53,7 +53,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvTran_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvTran_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 
 		Try			
 
@@ -65,10 +65,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 #If Not GPVER = 8 Then
                 ' MOD01 > >
-				If e.ActionKey = 77702 Then
+				If sender.ActionKey = 77702 Then
 #Else
                 ' MOD01 < <
-                If e.Key = 77702 Then
+                If sender.Key = 77702 Then
 #End If
 					' The record is keyed by document type, document number, item number and line
 					' sequence number. The last two key slots are passed empty.
@@ -92,7 +92,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvTran_Line_Update(ByVal e As Object, ByVal g As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvTran_Line_Update(ByVal sender As Object, ByVal e As System.EventArgs)
 
 		Try			
 
@@ -121,7 +121,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvTran_Line_Change(ByVal e As Object, ByVal g As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvTran_Line_Change(ByVal sender As Object, ByVal e As System.EventArgs)
 
 		Try			
 
@@ -161,7 +161,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvTransactions_LotsRemoveAll(ByVal e As Object, ByVal g As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvTransactions_LotsRemoveAll(ByVal sender As Object, ByVal e As System.EventArgs)
 
 		Try			
 
@@ -180,7 +180,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvTransactions_LotsRemoveOne(ByVal e As Object, ByVal g As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvTransactions_LotsRemoveOne(ByVal sender As Object, ByVal e As System.EventArgs)
 
 		Try			
 
@@ -198,7 +198,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvTransactions_SerialsRemoveAll(ByVal e As Object, ByVal g As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvTransactions_SerialsRemoveAll(ByVal sender As Object, ByVal e As System.EventArgs)
 
 		Try			
 
@@ -215,7 +215,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvTransactions_SerialsRemoveOne(ByVal e As Object, ByVal g As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvTransactions_SerialsRemoveOne(ByVal sender As Object, ByVal e As System.EventArgs)
 
 		Try			
 
@@ -234,7 +234,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvXfer_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvXfer_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 
 		Try			
 			
@@ -244,10 +244,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 			If CO_tnInvTransferWindow.Visible = True Then
 #If Not GPVER = 8 Then
                 ' MOD01 > >
-				If e.ActionKey = 77702 Then
+				If sender.ActionKey = 77702 Then
 #Else
                 ' MOD01 < <
-                If e.Key = 77702 Then
+                If sender.Key = 77702 Then
 #End If					
 					Dim vSaveOK	As	Object
 
@@ -269,7 +269,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnSiteBinMaint_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public	Shared	Sub	CO_tnSiteBinMaint_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 
 		Try					
 
@@ -300,7 +300,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvTransfer_Line_Update(ByVal e As Object, ByVal g As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvTransfer_Line_Update(ByVal sender As Object, ByVal e As System.EventArgs)
 
 		Try			
 			Dim vSaveOK	As	Object
@@ -318,7 +318,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvTransfer_Line_Change(ByVal e As Object, ByVal g	As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvTransfer_Line_Change(ByVal sender As Object, ByVal e	As System.EventArgs)
 
 		Try
 
@@ -339,7 +339,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public Shared Sub CO_tnInvTransfers_LotsRemoveAll(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnInvTransfers_LotsRemoveAll(ByVal sender As Object, ByVal e As System.EventArgs)
 
 		Try
 
@@ -357,7 +357,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvTransfers_LotsRemoveOne(ByVal e As Object, ByVal g As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvTransfers_LotsRemoveOne(ByVal sender As Object, ByVal e As System.EventArgs)
 
 		Try			
 
@@ -374,7 +374,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvTransfers_SerialsRemoveAll(ByVal e As Object, ByVal g As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvTransfers_SerialsRemoveAll(ByVal sender As Object, ByVal e As System.EventArgs)
 
 		Try			
 
@@ -393,7 +393,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	''' </summary>
 	''' <param name="e">The object on which the event occurred.</param>
 	''' <param name="g">The System.EventArgs of the event.</param>
-	Public	Shared	Sub	CO_tnInvTransfers_SerialsRemoveOne(ByVal e As Object, ByVal g As System.EventArgs)
+	Public	Shared	Sub	CO_tnInvTransfers_SerialsRemoveOne(ByVal sender As Object, ByVal e As System.EventArgs)
 
 		Try			
 
@@ -423,7 +423,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 		''' </summary>
 		''' <param name="e">The object on which the event occurred.</param>
 		''' <param name="g">The System.EventArgs of the event.</param>
-	Public Shared Sub	CO_tnEmployee_Save(ByVal e As Object, ByVal g	As System.EventArgs)
+	Public Shared Sub	CO_tnEmployee_Save(ByVal sender As Object, ByVal e	As System.EventArgs)
 
 		Try
 
@@ -432,10 +432,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 			If CO_tnEmployeeWindow.Visible = True Then
 #If Not GPVER = 8 Then
                 ' MOD01 > >
-                If e.ActionKey = 77702 Then
+                If sender.ActionKey = 77702 Then
 #Else
                 ' MOD01 < <
-                If e.Key = 77702 Then
+                If sender.Key = 77702 Then
 #End If
 					' The employee ID is the whole key. The remaining five slots are empty.
 					CO_UpdateRecord(CO_fExtEmployee, CO_tnEmployeeWindow.EmployeeId.Value.ToString, "", "", "", "", "")

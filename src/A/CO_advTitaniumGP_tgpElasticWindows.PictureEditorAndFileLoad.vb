@@ -27,7 +27,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 
 #Region "Expand Picture"
-    Public Shared Sub CO_btnPicDelete_Click(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnPicDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim JE As CO_advTitaniumGP_ExpandPic
             JE = New CO_advTitaniumGP_ExpandPic
@@ -36,7 +36,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             Dim PicturePath(4) As String
             ' The command value is split on backslashes; segment 1 names the form, segment 2 the
             ' list item control and segment 3 the picture box.
-            PicturePath = e.ClientCommand.Value.Split("\")
+            PicturePath = sender.ClientCommand.Value.Split("\")
             CurrentForm = CO_GetExtForm(PicturePath(1))
 
 
@@ -53,7 +53,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End Try
     End Sub
 
-    Public Shared Sub CO_btnEditor_Click(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnEditor_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
             Dim PicturePath() As String
@@ -68,7 +68,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             Dim CurrentForm As DexUIForm
             Dim rtfbox2 As daltaDex.advRichTextBox
             Try
-                PicturePath = e.ClientCommand.Value.Split("\")
+                PicturePath = sender.ClientCommand.Value.Split("\")
                 CurrentForm = CO_GetExtForm("AddEmailTaskPaneWindowElastic")
                 CurrentForm.TopMost = CO_TopMostRTFEditor
                 ' If anything in this Try fails, the Catch looks the box up again with segments 6
@@ -96,14 +96,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 
 
-    Public Shared Sub CO_btnBold_Click(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnBold_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Try
 
 
             Dim PicturePath() As String
             ReDim PicturePath(UBound(D_TitaniumGPClickerCommand) - 3)
-            PicturePath = e.ClientCommand.Value.Split("\")
+            PicturePath = sender.ClientCommand.Value.Split("\")
 
             Dim CurrentForm As DexUIForm
             Dim rtfbox2 As daltaDex.advRichTextBox
@@ -139,11 +139,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End Try
     End Sub
 
-    Public Shared Sub CO_btnHighlight_Click(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnHighlight_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim PicturePath() As String
             ReDim PicturePath(4)
-            PicturePath = e.ClientCommand.Value.Split("\")
+            PicturePath = sender.ClientCommand.Value.Split("\")
 
 
             Dim CurrentForm As DexUIForm
@@ -171,7 +171,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 #Region "File Attachment"
 
 
-    Public Shared Sub CO_btnFileLoad_Click(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnFileLoad_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Try
 
@@ -181,7 +181,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             Dim LoadingImageList As ImageList
             LoadingImageList = New ImageList
 
-            PicturePath = e.ClientCommand.Value.Split("\")
+            PicturePath = sender.ClientCommand.Value.Split("\")
 
             Dim CurrentForm As DexUIForm
 

@@ -12,12 +12,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' already extended, it schedules the extension to run again. The other OpenElastic handlers in
     ''' this class follow the same two steps for their own window and fields.
     ''' </summary>
-    Public Shared Sub CO_tnApplySalesDoc_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnApplySalesDoc_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim fWindow As Window
         Try
             ' If e is not a Window, TryCast returns Nothing instead of throwing, so the failure
             ' shows up on the next line.
-            fWindow = TryCast(e, Window)
+            fWindow = TryCast(sender, Window)
             ' With a Nothing window, reading Parent throws, and a parent that is not a
             ' DictionaryForm makes the cast throw. Either exception is swallowed, so the sender
             ' field keeps the form it held before. The sender is recorded whether or not the
@@ -45,10 +45,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps as the Apply Sales Document handler, applied to the Edit Payables Check Batch
     ''' window and its own sender field and extension flag.
     ''' </summary>
-    Public Shared Sub CO_tnEditPayablesCheckBatch_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnEditPayablesCheckBatch_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim fWindow As Window
         Try
-            fWindow = TryCast(e, Window)
+            fWindow = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPEditPayablesCheckBatch_Sender = CType(CType(fWindow, Microsoft.Dexterity.Bridge.DictionaryElement).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
         Catch ex As Exception
 
@@ -62,7 +62,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 #End Region
 
-    Public Shared Sub CO_tnPayables_PullFocus(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnPayables_PullFocus(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim trID As Integer
         trID = ConstantsSopTransactionEntry.tkTbInternalControl
     End Sub
@@ -71,10 +71,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps as the Apply Sales Document handler, applied to the Payables Transaction Inquiry
     ''' window.
     ''' </summary>
-    Public Shared Sub CO_tnPayInq_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnPayInq_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim fWindow As Window
         Try
-            fWindow = TryCast(e, Window)
+            fWindow = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPPayablesTransactionInq_Sender = CType(CType(fWindow, Microsoft.Dexterity.Bridge.DictionaryElement).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
         Catch ex As Exception
         End Try
@@ -111,10 +111,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps as the Apply Sales Document handler, applied to the Sales Prospect Maintenance
     ''' window.
     ''' </summary>
-    Public Shared Sub CO_tnProspects_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnProspects_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim fWindow As Window
         Try
-            fWindow = TryCast(e, Window)
+            fWindow = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPSalesProspectMaintenance_Sender = CType(CType(fWindow, Microsoft.Dexterity.Bridge.DictionaryElement).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
         Catch ex As Exception
 
@@ -134,10 +134,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps as the Apply Sales Document handler, applied to the Receivings Transaction Entry
     ''' window.
     ''' </summary>
-    Public Shared Sub CO_tnReceivings_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnReceivings_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim fWindow As Window
         Try
-            fWindow = TryCast(e, Window)
+            fWindow = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPReceivingsTransactionEntry_Sender = CType(CType(fWindow, Microsoft.Dexterity.Bridge.DictionaryElement).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
         Catch ex As Exception
 
@@ -155,10 +155,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps as the Apply Sales Document handler, applied to the serial window opened from
     ''' receivings entry.
     ''' </summary>
-    Public Shared Sub CO_tnPOPSerialWindow_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnPOPSerialWindow_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim fWindow As Window
         Try
-            fWindow = TryCast(e, Window)
+            fWindow = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPRecSerialTransactionEntry_Sender = CType(CType(fWindow, Microsoft.Dexterity.Bridge.DictionaryElement).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
         Catch ex As Exception
 
@@ -171,10 +171,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
 #End Region
 #Region "Receivings Transaction Entry LOT"
-    Public Shared Sub CO_tnPOPLotWindow_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnPOPLotWindow_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim fWindow As Window
         Try
-            fWindow = TryCast(e, Window)
+            fWindow = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPPOPDistributionsEntry_Sender = CType(CType(fWindow, Microsoft.Dexterity.Bridge.DictionaryElement).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
         Catch ex As Exception
 
@@ -192,7 +192,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' This handler records no sender form. Only the lock check and the delayed extension run, so
     ''' the event arguments are never read.
     ''' </summary>
-    Public Shared Sub CO_tnPOInquirySerialLotWindow_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnPOInquirySerialLotWindow_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim sTitle As String = ""
         If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(sTitle, CO_advTitaniumGP_TitaniumGP.CO_sWNPOInquirySerialLot, Microsoft.Dexterity.Applications.Dynamics.Globals.UserId.Value.ToString, "", False, False) = CO_trLocked And CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtPOInquirySerialLot) = True Then
             CO_DelayExtendWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNPOInquirySerialLot, CO_advTitaniumGP_TitaniumGP.CO_fExtPOInquirySerialLot)
@@ -205,10 +205,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps as the Apply Sales Document handler, applied to the POP Distribution Entry
     ''' window.
     ''' </summary>
-    Public Shared Sub CO_tnPOPDistributionEntry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnPOPDistributionEntry_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim fWindow As Window
         Try
-            fWindow = TryCast(e, Window)
+            fWindow = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPPOPDistributionsEntry_Sender = CType(CType(fWindow, Microsoft.Dexterity.Bridge.DictionaryElement).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
         Catch ex As Exception
 
@@ -225,10 +225,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' <summary>
     ''' Same steps as the Apply Sales Document handler, applied to the POP Invoices window.
     ''' </summary>
-    Public Shared Sub CO_tnPOPInvoices_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnPOPInvoices_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim fWindow As Window
         Try
-            fWindow = TryCast(e, Window)
+            fWindow = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPPOPInvoices_Sender = CType(CType(fWindow, Microsoft.Dexterity.Bridge.DictionaryElement).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
         Catch ex As Exception
 
@@ -245,10 +245,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same steps as the Apply Sales Document handler, applied to the Salesperson Maintenance
     ''' window.
     ''' </summary>
-    Public Shared Sub CO_tnSalesPerson_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_tnSalesPerson_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim fWindow As Window
         Try
-            fWindow = TryCast(e, Window)
+            fWindow = TryCast(sender, Window)
             CO_advTitaniumGP_TitaniumGP.CO_TGPSalespersonMaintenance_Sender = CType(CType(fWindow, Microsoft.Dexterity.Bridge.DictionaryElement).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
         Catch ex As Exception
 

@@ -51,7 +51,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
    ''' <summary>
    ''' Receiving lines are keyed by receipt number, vendor, item and receipt line number.
    ''' </summary>
-   Public Shared Sub CO_ReceivingsOperations(ByVal e As Object, ByVal g As System.EventArgs)
+   Public Shared Sub CO_ReceivingsOperations(ByVal sender As Object, ByVal e As System.EventArgs)
       Try
          CO_ExtendWindow(CO_sWNReceivingsTransactionEntry, CO_fExtRecTran)
          CO_fExtRecTran.CO_GPTable1 = CO_tngPopReceiptWork
@@ -62,12 +62,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
              CO_tnReceivingsWindow.VendorId.Value.ToString, CO_tnReceivingsWindow.LineScroll.ItemNumber.Value.ToString, _
              CO_tnReceivingsWindow.LineScroll.ReceiptLineNumber.Value.ToString, "", "")
       Catch ex As Exception
-         Call CO_ErrorHandling.CO_LogErrorMessage(ex, e, g)
+         Call CO_ErrorHandling.CO_LogErrorMessage(ex, sender, e)
          Throw
       End Try
    End Sub
 
-   Public Shared Sub CO_POPDistributionEntryOperations(ByVal e As Object, ByVal g As System.EventArgs)
+   Public Shared Sub CO_POPDistributionEntryOperations(ByVal sender As Object, ByVal e As System.EventArgs)
       Try
          CO_ExtendWindow(CO_sWNPOPDistributionEntry, CO_fExtPOPDistEntry)
          ' The distribution account goes through CO_CompositeToAccount rather than ToString, so
@@ -77,12 +77,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
              CO_CompositeToAccount(CO_tnPOPDistributionEntryWindow.DistScroll.AccountNumber.Value), _
              CO_tnPOPDistributionEntryWindow.DistScroll.SequenceNumber.Value.ToString, "", "", "")
       Catch ex As Exception
-         Call CO_ErrorHandling.CO_LogErrorMessage(ex, e, g)
+         Call CO_ErrorHandling.CO_LogErrorMessage(ex, sender, e)
          Throw
       End Try
    End Sub
 
-   Public Shared Sub CO_POPInvoiceOperations(ByVal e As Object, ByVal g As System.EventArgs)
+   Public Shared Sub CO_POPInvoiceOperations(ByVal sender As Object, ByVal e As System.EventArgs)
       Try
          CO_ExtendWindow(CO_sWNPOPInvoices, CO_fExtPOPInvoice)
          ' This is the only PO handler that fills all six keys. The fifth is the MatchedToShipment
@@ -92,12 +92,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                           CO_tnPOPInvoiceWindow.LineScroll.PoNumber.Value.ToString, CO_tnPOPInvoiceWindow.LineScroll.MatchedToShipment.Value.ToString, _
                           CO_tnPOPInvoiceWindow.LineScroll.ReceiptLineNumber.Value.ToString)
       Catch ex As Exception
-         Call CO_ErrorHandling.CO_LogErrorMessage(ex, e, g)
+         Call CO_ErrorHandling.CO_LogErrorMessage(ex, sender, e)
          Throw
       End Try
    End Sub
 
-   Public Shared Sub CO_POPSerialOperations(ByVal e As Object, ByVal g As System.EventArgs)
+   Public Shared Sub CO_POPSerialOperations(ByVal sender As Object, ByVal e As System.EventArgs)
       Try
          CO_ExtendWindow(CO_sWNRecSerialTransactionEntry, CO_fExtRecSerial)
          ' The receipt line number comes second and the item third, unlike the receivings handler.
@@ -107,26 +107,26 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                           CO_tnPopSerialWindow.ItemNumber.Value.ToString, CO_tnPopSerialWindow.SelectedScroll.SerialLotNumber.Value.ToString, _
                           CO_tnPopSerialWindow.SelectedScroll.SerialLotSeqNumber.Value.ToString, "")
       Catch ex As Exception
-         Call CO_ErrorHandling.CO_LogErrorMessage(ex, e, g)
+         Call CO_ErrorHandling.CO_LogErrorMessage(ex, sender, e)
          Throw
       End Try
    End Sub
 
 
-   Public Shared Sub CO_POPLotOperations(ByVal e As Object, ByVal g As System.EventArgs)
+   Public Shared Sub CO_POPLotOperations(ByVal sender As Object, ByVal e As System.EventArgs)
       Try
          CO_ExtendWindow(CO_sWNRecLotTransactionEntry, CO_fExtRecLot)
          CO_DisplayRecord(CO_fExtRecLot, CO_Zoom_RowId, CO_tnPOPLotWindow.PopReceiptLineData.PopReceiptNumber.Value.ToString, _
                           CO_tnPOPLotWindow.PopReceiptLineData.ReceiptLineNumber.Value.ToString, _
                           CO_tnPOPLotWindow.ItemNumber.Value.ToString, CO_tnPOPLotWindow.SelectedScroll.SerialLotNumber.Value.ToString, "", "")
       Catch ex As Exception
-         Call CO_ErrorHandling.CO_LogErrorMessage(ex, e, g)
+         Call CO_ErrorHandling.CO_LogErrorMessage(ex, sender, e)
          Throw
       End Try
    End Sub
 
 
-   Public Shared Sub CO_POInquirySerialLotOperations(ByVal e As Object, ByVal g As System.EventArgs)
+   Public Shared Sub CO_POInquirySerialLotOperations(ByVal sender As Object, ByVal e As System.EventArgs)
       Try
          CO_ExtendWindow(CO_sWNPOInquirySerialLot, CO_fExtPOInquirySerialLot)
          ' The second key is passed empty here, in the position where the receiving handlers put
@@ -135,17 +135,17 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                         "", CO_tnPOInquirySerialLotWindow.ItemNumber.Value.ToString, CO_tnPOInquirySerialLotWindow.SerialLotScroll.SerialLotNumber.Value.ToString, _
                         "", "")
       Catch ex As Exception
-         Call CO_ErrorHandling.CO_LogErrorMessage(ex, e, g)
+         Call CO_ErrorHandling.CO_LogErrorMessage(ex, sender, e)
          Throw
       End Try
    End Sub
 
 
-   Public Shared Sub CO_PayablesOperations(ByVal e As Object, ByVal g As System.EventArgs)
+   Public Shared Sub CO_PayablesOperations(ByVal sender As Object, ByVal e As System.EventArgs)
       Try
          ' The sender is stored before the window is extended. CType throws if the sender is not a
          ' DictionaryForm, and that exception is logged and rethrown below.
-         CO_TGPPayablesTransactionEntry_Sender = CType(e, Dialog.DictionaryForm)
+         CO_TGPPayablesTransactionEntry_Sender = CType(sender, Dialog.DictionaryForm)
          CO_ExtendWindow(CO_sWNPayablesTransactionEntry, CO_fExtPayables)
 
          CO_fExtPayables.CO_GPTable1 = CO_tngPayablesWork
@@ -156,13 +156,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                              "", "", "")
 
       Catch ex As Exception
-         Call CO_ErrorHandling.CO_LogErrorMessage(ex, e, g)
+         Call CO_ErrorHandling.CO_LogErrorMessage(ex, sender, e)
          Throw
       End Try
    End Sub
-   Public Shared Sub CO_PayablesDistOperations(ByVal e As Object, ByVal g As System.EventArgs)
+   Public Shared Sub CO_PayablesDistOperations(ByVal sender As Object, ByVal e As System.EventArgs)
       Try
-         CO_TGPPayablesTransactionEntryDist_Sender = CType(e, Dialog.DictionaryForm)
+         CO_TGPPayablesTransactionEntryDist_Sender = CType(sender, Dialog.DictionaryForm)
          CO_ExtendWindow(CO_sWNPayablesTransactionEntryDist, CO_fExtPayablesDist)
 
          ' The sequence number comes from the form's PmDistributionWorkOpen table buffer, not from
@@ -173,12 +173,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                           CO_tn_frmPayablesDist.Tables.PmDistributionWorkOpen.DistributionSequenceNumber.Value.ToString, "", "")
 
       Catch ex As Exception
-         Call CO_ErrorHandling.CO_LogErrorMessage(ex, e, g)
+         Call CO_ErrorHandling.CO_LogErrorMessage(ex, sender, e)
          Throw
       End Try
    End Sub
 
-   Public Shared Sub CO_EditPayablesCheckBatchOperations(ByVal e As Object, ByVal g As System.EventArgs)
+   Public Shared Sub CO_EditPayablesCheckBatchOperations(ByVal sender As Object, ByVal e As System.EventArgs)
       Try
          CO_ExtendWindow(CO_sWNEditPayablesCheckBatch, CO_fExtEditPayablesCheckBatch)
          ' These keys are trimmed rather than converted with ToString, so trailing spaces do not
@@ -189,11 +189,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                           CO_tnEditPayablesCheckBatchWindow.Debits.VoucherNumber.value.Trim, _
                           "", "", "")
       Catch ex As Exception
-         Call CO_ErrorHandling.CO_LogErrorMessage(ex, e, g)
+         Call CO_ErrorHandling.CO_LogErrorMessage(ex, sender, e)
          Throw
       End Try
    End Sub
-   Public Shared Sub CO_PayInqOperations(ByVal e As Object, ByVal g As System.EventArgs)
+   Public Shared Sub CO_PayInqOperations(ByVal sender As Object, ByVal e As System.EventArgs)
       Try
          CO_ExtendWindow(CO_sWNPayablesTransactionInq, CO_fExtPayInq)
          CO_DisplayRecord(CO_fExtPayInq, CO_Zoom_RowId, _
@@ -201,15 +201,15 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                           CO_tnPayInqWindow.VoucherNumber.Value.ToString, "", "", "", "")
 
       Catch ex As Exception
-         Call CO_ErrorHandling.CO_LogErrorMessage(ex, e, g)
+         Call CO_ErrorHandling.CO_LogErrorMessage(ex, sender, e)
          Throw
       End Try
    End Sub
 
 
-   Public Shared Sub CO_PMVoidHistoricOperations(ByVal e As Object, ByVal g As System.EventArgs)
+   Public Shared Sub CO_PMVoidHistoricOperations(ByVal sender As Object, ByVal e As System.EventArgs)
       Try
-         CO_TGPVoidHistoricalTrx_Sender = CType(e, Dialog.DictionaryForm)
+         CO_TGPVoidHistoricalTrx_Sender = CType(sender, Dialog.DictionaryForm)
          CO_ExtendWindow(CO_sWNVoidHistoric, CO_fExtVoidHistoryTransactions)
          ' Every key comes from the selected payment row, including the vendor.
          CO_DisplayRecord(CO_fExtVoidHistoryTransactions, CO_Zoom_RowId, _
@@ -217,13 +217,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                           CO_tnPMVoidHistoricWindow.PaymentScroll.VoucherNumber.Value.ToString, _
                           CO_tnPMVoidHistoricWindow.PaymentScroll.VendorId.Value.ToString(), "", "", "")
       Catch ex As Exception
-         Call CO_ErrorHandling.CO_LogErrorMessage(ex, e, g)
+         Call CO_ErrorHandling.CO_LogErrorMessage(ex, sender, e)
          Throw
       End Try
    End Sub
-   Public Shared Sub CO_PMVoidOpenOperations(ByVal e As Object, ByVal g As System.EventArgs)
+   Public Shared Sub CO_PMVoidOpenOperations(ByVal sender As Object, ByVal e As System.EventArgs)
       Try
-         CO_TGPVoidOpenTrx_Sender = CType(e, Dialog.DictionaryForm)
+         CO_TGPVoidOpenTrx_Sender = CType(sender, Dialog.DictionaryForm)
          CO_ExtendWindow(CO_sWNVoidOpen, CO_fExtVoidOpenTransactions)
          ' Document and voucher come from the selected row, but the vendor comes from the window
          ' header.
@@ -232,13 +232,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                           CO_tnPMVoidOpenWindow.TransactionsScroll.VoucherNumber.Value.ToString, _
                           CO_tnPMVoidOpenWindow.VendorId.Value.ToString(), "", "", "")
       Catch ex As Exception
-         Call CO_ErrorHandling.CO_LogErrorMessage(ex, e, g)
+         Call CO_ErrorHandling.CO_LogErrorMessage(ex, sender, e)
          Throw
       End Try
    End Sub
-   Public Shared Sub CO_InvTransactionOperations(ByVal e As Object, ByVal g As System.EventArgs)
+   Public Shared Sub CO_InvTransactionOperations(ByVal sender As Object, ByVal e As System.EventArgs)
       Try
-         CO_TGPItemTransactionEntry_Sender = CType(e, Dialog.DictionaryForm)
+         CO_TGPItemTransactionEntry_Sender = CType(sender, Dialog.DictionaryForm)
          ' The lot window is checked before the serial window, so if both are open the lot
          ' extension is used.
          If CO_tnInvTransactionLotsWindow.IsOpen Then
@@ -272,7 +272,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                              CO_tnInvTransactionWindow.IvTransactionScroll.LineSeqNumber.Value.ToString(), "", "")
          End If
       Catch ex As Exception
-         Call CO_ErrorHandling.CO_LogErrorMessage(ex, e, g)
+         Call CO_ErrorHandling.CO_LogErrorMessage(ex, sender, e)
          Throw
       End Try
    End Sub

@@ -23,11 +23,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Runs after each modal dialog on the PO line entry window. Only a Yes to the invoice delete
     ''' prompt goes further; any other dialog or answer leaves the extension data alone.
     ''' </summary>
-    Public Shared Sub CO_tnPOLineEntry_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnPOLineEntry_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         ' The prompt is matched as a substring of the exact English text, so a reworded or
         ' translated message never triggers the delete.
-        If g.Message.Contains("Do you want to delete this Invoice?") Then
-            If g.Response = DialogResult.Yes Then
+        If e.Message.Contains("Do you want to delete this Invoice?") Then
+            If e.Response = DialogResult.Yes Then
                 ' The key values come from the PO entry window and its current scroll line, read
                 ' after the dialog has closed, so they reflect whatever record and line are
                 ' showing at that moment. All are passed as strings, with empty strings for the
@@ -41,10 +41,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' The flag is set only when the batch delete prompt is answered No. A Yes, or any other dialog
     ''' on this window, clears it, so the flag always holds the outcome of the latest dialog.
     ''' </summary>
-    Public Shared Sub CO_tnSOPEntry_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnSOPEntry_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         ' And evaluates both sides, so g.Response is read even when the message does not match.
         ' The outcome is the same as with AndAlso.
-        If g.Message.Contains("Do you want to delete this batch?") And g.Response = DialogResult.No Then
+        If e.Message.Contains("Do you want to delete this batch?") And e.Response = DialogResult.No Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
             '-----------------  Include your code below  -----------------
@@ -63,8 +63,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Unlike the SOP entry and receivings handlers, this handler and the similar ones below set
     ''' their cancel flag on a Yes to the batch delete prompt and clear it otherwise.
     ''' </summary>
-    Public Shared Sub CO_tnReceivables_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
-        If g.Message.Contains("Do you want to delete this batch?") And g.Response = DialogResult.Yes Then
+    Public Shared Sub CO_tnReceivables_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains("Do you want to delete this batch?") And e.Response = DialogResult.Yes Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
             '-----------------  Include your code below  -----------------
@@ -78,8 +78,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnPayables_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
-        If g.Message.Contains("Do you want to delete this batch?") And g.Response = DialogResult.Yes Then
+    Public Shared Sub CO_tnPayables_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains("Do you want to delete this batch?") And e.Response = DialogResult.Yes Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
             '-----------------  Include your code below  -----------------
@@ -91,9 +91,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnReceivings_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnReceivings_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         ' Same rule as SOP entry: the flag is set only when the prompt is answered No.
-        If g.Message.Contains("Do you want to delete this batch?") And g.Response = DialogResult.No Then
+        If e.Message.Contains("Do you want to delete this batch?") And e.Response = DialogResult.No Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
             '-----------------  Include your code below  -----------------
@@ -106,8 +106,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnSalesPerson_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
-        If g.Message.Contains("Do you want to delete this batch?") And g.Response = DialogResult.Yes Then
+    Public Shared Sub CO_tnSalesPerson_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains("Do you want to delete this batch?") And e.Response = DialogResult.Yes Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
             '-----------------  Include your code below  -----------------
@@ -119,8 +119,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnTerritory_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
-        If g.Message.Contains("Do you want to delete this batch?") And g.Response = DialogResult.Yes Then
+    Public Shared Sub CO_tnTerritory_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains("Do you want to delete this batch?") And e.Response = DialogResult.Yes Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
             '-----------------  Include your code below  -----------------
@@ -132,8 +132,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnVendor_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
-        If g.Message.Contains("Do you want to delete this batch?") And g.Response = DialogResult.Yes Then
+    Public Shared Sub CO_tnVendor_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains("Do you want to delete this batch?") And e.Response = DialogResult.Yes Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
             CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Vendor = True
         Else
@@ -141,9 +141,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnVendAddr_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnVendAddr_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
 
-        If g.Message.Contains("Do you want to delete this batch?") And g.Response = DialogResult.Yes Then
+        If e.Message.Contains("Do you want to delete this batch?") And e.Response = DialogResult.Yes Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
             '-----------------  Include your code below  -----------------
@@ -157,8 +157,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_tnSite_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
-        If g.Message.Contains("Do you want to delete this batch?") And g.Response = DialogResult.Yes Then
+    Public Shared Sub CO_tnSite_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains("Do you want to delete this batch?") And e.Response = DialogResult.Yes Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
             '-----------------  Include your code below  -----------------
@@ -170,8 +170,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnItemResourcePlanning_AfterDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
-        If g.Message.Contains("Do you want to delete this batch?") And g.Response = DialogResult.Yes Then
+    Public Shared Sub CO_tnItemResourcePlanning_AfterDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+        If e.Message.Contains("Do you want to delete this batch?") And e.Response = DialogResult.Yes Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
             '-----------------  Include your code below  -----------------
@@ -186,7 +186,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' unconditionally, and the AfterDialog handler replaces it once the dialog closes, so the flag
     ''' reads True while the dialog is open.
     ''' </summary>
-    Public Shared Sub CO_tnSOPEntry_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnSOPEntry_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         ' The extension form is raised above other windows only when it exists for this window.
         ' TopMost stays True afterwards, since nothing here sets it back.
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry) Then
@@ -196,16 +196,16 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 
         '-----------------  Include your code below  -----------------
-        If g.Message.Contains("Do you want to void this batch?") Then
+        If e.Message.Contains("Do you want to void this batch?") Then
             ' Setting the response in the before event supplies the answer to the host void
             ' prompt, using the answer given to the question below.
             ' This question is asked before the host answer is set, so its answer decides
             ' g.Response.
             Dim result As DialogResult = MessageBox.Show("Do you want to void and delete this batch?", "Void and Delete", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If result = DialogResult.Yes Then
-                g.Response = DialogResponse.Yes
+                e.Response = DialogResponse.Yes
             Else
-                g.Response = DialogResponse.No
+                e.Response = DialogResponse.No
             End If
 
         End If
@@ -221,7 +221,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' The same pattern applies to each window below: a TopMost change on the matching extension
     ''' form only, with no message checks and no effect on any cancel flag.
     ''' </summary>
-    Public Shared Sub CO_tnCustAddr_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnCustAddr_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         ' Checked first so an extension form that does not exist for this window is never touched.
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtCustAddr) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
@@ -231,7 +231,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnProspects_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnProspects_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
 
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtProspects) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
@@ -243,7 +243,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
     End Sub
 
-    Public Shared Sub CO_tnCustomerItem_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnCustomerItem_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtCustomerItem) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -252,7 +252,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnEmployee_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnEmployee_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtEmployee) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -261,7 +261,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnApplicant_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnApplicant_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtApplicant) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -270,7 +270,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnDiscipline_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnDiscipline_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtDiscipline) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -279,7 +279,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnInvTran_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnInvTran_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtInvTransaction) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -288,7 +288,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnInvXfer_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnInvXfer_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtInvTransfer) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -297,7 +297,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnIvBinToBin_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnIvBinToBin_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtIvBinToBin) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -306,7 +306,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnIvBinToBinInquiry_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnIvBinToBinInquiry_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtIvBinToBinInquiry) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -315,7 +315,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnIvBinToBinLot_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnIvBinToBinLot_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtIvBinToBinLot) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -324,7 +324,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnIvBinToBinSerial_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnIvBinToBinSerial_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtIvBinToBinSerial) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -333,7 +333,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnIvBinToBinLotInquiry_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnIvBinToBinLotInquiry_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtIvBinToBinLotInquiry) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -342,7 +342,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnIvBinToBinSerialInquiry_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnIvBinToBinSerialInquiry_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtIvBinToBinSerialInquiry) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -351,7 +351,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnSiteBinMaint_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnSiteBinMaint_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtSiteBinMaint) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -360,7 +360,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnItem_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnItem_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtItem) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -373,7 +373,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' PO entry only keeps its extension form on top here; the delete of linked extension data
     ''' happens in the line entry AfterDialog handler.
     ''' </summary>
-    Public Shared Sub CO_tnPOEntry_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnPOEntry_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtPOEntry) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -386,7 +386,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Payables has both this TopMost step and an AfterDialog handler that sets its cancel flag on
     ''' a Yes to the batch delete prompt.
     ''' </summary>
-    Public Shared Sub CO_tnPayables_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnPayables_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtPayables) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -395,7 +395,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         End If
     End Sub
 
-    Public Shared Sub CO_tnPayablesDist_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnPayablesDist_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtPayablesDist) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 
@@ -408,7 +408,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Receivings raises its extension form here; its AfterDialog handler sets the cancel flag on a
     ''' No, not a Yes.
     ''' </summary>
-    Public Shared Sub CO_tnReceivings_BeforeDialog(ByVal e As Object, ByVal g As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
+    Public Shared Sub CO_tnReceivings_BeforeDialog(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
         If CO_IsWindowExtended(CO_advTitaniumGP_TitaniumGP.CO_fExtRecTran) Then
             '-----------------  DO NOT MODIFY ANYTHING BEFORE THIS BLOCK  -----------------
 

@@ -8,35 +8,35 @@ Imports Microsoft.Dexterity.Applications.AdvTrexGpCollectionsScript
 Imports Microsoft.DynamicsGP.Modules.AnalyticalAccounts
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
-    Public Shared Sub CO_tnPriceList_DisplayRecord(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnPriceList_DisplayRecord(sender As Object, e As EventArgs)
         ' Keyed by item number and the selected row's price level; the remaining keys are blank.
         CO_DisplayRecord(A.CO_advTitaniumGP_TitaniumGP.CO_fExtPriceList, 1, A.CO_advTitaniumGP_TitaniumGP.CO_tnItemPriceListWindow.ItemNumber.Value, A.CO_advTitaniumGP_TitaniumGP.CO_tnItemPriceListWindow.PriceListScroll.PriceLevel.Value, "", "", "", "")
     End Sub
-    Public Shared Sub CO_tnSOPEntry_Save(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnSOPEntry_Save(sender As Object, e As EventArgs)
         ' e is Object, so SaveRecord is resolved late, at run time. The extension data is stored
         ' and the form cleared only when SaveRecord is False.
-        If e.SaveRecord = False Then
+        If sender.SaveRecord = False Then
 
             CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopTypeDatabase.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.CustomerNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.LineScroll.ItemNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.LineScroll.LineItemSequence.Value.ToString, "")
             CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry)
         End If
     End Sub
-    Public Shared Sub CO_tnSOPEntry_DelayDisplayRecord(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnSOPEntry_DelayDisplayRecord(sender As Object, e As EventArgs)
         CO_DelayDisplayRecord(A.CO_advTitaniumGP_TitaniumGP.CO_sWNSalesTransactionEntry, A.CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry)
     End Sub
-    Public Shared Sub CO_tnSOPEntry_SopNumber_Change(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnSOPEntry_SopNumber_Change(sender As Object, e As EventArgs)
         CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry)
         ' Clears, then reloads for the new document. The master number is looked up from type and
         ' number.
         CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry, 1, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopTypeDatabase.Value.ToString, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopNumber.Value.ToString, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.CustomerNumber.Value.ToString, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.LineScroll.ItemNumber.Value.ToString, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.LineScroll.LineItemSequence.Value.ToString, CO_advTitaniumGP_tgpFunctions.CO_GetSOPMasterNumber(CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopTypeDatabase.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopNumber.Value.ToString))
     End Sub
-    Public Shared Sub CO_tnSOPEntry_AfterModalDialog(e As Object, g As AfterModalDialogEventArgs)
+    Public Shared Sub CO_tnSOPEntry_AfterModalDialog(sender As Object, e As AfterModalDialogEventArgs)
         Debug.Print("CO_tnSOPEntry_AfterModalDialog")
         ' Matching is by substring of the prompt text, so any change in the prompt wording stops
         ' the delete. Only response 6 acts; any other answer leaves the extension record in place.
-        If g.Message.Contains("Do you want to overwrite") Then
+        If e.Message.Contains("Do you want to overwrite") Then
 
-            Select Case g.Response
+            Select Case e.Response
                 Case 6 'yes
                     ' The delete is keyed by SopType rather than SopTypeDatabase, with the trimmed
                     ' SopNumber. Both come after a blank first key, one position later than in the
@@ -50,8 +50,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         ' This is checked separately from the overwrite prompt, so a message containing both texts
         ' runs the delete twice.
-        If g.Message.Contains("Do you want to save the changes?") Then
-            Select Case g.Response
+        If e.Message.Contains("Do you want to save the changes?") Then
+            Select Case e.Response
                 Case 6 'yes
                     CO_DeleteRecord(A.CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry, 1, "", A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopType.Value.ToString.Trim, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopNumber.Value.ToString.Trim, "", "", "", "")
                     Debug.Print("CO_tnSOPEntry_AfterModalDialog end")
@@ -60,10 +60,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             End Select
         End If
     End Sub
-    Public Shared Sub CO_tnSOPEntry_CustomerNumber_Change(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnSOPEntry_CustomerNumber_Change(sender As Object, e As EventArgs)
         CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry, 1, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopTypeDatabase.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.CustomerNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.LineScroll.ItemNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.LineScroll.LineItemSequence.Value.ToString, CO_advTitaniumGP_tgpFunctions.CO_GetSOPMasterNumber(CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopTypeDatabase.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopNumber.Value.ToString))
     End Sub
-    Public Shared Sub CO_tnSOPEntry_ItemNumber_Change(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnSOPEntry_ItemNumber_Change(sender As Object, e As EventArgs)
         ' Stores the edits of the line being left under its current keys before the form is
         ' reloaded. This is skipped when the window reports no change.
         If CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.IsChanged Then
@@ -75,7 +75,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         ' look it up.
         CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry, 1, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopTypeDatabase.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.CustomerNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.LineScroll.ItemNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.LineScroll.LineItemSequence.Value.ToString, "")
     End Sub
-    Public Shared Sub CO_tnSOPEntry_Line_Update(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnSOPEntry_Line_Update(sender As Object, e As EventArgs)
         ' Nothing is stored while CO_TGPCanRepositionWindow is False.
         If CO_advTitaniumGP_TitaniumGP.CO_TGPCanRepositionWindow Then
 
@@ -83,23 +83,23 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
         End If
     End Sub
-    Public Shared Sub CO_tnSOPEntry_Line_Change(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnSOPEntry_Line_Change(sender As Object, e As EventArgs)
         ' Clears before loading so the form starts empty for the newly selected line.
         CO_ClearExtensionForm(A.CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry)
         CO_DisplayRecord(A.CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry, 1, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopTypeDatabase.Value.ToString, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopNumber.Value.ToString, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.CustomerNumber.Value.ToString, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.LineScroll.ItemNumber.Value.ToString, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.LineScroll.LineItemSequence.Value.ToString, "")
     End Sub
 
-    Public Shared Sub CO_tnSOPEntry_LineDelete(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnSOPEntry_LineDelete(sender As Object, e As EventArgs)
     End Sub
-    Public Shared Sub CO_tnSOPEntry_LineLeave(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnSOPEntry_LineLeave(sender As Object, e As EventArgs)
         ' Item and sequence are passed blank, so the lookup uses only document type, number and
         ' customer.
         CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry, 1, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopTypeDatabase.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.SopNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPEntryWindow.CustomerNumber.Value.ToString, "", "", "")
     End Sub
-    Public Shared Sub CO_tnSOPEntry_Active(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnSOPEntry_Active(sender As Object, e As EventArgs)
         If CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry Is Nothing = False Then CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry.CO_ReleaseFocus()
     End Sub
-    Public Shared Sub CO_tnSOPInquiry_SopNumber_Change(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnSOPInquiry_SopNumber_Change(sender As Object, e As EventArgs)
         Dim win As Window
         Try
             ' The sender form is captured only once, by the first event that arrives while it is
@@ -107,7 +107,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             ' Nothing and the Parent access throws. The exception is discarded, so the field stays
             ' Nothing and the next event tries again.
             If CO_advTitaniumGP_TitaniumGP.CO_TGPSalesTransactionInquiry_Sender Is Nothing Then
-                win = TryCast(e, Window)
+                win = TryCast(sender, Window)
                 CO_advTitaniumGP_TitaniumGP.CO_TGPSalesTransactionInquiry_Sender = CType(win.Parent, DictionaryForm)
             End If
         Catch ex As Exception
@@ -117,7 +117,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         ' Uses SopType where the entry window handlers use SopTypeDatabase.
         CO_DisplayRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSOPInquiry, 1, CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.SopType.Value.ToString, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.SopNumber.Value.ToString, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.CustomerNumber.Value.ToString, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.LineScroll.ItemNumber.Value.ToString, A.CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.LineScroll.LineItemSequence.Value.ToString, CO_advTitaniumGP_tgpFunctions.CO_GetSOPMasterNumber(CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.SopType.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnSOPInquiryWindow.SopNumber.Value.ToString))
     End Sub
-    Public Shared Sub CO_tnAATrxDimCodeWindow_Save(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnAATrxDimCodeWindow_Save(sender As Object, e As EventArgs)
         ' Stores before clearing, because the form passed to the update is the one that gets
         ' cleared. The record is keyed by dimension and code, trimmed, as the window shows it
         ' (CO_AATrxDimCodeMntOperations) and as in the other three handlers.
@@ -129,22 +129,22 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Same store and clear as the Save handler, run on the enter step before the original. Every
     ''' one of these handlers that fires for one save writes the record again.
     ''' </summary>
-    Public Shared Sub CO_tnAATrxDimCodeWindow_Save_EnterBeforeOriginal(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnAATrxDimCodeWindow_Save_EnterBeforeOriginal(sender As Object, e As EventArgs)
         CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDim.Value.Trim, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDimCode.Value.Trim, "", "", "", "")
         CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode)
     End Sub
 
-    Public Shared Sub CO_tnAATrxDimCodeWindow_Save_ValidateBeforeOriginal(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnAATrxDimCodeWindow_Save_ValidateBeforeOriginal(sender As Object, e As EventArgs)
         CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDim.Value.Trim, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDimCode.Value.Trim, "", "", "", "")
         CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode)
     End Sub
 
-    Public Shared Sub CO_tnAATrxDimCodeWindow_Save_ClickBeforeOriginal(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnAATrxDimCodeWindow_Save_ClickBeforeOriginal(sender As Object, e As EventArgs)
         CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDim.Value.Trim, CO_advTitaniumGP_TitaniumGP.CO_tnAATrxDimCodeMntWindow.AaTrxDimCode.Value.Trim, "", "", "", "")
         CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtAATrxDimCode)
     End Sub
 
-    Public Shared Sub CO_tnJE_SaveRecordHdr(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnJE_SaveRecordHdr(sender As Object, e As EventArgs)
         ' The header is keyed by journal entry alone, with the other keys blank. The detail
         ' handler adds account index and sequence line.
         CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtJEntry, CO_advTitaniumGP_TitaniumGP.CO_tnJEWindow.JournalEntry.Value.ToString, "", "", "", "", "")
@@ -152,17 +152,17 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtJEntry)
     End Sub
 
-    Public Shared Sub CO_tnJE_SaveRecordDet(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnJE_SaveRecordDet(sender As Object, e As EventArgs)
         CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtJEntry, CO_advTitaniumGP_TitaniumGP.CO_tnJEWindow.JournalEntry.Value.ToString, A.CO_advTitaniumGP_TitaniumGP.CO_tnJEWindow.TransactionScroll.AccountIndex.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnJEWindow.TransactionScroll.SequenceLine.Value.ToString, "", "", "")
         CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtJEntry)
     End Sub
 
-    Public Shared Sub CO_tnPOEntry_Save(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnPOEntry_Save(sender As Object, e As EventArgs)
         CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtPOEntry, CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.PoNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.VendorId.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.LineScroll.ItemNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.LineScroll.LineNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.Ord.Value.ToString, "")
         CO_ClearExtensionForm(CO_advTitaniumGP_TitaniumGP.CO_fExtPOEntry)
     End Sub
 
-    Public Shared Sub CO_tnPOEntry_Line_Update(e As Object, g As EventArgs)
+    Public Shared Sub CO_tnPOEntry_Line_Update(sender As Object, e As EventArgs)
         ' Unlike the Save handler, this does not clear the form afterwards, so the values stay on
         ' it.
         CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtPOEntry, CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.PoNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.VendorId.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.LineScroll.ItemNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.LineScroll.LineNumber.Value.ToString, CO_advTitaniumGP_TitaniumGP.CO_tnPOEntryWindow.Ord.Value.ToString, "")

@@ -9,7 +9,7 @@ Namespace A
         ''' Opens the note picked in Sales Transaction Entry, or brings its window forward if one is
         ''' already open. Any error ends the handler without a message.
         ''' </summary>
-        Public Shared Sub CO_btnNoteSelected_SalesTransactionEntry(ByVal e As Object, ByVal g As CO_advTitaniumGP_NoteSelectedEventArgs)
+        Public Shared Sub CO_btnNoteSelected_SalesTransactionEntry(ByVal sender As Object, ByVal e As CO_advTitaniumGP_NoteSelectedEventArgs)
             Try
                 Dim CO_sWNNoteWindow As CO_advTitaniumGP_frmOneNote 'This vb document is the window that will show the notes
                 For Each CO_frmChildForm As Form In System.Windows.Forms.Application.OpenForms
@@ -19,7 +19,7 @@ Namespace A
                         CO_sWNNoteWindow = CType(CO_frmChildForm, CO_advTitaniumGP_frmOneNote)
                         ' The match is on record ID alone. CO_Source is not compared, so an open
                         ' note with the same ID from another window is the one focused.
-                        If CO_sWNNoteWindow.CO_Record = g.CO_RowID Then
+                        If CO_sWNNoteWindow.CO_Record = e.CO_RowID Then
                             CO_frmChildForm.Focus()
                             Exit Sub
                         End If
@@ -29,7 +29,7 @@ Namespace A
                 ' An existing note gets only the record ID and source here, not a key or user.
                 CO_sWNNoteWindow = New CO_advTitaniumGP_frmOneNote
                 CO_sWNNoteWindow.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
-                CO_sWNNoteWindow.CO_Record = g.CO_RowID
+                CO_sWNNoteWindow.CO_Record = e.CO_RowID
                 CO_sWNNoteWindow.CO_Source = CO_advTitaniumGP_TitaniumGP.CO_sWNSalesTransactionEntry
                 CO_sWNNoteWindow.Show()
             Catch ex As Exception
@@ -96,7 +96,7 @@ Namespace A
         ''' Fills the customer notes grid from SY03900 for the customer shown in Customer Inquiry.
         ''' On any error the grid keeps its old rows, or is left partly filled.
         ''' </summary>
-        Public Shared Sub CO_nadvNotes_CustomerInquiry(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_nadvNotes_CustomerInquiry(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 Dim CO_dtDateAdded As Date
                 Dim CO_iLineAdded As Integer
@@ -105,7 +105,7 @@ Namespace A
                 Dim CO_nadvNotesNew As daltaDex.advNotes = New daltaDex.advNotes
                 ' e is late bound here. Unless the sender is named "Info", rows go to the advNotes
                 ' created above, which sits on no form, so nothing shows.
-                If e.Name = "Info" Then
+                If sender.Name = "Info" Then
                     CO_nadvNotesNew = CType(CO_advTitaniumGP_TitaniumGP.CO_fExtCustomerInquiry.Controls("CO_gbNotes").Controls("NOTETEXT").Controls("CO_pnlNotes").Controls("CO_nadvNotes"), daltaDex.advNotes)
                 End If
                 CO_scNoteCommand.CommandType = CommandType.Text
@@ -142,7 +142,7 @@ Namespace A
         ''' Opens a blank note keyed by customer number. For example, customer "C100" gives
         ''' "CustomerNumber:C100".
         ''' </summary>
-        Public Shared Sub CO_btnNewNote_CustomerInquiry(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_btnNewNote_CustomerInquiry(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 Dim CO_sWNNoteWindow As CO_advTitaniumGP_frmOneNote = New CO_advTitaniumGP_frmOneNote 'This vb document is the window that will show the notes
                 CO_sWNNoteWindow.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
@@ -158,13 +158,13 @@ Namespace A
         ''' <summary>
         ''' Same lookup and open steps as the sales handler, with Customer Inquiry as the source.
         ''' </summary>
-        Public Shared Sub CO_btnNoteSelected_CustomerInquiry(ByVal e As Object, ByVal g As CO_advTitaniumGP_NoteSelectedEventArgs)
+        Public Shared Sub CO_btnNoteSelected_CustomerInquiry(ByVal sender As Object, ByVal e As CO_advTitaniumGP_NoteSelectedEventArgs)
             Try
                 Dim CO_sWNNoteWindow As CO_advTitaniumGP_frmOneNote 'This vb document is the window that will show the notes
                 For Each CO_frmChildForm As Form In System.Windows.Forms.Application.OpenForms
                     If CO_frmChildForm.Name = "CO_advTitaniumGP_frmOneNote" Then
                         CO_sWNNoteWindow = CType(CO_frmChildForm, CO_advTitaniumGP_frmOneNote)
-                        If CO_sWNNoteWindow.CO_Record = g.CO_RowID Then
+                        If CO_sWNNoteWindow.CO_Record = e.CO_RowID Then
                             CO_frmChildForm.Focus()
                             Exit Sub
                         End If
@@ -173,7 +173,7 @@ Namespace A
                 CO_sWNNoteWindow = Nothing
                 CO_sWNNoteWindow = New CO_advTitaniumGP_frmOneNote
                 CO_sWNNoteWindow.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
-                CO_sWNNoteWindow.CO_Record = g.CO_RowID
+                CO_sWNNoteWindow.CO_Record = e.CO_RowID
                 CO_sWNNoteWindow.CO_Source = CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerInquiry
                 CO_sWNNoteWindow.Show()
             Catch ex As Exception
@@ -188,7 +188,7 @@ Namespace A
         ''' Opens a blank note keyed by item number. For example, item "A100" gives
         ''' "ItemNumber:A100".
         ''' </summary>
-        Public Shared Sub CO_btnNewNote_ItemInquiry(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_btnNewNote_ItemInquiry(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 Dim CO_sWNNoteWindow As CO_advTitaniumGP_frmOneNote = New CO_advTitaniumGP_frmOneNote 'This vb document is the window that will show the notes
                 CO_sWNNoteWindow.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
@@ -204,13 +204,13 @@ Namespace A
         ''' <summary>
         ''' Same lookup and open steps as the sales handler, with Item Inquiry as the source.
         ''' </summary>
-        Public Shared Sub CO_btnNoteSelected_ItemInquiry(ByVal e As Object, ByVal g As CO_advTitaniumGP_NoteSelectedEventArgs)
+        Public Shared Sub CO_btnNoteSelected_ItemInquiry(ByVal sender As Object, ByVal e As CO_advTitaniumGP_NoteSelectedEventArgs)
             Try
                 Dim CO_sWNNoteWindow As CO_advTitaniumGP_frmOneNote 'This vb document is the window that will show the notes
                 For Each CO_frmChildForm As Form In System.Windows.Forms.Application.OpenForms
                     If CO_frmChildForm.Name = "CO_advTitaniumGP_frmOneNote" Then
                         CO_sWNNoteWindow = CType(CO_frmChildForm, CO_advTitaniumGP_frmOneNote)
-                        If CO_sWNNoteWindow.CO_Record = g.CO_RowID Then
+                        If CO_sWNNoteWindow.CO_Record = e.CO_RowID Then
                             CO_frmChildForm.Focus()
                             Exit Sub
                         End If
@@ -219,7 +219,7 @@ Namespace A
                 CO_sWNNoteWindow = Nothing
                 CO_sWNNoteWindow = New CO_advTitaniumGP_frmOneNote
                 CO_sWNNoteWindow.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
-                CO_sWNNoteWindow.CO_Record = g.CO_RowID
+                CO_sWNNoteWindow.CO_Record = e.CO_RowID
                 CO_sWNNoteWindow.CO_Source = CO_advTitaniumGP_TitaniumGP.CO_sWNItemInquiry
                 CO_sWNNoteWindow.Show()
             Catch ex As Exception
@@ -233,7 +233,7 @@ Namespace A
         ''' <summary>
         ''' Opens a blank note keyed by the item and lot shown in Lot Number Inquiry.
         ''' </summary>
-        Public Shared Sub CO_btnNewNote_LotNumberInquiry(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_btnNewNote_LotNumberInquiry(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 Dim CO_sWNNoteWindow As CO_advTitaniumGP_frmOneNote = New CO_advTitaniumGP_frmOneNote 'This vb document is the window that will show the notes
                 CO_sWNNoteWindow.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
@@ -251,13 +251,13 @@ Namespace A
         ''' <summary>
         ''' Same lookup and open steps as the sales handler, with Lot Number Inquiry as the source.
         ''' </summary>
-        Public Shared Sub CO_btnNoteSelected_LotNumberInquiry(ByVal e As Object, ByVal g As CO_advTitaniumGP_NoteSelectedEventArgs)
+        Public Shared Sub CO_btnNoteSelected_LotNumberInquiry(ByVal sender As Object, ByVal e As CO_advTitaniumGP_NoteSelectedEventArgs)
             Try
                 Dim CO_sWNNoteWindow As CO_advTitaniumGP_frmOneNote 'This vb document is the window that will show the notes
                 For Each CO_frmChildForm As Form In System.Windows.Forms.Application.OpenForms
                     If CO_frmChildForm.Name = "CO_advTitaniumGP_frmOneNote" Then
                         CO_sWNNoteWindow = CType(CO_frmChildForm, CO_advTitaniumGP_frmOneNote)
-                        If CO_sWNNoteWindow.CO_Record = g.CO_RowID Then
+                        If CO_sWNNoteWindow.CO_Record = e.CO_RowID Then
                             CO_frmChildForm.Focus()
                             Exit Sub
                         End If
@@ -266,7 +266,7 @@ Namespace A
                 CO_sWNNoteWindow = Nothing
                 CO_sWNNoteWindow = New CO_advTitaniumGP_frmOneNote
                 CO_sWNNoteWindow.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
-                CO_sWNNoteWindow.CO_Record = g.CO_RowID
+                CO_sWNNoteWindow.CO_Record = e.CO_RowID
                 CO_sWNNoteWindow.CO_Source = CO_advTitaniumGP_TitaniumGP.CO_sWNLotNumberInquiry
                 CO_sWNNoteWindow.Show()
             Catch ex As Exception
@@ -280,7 +280,7 @@ Namespace A
         ''' <summary>
         ''' Opens a blank note keyed by the item and serial number shown in Serial Number Inquiry.
         ''' </summary>
-        Public Shared Sub CO_btnNewNote_SerialNumberInquiry(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_btnNewNote_SerialNumberInquiry(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 Dim CO_sWNNoteWindow As CO_advTitaniumGP_frmOneNote = New CO_advTitaniumGP_frmOneNote 'This vb document is the window that will show the notes
                 CO_sWNNoteWindow.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
@@ -299,13 +299,13 @@ Namespace A
         ''' Same lookup and open steps as the sales handler, with Serial Number Inquiry as the
         ''' source.
         ''' </summary>
-        Public Shared Sub CO_btnNoteSelected_SerialNumberInquiry(ByVal e As Object, ByVal g As CO_advTitaniumGP_NoteSelectedEventArgs)
+        Public Shared Sub CO_btnNoteSelected_SerialNumberInquiry(ByVal sender As Object, ByVal e As CO_advTitaniumGP_NoteSelectedEventArgs)
             Try
                 Dim CO_sWNNoteWindow As CO_advTitaniumGP_frmOneNote 'This vb document is the window that will show the notes
                 For Each CO_frmChildForm As Form In System.Windows.Forms.Application.OpenForms
                     If CO_frmChildForm.Name = "CO_advTitaniumGP_frmOneNote" Then
                         CO_sWNNoteWindow = CType(CO_frmChildForm, CO_advTitaniumGP_frmOneNote)
-                        If CO_sWNNoteWindow.CO_Record = g.CO_RowID Then
+                        If CO_sWNNoteWindow.CO_Record = e.CO_RowID Then
                             CO_frmChildForm.Focus()
                             Exit Sub
                         End If
@@ -314,7 +314,7 @@ Namespace A
                 CO_sWNNoteWindow = Nothing
                 CO_sWNNoteWindow = New CO_advTitaniumGP_frmOneNote
                 CO_sWNNoteWindow.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn
-                CO_sWNNoteWindow.CO_Record = g.CO_RowID
+                CO_sWNNoteWindow.CO_Record = e.CO_RowID
                 CO_sWNNoteWindow.CO_Source = CO_advTitaniumGP_TitaniumGP.CO_sWNSerialNumberInquiry
                 CO_sWNNoteWindow.Show()
             Catch ex As Exception
@@ -329,7 +329,7 @@ Namespace A
         ''' Opens a blank note keyed by employee ID. For example, employee "E01" gives
         ''' "EmployeeID:E01".
         ''' </summary>
-        Public Shared Sub CO_btnNewNote_EmployeeMaint(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_btnNewNote_EmployeeMaint(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 Dim CO_sWNNoteWindow As CO_advTitaniumGP_frmOneNote = New CO_advTitaniumGP_frmOneNote 'This vb document is the window that will show the notes
                 CO_sWNNoteWindow.CO_sConn = CO_advTitaniumGP_TitaniumGP.CO_sConn

@@ -20,7 +20,7 @@ Namespace A
         ''' counts as set. Every handler below uses this pattern, except the four payables handlers
         ''' that have no cancel flag.
         ''' </summary>
-        Public Shared Sub CO_CloseApplySalesDocExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_CloseApplySalesDocExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_ApplySalesDoc Then
                     CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_ApplySalesDoc = 0
@@ -39,7 +39,7 @@ Namespace A
             Catch ex As Exception
                 ' Throw rethrows the same exception after CO_ErrorOnForm, so the caller still sees
                 ' the failure. If Close threw, the reference and the open flag were not reset.
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -48,7 +48,7 @@ Namespace A
         ''' Follows the same one-shot cancel rule as the apply sales document handler, for the
         ''' in-transit companion.
         ''' </summary>
-        Public Shared Sub CO_CloseInTransitExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_CloseInTransitExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_InTransitEntry Then
                     CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_InTransitEntry = 0
@@ -60,7 +60,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsInTransitExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -70,11 +70,11 @@ Namespace A
         ''' runs, the next CO_CloseSOPEntryExtensionWindow call closes the companion instead of
         ''' skipping it.
         ''' </summary>
-        Public Shared Sub CO_tnSOPEntry_CancelClose(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_tnSOPEntry_CancelClose(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_SOPEntry = 0
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -85,7 +85,7 @@ Namespace A
         ''' CO_fExtSOPEntry while that reference is still set; moving the call below the Else branch
         ''' would hand it Nothing after a real close.
         ''' </summary>
-        Public Shared Sub CO_CloseSOPEntryExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_CloseSOPEntryExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 CO_RestoreWindow(CO_advTitaniumGP_TitaniumGP.CO_sWNSalesTransactionEntry, CO_advTitaniumGP_TitaniumGP.CO_fExtSOPEntry)
 
@@ -101,7 +101,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsSalesTransactionEntryExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -109,7 +109,7 @@ Namespace A
         ''' <summary>
         ''' Follows the same one-shot cancel rule, for the sales serial entry companion.
         ''' </summary>
-        Public Shared Sub CO_CloseSOPSerialExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_CloseSOPSerialExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_SOPSerial Then
                     CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_SOPSerial = 0
@@ -121,7 +121,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsSalesSerialEntryExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -129,7 +129,7 @@ Namespace A
         ''' <summary>
         ''' Follows the same one-shot cancel rule, for the sales inquiry companion.
         ''' </summary>
-        Public Shared Sub CO_CloseSOPInquiryExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_CloseSOPInquiryExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_SOPInquiry Then
                     CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_SOPInquiry = 0
@@ -141,7 +141,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsSalesTransactionInquiryExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -149,7 +149,7 @@ Namespace A
         ''' <summary>
         ''' Follows the same one-shot cancel rule, for the vendor maintenance companion.
         ''' </summary>
-        Public Shared Sub CO_CloseVendorExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_CloseVendorExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Vendor Then
                     CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Vendor = 0
@@ -161,7 +161,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsVendorMaintenanceExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -169,7 +169,7 @@ Namespace A
         ''' <summary>
         ''' Follows the same one-shot cancel rule, for the vendor address companion.
         ''' </summary>
-        Public Shared Sub CO_CloseVendAddrExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_CloseVendAddrExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_VendAddr Then
                     CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_VendAddr = 0
@@ -181,7 +181,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsVendorAddressMaintenanceExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -209,7 +209,7 @@ Namespace A
         ''' <summary>
         ''' Follows the same one-shot cancel rule, for the purchase order inquiry companion.
         ''' </summary>
-        Public Shared Sub CO_ClosePOInquiryExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_ClosePOInquiryExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_POInquiry Then
                     CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_POInquiry = 0
@@ -221,7 +221,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsPOInquiryExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -230,7 +230,7 @@ Namespace A
         ''' Follows the same one-shot cancel rule, for the receivings companion held in
         ''' CO_fExtRecTran.
         ''' </summary>
-        Public Shared Sub CO_CloseReceivingsExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_CloseReceivingsExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
 
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Receivings Then
@@ -243,7 +243,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsReceivingsTransactionEntryExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -251,7 +251,7 @@ Namespace A
         ''' <summary>
         ''' Follows the same one-shot cancel rule, for the purchasing distribution entry companion.
         ''' </summary>
-        Public Shared Sub CO_ClosePOPDistributionEntryExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_ClosePOPDistributionEntryExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
 
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_POPDistributionEntry Then
@@ -264,7 +264,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsPOPDistributionEntryExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -272,7 +272,7 @@ Namespace A
         ''' <summary>
         ''' Follows the same one-shot cancel rule, for the purchasing invoice companion.
         ''' </summary>
-        Public Shared Sub CO_ClosePOPInvoiceExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_ClosePOPInvoiceExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
 
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_POPInvoice Then
@@ -285,7 +285,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsPOPInvoiceExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -293,7 +293,7 @@ Namespace A
         ''' <summary>
         ''' Follows the same one-shot cancel rule, for the receivings serial companion.
         ''' </summary>
-        Public Shared Sub CO_CloseRecSerialExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_CloseRecSerialExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_RecSerial Then
                     CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_RecSerial = 0
@@ -305,7 +305,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsRecSerialTransactionEntryExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -313,7 +313,7 @@ Namespace A
         ''' <summary>
         ''' Follows the same one-shot cancel rule, for the receivings lot companion.
         ''' </summary>
-        Public Shared Sub CO_CloseRecLotExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_CloseRecLotExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_RecLot Then
                     CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_RecLot = 0
@@ -325,7 +325,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsRecLotTransactionEntryExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -334,7 +334,7 @@ Namespace A
         ''' Follows the same one-shot cancel rule, for the purchase order inquiry serial and lot
         ''' companion.
         ''' </summary>
-        Public Shared Sub CO_ClosePOInquirySerialLotExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_ClosePOInquirySerialLotExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_POInquirySerialLot Then
                     CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_POInquirySerialLot = 0
@@ -346,7 +346,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsPOInquirySerialLotExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -356,7 +356,7 @@ Namespace A
         ''' distribution has its own handler without a cancel flag, so it closes even when this one
         ''' is cancelled.
         ''' </summary>
-        Public Shared Sub CO_ClosePayablesExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_ClosePayablesExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_PayablesEntry Then
                     CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_PayablesEntry = 0
@@ -368,7 +368,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsPayablesTransactionEntryExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -377,7 +377,7 @@ Namespace A
         ''' Has no cancel flag, so every call closes the payables distribution companion and clears
         ''' its open flag.
         ''' </summary>
-        Public Shared Sub CO_ClosePayablesDistExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_ClosePayablesDistExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If Not CO_advTitaniumGP_TitaniumGP.CO_fExtPayablesDist Is Nothing Then
                     CO_advTitaniumGP_TitaniumGP.CO_fExtPayablesDist.Close()
@@ -386,7 +386,7 @@ Namespace A
                 ' Cleared even when no form was held, so the open flag ends in the closed state.
                 CO_advTitaniumGP_TitaniumGP.CO_IsPayablesTransactionEntryDistExtended = 0
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -395,7 +395,7 @@ Namespace A
         ''' Has no cancel flag, so every call closes the edit check batch companion and clears its
         ''' open flag.
         ''' </summary>
-        Public Shared Sub CO_CloseEditPayablesCheckBatchWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_CloseEditPayablesCheckBatchWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If Not CO_advTitaniumGP_TitaniumGP.CO_fExtEditPayablesCheckBatch Is Nothing Then
                     CO_advTitaniumGP_TitaniumGP.CO_fExtEditPayablesCheckBatch.Close()
@@ -403,7 +403,7 @@ Namespace A
                 End If
                 CO_advTitaniumGP_TitaniumGP.CO_IsEditPayablesCheckBatchExtended = 0
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -412,7 +412,7 @@ Namespace A
         ''' Has no cancel flag, so every call closes the void open transactions companion and clears
         ''' its open flag.
         ''' </summary>
-        Public Shared Sub CO_ClosePMVoidOpenExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_ClosePMVoidOpenExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If Not CO_advTitaniumGP_TitaniumGP.CO_fExtVoidOpenTransactions Is Nothing Then
                     CO_advTitaniumGP_TitaniumGP.CO_fExtVoidOpenTransactions.Close()
@@ -420,7 +420,7 @@ Namespace A
                 End If
                 CO_advTitaniumGP_TitaniumGP.CO_IsVoidOpenTransactionsExtended = 0
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -429,7 +429,7 @@ Namespace A
         ''' Has no cancel flag, so every call closes the void historical transactions companion and
         ''' clears its open flag.
         ''' </summary>
-        Public Shared Sub CO_ClosePMVoidHistoricExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_ClosePMVoidHistoricExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If Not CO_advTitaniumGP_TitaniumGP.CO_fExtVoidHistoryTransactions Is Nothing Then
                     CO_advTitaniumGP_TitaniumGP.CO_fExtVoidHistoryTransactions.Close()
@@ -437,7 +437,7 @@ Namespace A
                 End If
                 CO_advTitaniumGP_TitaniumGP.CO_IsVoidHistoricTransactionsExtended = 0
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -445,7 +445,7 @@ Namespace A
         ''' <summary>
         ''' Follows the same one-shot cancel rule, for the payables inquiry companion.
         ''' </summary>
-        Public Shared Sub CO_ClosePayablesInqExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_ClosePayablesInqExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_PayablesInq Then
                     CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_PayablesInq = 0
@@ -457,7 +457,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsPayablesTransactionInqExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub
@@ -465,7 +465,7 @@ Namespace A
         ''' <summary>
         ''' Follows the same one-shot cancel rule, for the item maintenance companion.
         ''' </summary>
-        Public Shared Sub CO_CloseItemExtensionWindow(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_CloseItemExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Item Then
                     CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Item = 0
@@ -477,7 +477,7 @@ Namespace A
                     CO_advTitaniumGP_TitaniumGP.CO_IsItemMaintenanceExtended = 0
                 End If
             Catch ex As Exception
-                CO_ErrorOnForm(ex, e, g)
+                CO_ErrorOnForm(ex, sender, e)
                 Throw
             End Try
         End Sub

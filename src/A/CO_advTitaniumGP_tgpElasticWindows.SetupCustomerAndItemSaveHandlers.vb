@@ -19,14 +19,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 #Region " 					HR - Employee Discipline "
 
-	Public Shared Sub CO_tnDiscipline_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnDiscipline_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
 
 			' e is typed as Object, so IsCurrent, IsIncomplete and IsChanged are resolved late at
 			' run time. The extra fields are written only for a current, complete, changed record,
 			' so unchanged or partly entered records are never saved.
-			If e.IsCurrent = True AndAlso e.IsIncomplete = False AndAlso _
-			e.IsChanged = True Then
+			If sender.IsCurrent = True AndAlso sender.IsIncomplete = False AndAlso _
+			sender.IsChanged = True Then
 
 				' CO_UpdateRecord takes the companion form plus six key strings. Here the key is
 				' employee ID and entry number, and the unused slots are passed as empty strings.
@@ -50,11 +50,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 #Region " 					SOP Payment Terms Save "
 
-	Public Shared Sub CO_tnSyPaymentTerms_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnSyPaymentTerms_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
 
-			If e.IsCurrent = True AndAlso e.IsIncomplete = False AndAlso _
-			e.IsChanged = True Then
+			If sender.IsCurrent = True AndAlso sender.IsIncomplete = False AndAlso _
+			sender.IsChanged = True Then
 
 				' Only this key is trimmed. The other handlers pass the field value through
 				' ToString.
@@ -75,11 +75,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 #Region " 					User Setup - Save "
 
-	Public Shared Sub CO_tnUserSetup_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnUserSetup_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
 
-			If e.IsCurrent = True AndAlso e.IsIncomplete = False AndAlso _
-			e.IsChanged = True Then
+			If sender.IsCurrent = True AndAlso sender.IsIncomplete = False AndAlso _
+			sender.IsChanged = True Then
 
 				Call CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtUserSetup _
 				, CO_advTitaniumGP_TitaniumGP.CO_tnUserSetupWindow.UserId.Value.ToString _
@@ -97,10 +97,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 #End Region
 
 #Region "  					NEW ELASTIC WINDOWS  "
-	Public Shared Sub CO_tnCustomer_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnCustomer_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
-			If e.IsCurrent = True AndAlso e.IsIncomplete = False AndAlso _
-			e.IsChanged = True Then
+			If sender.IsCurrent = True AndAlso sender.IsIncomplete = False AndAlso _
+			sender.IsChanged = True Then
 				Dim ReturnValue As Object
 
 				ReturnValue = CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtCustomer _
@@ -114,7 +114,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	End Sub
 
 
-	Public Shared Sub CO_tnCustomerInquiry_Active(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnCustomerInquiry_Active(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
 			' The companion inquiry form may not exist yet, so nothing is arranged until it does.
 			' Focus is released before the windows are organized, and the result is not used.
@@ -127,7 +127,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 		End Try
 	End Sub
 
-	Public Shared Sub CO_tnItemInquiry_Active(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnItemInquiry_Active(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
 			If CO_advTitaniumGP_TitaniumGP.CO_fExtItemInquiry Is Nothing = False Then
 				CO_advTitaniumGP_TitaniumGP.CO_fExtItemInquiry.CO_ReleaseFocus()
@@ -138,7 +138,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 		End Try
 	End Sub
 
-	Public Shared Sub CO_tnVendorInquiry_Active(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnVendorInquiry_Active(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
 			If CO_advTitaniumGP_TitaniumGP.CO_fExtVendorInquiry Is Nothing = False Then
 				CO_advTitaniumGP_TitaniumGP.CO_fExtVendorInquiry.CO_ReleaseFocus()
@@ -149,7 +149,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 		End Try
 	End Sub
 
-	Public Shared Sub CO_tnEmployeeInquiry_Active(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnEmployeeInquiry_Active(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
 			If CO_advTitaniumGP_TitaniumGP.CO_fExtEmployeeInquiry Is Nothing = False Then
 				CO_advTitaniumGP_TitaniumGP.CO_fExtEmployeeInquiry.CO_ReleaseFocus()
@@ -160,10 +160,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 		End Try
 	End Sub
 
-	Public Shared Sub CO_tnCustomerItem_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnCustomerItem_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
-			If e.IsCurrent = True AndAlso e.IsIncomplete = False AndAlso _
-				e.IsChanged = True Then
+			If sender.IsCurrent = True AndAlso sender.IsIncomplete = False AndAlso _
+				sender.IsChanged = True Then
 
 				' The key is customer number plus customer item number, so the same item number
 				' under two customers gives two separate records.
@@ -180,10 +180,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 		End Try
 	End Sub
 
-	Public Shared Sub CO_tnProspects_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnProspects_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
-			If e.IsCurrent = True AndAlso e.IsIncomplete = False AndAlso _
-			e.IsChanged = True Then
+			If sender.IsCurrent = True AndAlso sender.IsIncomplete = False AndAlso _
+			sender.IsChanged = True Then
 				Dim ReturnValue As Object = CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtProspects _
 				, CO_advTitaniumGP_TitaniumGP.CO_tnProspectsWindow.ProspectId.Value.ToString _
 				 , "", "", "", "", "")
@@ -195,10 +195,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 		End Try
 	End Sub
 
-	Public Shared Sub CO_tnSalesPerson_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnSalesPerson_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
-			If e.IsCurrent = True AndAlso e.IsIncomplete = False AndAlso _
-			e.IsChanged = True Then
+			If sender.IsCurrent = True AndAlso sender.IsIncomplete = False AndAlso _
+			sender.IsChanged = True Then
 				Dim ReturnValue As Object = CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSalesPrs _
 				, CO_advTitaniumGP_TitaniumGP.CO_tnSalesPersonWindow.SalespersonId.Value.ToString _
 				 , "", "", "", "", "")
@@ -210,10 +210,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 		End Try
 	End Sub
 
-	Public Shared Sub CO_tnTerritory_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnTerritory_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
-			If e.IsCurrent = True AndAlso e.IsIncomplete = False AndAlso _
-				e.IsChanged = True Then
+			If sender.IsCurrent = True AndAlso sender.IsIncomplete = False AndAlso _
+				sender.IsChanged = True Then
 
 				Dim ReturnValue As Object = CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtTerritory _
 				, CO_advTitaniumGP_TitaniumGP.CO_tnTerritoryWindow.SalesTerritory.Value.ToString _
@@ -228,10 +228,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 		End Try
 	End Sub
 
-	Public Shared Sub CO_tnCustAddr_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnCustAddr_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
-			If e.IsCurrent = True AndAlso e.IsIncomplete = False AndAlso _
-			e.IsChanged = True Then
+			If sender.IsCurrent = True AndAlso sender.IsIncomplete = False AndAlso _
+			sender.IsChanged = True Then
 
 				' The key is customer number plus address code.
 				Call CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtCustAddr _
@@ -248,11 +248,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 		End Try
 	End Sub
 
-	Public Shared Sub CO_tnItem_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnItem_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
 
-			If e.IsCurrent = True AndAlso e.IsIncomplete = False AndAlso _
-			e.IsChanged = True Then
+			If sender.IsCurrent = True AndAlso sender.IsIncomplete = False AndAlso _
+			sender.IsChanged = True Then
 
 			Dim ReturnValue As Object = CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtItem _
 			, CO_advTitaniumGP_TitaniumGP.CO_tnItemWindow.ItemNumber.Value.ToString _
@@ -268,7 +268,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	End Sub
 
 #Region " 					Collection Management - Change "
-	Public Shared Sub CO_tnCollMgt_Change(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnCollMgt_Change(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
 
 
@@ -284,7 +284,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 	End Sub
 #End Region
 #Region " 					Collection Management - Save "
-	Public Shared Sub CO_tnCollMgt_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnCollMgt_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
 			Try
 				' The prompt only runs when the collections window has unsaved edits. TopMost is
@@ -343,11 +343,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 #Region " 					SITE ---------------------------------------------------------------------"
 
-	Public Shared Sub CO_tnSite_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnSite_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
 
-			If e.IsCurrent = True AndAlso e.IsIncomplete = False AndAlso _
-			e.IsChanged = True Then
+			If sender.IsCurrent = True AndAlso sender.IsIncomplete = False AndAlso _
+			sender.IsChanged = True Then
 
 				Call CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtSite _
 				, CO_advTitaniumGP_TitaniumGP.CO_tnSiteWindow.LocationCode.Value.ToString _
@@ -366,11 +366,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 #Region " 					Item Quantities ---------------------------------------------------------------------"
 
-	Public Shared Sub CO_tnItemQuantities_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnItemQuantities_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
 
-			If e.IsCurrent = True AndAlso e.IsIncomplete = False AndAlso _
-			e.IsChanged = True Then
+			If sender.IsCurrent = True AndAlso sender.IsIncomplete = False AndAlso _
+			sender.IsChanged = True Then
 
 				' The key is item number plus location code, one record per item per site.
 				Dim ReturnValue As Object = CO_UpdateRecord( _
@@ -391,11 +391,11 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 #End Region
 
 #Region " 					Company Options - Save "
-	Public Shared Sub CO_tnCompany_Save(ByVal e As Object, ByVal g As System.EventArgs)
+	Public Shared Sub CO_tnCompany_Save(ByVal sender As Object, ByVal e As System.EventArgs)
 		Try
 
-			If e.IsCurrent = True AndAlso e.IsIncomplete = False AndAlso _
-		   e.IsChanged = True Then
+			If sender.IsCurrent = True AndAlso sender.IsIncomplete = False AndAlso _
+		   sender.IsChanged = True Then
 				' Company settings are keyed by the current intercompany ID from the Dynamics
 				' globals, not by any field on the window.
 				Dim ReturnValue As Object = CO_UpdateRecord(CO_advTitaniumGP_TitaniumGP.CO_fExtCompany, _

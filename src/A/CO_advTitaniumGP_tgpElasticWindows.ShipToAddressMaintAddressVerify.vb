@@ -10,7 +10,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Button handler that rebuilds the suggestion grid from the service's results. Any exception
     ''' ends the run and is shown to the user rather than rethrown.
     ''' </summary>
-    Public Shared Sub CO_btnAddressVerify_SOPShipTpAddressMaint(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnAddressVerify_SOPShipTpAddressMaint(ByVal sender As Object, ByVal e As System.EventArgs)
         ' strTest records the last step reached, so the error message shows how far the handler
         ' got. It stays empty until the grid setup begins, so failures while building the search
         ' string or connecting report no step.

@@ -16,13 +16,13 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Handles a cell pick on a grid holding an address as XML. Any failure below, including a
     ''' parse error or a missing element, ends in the error message in the Catch block.
     ''' </summary>
-    Public Shared Sub CO_nDataGridView_SOPShipTpAddressMaint(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewCellEventArgs)
+    Public Shared Sub CO_nDataGridView_SOPShipTpAddressMaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         Dim rowval As Object
         Dim doc As System.Xml.XmlDocument 'Create new xml document
         Dim xmlNodeY As System.Xml.XmlNode 'Create new node
         Dim msgColor As System.Drawing.Color
         Try
-            rowval = e.Rows(g.RowIndex).Cells(g.ColumnIndex).Value
+            rowval = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
 
             doc = New System.Xml.XmlDocument()
 
@@ -35,7 +35,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
                 ' Setting InnerXml parses the text. Malformed XML throws here, before any prompt
                 ' is shown.
-                doc.InnerXml = e.Rows(g.RowIndex).Cells(g.ColumnIndex).Value
+                doc.InnerXml = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
                 xmlNodeY = doc.DocumentElement
 
 

@@ -17,7 +17,7 @@ Imports RSSRead
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
-    Public Shared Sub CO_btnAddressVerify_VendorAddressMaint(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnAddressVerify_VendorAddressMaint(ByVal sender As Object, ByVal e As System.EventArgs)
         Dim m As String
         Try
             ' m names the current stage for the error message. It stays empty until the grid step,

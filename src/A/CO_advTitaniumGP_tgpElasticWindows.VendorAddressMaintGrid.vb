@@ -13,13 +13,13 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
 
-    Public Shared Sub CO_nDataGridView_VendorAddressMaint(ByVal e As Object, ByVal g As DataGridViewCellEventArgs)
+    Public Shared Sub CO_nDataGridView_VendorAddressMaint(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
         Dim Dummy As New Color
         Try
             Dim oCellValue As Object
             Dim xmlData As XmlDocument
             Dim xmlRow As XmlNode
-            oCellValue = e.Rows(g.RowIndex).Cells(g.ColumnIndex).Value
+            oCellValue = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
             xmlData = New XmlDocument
             ' A DBNull cell means there is no suggestion, so no prompt is shown and nothing
             ' changes.

@@ -21,7 +21,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     ''' Click handler for the vendor address-verify button. It sends the vendor window's address to
     ''' the checking service and lists each suggestion as one grid row.
     ''' </summary>
-    Public Shared Sub CO_btnAddressVerify_VendorMaint(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_btnAddressVerify_VendorMaint(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Dim strErrorSource As String = ""
 

@@ -22,10 +22,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 ''' Handles a click on a vendor address cell. Both arguments are read late-bound, and any exception
 ''' is reported to the user instead of being thrown.
 ''' </summary>
-Public Shared Sub CO_nDataGridView_VendorMaint(ByVal e As Object, ByVal g As System.Windows.Forms.DataGridViewCellEventArgs)
+Public Shared Sub CO_nDataGridView_VendorMaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
         Dim messageColor As Color
         Try
-            Dim colVal = e.Rows(g.RowIndex).Cells(g.ColumnIndex).Value
+            Dim colVal = sender.Rows(e.RowIndex).Cells(e.ColumnIndex).Value
             Dim docData As New XmlDocument
             ' A DBNull cell exits the Try block, so no dialog appears and the vendor window is
             ' left unchanged.

@@ -16,7 +16,7 @@ Namespace A
 		'****************************************************************************************************************************************************
 		'* Lookup Actions
 		'****************************************************************************************************************************************************
-		Public Shared Sub CO_SiteLookup_Click(ByVal e As Object, ByVal g As System.EventArgs)
+		Public Shared Sub CO_SiteLookup_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 			' The tag is split on "|": field 1 names the extended form, and fields 3 and 4 name
 			' the container and text box. A tag with fewer than five fields throws here and ends
 			' in the error box.
@@ -25,7 +25,7 @@ Namespace A
 				Dim GPTextBox As TextBox = Nothing
 				Dim CurrentValue As String = Nothing
 				Dim GPSplit As String() = Nothing
-				GPSplit = e.Tag().Split("|")
+				GPSplit = sender.Tag().Split("|")
 				GPForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(GPSplit(1))
 				' A topmost form would stay above the lookup window, so this is cleared before the
 				' lookup opens.
@@ -34,7 +34,7 @@ Namespace A
 				CurrentValue = GPTextBox.Text
 				CO_advTitaniumGP_TitaniumGP.CO_ReturnToSiteLookup = True
 				CO_advTitaniumGP_TitaniumGP.CO_SiteLookupForm.Open()
-				CO_advTitaniumGP_TitaniumGP.CO_SiteLookupTag = CStr(e.Tag())
+				CO_advTitaniumGP_TitaniumGP.CO_SiteLookupTag = CStr(sender.Tag())
 				' The lookup's fields are set only after Open, and the typed value is applied
 				' before the redisplay validate runs.
 				CO_advTitaniumGP_TitaniumGP.CO_SiteLookupForm.IvLocationLookup.LocationCode.Value = CurrentValue
@@ -45,7 +45,7 @@ Namespace A
 			End Try
 		End Sub
 
-		Public Shared Sub CO_CustomerClassLookup_Click(ByVal e As Object, ByVal g As System.EventArgs)
+		Public Shared Sub CO_CustomerClassLookup_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 			Try
 				Dim customerClass As String = CO_advTitaniumGP_TitaniumGP.CO_fNextCustID.CO_tClass.Text
 				CO_advTitaniumGP_TitaniumGP.CO_ReturnToCustomerClassLookup = True
@@ -58,7 +58,7 @@ Namespace A
 			End Try
 		End Sub
 
-		Public Shared Sub CO_EmployeeClassLookup_Click(ByVal e As Object, ByVal g As System.EventArgs)
+		Public Shared Sub CO_EmployeeClassLookup_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 			Try
 				CO_advTitaniumGP_TitaniumGP.CO_ReturnToEmployeeClassLookup = True
 				CO_advTitaniumGP_TitaniumGP.CO_EmployeeClassLookupForm.Open()
@@ -67,7 +67,7 @@ Namespace A
 			End Try
 		End Sub
 
-		Public Shared Sub CO_VendorClassLookup_Click(ByVal e As Object, ByVal g As System.EventArgs)
+		Public Shared Sub CO_VendorClassLookup_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 			Try
 				CO_advTitaniumGP_TitaniumGP.CO_ReturnToVendorClassLookup = True
 				CO_advTitaniumGP_TitaniumGP.CO_VendorClassLookupForm.Open()
@@ -76,7 +76,7 @@ Namespace A
 			End Try
 		End Sub
 
-		Public Shared Sub CO_ItemClassLookup_Click(ByVal e As Object, ByVal g As System.EventArgs)
+		Public Shared Sub CO_ItemClassLookup_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 			Try
 				CO_advTitaniumGP_TitaniumGP.CO_ReturnToItemClassLookup = True
 				CO_advTitaniumGP_TitaniumGP.CO_ItemClassLookupForm.Open()

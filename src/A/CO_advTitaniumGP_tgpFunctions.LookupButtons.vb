@@ -34,7 +34,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
     ''' least four colon-separated parts: the first three locate the text box, and the fourth is
     ''' passed to the lookup.
     ''' </summary>
-    Public Shared Sub CO_CustomerLookup_Click(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_CustomerLookup_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
             Dim extForm As Microsoft.Dexterity.Shell.DexUIForm
             Dim lookupText As String
@@ -42,7 +42,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
             ' Split replaces the declared array, so the number of parts comes from the Tag alone.
             ' A missing part throws and ends in the message box below.
-            tagParts = e.Tag.Split(":")
+            tagParts = sender.Tag.Split(":")
             extForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(tagParts(0))
             ' A topmost extended window would stay above the lookup window about to open.
             extForm.TopMost = False
@@ -56,7 +56,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             ' field.
             CO_advTitaniumGP_TitaniumGP.CO_ReturnToCustomerLookup = True
             CO_advTitaniumGP_TitaniumGP.CO_CustomerLookupForm.Open()
-            CO_advTitaniumGP_TitaniumGP.CO_CustomerLookupTag = e.Tag
+            CO_advTitaniumGP_TitaniumGP.CO_CustomerLookupTag = sender.Tag
             ' A Tag with fewer than four parts fails here, after the lookup window is already
             ' open.
             CO_advTitaniumGP_TitaniumGP.CO_CustomerLookupForm.Procedures.Initialize.Invoke(1, 1, lookupText, "", tagParts(3), "", "", "")
@@ -66,13 +66,13 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
         End Try
     End Sub
 
-    Public Shared Sub CO_ItemLookup_Click(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_ItemLookup_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
             Dim extForm As Microsoft.Dexterity.Shell.DexUIForm
             Dim lookupText As String
             Dim tagParts(1000) As String
 
-            tagParts = e.Tag.Split(":")
+            tagParts = sender.Tag.Split(":")
             extForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(tagParts(0))
             extForm.TopMost = False
             Dim fieldBox As TextBox
@@ -80,7 +80,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             lookupText = fieldBox.Text
             CO_advTitaniumGP_TitaniumGP.CO_ReturnToItemLookup = True
             CO_advTitaniumGP_TitaniumGP.CO_ItemLookupForm.Open()
-            CO_advTitaniumGP_TitaniumGP.CO_ItemLookupTag = e.Tag
+            CO_advTitaniumGP_TitaniumGP.CO_ItemLookupTag = sender.Tag
 
             ' Sort is set to 1, so the typed text fills the item number field.
             CO_advTitaniumGP_TitaniumGP.CO_ItemLookupForm.IvItemNumberLookup.SortByIvItems.Value = 1
@@ -103,20 +103,20 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
     End Sub
 
-    Public Shared Sub CO_VendorLookup_Click(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_VendorLookup_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
             Dim extForm As Microsoft.Dexterity.Shell.DexUIForm
             Dim tagParts(1000) As String
             Dim lookupText As String
 
-            tagParts = e.Tag.Split(":")
+            tagParts = sender.Tag.Split(":")
             extForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(tagParts(0))
             extForm.TopMost = False
             Dim fieldBox As TextBox
             fieldBox = extForm.Controls("frameFormFrame").Controls(tagParts(1)).Controls(0).Controls(tagParts(2))
             lookupText = fieldBox.Text
             CO_advTitaniumGP_TitaniumGP.CO_ReturnToVendorLookup = True
-            CO_advTitaniumGP_TitaniumGP.CO_VendorLookupTag = e.Tag
+            CO_advTitaniumGP_TitaniumGP.CO_VendorLookupTag = sender.Tag
             CO_advTitaniumGP_TitaniumGP.CO_VendorLookupForm.Open()
             CO_advTitaniumGP_TitaniumGP.CO_VendorLookupForm.VendorLookup.VendorId.Value = lookupText
             ' The other search fields are cleared so only the vendor ID narrows the list.
@@ -130,19 +130,19 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             Dim result As DialogResult = MessageBox.Show(CO_ERR_ClickLookup + ex.Message, "Vendor Lookup", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
-    Public Shared Sub CO_ProspectLookup_Click(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_ProspectLookup_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
             Dim extForm As Microsoft.Dexterity.Shell.DexUIForm
             Dim lookupText As String
             Dim tagParts(1000) As String
-            tagParts = e.Tag.Split(":")
+            tagParts = sender.Tag.Split(":")
             extForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(tagParts(0))
             extForm.TopMost = False
             Dim fieldBox As TextBox
             fieldBox = extForm.Controls("frameFormFrame").Controls(tagParts(1)).Controls(0).Controls(tagParts(2))
             lookupText = fieldBox.Text
             CO_advTitaniumGP_TitaniumGP.CO_ReturnToProspectLookup = True
-            CO_advTitaniumGP_TitaniumGP.CO_ProspectLookupTag = e.Tag
+            CO_advTitaniumGP_TitaniumGP.CO_ProspectLookupTag = sender.Tag
             CO_advTitaniumGP_TitaniumGP.CO_ProspectLookupForm.Open()
             CO_advTitaniumGP_TitaniumGP.CO_ProspectLookupForm.SopProspectLookup.ProspectId.Value = lookupText
             CO_advTitaniumGP_TitaniumGP.CO_ProspectLookupForm.SopProspectLookup.RedisplayButton.RunValidate()
@@ -154,21 +154,21 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
     End Sub
 
 
-    Public Shared Sub CO_FixedAssetLookup_Click(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_FixedAssetLookup_Click(ByVal sender As Object, ByVal e As EventArgs)
         Try
             ' Only Form members are used on this window, so it is typed as Form rather than
             ' DexUIForm.
             Dim extForm As Form
             Dim lookupText As String
             Dim tagParts(1000) As String
-            tagParts = e.Tag.Split(":")
+            tagParts = sender.Tag.Split(":")
             extForm = CO_advTitaniumGP_tgpElasticWindows.CO_GetExtForm(tagParts(0))
             extForm.TopMost = False
             Dim fieldBox As TextBox
             fieldBox = extForm.Controls("frameFormFrame").Controls(tagParts(1)).Controls(0).Controls(tagParts(2))
             lookupText = fieldBox.Text
             CO_advTitaniumGP_TitaniumGP.CO_ReturnToFixedAssetLookup = True
-            CO_advTitaniumGP_TitaniumGP.CO_FixedAssetLookupTag = e.Tag
+            CO_advTitaniumGP_TitaniumGP.CO_FixedAssetLookupTag = sender.Tag
             CO_advTitaniumGP_TitaniumGP.CO_FixedAssetLookupForm.Open()
             CO_advTitaniumGP_TitaniumGP.CO_FixedAssetLookupForm.FaGeneralLookup.AssetId.Value = lookupText
             ' The description filter is cleared so only the asset ID narrows the list.

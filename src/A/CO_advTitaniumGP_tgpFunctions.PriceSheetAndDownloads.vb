@@ -13,7 +13,7 @@ Imports System.Data.SqlClient
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpFunctions
 
-    Public Shared Sub CO_PriceSheetFind(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_PriceSheetFind(ByVal sender As Object, ByVal e As EventArgs)
         Try
             Dim skippedRows As Integer = 0
             Const luTitle As String = "Locate Item Number"

@@ -22,7 +22,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
   ''' Runs before the lookup's own Select logic, so the scroll still holds the row the user picked.
   ''' It acts only when the add-in opened this lookup, which is signalled by the return flag.
   ''' </summary>
-  Public Shared Sub CO_CustomerSelectButton_ClickBeforeOriginal(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_CustomerSelectButton_ClickBeforeOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
 
     Dim CO_oTextBox As TextBox
     Dim CO_oForm As Microsoft.Dexterity.Shell.DexUIForm
@@ -69,13 +69,13 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
   ''' No return flag is checked here. Every selection in this lookup overwrites CO_LastDocumentUsed,
   ''' trimmed of surrounding spaces.
   ''' </summary>
-  Public Shared Sub CO_IVDocumentSelectButton_ClickBeforeOriginal(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_IVDocumentSelectButton_ClickBeforeOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
     Dim CO_oForm As Dynamics.SmartListDictionary.IvDocumentLookupForm
 
     CO_oForm = Dynamics.SmartList.Forms.IvDocumentLookup
     CO_advTitaniumGP_TitaniumGP.CO_LastDocumentUsed = CO_oForm.IvDocumentLookup.IvDocumentScroll.IvDocumentNumber.Value.ToString.Trim
   End Sub
-  Public Shared Sub CO_ItemSelectButton_ClickBeforeOriginal(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_ItemSelectButton_ClickBeforeOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
 
     Dim CO_oTextBox As TextBox
     Dim CO_oForm As Microsoft.Dexterity.Shell.DexUIForm
@@ -100,7 +100,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
     End If
   End Sub
 
-  Public Shared Sub CO_VendorSelectButton_ClickBeforeOriginal(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_VendorSelectButton_ClickBeforeOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
     Dim CO_oTextBox As TextBox
     Dim CO_oForm As Microsoft.Dexterity.Shell.DexUIForm
     Dim CO_sKeys() As String
@@ -127,7 +127,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
       CO_advTitaniumGP_tgpElasticWindows.CO_DisplayRecord_GetAllDefaultValues(CType(CO_oForm, CO_advTitaniumGP_frmElastic), CO_sKeys(3))
     End If
   End Sub
-  Public Shared Sub CO_ProspectSelectButton_ClickBeforeOriginal(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_ProspectSelectButton_ClickBeforeOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
     Dim CO_oTextBox As TextBox
     Dim CO_oForm As CO_advTitaniumGP_frmElastic
     Dim CO_sKeyValue As String
@@ -152,12 +152,12 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
       CO_advTitaniumGP_tgpElasticWindows.CO_DisplayRecord_GetAllDefaultValues(CO_oForm, CO_sKeys(3))
     End If
   End Sub
-  Public Shared Sub CO_VoucherSelectButton_ClickBeforeOriginal(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_VoucherSelectButton_ClickBeforeOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
     ' As with inventory documents, there is no flag check and every Select overwrites
     ' CO_LastDocumentUsed. This value is stored without trimming.
     CO_advTitaniumGP_TitaniumGP.CO_LastDocumentUsed = CO_advTitaniumGP_TitaniumGP.CO_VoucherLookupForm.VoucherLookup.VoucherLookupScroll.VoucherNumberWork.Value
   End Sub
-  Public Shared Sub CO_FixedAssetSelectButton_ClickBeforeOriginal(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_FixedAssetSelectButton_ClickBeforeOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
 
     Dim CO_oTextBox As TextBox
     ' Typed as a plain Form, so only the control-tree lookup is done and no record defaults are
@@ -180,7 +180,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
       CO_oTextBox.Text = CO_sKeyValue
     End If
   End Sub
-  Public Shared Sub CO_SiteSelectButton_ClickBeforeOriginal(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_SiteSelectButton_ClickBeforeOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
 
     Dim CO_oTextBox As TextBox
     Dim CO_oForm As Microsoft.Dexterity.Shell.DexUIForm
@@ -202,7 +202,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
     End If
   End Sub
 
-  Public Shared Sub CO_CustomerClassSelectButton_ClickBeforeOriginal(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_CustomerClassSelectButton_ClickBeforeOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
 
     Dim CO_sKeyValue As String
     Dim CO_lException As System.Exception
@@ -226,7 +226,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
     End If
   End Sub
 
-  Public Shared Sub CO_EmployeeClassSelectButton_ClickBeforeOriginal(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_EmployeeClassSelectButton_ClickBeforeOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
 
     Dim CO_sKeyValue As String
     Dim CO_lException As System.Exception
@@ -248,7 +248,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
     End If
   End Sub
 
-  Public Shared Sub CO_VendorClassSelectButton_ClickBeforeOriginal(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_VendorClassSelectButton_ClickBeforeOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
 
     Dim CO_sKeyValue As String
     Dim CO_lException As System.Exception
@@ -269,7 +269,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
     End If
   End Sub
 
-  Public Shared Sub CO_ItemClassSelectButton_ClickBeforeOriginal(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_ItemClassSelectButton_ClickBeforeOriginal(ByVal sender As Object, ByVal e As System.EventArgs)
 
     Dim CO_sKeyValue As String
     Dim CO_lException As System.Exception

@@ -5,11 +5,11 @@ Imports Dynamics.Constants
 Imports GPConnNet
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
-    Public Shared Sub CO_CustomerPasteWC(ByVal e As System.Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_CustomerPasteWC(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
         Catch ex As Exception
             ' Reporting runs first, so callers that catch the rethrow still get it logged.
-            CO_advTitaniumGP_Error.Catching(ex, e, g)
+            CO_advTitaniumGP_Error.Catching(ex, sender, e)
             ' A bare Throw keeps the original stack trace.
             Throw
         End Try

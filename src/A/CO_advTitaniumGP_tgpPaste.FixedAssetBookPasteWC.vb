@@ -3,7 +3,7 @@ Namespace A
         ''' <summary>
         ''' Shared with an (Object, EventArgs) signature, so any EventHandler delegate accepts it.
         ''' </summary>
-        Public Shared Sub CO_FixedAssetBookPasteWC(ByVal e As Object, ByVal g As EventArgs)
+        Public Shared Sub CO_FixedAssetBookPasteWC(ByVal sender As Object, ByVal e As EventArgs)
 
         End Sub
 

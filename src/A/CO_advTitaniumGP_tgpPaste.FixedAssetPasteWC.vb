@@ -21,12 +21,12 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 #Region "Item Classes"
 
 #Region "PC Paste"
-    Public Shared Sub CO_FixedAssetPasteWC(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_FixedAssetPasteWC(ByVal sender As Object, ByVal e As EventArgs)
         Try
 
         Catch ex As Exception
             ' Logged here first, so the error is recorded whatever the caller then does with it.
-            Call ExceptionHandling.HandleException(ex, e, g)
+            Call ExceptionHandling.HandleException(ex, sender, e)
             ' A bare Throw keeps the original stack trace.
             Throw
         End Try

@@ -8,11 +8,11 @@ Namespace A
 
 #Region " Process InTransitTransfer Paste from External EXcel Detail Scrrn "
 
-        Public Shared Sub CO_InTransitTransferPasteWC(ByVal e As Object, ByVal g As System.EventArgs)
+        Public Shared Sub CO_InTransitTransferPasteWC(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
 
             Catch ex As Exception
-                ErrorReporter.ReportException(ex, e, g)
+                ErrorReporter.ReportException(ex, sender, e)
                 ' A bare Throw keeps the original stack trace, so callers still see the failure
                 ' after it is reported.
                 Throw

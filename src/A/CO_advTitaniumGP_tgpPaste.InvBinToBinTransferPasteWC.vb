@@ -7,11 +7,11 @@ Imports Dynamics = Microsoft.Dexterity.Applications
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 
-    Public Shared Sub CO_InvBinToBinTransferPasteWC(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_InvBinToBinTransferPasteWC(ByVal sender As Object, ByVal e As EventArgs)
         Try
         Catch ex As Exception
             ' Sender and event args go to the reporter too.
-            ExceptionReporter.ReportException(ex, e, g)
+            ExceptionReporter.ReportException(ex, sender, e)
             ' Bare Throw keeps the original stack trace after reporting.
             Throw
         End Try

@@ -3,10 +3,10 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
 #Region "Inventory_Transactions"
 #Region "Inventory_Transaction_Entry - Paste from Clipboard button click event"
 
-    Public Shared Sub CO_InvTransactionEntryPasteWC(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_InvTransactionEntryPasteWC(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
         Catch ex As Exception
-            ExceptionHandling.HandleException(ex, e, g)
+            ExceptionHandling.HandleException(ex, sender, e)
             ' Bare Throw passes the same exception on to the caller with its original stack trace.
             Throw
         End Try

@@ -11,11 +11,11 @@ Imports Microsoft.Office.Interop
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 
-    Public Shared Sub CO_InvTransferEntryPasteWC(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_InvTransferEntryPasteWC(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
         Catch ex As Exception
-            TGPErrMsg(ex, e, g)
+            TGPErrMsg(ex, sender, e)
             ' Bare Throw rethrows the same exception, keeping its stack trace, after reporting it.
             Throw
         End Try

@@ -9,11 +9,11 @@ Imports Microsoft.VisualBasic
 Namespace A
 Public Class CO_advTitaniumGP_tgpPaste
 
-    Public Shared Sub CO_ItemClassPasteWC(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_ItemClassPasteWC(ByVal sender As Object, ByVal e As EventArgs)
         Try
 
         Catch myException As Exception
-            ErrorReporter.ReportException(myException, e, g)
+            ErrorReporter.ReportException(myException, sender, e)
             ' Bare Throw rethrows with the original stack trace after the error has been reported.
             Throw
         End Try

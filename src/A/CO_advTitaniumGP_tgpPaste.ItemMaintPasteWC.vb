@@ -14,7 +14,7 @@ Namespace A
       ''' Shared handler with the usual sender and EventArgs parameters; its empty body means
       ''' calling it changes nothing.
       ''' </summary>
-      Public Shared Sub CO_ItemMaintPasteWC(ByVal e As System.Object, ByVal g As System.EventArgs)
+      Public Shared Sub CO_ItemMaintPasteWC(ByVal sender As System.Object, ByVal e As System.EventArgs)
       End Sub
    End Class
 End Namespace

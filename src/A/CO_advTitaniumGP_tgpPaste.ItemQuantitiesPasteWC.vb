@@ -8,11 +8,11 @@ Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 
     ' specific events' functions
-    Public Shared Sub CO_ItemQuantitiesPasteWC(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_ItemQuantitiesPasteWC(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
         Catch ex As Exception
-            Trap(ex, e, g)
+            Trap(ex, sender, e)
             ' Bare Throw rethrows the caught exception with its original stack trace intact.
             Throw
         End Try

@@ -5,11 +5,11 @@ Imports Microsoft.Office.Interop
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 
-    Public Shared Sub CO_JEntryPasteWC(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_JEntryPasteWC(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
         Catch ex As Exception
-            TGPError(ex, e, g)
+            TGPError(ex, sender, e)
             ' Bare Throw rethrows the original exception, keeping its stack trace.
             Throw
         End Try

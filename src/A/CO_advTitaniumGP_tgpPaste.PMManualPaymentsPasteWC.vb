@@ -8,11 +8,11 @@ Imports Dynamics.ArithmeticHelper
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 
-    Public Shared Sub CO_PMManualPaymentsPasteWC(ByVal e As System.Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_PMManualPaymentsPasteWC(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Try
         Catch ex As System.Exception
             ' Report before rethrowing so the shared routine always sees the error.
-            ExceptionHandling.HandleException(ex, e, g)
+            ExceptionHandling.HandleException(ex, sender, e)
             ' Bare Throw keeps the original stack trace, unlike Throw ex.
             Throw
         End Try

@@ -1,13 +1,13 @@
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 
-   Public Shared Sub CO_POEntryPasteWC(ByVal e As Object, ByVal g As EventArgs)
+   Public Shared Sub CO_POEntryPasteWC(ByVal sender As Object, ByVal e As EventArgs)
       Try
 
       Catch _
       ex As System.Exception
 
-         HandleUnexpectedError(ex, e, g)
+         HandleUnexpectedError(ex, sender, e)
          ' Bare Throw rethrows the caught exception with its original stack trace.
          Throw
 

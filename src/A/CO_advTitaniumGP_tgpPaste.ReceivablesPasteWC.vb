@@ -8,12 +8,12 @@ Imports System.Windows.Forms
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 
-    Public Shared Sub CO_ReceivablesPasteWC(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_ReceivablesPasteWC(ByVal sender As Object, ByVal e As EventArgs)
 
 
         Try
         Catch ex As Exception
-            ExceptionHandling.HandleException(ex, e, g)
+            ExceptionHandling.HandleException(ex, sender, e)
             ' Bare Throw rethrows the same exception with its original stack trace, after logging.
             Throw
         End Try

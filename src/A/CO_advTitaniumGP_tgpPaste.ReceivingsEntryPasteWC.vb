@@ -7,11 +7,11 @@ Imports System.Data.SqlClient
 Namespace A
 Partial Public Class CO_advTitaniumGP_tgpPaste
 
-    Public Shared Sub CO_ReceivingsEntryPasteWC(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_ReceivingsEntryPasteWC(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
 
         Catch ex As Exception
-            ExceptionHandling.HandleException(ex, e, g)
+            ExceptionHandling.HandleException(ex, sender, e)
             ' Bare Throw rethrows the same exception and keeps its original stack trace.
             Throw
         End Try

@@ -3,7 +3,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
     ''' <summary>
     ''' Both arguments are ignored, and calling this has no effect.
     ''' </summary>
-    Public Shared Sub CO_SiteBinMaintPasteWC(ByVal e As Object, ByVal g As System.EventArgs)
+    Public Shared Sub CO_SiteBinMaintPasteWC(ByVal sender As Object, ByVal e As System.EventArgs)
     End Sub
 End Class
 End Namespace
