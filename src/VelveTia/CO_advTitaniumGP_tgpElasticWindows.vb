@@ -8,7 +8,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
   ''' The bin-to-bin inquiry handlers record no sender form. They only check the config and schedule
   ''' the extension.
   ''' </summary>
-  Public Shared Sub CO_IvBinToBinLotsInquiry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_IvBinToBinLotsInquiry_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
     ' Built fresh on every open and passed as the first argument to CO_tgpCheckConfig. The empty
     ' string passed two arguments later is the same in every handler.
     Dim sStartingObjects As String = "<StartingObjects>"
@@ -23,7 +23,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
   ''' <summary>
   ''' Same checks as the lots inquiry, using the serial inquiry config entries and extension flag.
   ''' </summary>
-  Public Shared Sub CO_IvBinToBinSerialsInquiry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_IvBinToBinSerialsInquiry_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
     Dim sStartingObjects As String = "<StartingObjects>"
     If CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig(sStartingObjects, _
                                          CO_advTitaniumGP_TitaniumGP.CO_sWNIvBinToBinSerialInquiry, Dynamics.Globals.UserId.Value.ToString(), _
@@ -37,9 +37,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
   ''' Stores the opening form as the site bin maintenance sender before the config check, so it is
   ''' recorded even when the window is not extended.
   ''' </summary>
-  Public Shared Sub CO_tnSiteBinMaint_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_tnSiteBinMaint_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
     Try
-      Dim win As Window = TryCast(e, Window)
+      Dim win As Window = TryCast(sender, Window)
       ' If the event source is not a Window, TryCast gives Nothing and win.Parent throws. If the
       ' parent is not a DictionaryForm, CType throws. Either way the catch swallows it, the stored
       ' sender keeps the value it held from an earlier open, and the config check below still
@@ -66,9 +66,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
   ''' Same pattern as site bin maintenance. The form goes to CO_TGPItemMaintenance_Sender, and a
   ''' failed cast leaves its previous value.
   ''' </summary>
-  Public Shared Sub CO_tnItem_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_tnItem_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
     Try
-      Dim win As Window = TryCast(e, Window)
+      Dim win As Window = TryCast(sender, Window)
       CO_advTitaniumGP_TitaniumGP.CO_TGPItemMaintenance_Sender = CType(win.Parent, DictionaryForm)
     Catch pex As Exception
 
@@ -86,9 +86,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
   ''' Same pattern, storing the form in CO_TGPItemQuantitiesMaintenance_Sender before the config
   ''' check.
   ''' </summary>
-  Public Shared Sub CO_tnItemQuantities_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_tnItemQuantities_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
     Try
-      Dim win As Window = TryCast(e, Window)
+      Dim win As Window = TryCast(sender, Window)
       CO_advTitaniumGP_TitaniumGP.CO_TGPItemQuantitiesMaintenance_Sender = CType(win.Parent, DictionaryForm)
     Catch pex As Exception
 
@@ -105,9 +105,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
   ''' <summary>
   ''' Same pattern, storing the form in CO_TGPItemVendorMaintenance_Sender before the config check.
   ''' </summary>
-  Public Shared Sub CO_tnItemVendor_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_tnItemVendor_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
     Try
-      Dim win As Window = TryCast(e, Window)
+      Dim win As Window = TryCast(sender, Window)
       CO_advTitaniumGP_TitaniumGP.CO_TGPItemVendorMaintenance_Sender = CType(win.Parent, DictionaryForm)
     Catch pex As Exception
 
@@ -124,9 +124,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
   ''' <summary>
   ''' Same pattern, storing the form in CO_TGPPriceSheet_Sender before the config check.
   ''' </summary>
-  Public Shared Sub CO_tnPriceSheet_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_tnPriceSheet_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
     Try
-      Dim win As Window = TryCast(e, Window)
+      Dim win As Window = TryCast(sender, Window)
       CO_advTitaniumGP_TitaniumGP.CO_TGPPriceSheet_Sender = CType(win.Parent, DictionaryForm)
     Catch pex As Exception
 
@@ -143,9 +143,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
   ''' <summary>
   ''' Same pattern, storing the form in CO_TGPItemPriceList_Sender before the config check.
   ''' </summary>
-  Public Shared Sub CO_tnPriceList_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_tnPriceList_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
     Try
-      Dim win As Window = TryCast(e, Window)
+      Dim win As Window = TryCast(sender, Window)
       CO_advTitaniumGP_TitaniumGP.CO_TGPItemPriceList_Sender = CType(win.Parent, DictionaryForm)
     Catch pex As Exception
 
@@ -163,9 +163,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
   ''' Same pattern, storing the form in CO_TGPPayablesTransactionEntry_Sender before the config
   ''' check.
   ''' </summary>
-  Public Shared Sub CO_tnPayables_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_tnPayables_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
     Try
-      Dim win As Window = TryCast(e, Window)
+      Dim win As Window = TryCast(sender, Window)
       CO_advTitaniumGP_TitaniumGP.CO_TGPPayablesTransactionEntry_Sender = CType(win.Parent, DictionaryForm)
     Catch pex As Exception
 
@@ -183,9 +183,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
   ''' Same pattern for the payables distribution window, storing the form in
   ''' CO_TGPPayablesTransactionEntryDist_Sender.
   ''' </summary>
-  Public Shared Sub CO_tnPayablesDist_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_tnPayablesDist_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
     Try
-      Dim win As Window = TryCast(e, Window)
+      Dim win As Window = TryCast(sender, Window)
       CO_advTitaniumGP_TitaniumGP.CO_TGPPayablesTransactionEntryDist_Sender = CType(win.Parent, DictionaryForm)
     Catch pex As Exception
 
@@ -203,9 +203,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
   ''' Same pattern, storing the form in CO_TGPReceivablesTransactionEntry_Sender before the config
   ''' check.
   ''' </summary>
-  Public Shared Sub CO_tnReceivables_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_tnReceivables_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
     Try
-      Dim win As Window = TryCast(e, Window)
+      Dim win As Window = TryCast(sender, Window)
       CO_advTitaniumGP_TitaniumGP.CO_TGPReceivablesTransactionEntry_Sender = CType(win.Parent, DictionaryForm)
     Catch pex As Exception
 
@@ -227,9 +227,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
   ''' Same pattern for the receivables inquiry window, storing the form in
   ''' CO_TGPReceivablesTransactionInquiry_Sender.
   ''' </summary>
-  Public Shared Sub CO_tnReceivablesInquiry_OpenElastic(ByVal e As Object, ByVal g As System.EventArgs)
+  Public Shared Sub CO_tnReceivablesInquiry_OpenElastic(ByVal sender As Object, ByVal e As System.EventArgs)
     Try
-      Dim win As Window = TryCast(e, Window)
+      Dim win As Window = TryCast(sender, Window)
       CO_advTitaniumGP_TitaniumGP.CO_TGPReceivablesTransactionInquiry_Sender = CType(win.Parent, DictionaryForm)
     Catch pex As Exception
 
