@@ -1,5 +1,6 @@
-' The message contracts that the service clients of Reference.vb and Reference.2.vb send and receive and that
-' the first commit does not hold; written after their siblings there.
+' The message contracts that the service clients of Reference.EmailAndUpdates.vb and
+' Reference.LicenseAndSubscriptions.vb send and receive and that the first commit does not hold; written after their
+' siblings there.
 Namespace A
 
     <System.ServiceModel.MessageContractAttribute(IsWrapped:=false),  _

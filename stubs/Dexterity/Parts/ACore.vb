@@ -9,7 +9,7 @@ Namespace Microsoft.Dexterity.Applications.SmartListDictionary
     End Class
 End Namespace
 
-' The Select button of the lookup windows whose choice A's Select handlers (tgpFunctions.14) take before the host does.
+' The Select button of the lookup windows whose choice A's Select handlers (tgpFunctions.SelectButtons) take before the host does.
 Namespace Microsoft.Dexterity.Applications.DynamicsDictionary
     Partial Public Class CustomerLookupForm
         Partial Public Class CustomerLookupWindow
