@@ -63,7 +63,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler GlAccountMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.CaptureParentFormOne
                 AddHandler GlAccountMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeDialog
                 AddHandler GlAccountMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagCancelledAfterDialog
-                AddHandler GlAccountMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler01
+                AddHandler GlAccountMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlAccountMaintenanceClose
 
                 'Segment Maintenance
                 MenuHandler002 = New EventHandler(AddressOf FormEventHandlers.LoadSegmentDistributions)
@@ -71,7 +71,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler GlSegmentMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldSeven
                 AddHandler GlSegmentMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeSecondDialog
                 AddHandler GlSegmentMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagSkippedAfterSecondDialog
-                AddHandler GlSegmentMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler02
+                AddHandler GlSegmentMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlSegmentMaintenanceClose
 
                 'Transaction Entry
                 MenuHandler003 = New EventHandler(AddressOf FormEventHandlers.LoadJournalEntryLines)
@@ -82,13 +82,13 @@ Partial Friend Class DictionaryAddIn
                 AddHandler GlTransactionEntryWindow.TransactionScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.OnJournalLineChanged
                 AddHandler GlTransactionEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeThirdDialog
                 AddHandler GlTransactionEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagCancelledAfterThirdDialog
-                AddHandler GlTransactionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler03
+                AddHandler GlTransactionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlTransactionEntryClose
 
                 'Quick Journal Entry
                 MenuHandler004 = New EventHandler(AddressOf FormEventHandlers.LoadAccountScrollLines)
                 HookedForm004.AddMenuHandler(MenuHandler004, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlBusinessFormEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldThree
-                AddHandler GlBusinessFormEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler04
+                AddHandler GlBusinessFormEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlBusinessFormEntryClose
 
                 'Checkbook Transaction Entry
                 MenuHandler005 = New EventHandler(AddressOf FormEventHandlers.LoadCheckbookDistributions)
@@ -96,20 +96,20 @@ Partial Friend Class DictionaryAddIn
                 AddHandler CmTransactionEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldSix
                 AddHandler CmTransactionEntryWindow.CmTrxDistributions.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowCheckbookTransaction
                 AddHandler CmTransactionEntryWindow.CmTrxDistributions.LineDeleteAfterOriginal, AddressOf FormEventHandlers.SelectCheckbookTransaction
-                AddHandler CmTransactionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler07
+                AddHandler CmTransactionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnCmTransactionEntryClose
 
                 'Journal Entry Inquiry
                 MenuHandler006 = New EventHandler(AddressOf FormEventHandlers.LoadTransactionSequence)
                 HookedForm006.AddMenuHandler(MenuHandler006, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlJournalEntryInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldFour
                 AddHandler GlJournalEntryInquiryWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseLookupWindow
-                AddHandler GlJournalEntryInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler08
+                AddHandler GlJournalEntryInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlJournalEntryInquiryClose
 
                 'Transaction History Zoom
                 MenuHandler007 = New EventHandler(AddressOf FormEventHandlers.LoadTransactionLines)
                 HookedForm007.AddMenuHandler(MenuHandler007, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlZoomHistoryTransactionsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldFive
-                AddHandler GlZoomHistoryTransactionsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler09
+                AddHandler GlZoomHistoryTransactionsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlZoomHistoryTransactionsClose
 
                 'Bank Transfer Entry
                 MenuHandler008 = New EventHandler(AddressOf FormEventHandlers.OnTransferFormLoaded)
@@ -194,7 +194,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler customerMaintenanceWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.SelectCustomer
                 AddHandler customerMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.NoOpBeforeDialog
                 AddHandler customerMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.HandleAfterDialogWithReopen
-                AddHandler customerMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler10
+                AddHandler customerMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmCustomerMaintenanceClose
 
                 'Customer Inquiry
                 MenuHandler010 = New EventHandler(AddressOf FormEventHandlers.OnCustomerNumberFormLoaded)
@@ -204,7 +204,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler RmCustomerInquiryWindow.CustomerNumber.Change, AddressOf FormEventHandlers.ShowCustomerAccount
                 AddHandler RmCustomerInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeFourthDialog
                 AddHandler RmCustomerInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagCancelledAfterFourthDialog
-                AddHandler RmCustomerInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler11
+                AddHandler RmCustomerInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmCustomerInquiryClose
 
                 'Customer Address Maintenance
                 MenuHandler011 = New EventHandler(AddressOf FormEventHandlers.OnCustomerAddressLookup)
@@ -215,7 +215,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler RmCustomerAddressWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowCustomerAddressInquiry
                 AddHandler RmCustomerAddressWindow.BeforeModalDialog, AddressOf FormEventHandlers.BeforeDialogClearTopMostB
                 AddHandler RmCustomerAddressWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer01
-                AddHandler RmCustomerAddressWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler12
+                AddHandler RmCustomerAddressWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmCustomerAddressClose
 
                 'Customer Item Maintenance
                 MenuHandler012 = New EventHandler(AddressOf FormEventHandlers.OnCustomerItemLookup)
@@ -226,7 +226,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler SopCustomerItemMntWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowCustomerItemInquiry
                 AddHandler SopCustomerItemMntWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeFifthDialog
                 AddHandler SopCustomerItemMntWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagCancelledAfterFifthDialog
-                AddHandler SopCustomerItemMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler13
+                AddHandler SopCustomerItemMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopCustomerItemMntClose
 
                 'Prospect Maintenance
                 MenuHandler013 = New EventHandler(AddressOf FormEventHandlers.OnProspectFormLoaded)
@@ -236,7 +236,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler SopProspectMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowProspectInquiry
                 AddHandler SopProspectMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeSixthDialog
                 AddHandler SopProspectMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagCancelledAfterSixthDialog
-                AddHandler SopProspectMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler14
+                AddHandler SopProspectMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopProspectMaintenanceClose
 
                 'Salesperson Maintenance
                 MenuHandler014 = New EventHandler(AddressOf FormEventHandlers.OnSalespersonLookup)
@@ -245,7 +245,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler RmSalespersonWindow.SalespersonId.Change, AddressOf FormEventHandlers.TransferSalesperson
                 AddHandler RmSalespersonWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowSalespersonInquiry
                 AddHandler RmSalespersonWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer02
-                AddHandler RmSalespersonWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler15
+                AddHandler RmSalespersonWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmSalespersonClose
 
                 'Sales Territory Maintenance
                 MenuHandler015 = New EventHandler(AddressOf FormEventHandlers.OnSalesTerritoryLookup)
@@ -254,7 +254,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler RmSalesTerritoryWindow.SalesTerritory.Change, AddressOf FormEventHandlers.TransferSalesTerritory
                 AddHandler RmSalesTerritoryWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowSalesTerritoryInquiry
                 AddHandler RmSalesTerritoryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer03
-                AddHandler RmSalesTerritoryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler16
+                AddHandler RmSalesTerritoryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmSalesTerritoryClose
 
                 'Sales Transaction Entry
                 MenuHandler016 = New EventHandler(AddressOf FormEventHandlers.SaveSopHeaderDetails)
@@ -280,19 +280,19 @@ Partial Friend Class DictionaryAddIn
                 HookedForm018.AddMenuHandler(MenuHandler017, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopLotEntryWindow.SelectedScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowSerialLotGrid
                 AddHandler SopLotEntryWindow.SelectedScroll.SerialLotNumber.Change, AddressOf FormEventHandlers.RunSerialLotLookup
-                AddHandler SopLotEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler17
+                AddHandler SopLotEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopLotEntryClose
 
                 'Sales Serial Entry
                 MenuHandler018 = New EventHandler(AddressOf FormEventHandlers.SaveSerialNumberEntry)
                 HookedForm019.AddMenuHandler(MenuHandler018, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler SopSerialEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler18
+                AddHandler SopSerialEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopSerialEntryClose
 
                 'Sales Transaction Inquiry
                 MenuHandler019 = New EventHandler(AddressOf FormEventHandlers.LoadSopLineGrid)
                 HookedForm020.AddMenuHandler(MenuHandler019, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnTertiaryFormValidated
                 AddHandler SopInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnSopFormLoaded
-                AddHandler SopInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler19
+                AddHandler SopInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopInquiryClose
 
                 'Receivables Transaction Entry
                 MenuHandler020 = New EventHandler(AddressOf FormEventHandlers.OnDocumentSearchFormLoaded)
@@ -300,7 +300,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler receivablesEntryWindow.RmDocumentNumberWork.Change, AddressOf FormEventHandlers.ShowReceivableDocument
                 AddHandler receivablesEntryWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenDocumentLookup
                 AddHandler receivablesEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer04
-                AddHandler receivablesEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler20
+                AddHandler receivablesEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmSalesEntryClose
 
                 'Receivables Transaction Inquiry
                 MenuHandler021 = New EventHandler(AddressOf FormEventHandlers.OnDocumentTypeFormLoaded)
@@ -457,7 +457,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PmVendorInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseLookupWindow
                 AddHandler PmVendorInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen01
                 AddHandler PmVendorInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer06
-                AddHandler PmVendorInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler26
+                AddHandler PmVendorInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmVendorInquiryClose
 
                 'Vendor Address Maintenance
                 MenuHandler023 = New EventHandler(AddressOf FormEventHandlers.LoadVendorAddressGrid)
@@ -469,7 +469,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PmVendorAddressWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseAddressWindow
                 AddHandler PmVendorAddressWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen25
                 AddHandler PmVendorAddressWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer07
-                AddHandler PmVendorAddressWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler27
+                AddHandler PmVendorAddressWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmVendorAddressClose
 
                 'Payables Transaction Entry
                 MenuHandler024 = New EventHandler(AddressOf FormEventHandlers.OnDocumentTypeWindowOpen)
@@ -480,7 +480,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler VoucherScreen.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.LaunchVoucherDistributionLookup
                 AddHandler VoucherScreen.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen02
                 AddHandler VoucherScreen.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer08
-                AddHandler VoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler29
+                AddHandler VoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmTransactionEntryClose
 
                 'Payables Transaction Distribution Entry
                 MenuHandler025 = New EventHandler(AddressOf FormEventHandlers.OnDistributionAccountOpen)
@@ -489,33 +489,33 @@ Partial Friend Class DictionaryAddIn
                 AddHandler DistributionScreen.DistributionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPmDistributionLookup
                 AddHandler DistributionScreen.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.ResolveDistributionAccount
                 AddHandler DistributionScreen.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen05
-                AddHandler DistributionScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler30
+                AddHandler DistributionScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmTransactionEntryDistributionClose
 
                 'Payables Distribution Zoom
                 MenuHandler026 = New EventHandler(AddressOf FormEventHandlers.OnVoucherDistributionOpen)
                 HookedForm027.AddMenuHandler(MenuHandler026, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PayablesScreen.DistributionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPayablesFileLookup
                 AddHandler PayablesScreen.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.LookupDistributionSequence
-                AddHandler PayablesScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler31
+                AddHandler PayablesScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmDistributionZoomClose
 
                 'Edit Payables Check Batch
                 MenuHandler027 = New EventHandler(AddressOf FormEventHandlers.OnBatchVendorOpen)
                 HookedForm028.AddMenuHandler(MenuHandler027, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler BatchScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldTwelveOpened
                 AddHandler BatchScreen.Debits.Change, AddressOf FormEventHandlers.LaunchBatchVendorLookup
-                AddHandler BatchScreen.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing01
+                AddHandler BatchScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmEditCheckBatchClose
 
                 'Payables Transaction Inquiry Zoom
                 MenuHandler028 = New EventHandler(AddressOf FormEventHandlers.OnVoucherDocumentOpen)
                 HookedForm029.AddMenuHandler(MenuHandler028, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PmTransactionEntryZoomWindow.VoucherNumber.Change, AddressOf FormEventHandlers.LaunchVoucherInquiry
-                AddHandler PmTransactionEntryZoomWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing02
+                AddHandler PmTransactionEntryZoomWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmTransactionEntryZoomClose
 
                 'Manual Payments Zoom
                 MenuHandler029 = New EventHandler(AddressOf FormEventHandlers.OnVendorVoucherOpen)
                 HookedForm030.AddMenuHandler(MenuHandler029, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler VendorVoucherScreen.VoucherNumber.Change, AddressOf FormEventHandlers.LaunchVendorVoucherInquiry
-                AddHandler VendorVoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing03
+                AddHandler VendorVoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmManualPaymentsZoomClose
 
                 'Purchase Order Entry
                 MenuHandler030 = New EventHandler(AddressOf FormEventHandlers.LoadPoLineGrid)
@@ -533,13 +533,13 @@ Partial Friend Class DictionaryAddIn
                 AddHandler poEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.AfterDialogSetFlagAndRunPoAction
                 AddHandler poEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.AfterDialogLookupOrdinalItem
                 AddHandler poEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen06
-                AddHandler poEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing04
+                AddHandler poEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopPoEntryClose
 
                 'Purchase Order Inquiry
                 MenuHandler031 = New EventHandler(AddressOf FormEventHandlers.OnPoLineScrollOpen)
                 HookedForm032.AddMenuHandler(MenuHandler031, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler poInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent03
-                AddHandler poInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing05
+                AddHandler poInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryPoEntryClose
 
                 'Purchase Requisition Entry
                 MenuHandler032 = New EventHandler(AddressOf FormEventHandlers.LoadPopRequisitionGrid)
@@ -549,7 +549,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PopRequisitionEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowRequisitionLine
                 AddHandler PopRequisitionEntryWindow.LineScroll.ItemNumber.Change, AddressOf FormEventHandlers.ShowRequisitionLineEntry
                 AddHandler PopRequisitionEntryWindow.LineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteRequisitionLine
-                AddHandler PopRequisitionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing06
+                AddHandler PopRequisitionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopRequisitionEntryClose
 
                 'Purchase Requisition Inquiry
                 MenuHandler033 = New EventHandler(AddressOf FormEventHandlers.LoadPopRequisitionLineGrid)
@@ -557,7 +557,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PopRequisitionInquiryZoomWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent01
                 AddHandler PopRequisitionInquiryZoomWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateSecondaryRequisitionLine
                 AddHandler PopRequisitionInquiryZoomWindow.LineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteSecondaryRequisitionLine
-                AddHandler PopRequisitionInquiryZoomWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing07
+                AddHandler PopRequisitionInquiryZoomWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopRequisitionInquiryZoomClose
 
                 'Receivings Transaction Entry
                 MenuHandler034 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptLineScrollOpen)
@@ -572,13 +572,13 @@ Partial Friend Class DictionaryAddIn
                 AddHandler receivingsEntryWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.SelectReceipt
                 AddHandler receivingsEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen07
                 AddHandler receivingsEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer09
-                AddHandler receivingsEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing08
+                AddHandler receivingsEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopReceivingsEntryClose
 
                 'Receivings Transaction Inquiry
                 MenuHandler035 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptDistScrollOpen)
                 HookedForm036.AddMenuHandler(MenuHandler035, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler receivingsInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent06
-                AddHandler receivingsInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing09
+                AddHandler receivingsInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryReceivingsEntryClose
 
                 'Returns Transaction Entry
                 MenuHandler036 = New EventHandler(AddressOf FormEventHandlers.OnPopReturnsScrollOpen)
@@ -590,7 +590,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler returnsEntryWindow.ReturnsScroll.LineLeaveAfterOriginal, AddressOf FormEventHandlers.ExecuteReturnLineOnCheck
                 AddHandler returnsEntryWindow.ReturnsScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.LookupReturnLine
                 AddHandler returnsEntryWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.SelectReturnKey
-                AddHandler returnsEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing10
+                AddHandler returnsEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPorReturnsEntryClose
 
                 'Purchasing Lot Entry
                 MenuHandler037 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotSelectionOpen)
@@ -600,7 +600,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler popLotEntryWindow.SelectedScroll.SerialLotNumber.Change, AddressOf FormEventHandlers.OpenPopReceiptLineDetail
                 AddHandler popLotEntryWindow.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.LookupPopReceiptLine
                 AddHandler popLotEntryWindow.RemoveButton.ClickAfterOriginal, AddressOf FormEventHandlers.FindPopReceiptLine
-                AddHandler popLotEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing11
+                AddHandler popLotEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopLotEntryClose
 
                 'Purchasing Serial Entry
                 MenuHandler038 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotEntryOpen)
@@ -609,32 +609,32 @@ Partial Friend Class DictionaryAddIn
                 AddHandler popSerialEntryWindow.SelectedScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenPopReceiptItemSerial
                 AddHandler popSerialEntryWindow.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.LookupPopReceiptLineByItem
                 AddHandler popSerialEntryWindow.RemoveButton.ClickAfterOriginal, AddressOf FormEventHandlers.FindPopReceiptItemSerial
-                AddHandler popSerialEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing12
+                AddHandler popSerialEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopSerialEntryClose
 
                 'Purchasing Serial/Lot Inquiry
                 MenuHandler039 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotScrollOpen)
                 HookedForm040.AddMenuHandler(MenuHandler039, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popSerialLotInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent10
                 AddHandler popSerialLotInquiryWindow.SerialLotScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenSerialLotEntry
-                AddHandler popSerialLotInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing13
+                AddHandler popSerialLotInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquirySerialLotClose
 
                 'Purchasing Distribution Entry
                 MenuHandler040 = New EventHandler(AddressOf FormEventHandlers.OnDistributionScrollOpen)
                 HookedForm041.AddMenuHandler(MenuHandler040, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popDistributionEntryWindow.DistScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReceiptDistribution
                 AddHandler popDistributionEntryWindow.DistScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptDistribution
-                AddHandler popDistributionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing14
+                AddHandler popDistributionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopDistributionEntryClose
 
                 'Purchasing Invoice Entry
                 MenuHandler041 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptMatchScrollOpen)
                 HookedForm042.AddMenuHandler(MenuHandler041, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler popInvoiceEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing15
+                AddHandler popInvoiceEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInvoiceEntryClose
 
                 'Purchasing Invoice Inquiry
                 MenuHandler042 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptMatchLineOpen)
                 HookedForm043.AddMenuHandler(MenuHandler042, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popInvoiceInquiryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenPopReceiptVendorLine
-                AddHandler popInvoiceInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing16
+                AddHandler popInvoiceInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryInvoiceEntryClose
 
                 PmTransactionEntryDelete = Dynamics.Procedures.PmTransactionEntryDelete
                 AddHandler PmTransactionEntryDelete.InvokeBeforeOriginal, AddressOf FormEventHandlers.OnTransactionEntryDelete
@@ -754,7 +754,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvItemMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowItemInquiry
                 AddHandler IvItemMaintenanceWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseItemWindow
                 AddHandler IvItemMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen14
-                AddHandler IvItemMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing22
+                AddHandler IvItemMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvItemMaintenanceClose
                 AddHandler IvItemMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer10
 
                 'Item Inquiry
@@ -764,21 +764,21 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvItemInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseInquiryWindow
                 AddHandler IvItemInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen08
                 AddHandler IvItemInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer11
-                AddHandler IvItemInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing17
+                AddHandler IvItemInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvItemInquiryClose
 
                 'Lot Number Inquiry
                 MenuHandler045 = New EventHandler(AddressOf FormEventHandlers.OnLotInquiryFormLoaded)
                 HookedForm046.AddMenuHandler(MenuHandler045, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvLotNumberInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageDateValidating
                 AddHandler IvLotNumberInquiryWindow.IvLotNumberInquiryScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowItemLot
-                AddHandler IvLotNumberInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing18
+                AddHandler IvLotNumberInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvLotNumberInquiryClose
 
                 'Serial Number Inquiry
                 MenuHandler046 = New EventHandler(AddressOf FormEventHandlers.OnSerialInquiryFormLoaded)
                 HookedForm047.AddMenuHandler(MenuHandler046, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvSerialNumberInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageOwnerValidating
                 AddHandler IvSerialNumberInquiryWindow.IvSerialNumberInquiryScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowItemSerial
-                AddHandler IvSerialNumberInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing19
+                AddHandler IvSerialNumberInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvSerialNumberInquiryClose
 
                 'Item Quantities Maintenance
                 MenuHandler047 = New EventHandler(AddressOf FormEventHandlers.ShowItemLocationReport)
@@ -787,7 +787,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvItemQtysLocsWindow.ItemNumber.Change, AddressOf FormEventHandlers.RunItemLocationLookup
                 AddHandler IvItemQtysLocsWindow.LocationCode.Change, AddressOf FormEventHandlers.RunItemLocationLookup
                 AddHandler IvItemQtysLocsWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowItemLocationInquiry
-                AddHandler IvItemQtysLocsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing20
+                AddHandler IvItemQtysLocsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvItemQtysLocsClose
 
                 'Site Maintenance
                 MenuHandler048 = New EventHandler(AddressOf FormEventHandlers.OnLocationCodeLookup)
@@ -796,7 +796,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvLocationSetupWindow.LocationCode.Change, AddressOf FormEventHandlers.RunLocationLookup
                 AddHandler IvLocationSetupWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowLocationInquiry
                 AddHandler IvLocationSetupWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer12
-                AddHandler IvLocationSetupWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing21
+                AddHandler IvLocationSetupWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvLocationSetupClose
 
                 'Site Bin Maintenance
                 MenuHandler049 = New EventHandler(AddressOf FormEventHandlers.OnLocationBinLookup)
@@ -808,7 +808,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvSiteBinMntWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessLocationBin
                 AddHandler IvSiteBinMntWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen09
                 AddHandler IvSiteBinMntWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer13
-                AddHandler IvSiteBinMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing23
+                AddHandler IvSiteBinMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvSiteBinMntClose
 
                 'Item Resource Planning Maintenance
                 MenuHandler050 = New EventHandler(AddressOf FormEventHandlers.ShowItemBuyerReport)
@@ -817,7 +817,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvRpItemSiteMntWindow.ItemNumber.Change, AddressOf FormEventHandlers.OpenItemBuyerLookup
                 AddHandler IvRpItemSiteMntWindow.LocationCode.Change, AddressOf FormEventHandlers.OpenItemBuyerLookup
                 AddHandler IvRpItemSiteMntWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer14
-                AddHandler IvRpItemSiteMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing24
+                AddHandler IvRpItemSiteMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvRpItemSiteMntClose
 
                 'Item Vendors Maintenance
                 MenuHandler051 = New EventHandler(AddressOf FormEventHandlers.ShowVendorItemReport)
@@ -826,20 +826,20 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvItemVendorsWindow.ItemNumber.Change, AddressOf FormEventHandlers.RunVendorItemLookup
                 AddHandler IvItemVendorsWindow.VendorId.Change, AddressOf FormEventHandlers.RunVendorItemLookup
                 AddHandler IvItemVendorsWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.GetVendorItemKey
-                AddHandler IvItemVendorsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing25
+                AddHandler IvItemVendorsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvItemVendorsClose
 
                 'Price Sheet Maintenance
                 MenuHandler052 = New EventHandler(AddressOf FormEventHandlers.ShowPriceSheetReport)
                 HookedForm053.AddMenuHandler(MenuHandler052, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopPriceSheetMaintenanceWindow.PriceSheetId.Change, AddressOf FormEventHandlers.RunPriceSheetLookup
                 AddHandler SopPriceSheetMaintenanceWindow.PriceSheetScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.RunPriceSheetLookup
-                AddHandler SopPriceSheetMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing26
+                AddHandler SopPriceSheetMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopPriceSheetMaintenanceClose
 
                 'Item Price List Maintenance
                 MenuHandler053 = New EventHandler(AddressOf FormEventHandlers.ShowPriceListReport)
                 HookedForm054.AddMenuHandler(MenuHandler053, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvItemPriceListMntWindow.PriceListScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.RunPriceListLookup
-                AddHandler IvItemPriceListMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing27
+                AddHandler IvItemPriceListMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvItemPriceListMntClose
 
                 'Stock Count Entry
                 MenuHandler054 = New EventHandler(AddressOf FormEventHandlers.OnStockCountLookup)
@@ -849,7 +849,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvStockCountEntryWindow.StockCountId.Change, AddressOf FormEventHandlers.RefreshStockCountHeader
                 AddHandler StockCountLineScroll.ItemNumber.Change, AddressOf FormEventHandlers.RefreshStockCountLines
                 AddHandler StockCountLineScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.LookupStockCountLine
-                AddHandler IvStockCountEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing28
+                AddHandler IvStockCountEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvStockCountEntryClose
 
                 'Bill of Materials Maintenance
                 MenuHandler055 = New EventHandler(AddressOf FormEventHandlers.OnComponentItemLookup)
@@ -857,21 +857,21 @@ Partial Friend Class DictionaryAddIn
                 AddHandler BmBillMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent16
                 AddHandler BmBillMaintenanceWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferBillComponent
                 AddHandler BmBillMaintenanceWindow.BmBillMaintenanceCompEntry.ComponentItemNumber.Change, AddressOf FormEventHandlers.TransferBillComponent
-                AddHandler BmBillMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing29
+                AddHandler BmBillMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnBmBillMaintenanceClose
 
                 'Assembly Entry
                 MenuHandler056 = New EventHandler(AddressOf FormEventHandlers.OnTrxLineLookup)
                 HookedForm057.AddMenuHandler(MenuHandler056, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler BmTrxEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleSopHeaderEntered
                 AddHandler BmTrxEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenTrxItemLookup
-                AddHandler BmTrxEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing31
+                AddHandler BmTrxEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnBmTrxEntryClose
 
                 'Assembly Inquiry
                 MenuHandler057 = New EventHandler(AddressOf FormEventHandlers.OnTrxInquiryLookup)
                 HookedForm058.AddMenuHandler(MenuHandler057, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler BmTrxInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleSopLineEntered
                 AddHandler BmTrxInquiryWindow.BmTrxInquiryScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenTrxInquiry
-                AddHandler BmTrxInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing32
+                AddHandler BmTrxInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnBmTrxInquiryClose
 
                 'Inventory Transaction Entry
                 MenuHandler058 = New EventHandler(AddressOf FormEventHandlers.InventoryTransactionFormLoaded)

@@ -122,7 +122,7 @@ Namespace App
                     AddHandler TransferEntryWindow.SvcTransferEntryScroll.ItemNumber.Change, AddressOf FormEventHandlers.OpenTransferEntry
                     AddHandler TransferEntryWindow.SvcTransferEntryScroll.LineItemSequence.EnterAfterOriginal, AddressOf FormEventHandlers.OpenTransferEntry
                     AddHandler TransferEntryWindow.SvcTransferEntryScroll.LineItemSequence.Change, AddressOf FormEventHandlers.OpenTransferEntry
-                    AddHandler TransferEntryForm.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFormHandler21
+                    AddHandler TransferEntryForm.CloseAfterOriginal, AddressOf FormEventHandlers.OnSvcTransferEntryClose
                     ' Unlike the other screens, the transfer screen's open handler is attached to
                     ' the form rather than to its window.
                     AddHandler TransferEntryForm.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateDirectForm

@@ -1935,7 +1935,7 @@ Partial Friend Class DictionaryAddIn
     Friend Shared SkipGlTransactionEntryClose As Boolean
     Friend Shared SkipGlBusinessFormEntryClose As Boolean
     Friend Shared SuppressClose05 As Boolean
-    Friend Shared SuppressClose06 As Boolean
+    Friend Shared SkipRmSalesInquiryClose As Boolean
     Friend Shared SkipCmTransactionEntryClose As Boolean
     Friend Shared SkipGlJournalEntryInquiryClose As Boolean
     Friend Shared SkipGlZoomHistoryTransactionsClose As Boolean
@@ -1951,7 +1951,7 @@ Partial Friend Class DictionaryAddIn
     Friend Shared SkipSopInquiryClose As Boolean
     Friend Shared SkipRmSalesEntryClose As Boolean
     Friend Shared SkipSvcTransferEntryClose As Boolean
-    Friend Shared SuppressClose25 As Boolean
+    Friend Shared SkipSopEntryClose As Boolean
     Friend Shared SkipPmVendorInquiryClose As Boolean
     Friend Shared SkipPmVendorAddressClose As Boolean
     Friend Shared SuppressClose28 As Boolean

@@ -233,7 +233,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler CustomerNotesWindow.CustomerNumber.Change, AddressOf FormEventHandlers.RefreshCustomerWindow
                 AddHandler CustomerNotesWindow.CustomerNumber.ValidateAfterOriginal, AddressOf FormEventHandlers.RefreshCustomerWindow
                 AddHandler CustomerNotesWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleReceiptEntered
-                AddHandler CustomerNotesWindow.CloseAfterOriginal, AddressOf FormEventHandlers.HandleFormClosing30
+                AddHandler CustomerNotesWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnCnCustomerNotesClose
             End If
 
         Catch ex As Exception

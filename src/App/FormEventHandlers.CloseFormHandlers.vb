@@ -11,7 +11,7 @@ Partial Friend Class FormEventHandlers
     ''' one-shot skip flag. All of them follow the same skip, close, clear and reset order as this
     ''' one.
     ''' </summary>
-    Public Shared Sub CloseFormHandler01(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnGlAccountMaintenanceClose(ByVal sender As Object, ByVal e As EventArgs)
         ' The skip flag is one-shot. It is cleared as it is read, so only this one close is
         ' skipped, and GlAccountMaintenanceCompanion and GlAccountMaintenanceCompanionOpen keep their current values.
         If DictionaryAddIn.SkipGlAccountMaintenanceClose Then DictionaryAddIn.SkipGlAccountMaintenanceClose = False : Return
@@ -23,19 +23,19 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.GlAccountMaintenanceCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler02(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnGlSegmentMaintenanceClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipGlSegmentMaintenanceClose Then DictionaryAddIn.SkipGlSegmentMaintenanceClose = False : Return
         If DictionaryAddIn.GlSegmentMaintenanceCompanion IsNot Nothing Then CType(DictionaryAddIn.GlSegmentMaintenanceCompanion, Form).Close() : DictionaryAddIn.GlSegmentMaintenanceCompanion = Nothing
         DictionaryAddIn.GlSegmentMaintenanceCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler03(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnGlTransactionEntryClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipGlTransactionEntryClose Then DictionaryAddIn.SkipGlTransactionEntryClose = False : Return
         If DictionaryAddIn.GlTransactionEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.GlTransactionEntryCompanion, Form).Close() : DictionaryAddIn.GlTransactionEntryCompanion = Nothing
         DictionaryAddIn.GlTransactionEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler04(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnGlBusinessFormEntryClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipGlBusinessFormEntryClose Then DictionaryAddIn.SkipGlBusinessFormEntryClose = False : Return
         If DictionaryAddIn.GlBusinessFormEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.GlBusinessFormEntryCompanion, Form).Close() : DictionaryAddIn.GlBusinessFormEntryCompanion = Nothing
         DictionaryAddIn.GlBusinessFormEntryCompanionOpen = False
@@ -48,7 +48,7 @@ Partial Friend Class FormEventHandlers
     End Sub
 
     Public Shared Sub CloseTimerWindowHandler(ByVal sender As Object, ByVal e As EventArgs)
-        If DictionaryAddIn.SuppressClose06 Then DictionaryAddIn.SuppressClose06 = False : Return
+        If DictionaryAddIn.SkipRmSalesInquiryClose Then DictionaryAddIn.SkipRmSalesInquiryClose = False : Return
         If DictionaryAddIn.FirstGrid IsNot Nothing Then
             ' The timer is stopped before the form closes, so no tick runs against a form that is
             ' closing or disposed.
@@ -60,91 +60,91 @@ Partial Friend Class FormEventHandlers
         End If
     End Sub
 
-    Public Shared Sub CloseFormHandler07(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnCmTransactionEntryClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipCmTransactionEntryClose Then DictionaryAddIn.SkipCmTransactionEntryClose = False : Return
         If DictionaryAddIn.CmTransactionEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.CmTransactionEntryCompanion, Form).Close() : DictionaryAddIn.CmTransactionEntryCompanion = Nothing
         DictionaryAddIn.CmTransactionEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler08(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnGlJournalEntryInquiryClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipGlJournalEntryInquiryClose Then DictionaryAddIn.SkipGlJournalEntryInquiryClose = False : Return
         If DictionaryAddIn.GlJournalEntryInquiryCompanion IsNot Nothing Then CType(DictionaryAddIn.GlJournalEntryInquiryCompanion, Form).Close() : DictionaryAddIn.GlJournalEntryInquiryCompanion = Nothing
         DictionaryAddIn.GlJournalEntryInquiryCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler09(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnGlZoomHistoryTransactionsClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipGlZoomHistoryTransactionsClose Then DictionaryAddIn.SkipGlZoomHistoryTransactionsClose = False : Return
         If DictionaryAddIn.GlZoomHistoryTransactionsCompanion IsNot Nothing Then CType(DictionaryAddIn.GlZoomHistoryTransactionsCompanion, Form).Close() : DictionaryAddIn.GlZoomHistoryTransactionsCompanion = Nothing
         DictionaryAddIn.GlZoomHistoryTransactionsCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler10(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnRmCustomerMaintenanceClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipRmCustomerMaintenanceClose Then DictionaryAddIn.SkipRmCustomerMaintenanceClose = False : Return
         If DictionaryAddIn.RmCustomerMaintenanceCompanion IsNot Nothing Then CType(DictionaryAddIn.RmCustomerMaintenanceCompanion, Form).Close() : DictionaryAddIn.RmCustomerMaintenanceCompanion = Nothing
         DictionaryAddIn.RmCustomerMaintenanceCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler11(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnRmCustomerInquiryClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipRmCustomerInquiryClose Then DictionaryAddIn.SkipRmCustomerInquiryClose = False : Return
         If DictionaryAddIn.RmCustomerInquiryCompanion IsNot Nothing Then CType(DictionaryAddIn.RmCustomerInquiryCompanion, Form).Close() : DictionaryAddIn.RmCustomerInquiryCompanion = Nothing
         DictionaryAddIn.RmCustomerInquiryCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler12(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnRmCustomerAddressClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipRmCustomerAddressClose Then DictionaryAddIn.SkipRmCustomerAddressClose = False : Return
         If DictionaryAddIn.RmCustomerAddressCompanion IsNot Nothing Then CType(DictionaryAddIn.RmCustomerAddressCompanion, Form).Close() : DictionaryAddIn.RmCustomerAddressCompanion = Nothing
         DictionaryAddIn.RmCustomerAddressCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler13(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnSopCustomerItemMntClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipSopCustomerItemMntClose Then DictionaryAddIn.SkipSopCustomerItemMntClose = False : Return
         If DictionaryAddIn.SecondGrid IsNot Nothing Then CType(DictionaryAddIn.SecondGrid, Form).Close() : DictionaryAddIn.SecondGrid = Nothing
         DictionaryAddIn.SecondGridOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler14(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnSopProspectMaintenanceClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipSopProspectMaintenanceClose Then DictionaryAddIn.SkipSopProspectMaintenanceClose = False : Return
         If DictionaryAddIn.SopProspectMaintenanceCompanion IsNot Nothing Then CType(DictionaryAddIn.SopProspectMaintenanceCompanion, Form).Close() : DictionaryAddIn.SopProspectMaintenanceCompanion = Nothing
         DictionaryAddIn.SopProspectMaintenanceCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler15(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnRmSalespersonClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipRmSalespersonClose Then DictionaryAddIn.SkipRmSalespersonClose = False : Return
         If DictionaryAddIn.RmSalespersonCompanion IsNot Nothing Then CType(DictionaryAddIn.RmSalespersonCompanion, Form).Close() : DictionaryAddIn.RmSalespersonCompanion = Nothing
         DictionaryAddIn.RmSalespersonCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler16(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnRmSalesTerritoryClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipRmSalesTerritoryClose Then DictionaryAddIn.SkipRmSalesTerritoryClose = False : Return
         If DictionaryAddIn.RmSalesTerritoryCompanion IsNot Nothing Then CType(DictionaryAddIn.RmSalesTerritoryCompanion, Form).Close() : DictionaryAddIn.RmSalesTerritoryCompanion = Nothing
         DictionaryAddIn.RmSalesTerritoryCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler17(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnSopLotEntryClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipSopLotEntryClose Then DictionaryAddIn.SkipSopLotEntryClose = False : Return
         If DictionaryAddIn.SopLotEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.SopLotEntryCompanion, Form).Close() : DictionaryAddIn.SopLotEntryCompanion = Nothing
         DictionaryAddIn.SopLotEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler18(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnSopSerialEntryClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipSopSerialEntryClose Then DictionaryAddIn.SkipSopSerialEntryClose = False : Return
         If DictionaryAddIn.SopSerialEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.SopSerialEntryCompanion, Form).Close() : DictionaryAddIn.SopSerialEntryCompanion = Nothing
         DictionaryAddIn.SopSerialEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler19(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnSopInquiryClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipSopInquiryClose Then DictionaryAddIn.SkipSopInquiryClose = False : Return
         If DictionaryAddIn.SopInquiryCompanion IsNot Nothing Then CType(DictionaryAddIn.SopInquiryCompanion, Form).Close() : DictionaryAddIn.SopInquiryCompanion = Nothing
         DictionaryAddIn.SopInquiryCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler20(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnRmSalesEntryClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipRmSalesEntryClose Then DictionaryAddIn.SkipRmSalesEntryClose = False : Return
         If DictionaryAddIn.RmSalesEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.RmSalesEntryCompanion, Form).Close() : DictionaryAddIn.RmSalesEntryCompanion = Nothing
         DictionaryAddIn.RmSalesEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler21(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnSvcTransferEntryClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipSvcTransferEntryClose Then DictionaryAddIn.SkipSvcTransferEntryClose = False : Return
         If DictionaryAddIn.SvcTransferEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.SvcTransferEntryCompanion, Form).Close() : DictionaryAddIn.SvcTransferEntryCompanion = Nothing
         DictionaryAddIn.SvcTransferEntryCompanionOpen = False
@@ -154,7 +154,7 @@ Partial Friend Class FormEventHandlers
         ' Sets the flag that CloseWindowAndResetPending reads, so only the next close of the
         ' SixthGrid host leaves SixthGrid and SixthGridOpen as they are. The flag is cleared when
         ' it is consumed.
-        DictionaryAddIn.SuppressClose25 = True
+        DictionaryAddIn.SkipSopEntryClose = True
     End Sub
 
     Public Shared Sub CaptureParentDictionaryForm(ByVal sender As Object, ByVal e As EventArgs)
@@ -186,12 +186,12 @@ Partial Friend Class FormEventHandlers
         ' This runs before the skip check, so the elastic window keyed by MessageKey42 is closed
         ' even when the one-time skip flag swallows the rest of this handler.
         CloseElasticWindow(DictionaryAddIn.MessageKey42, DictionaryAddIn.SixthGrid)
-        If DictionaryAddIn.SuppressClose25 Then DictionaryAddIn.SuppressClose25 = False : Return
+        If DictionaryAddIn.SkipSopEntryClose Then DictionaryAddIn.SkipSopEntryClose = False : Return
         If DictionaryAddIn.SixthGrid IsNot Nothing Then CType(DictionaryAddIn.SixthGrid, Form).Close() : DictionaryAddIn.SixthGrid = Nothing
         DictionaryAddIn.SixthGridOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler26(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnPmVendorInquiryClose(ByVal sender As Object, ByVal e As EventArgs)
         ' As in CloseWindowAndResetPending, the elastic window keyed by WindowKey26 is closed
         ' before the skip check, so it closes even when the close is skipped.
         CloseElasticWindow(DictionaryAddIn.WindowKey26, DictionaryAddIn.PmVendorInquiryCompanion)
@@ -200,7 +200,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PmVendorInquiryCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler27(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnPmVendorAddressClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipPmVendorAddressClose Then DictionaryAddIn.SkipPmVendorAddressClose = False : Return
         If DictionaryAddIn.PmVendorAddressCompanion IsNot Nothing Then CType(DictionaryAddIn.PmVendorAddressCompanion, Form).Close() : DictionaryAddIn.PmVendorAddressCompanion = Nothing
         DictionaryAddIn.PmVendorAddressCompanionOpen = False
@@ -215,19 +215,19 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.Window28Open = False
     End Sub
 
-    Public Shared Sub CloseFormHandler29(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnPmTransactionEntryClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipPmTransactionEntryClose Then DictionaryAddIn.SkipPmTransactionEntryClose = False : Return
         If DictionaryAddIn.PmTransactionEntryCompanion IsNot Nothing Then CType(DictionaryAddIn.PmTransactionEntryCompanion, Form).Close() : DictionaryAddIn.PmTransactionEntryCompanion = Nothing
         DictionaryAddIn.PmTransactionEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler30(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnPmTransactionEntryDistributionClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipPmTransactionEntryDistributionClose Then DictionaryAddIn.SkipPmTransactionEntryDistributionClose = False : Return
         If DictionaryAddIn.ThirdGrid IsNot Nothing Then CType(DictionaryAddIn.ThirdGrid, Form).Close() : DictionaryAddIn.ThirdGrid = Nothing
         DictionaryAddIn.ThirdGridOpen = False
     End Sub
 
-    Public Shared Sub CloseFormHandler31(ByVal sender As Object, ByVal e As EventArgs)
+    Public Shared Sub OnPmDistributionZoomClose(ByVal sender As Object, ByVal e As EventArgs)
         If DictionaryAddIn.SkipPmDistributionZoomClose Then DictionaryAddIn.SkipPmDistributionZoomClose = False : Return
         If DictionaryAddIn.FourthGrid IsNot Nothing Then CType(DictionaryAddIn.FourthGrid, Form).Close() : DictionaryAddIn.FourthGrid = Nothing
         DictionaryAddIn.FourthGridOpen = False

@@ -6,7 +6,7 @@ Partial Friend Class FormEventHandlers
     ''' slot is cleaned up. Handlers 02 to 32 keep the same order: skip check, close and forget the
     ''' companion form, then reset the open flag.
     ''' </summary>
-    Public Shared Sub HandleFormClosing01(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPmEditCheckBatchClose(ByVal sender As Object, ByVal e As System.EventArgs)
         ' The skip flag works once. It is cleared before leaving, so only this one close is
         ' ignored and the next close of this window runs the full cleanup. While the close is
         ' skipped, PmEditCheckBatchCompanion stays open and PmEditCheckBatchCompanionOpen stays True.
@@ -32,7 +32,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PmEditCheckBatchCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing02(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPmTransactionEntryZoomClose(ByVal sender As Object, ByVal e As System.EventArgs)
         ' As in handler 01, the flag is cleared before leaving, so it suppresses exactly one close
         ' of this window.
         If DictionaryAddIn.SkipPmTransactionEntryZoomClose Then
@@ -50,7 +50,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PmTransactionEntryZoomCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing03(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPmManualPaymentsZoomClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipPmManualPaymentsZoomClose Then
             DictionaryAddIn.SkipPmManualPaymentsZoomClose = False
             Exit Sub
@@ -62,7 +62,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PmManualPaymentsZoomCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing04(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPopPoEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipPopPoEntryClose Then
             DictionaryAddIn.SkipPopPoEntryClose = False
             Exit Sub
@@ -74,7 +74,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PopPoEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing05(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPopInquiryPoEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipPopInquiryPoEntryClose Then
             DictionaryAddIn.SkipPopInquiryPoEntryClose = False
             Exit Sub
@@ -86,7 +86,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PopInquiryPoEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing06(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPopRequisitionEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipPopRequisitionEntryClose Then
             DictionaryAddIn.SkipPopRequisitionEntryClose = False
             Exit Sub
@@ -98,7 +98,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PopRequisitionEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing07(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPopRequisitionInquiryZoomClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipPopRequisitionInquiryZoomClose Then
             DictionaryAddIn.SkipPopRequisitionInquiryZoomClose = False
             Exit Sub
@@ -110,7 +110,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PopRequisitionInquiryZoomCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing08(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPopReceivingsEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipPopReceivingsEntryClose Then
             DictionaryAddIn.SkipPopReceivingsEntryClose = False
             Exit Sub
@@ -122,7 +122,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PopReceivingsEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing09(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPopInquiryReceivingsEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipPopInquiryReceivingsEntryClose Then
             DictionaryAddIn.SkipPopInquiryReceivingsEntryClose = False
             Exit Sub
@@ -134,7 +134,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PopInquiryReceivingsEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing10(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPorReturnsEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipPorReturnsEntryClose Then
             DictionaryAddIn.SkipPorReturnsEntryClose = False
             Exit Sub
@@ -146,7 +146,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PorReturnsEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing11(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPopLotEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipPopLotEntryClose Then
             DictionaryAddIn.SkipPopLotEntryClose = False
             Exit Sub
@@ -158,7 +158,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PopLotEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing12(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPopSerialEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipPopSerialEntryClose Then
             DictionaryAddIn.SkipPopSerialEntryClose = False
             Exit Sub
@@ -170,7 +170,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PopSerialEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing13(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPopInquirySerialLotClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipPopInquirySerialLotClose Then
             DictionaryAddIn.SkipPopInquirySerialLotClose = False
             Exit Sub
@@ -182,7 +182,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PopInquirySerialLotCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing14(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPopDistributionEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipPopDistributionEntryClose Then
             DictionaryAddIn.SkipPopDistributionEntryClose = False
             Exit Sub
@@ -194,7 +194,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PopDistributionEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing15(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPopInvoiceEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Handlers 15 to 18 have no skip check. Every call closes PopInvoiceEntryCompanion if it is set and
         ' resets PopInvoiceEntryCompanionOpen.
         If DictionaryAddIn.PopInvoiceEntryCompanion IsNot Nothing Then
@@ -204,7 +204,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PopInvoiceEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing16(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnPopInquiryInvoiceEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         ' As in handler 15, there is no skip flag here, so every close of this window runs the
         ' cleanup.
         If DictionaryAddIn.PopInquiryInvoiceEntryCompanion IsNot Nothing Then
@@ -214,7 +214,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.PopInquiryInvoiceEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing17(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnIvItemInquiryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         ' As in handler 15, there is no skip flag here, so every close of this window runs the
         ' cleanup.
         If DictionaryAddIn.IvItemInquiryCompanion IsNot Nothing Then
@@ -224,7 +224,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.IvItemInquiryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing18(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnIvLotNumberInquiryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         ' As in handler 15, there is no skip flag here, so every close of this window runs the
         ' cleanup.
         If DictionaryAddIn.IvLotNumberInquiryCompanion IsNot Nothing Then
@@ -234,7 +234,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.IvLotNumberInquiryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing19(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnIvSerialNumberInquiryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipIvSerialNumberInquiryClose Then
             DictionaryAddIn.SkipIvSerialNumberInquiryClose = False
             Exit Sub
@@ -246,7 +246,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.IvSerialNumberInquiryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing20(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnIvItemQtysLocsClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipIvItemQtysLocsClose Then
             DictionaryAddIn.SkipIvItemQtysLocsClose = False
             Exit Sub
@@ -258,7 +258,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.IvItemQtysLocsCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing21(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnIvLocationSetupClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipIvLocationSetupClose Then
             DictionaryAddIn.SkipIvLocationSetupClose = False
             Exit Sub
@@ -270,7 +270,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.IvLocationSetupCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing22(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnIvItemMaintenanceClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipIvItemMaintenanceClose Then
             DictionaryAddIn.SkipIvItemMaintenanceClose = False
             Exit Sub
@@ -286,7 +286,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.IvItemMaintenanceCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing23(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnIvSiteBinMntClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipIvSiteBinMntClose Then
             DictionaryAddIn.SkipIvSiteBinMntClose = False
             Exit Sub
@@ -298,7 +298,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.IvSiteBinMntCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing24(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnIvRpItemSiteMntClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipIvRpItemSiteMntClose Then
             DictionaryAddIn.SkipIvRpItemSiteMntClose = False
             Exit Sub
@@ -310,7 +310,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.IvRpItemSiteMntCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing25(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnIvItemVendorsClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipIvItemVendorsClose Then
             DictionaryAddIn.SkipIvItemVendorsClose = False
             Exit Sub
@@ -322,7 +322,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.IvItemVendorsCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing26(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnSopPriceSheetMaintenanceClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipSopPriceSheetMaintenanceClose Then
             DictionaryAddIn.SkipSopPriceSheetMaintenanceClose = False
             Exit Sub
@@ -334,7 +334,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.SopPriceSheetMaintenanceCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing27(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnIvItemPriceListMntClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipIvItemPriceListMntClose Then
             DictionaryAddIn.SkipIvItemPriceListMntClose = False
             Exit Sub
@@ -346,7 +346,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.IvItemPriceListMntCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing28(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnIvStockCountEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipIvStockCountEntryClose Then
             DictionaryAddIn.SkipIvStockCountEntryClose = False
             Exit Sub
@@ -358,7 +358,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.IvStockCountEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing29(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnBmBillMaintenanceClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipBmBillMaintenanceClose Then
             DictionaryAddIn.SkipBmBillMaintenanceClose = False
             Exit Sub
@@ -370,7 +370,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.BmBillMaintenanceCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing30(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnCnCustomerNotesClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipCnCustomerNotesClose Then
             DictionaryAddIn.SkipCnCustomerNotesClose = False
             Exit Sub
@@ -382,7 +382,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.CnCustomerNotesCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing31(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnBmTrxEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipBmTrxEntryClose Then
             DictionaryAddIn.SkipBmTrxEntryClose = False
             Exit Sub
@@ -394,7 +394,7 @@ Partial Friend Class FormEventHandlers
         DictionaryAddIn.BmTrxEntryCompanionOpen = False
     End Sub
 
-    Public Shared Sub HandleFormClosing32(ByVal sender As Object, ByVal e As System.EventArgs)
+    Public Shared Sub OnBmTrxInquiryClose(ByVal sender As Object, ByVal e As System.EventArgs)
         If DictionaryAddIn.SkipBmTrxInquiryClose Then
             DictionaryAddIn.SkipBmTrxInquiryClose = False
             Exit Sub
