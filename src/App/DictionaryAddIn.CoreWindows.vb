@@ -214,7 +214,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler RmCustomerAddressWindow.AddressCode.Change, AddressOf FormEventHandlers.TransferCustomerAddress
                 AddHandler RmCustomerAddressWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowCustomerAddressInquiry
                 AddHandler RmCustomerAddressWindow.BeforeModalDialog, AddressOf FormEventHandlers.BeforeDialogClearTopMostB
-                AddHandler RmCustomerAddressWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer01
+                AddHandler RmCustomerAddressWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordRmCustomerAddressPromptAnswer
                 AddHandler RmCustomerAddressWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmCustomerAddressClose
 
                 'Customer Item Maintenance
@@ -244,7 +244,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler RmSalespersonWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent14
                 AddHandler RmSalespersonWindow.SalespersonId.Change, AddressOf FormEventHandlers.TransferSalesperson
                 AddHandler RmSalespersonWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowSalespersonInquiry
-                AddHandler RmSalespersonWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer02
+                AddHandler RmSalespersonWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordRmSalespersonPromptAnswer
                 AddHandler RmSalespersonWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmSalespersonClose
 
                 'Sales Territory Maintenance
@@ -253,7 +253,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler RmSalesTerritoryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandlePopHeaderEntered
                 AddHandler RmSalesTerritoryWindow.SalesTerritory.Change, AddressOf FormEventHandlers.TransferSalesTerritory
                 AddHandler RmSalesTerritoryWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowSalesTerritoryInquiry
-                AddHandler RmSalesTerritoryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer03
+                AddHandler RmSalesTerritoryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordRmSalesTerritoryPromptAnswer
                 AddHandler RmSalesTerritoryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmSalesTerritoryClose
 
                 'Sales Transaction Entry
@@ -272,7 +272,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler SopLineScroll.LineLeaveAfterOriginal, AddressOf FormEventHandlers.OnSopConditionalSave
                 AddHandler EntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.BeforeDialogResetTopMostAndFlag
                 AddHandler EntryWindow.AfterModalDialog, AddressOf FormEventHandlers.OnAfterSopDialogResponse
-                AddHandler EntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer16
+                AddHandler EntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordSopEntryPromptAnswer
                 AddHandler EntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseWindowAndResetPending
 
                 'Sales Lot Entry
@@ -299,7 +299,7 @@ Partial Friend Class DictionaryAddIn
                 HookedForm021.AddMenuHandler(MenuHandler020, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler receivablesEntryWindow.RmDocumentNumberWork.Change, AddressOf FormEventHandlers.ShowReceivableDocument
                 AddHandler receivablesEntryWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenDocumentLookup
-                AddHandler receivablesEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer04
+                AddHandler receivablesEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordRmSalesEntryPromptAnswer
                 AddHandler receivablesEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmSalesEntryClose
 
                 'Receivables Transaction Inquiry
@@ -448,7 +448,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler vendorMaintenanceWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseTransactionWindow
                 AddHandler vendorMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen24
                 AddHandler vendorMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnVendorWindowClosed
-                AddHandler vendorMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer05
+                AddHandler vendorMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordPmVendorMaintenancePromptAnswer
 
                 'Vendor Inquiry
                 MenuHandler022 = New EventHandler(AddressOf FormEventHandlers.OnVendorFormLoaded)
@@ -456,7 +456,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PmVendorInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageStatusValidating
                 AddHandler PmVendorInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseLookupWindow
                 AddHandler PmVendorInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen01
-                AddHandler PmVendorInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer06
+                AddHandler PmVendorInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordPmVendorInquiryPromptAnswer
                 AddHandler PmVendorInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmVendorInquiryClose
 
                 'Vendor Address Maintenance
@@ -468,7 +468,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PmVendorAddressWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowVendorAddressInquiry
                 AddHandler PmVendorAddressWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseAddressWindow
                 AddHandler PmVendorAddressWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen25
-                AddHandler PmVendorAddressWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer07
+                AddHandler PmVendorAddressWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordPmVendorAddressPromptAnswer
                 AddHandler PmVendorAddressWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmVendorAddressClose
 
                 'Payables Transaction Entry
@@ -479,7 +479,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler VoucherScreen.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessVoucherLookup
                 AddHandler VoucherScreen.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.LaunchVoucherDistributionLookup
                 AddHandler VoucherScreen.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen02
-                AddHandler VoucherScreen.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer08
+                AddHandler VoucherScreen.AfterModalDialog, AddressOf FormEventHandlers.RecordPmTransactionEntryPromptAnswer
                 AddHandler VoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmTransactionEntryClose
 
                 'Payables Transaction Distribution Entry
@@ -571,7 +571,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler receivingsEntryWindow.LineScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.LookupReceiptLine
                 AddHandler receivingsEntryWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.SelectReceipt
                 AddHandler receivingsEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen07
-                AddHandler receivingsEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer09
+                AddHandler receivingsEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordPopReceivingsEntryPromptAnswer
                 AddHandler receivingsEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopReceivingsEntryClose
 
                 'Receivings Transaction Inquiry
@@ -755,7 +755,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvItemMaintenanceWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseItemWindow
                 AddHandler IvItemMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen14
                 AddHandler IvItemMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvItemMaintenanceClose
-                AddHandler IvItemMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer10
+                AddHandler IvItemMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvItemMaintenancePromptAnswer
 
                 'Item Inquiry
                 MenuHandler044 = New EventHandler(AddressOf FormEventHandlers.OnItemFormLoaded)
@@ -763,7 +763,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvItemInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageTitleValidating
                 AddHandler IvItemInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseInquiryWindow
                 AddHandler IvItemInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen08
-                AddHandler IvItemInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer11
+                AddHandler IvItemInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvItemInquiryPromptAnswer
                 AddHandler IvItemInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvItemInquiryClose
 
                 'Lot Number Inquiry
@@ -795,7 +795,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvLocationSetupWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent15
                 AddHandler IvLocationSetupWindow.LocationCode.Change, AddressOf FormEventHandlers.RunLocationLookup
                 AddHandler IvLocationSetupWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowLocationInquiry
-                AddHandler IvLocationSetupWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer12
+                AddHandler IvLocationSetupWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvLocationSetupPromptAnswer
                 AddHandler IvLocationSetupWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvLocationSetupClose
 
                 'Site Bin Maintenance
@@ -807,7 +807,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvSiteBinMntWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferLocationBin
                 AddHandler IvSiteBinMntWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessLocationBin
                 AddHandler IvSiteBinMntWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen09
-                AddHandler IvSiteBinMntWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer13
+                AddHandler IvSiteBinMntWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvSiteBinMntPromptAnswer
                 AddHandler IvSiteBinMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvSiteBinMntClose
 
                 'Item Resource Planning Maintenance
@@ -816,7 +816,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvRpItemSiteMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleSopDetailEntered
                 AddHandler IvRpItemSiteMntWindow.ItemNumber.Change, AddressOf FormEventHandlers.OpenItemBuyerLookup
                 AddHandler IvRpItemSiteMntWindow.LocationCode.Change, AddressOf FormEventHandlers.OpenItemBuyerLookup
-                AddHandler IvRpItemSiteMntWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer14
+                AddHandler IvRpItemSiteMntWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvRpItemSiteMntPromptAnswer
                 AddHandler IvRpItemSiteMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvRpItemSiteMntClose
 
                 'Item Vendors Maintenance
@@ -884,7 +884,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler InventoryVoucherScreen.IvTransactionScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.OpenInventoryDocumentInquiry
                 AddHandler InventoryVoucherScreen.IvTransactionScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.FindIvTransaction
                 AddHandler InventoryVoucherScreen.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen10
-                AddHandler InventoryVoucherScreen.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer15
+                AddHandler InventoryVoucherScreen.AfterModalDialog, AddressOf FormEventHandlers.RecordIvTransactionEntryPromptAnswer
                 AddHandler InventoryVoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFirstForm
 
                 'Inventory Transaction Lots
@@ -921,7 +921,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler TransferScreen.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenTransferDetailInquiry
                 AddHandler TransferScreen.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenTransferHistory
                 AddHandler TransferScreen.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen11
-                AddHandler TransferScreen.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer17
+                AddHandler TransferScreen.AfterModalDialog, AddressOf FormEventHandlers.RecordIvTransferEntryPromptAnswer
                 AddHandler TransferScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSettingsForm
 
                 'Inventory Transfer Lots
@@ -940,7 +940,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvBinToBinTransferEntryWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferBinDetail
                 AddHandler IvBinToBinTransferEntryWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.SubmitBinTransferPair
                 AddHandler IvBinToBinTransferEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen12
-                AddHandler IvBinToBinTransferEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer18
+                AddHandler IvBinToBinTransferEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinTransferEntryPromptAnswer
                 AddHandler IvBinToBinTransferEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSearchForm
 
                 'Bin to Bin Transfer Lots
@@ -949,7 +949,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvBinToBinLotEntryWindow.RemoveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenSelectedLotInquiry
                 AddHandler IvBinToBinLotEntryWindow.RemoveAllButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenBinTransferItem
                 AddHandler IvBinToBinLotEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen13
-                AddHandler IvBinToBinLotEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer19
+                AddHandler IvBinToBinLotEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinLotEntryPromptAnswer
 
                 'Bin to Bin Transfer Serials
                 AddHandler IvBinToBinSerialEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm12
@@ -957,7 +957,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvBinToBinSerialEntryWindow.RemoveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenLocalFillSelection
                 AddHandler IvBinToBinSerialEntryWindow.RemoveAllButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenLocalFillItem
                 AddHandler IvBinToBinSerialEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen15
-                AddHandler IvBinToBinSerialEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer20
+                AddHandler IvBinToBinSerialEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinSerialEntryPromptAnswer
 
                 'Bin to Bin Transfer Inquiry
                 MenuHandler062 = New EventHandler(AddressOf FormEventHandlers.OnBinTransferLotLookup)
@@ -965,20 +965,20 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvBinToBinTransferInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm13
                 AddHandler IvBinToBinTransferInquiryWindow.BinTransferDocumentNumber.Change, AddressOf FormEventHandlers.TransferBinDetailPosted
                 AddHandler IvBinToBinTransferInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen16
-                AddHandler IvBinToBinTransferInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer21
+                AddHandler IvBinToBinTransferInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinTransferInquiryPromptAnswer
                 AddHandler IvBinToBinTransferInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseReportForm
 
                 'Bin to Bin Transfer Inquiry Lots
                 AddHandler IvBinToBinLotInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm14
                 AddHandler IvBinToBinLotInquiryWindow.SelLotScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferLotSelectionScroll
                 AddHandler IvBinToBinLotInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen17
-                AddHandler IvBinToBinLotInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer22
+                AddHandler IvBinToBinLotInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinLotInquiryPromptAnswer
 
                 'Bin to Bin Transfer Inquiry Serials
                 AddHandler IvBinToBinSerialInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm15
                 AddHandler IvBinToBinSerialInquiryWindow.LocalFillSelScroll.Change, AddressOf FormEventHandlers.TransferFillSelectionAlt
                 AddHandler IvBinToBinSerialInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen18
-                AddHandler IvBinToBinSerialInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer23
+                AddHandler IvBinToBinSerialInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinSerialInquiryPromptAnswer
 
                 IvDeleteDocument = Dynamics.Procedures.IvDeleteDocument
                 AddHandler IvDeleteDocument.InvokeBeforeOriginal, AddressOf FormEventHandlers.HandleIvDeleteDocument
@@ -1014,7 +1014,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler UprInquiryEmployeeWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseDetailWindow
                 AddHandler UprInquiryEmployeeWindow.EmployeeId.Change, AddressOf FormEventHandlers.ShowEmployee
                 AddHandler UprInquiryEmployeeWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen19
-                AddHandler UprInquiryEmployeeWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer24
+                AddHandler UprInquiryEmployeeWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordUprInquiryEmployeePromptAnswer
                 AddHandler UprInquiryEmployeeWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseDialogForm
 
                 'Employee Deduction Maintenance
@@ -1065,7 +1065,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler SyCompanyOptionsWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowDefaultInquiry
                 AddHandler SyCompanyOptionsWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenCheckedLookup
                 AddHandler SyCompanyOptionsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnCurrentWindowClosed
-                AddHandler SyCompanyOptionsWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer25
+                AddHandler SyCompanyOptionsWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordSyCompanyOptionsPromptAnswer
 
                 'Internet Addresses
                 MenuHandler067 = New EventHandler(AddressOf FormEventHandlers.ShowAddressReport)
@@ -1128,7 +1128,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PaUprEmployeeMntWindow.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployee
                 AddHandler PaUprEmployeeMntWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessEmployeeRecord
                 AddHandler PaUprEmployeeMntWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen20
-                AddHandler PaUprEmployeeMntWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordYesAnswer26
+                AddHandler PaUprEmployeeMntWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordPaUprEmployeeMntPromptAnswer
                 AddHandler PaUprEmployeeMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.ClosePreviewForm
 
                 'Cash Receipts Apply

@@ -7,7 +7,7 @@ Partial Friend Class FormEventHandlers
     ''' Records whether the user confirmed the prompt identified by string 782082 with Button3. The
     ''' numbered variants below follow the same rule, each writing its own AnswerFlag.
     ''' </summary>
-    Public Shared Sub RecordYesAnswer01(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordRmCustomerAddressPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         ' And does not short-circuit, so Contains runs even when Response is not Button3. The flag
         ' is set only when both the message text matches and Button3 was pressed.
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
@@ -37,7 +37,7 @@ Partial Friend Class FormEventHandlers
     Public Shared Sub BeforeDialogNoOp(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.BeforeModalDialogEventArgs)
     End Sub
 
-    Public Shared Sub RecordYesAnswer02(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordRmSalespersonPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.RmSalespersonPromptConfirmed = True
 
@@ -46,7 +46,7 @@ Partial Friend Class FormEventHandlers
         End If
     End Sub
 
-    Public Shared Sub RecordYesAnswer03(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordRmSalesTerritoryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.RmSalesTerritoryPromptConfirmed = True
         Else
@@ -69,7 +69,7 @@ Partial Friend Class FormEventHandlers
         distributionchoice = MessageBox.Show(StringTable.ReadString(782210))
     End Sub
 
-    Public Shared Sub RecordYesAnswer04(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordRmSalesEntryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.RmSalesEntryPromptConfirmed = True
 
@@ -79,7 +79,7 @@ Partial Friend Class FormEventHandlers
     End Sub
 
 
-    Public Shared Sub RecordYesAnswer05(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordPmVendorMaintenancePromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.PmVendorMaintenancePromptConfirmed = True
 
@@ -88,7 +88,7 @@ Partial Friend Class FormEventHandlers
         End If
     End Sub
 
-    Public Shared Sub RecordYesAnswer06(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordPmVendorInquiryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.PmVendorInquiryPromptConfirmed = True
 
@@ -97,7 +97,7 @@ Partial Friend Class FormEventHandlers
         End If
     End Sub
 
-    Public Shared Sub RecordYesAnswer07(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordPmVendorAddressPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.PmVendorAddressPromptConfirmed = True
 
@@ -107,7 +107,7 @@ Partial Friend Class FormEventHandlers
 
     End Sub
 
-    Public Shared Sub RecordYesAnswer08(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordPmTransactionEntryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.PmTransactionEntryPromptConfirmed = True
 
@@ -117,7 +117,7 @@ Partial Friend Class FormEventHandlers
 
     End Sub
 
-    Public Shared Sub RecordYesAnswer09(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordPopReceivingsEntryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.PopReceivingsEntryPromptConfirmed = True
 
@@ -126,7 +126,7 @@ Partial Friend Class FormEventHandlers
         End If
     End Sub
 
-    Public Shared Sub RecordYesAnswer10(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordIvItemMaintenancePromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.IvItemMaintenancePromptConfirmed = True
 
@@ -136,7 +136,7 @@ Partial Friend Class FormEventHandlers
 
     End Sub
 
-    Public Shared Sub RecordYesAnswer11(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordIvItemInquiryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.IvItemInquiryPromptConfirmed = True
 
@@ -147,7 +147,7 @@ Partial Friend Class FormEventHandlers
     End Sub
 
 
-    Public Shared Sub RecordYesAnswer12(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordIvLocationSetupPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.IvLocationSetupPromptConfirmed = True
 
@@ -156,7 +156,7 @@ Partial Friend Class FormEventHandlers
         End If
 
     End Sub
-    Public Shared Sub RecordYesAnswer13(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordIvSiteBinMntPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.IvSiteBinMntPromptConfirmed = True
 
@@ -164,7 +164,7 @@ Partial Friend Class FormEventHandlers
             DictionaryAddIn.IvSiteBinMntPromptConfirmed = False
         End If
     End Sub
-    Public Shared Sub RecordYesAnswer14(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordIvRpItemSiteMntPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.IvRpItemSiteMntPromptConfirmed = True
 
@@ -172,7 +172,7 @@ Partial Friend Class FormEventHandlers
             DictionaryAddIn.IvRpItemSiteMntPromptConfirmed = False
         End If
     End Sub
-    Public Shared Sub RecordYesAnswer15(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordIvTransactionEntryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.IvTransactionEntryPromptConfirmed = True
 
@@ -227,7 +227,7 @@ Partial Friend Class FormEventHandlers
         End If
     End Sub
 
-    Public Shared Sub RecordYesAnswer16(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordSopEntryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.SopEntryPromptConfirmed = True
 
@@ -235,7 +235,7 @@ Partial Friend Class FormEventHandlers
             DictionaryAddIn.SopEntryPromptConfirmed = False
         End If
     End Sub
-    Public Shared Sub RecordYesAnswer17(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordIvTransferEntryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.IvTransferEntryPromptConfirmed = True
 
@@ -245,7 +245,7 @@ Partial Friend Class FormEventHandlers
 
     End Sub
 
-    Public Shared Sub RecordYesAnswer18(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordIvBinToBinTransferEntryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.IvBinToBinTransferEntryPromptConfirmed = True
 
@@ -254,7 +254,7 @@ Partial Friend Class FormEventHandlers
         End If
 
     End Sub
-    Public Shared Sub RecordYesAnswer19(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordIvBinToBinLotEntryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.IvBinToBinLotEntryPromptConfirmed = True
 
@@ -262,7 +262,7 @@ Partial Friend Class FormEventHandlers
             DictionaryAddIn.IvBinToBinLotEntryPromptConfirmed = False
         End If
     End Sub
-    Public Shared Sub RecordYesAnswer20(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordIvBinToBinSerialEntryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.IvBinToBinSerialEntryPromptConfirmed = True
 
@@ -271,7 +271,7 @@ Partial Friend Class FormEventHandlers
         End If
     End Sub
 
-    Public Shared Sub RecordYesAnswer21(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordIvBinToBinTransferInquiryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.IvBinToBinTransferInquiryPromptConfirmed = True
 
@@ -280,7 +280,7 @@ Partial Friend Class FormEventHandlers
         End If
 
     End Sub
-    Public Shared Sub RecordYesAnswer22(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordIvBinToBinLotInquiryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.IvBinToBinLotInquiryPromptConfirmed = True
 
@@ -289,7 +289,7 @@ Partial Friend Class FormEventHandlers
         End If
 
     End Sub
-    Public Shared Sub RecordYesAnswer23(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordIvBinToBinSerialInquiryPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.IvBinToBinSerialInquiryPromptConfirmed = True
 
@@ -297,7 +297,7 @@ Partial Friend Class FormEventHandlers
             DictionaryAddIn.IvBinToBinSerialInquiryPromptConfirmed = False
         End If
     End Sub
-    Public Shared Sub RecordYesAnswer24(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordUprInquiryEmployeePromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.UprInquiryEmployeePromptConfirmed = True
 
@@ -305,7 +305,7 @@ Partial Friend Class FormEventHandlers
             DictionaryAddIn.UprInquiryEmployeePromptConfirmed = False
         End If
     End Sub
-    Public Shared Sub RecordYesAnswer25(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordSyCompanyOptionsPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.SyCompanyOptionsPromptConfirmed = True
 
@@ -313,7 +313,7 @@ Partial Friend Class FormEventHandlers
             DictionaryAddIn.SyCompanyOptionsPromptConfirmed = False
         End If
     End Sub
-    Public Shared Sub RecordYesAnswer26(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
+    Public Shared Sub RecordPaUprEmployeeMntPromptAnswer(ByVal sender As Object, ByVal e As Microsoft.Dexterity.Bridge.AfterModalDialogEventArgs)
         If e.Message.Contains(StringTable.ReadString(782082)) And e.Response = Microsoft.Dexterity.Bridge.DialogResponse.Button3 Then
             DictionaryAddIn.UprEmployeeMntPromptConfirmed = True
 
