@@ -231,7 +231,7 @@ Partial Friend Class DictionaryAddIn
                 'Prospect Maintenance
                 MenuHandler013 = New EventHandler(AddressOf FormEventHandlers.OnProspectFormLoaded)
                 HookedForm014.AddMenuHandler(MenuHandler013, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler SopProspectMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent04
+                AddHandler SopProspectMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnSopProspectMaintenanceOpenExtend
                 AddHandler SopProspectMaintenanceWindow.ProspectId.Change, AddressOf FormEventHandlers.ShowProspect
                 AddHandler SopProspectMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowProspectInquiry
                 AddHandler SopProspectMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeSixthDialog
@@ -241,7 +241,7 @@ Partial Friend Class DictionaryAddIn
                 'Salesperson Maintenance
                 MenuHandler014 = New EventHandler(AddressOf FormEventHandlers.OnSalespersonLookup)
                 HookedForm015.AddMenuHandler(MenuHandler014, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler RmSalespersonWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent14
+                AddHandler RmSalespersonWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnRmSalespersonOpenExtend
                 AddHandler RmSalespersonWindow.SalespersonId.Change, AddressOf FormEventHandlers.TransferSalesperson
                 AddHandler RmSalespersonWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowSalespersonInquiry
                 AddHandler RmSalespersonWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordRmSalespersonPromptAnswer
@@ -520,7 +520,7 @@ Partial Friend Class DictionaryAddIn
                 'Purchase Order Entry
                 MenuHandler030 = New EventHandler(AddressOf FormEventHandlers.LoadPoLineGrid)
                 HookedForm031.AddMenuHandler(MenuHandler030, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler poEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent02
+                AddHandler poEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopPoEntryOpenExtend
                 AddHandler poEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidatePoLine
                 AddHandler poEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowPurchaseOrderLine
                 AddHandler poEntryWindow.LineScroll.ItemNumber.Change, AddressOf FormEventHandlers.ShowPurchaseOrderLineEntry
@@ -538,7 +538,7 @@ Partial Friend Class DictionaryAddIn
                 'Purchase Order Inquiry
                 MenuHandler031 = New EventHandler(AddressOf FormEventHandlers.OnPoLineScrollOpen)
                 HookedForm032.AddMenuHandler(MenuHandler031, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler poInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent03
+                AddHandler poInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryPoEntryOpenExtend
                 AddHandler poInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryPoEntryClose
 
                 'Purchase Requisition Entry
@@ -554,7 +554,7 @@ Partial Friend Class DictionaryAddIn
                 'Purchase Requisition Inquiry
                 MenuHandler033 = New EventHandler(AddressOf FormEventHandlers.LoadPopRequisitionLineGrid)
                 HookedForm034.AddMenuHandler(MenuHandler033, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler PopRequisitionInquiryZoomWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent01
+                AddHandler PopRequisitionInquiryZoomWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopRequisitionInquiryZoomOpenExtend
                 AddHandler PopRequisitionInquiryZoomWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateSecondaryRequisitionLine
                 AddHandler PopRequisitionInquiryZoomWindow.LineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteSecondaryRequisitionLine
                 AddHandler PopRequisitionInquiryZoomWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopRequisitionInquiryZoomClose
@@ -562,7 +562,7 @@ Partial Friend Class DictionaryAddIn
                 'Receivings Transaction Entry
                 MenuHandler034 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptLineScrollOpen)
                 HookedForm035.AddMenuHandler(MenuHandler034, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler receivingsEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent05
+                AddHandler receivingsEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopReceivingsEntryOpenExtend
                 AddHandler receivingsEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReceiptLine
                 AddHandler receivingsEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateReceiptLine
                 AddHandler receivingsEntryWindow.LineScroll.ItemNumber.Change, AddressOf FormEventHandlers.ShowReceiptLineEntry
@@ -577,13 +577,13 @@ Partial Friend Class DictionaryAddIn
                 'Receivings Transaction Inquiry
                 MenuHandler035 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptDistScrollOpen)
                 HookedForm036.AddMenuHandler(MenuHandler035, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler receivingsInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent06
+                AddHandler receivingsInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryReceivingsEntryOpenExtend
                 AddHandler receivingsInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryReceivingsEntryClose
 
                 'Returns Transaction Entry
                 MenuHandler036 = New EventHandler(AddressOf FormEventHandlers.OnPopReturnsScrollOpen)
                 HookedForm037.AddMenuHandler(MenuHandler036, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler returnsEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent07
+                AddHandler returnsEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPorReturnsEntryOpenExtend
                 AddHandler returnsEntryWindow.ReturnsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateReturnLine
                 AddHandler returnsEntryWindow.ReturnsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReturnLine
                 AddHandler returnsEntryWindow.ReturnsScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteReturnLine
@@ -595,7 +595,7 @@ Partial Friend Class DictionaryAddIn
                 'Purchasing Lot Entry
                 MenuHandler037 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotSelectionOpen)
                 HookedForm038.AddMenuHandler(MenuHandler037, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler popLotEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent09
+                AddHandler popLotEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopLotEntryOpenExtend
                 AddHandler popLotEntryWindow.SelectedScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPopReceiptLineLookup
                 AddHandler popLotEntryWindow.SelectedScroll.SerialLotNumber.Change, AddressOf FormEventHandlers.OpenPopReceiptLineDetail
                 AddHandler popLotEntryWindow.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.LookupPopReceiptLine
@@ -605,7 +605,7 @@ Partial Friend Class DictionaryAddIn
                 'Purchasing Serial Entry
                 MenuHandler038 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotEntryOpen)
                 HookedForm039.AddMenuHandler(MenuHandler038, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler popSerialEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent08
+                AddHandler popSerialEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopSerialEntryOpenExtend
                 AddHandler popSerialEntryWindow.SelectedScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenPopReceiptItemSerial
                 AddHandler popSerialEntryWindow.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.LookupPopReceiptLineByItem
                 AddHandler popSerialEntryWindow.RemoveButton.ClickAfterOriginal, AddressOf FormEventHandlers.FindPopReceiptItemSerial
@@ -614,7 +614,7 @@ Partial Friend Class DictionaryAddIn
                 'Purchasing Serial/Lot Inquiry
                 MenuHandler039 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotScrollOpen)
                 HookedForm040.AddMenuHandler(MenuHandler039, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler popSerialLotInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent10
+                AddHandler popSerialLotInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopInquirySerialLotOpenExtend
                 AddHandler popSerialLotInquiryWindow.SerialLotScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenSerialLotEntry
                 AddHandler popSerialLotInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquirySerialLotClose
 
@@ -748,7 +748,7 @@ Partial Friend Class DictionaryAddIn
                 MenuHandler043 = New EventHandler(AddressOf FormEventHandlers.OnItemNumberLookup)
                 HookedForm044.AddMenuHandler(MenuHandler043, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler HookedForm044.OpenAfterOriginal, AddressOf FormEventHandlers.SetItemForm
-                AddHandler IvItemMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm17
+                AddHandler IvItemMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvItemMaintenanceOpenExtend
                 AddHandler IvItemMaintenanceWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferItem
                 AddHandler IvItemMaintenanceWindow.ItemNumber.ValidateAfterOriginal, AddressOf FormEventHandlers.ShowItem
                 AddHandler IvItemMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowItemInquiry
@@ -792,7 +792,7 @@ Partial Friend Class DictionaryAddIn
                 'Site Maintenance
                 MenuHandler048 = New EventHandler(AddressOf FormEventHandlers.OnLocationCodeLookup)
                 HookedForm049.AddMenuHandler(MenuHandler048, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler IvLocationSetupWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent15
+                AddHandler IvLocationSetupWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvLocationSetupOpenExtend
                 AddHandler IvLocationSetupWindow.LocationCode.Change, AddressOf FormEventHandlers.RunLocationLookup
                 AddHandler IvLocationSetupWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowLocationInquiry
                 AddHandler IvLocationSetupWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvLocationSetupPromptAnswer
@@ -801,7 +801,7 @@ Partial Friend Class DictionaryAddIn
                 'Site Bin Maintenance
                 MenuHandler049 = New EventHandler(AddressOf FormEventHandlers.OnLocationBinLookup)
                 HookedForm050.AddMenuHandler(MenuHandler049, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler IvSiteBinMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm16
+                AddHandler IvSiteBinMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvSiteBinMntOpenExtend
                 AddHandler IvSiteBinMntWindow.LocationCode.Change, AddressOf FormEventHandlers.RunLocationReview
                 AddHandler IvSiteBinMntWindow.LineScroll.Bin.Change, AddressOf FormEventHandlers.RunBinLookup
                 AddHandler IvSiteBinMntWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferLocationBin
@@ -854,7 +854,7 @@ Partial Friend Class DictionaryAddIn
                 'Bill of Materials Maintenance
                 MenuHandler055 = New EventHandler(AddressOf FormEventHandlers.OnComponentItemLookup)
                 HookedForm056.AddMenuHandler(MenuHandler055, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler BmBillMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent16
+                AddHandler BmBillMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnBmBillMaintenanceOpenExtend
                 AddHandler BmBillMaintenanceWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferBillComponent
                 AddHandler BmBillMaintenanceWindow.BmBillMaintenanceCompEntry.ComponentItemNumber.Change, AddressOf FormEventHandlers.TransferBillComponent
                 AddHandler BmBillMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnBmBillMaintenanceClose
@@ -876,7 +876,7 @@ Partial Friend Class DictionaryAddIn
                 'Inventory Transaction Entry
                 MenuHandler058 = New EventHandler(AddressOf FormEventHandlers.InventoryTransactionFormLoaded)
                 HookedForm059.AddMenuHandler(MenuHandler058, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler InventoryVoucherScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm01
+                AddHandler InventoryVoucherScreen.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransactionEntryOpenExtend
                 AddHandler InventoryVoucherScreen.IvTransactionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchIvDocumentInquiry
                 AddHandler InventoryVoucherScreen.IvTransactionScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.LookupIvTransaction
                 AddHandler InventoryVoucherScreen.IvDocumentNumber.Change, AddressOf FormEventHandlers.SaveIvTransactionIfChanged
@@ -888,32 +888,32 @@ Partial Friend Class DictionaryAddIn
                 AddHandler InventoryVoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFirstForm
 
                 'Inventory Transaction Lots
-                AddHandler LotSelectionScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm02
+                AddHandler LotSelectionScreen.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransactionLotNumbersOpenExtend
                 AddHandler LotSelectionScreen.IvTransactionLotSelected.Change, AddressOf FormEventHandlers.LaunchIvLotSelection
 
                 'Inventory Transaction Serials
-                AddHandler SerialSelectionScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm03
+                AddHandler SerialSelectionScreen.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransactionSerialNumbersOpenExtend
                 AddHandler SerialSelectionScreen.LocalSerialNumbersSelected.Change, AddressOf FormEventHandlers.LaunchIvSerialSelection
 
                 'Inventory Transaction Inquiry
                 MenuHandler059 = New EventHandler(AddressOf FormEventHandlers.TransactionInquiryFormLoaded)
                 HookedForm060.AddMenuHandler(MenuHandler059, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler InventoryDocumentScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm04
+                AddHandler InventoryDocumentScreen.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransactionInquiryOpenExtend
                 AddHandler InventoryDocumentScreen.IvTransactionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchInventoryDocumentLines
                 AddHandler InventoryDocumentScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSecondForm
 
                 'Inventory Transaction Inquiry Lots
-                AddHandler LotInquiryScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm05
+                AddHandler LotInquiryScreen.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransactionInquiryLotsOpenExtend
                 AddHandler LotInquiryScreen.IvTransactionInquiryLotsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchInventoryLotInquiry
 
                 'Inventory Transaction Inquiry Serials
-                AddHandler SerialInquiryScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm06
+                AddHandler SerialInquiryScreen.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransactionInquirySerialsOpenExtend
                 AddHandler SerialInquiryScreen.IvTransactionInquirySerialsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchInventorySerialInquiry
 
                 'Inventory Transfer Entry
                 MenuHandler060 = New EventHandler(AddressOf FormEventHandlers.TransferFormLoaded)
                 HookedForm061.AddMenuHandler(MenuHandler060, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler TransferScreen.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm07
+                AddHandler TransferScreen.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransferEntryOpenExtend
                 AddHandler TransferScreen.IvTransferScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenTransferDocumentQuery
                 AddHandler TransferScreen.IvTransferScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.OpenTransferScroll
                 AddHandler TransferScreen.IvTransferScroll.ItemNumber.Change, AddressOf FormEventHandlers.LaunchTransferLines
@@ -925,17 +925,17 @@ Partial Friend Class DictionaryAddIn
                 AddHandler TransferScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSettingsForm
 
                 'Inventory Transfer Lots
-                AddHandler IvTransferLotNumbersWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm08
+                AddHandler IvTransferLotNumbersWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransferLotNumbersOpenExtend
                 AddHandler IvTransferLotNumbersWindow.IvTransferSelected.Change, AddressOf FormEventHandlers.TransferSerialLotDetail
 
                 'Inventory Transfer Serials
-                AddHandler IvTransferSerialNumbersWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm09
+                AddHandler IvTransferSerialNumbersWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransferSerialNumbersOpenExtend
                 AddHandler IvTransferSerialNumbersWindow.LocalSerialNumbersSelected.Change, AddressOf FormEventHandlers.TransferSerialNumbersSelected
 
                 'Bin to Bin Transfer Entry
                 MenuHandler061 = New EventHandler(AddressOf FormEventHandlers.BinTransferFormLoaded)
                 HookedForm062.AddMenuHandler(MenuHandler061, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler IvBinToBinTransferEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm10
+                AddHandler IvBinToBinTransferEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvBinToBinTransferEntryOpenExtend
                 AddHandler IvBinToBinTransferEntryWindow.BinTransferDocumentNumber.Change, AddressOf FormEventHandlers.TransferBinDocument
                 AddHandler IvBinToBinTransferEntryWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferBinDetail
                 AddHandler IvBinToBinTransferEntryWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.SubmitBinTransferPair
@@ -944,7 +944,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvBinToBinTransferEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSearchForm
 
                 'Bin to Bin Transfer Lots
-                AddHandler IvBinToBinLotEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm11
+                AddHandler IvBinToBinLotEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvBinToBinLotEntryOpenExtend
                 AddHandler IvBinToBinLotEntryWindow.SelLotScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferLotSelection
                 AddHandler IvBinToBinLotEntryWindow.RemoveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenSelectedLotInquiry
                 AddHandler IvBinToBinLotEntryWindow.RemoveAllButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenBinTransferItem
@@ -952,7 +952,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvBinToBinLotEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinLotEntryPromptAnswer
 
                 'Bin to Bin Transfer Serials
-                AddHandler IvBinToBinSerialEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm12
+                AddHandler IvBinToBinSerialEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvBinToBinSerialEntryOpenExtend
                 AddHandler IvBinToBinSerialEntryWindow.LocalFillSelScroll.Change, AddressOf FormEventHandlers.TransferFillSelection
                 AddHandler IvBinToBinSerialEntryWindow.RemoveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenLocalFillSelection
                 AddHandler IvBinToBinSerialEntryWindow.RemoveAllButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenLocalFillItem
@@ -962,20 +962,20 @@ Partial Friend Class DictionaryAddIn
                 'Bin to Bin Transfer Inquiry
                 MenuHandler062 = New EventHandler(AddressOf FormEventHandlers.OnBinTransferLotLookup)
                 HookedForm063.AddMenuHandler(MenuHandler062, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler IvBinToBinTransferInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm13
+                AddHandler IvBinToBinTransferInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvBinToBinTransferInquiryOpenExtend
                 AddHandler IvBinToBinTransferInquiryWindow.BinTransferDocumentNumber.Change, AddressOf FormEventHandlers.TransferBinDetailPosted
                 AddHandler IvBinToBinTransferInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen16
                 AddHandler IvBinToBinTransferInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinTransferInquiryPromptAnswer
                 AddHandler IvBinToBinTransferInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseReportForm
 
                 'Bin to Bin Transfer Inquiry Lots
-                AddHandler IvBinToBinLotInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm14
+                AddHandler IvBinToBinLotInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvBinToBinLotInquiryOpenExtend
                 AddHandler IvBinToBinLotInquiryWindow.SelLotScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferLotSelectionScroll
                 AddHandler IvBinToBinLotInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen17
                 AddHandler IvBinToBinLotInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinLotInquiryPromptAnswer
 
                 'Bin to Bin Transfer Inquiry Serials
-                AddHandler IvBinToBinSerialInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.SyncParentForm15
+                AddHandler IvBinToBinSerialInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvBinToBinSerialInquiryOpenExtend
                 AddHandler IvBinToBinSerialInquiryWindow.LocalFillSelScroll.Change, AddressOf FormEventHandlers.TransferFillSelectionAlt
                 AddHandler IvBinToBinSerialInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen18
                 AddHandler IvBinToBinSerialInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinSerialInquiryPromptAnswer
@@ -1138,7 +1138,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PaRmApplyDocumentWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFilterForm
 
                 'Purchasing Invoice Entry
-                AddHandler PaPopInvoiceEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent12
+                AddHandler PaPopInvoiceEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPaPopInvoiceEntryOpenExtend
                 AddHandler PaPopInvoiceEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReceiptMatch
                 AddHandler PaPopInvoiceEntryWindow.LineScroll.ItemNumber.Change, AddressOf FormEventHandlers.OpenPopReceiptLine
                 AddHandler PaPopInvoiceEntryWindow.LineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptMatch
@@ -1147,7 +1147,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PaPopInvoiceEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseOptionsForm
 
                 'Purchasing Invoice Inquiry
-                AddHandler PopReceiptScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFormEvent13
+                AddHandler PopReceiptScreen.OpenAfterOriginal, AddressOf FormEventHandlers.OnPaPopInquiryInvoiceEntryOpenExtend
                 AddHandler PopReceiptScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseStatusForm
 
                 'Void Historical Payments

@@ -1452,21 +1452,21 @@ Partial Friend Class DictionaryAddIn
     Friend Shared ParentDictionaryForm
     Friend Shared ParentForm01
     Friend Shared ParentForm02
-    Friend Shared ParentForm03
+    Friend Shared IvTransactionSerialNumbersParentForm
     Friend Shared ParentForm04
     Friend Shared ParentForm05
     Friend Shared ParentForm06
     Friend Shared ParentForm07
     Friend Shared ParentForm08
     Friend Shared ParentForm09
-    Friend Shared ParentForm10
+    Friend Shared IvBinToBinTransferEntryParentForm
     Friend Shared ParentForm11
-    Friend Shared ParentForm12
+    Friend Shared PaPopInvoiceEntryParentForm
     Friend Shared ParentForm13
-    Friend Shared ParentForm14
-    Friend Shared ParentForm15
+    Friend Shared RmSalespersonParentForm
+    Friend Shared IvLocationSetupParentForm
     Friend Shared ParentForm16
-    Friend Shared ParentForm17
+    Friend Shared IvItemMaintenanceParentForm
     Friend Shared PasswordEnabled
     Friend Shared PasteData
     Friend Shared PaTimesheetEntryForm As Microsoft.Dexterity.Applications.ProjectAccountingDictionary.PaTimesheetEntryForm

@@ -8,7 +8,7 @@ Namespace App
         ''' follow the same pattern with their own key and window, so keep any change consistent
         ''' across them.
         ''' </summary>
-        Public Shared Sub SyncParentForm01(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvTransactionEntryOpenExtend(sender As Object, e As EventArgs)
             ' If sender is not a Window, TryCast yields Nothing and reading .Parent throws. If the
             ' parent is not a DictionaryForm, CType throws. Either error is swallowed,
             ' ParentForm01 keeps whatever it held before, and the setting check below still runs.
@@ -32,7 +32,7 @@ Namespace App
         ''' <summary>
         ''' Same steps as handler 01, using ScreenTitleSkipR and ElasticForm02.
         ''' </summary>
-        Public Shared Sub SyncParentForm02(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvTransactionLotNumbersOpenExtend(sender As Object, e As EventArgs)
             Try
                 DictionaryAddIn.ParentForm02 = CType(TryCast(sender, Window).Parent, DictionaryForm)
             Catch ex As Exception
@@ -43,9 +43,9 @@ Namespace App
             End If
         End Sub
 
-        Public Shared Sub SyncParentForm03(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvTransactionSerialNumbersOpenExtend(sender As Object, e As EventArgs)
             Try
-                DictionaryAddIn.ParentForm03 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+                DictionaryAddIn.IvTransactionSerialNumbersParentForm = CType(TryCast(sender, Window).Parent, DictionaryForm)
             Catch ex As Exception
             End Try
             Dim settingKey As String = StringTable.ReadString(779973)
@@ -54,7 +54,7 @@ Namespace App
             End If
         End Sub
 
-        Public Shared Sub SyncParentForm04(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvTransactionInquiryOpenExtend(sender As Object, e As EventArgs)
             Try
                 DictionaryAddIn.ParentForm04 = CType(TryCast(sender, Window).Parent, DictionaryForm)
             Catch ex As Exception
@@ -68,7 +68,7 @@ Namespace App
         ''' <summary>
         ''' Same steps as handler 01, keyed by ScreenTitleKey05 and paired with ElasticForm05.
         ''' </summary>
-        Public Shared Sub SyncParentForm05(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvTransactionInquiryLotsOpenExtend(sender As Object, e As EventArgs)
             Try
                 DictionaryAddIn.ParentForm05 = CType(TryCast(sender, Window).Parent, DictionaryForm)
             Catch ex As Exception
@@ -79,7 +79,7 @@ Namespace App
             End If
         End Sub
 
-        Public Shared Sub SyncParentForm06(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvTransactionInquirySerialsOpenExtend(sender As Object, e As EventArgs)
             Try
                 DictionaryAddIn.ParentForm06 = CType(TryCast(sender, Window).Parent, DictionaryForm)
             Catch ex As Exception
@@ -90,7 +90,7 @@ Namespace App
             End If
         End Sub
 
-        Public Shared Sub SyncParentForm07(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvTransferEntryOpenExtend(sender As Object, e As EventArgs)
             Try
                 DictionaryAddIn.ParentForm07 = CType(TryCast(sender, Window).Parent, DictionaryForm)
             Catch ex As Exception
@@ -101,7 +101,7 @@ Namespace App
             End If
         End Sub
 
-        Public Shared Sub SyncParentForm08(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvTransferLotNumbersOpenExtend(sender As Object, e As EventArgs)
             Try
                 DictionaryAddIn.ParentForm08 = CType(TryCast(sender, Window).Parent, DictionaryForm)
             Catch ex As Exception
@@ -112,7 +112,7 @@ Namespace App
             End If
         End Sub
 
-        Public Shared Sub SyncParentForm09(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvTransferSerialNumbersOpenExtend(sender As Object, e As EventArgs)
             Try
                 DictionaryAddIn.ParentForm09 = CType(TryCast(sender, Window).Parent, DictionaryForm)
             Catch ex As Exception
@@ -123,9 +123,9 @@ Namespace App
             End If
         End Sub
 
-        Public Shared Sub SyncParentForm10(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvBinToBinTransferEntryOpenExtend(sender As Object, e As EventArgs)
             Try
-                DictionaryAddIn.ParentForm10 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+                DictionaryAddIn.IvBinToBinTransferEntryParentForm = CType(TryCast(sender, Window).Parent, DictionaryForm)
             Catch ex As Exception
             End Try
             Dim settingKey As String = StringTable.ReadString(779973)
@@ -138,7 +138,7 @@ Namespace App
         ''' This handler does not record the sender's parent and goes straight to the setting check.
         ''' A non-Window sender therefore cannot throw here.
         ''' </summary>
-        Public Shared Sub SyncParentForm11(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvBinToBinLotEntryOpenExtend(sender As Object, e As EventArgs)
             Dim settingKey As String = StringTable.ReadString(779973)
             If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipAd, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm11) Then
                 ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAd, DictionaryAddIn.ElasticForm11)
@@ -149,14 +149,14 @@ Namespace App
         ''' Like handler 11, it stores no parent form and only checks the setting for
         ''' ScreenTitleSkipAe and ElasticForm12.
         ''' </summary>
-        Public Shared Sub SyncParentForm12(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvBinToBinSerialEntryOpenExtend(sender As Object, e As EventArgs)
             Dim settingKey As String = StringTable.ReadString(779973)
             If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipAe, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm12) Then
                 ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAe, DictionaryAddIn.ElasticForm12)
             End If
         End Sub
 
-        Public Shared Sub SyncParentForm13(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvBinToBinTransferInquiryOpenExtend(sender As Object, e As EventArgs)
             Try
                 DictionaryAddIn.ParentForm13 = CType(TryCast(sender, Window).Parent, DictionaryForm)
             Catch ex As Exception
@@ -171,7 +171,7 @@ Namespace App
         ''' No parent capture here either. Only the ScreenTitleSkipAf setting and ElasticForm14
         ''' visibility decide whether to schedule.
         ''' </summary>
-        Public Shared Sub SyncParentForm14(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvBinToBinLotInquiryOpenExtend(sender As Object, e As EventArgs)
             Dim settingKey As String = StringTable.ReadString(779973)
             If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipAf, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm14) Then
                 ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAf, DictionaryAddIn.ElasticForm14)
@@ -181,14 +181,14 @@ Namespace App
         ''' <summary>
         ''' No parent capture. ScreenTitleSkipAg controls ElasticForm15.
         ''' </summary>
-        Public Shared Sub SyncParentForm15(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvBinToBinSerialInquiryOpenExtend(sender As Object, e As EventArgs)
             Dim settingKey As String = StringTable.ReadString(779973)
             If LookupHandlers.LookupValue2(settingKey, DictionaryAddIn.ScreenTitleSkipAg, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm15) Then
                 ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAg, DictionaryAddIn.ElasticForm15)
             End If
         End Sub
 
-        Public Shared Sub SyncParentForm16(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvSiteBinMntOpenExtend(sender As Object, e As EventArgs)
             Try
                 DictionaryAddIn.ParentForm16 = CType(TryCast(sender, Window).Parent, DictionaryForm)
             Catch ex As Exception
@@ -204,9 +204,9 @@ Namespace App
         ''' and the scheduled window must both refer to that form, or it could be scheduled while
         ''' already shown.
         ''' </summary>
-        Public Shared Sub SyncParentForm17(sender As Object, e As EventArgs)
+        Public Shared Sub OnIvItemMaintenanceOpenExtend(sender As Object, e As EventArgs)
             Try
-                DictionaryAddIn.ParentForm17 = CType(TryCast(sender, Window).Parent, DictionaryForm)
+                DictionaryAddIn.IvItemMaintenanceParentForm = CType(TryCast(sender, Window).Parent, DictionaryForm)
             Catch ex As Exception
             End Try
             Dim settingKey As String = StringTable.ReadString(779973)

@@ -7,7 +7,7 @@ Namespace App
         ''' matches the ElasticForm it schedules. The handlers are Shared, so the remembered parent
         ''' forms live in DictionaryAddIn fields, and each call overwrites the last value.
         ''' </summary>
-        Public Shared Sub HandleFormEvent01(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnPopRequisitionInquiryZoomOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 ' If sender is not a Dexterity Window, TryCast gives Nothing and reading Parent
                 ' throws. If Parent is not a DictionaryForm, CType throws. In both cases the empty
@@ -28,10 +28,10 @@ Namespace App
                 ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAt, DictionaryAddIn.ElasticForm01)
             End If
         End Sub
-        Public Shared Sub HandleFormEvent02(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnPopPoEntryOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 ' A failed cast or a non-Window sender leaves ParentForm02 unchanged, as in
-                ' HandleFormEvent01.
+                ' OnPopRequisitionInquiryZoomOpenExtend.
                 DictionaryAddIn.ParentForm02 = 
                         CType(TryCast(sender, Microsoft.Dexterity.Bridge.Window).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
 
@@ -43,7 +43,7 @@ Namespace App
                 ScheduleDelayedExtend(DictionaryAddIn.MessageKey32, DictionaryAddIn.ElasticForm02)
             End If
         End Sub
-        Public Shared Sub HandleFormEvent03(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnPopInquiryPoEntryOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
 
             Catch ex As Exception
@@ -52,7 +52,7 @@ Namespace App
                 ScheduleDelayedExtend(DictionaryAddIn.MessageKey34, DictionaryAddIn.ElasticForm03)
             End If
         End Sub
-        Public Shared Sub HandleFormEvent04(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnSopProspectMaintenanceOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 DictionaryAddIn.ParentForm04 = 
                         CType(TryCast(sender, Microsoft.Dexterity.Bridge.Window).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
@@ -63,7 +63,7 @@ Namespace App
                 ScheduleDelayedExtend(DictionaryAddIn.MessageKey40, DictionaryAddIn.ElasticForm04)
             End If
         End Sub
-        Public Shared Sub HandleFormEvent05(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnPopReceivingsEntryOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 DictionaryAddIn.ParentForm05 = 
                         CType(TryCast(sender, Microsoft.Dexterity.Bridge.Window).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
@@ -74,7 +74,7 @@ Namespace App
                 ScheduleDelayedExtend(DictionaryAddIn.MessageKey35, DictionaryAddIn.ElasticForm05)
             End If
         End Sub
-        Public Shared Sub HandleFormEvent06(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnPopInquiryReceivingsEntryOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 DictionaryAddIn.ParentForm06 = 
                         CType(TryCast(sender, Microsoft.Dexterity.Bridge.Window).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
@@ -85,7 +85,7 @@ Namespace App
                 ScheduleDelayedExtend(DictionaryAddIn.MessageKey52, DictionaryAddIn.ElasticForm06)
             End If
         End Sub
-        Public Shared Sub HandleFormEvent07(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnPorReturnsEntryOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 DictionaryAddIn.ParentForm07 = 
                         CType(TryCast(sender, Microsoft.Dexterity.Bridge.Window).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
@@ -96,7 +96,7 @@ Namespace App
                 ScheduleDelayedExtend(DictionaryAddIn.MessageKey36, DictionaryAddIn.ElasticForm07)
             End If
         End Sub
-        Public Shared Sub HandleFormEvent08(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnPopSerialEntryOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 DictionaryAddIn.ParentForm08 = 
                         CType(TryCast(sender, Microsoft.Dexterity.Bridge.Window).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
@@ -109,7 +109,7 @@ Namespace App
                 ScheduleDelayedExtend(DictionaryAddIn.Choice45, DictionaryAddIn.ElasticForm08)
             End If
         End Sub
-        Public Shared Sub HandleFormEvent09(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnPopLotEntryOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 DictionaryAddIn.ParentForm09 = 
                         CType(TryCast(sender, Microsoft.Dexterity.Bridge.Window).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
@@ -124,7 +124,7 @@ Namespace App
         ''' Unlike the other handlers, this one sets no ParentForm field before the check. Nothing
         ''' here depends on the sender, so it runs the same whatever raised the event.
         ''' </summary>
-        Public Shared Sub HandleFormEvent10(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnPopInquirySerialLotOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             ' This key and ElasticForm10 must stay paired with the call below, as in the other
             ' handlers.
             If LookupHandlers.LookupValue2(StringTable.ReadString(779973), DictionaryAddIn.ScreenTitleSkipBf, DictionaryAddIn.ClientName, "", False, False) = StringTable.ReadString(39355) And Not IsFormVisible(DictionaryAddIn.ElasticForm10) Then
@@ -142,9 +142,9 @@ Namespace App
                 ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAp, DictionaryAddIn.ElasticForm11)
             End If
         End Sub
-        Public Shared Sub HandleFormEvent12(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnPaPopInvoiceEntryOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
-                DictionaryAddIn.ParentForm12 = 
+                DictionaryAddIn.PaPopInvoiceEntryParentForm = 
                         CType(TryCast(sender, Microsoft.Dexterity.Bridge.Window).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
 
             Catch ex As Exception
@@ -155,7 +155,7 @@ Namespace App
                 ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAq, DictionaryAddIn.ElasticForm12)
             End If
         End Sub
-        Public Shared Sub HandleFormEvent13(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnPaPopInquiryInvoiceEntryOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 DictionaryAddIn.ParentForm13 = 
                         CType(TryCast(sender, Microsoft.Dexterity.Bridge.Window).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
@@ -166,9 +166,9 @@ Namespace App
                 ScheduleDelayedExtend(DictionaryAddIn.ScreenTitleSkipAr, DictionaryAddIn.ElasticForm13)
             End If
         End Sub
-        Public Shared Sub HandleFormEvent14(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnRmSalespersonOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
-                DictionaryAddIn.ParentForm14 = 
+                DictionaryAddIn.RmSalespersonParentForm = 
                         CType(TryCast(sender, Microsoft.Dexterity.Bridge.Window).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
 
             Catch ex As Exception
@@ -177,9 +177,9 @@ Namespace App
                 ScheduleDelayedExtend(DictionaryAddIn.MessageKey39, DictionaryAddIn.ElasticForm14)
             End If
         End Sub
-        Public Shared Sub HandleFormEvent15(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnIvLocationSetupOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
-                DictionaryAddIn.ParentForm15 = 
+                DictionaryAddIn.IvLocationSetupParentForm = 
                         CType(TryCast(sender, Microsoft.Dexterity.Bridge.Window).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
 
             Catch ex As Exception
@@ -188,7 +188,7 @@ Namespace App
                 ScheduleDelayedExtend(DictionaryAddIn.MessageKey44, DictionaryAddIn.ElasticForm15)
             End If
         End Sub
-        Public Shared Sub HandleFormEvent16(ByVal sender As Object, ByVal e As System.EventArgs)
+        Public Shared Sub OnBmBillMaintenanceOpenExtend(ByVal sender As Object, ByVal e As System.EventArgs)
             Try
                 DictionaryAddIn.ParentForm16 = 
                         CType(TryCast(sender, Microsoft.Dexterity.Bridge.Window).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
