@@ -446,7 +446,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler vendorMaintenanceWindow.VendorId.Change, AddressOf FormEventHandlers.OpenVendorIfValid
                 AddHandler vendorMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowVendorInquiry
                 AddHandler vendorMaintenanceWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseTransactionWindow
-                AddHandler vendorMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen24
+                AddHandler vendorMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnPmVendorMaintenanceBeforeModalDialog
                 AddHandler vendorMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnVendorWindowClosed
                 AddHandler vendorMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordPmVendorMaintenancePromptAnswer
 
@@ -455,7 +455,7 @@ Partial Friend Class DictionaryAddIn
                 HookedForm023.AddMenuHandler(MenuHandler022, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PmVendorInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageStatusValidating
                 AddHandler PmVendorInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseLookupWindow
-                AddHandler PmVendorInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen01
+                AddHandler PmVendorInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnPmVendorInquiryBeforeModalDialog
                 AddHandler PmVendorInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordPmVendorInquiryPromptAnswer
                 AddHandler PmVendorInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmVendorInquiryClose
 
@@ -467,7 +467,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PmVendorAddressWindow.AddressCode.Change, AddressOf FormEventHandlers.OpenVendorAddressLookup
                 AddHandler PmVendorAddressWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowVendorAddressInquiry
                 AddHandler PmVendorAddressWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseAddressWindow
-                AddHandler PmVendorAddressWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen25
+                AddHandler PmVendorAddressWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnPmVendorAddressBeforeModalDialog
                 AddHandler PmVendorAddressWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordPmVendorAddressPromptAnswer
                 AddHandler PmVendorAddressWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmVendorAddressClose
 
@@ -478,7 +478,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler VoucherScreen.VoucherNumberWork.Change, AddressOf FormEventHandlers.LaunchVoucherLookup
                 AddHandler VoucherScreen.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessVoucherLookup
                 AddHandler VoucherScreen.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.LaunchVoucherDistributionLookup
-                AddHandler VoucherScreen.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen02
+                AddHandler VoucherScreen.BeforeModalDialog, AddressOf FormEventHandlers.OnPmTransactionEntryBeforeModalDialog
                 AddHandler VoucherScreen.AfterModalDialog, AddressOf FormEventHandlers.RecordPmTransactionEntryPromptAnswer
                 AddHandler VoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmTransactionEntryClose
 
@@ -488,7 +488,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler DistributionScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldSevenOpened
                 AddHandler DistributionScreen.DistributionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPmDistributionLookup
                 AddHandler DistributionScreen.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.ResolveDistributionAccount
-                AddHandler DistributionScreen.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen05
+                AddHandler DistributionScreen.BeforeModalDialog, AddressOf FormEventHandlers.OnPmTransactionEntryDistributionBeforeModalDialog
                 AddHandler DistributionScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmTransactionEntryDistributionClose
 
                 'Payables Distribution Zoom
@@ -532,7 +532,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler poEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.OnAfterPoDialogResponse
                 AddHandler poEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.AfterDialogSetFlagAndRunPoAction
                 AddHandler poEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.AfterDialogLookupOrdinalItem
-                AddHandler poEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen06
+                AddHandler poEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnPopPoEntryBeforeModalDialog
                 AddHandler poEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopPoEntryClose
 
                 'Purchase Order Inquiry
@@ -570,7 +570,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler receivingsEntryWindow.LineScroll.LineLeaveAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptLineCheck
                 AddHandler receivingsEntryWindow.LineScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.LookupReceiptLine
                 AddHandler receivingsEntryWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.SelectReceipt
-                AddHandler receivingsEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen07
+                AddHandler receivingsEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnPopReceivingsEntryBeforeModalDialog
                 AddHandler receivingsEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordPopReceivingsEntryPromptAnswer
                 AddHandler receivingsEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopReceivingsEntryClose
 
@@ -753,7 +753,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvItemMaintenanceWindow.ItemNumber.ValidateAfterOriginal, AddressOf FormEventHandlers.ShowItem
                 AddHandler IvItemMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowItemInquiry
                 AddHandler IvItemMaintenanceWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseItemWindow
-                AddHandler IvItemMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen14
+                AddHandler IvItemMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnIvItemMaintenanceBeforeModalDialog
                 AddHandler IvItemMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvItemMaintenanceClose
                 AddHandler IvItemMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvItemMaintenancePromptAnswer
 
@@ -762,7 +762,7 @@ Partial Friend Class DictionaryAddIn
                 HookedForm045.AddMenuHandler(MenuHandler044, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvItemInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageTitleValidating
                 AddHandler IvItemInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseInquiryWindow
-                AddHandler IvItemInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen08
+                AddHandler IvItemInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnIvItemInquiryBeforeModalDialog
                 AddHandler IvItemInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvItemInquiryPromptAnswer
                 AddHandler IvItemInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvItemInquiryClose
 
@@ -806,7 +806,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvSiteBinMntWindow.LineScroll.Bin.Change, AddressOf FormEventHandlers.RunBinLookup
                 AddHandler IvSiteBinMntWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferLocationBin
                 AddHandler IvSiteBinMntWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessLocationBin
-                AddHandler IvSiteBinMntWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen09
+                AddHandler IvSiteBinMntWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnIvSiteBinMntBeforeModalDialog
                 AddHandler IvSiteBinMntWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvSiteBinMntPromptAnswer
                 AddHandler IvSiteBinMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvSiteBinMntClose
 
@@ -883,7 +883,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler InventoryVoucherScreen.CloseBeforeOriginal, AddressOf FormEventHandlers.ProcessIvTransactionWhenChecked
                 AddHandler InventoryVoucherScreen.IvTransactionScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.OpenInventoryDocumentInquiry
                 AddHandler InventoryVoucherScreen.IvTransactionScroll.LineDeleteAfterOriginal, AddressOf FormEventHandlers.FindIvTransaction
-                AddHandler InventoryVoucherScreen.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen10
+                AddHandler InventoryVoucherScreen.BeforeModalDialog, AddressOf FormEventHandlers.OnIvTransactionEntryBeforeModalDialog
                 AddHandler InventoryVoucherScreen.AfterModalDialog, AddressOf FormEventHandlers.RecordIvTransactionEntryPromptAnswer
                 AddHandler InventoryVoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFirstForm
 
@@ -920,7 +920,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler TransferScreen.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessTransferScroll
                 AddHandler TransferScreen.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenTransferDetailInquiry
                 AddHandler TransferScreen.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenTransferHistory
-                AddHandler TransferScreen.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen11
+                AddHandler TransferScreen.BeforeModalDialog, AddressOf FormEventHandlers.OnIvTransferEntryBeforeModalDialog
                 AddHandler TransferScreen.AfterModalDialog, AddressOf FormEventHandlers.RecordIvTransferEntryPromptAnswer
                 AddHandler TransferScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSettingsForm
 
@@ -939,7 +939,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvBinToBinTransferEntryWindow.BinTransferDocumentNumber.Change, AddressOf FormEventHandlers.TransferBinDocument
                 AddHandler IvBinToBinTransferEntryWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferBinDetail
                 AddHandler IvBinToBinTransferEntryWindow.DeleteButton.ClickAfterOriginal, AddressOf FormEventHandlers.SubmitBinTransferPair
-                AddHandler IvBinToBinTransferEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen12
+                AddHandler IvBinToBinTransferEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnIvBinToBinTransferEntryBeforeModalDialog
                 AddHandler IvBinToBinTransferEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinTransferEntryPromptAnswer
                 AddHandler IvBinToBinTransferEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSearchForm
 
@@ -948,7 +948,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvBinToBinLotEntryWindow.SelLotScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferLotSelection
                 AddHandler IvBinToBinLotEntryWindow.RemoveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenSelectedLotInquiry
                 AddHandler IvBinToBinLotEntryWindow.RemoveAllButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenBinTransferItem
-                AddHandler IvBinToBinLotEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen13
+                AddHandler IvBinToBinLotEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnIvBinToBinLotEntryBeforeModalDialog
                 AddHandler IvBinToBinLotEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinLotEntryPromptAnswer
 
                 'Bin to Bin Transfer Serials
@@ -956,7 +956,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvBinToBinSerialEntryWindow.LocalFillSelScroll.Change, AddressOf FormEventHandlers.TransferFillSelection
                 AddHandler IvBinToBinSerialEntryWindow.RemoveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenLocalFillSelection
                 AddHandler IvBinToBinSerialEntryWindow.RemoveAllButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenLocalFillItem
-                AddHandler IvBinToBinSerialEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen15
+                AddHandler IvBinToBinSerialEntryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnIvBinToBinSerialEntryBeforeModalDialog
                 AddHandler IvBinToBinSerialEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinSerialEntryPromptAnswer
 
                 'Bin to Bin Transfer Inquiry
@@ -964,20 +964,20 @@ Partial Friend Class DictionaryAddIn
                 HookedForm063.AddMenuHandler(MenuHandler062, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvBinToBinTransferInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvBinToBinTransferInquiryOpenExtend
                 AddHandler IvBinToBinTransferInquiryWindow.BinTransferDocumentNumber.Change, AddressOf FormEventHandlers.TransferBinDetailPosted
-                AddHandler IvBinToBinTransferInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen16
+                AddHandler IvBinToBinTransferInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnIvBinToBinTransferInquiryBeforeModalDialog
                 AddHandler IvBinToBinTransferInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinTransferInquiryPromptAnswer
                 AddHandler IvBinToBinTransferInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseReportForm
 
                 'Bin to Bin Transfer Inquiry Lots
                 AddHandler IvBinToBinLotInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvBinToBinLotInquiryOpenExtend
                 AddHandler IvBinToBinLotInquiryWindow.SelLotScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferLotSelectionScroll
-                AddHandler IvBinToBinLotInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen17
+                AddHandler IvBinToBinLotInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnIvBinToBinLotInquiryBeforeModalDialog
                 AddHandler IvBinToBinLotInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinLotInquiryPromptAnswer
 
                 'Bin to Bin Transfer Inquiry Serials
                 AddHandler IvBinToBinSerialInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvBinToBinSerialInquiryOpenExtend
                 AddHandler IvBinToBinSerialInquiryWindow.LocalFillSelScroll.Change, AddressOf FormEventHandlers.TransferFillSelectionAlt
-                AddHandler IvBinToBinSerialInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen18
+                AddHandler IvBinToBinSerialInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnIvBinToBinSerialInquiryBeforeModalDialog
                 AddHandler IvBinToBinSerialInquiryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinSerialInquiryPromptAnswer
 
                 IvDeleteDocument = Dynamics.Procedures.IvDeleteDocument
@@ -1013,7 +1013,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler UprInquiryEmployeeWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageNotesValidating
                 AddHandler UprInquiryEmployeeWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseDetailWindow
                 AddHandler UprInquiryEmployeeWindow.EmployeeId.Change, AddressOf FormEventHandlers.ShowEmployee
-                AddHandler UprInquiryEmployeeWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen19
+                AddHandler UprInquiryEmployeeWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnUprInquiryEmployeeBeforeModalDialog
                 AddHandler UprInquiryEmployeeWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordUprInquiryEmployeePromptAnswer
                 AddHandler UprInquiryEmployeeWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseDialogForm
 
@@ -1127,7 +1127,7 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PaUprEmployeeMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageSourceValidating
                 AddHandler PaUprEmployeeMntWindow.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployee
                 AddHandler PaUprEmployeeMntWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessEmployeeRecord
-                AddHandler PaUprEmployeeMntWindow.BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen20
+                AddHandler PaUprEmployeeMntWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnPaUprEmployeeMntBeforeModalDialog
                 AddHandler PaUprEmployeeMntWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordPaUprEmployeeMntPromptAnswer
                 AddHandler PaUprEmployeeMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.ClosePreviewForm
 

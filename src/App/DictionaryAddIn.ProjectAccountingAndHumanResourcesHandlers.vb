@@ -221,8 +221,8 @@ Partial Friend Class DictionaryAddIn
                 ' The applicant window's modal handler is registered here, in the disciplines
                 ' block. Each window has its own ClearTopMostOnModalOpen handler, so keep the
                 ' 03/04 pairing when moving these lines.
-                AddHandler CType(HrApplicantTrackingWindow, WindowProxy).BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen03
-                AddHandler CType(HrDisciplineWindow, WindowProxy).BeforeModalDialog, AddressOf FormEventHandlers.ClearTopMostOnModalOpen04
+                AddHandler CType(HrApplicantTrackingWindow, WindowProxy).BeforeModalDialog, AddressOf FormEventHandlers.OnHrApplicantTrackingBeforeModalDialog
+                AddHandler CType(HrDisciplineWindow, WindowProxy).BeforeModalDialog, AddressOf FormEventHandlers.OnHrDisciplineBeforeModalDialog
 
             End If
 

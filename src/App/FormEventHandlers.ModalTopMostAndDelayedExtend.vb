@@ -8,71 +8,71 @@ Namespace App
         ''' Hidden or uncreated forms are left unchanged. Nothing here sets TopMost back to True,
         ''' and the sender and event arguments are not used.
         ''' </summary>
-        Shared Sub ClearTopMostOnModalOpen01(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnPmVendorInquiryBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmButtonBox) Then DictionaryAddIn.frmButtonBox.TopMost = False
         End Sub
 
-        Shared Sub ClearTopMostOnModalOpen02(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnPmTransactionEntryBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmSearchBox) Then DictionaryAddIn.frmSearchBox.TopMost = False
         End Sub
 
-        Shared Sub ClearTopMostOnModalOpen03(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnHrApplicantTrackingBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmTextBox) Then DictionaryAddIn.frmTextBox.TopMost = False
         End Sub
-        Shared Sub ClearTopMostOnModalOpen04(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnHrDisciplineBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmLargeTextBox) Then DictionaryAddIn.frmLargeTextBox.TopMost = False
         End Sub
-        Shared Sub ClearTopMostOnModalOpen05(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnPmTransactionEntryDistributionBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmMultiLineTextBox) Then DictionaryAddIn.frmMultiLineTextBox.TopMost = False
         End Sub
-        Shared Sub ClearTopMostOnModalOpen06(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnPopPoEntryBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmTCBox) Then DictionaryAddIn.frmTCBox.TopMost = False
         End Sub
-        Shared Sub ClearTopMostOnModalOpen07(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnPopReceivingsEntryBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmImageViewer) Then DictionaryAddIn.frmImageViewer.TopMost = False
         End Sub
-        Shared Sub ClearTopMostOnModalOpen08(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnIvItemInquiryBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmGenericList) Then DictionaryAddIn.frmGenericList.TopMost = False
         End Sub
-        Shared Sub ClearTopMostOnModalOpen09(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnIvSiteBinMntBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmAttachments) Then DictionaryAddIn.frmAttachments.TopMost = False
         End Sub
-        Shared Sub ClearTopMostOnModalOpen10(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnIvTransactionEntryBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmTaskList) Then DictionaryAddIn.frmTaskList.TopMost = False
         End Sub
-        Shared Sub ClearTopMostOnModalOpen11(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnIvTransferEntryBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmCriteria) Then DictionaryAddIn.frmCriteria.TopMost = False
         End Sub
 
-        Shared Sub ClearTopMostOnModalOpen12(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnIvBinToBinTransferEntryBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmWebBrowser) Then DictionaryAddIn.frmWebBrowser.TopMost = False
         End Sub
 
-        Shared Sub ClearTopMostOnModalOpen13(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnIvBinToBinLotEntryBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmNotes) Then DictionaryAddIn.frmNotes.TopMost = False
         End Sub
 
-        Shared Sub ClearTopMostOnModalOpen14(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnIvItemMaintenanceBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.FifthGridForm) Then DictionaryAddIn.FifthGridForm.TopMost = False
         End Sub
 
-        Shared Sub ClearTopMostOnModalOpen15(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnIvBinToBinSerialEntryBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmModal15) Then DictionaryAddIn.frmModal15.TopMost = False
         End Sub
 
-        Shared Sub ClearTopMostOnModalOpen16(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnIvBinToBinTransferInquiryBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmModal16) Then DictionaryAddIn.frmModal16.TopMost = False
         End Sub
-        Shared Sub ClearTopMostOnModalOpen17(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnIvBinToBinLotInquiryBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmModal17) Then DictionaryAddIn.frmModal17.TopMost = False
         End Sub
-        Shared Sub ClearTopMostOnModalOpen18(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnIvBinToBinSerialInquiryBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmModal18) Then DictionaryAddIn.frmModal18.TopMost = False
         End Sub
-        Shared Sub ClearTopMostOnModalOpen19(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnUprInquiryEmployeeBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmModal19) Then DictionaryAddIn.frmModal19.TopMost = False
         End Sub
-        Shared Sub ClearTopMostOnModalOpen20(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnPaUprEmployeeMntBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmModal20) Then DictionaryAddIn.frmModal20.TopMost = False
         End Sub
         Shared Sub ClearTopMostOnModalOpen21(sender As Object, e As BeforeModalDialogEventArgs)
@@ -84,10 +84,10 @@ Namespace App
         Shared Sub ClearTopMostOnModalOpen23(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.frmModal23) Then DictionaryAddIn.frmModal23.TopMost = False
         End Sub
-        Shared Sub ClearTopMostOnModalOpen24(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnPmVendorMaintenanceBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.ThirdGridForm) Then DictionaryAddIn.ThirdGridForm.TopMost = False
         End Sub
-        Shared Sub ClearTopMostOnModalOpen25(sender As Object, e As BeforeModalDialogEventArgs)
+        Shared Sub OnPmVendorAddressBeforeModalDialog(sender As Object, e As BeforeModalDialogEventArgs)
             If IsFormVisible(DictionaryAddIn.FourthGridForm) Then DictionaryAddIn.FourthGridForm.TopMost = False
         End Sub
 
