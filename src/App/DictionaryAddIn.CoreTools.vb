@@ -18,13 +18,13 @@ Partial Friend Class DictionaryAddIn
         Try
 
             'Forms and windows the typed fields do not hold (those are the project accounting ones)
-            HookedForm123 = Dynamics.Forms.PopPoEntry
-            HookedForm122 = Dynamics.Forms.PopReceivingsEntry
-            HookedForm121 = Dynamics.Forms.RmCustomerMaintenance
-            HookedForm120 = Dynamics.Forms.UprEmployeeMnt
-            HookedForm119 = Dynamics.Forms.PmVendorMaintenance
-            HookedForm118 = Dynamics.Forms.RmCashReceipts
-            HookedForm117 = Dynamics.Forms.RmBatchEntry
+            PopPoEntryHookedForm = Dynamics.Forms.PopPoEntry
+            PopReceivingsEntryHookedForm = Dynamics.Forms.PopReceivingsEntry
+            RmCustomerMaintenanceHookedForm = Dynamics.Forms.RmCustomerMaintenance
+            UprEmployeeMntHookedForm = Dynamics.Forms.UprEmployeeMnt
+            PmVendorMaintenanceHookedForm = Dynamics.Forms.PmVendorMaintenance
+            RmCashReceiptsHookedForm = Dynamics.Forms.RmCashReceipts
+            RmBatchEntryHookedForm = Dynamics.Forms.RmBatchEntry
 
             'Windows the handlers read
             JournalEntryWindow = GlTransactionEntryWindow
@@ -72,7 +72,7 @@ Partial Friend Class DictionaryAddIn
                 MenuHandler185 = New EventHandler(AddressOf ClickHandlers.PasteBinTransfer)
                 IvBinToBinTransferEntry.AddMenuHandler(MenuHandler185, StringTable.ReadString(107653), StringTable.ReadString(5582))
                 MenuHandler184 = New EventHandler(AddressOf ClickHandlers.PasteCashReceipts)
-                HookedForm118.AddMenuHandler(MenuHandler184, StringTable.ReadString(107653), StringTable.ReadString(5582))
+                RmCashReceiptsHookedForm.AddMenuHandler(MenuHandler184, StringTable.ReadString(107653), StringTable.ReadString(5582))
                 MenuHandler183 = New EventHandler(AddressOf ClickHandlers.PasteEmployeePayTypes)
                 UprEmployeeMntPayType.AddMenuHandler(MenuHandler183, StringTable.ReadString(107653), StringTable.ReadString(5582))
                 MenuHandler182 = New EventHandler(AddressOf ClickHandlers.PasteManualPayments)
@@ -84,7 +84,7 @@ Partial Friend Class DictionaryAddIn
                 MenuHandler179 = New EventHandler(AddressOf ClickHandlers.PasteLocationSetup)
                 IvLocationSetup.AddMenuHandler(MenuHandler179, StringTable.ReadString(107653), StringTable.ReadString(5582))
                 MenuHandler178 = New EventHandler(AddressOf ClickHandlers.PastePurchaseOrderLines)
-                HookedForm123.AddMenuHandler(MenuHandler178, StringTable.ReadString(107653), StringTable.ReadString(5582))
+                PopPoEntryHookedForm.AddMenuHandler(MenuHandler178, StringTable.ReadString(107653), StringTable.ReadString(5582))
                 MenuHandler177 = New EventHandler(AddressOf ClickHandlers.PasteCustomerItems)
                 SopCustomerItemMnt.AddMenuHandler(MenuHandler177, StringTable.ReadString(107653), StringTable.ReadString(5582))
                 MenuHandler176 = New EventHandler(AddressOf ClickHandlers.PastePriceSheet)
@@ -92,7 +92,7 @@ Partial Friend Class DictionaryAddIn
                 MenuHandler175 = New EventHandler(AddressOf ClickHandlers.RunBillImport)
                 BmBillMaintenance.AddMenuHandler(MenuHandler175, StringTable.ReadString(107653), StringTable.ReadString(5582))
                 MenuHandler174 = New EventHandler(AddressOf ClickHandlers.PasteReceivings)
-                HookedForm122.AddMenuHandler(MenuHandler174, StringTable.ReadString(107653), StringTable.ReadString(5582))
+                PopReceivingsEntryHookedForm.AddMenuHandler(MenuHandler174, StringTable.ReadString(107653), StringTable.ReadString(5582))
                 MenuHandler173 = New EventHandler(AddressOf ClickHandlers.PasteStockCount)
                 IvStockCountEntry.AddMenuHandler(MenuHandler173, StringTable.ReadString(107653), StringTable.ReadString(5582))
                 MenuHandler172 = New EventHandler(AddressOf ClickHandlers.OnShowDocumentClicked)
@@ -130,9 +130,9 @@ Partial Friend Class DictionaryAddIn
                 MenuHandler161 = New EventHandler(AddressOf InquiryHandlers.LookupSopByType)
                 SopInquiry.AddMenuHandler(MenuHandler161, StringTable.ReadString(12713), StringTable.ReadString(5582))
                 MenuHandler160 = New EventHandler(AddressOf InquiryHandlers.LookupPurchaseOrder)
-                HookedForm123.AddMenuHandler(MenuHandler160, StringTable.ReadString(12713), StringTable.ReadString(5582))
+                PopPoEntryHookedForm.AddMenuHandler(MenuHandler160, StringTable.ReadString(12713), StringTable.ReadString(5582))
                 MenuHandler159 = New EventHandler(AddressOf InquiryHandlers.LookupPopReceipt)
-                HookedForm122.AddMenuHandler(MenuHandler159, StringTable.ReadString(12713), StringTable.ReadString(5582))
+                PopReceivingsEntryHookedForm.AddMenuHandler(MenuHandler159, StringTable.ReadString(12713), StringTable.ReadString(5582))
                 MenuHandler158 = New EventHandler(AddressOf InquiryHandlers.LookupInventoryDocument)
                 IvTransactionEntry.AddMenuHandler(MenuHandler158, StringTable.ReadString(12713), StringTable.ReadString(5582))
                 MenuHandler157 = New EventHandler(AddressOf InquiryHandlers.LookupInventoryDocumentNumber)
@@ -146,7 +146,7 @@ Partial Friend Class DictionaryAddIn
                 MenuHandler153 = New EventHandler(AddressOf InquiryHandlers.LookupBatch)
                 PmBatchEntry.AddMenuHandler(MenuHandler153, StringTable.ReadString(12713), StringTable.ReadString(5582))
                 MenuHandler152 = New EventHandler(AddressOf InquiryHandlers.LookupBatchTrimmed)
-                HookedForm117.AddMenuHandler(MenuHandler152, StringTable.ReadString(12713), StringTable.ReadString(5582))
+                RmBatchEntryHookedForm.AddMenuHandler(MenuHandler152, StringTable.ReadString(12713), StringTable.ReadString(5582))
                 MenuHandler151 = New EventHandler(AddressOf InquiryHandlers.LookupBusinessForm)
                 GlBusinessFormEntry.AddMenuHandler(MenuHandler151, StringTable.ReadString(12713), StringTable.ReadString(5582))
                 If ProjectAccountingInstalled Then
@@ -164,9 +164,9 @@ Partial Friend Class DictionaryAddIn
                 MenuHandler147 = New EventHandler(AddressOf ActionHandlers.HandleJournalEntry)
                 GlTransactionEntry.AddMenuHandler(MenuHandler147, StringTable.ReadString(3806448))
                 MenuHandler146 = New EventHandler(AddressOf ActionHandlers.HandlePoNumber)
-                HookedForm123.AddMenuHandler(MenuHandler146, StringTable.ReadString(3806448))
+                PopPoEntryHookedForm.AddMenuHandler(MenuHandler146, StringTable.ReadString(3806448))
                 MenuHandler145 = New EventHandler(AddressOf ActionHandlers.HandlePopReceipt)
-                HookedForm122.AddMenuHandler(MenuHandler145, StringTable.ReadString(3806448))
+                PopReceivingsEntryHookedForm.AddMenuHandler(MenuHandler145, StringTable.ReadString(3806448))
                 MenuHandler144 = New EventHandler(AddressOf ActionHandlers.HandleIvDocument)
                 IvTransactionEntry.AddMenuHandler(MenuHandler144, StringTable.ReadString(3806448))
                 MenuHandler143 = New EventHandler(AddressOf ActionHandlers.HandleIvDocumentNumber)
@@ -177,11 +177,11 @@ Partial Friend Class DictionaryAddIn
             ' accelerator as the extension items.
             If Feature4Enabled And FlagBit4 Then
                 MenuHandler142 = New EventHandler(AddressOf MaintenanceLauncher.OpenCustomerMaintenance)
-                HookedForm121.AddMenuHandler(MenuHandler142, StringTable.ReadString(39011), StringTable.ReadString(107747))
+                RmCustomerMaintenanceHookedForm.AddMenuHandler(MenuHandler142, StringTable.ReadString(39011), StringTable.ReadString(107747))
                 MenuHandler141 = New EventHandler(AddressOf MaintenanceLauncher.OpenEmployeeMaintenance)
-                HookedForm120.AddMenuHandler(MenuHandler141, StringTable.ReadString(39011), StringTable.ReadString(107747))
+                UprEmployeeMntHookedForm.AddMenuHandler(MenuHandler141, StringTable.ReadString(39011), StringTable.ReadString(107747))
                 MenuHandler140 = New EventHandler(AddressOf MaintenanceLauncher.OpenVendorMaintenance)
-                HookedForm119.AddMenuHandler(MenuHandler140, StringTable.ReadString(39011), StringTable.ReadString(107747))
+                PmVendorMaintenanceHookedForm.AddMenuHandler(MenuHandler140, StringTable.ReadString(39011), StringTable.ReadString(107747))
                 MenuHandler139 = New EventHandler(AddressOf MaintenanceLauncher.OpenProspectMaintenance)
                 SopProspectMaintenance.AddMenuHandler(MenuHandler139, StringTable.ReadString(39011), StringTable.ReadString(107747))
                 MenuHandler138 = New EventHandler(AddressOf MaintenanceLauncher.OpenItemMaintenance)
@@ -191,7 +191,7 @@ Partial Friend Class DictionaryAddIn
             ' Extension events of the vendor, address, account, segment and journal windows.
             If CanAddMenuHandlers And FlagBit0 Then
                 MenuHandler137 = New EventHandler(AddressOf FormEventHandlers.ExportVendor)
-                HookedForm119.AddMenuHandler(MenuHandler137, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmVendorMaintenanceHookedForm.AddMenuHandler(MenuHandler137, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler InternetAddressesWindow.MasterId.Change, AddressOf FormEventHandlers.ExportAddress
                 AddHandler InternetAddressesWindow.AddressCode.Change, AddressOf FormEventHandlers.ExportAddress
                 AddHandler GlAccountMaintenanceWindow.AccountNumberCs.Change, AddressOf FormEventHandlers.ExportAccountNumber

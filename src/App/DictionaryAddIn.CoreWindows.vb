@@ -34,32 +34,32 @@ Partial Friend Class DictionaryAddIn
     ''' </summary>
     Public Shared Sub HookFinancialWindows()
         Try
-            HookedForm001 = GlAccountMaintenance
+            GlAccountMaintenanceHookedForm = GlAccountMaintenance
             AccountWindow = GlAccountMaintenanceWindow
-            HookedForm002 = GlSegmentMaintenance
+            GlSegmentMaintenanceHookedForm = GlSegmentMaintenance
             SegmentWindow = GlSegmentMaintenanceWindow
-            HookedForm003 = GlTransactionEntry
+            GlTransactionEntryHookedForm = GlTransactionEntry
             JournalEntryWindow = GlTransactionEntryWindow
             JournalInquiryWindow = GlTransactionEntryWindow
-            HookedForm004 = GlBusinessFormEntry
+            GlBusinessFormEntryHookedForm = GlBusinessFormEntry
             AccountScrollWindow = GlBusinessFormEntryWindow
             JournalAccountWindow = GlBusinessFormEntryWindow
-            HookedForm005 = CmTransactionEntry
+            CmTransactionEntryHookedForm = CmTransactionEntry
             CheckbookTransactionWindow = CmTransactionEntryWindow
             CheckbookTrxWindow = CmTransactionEntryWindow
-            HookedForm006 = GlJournalEntryInquiry
+            GlJournalEntryInquiryHookedForm = GlJournalEntryInquiry
             TransactionSequenceWindow = GlJournalEntryInquiryWindow
-            HookedForm007 = GlZoomHistoryTransaction
+            GlZoomHistoryTransactionHookedForm = GlZoomHistoryTransaction
             TransactionLinesWindow = GlZoomHistoryTransactionsWindow
             JournalHistoryWindow = GlZoomHistoryTransactionsWindow
-            HookedForm008 = CmTransferEntry
+            CmTransferEntryHookedForm = CmTransferEntry
             TransferWindow = CmTransferEntryWindow
-            HookedForm009 = AccountLookup
+            AccountLookupHookedForm = AccountLookup
 
             If CanAddMenuHandlers And FlagBit0 Then
                 'Account Maintenance
                 MenuHandler001 = New EventHandler(AddressOf FormEventHandlers.LoadAccountDistributions)
-                HookedForm001.AddMenuHandler(MenuHandler001, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                GlAccountMaintenanceHookedForm.AddMenuHandler(MenuHandler001, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlAccountMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.CaptureParentFormOne
                 AddHandler GlAccountMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeDialog
                 AddHandler GlAccountMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagCancelledAfterDialog
@@ -67,7 +67,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Segment Maintenance
                 MenuHandler002 = New EventHandler(AddressOf FormEventHandlers.LoadSegmentDistributions)
-                HookedForm002.AddMenuHandler(MenuHandler002, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                GlSegmentMaintenanceHookedForm.AddMenuHandler(MenuHandler002, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlSegmentMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldSeven
                 AddHandler GlSegmentMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeSecondDialog
                 AddHandler GlSegmentMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagSkippedAfterSecondDialog
@@ -75,7 +75,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Transaction Entry
                 MenuHandler003 = New EventHandler(AddressOf FormEventHandlers.LoadJournalEntryLines)
-                HookedForm003.AddMenuHandler(MenuHandler003, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                GlTransactionEntryHookedForm.AddMenuHandler(MenuHandler003, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlTransactionEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldTwo
                 AddHandler GlTransactionEntryWindow.TransactionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowTransactionDetail
                 AddHandler GlTransactionEntryWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OnJournalEntryChanged
@@ -86,13 +86,13 @@ Partial Friend Class DictionaryAddIn
 
                 'Quick Journal Entry
                 MenuHandler004 = New EventHandler(AddressOf FormEventHandlers.LoadAccountScrollLines)
-                HookedForm004.AddMenuHandler(MenuHandler004, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                GlBusinessFormEntryHookedForm.AddMenuHandler(MenuHandler004, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlBusinessFormEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldThree
                 AddHandler GlBusinessFormEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlBusinessFormEntryClose
 
                 'Checkbook Transaction Entry
                 MenuHandler005 = New EventHandler(AddressOf FormEventHandlers.LoadCheckbookDistributions)
-                HookedForm005.AddMenuHandler(MenuHandler005, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                CmTransactionEntryHookedForm.AddMenuHandler(MenuHandler005, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler CmTransactionEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldSix
                 AddHandler CmTransactionEntryWindow.CmTrxDistributions.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowCheckbookTransaction
                 AddHandler CmTransactionEntryWindow.CmTrxDistributions.LineDeleteAfterOriginal, AddressOf FormEventHandlers.SelectCheckbookTransaction
@@ -100,24 +100,24 @@ Partial Friend Class DictionaryAddIn
 
                 'Journal Entry Inquiry
                 MenuHandler006 = New EventHandler(AddressOf FormEventHandlers.LoadTransactionSequence)
-                HookedForm006.AddMenuHandler(MenuHandler006, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                GlJournalEntryInquiryHookedForm.AddMenuHandler(MenuHandler006, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlJournalEntryInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldFour
                 AddHandler GlJournalEntryInquiryWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseLookupWindow
                 AddHandler GlJournalEntryInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlJournalEntryInquiryClose
 
                 'Transaction History Zoom
                 MenuHandler007 = New EventHandler(AddressOf FormEventHandlers.LoadTransactionLines)
-                HookedForm007.AddMenuHandler(MenuHandler007, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                GlZoomHistoryTransactionHookedForm.AddMenuHandler(MenuHandler007, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlZoomHistoryTransactionsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldFive
                 AddHandler GlZoomHistoryTransactionsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlZoomHistoryTransactionsClose
 
                 'Bank Transfer Entry
                 MenuHandler008 = New EventHandler(AddressOf FormEventHandlers.OnTransferFormLoaded)
-                HookedForm008.AddMenuHandler(MenuHandler008, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                CmTransferEntryHookedForm.AddMenuHandler(MenuHandler008, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler CmTransferEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnTransferWindowClosed
 
                 'Account Lookup
-                AddHandler HookedForm009.OpenAfterOriginal, AddressOf FormEventHandlers.OnSimpleFormLoaded
+                AddHandler AccountLookupHookedForm.OpenAfterOriginal, AddressOf FormEventHandlers.OnSimpleFormLoaded
                 AddHandler AccountLookup.LocalAccountNumber.Change, AddressOf FormEventHandlers.TransferAccountLookup
                 AddHandler AccountLookupWindow.AccountScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferAccountScroll
                 AddHandler AccountLookupWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnLookupWindowClosed
@@ -141,53 +141,53 @@ Partial Friend Class DictionaryAddIn
             Dim receivablesInquiry As RmSalesInquiryForm = Dynamics.Forms.RmSalesInquiry
             Dim receivablesInquiryWindow As RmSalesInquiryForm.RmSalesInquiryWindow = receivablesInquiry.RmSalesInquiry
 
-            HookedForm010 = customerMaintenance
+            RmCustomerMaintenanceExtensionHookedForm = customerMaintenance
             CustomerWindow = customerMaintenanceWindow
             CustomerMaintenanceWindow = customerMaintenanceWindow
-            HookedForm011 = RmCustomerInquiry
+            RmCustomerInquiryHookedForm = RmCustomerInquiry
             CustomerInquiryWindow = RmCustomerInquiryWindow
             CustomerNumberWindow = RmCustomerInquiryWindow
             CustomerAccountWindow = RmCustomerInquiryWindow
-            HookedForm012 = RmCustomerAddress
+            RmCustomerAddressHookedForm = RmCustomerAddress
             CustomerAddressWindow = RmCustomerAddressWindow
             CustomerAddressMaintenanceWindow = RmCustomerAddressWindow
-            HookedForm013 = SopCustomerItemMnt
+            SopCustomerItemMntHookedForm = SopCustomerItemMnt
             CustomerItemWindow = SopCustomerItemMntWindow
             CustomerItemMaintenanceWindow = SopCustomerItemMntWindow
-            HookedForm014 = SopProspectMaintenance
+            SopProspectMaintenanceHookedForm = SopProspectMaintenance
             ProspectWindow = SopProspectMaintenanceWindow
             ProspectMaintenanceWindow = SopProspectMaintenanceWindow
-            HookedForm015 = RmSalesperson
+            RmSalespersonHookedForm = RmSalesperson
             SalespersonWindow = RmSalespersonWindow
             SalespersonMaintenanceWindow = RmSalespersonWindow
-            HookedForm016 = RmSalesTerritory
+            RmSalesTerritoryHookedForm = RmSalesTerritory
             SalesTerritoryWindow = RmSalesTerritoryWindow
             TerritoryWindow = RmSalesTerritoryWindow
             SalesTerritoryMaintenanceWindow = RmSalesTerritoryWindow
-            HookedForm017 = SopEntry
+            SopEntryHookedForm = SopEntry
             SopCustomerWindow = EntryWindow
-            HookedForm018 = SopLotEntry
+            SopLotEntryHookedForm = SopLotEntry
             SerialLotEntryWindow = SopLotEntryWindow
             SerialLotWindow = SopLotEntryWindow
-            HookedForm019 = SopSerialEntry
-            HookedForm020 = SopInquiry
+            SopSerialEntryHookedForm = SopSerialEntry
+            SopInquiryHookedForm = SopInquiry
             SopEntryWindow = SopInquiryWindow
             SalesInquiryWindow = SopInquiryWindow
             SopDocumentWindow = SopInquiryWindow
-            HookedForm021 = receivablesEntry
+            RmSalesEntryHookedForm = receivablesEntry
             DocumentSearchWindow = receivablesEntryWindow
             ReceivableDocumentWindow = receivablesEntryWindow
             RmDocumentWindow = receivablesEntryWindow
             ReceivablesTrxWindow = receivablesEntryWindow
             ReceivablesEntryWindow = receivablesEntryWindow
-            HookedForm022 = receivablesInquiry
+            RmSalesInquiryHookedForm = receivablesInquiry
             ReceivableEntryWindow = receivablesInquiryWindow
             ReceivablesInquiryWindow = receivablesInquiryWindow
 
             If CanAddMenuHandlers And FlagBit0 Then
                 'Customer Maintenance
                 MenuHandler009 = New EventHandler(AddressOf FormEventHandlers.OnCustomerInquiryFormLoaded)
-                HookedForm010.AddMenuHandler(MenuHandler009, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                RmCustomerMaintenanceExtensionHookedForm.AddMenuHandler(MenuHandler009, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler customerMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageCodeValidating
                 AddHandler customerMaintenanceWindow.CustomerNumber.Change, AddressOf FormEventHandlers.ShowCustomer
                 AddHandler customerMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessCustomer
@@ -198,7 +198,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Customer Inquiry
                 MenuHandler010 = New EventHandler(AddressOf FormEventHandlers.OnCustomerNumberFormLoaded)
-                HookedForm011.AddMenuHandler(MenuHandler010, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                RmCustomerInquiryHookedForm.AddMenuHandler(MenuHandler010, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler RmCustomerInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageNameValidating
                 AddHandler RmCustomerInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseMainWindow
                 AddHandler RmCustomerInquiryWindow.CustomerNumber.Change, AddressOf FormEventHandlers.ShowCustomerAccount
@@ -208,7 +208,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Customer Address Maintenance
                 MenuHandler011 = New EventHandler(AddressOf FormEventHandlers.OnCustomerAddressLookup)
-                HookedForm012.AddMenuHandler(MenuHandler011, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                RmCustomerAddressHookedForm.AddMenuHandler(MenuHandler011, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler RmCustomerAddressWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldEight
                 AddHandler RmCustomerAddressWindow.CustomerNumber.Change, AddressOf FormEventHandlers.TransferCustomerAddress
                 AddHandler RmCustomerAddressWindow.AddressCode.Change, AddressOf FormEventHandlers.TransferCustomerAddress
@@ -219,7 +219,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Customer Item Maintenance
                 MenuHandler012 = New EventHandler(AddressOf FormEventHandlers.OnCustomerItemLookup)
-                HookedForm013.AddMenuHandler(MenuHandler012, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SopCustomerItemMntHookedForm.AddMenuHandler(MenuHandler012, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopCustomerItemMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldNine
                 AddHandler SopCustomerItemMntWindow.CustomerNumber.Change, AddressOf FormEventHandlers.TransferCustomerItem
                 AddHandler SopCustomerItemMntWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferCustomerItem
@@ -230,7 +230,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Prospect Maintenance
                 MenuHandler013 = New EventHandler(AddressOf FormEventHandlers.OnProspectFormLoaded)
-                HookedForm014.AddMenuHandler(MenuHandler013, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SopProspectMaintenanceHookedForm.AddMenuHandler(MenuHandler013, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopProspectMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnSopProspectMaintenanceOpenExtend
                 AddHandler SopProspectMaintenanceWindow.ProspectId.Change, AddressOf FormEventHandlers.ShowProspect
                 AddHandler SopProspectMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowProspectInquiry
@@ -240,7 +240,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Salesperson Maintenance
                 MenuHandler014 = New EventHandler(AddressOf FormEventHandlers.OnSalespersonLookup)
-                HookedForm015.AddMenuHandler(MenuHandler014, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                RmSalespersonHookedForm.AddMenuHandler(MenuHandler014, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler RmSalespersonWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnRmSalespersonOpenExtend
                 AddHandler RmSalespersonWindow.SalespersonId.Change, AddressOf FormEventHandlers.TransferSalesperson
                 AddHandler RmSalespersonWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowSalespersonInquiry
@@ -249,7 +249,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Sales Territory Maintenance
                 MenuHandler015 = New EventHandler(AddressOf FormEventHandlers.OnSalesTerritoryLookup)
-                HookedForm016.AddMenuHandler(MenuHandler015, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                RmSalesTerritoryHookedForm.AddMenuHandler(MenuHandler015, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler RmSalesTerritoryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandlePopHeaderEntered
                 AddHandler RmSalesTerritoryWindow.SalesTerritory.Change, AddressOf FormEventHandlers.TransferSalesTerritory
                 AddHandler RmSalesTerritoryWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowSalesTerritoryInquiry
@@ -258,7 +258,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Sales Transaction Entry
                 MenuHandler016 = New EventHandler(AddressOf FormEventHandlers.SaveSopHeaderDetails)
-                HookedForm017.AddMenuHandler(MenuHandler016, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SopEntryHookedForm.AddMenuHandler(MenuHandler016, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler EntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnParentFormValidated
                 AddHandler EntryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.OnSopActivated
                 AddHandler EntryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseSopFocus
@@ -277,26 +277,26 @@ Partial Friend Class DictionaryAddIn
 
                 'Sales Lot Entry
                 MenuHandler017 = New EventHandler(AddressOf FormEventHandlers.SaveLotNumberEntry)
-                HookedForm018.AddMenuHandler(MenuHandler017, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SopLotEntryHookedForm.AddMenuHandler(MenuHandler017, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopLotEntryWindow.SelectedScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowSerialLotGrid
                 AddHandler SopLotEntryWindow.SelectedScroll.SerialLotNumber.Change, AddressOf FormEventHandlers.RunSerialLotLookup
                 AddHandler SopLotEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopLotEntryClose
 
                 'Sales Serial Entry
                 MenuHandler018 = New EventHandler(AddressOf FormEventHandlers.SaveSerialNumberEntry)
-                HookedForm019.AddMenuHandler(MenuHandler018, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SopSerialEntryHookedForm.AddMenuHandler(MenuHandler018, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopSerialEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopSerialEntryClose
 
                 'Sales Transaction Inquiry
                 MenuHandler019 = New EventHandler(AddressOf FormEventHandlers.LoadSopLineGrid)
-                HookedForm020.AddMenuHandler(MenuHandler019, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SopInquiryHookedForm.AddMenuHandler(MenuHandler019, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnTertiaryFormValidated
                 AddHandler SopInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnSopFormLoaded
                 AddHandler SopInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopInquiryClose
 
                 'Receivables Transaction Entry
                 MenuHandler020 = New EventHandler(AddressOf FormEventHandlers.OnDocumentSearchFormLoaded)
-                HookedForm021.AddMenuHandler(MenuHandler020, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                RmSalesEntryHookedForm.AddMenuHandler(MenuHandler020, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler receivablesEntryWindow.RmDocumentNumberWork.Change, AddressOf FormEventHandlers.ShowReceivableDocument
                 AddHandler receivablesEntryWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenDocumentLookup
                 AddHandler receivablesEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordRmSalesEntryPromptAnswer
@@ -304,7 +304,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Receivables Transaction Inquiry
                 MenuHandler021 = New EventHandler(AddressOf FormEventHandlers.OnDocumentTypeFormLoaded)
-                HookedForm022.AddMenuHandler(MenuHandler021, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                RmSalesInquiryHookedForm.AddMenuHandler(MenuHandler021, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler receivablesInquiryWindow.DocumentNumber.Change, AddressOf FormEventHandlers.ShowReceivableDocumentEntry
                 AddHandler receivablesInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseTimerWindowHandler
 
@@ -354,40 +354,40 @@ Partial Friend Class DictionaryAddIn
             VendorWindow = vendorMaintenanceWindow
             VendorMaintenanceWindow = vendorMaintenanceWindow
             VendorInquiryWindow = vendorMaintenanceWindow
-            HookedForm023 = PmVendorInquiry
-            HookedForm024 = PmVendorAddress
+            PmVendorInquiryHookedForm = PmVendorInquiry
+            PmVendorAddressHookedForm = PmVendorAddress
             VendorAddressWindow = PmVendorAddressWindow
             VendorAddressMaintenanceWindow = PmVendorAddressWindow
-            HookedForm025 = PmTransactionEntry
+            PmTransactionEntryHookedForm = PmTransactionEntry
             PmTransactionEntryWindow = VoucherScreen
             DocumentTypeWindow = VoucherScreen
             PayablesTrxWindow = VoucherScreen
             VoucherWindow = VoucherScreen
             PayablesEntryWindow = VoucherScreen
-            HookedForm026 = PmTransactionEntryDistribution
+            PmTransactionEntryDistributionHookedForm = PmTransactionEntryDistribution
             DistributionEntryWindow = DistributionScreen
             PmDistributionWindow = DistributionScreen
             DistributionAccountWindow = DistributionScreen
             PmDistributionEntryForm = PmTransactionEntryDistribution
             PmDistributionForm = PmTransactionEntryDistribution
             DistributionAccountDexForm = PmTransactionEntryDistribution
-            HookedForm027 = PmDistributionZoom
+            PmDistributionZoomHookedForm = PmDistributionZoom
             VendorPaymApplHistQueue = PayablesScreen
             DistributionSequenceWindow = PayablesScreen
             PayablesDistributionWindow = PayablesScreen
             PayablesInquiryDistributionWindow = PayablesScreen
             DistributionSequenceDexForm = PmDistributionZoom
-            HookedForm028 = PmEditCheckBatch
+            PmEditCheckBatchHookedForm = PmEditCheckBatch
             PayablesPaymentsLookup = BatchScreen
             PmBatchWindow = BatchScreen
             CheckBatchWindow = BatchScreen
-            HookedForm029 = PmTransactionEntryZoom
+            PmTransactionEntryZoomHookedForm = PmTransactionEntryZoom
             VoucherDocumentWindow = PmTransactionEntryZoomWindow
             VoucherInquiryWindow = PmTransactionEntryZoomWindow
-            HookedForm030 = PmManualPaymentsZoom
+            PmManualPaymentsZoomHookedForm = PmManualPaymentsZoom
             PopTransHistVendNum = VendorVoucherScreen
             VendorVoucherWindow = VendorVoucherScreen
-            HookedForm031 = poEntry
+            PopPoEntryExtensionHookedForm = poEntry
             PoEntryForm = poEntry
             PoEntryWindow = poEntryWindow
             PoLineWindow = poEntryWindow
@@ -395,47 +395,47 @@ Partial Friend Class DictionaryAddIn
             PurchasingWindow = poEntryWindow
             PurchaseOrderEntryWindow = poEntryWindow
             PurchaseOrderLineWindow = poEntryWindow
-            HookedForm032 = poInquiry
+            PopInquiryPoEntryHookedForm = poInquiry
             PurchaseOrderInquiryWindow = poInquiryWindow
-            HookedForm033 = PopRequisitionEntry
+            PopRequisitionEntryHookedForm = PopRequisitionEntry
             PopRequisitionWindow = PopRequisitionEntryWindow
             RequisitionWindow = PopRequisitionEntryWindow
             RequisitionEntryWindow = PopRequisitionEntryWindow
             RequisitionLineWindow = PopRequisitionEntryWindow
-            HookedForm034 = PopRequisitionInquiryZoom
+            PopRequisitionInquiryZoomHookedForm = PopRequisitionInquiryZoom
             PopRequisitionLineWindow = PopRequisitionInquiryZoomWindow
             RequisitionInquiryWindow = PopRequisitionInquiryZoomWindow
             SecondaryRequisitionWindow = PopRequisitionInquiryZoomWindow
-            HookedForm035 = receivingsEntry
+            PopReceivingsEntryExtensionHookedForm = receivingsEntry
             ReceiptWindow = receivingsEntryWindow
             ReceivingEntryWindow = receivingsEntryWindow
             ReceiptLineWindow = receivingsEntryWindow
             ReceiptEntryWindow = receivingsEntryWindow
-            HookedForm036 = receivingsInquiry
+            PopInquiryReceivingsEntryHookedForm = receivingsInquiry
             ReceiptInquiryWindow = receivingsInquiryWindow
             ReceiptDistForm = receivingsInquiryWindow
-            HookedForm037 = returnsEntry
+            PorReturnsEntryHookedForm = returnsEntry
             ReturnsForm = returnsEntryWindow
             ReturnWindow = returnsEntryWindow
             ReturnsEntryWindow = returnsEntryWindow
             ReturnLineWindow = returnsEntryWindow
-            HookedForm038 = popLotEntry
+            PopLotEntryHookedForm = popLotEntry
             ReceiptLotWindow = popLotEntryWindow
             SerialLotSelectionForm = popLotEntryWindow
             PopSerialLotWindow = popLotEntryWindow
             PopReceiptLineDetailWindow = popLotEntryWindow
-            HookedForm039 = popSerialEntry
+            PopSerialEntryHookedForm = popSerialEntry
             ReceiptSerialWindow = popSerialEntryWindow
             SerialLotEntryForm = popSerialEntryWindow
             PopReceiptItemSerialWindow = popSerialEntryWindow
-            HookedForm040 = popSerialLotInquiry
+            PopInquirySerialLotHookedForm = popSerialLotInquiry
             ReceiptLotInquiryWindow = popSerialLotInquiryWindow
             PopLotReturn = popSerialLotInquiryWindow
-            HookedForm041 = popDistributionEntry
+            PopDistributionEntryHookedForm = popDistributionEntry
             ReceiptDistributionWindow = popDistributionEntryWindow
-            HookedForm042 = popInvoiceEntry
+            PopInvoiceEntryHookedForm = popInvoiceEntry
             ReceiptMatchForm = popInvoiceEntryWindow
-            HookedForm043 = popInvoiceInquiry
+            PopInquiryInvoiceEntryHookedForm = popInvoiceInquiry
             MatchLineForm = popInvoiceInquiryWindow
             PopReceiptVendorLineWindow = popInvoiceInquiryWindow
 
@@ -452,7 +452,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Vendor Inquiry
                 MenuHandler022 = New EventHandler(AddressOf FormEventHandlers.OnVendorFormLoaded)
-                HookedForm023.AddMenuHandler(MenuHandler022, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmVendorInquiryHookedForm.AddMenuHandler(MenuHandler022, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PmVendorInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageStatusValidating
                 AddHandler PmVendorInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseLookupWindow
                 AddHandler PmVendorInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnPmVendorInquiryBeforeModalDialog
@@ -461,7 +461,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Vendor Address Maintenance
                 MenuHandler023 = New EventHandler(AddressOf FormEventHandlers.LoadVendorAddressGrid)
-                HookedForm024.AddMenuHandler(MenuHandler023, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmVendorAddressHookedForm.AddMenuHandler(MenuHandler023, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PmVendorAddressWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleVendorEntered
                 AddHandler PmVendorAddressWindow.VendorId.Change, AddressOf FormEventHandlers.OpenVendorAddressLookup
                 AddHandler PmVendorAddressWindow.AddressCode.Change, AddressOf FormEventHandlers.OpenVendorAddressLookup
@@ -473,7 +473,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Payables Transaction Entry
                 MenuHandler024 = New EventHandler(AddressOf FormEventHandlers.OnDocumentTypeWindowOpen)
-                HookedForm025.AddMenuHandler(MenuHandler024, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmTransactionEntryHookedForm.AddMenuHandler(MenuHandler024, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler VoucherScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldSixOpened
                 AddHandler VoucherScreen.VoucherNumberWork.Change, AddressOf FormEventHandlers.LaunchVoucherLookup
                 AddHandler VoucherScreen.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessVoucherLookup
@@ -484,7 +484,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Payables Transaction Distribution Entry
                 MenuHandler025 = New EventHandler(AddressOf FormEventHandlers.OnDistributionAccountOpen)
-                HookedForm026.AddMenuHandler(MenuHandler025, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmTransactionEntryDistributionHookedForm.AddMenuHandler(MenuHandler025, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler DistributionScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldSevenOpened
                 AddHandler DistributionScreen.DistributionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPmDistributionLookup
                 AddHandler DistributionScreen.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.ResolveDistributionAccount
@@ -493,33 +493,33 @@ Partial Friend Class DictionaryAddIn
 
                 'Payables Distribution Zoom
                 MenuHandler026 = New EventHandler(AddressOf FormEventHandlers.OnVoucherDistributionOpen)
-                HookedForm027.AddMenuHandler(MenuHandler026, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmDistributionZoomHookedForm.AddMenuHandler(MenuHandler026, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PayablesScreen.DistributionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPayablesFileLookup
                 AddHandler PayablesScreen.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.LookupDistributionSequence
                 AddHandler PayablesScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmDistributionZoomClose
 
                 'Edit Payables Check Batch
                 MenuHandler027 = New EventHandler(AddressOf FormEventHandlers.OnBatchVendorOpen)
-                HookedForm028.AddMenuHandler(MenuHandler027, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmEditCheckBatchHookedForm.AddMenuHandler(MenuHandler027, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler BatchScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldTwelveOpened
                 AddHandler BatchScreen.Debits.Change, AddressOf FormEventHandlers.LaunchBatchVendorLookup
                 AddHandler BatchScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmEditCheckBatchClose
 
                 'Payables Transaction Inquiry Zoom
                 MenuHandler028 = New EventHandler(AddressOf FormEventHandlers.OnVoucherDocumentOpen)
-                HookedForm029.AddMenuHandler(MenuHandler028, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmTransactionEntryZoomHookedForm.AddMenuHandler(MenuHandler028, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PmTransactionEntryZoomWindow.VoucherNumber.Change, AddressOf FormEventHandlers.LaunchVoucherInquiry
                 AddHandler PmTransactionEntryZoomWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmTransactionEntryZoomClose
 
                 'Manual Payments Zoom
                 MenuHandler029 = New EventHandler(AddressOf FormEventHandlers.OnVendorVoucherOpen)
-                HookedForm030.AddMenuHandler(MenuHandler029, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmManualPaymentsZoomHookedForm.AddMenuHandler(MenuHandler029, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler VendorVoucherScreen.VoucherNumber.Change, AddressOf FormEventHandlers.LaunchVendorVoucherInquiry
                 AddHandler VendorVoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmManualPaymentsZoomClose
 
                 'Purchase Order Entry
                 MenuHandler030 = New EventHandler(AddressOf FormEventHandlers.LoadPoLineGrid)
-                HookedForm031.AddMenuHandler(MenuHandler030, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopPoEntryExtensionHookedForm.AddMenuHandler(MenuHandler030, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler poEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopPoEntryOpenExtend
                 AddHandler poEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidatePoLine
                 AddHandler poEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowPurchaseOrderLine
@@ -537,13 +537,13 @@ Partial Friend Class DictionaryAddIn
 
                 'Purchase Order Inquiry
                 MenuHandler031 = New EventHandler(AddressOf FormEventHandlers.OnPoLineScrollOpen)
-                HookedForm032.AddMenuHandler(MenuHandler031, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopInquiryPoEntryHookedForm.AddMenuHandler(MenuHandler031, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler poInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryPoEntryOpenExtend
                 AddHandler poInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryPoEntryClose
 
                 'Purchase Requisition Entry
                 MenuHandler032 = New EventHandler(AddressOf FormEventHandlers.LoadPopRequisitionGrid)
-                HookedForm033.AddMenuHandler(MenuHandler032, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopRequisitionEntryHookedForm.AddMenuHandler(MenuHandler032, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PopRequisitionEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldFifteenOpened
                 AddHandler PopRequisitionEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateRequisitionLine
                 AddHandler PopRequisitionEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowRequisitionLine
@@ -553,7 +553,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Purchase Requisition Inquiry
                 MenuHandler033 = New EventHandler(AddressOf FormEventHandlers.LoadPopRequisitionLineGrid)
-                HookedForm034.AddMenuHandler(MenuHandler033, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopRequisitionInquiryZoomHookedForm.AddMenuHandler(MenuHandler033, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PopRequisitionInquiryZoomWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopRequisitionInquiryZoomOpenExtend
                 AddHandler PopRequisitionInquiryZoomWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateSecondaryRequisitionLine
                 AddHandler PopRequisitionInquiryZoomWindow.LineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteSecondaryRequisitionLine
@@ -561,7 +561,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Receivings Transaction Entry
                 MenuHandler034 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptLineScrollOpen)
-                HookedForm035.AddMenuHandler(MenuHandler034, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopReceivingsEntryExtensionHookedForm.AddMenuHandler(MenuHandler034, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler receivingsEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopReceivingsEntryOpenExtend
                 AddHandler receivingsEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReceiptLine
                 AddHandler receivingsEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateReceiptLine
@@ -576,13 +576,13 @@ Partial Friend Class DictionaryAddIn
 
                 'Receivings Transaction Inquiry
                 MenuHandler035 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptDistScrollOpen)
-                HookedForm036.AddMenuHandler(MenuHandler035, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopInquiryReceivingsEntryHookedForm.AddMenuHandler(MenuHandler035, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler receivingsInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryReceivingsEntryOpenExtend
                 AddHandler receivingsInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryReceivingsEntryClose
 
                 'Returns Transaction Entry
                 MenuHandler036 = New EventHandler(AddressOf FormEventHandlers.OnPopReturnsScrollOpen)
-                HookedForm037.AddMenuHandler(MenuHandler036, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PorReturnsEntryHookedForm.AddMenuHandler(MenuHandler036, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler returnsEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPorReturnsEntryOpenExtend
                 AddHandler returnsEntryWindow.ReturnsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateReturnLine
                 AddHandler returnsEntryWindow.ReturnsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReturnLine
@@ -594,7 +594,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Purchasing Lot Entry
                 MenuHandler037 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotSelectionOpen)
-                HookedForm038.AddMenuHandler(MenuHandler037, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopLotEntryHookedForm.AddMenuHandler(MenuHandler037, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popLotEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopLotEntryOpenExtend
                 AddHandler popLotEntryWindow.SelectedScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPopReceiptLineLookup
                 AddHandler popLotEntryWindow.SelectedScroll.SerialLotNumber.Change, AddressOf FormEventHandlers.OpenPopReceiptLineDetail
@@ -604,7 +604,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Purchasing Serial Entry
                 MenuHandler038 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotEntryOpen)
-                HookedForm039.AddMenuHandler(MenuHandler038, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopSerialEntryHookedForm.AddMenuHandler(MenuHandler038, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popSerialEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopSerialEntryOpenExtend
                 AddHandler popSerialEntryWindow.SelectedScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenPopReceiptItemSerial
                 AddHandler popSerialEntryWindow.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.LookupPopReceiptLineByItem
@@ -613,26 +613,26 @@ Partial Friend Class DictionaryAddIn
 
                 'Purchasing Serial/Lot Inquiry
                 MenuHandler039 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotScrollOpen)
-                HookedForm040.AddMenuHandler(MenuHandler039, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopInquirySerialLotHookedForm.AddMenuHandler(MenuHandler039, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popSerialLotInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopInquirySerialLotOpenExtend
                 AddHandler popSerialLotInquiryWindow.SerialLotScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenSerialLotEntry
                 AddHandler popSerialLotInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquirySerialLotClose
 
                 'Purchasing Distribution Entry
                 MenuHandler040 = New EventHandler(AddressOf FormEventHandlers.OnDistributionScrollOpen)
-                HookedForm041.AddMenuHandler(MenuHandler040, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopDistributionEntryHookedForm.AddMenuHandler(MenuHandler040, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popDistributionEntryWindow.DistScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReceiptDistribution
                 AddHandler popDistributionEntryWindow.DistScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptDistribution
                 AddHandler popDistributionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopDistributionEntryClose
 
                 'Purchasing Invoice Entry
                 MenuHandler041 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptMatchScrollOpen)
-                HookedForm042.AddMenuHandler(MenuHandler041, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopInvoiceEntryHookedForm.AddMenuHandler(MenuHandler041, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popInvoiceEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInvoiceEntryClose
 
                 'Purchasing Invoice Inquiry
                 MenuHandler042 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptMatchLineOpen)
-                HookedForm043.AddMenuHandler(MenuHandler042, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopInquiryInvoiceEntryHookedForm.AddMenuHandler(MenuHandler042, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popInvoiceInquiryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenPopReceiptVendorLine
                 AddHandler popInvoiceInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryInvoiceEntryClose
 
@@ -651,49 +651,49 @@ Partial Friend Class DictionaryAddIn
     ''' </summary>
     Public Shared Sub HookInventoryWindows()
         Try
-            HookedForm044 = IvItemMaintenance
+            IvItemMaintenanceHookedForm = IvItemMaintenance
             ItemWindow = IvItemMaintenanceWindow
             ItemMaintenanceWindow = IvItemMaintenanceWindow
             ItemInquiryWindow = IvItemMaintenanceWindow
-            HookedForm045 = IvItemInquiry
-            HookedForm046 = IvLotNumberInquiry
+            IvItemInquiryHookedForm = IvItemInquiry
+            IvLotNumberInquiryHookedForm = IvLotNumberInquiry
             LotInquiryWindow = IvLotNumberInquiryWindow
             ItemLotWindow = IvLotNumberInquiryWindow
-            HookedForm047 = IvSerialNumberInquiry
+            IvSerialNumberInquiryHookedForm = IvSerialNumberInquiry
             SerialInquiryWindow = IvSerialNumberInquiryWindow
             ItemSerialWindow = IvSerialNumberInquiryWindow
-            HookedForm048 = IvItemQtysLocs
+            IvItemQtysLocsHookedForm = IvItemQtysLocs
             ItemLocationWindow = IvItemQtysLocsWindow
-            HookedForm049 = IvLocationSetup
+            IvLocationSetupHookedForm = IvLocationSetup
             LocationWindow = IvLocationSetupWindow
             SiteWindow = IvLocationSetupWindow
             LocationMaintenanceWindow = IvLocationSetupWindow
-            HookedForm050 = IvSiteBinMnt
+            IvSiteBinMntHookedForm = IvSiteBinMnt
             LocationBinWindow = IvSiteBinMntWindow
             BinWindow = IvSiteBinMntWindow
-            HookedForm051 = IvRpItemSiteMnt
+            IvRpItemSiteMntHookedForm = IvRpItemSiteMnt
             ItemBuyerWindow = IvRpItemSiteMntWindow
             ItemSiteWindow = IvRpItemSiteMntWindow
-            HookedForm052 = IvItemVendors
+            IvItemVendorsHookedForm = IvItemVendors
             VendorItemWindow = IvItemVendorsWindow
             ItemVendorWindow = IvItemVendorsWindow
-            HookedForm053 = SopPriceSheetMaintenance
+            SopPriceSheetMaintenanceHookedForm = SopPriceSheetMaintenance
             PriceSheetWindow = SopPriceSheetMaintenanceWindow
-            HookedForm054 = IvItemPriceListMnt
+            IvItemPriceListMntHookedForm = IvItemPriceListMnt
             PriceListWindow = IvItemPriceListMntWindow
-            HookedForm055 = IvStockCountEntry
+            IvStockCountEntryHookedForm = IvStockCountEntry
             StockCountWindow = IvStockCountEntryWindow
-            HookedForm056 = BmBillMaintenance
+            BmBillMaintenanceHookedForm = BmBillMaintenance
             BillOfMaterialsWindow = BmBillMaintenanceWindow
             ItemQuantityWindow = BmBillMaintenanceWindow
-            HookedForm057 = BmTrxEntry
+            BmTrxEntryHookedForm = BmTrxEntry
             TrxEntryWindow = BmTrxEntryWindow
             TransactionWindow = BmTrxEntryWindow
             ItemTransactionWindow = BmTrxEntryWindow
-            HookedForm058 = BmTrxInquiry
+            BmTrxInquiryHookedForm = BmTrxInquiry
             TrxInquiryWindow = BmTrxInquiryWindow
             TransactionInquiryWindow = BmTrxInquiryWindow
-            HookedForm059 = IvTransactionEntry
+            IvTransactionEntryHookedForm = IvTransactionEntry
             window_IvTransactionInquiry = InventoryVoucherScreen
             IvTransactionEntryWindow = InventoryVoucherScreen
             IvTransactionWindow = InventoryVoucherScreen
@@ -706,7 +706,7 @@ Partial Friend Class DictionaryAddIn
             SerialLotsSelect_gcRow = SerialSelectionScreen
             IvSerialEntryWindow = SerialSelectionScreen
             InventoryTrxSerialWindow = SerialSelectionScreen
-            HookedForm060 = IvTransactionInquiry
+            IvTransactionInquiryHookedForm = IvTransactionInquiry
             window_SopIvTransactionInquiry = InventoryDocumentScreen
             IvTransactionInquiryWindow = InventoryDocumentScreen
             InventoryInquiryWindow = InventoryDocumentScreen
@@ -716,7 +716,7 @@ Partial Friend Class DictionaryAddIn
             IvTransactionSerialsListInquirySerial_gcRow = SerialInquiryScreen
             IvSerialInquiryWindow = SerialInquiryScreen
             InventorySerialInquiryWindow = SerialInquiryScreen
-            HookedForm061 = IvTransferEntry
+            IvTransferEntryHookedForm = IvTransferEntry
             window_IvTransfer = TransferScreen
             IvTransferWindow = TransferScreen
             IvTransferEntryWindow = TransferScreen
@@ -727,7 +727,7 @@ Partial Friend Class DictionaryAddIn
             IvTransferSerialsSelect_gcRow = IvTransferSerialNumbersWindow
             SerialNumbersSelectedWindow = IvTransferSerialNumbersWindow
             InventoryTransferSerialWindow = IvTransferSerialNumbersWindow
-            HookedForm062 = IvBinToBinTransferEntry
+            IvBinToBinTransferEntryHookedForm = IvBinToBinTransferEntry
             window_BinTransfer = IvBinToBinTransferEntryWindow
             BinTransferWindow = IvBinToBinTransferEntryWindow
             BinTransferLotSelect_gcRow = IvBinToBinLotEntryWindow
@@ -736,7 +736,7 @@ Partial Friend Class DictionaryAddIn
             BinTransferLotSelectFill_gcRow = IvBinToBinSerialEntryWindow
             FillSelectionWindow = IvBinToBinSerialEntryWindow
             LocalFillWindow = IvBinToBinSerialEntryWindow
-            HookedForm063 = IvBinToBinTransferInquiry
+            IvBinToBinTransferInquiryHookedForm = IvBinToBinTransferInquiry
             BinTransferPostedWindow = IvBinToBinTransferInquiryWindow
             LotEntryWindow = IvBinToBinLotInquiryWindow
             LotSelectionScrollWindow = IvBinToBinLotInquiryWindow
@@ -746,8 +746,8 @@ Partial Friend Class DictionaryAddIn
             If CanAddMenuHandlers And FlagBit0 Then
                 'Item Maintenance
                 MenuHandler043 = New EventHandler(AddressOf FormEventHandlers.OnItemNumberLookup)
-                HookedForm044.AddMenuHandler(MenuHandler043, StringTable.ReadString(107708), StringTable.ReadString(107747))
-                AddHandler HookedForm044.OpenAfterOriginal, AddressOf FormEventHandlers.SetItemForm
+                IvItemMaintenanceHookedForm.AddMenuHandler(MenuHandler043, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                AddHandler IvItemMaintenanceHookedForm.OpenAfterOriginal, AddressOf FormEventHandlers.SetItemForm
                 AddHandler IvItemMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvItemMaintenanceOpenExtend
                 AddHandler IvItemMaintenanceWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferItem
                 AddHandler IvItemMaintenanceWindow.ItemNumber.ValidateAfterOriginal, AddressOf FormEventHandlers.ShowItem
@@ -759,7 +759,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Item Inquiry
                 MenuHandler044 = New EventHandler(AddressOf FormEventHandlers.OnItemFormLoaded)
-                HookedForm045.AddMenuHandler(MenuHandler044, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvItemInquiryHookedForm.AddMenuHandler(MenuHandler044, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvItemInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageTitleValidating
                 AddHandler IvItemInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseInquiryWindow
                 AddHandler IvItemInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnIvItemInquiryBeforeModalDialog
@@ -768,21 +768,21 @@ Partial Friend Class DictionaryAddIn
 
                 'Lot Number Inquiry
                 MenuHandler045 = New EventHandler(AddressOf FormEventHandlers.OnLotInquiryFormLoaded)
-                HookedForm046.AddMenuHandler(MenuHandler045, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvLotNumberInquiryHookedForm.AddMenuHandler(MenuHandler045, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvLotNumberInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageDateValidating
                 AddHandler IvLotNumberInquiryWindow.IvLotNumberInquiryScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowItemLot
                 AddHandler IvLotNumberInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvLotNumberInquiryClose
 
                 'Serial Number Inquiry
                 MenuHandler046 = New EventHandler(AddressOf FormEventHandlers.OnSerialInquiryFormLoaded)
-                HookedForm047.AddMenuHandler(MenuHandler046, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvSerialNumberInquiryHookedForm.AddMenuHandler(MenuHandler046, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvSerialNumberInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageOwnerValidating
                 AddHandler IvSerialNumberInquiryWindow.IvSerialNumberInquiryScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowItemSerial
                 AddHandler IvSerialNumberInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvSerialNumberInquiryClose
 
                 'Item Quantities Maintenance
                 MenuHandler047 = New EventHandler(AddressOf FormEventHandlers.ShowItemLocationReport)
-                HookedForm048.AddMenuHandler(MenuHandler047, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvItemQtysLocsHookedForm.AddMenuHandler(MenuHandler047, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvItemQtysLocsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldTwoOpened
                 AddHandler IvItemQtysLocsWindow.ItemNumber.Change, AddressOf FormEventHandlers.RunItemLocationLookup
                 AddHandler IvItemQtysLocsWindow.LocationCode.Change, AddressOf FormEventHandlers.RunItemLocationLookup
@@ -791,7 +791,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Site Maintenance
                 MenuHandler048 = New EventHandler(AddressOf FormEventHandlers.OnLocationCodeLookup)
-                HookedForm049.AddMenuHandler(MenuHandler048, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvLocationSetupHookedForm.AddMenuHandler(MenuHandler048, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvLocationSetupWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvLocationSetupOpenExtend
                 AddHandler IvLocationSetupWindow.LocationCode.Change, AddressOf FormEventHandlers.RunLocationLookup
                 AddHandler IvLocationSetupWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowLocationInquiry
@@ -800,7 +800,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Site Bin Maintenance
                 MenuHandler049 = New EventHandler(AddressOf FormEventHandlers.OnLocationBinLookup)
-                HookedForm050.AddMenuHandler(MenuHandler049, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvSiteBinMntHookedForm.AddMenuHandler(MenuHandler049, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvSiteBinMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvSiteBinMntOpenExtend
                 AddHandler IvSiteBinMntWindow.LocationCode.Change, AddressOf FormEventHandlers.RunLocationReview
                 AddHandler IvSiteBinMntWindow.LineScroll.Bin.Change, AddressOf FormEventHandlers.RunBinLookup
@@ -812,7 +812,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Item Resource Planning Maintenance
                 MenuHandler050 = New EventHandler(AddressOf FormEventHandlers.ShowItemBuyerReport)
-                HookedForm051.AddMenuHandler(MenuHandler050, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvRpItemSiteMntHookedForm.AddMenuHandler(MenuHandler050, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvRpItemSiteMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleSopDetailEntered
                 AddHandler IvRpItemSiteMntWindow.ItemNumber.Change, AddressOf FormEventHandlers.OpenItemBuyerLookup
                 AddHandler IvRpItemSiteMntWindow.LocationCode.Change, AddressOf FormEventHandlers.OpenItemBuyerLookup
@@ -821,7 +821,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Item Vendors Maintenance
                 MenuHandler051 = New EventHandler(AddressOf FormEventHandlers.ShowVendorItemReport)
-                HookedForm052.AddMenuHandler(MenuHandler051, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvItemVendorsHookedForm.AddMenuHandler(MenuHandler051, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvItemVendorsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldThreeOpened
                 AddHandler IvItemVendorsWindow.ItemNumber.Change, AddressOf FormEventHandlers.RunVendorItemLookup
                 AddHandler IvItemVendorsWindow.VendorId.Change, AddressOf FormEventHandlers.RunVendorItemLookup
@@ -830,20 +830,20 @@ Partial Friend Class DictionaryAddIn
 
                 'Price Sheet Maintenance
                 MenuHandler052 = New EventHandler(AddressOf FormEventHandlers.ShowPriceSheetReport)
-                HookedForm053.AddMenuHandler(MenuHandler052, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SopPriceSheetMaintenanceHookedForm.AddMenuHandler(MenuHandler052, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopPriceSheetMaintenanceWindow.PriceSheetId.Change, AddressOf FormEventHandlers.RunPriceSheetLookup
                 AddHandler SopPriceSheetMaintenanceWindow.PriceSheetScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.RunPriceSheetLookup
                 AddHandler SopPriceSheetMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopPriceSheetMaintenanceClose
 
                 'Item Price List Maintenance
                 MenuHandler053 = New EventHandler(AddressOf FormEventHandlers.ShowPriceListReport)
-                HookedForm054.AddMenuHandler(MenuHandler053, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvItemPriceListMntHookedForm.AddMenuHandler(MenuHandler053, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvItemPriceListMntWindow.PriceListScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.RunPriceListLookup
                 AddHandler IvItemPriceListMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvItemPriceListMntClose
 
                 'Stock Count Entry
                 MenuHandler054 = New EventHandler(AddressOf FormEventHandlers.OnStockCountLookup)
-                HookedForm055.AddMenuHandler(MenuHandler054, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvStockCountEntryHookedForm.AddMenuHandler(MenuHandler054, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvStockCountEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldOneOpened
                 AddHandler StockCountLineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferStockCountLine
                 AddHandler IvStockCountEntryWindow.StockCountId.Change, AddressOf FormEventHandlers.RefreshStockCountHeader
@@ -853,7 +853,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Bill of Materials Maintenance
                 MenuHandler055 = New EventHandler(AddressOf FormEventHandlers.OnComponentItemLookup)
-                HookedForm056.AddMenuHandler(MenuHandler055, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                BmBillMaintenanceHookedForm.AddMenuHandler(MenuHandler055, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler BmBillMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnBmBillMaintenanceOpenExtend
                 AddHandler BmBillMaintenanceWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferBillComponent
                 AddHandler BmBillMaintenanceWindow.BmBillMaintenanceCompEntry.ComponentItemNumber.Change, AddressOf FormEventHandlers.TransferBillComponent
@@ -861,21 +861,21 @@ Partial Friend Class DictionaryAddIn
 
                 'Assembly Entry
                 MenuHandler056 = New EventHandler(AddressOf FormEventHandlers.OnTrxLineLookup)
-                HookedForm057.AddMenuHandler(MenuHandler056, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                BmTrxEntryHookedForm.AddMenuHandler(MenuHandler056, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler BmTrxEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleSopHeaderEntered
                 AddHandler BmTrxEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenTrxItemLookup
                 AddHandler BmTrxEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnBmTrxEntryClose
 
                 'Assembly Inquiry
                 MenuHandler057 = New EventHandler(AddressOf FormEventHandlers.OnTrxInquiryLookup)
-                HookedForm058.AddMenuHandler(MenuHandler057, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                BmTrxInquiryHookedForm.AddMenuHandler(MenuHandler057, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler BmTrxInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleSopLineEntered
                 AddHandler BmTrxInquiryWindow.BmTrxInquiryScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenTrxInquiry
                 AddHandler BmTrxInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnBmTrxInquiryClose
 
                 'Inventory Transaction Entry
                 MenuHandler058 = New EventHandler(AddressOf FormEventHandlers.InventoryTransactionFormLoaded)
-                HookedForm059.AddMenuHandler(MenuHandler058, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvTransactionEntryHookedForm.AddMenuHandler(MenuHandler058, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler InventoryVoucherScreen.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransactionEntryOpenExtend
                 AddHandler InventoryVoucherScreen.IvTransactionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchIvDocumentInquiry
                 AddHandler InventoryVoucherScreen.IvTransactionScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.LookupIvTransaction
@@ -897,7 +897,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Inventory Transaction Inquiry
                 MenuHandler059 = New EventHandler(AddressOf FormEventHandlers.TransactionInquiryFormLoaded)
-                HookedForm060.AddMenuHandler(MenuHandler059, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvTransactionInquiryHookedForm.AddMenuHandler(MenuHandler059, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler InventoryDocumentScreen.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransactionInquiryOpenExtend
                 AddHandler InventoryDocumentScreen.IvTransactionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchInventoryDocumentLines
                 AddHandler InventoryDocumentScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSecondForm
@@ -912,7 +912,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Inventory Transfer Entry
                 MenuHandler060 = New EventHandler(AddressOf FormEventHandlers.TransferFormLoaded)
-                HookedForm061.AddMenuHandler(MenuHandler060, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvTransferEntryHookedForm.AddMenuHandler(MenuHandler060, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler TransferScreen.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransferEntryOpenExtend
                 AddHandler TransferScreen.IvTransferScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenTransferDocumentQuery
                 AddHandler TransferScreen.IvTransferScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.OpenTransferScroll
@@ -934,7 +934,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Bin to Bin Transfer Entry
                 MenuHandler061 = New EventHandler(AddressOf FormEventHandlers.BinTransferFormLoaded)
-                HookedForm062.AddMenuHandler(MenuHandler061, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvBinToBinTransferEntryHookedForm.AddMenuHandler(MenuHandler061, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvBinToBinTransferEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvBinToBinTransferEntryOpenExtend
                 AddHandler IvBinToBinTransferEntryWindow.BinTransferDocumentNumber.Change, AddressOf FormEventHandlers.TransferBinDocument
                 AddHandler IvBinToBinTransferEntryWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferBinDetail
@@ -961,7 +961,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Bin to Bin Transfer Inquiry
                 MenuHandler062 = New EventHandler(AddressOf FormEventHandlers.OnBinTransferLotLookup)
-                HookedForm063.AddMenuHandler(MenuHandler062, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvBinToBinTransferInquiryHookedForm.AddMenuHandler(MenuHandler062, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvBinToBinTransferInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvBinToBinTransferInquiryOpenExtend
                 AddHandler IvBinToBinTransferInquiryWindow.BinTransferDocumentNumber.Change, AddressOf FormEventHandlers.TransferBinDetailPosted
                 AddHandler IvBinToBinTransferInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnIvBinToBinTransferInquiryBeforeModalDialog
@@ -996,20 +996,20 @@ Partial Friend Class DictionaryAddIn
     ''' </summary>
     Public Shared Sub HookPayrollWindows()
         Try
-            HookedForm064 = UprInquiryEmployee
+            UprInquiryEmployeeHookedForm = UprInquiryEmployee
             EmployeeWindow = UprInquiryEmployeeWindow
             EmployeeMaintenanceWindow = UprInquiryEmployeeWindow
-            HookedForm065 = UprEmployeeMntDeduction
+            UprEmployeeMntDeductionHookedForm = UprEmployeeMntDeduction
             DeductionWindow = UprEmployeeMntDeductionWindow
             EmployeeDeductionWindow = UprEmployeeMntDeductionWindow
-            HookedForm066 = UprEmployeeMntBenefit
+            UprEmployeeMntBenefitHookedForm = UprEmployeeMntBenefit
             BenefitWindow = UprEmployeeMntBenefitWindow
             EmployeeBenefitWindow = UprEmployeeMntBenefitWindow
 
             If CanAddMenuHandlers And FlagBit0 Then
                 'Employee Inquiry
                 MenuHandler063 = New EventHandler(AddressOf FormEventHandlers.OnEmployeeFormLoaded)
-                HookedForm064.AddMenuHandler(MenuHandler063, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                UprInquiryEmployeeHookedForm.AddMenuHandler(MenuHandler063, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler UprInquiryEmployeeWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageNotesValidating
                 AddHandler UprInquiryEmployeeWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseDetailWindow
                 AddHandler UprInquiryEmployeeWindow.EmployeeId.Change, AddressOf FormEventHandlers.ShowEmployee
@@ -1019,7 +1019,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Employee Deduction Maintenance
                 MenuHandler064 = New EventHandler(AddressOf FormEventHandlers.OnDeductionLookup)
-                HookedForm065.AddMenuHandler(MenuHandler064, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                UprEmployeeMntDeductionHookedForm.AddMenuHandler(MenuHandler064, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler UprEmployeeMntDeductionWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageTagValidating
                 AddHandler UprEmployeeMntDeductionWindow.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployeeDeduction
                 AddHandler UprEmployeeMntDeductionWindow.Deduction.Change, AddressOf FormEventHandlers.TransferEmployeeDeduction
@@ -1028,7 +1028,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Employee Benefit Maintenance
                 MenuHandler065 = New EventHandler(AddressOf FormEventHandlers.OnBenefitLookup)
-                HookedForm066.AddMenuHandler(MenuHandler065, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                UprEmployeeMntBenefitHookedForm.AddMenuHandler(MenuHandler065, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler UprEmployeeMntBenefitWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageCategoryValidating
                 AddHandler UprEmployeeMntBenefitWindow.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployeeBenefit
                 AddHandler UprEmployeeMntBenefitWindow.Benefit.Change, AddressOf FormEventHandlers.TransferEmployeeBenefit
@@ -1046,21 +1046,21 @@ Partial Friend Class DictionaryAddIn
     ''' </summary>
     Public Shared Sub HookSystemWindows()
         Try
-            HookedForm067 = SyCompanyOptions
+            SyCompanyOptionsHookedForm = SyCompanyOptions
             CompanyWindow = SyCompanyOptionsWindow
-            HookedForm068 = CoINetAddrsEntry
+            CoINetAddrsEntryHookedForm = CoINetAddrsEntry
             AddressWindow = InternetAddressesWindow
             AddressMasterWindow = InternetAddressesWindow
             InternetAddressWindow = InternetAddressesWindow
-            HookedForm069 = SyPaymentTerms
+            SyPaymentTermsHookedForm = SyPaymentTerms
             PaymentTermsWindow = SyPaymentTermsWindow
-            HookedForm070 = EnterUserNames
+            EnterUserNamesHookedForm = EnterUserNames
             UserWindow = EnterUserNamesWindow
 
             If CanAddMenuHandlers And FlagBit0 Then
                 'Company Setup
                 MenuHandler066 = New EventHandler(AddressOf FormEventHandlers.ShowCompanyReport)
-                HookedForm067.AddMenuHandler(MenuHandler066, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SyCompanyOptionsHookedForm.AddMenuHandler(MenuHandler066, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SyCompanyOptionsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OpenCurrentWindow
                 AddHandler SyCompanyOptionsWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowDefaultInquiry
                 AddHandler SyCompanyOptionsWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenCheckedLookup
@@ -1069,13 +1069,13 @@ Partial Friend Class DictionaryAddIn
 
                 'Internet Addresses
                 MenuHandler067 = New EventHandler(AddressOf FormEventHandlers.ShowAddressReport)
-                HookedForm068.AddMenuHandler(MenuHandler067, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                CoINetAddrsEntryHookedForm.AddMenuHandler(MenuHandler067, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler InternetAddressesWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenMasterLookup
                 AddHandler InternetAddressesWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseEditorForm
 
                 'Payment Terms Setup
                 MenuHandler068 = New EventHandler(AddressOf FormEventHandlers.OnPaymentTermsLookup)
-                HookedForm069.AddMenuHandler(MenuHandler068, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SyPaymentTermsHookedForm.AddMenuHandler(MenuHandler068, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SyPaymentTermsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageAuthorValidating
                 AddHandler SyPaymentTermsWindow.PaymentTermsId.Change, AddressOf FormEventHandlers.TransferPaymentTerms
                 AddHandler SyPaymentTermsWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessPaymentTerms
@@ -1083,7 +1083,7 @@ Partial Friend Class DictionaryAddIn
 
                 'User Setup
                 MenuHandler069 = New EventHandler(AddressOf FormEventHandlers.OnUserLookup)
-                HookedForm070.AddMenuHandler(MenuHandler069, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                EnterUserNamesHookedForm.AddMenuHandler(MenuHandler069, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler EnterUserNamesWindow.OpenAfterOriginal, AddressOf FormEventHandlers.CaptureWindowAndParent
                 AddHandler EnterUserNamesWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageVersionValidating
                 AddHandler EnterUserNamesWindow.UserId.Change, AddressOf FormEventHandlers.TransferUser
@@ -1107,13 +1107,13 @@ Partial Friend Class DictionaryAddIn
         Try
             ' The Project Accounting forms and windows are set by InitializeProjectAccountingHandlers.
             If ProjectAccountingInstalled Then
-                HookedForm071 = UprEmployeeMnt
-                HookedForm072 = RmCashApply
-                HookedForm073 = PmVoidPayments
+                PaUprEmployeeMntHookedForm = UprEmployeeMnt
+                PaRmCashApplyHookedForm = RmCashApply
+                PaPmVoidPaymentsHookedForm = PmVoidPayments
                 window_PmVoucherPayment = PaymentScreen
                 PaymentDocumentWindow = PaymentScreen
                 PaymentInquiryWindow = PaymentScreen
-                HookedForm074 = PmVoidVouchers
+                PaPmVoidVouchersHookedForm = PmVoidVouchers
                 window_PmVoucherTransactions = TransactionsScreen
                 VendorTransactionWindow = TransactionsScreen
                 TransactionsInquiryWindow = TransactionsScreen
@@ -1123,7 +1123,7 @@ Partial Friend Class DictionaryAddIn
             If ProjectAccountingInstalled And CanAddMenuHandlers And FlagBit0 Then
                 'Employee Maintenance
                 MenuHandler070 = New EventHandler(AddressOf FormEventHandlers.OnEmployeeLookup)
-                HookedForm071.AddMenuHandler(MenuHandler070, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PaUprEmployeeMntHookedForm.AddMenuHandler(MenuHandler070, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PaUprEmployeeMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageSourceValidating
                 AddHandler PaUprEmployeeMntWindow.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployee
                 AddHandler PaUprEmployeeMntWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessEmployeeRecord
@@ -1133,7 +1133,7 @@ Partial Friend Class DictionaryAddIn
 
                 'Cash Receipts Apply
                 MenuHandler071 = New EventHandler(AddressOf FormEventHandlers.OnAppliedDocumentFormLoaded)
-                HookedForm072.AddMenuHandler(MenuHandler071, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PaRmCashApplyHookedForm.AddMenuHandler(MenuHandler071, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PaRmApplyDocumentWindow.RmAppliedDocumentScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowAppliedDocument
                 AddHandler PaRmApplyDocumentWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFilterForm
 
@@ -1152,14 +1152,14 @@ Partial Friend Class DictionaryAddIn
 
                 'Void Historical Payments
                 MenuHandler072 = New EventHandler(AddressOf FormEventHandlers.PaymentFormLoaded)
-                HookedForm073.AddMenuHandler(MenuHandler072, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PaPmVoidPaymentsHookedForm.AddMenuHandler(MenuHandler072, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PaymentScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowPaymentDocument
                 AddHandler PaymentScroll.DocumentNumber.Change, AddressOf FormEventHandlers.LaunchPaymentInquiry
                 AddHandler PaymentScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseTreeForm
 
                 'Void Open Vouchers
                 MenuHandler073 = New EventHandler(AddressOf FormEventHandlers.TransactionsFormLoaded)
-                HookedForm074.AddMenuHandler(MenuHandler073, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PaPmVoidVouchersHookedForm.AddMenuHandler(MenuHandler073, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler TransactionsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowVendorTransaction
                 AddHandler TransactionsScroll.DocumentNumber.Change, AddressOf FormEventHandlers.LaunchTransactionsInquiry
                 AddHandler TransactionsScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseChartForm
