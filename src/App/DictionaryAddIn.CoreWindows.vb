@@ -58,24 +58,24 @@ Partial Friend Class DictionaryAddIn
 
             If CanAddMenuHandlers And FlagBit0 Then
                 'Account Maintenance
-                MenuHandler001 = New EventHandler(AddressOf FormEventHandlers.LoadAccountDistributions)
-                GlAccountMaintenanceHookedForm.AddMenuHandler(MenuHandler001, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                GlAccountMaintenanceExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.LoadAccountDistributions)
+                GlAccountMaintenanceHookedForm.AddMenuHandler(GlAccountMaintenanceExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlAccountMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.CaptureParentFormOne
                 AddHandler GlAccountMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeDialog
                 AddHandler GlAccountMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagCancelledAfterDialog
                 AddHandler GlAccountMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlAccountMaintenanceClose
 
                 'Segment Maintenance
-                MenuHandler002 = New EventHandler(AddressOf FormEventHandlers.LoadSegmentDistributions)
-                GlSegmentMaintenanceHookedForm.AddMenuHandler(MenuHandler002, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                GlSegmentMaintenanceExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.LoadSegmentDistributions)
+                GlSegmentMaintenanceHookedForm.AddMenuHandler(GlSegmentMaintenanceExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlSegmentMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldSeven
                 AddHandler GlSegmentMaintenanceWindow.BeforeModalDialog, AddressOf FormEventHandlers.ReleaseTopMostBeforeSecondDialog
                 AddHandler GlSegmentMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.FlagSkippedAfterSecondDialog
                 AddHandler GlSegmentMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlSegmentMaintenanceClose
 
                 'Transaction Entry
-                MenuHandler003 = New EventHandler(AddressOf FormEventHandlers.LoadJournalEntryLines)
-                GlTransactionEntryHookedForm.AddMenuHandler(MenuHandler003, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                GlTransactionEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.LoadJournalEntryLines)
+                GlTransactionEntryHookedForm.AddMenuHandler(GlTransactionEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlTransactionEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldTwo
                 AddHandler GlTransactionEntryWindow.TransactionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowTransactionDetail
                 AddHandler GlTransactionEntryWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OnJournalEntryChanged
@@ -85,35 +85,35 @@ Partial Friend Class DictionaryAddIn
                 AddHandler GlTransactionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlTransactionEntryClose
 
                 'Quick Journal Entry
-                MenuHandler004 = New EventHandler(AddressOf FormEventHandlers.LoadAccountScrollLines)
-                GlBusinessFormEntryHookedForm.AddMenuHandler(MenuHandler004, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                GlBusinessFormEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.LoadAccountScrollLines)
+                GlBusinessFormEntryHookedForm.AddMenuHandler(GlBusinessFormEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlBusinessFormEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldThree
                 AddHandler GlBusinessFormEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlBusinessFormEntryClose
 
                 'Checkbook Transaction Entry
-                MenuHandler005 = New EventHandler(AddressOf FormEventHandlers.LoadCheckbookDistributions)
-                CmTransactionEntryHookedForm.AddMenuHandler(MenuHandler005, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                CmTransactionEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.LoadCheckbookDistributions)
+                CmTransactionEntryHookedForm.AddMenuHandler(CmTransactionEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler CmTransactionEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldSix
                 AddHandler CmTransactionEntryWindow.CmTrxDistributions.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowCheckbookTransaction
                 AddHandler CmTransactionEntryWindow.CmTrxDistributions.LineDeleteAfterOriginal, AddressOf FormEventHandlers.SelectCheckbookTransaction
                 AddHandler CmTransactionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnCmTransactionEntryClose
 
                 'Journal Entry Inquiry
-                MenuHandler006 = New EventHandler(AddressOf FormEventHandlers.LoadTransactionSequence)
-                GlJournalEntryInquiryHookedForm.AddMenuHandler(MenuHandler006, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                GlJournalEntryInquiryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.LoadTransactionSequence)
+                GlJournalEntryInquiryHookedForm.AddMenuHandler(GlJournalEntryInquiryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlJournalEntryInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldFour
                 AddHandler GlJournalEntryInquiryWindow.ClearButton.ClickAfterOriginal, AddressOf FormEventHandlers.CloseLookupWindow
                 AddHandler GlJournalEntryInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlJournalEntryInquiryClose
 
                 'Transaction History Zoom
-                MenuHandler007 = New EventHandler(AddressOf FormEventHandlers.LoadTransactionLines)
-                GlZoomHistoryTransactionHookedForm.AddMenuHandler(MenuHandler007, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                GlZoomHistoryTransactionExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.LoadTransactionLines)
+                GlZoomHistoryTransactionHookedForm.AddMenuHandler(GlZoomHistoryTransactionExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler GlZoomHistoryTransactionsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldFive
                 AddHandler GlZoomHistoryTransactionsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnGlZoomHistoryTransactionsClose
 
                 'Bank Transfer Entry
-                MenuHandler008 = New EventHandler(AddressOf FormEventHandlers.OnTransferFormLoaded)
-                CmTransferEntryHookedForm.AddMenuHandler(MenuHandler008, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                CmTransferEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnTransferFormLoaded)
+                CmTransferEntryHookedForm.AddMenuHandler(CmTransferEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler CmTransferEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnTransferWindowClosed
 
                 'Account Lookup
@@ -186,8 +186,8 @@ Partial Friend Class DictionaryAddIn
 
             If CanAddMenuHandlers And FlagBit0 Then
                 'Customer Maintenance
-                MenuHandler009 = New EventHandler(AddressOf FormEventHandlers.OnCustomerInquiryFormLoaded)
-                RmCustomerMaintenanceExtensionHookedForm.AddMenuHandler(MenuHandler009, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                RmCustomerMaintenanceExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnCustomerInquiryFormLoaded)
+                RmCustomerMaintenanceExtensionHookedForm.AddMenuHandler(RmCustomerMaintenanceExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler customerMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageCodeValidating
                 AddHandler customerMaintenanceWindow.CustomerNumber.Change, AddressOf FormEventHandlers.ShowCustomer
                 AddHandler customerMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessCustomer
@@ -197,8 +197,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler customerMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmCustomerMaintenanceClose
 
                 'Customer Inquiry
-                MenuHandler010 = New EventHandler(AddressOf FormEventHandlers.OnCustomerNumberFormLoaded)
-                RmCustomerInquiryHookedForm.AddMenuHandler(MenuHandler010, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                RmCustomerInquiryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnCustomerNumberFormLoaded)
+                RmCustomerInquiryHookedForm.AddMenuHandler(RmCustomerInquiryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler RmCustomerInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageNameValidating
                 AddHandler RmCustomerInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseMainWindow
                 AddHandler RmCustomerInquiryWindow.CustomerNumber.Change, AddressOf FormEventHandlers.ShowCustomerAccount
@@ -207,8 +207,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler RmCustomerInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmCustomerInquiryClose
 
                 'Customer Address Maintenance
-                MenuHandler011 = New EventHandler(AddressOf FormEventHandlers.OnCustomerAddressLookup)
-                RmCustomerAddressHookedForm.AddMenuHandler(MenuHandler011, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                RmCustomerAddressExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnCustomerAddressLookup)
+                RmCustomerAddressHookedForm.AddMenuHandler(RmCustomerAddressExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler RmCustomerAddressWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldEight
                 AddHandler RmCustomerAddressWindow.CustomerNumber.Change, AddressOf FormEventHandlers.TransferCustomerAddress
                 AddHandler RmCustomerAddressWindow.AddressCode.Change, AddressOf FormEventHandlers.TransferCustomerAddress
@@ -218,8 +218,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler RmCustomerAddressWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmCustomerAddressClose
 
                 'Customer Item Maintenance
-                MenuHandler012 = New EventHandler(AddressOf FormEventHandlers.OnCustomerItemLookup)
-                SopCustomerItemMntHookedForm.AddMenuHandler(MenuHandler012, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SopCustomerItemMntExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnCustomerItemLookup)
+                SopCustomerItemMntHookedForm.AddMenuHandler(SopCustomerItemMntExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopCustomerItemMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.ValidateWindowFieldNine
                 AddHandler SopCustomerItemMntWindow.CustomerNumber.Change, AddressOf FormEventHandlers.TransferCustomerItem
                 AddHandler SopCustomerItemMntWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferCustomerItem
@@ -229,8 +229,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler SopCustomerItemMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopCustomerItemMntClose
 
                 'Prospect Maintenance
-                MenuHandler013 = New EventHandler(AddressOf FormEventHandlers.OnProspectFormLoaded)
-                SopProspectMaintenanceHookedForm.AddMenuHandler(MenuHandler013, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SopProspectMaintenanceExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnProspectFormLoaded)
+                SopProspectMaintenanceHookedForm.AddMenuHandler(SopProspectMaintenanceExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopProspectMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnSopProspectMaintenanceOpenExtend
                 AddHandler SopProspectMaintenanceWindow.ProspectId.Change, AddressOf FormEventHandlers.ShowProspect
                 AddHandler SopProspectMaintenanceWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowProspectInquiry
@@ -239,8 +239,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler SopProspectMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopProspectMaintenanceClose
 
                 'Salesperson Maintenance
-                MenuHandler014 = New EventHandler(AddressOf FormEventHandlers.OnSalespersonLookup)
-                RmSalespersonHookedForm.AddMenuHandler(MenuHandler014, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                RmSalespersonExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnSalespersonLookup)
+                RmSalespersonHookedForm.AddMenuHandler(RmSalespersonExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler RmSalespersonWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnRmSalespersonOpenExtend
                 AddHandler RmSalespersonWindow.SalespersonId.Change, AddressOf FormEventHandlers.TransferSalesperson
                 AddHandler RmSalespersonWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowSalespersonInquiry
@@ -248,8 +248,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler RmSalespersonWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmSalespersonClose
 
                 'Sales Territory Maintenance
-                MenuHandler015 = New EventHandler(AddressOf FormEventHandlers.OnSalesTerritoryLookup)
-                RmSalesTerritoryHookedForm.AddMenuHandler(MenuHandler015, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                RmSalesTerritoryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnSalesTerritoryLookup)
+                RmSalesTerritoryHookedForm.AddMenuHandler(RmSalesTerritoryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler RmSalesTerritoryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandlePopHeaderEntered
                 AddHandler RmSalesTerritoryWindow.SalesTerritory.Change, AddressOf FormEventHandlers.TransferSalesTerritory
                 AddHandler RmSalesTerritoryWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowSalesTerritoryInquiry
@@ -257,8 +257,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler RmSalesTerritoryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmSalesTerritoryClose
 
                 'Sales Transaction Entry
-                MenuHandler016 = New EventHandler(AddressOf FormEventHandlers.SaveSopHeaderDetails)
-                SopEntryHookedForm.AddMenuHandler(MenuHandler016, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SopEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.SaveSopHeaderDetails)
+                SopEntryHookedForm.AddMenuHandler(SopEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler EntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnParentFormValidated
                 AddHandler EntryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.OnSopActivated
                 AddHandler EntryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseSopFocus
@@ -276,35 +276,35 @@ Partial Friend Class DictionaryAddIn
                 AddHandler EntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseWindowAndResetPending
 
                 'Sales Lot Entry
-                MenuHandler017 = New EventHandler(AddressOf FormEventHandlers.SaveLotNumberEntry)
-                SopLotEntryHookedForm.AddMenuHandler(MenuHandler017, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SopLotEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.SaveLotNumberEntry)
+                SopLotEntryHookedForm.AddMenuHandler(SopLotEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopLotEntryWindow.SelectedScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowSerialLotGrid
                 AddHandler SopLotEntryWindow.SelectedScroll.SerialLotNumber.Change, AddressOf FormEventHandlers.RunSerialLotLookup
                 AddHandler SopLotEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopLotEntryClose
 
                 'Sales Serial Entry
-                MenuHandler018 = New EventHandler(AddressOf FormEventHandlers.SaveSerialNumberEntry)
-                SopSerialEntryHookedForm.AddMenuHandler(MenuHandler018, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SopSerialEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.SaveSerialNumberEntry)
+                SopSerialEntryHookedForm.AddMenuHandler(SopSerialEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopSerialEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopSerialEntryClose
 
                 'Sales Transaction Inquiry
-                MenuHandler019 = New EventHandler(AddressOf FormEventHandlers.LoadSopLineGrid)
-                SopInquiryHookedForm.AddMenuHandler(MenuHandler019, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SopInquiryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.LoadSopLineGrid)
+                SopInquiryHookedForm.AddMenuHandler(SopInquiryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnTertiaryFormValidated
                 AddHandler SopInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnSopFormLoaded
                 AddHandler SopInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopInquiryClose
 
                 'Receivables Transaction Entry
-                MenuHandler020 = New EventHandler(AddressOf FormEventHandlers.OnDocumentSearchFormLoaded)
-                RmSalesEntryHookedForm.AddMenuHandler(MenuHandler020, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                RmSalesEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnDocumentSearchFormLoaded)
+                RmSalesEntryHookedForm.AddMenuHandler(RmSalesEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler receivablesEntryWindow.RmDocumentNumberWork.Change, AddressOf FormEventHandlers.ShowReceivableDocument
                 AddHandler receivablesEntryWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenDocumentLookup
                 AddHandler receivablesEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordRmSalesEntryPromptAnswer
                 AddHandler receivablesEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnRmSalesEntryClose
 
                 'Receivables Transaction Inquiry
-                MenuHandler021 = New EventHandler(AddressOf FormEventHandlers.OnDocumentTypeFormLoaded)
-                RmSalesInquiryHookedForm.AddMenuHandler(MenuHandler021, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                RmSalesInquiryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnDocumentTypeFormLoaded)
+                RmSalesInquiryHookedForm.AddMenuHandler(RmSalesInquiryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler receivablesInquiryWindow.DocumentNumber.Change, AddressOf FormEventHandlers.ShowReceivableDocumentEntry
                 AddHandler receivablesInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseTimerWindowHandler
 
@@ -451,8 +451,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler vendorMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordPmVendorMaintenancePromptAnswer
 
                 'Vendor Inquiry
-                MenuHandler022 = New EventHandler(AddressOf FormEventHandlers.OnVendorFormLoaded)
-                PmVendorInquiryHookedForm.AddMenuHandler(MenuHandler022, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmVendorInquiryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnVendorFormLoaded)
+                PmVendorInquiryHookedForm.AddMenuHandler(PmVendorInquiryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PmVendorInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageStatusValidating
                 AddHandler PmVendorInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseLookupWindow
                 AddHandler PmVendorInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnPmVendorInquiryBeforeModalDialog
@@ -460,8 +460,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PmVendorInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmVendorInquiryClose
 
                 'Vendor Address Maintenance
-                MenuHandler023 = New EventHandler(AddressOf FormEventHandlers.LoadVendorAddressGrid)
-                PmVendorAddressHookedForm.AddMenuHandler(MenuHandler023, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmVendorAddressExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.LoadVendorAddressGrid)
+                PmVendorAddressHookedForm.AddMenuHandler(PmVendorAddressExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PmVendorAddressWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleVendorEntered
                 AddHandler PmVendorAddressWindow.VendorId.Change, AddressOf FormEventHandlers.OpenVendorAddressLookup
                 AddHandler PmVendorAddressWindow.AddressCode.Change, AddressOf FormEventHandlers.OpenVendorAddressLookup
@@ -472,8 +472,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PmVendorAddressWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmVendorAddressClose
 
                 'Payables Transaction Entry
-                MenuHandler024 = New EventHandler(AddressOf FormEventHandlers.OnDocumentTypeWindowOpen)
-                PmTransactionEntryHookedForm.AddMenuHandler(MenuHandler024, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmTransactionEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnDocumentTypeWindowOpen)
+                PmTransactionEntryHookedForm.AddMenuHandler(PmTransactionEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler VoucherScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldSixOpened
                 AddHandler VoucherScreen.VoucherNumberWork.Change, AddressOf FormEventHandlers.LaunchVoucherLookup
                 AddHandler VoucherScreen.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessVoucherLookup
@@ -483,8 +483,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler VoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmTransactionEntryClose
 
                 'Payables Transaction Distribution Entry
-                MenuHandler025 = New EventHandler(AddressOf FormEventHandlers.OnDistributionAccountOpen)
-                PmTransactionEntryDistributionHookedForm.AddMenuHandler(MenuHandler025, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmTransactionEntryDistributionExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnDistributionAccountOpen)
+                PmTransactionEntryDistributionHookedForm.AddMenuHandler(PmTransactionEntryDistributionExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler DistributionScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldSevenOpened
                 AddHandler DistributionScreen.DistributionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPmDistributionLookup
                 AddHandler DistributionScreen.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.ResolveDistributionAccount
@@ -492,34 +492,34 @@ Partial Friend Class DictionaryAddIn
                 AddHandler DistributionScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmTransactionEntryDistributionClose
 
                 'Payables Distribution Zoom
-                MenuHandler026 = New EventHandler(AddressOf FormEventHandlers.OnVoucherDistributionOpen)
-                PmDistributionZoomHookedForm.AddMenuHandler(MenuHandler026, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmDistributionZoomExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnVoucherDistributionOpen)
+                PmDistributionZoomHookedForm.AddMenuHandler(PmDistributionZoomExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PayablesScreen.DistributionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPayablesFileLookup
                 AddHandler PayablesScreen.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.LookupDistributionSequence
                 AddHandler PayablesScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmDistributionZoomClose
 
                 'Edit Payables Check Batch
-                MenuHandler027 = New EventHandler(AddressOf FormEventHandlers.OnBatchVendorOpen)
-                PmEditCheckBatchHookedForm.AddMenuHandler(MenuHandler027, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmEditCheckBatchExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnBatchVendorOpen)
+                PmEditCheckBatchHookedForm.AddMenuHandler(PmEditCheckBatchExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler BatchScreen.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldTwelveOpened
                 AddHandler BatchScreen.Debits.Change, AddressOf FormEventHandlers.LaunchBatchVendorLookup
                 AddHandler BatchScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmEditCheckBatchClose
 
                 'Payables Transaction Inquiry Zoom
-                MenuHandler028 = New EventHandler(AddressOf FormEventHandlers.OnVoucherDocumentOpen)
-                PmTransactionEntryZoomHookedForm.AddMenuHandler(MenuHandler028, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmTransactionEntryZoomExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnVoucherDocumentOpen)
+                PmTransactionEntryZoomHookedForm.AddMenuHandler(PmTransactionEntryZoomExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PmTransactionEntryZoomWindow.VoucherNumber.Change, AddressOf FormEventHandlers.LaunchVoucherInquiry
                 AddHandler PmTransactionEntryZoomWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmTransactionEntryZoomClose
 
                 'Manual Payments Zoom
-                MenuHandler029 = New EventHandler(AddressOf FormEventHandlers.OnVendorVoucherOpen)
-                PmManualPaymentsZoomHookedForm.AddMenuHandler(MenuHandler029, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PmManualPaymentsZoomExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnVendorVoucherOpen)
+                PmManualPaymentsZoomHookedForm.AddMenuHandler(PmManualPaymentsZoomExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler VendorVoucherScreen.VoucherNumber.Change, AddressOf FormEventHandlers.LaunchVendorVoucherInquiry
                 AddHandler VendorVoucherScreen.CloseAfterOriginal, AddressOf FormEventHandlers.OnPmManualPaymentsZoomClose
 
                 'Purchase Order Entry
-                MenuHandler030 = New EventHandler(AddressOf FormEventHandlers.LoadPoLineGrid)
-                PopPoEntryExtensionHookedForm.AddMenuHandler(MenuHandler030, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopPoEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.LoadPoLineGrid)
+                PopPoEntryExtensionHookedForm.AddMenuHandler(PopPoEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler poEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopPoEntryOpenExtend
                 AddHandler poEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidatePoLine
                 AddHandler poEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowPurchaseOrderLine
@@ -536,14 +536,14 @@ Partial Friend Class DictionaryAddIn
                 AddHandler poEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopPoEntryClose
 
                 'Purchase Order Inquiry
-                MenuHandler031 = New EventHandler(AddressOf FormEventHandlers.OnPoLineScrollOpen)
-                PopInquiryPoEntryHookedForm.AddMenuHandler(MenuHandler031, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopInquiryPoEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnPoLineScrollOpen)
+                PopInquiryPoEntryHookedForm.AddMenuHandler(PopInquiryPoEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler poInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryPoEntryOpenExtend
                 AddHandler poInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryPoEntryClose
 
                 'Purchase Requisition Entry
-                MenuHandler032 = New EventHandler(AddressOf FormEventHandlers.LoadPopRequisitionGrid)
-                PopRequisitionEntryHookedForm.AddMenuHandler(MenuHandler032, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopRequisitionEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.LoadPopRequisitionGrid)
+                PopRequisitionEntryHookedForm.AddMenuHandler(PopRequisitionEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PopRequisitionEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldFifteenOpened
                 AddHandler PopRequisitionEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateRequisitionLine
                 AddHandler PopRequisitionEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowRequisitionLine
@@ -552,16 +552,16 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PopRequisitionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopRequisitionEntryClose
 
                 'Purchase Requisition Inquiry
-                MenuHandler033 = New EventHandler(AddressOf FormEventHandlers.LoadPopRequisitionLineGrid)
-                PopRequisitionInquiryZoomHookedForm.AddMenuHandler(MenuHandler033, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopRequisitionInquiryZoomExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.LoadPopRequisitionLineGrid)
+                PopRequisitionInquiryZoomHookedForm.AddMenuHandler(PopRequisitionInquiryZoomExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PopRequisitionInquiryZoomWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopRequisitionInquiryZoomOpenExtend
                 AddHandler PopRequisitionInquiryZoomWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateSecondaryRequisitionLine
                 AddHandler PopRequisitionInquiryZoomWindow.LineScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteSecondaryRequisitionLine
                 AddHandler PopRequisitionInquiryZoomWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopRequisitionInquiryZoomClose
 
                 'Receivings Transaction Entry
-                MenuHandler034 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptLineScrollOpen)
-                PopReceivingsEntryExtensionHookedForm.AddMenuHandler(MenuHandler034, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopReceivingsEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptLineScrollOpen)
+                PopReceivingsEntryExtensionHookedForm.AddMenuHandler(PopReceivingsEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler receivingsEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopReceivingsEntryOpenExtend
                 AddHandler receivingsEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReceiptLine
                 AddHandler receivingsEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateReceiptLine
@@ -575,14 +575,14 @@ Partial Friend Class DictionaryAddIn
                 AddHandler receivingsEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopReceivingsEntryClose
 
                 'Receivings Transaction Inquiry
-                MenuHandler035 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptDistScrollOpen)
-                PopInquiryReceivingsEntryHookedForm.AddMenuHandler(MenuHandler035, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopInquiryReceivingsEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptDistScrollOpen)
+                PopInquiryReceivingsEntryHookedForm.AddMenuHandler(PopInquiryReceivingsEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler receivingsInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryReceivingsEntryOpenExtend
                 AddHandler receivingsInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryReceivingsEntryClose
 
                 'Returns Transaction Entry
-                MenuHandler036 = New EventHandler(AddressOf FormEventHandlers.OnPopReturnsScrollOpen)
-                PorReturnsEntryHookedForm.AddMenuHandler(MenuHandler036, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PorReturnsEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnPopReturnsScrollOpen)
+                PorReturnsEntryHookedForm.AddMenuHandler(PorReturnsEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler returnsEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPorReturnsEntryOpenExtend
                 AddHandler returnsEntryWindow.ReturnsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ValidateReturnLine
                 AddHandler returnsEntryWindow.ReturnsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReturnLine
@@ -593,8 +593,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler returnsEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPorReturnsEntryClose
 
                 'Purchasing Lot Entry
-                MenuHandler037 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotSelectionOpen)
-                PopLotEntryHookedForm.AddMenuHandler(MenuHandler037, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopLotEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnSerialLotSelectionOpen)
+                PopLotEntryHookedForm.AddMenuHandler(PopLotEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popLotEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopLotEntryOpenExtend
                 AddHandler popLotEntryWindow.SelectedScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchPopReceiptLineLookup
                 AddHandler popLotEntryWindow.SelectedScroll.SerialLotNumber.Change, AddressOf FormEventHandlers.OpenPopReceiptLineDetail
@@ -603,8 +603,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler popLotEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopLotEntryClose
 
                 'Purchasing Serial Entry
-                MenuHandler038 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotEntryOpen)
-                PopSerialEntryHookedForm.AddMenuHandler(MenuHandler038, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopSerialEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnSerialLotEntryOpen)
+                PopSerialEntryHookedForm.AddMenuHandler(PopSerialEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popSerialEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopSerialEntryOpenExtend
                 AddHandler popSerialEntryWindow.SelectedScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenPopReceiptItemSerial
                 AddHandler popSerialEntryWindow.OkButton.ClickAfterOriginal, AddressOf FormEventHandlers.LookupPopReceiptLineByItem
@@ -612,27 +612,27 @@ Partial Friend Class DictionaryAddIn
                 AddHandler popSerialEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopSerialEntryClose
 
                 'Purchasing Serial/Lot Inquiry
-                MenuHandler039 = New EventHandler(AddressOf FormEventHandlers.OnSerialLotScrollOpen)
-                PopInquirySerialLotHookedForm.AddMenuHandler(MenuHandler039, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopInquirySerialLotExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnSerialLotScrollOpen)
+                PopInquirySerialLotHookedForm.AddMenuHandler(PopInquirySerialLotExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popSerialLotInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPopInquirySerialLotOpenExtend
                 AddHandler popSerialLotInquiryWindow.SerialLotScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenSerialLotEntry
                 AddHandler popSerialLotInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquirySerialLotClose
 
                 'Purchasing Distribution Entry
-                MenuHandler040 = New EventHandler(AddressOf FormEventHandlers.OnDistributionScrollOpen)
-                PopDistributionEntryHookedForm.AddMenuHandler(MenuHandler040, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopDistributionEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnDistributionScrollOpen)
+                PopDistributionEntryHookedForm.AddMenuHandler(PopDistributionEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popDistributionEntryWindow.DistScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowReceiptDistribution
                 AddHandler popDistributionEntryWindow.DistScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.ExecuteReceiptDistribution
                 AddHandler popDistributionEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopDistributionEntryClose
 
                 'Purchasing Invoice Entry
-                MenuHandler041 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptMatchScrollOpen)
-                PopInvoiceEntryHookedForm.AddMenuHandler(MenuHandler041, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopInvoiceEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptMatchScrollOpen)
+                PopInvoiceEntryHookedForm.AddMenuHandler(PopInvoiceEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popInvoiceEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInvoiceEntryClose
 
                 'Purchasing Invoice Inquiry
-                MenuHandler042 = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptMatchLineOpen)
-                PopInquiryInvoiceEntryHookedForm.AddMenuHandler(MenuHandler042, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PopInquiryInvoiceEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnPopReceiptMatchLineOpen)
+                PopInquiryInvoiceEntryHookedForm.AddMenuHandler(PopInquiryInvoiceEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler popInvoiceInquiryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenPopReceiptVendorLine
                 AddHandler popInvoiceInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnPopInquiryInvoiceEntryClose
 
@@ -745,8 +745,8 @@ Partial Friend Class DictionaryAddIn
 
             If CanAddMenuHandlers And FlagBit0 Then
                 'Item Maintenance
-                MenuHandler043 = New EventHandler(AddressOf FormEventHandlers.OnItemNumberLookup)
-                IvItemMaintenanceHookedForm.AddMenuHandler(MenuHandler043, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvItemMaintenanceExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnItemNumberLookup)
+                IvItemMaintenanceHookedForm.AddMenuHandler(IvItemMaintenanceExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvItemMaintenanceHookedForm.OpenAfterOriginal, AddressOf FormEventHandlers.SetItemForm
                 AddHandler IvItemMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvItemMaintenanceOpenExtend
                 AddHandler IvItemMaintenanceWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferItem
@@ -758,8 +758,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvItemMaintenanceWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvItemMaintenancePromptAnswer
 
                 'Item Inquiry
-                MenuHandler044 = New EventHandler(AddressOf FormEventHandlers.OnItemFormLoaded)
-                IvItemInquiryHookedForm.AddMenuHandler(MenuHandler044, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvItemInquiryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnItemFormLoaded)
+                IvItemInquiryHookedForm.AddMenuHandler(IvItemInquiryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvItemInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageTitleValidating
                 AddHandler IvItemInquiryWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseInquiryWindow
                 AddHandler IvItemInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnIvItemInquiryBeforeModalDialog
@@ -767,22 +767,22 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvItemInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvItemInquiryClose
 
                 'Lot Number Inquiry
-                MenuHandler045 = New EventHandler(AddressOf FormEventHandlers.OnLotInquiryFormLoaded)
-                IvLotNumberInquiryHookedForm.AddMenuHandler(MenuHandler045, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvLotNumberInquiryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnLotInquiryFormLoaded)
+                IvLotNumberInquiryHookedForm.AddMenuHandler(IvLotNumberInquiryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvLotNumberInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageDateValidating
                 AddHandler IvLotNumberInquiryWindow.IvLotNumberInquiryScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowItemLot
                 AddHandler IvLotNumberInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvLotNumberInquiryClose
 
                 'Serial Number Inquiry
-                MenuHandler046 = New EventHandler(AddressOf FormEventHandlers.OnSerialInquiryFormLoaded)
-                IvSerialNumberInquiryHookedForm.AddMenuHandler(MenuHandler046, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvSerialNumberInquiryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnSerialInquiryFormLoaded)
+                IvSerialNumberInquiryHookedForm.AddMenuHandler(IvSerialNumberInquiryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvSerialNumberInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageOwnerValidating
                 AddHandler IvSerialNumberInquiryWindow.IvSerialNumberInquiryScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowItemSerial
                 AddHandler IvSerialNumberInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvSerialNumberInquiryClose
 
                 'Item Quantities Maintenance
-                MenuHandler047 = New EventHandler(AddressOf FormEventHandlers.ShowItemLocationReport)
-                IvItemQtysLocsHookedForm.AddMenuHandler(MenuHandler047, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvItemQtysLocsExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.ShowItemLocationReport)
+                IvItemQtysLocsHookedForm.AddMenuHandler(IvItemQtysLocsExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvItemQtysLocsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldTwoOpened
                 AddHandler IvItemQtysLocsWindow.ItemNumber.Change, AddressOf FormEventHandlers.RunItemLocationLookup
                 AddHandler IvItemQtysLocsWindow.LocationCode.Change, AddressOf FormEventHandlers.RunItemLocationLookup
@@ -790,8 +790,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvItemQtysLocsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvItemQtysLocsClose
 
                 'Site Maintenance
-                MenuHandler048 = New EventHandler(AddressOf FormEventHandlers.OnLocationCodeLookup)
-                IvLocationSetupHookedForm.AddMenuHandler(MenuHandler048, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvLocationSetupExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnLocationCodeLookup)
+                IvLocationSetupHookedForm.AddMenuHandler(IvLocationSetupExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvLocationSetupWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvLocationSetupOpenExtend
                 AddHandler IvLocationSetupWindow.LocationCode.Change, AddressOf FormEventHandlers.RunLocationLookup
                 AddHandler IvLocationSetupWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowLocationInquiry
@@ -799,8 +799,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvLocationSetupWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvLocationSetupClose
 
                 'Site Bin Maintenance
-                MenuHandler049 = New EventHandler(AddressOf FormEventHandlers.OnLocationBinLookup)
-                IvSiteBinMntHookedForm.AddMenuHandler(MenuHandler049, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvSiteBinMntExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnLocationBinLookup)
+                IvSiteBinMntHookedForm.AddMenuHandler(IvSiteBinMntExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvSiteBinMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvSiteBinMntOpenExtend
                 AddHandler IvSiteBinMntWindow.LocationCode.Change, AddressOf FormEventHandlers.RunLocationReview
                 AddHandler IvSiteBinMntWindow.LineScroll.Bin.Change, AddressOf FormEventHandlers.RunBinLookup
@@ -811,8 +811,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvSiteBinMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvSiteBinMntClose
 
                 'Item Resource Planning Maintenance
-                MenuHandler050 = New EventHandler(AddressOf FormEventHandlers.ShowItemBuyerReport)
-                IvRpItemSiteMntHookedForm.AddMenuHandler(MenuHandler050, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvRpItemSiteMntExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.ShowItemBuyerReport)
+                IvRpItemSiteMntHookedForm.AddMenuHandler(IvRpItemSiteMntExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvRpItemSiteMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleSopDetailEntered
                 AddHandler IvRpItemSiteMntWindow.ItemNumber.Change, AddressOf FormEventHandlers.OpenItemBuyerLookup
                 AddHandler IvRpItemSiteMntWindow.LocationCode.Change, AddressOf FormEventHandlers.OpenItemBuyerLookup
@@ -820,8 +820,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvRpItemSiteMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvRpItemSiteMntClose
 
                 'Item Vendors Maintenance
-                MenuHandler051 = New EventHandler(AddressOf FormEventHandlers.ShowVendorItemReport)
-                IvItemVendorsHookedForm.AddMenuHandler(MenuHandler051, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvItemVendorsExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.ShowVendorItemReport)
+                IvItemVendorsHookedForm.AddMenuHandler(IvItemVendorsExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvItemVendorsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldThreeOpened
                 AddHandler IvItemVendorsWindow.ItemNumber.Change, AddressOf FormEventHandlers.RunVendorItemLookup
                 AddHandler IvItemVendorsWindow.VendorId.Change, AddressOf FormEventHandlers.RunVendorItemLookup
@@ -829,21 +829,21 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvItemVendorsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvItemVendorsClose
 
                 'Price Sheet Maintenance
-                MenuHandler052 = New EventHandler(AddressOf FormEventHandlers.ShowPriceSheetReport)
-                SopPriceSheetMaintenanceHookedForm.AddMenuHandler(MenuHandler052, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SopPriceSheetMaintenanceExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.ShowPriceSheetReport)
+                SopPriceSheetMaintenanceHookedForm.AddMenuHandler(SopPriceSheetMaintenanceExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SopPriceSheetMaintenanceWindow.PriceSheetId.Change, AddressOf FormEventHandlers.RunPriceSheetLookup
                 AddHandler SopPriceSheetMaintenanceWindow.PriceSheetScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.RunPriceSheetLookup
                 AddHandler SopPriceSheetMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnSopPriceSheetMaintenanceClose
 
                 'Item Price List Maintenance
-                MenuHandler053 = New EventHandler(AddressOf FormEventHandlers.ShowPriceListReport)
-                IvItemPriceListMntHookedForm.AddMenuHandler(MenuHandler053, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvItemPriceListMntExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.ShowPriceListReport)
+                IvItemPriceListMntHookedForm.AddMenuHandler(IvItemPriceListMntExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvItemPriceListMntWindow.PriceListScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.RunPriceListLookup
                 AddHandler IvItemPriceListMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvItemPriceListMntClose
 
                 'Stock Count Entry
-                MenuHandler054 = New EventHandler(AddressOf FormEventHandlers.OnStockCountLookup)
-                IvStockCountEntryHookedForm.AddMenuHandler(MenuHandler054, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvStockCountEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnStockCountLookup)
+                IvStockCountEntryHookedForm.AddMenuHandler(IvStockCountEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvStockCountEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleFieldOneOpened
                 AddHandler StockCountLineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.TransferStockCountLine
                 AddHandler IvStockCountEntryWindow.StockCountId.Change, AddressOf FormEventHandlers.RefreshStockCountHeader
@@ -852,30 +852,30 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvStockCountEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnIvStockCountEntryClose
 
                 'Bill of Materials Maintenance
-                MenuHandler055 = New EventHandler(AddressOf FormEventHandlers.OnComponentItemLookup)
-                BmBillMaintenanceHookedForm.AddMenuHandler(MenuHandler055, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                BmBillMaintenanceExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnComponentItemLookup)
+                BmBillMaintenanceHookedForm.AddMenuHandler(BmBillMaintenanceExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler BmBillMaintenanceWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnBmBillMaintenanceOpenExtend
                 AddHandler BmBillMaintenanceWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferBillComponent
                 AddHandler BmBillMaintenanceWindow.BmBillMaintenanceCompEntry.ComponentItemNumber.Change, AddressOf FormEventHandlers.TransferBillComponent
                 AddHandler BmBillMaintenanceWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnBmBillMaintenanceClose
 
                 'Assembly Entry
-                MenuHandler056 = New EventHandler(AddressOf FormEventHandlers.OnTrxLineLookup)
-                BmTrxEntryHookedForm.AddMenuHandler(MenuHandler056, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                BmTrxEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnTrxLineLookup)
+                BmTrxEntryHookedForm.AddMenuHandler(BmTrxEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler BmTrxEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleSopHeaderEntered
                 AddHandler BmTrxEntryWindow.LineScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenTrxItemLookup
                 AddHandler BmTrxEntryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnBmTrxEntryClose
 
                 'Assembly Inquiry
-                MenuHandler057 = New EventHandler(AddressOf FormEventHandlers.OnTrxInquiryLookup)
-                BmTrxInquiryHookedForm.AddMenuHandler(MenuHandler057, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                BmTrxInquiryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnTrxInquiryLookup)
+                BmTrxInquiryHookedForm.AddMenuHandler(BmTrxInquiryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler BmTrxInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.HandleSopLineEntered
                 AddHandler BmTrxInquiryWindow.BmTrxInquiryScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenTrxInquiry
                 AddHandler BmTrxInquiryWindow.CloseAfterOriginal, AddressOf FormEventHandlers.OnBmTrxInquiryClose
 
                 'Inventory Transaction Entry
-                MenuHandler058 = New EventHandler(AddressOf FormEventHandlers.InventoryTransactionFormLoaded)
-                IvTransactionEntryHookedForm.AddMenuHandler(MenuHandler058, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvTransactionEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.InventoryTransactionFormLoaded)
+                IvTransactionEntryHookedForm.AddMenuHandler(IvTransactionEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler InventoryVoucherScreen.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransactionEntryOpenExtend
                 AddHandler InventoryVoucherScreen.IvTransactionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchIvDocumentInquiry
                 AddHandler InventoryVoucherScreen.IvTransactionScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.LookupIvTransaction
@@ -896,8 +896,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler SerialSelectionScreen.LocalSerialNumbersSelected.Change, AddressOf FormEventHandlers.LaunchIvSerialSelection
 
                 'Inventory Transaction Inquiry
-                MenuHandler059 = New EventHandler(AddressOf FormEventHandlers.TransactionInquiryFormLoaded)
-                IvTransactionInquiryHookedForm.AddMenuHandler(MenuHandler059, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvTransactionInquiryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.TransactionInquiryFormLoaded)
+                IvTransactionInquiryHookedForm.AddMenuHandler(IvTransactionInquiryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler InventoryDocumentScreen.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransactionInquiryOpenExtend
                 AddHandler InventoryDocumentScreen.IvTransactionScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchInventoryDocumentLines
                 AddHandler InventoryDocumentScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseSecondForm
@@ -911,8 +911,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler SerialInquiryScreen.IvTransactionInquirySerialsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.LaunchInventorySerialInquiry
 
                 'Inventory Transfer Entry
-                MenuHandler060 = New EventHandler(AddressOf FormEventHandlers.TransferFormLoaded)
-                IvTransferEntryHookedForm.AddMenuHandler(MenuHandler060, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvTransferEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.TransferFormLoaded)
+                IvTransferEntryHookedForm.AddMenuHandler(IvTransferEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler TransferScreen.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvTransferEntryOpenExtend
                 AddHandler TransferScreen.IvTransferScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.OpenTransferDocumentQuery
                 AddHandler TransferScreen.IvTransferScroll.LineChangeAfterOriginal, AddressOf FormEventHandlers.OpenTransferScroll
@@ -933,8 +933,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvTransferSerialNumbersWindow.LocalSerialNumbersSelected.Change, AddressOf FormEventHandlers.TransferSerialNumbersSelected
 
                 'Bin to Bin Transfer Entry
-                MenuHandler061 = New EventHandler(AddressOf FormEventHandlers.BinTransferFormLoaded)
-                IvBinToBinTransferEntryHookedForm.AddMenuHandler(MenuHandler061, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvBinToBinTransferEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.BinTransferFormLoaded)
+                IvBinToBinTransferEntryHookedForm.AddMenuHandler(IvBinToBinTransferEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvBinToBinTransferEntryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvBinToBinTransferEntryOpenExtend
                 AddHandler IvBinToBinTransferEntryWindow.BinTransferDocumentNumber.Change, AddressOf FormEventHandlers.TransferBinDocument
                 AddHandler IvBinToBinTransferEntryWindow.ItemNumber.Change, AddressOf FormEventHandlers.TransferBinDetail
@@ -960,8 +960,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler IvBinToBinSerialEntryWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordIvBinToBinSerialEntryPromptAnswer
 
                 'Bin to Bin Transfer Inquiry
-                MenuHandler062 = New EventHandler(AddressOf FormEventHandlers.OnBinTransferLotLookup)
-                IvBinToBinTransferInquiryHookedForm.AddMenuHandler(MenuHandler062, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                IvBinToBinTransferInquiryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnBinTransferLotLookup)
+                IvBinToBinTransferInquiryHookedForm.AddMenuHandler(IvBinToBinTransferInquiryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler IvBinToBinTransferInquiryWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnIvBinToBinTransferInquiryOpenExtend
                 AddHandler IvBinToBinTransferInquiryWindow.BinTransferDocumentNumber.Change, AddressOf FormEventHandlers.TransferBinDetailPosted
                 AddHandler IvBinToBinTransferInquiryWindow.BeforeModalDialog, AddressOf FormEventHandlers.OnIvBinToBinTransferInquiryBeforeModalDialog
@@ -1008,8 +1008,8 @@ Partial Friend Class DictionaryAddIn
 
             If CanAddMenuHandlers And FlagBit0 Then
                 'Employee Inquiry
-                MenuHandler063 = New EventHandler(AddressOf FormEventHandlers.OnEmployeeFormLoaded)
-                UprInquiryEmployeeHookedForm.AddMenuHandler(MenuHandler063, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                UprInquiryEmployeeExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnEmployeeFormLoaded)
+                UprInquiryEmployeeHookedForm.AddMenuHandler(UprInquiryEmployeeExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler UprInquiryEmployeeWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageNotesValidating
                 AddHandler UprInquiryEmployeeWindow.ActivateAfterOriginal, AddressOf FormEventHandlers.ReleaseDetailWindow
                 AddHandler UprInquiryEmployeeWindow.EmployeeId.Change, AddressOf FormEventHandlers.ShowEmployee
@@ -1018,8 +1018,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler UprInquiryEmployeeWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseDialogForm
 
                 'Employee Deduction Maintenance
-                MenuHandler064 = New EventHandler(AddressOf FormEventHandlers.OnDeductionLookup)
-                UprEmployeeMntDeductionHookedForm.AddMenuHandler(MenuHandler064, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                UprEmployeeMntDeductionExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnDeductionLookup)
+                UprEmployeeMntDeductionHookedForm.AddMenuHandler(UprEmployeeMntDeductionExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler UprEmployeeMntDeductionWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageTagValidating
                 AddHandler UprEmployeeMntDeductionWindow.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployeeDeduction
                 AddHandler UprEmployeeMntDeductionWindow.Deduction.Change, AddressOf FormEventHandlers.TransferEmployeeDeduction
@@ -1027,8 +1027,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler UprEmployeeMntDeductionWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseLogForm
 
                 'Employee Benefit Maintenance
-                MenuHandler065 = New EventHandler(AddressOf FormEventHandlers.OnBenefitLookup)
-                UprEmployeeMntBenefitHookedForm.AddMenuHandler(MenuHandler065, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                UprEmployeeMntBenefitExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnBenefitLookup)
+                UprEmployeeMntBenefitHookedForm.AddMenuHandler(UprEmployeeMntBenefitExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler UprEmployeeMntBenefitWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageCategoryValidating
                 AddHandler UprEmployeeMntBenefitWindow.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployeeBenefit
                 AddHandler UprEmployeeMntBenefitWindow.Benefit.Change, AddressOf FormEventHandlers.TransferEmployeeBenefit
@@ -1059,8 +1059,8 @@ Partial Friend Class DictionaryAddIn
 
             If CanAddMenuHandlers And FlagBit0 Then
                 'Company Setup
-                MenuHandler066 = New EventHandler(AddressOf FormEventHandlers.ShowCompanyReport)
-                SyCompanyOptionsHookedForm.AddMenuHandler(MenuHandler066, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SyCompanyOptionsExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.ShowCompanyReport)
+                SyCompanyOptionsHookedForm.AddMenuHandler(SyCompanyOptionsExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SyCompanyOptionsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OpenCurrentWindow
                 AddHandler SyCompanyOptionsWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ShowDefaultInquiry
                 AddHandler SyCompanyOptionsWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenCheckedLookup
@@ -1068,22 +1068,22 @@ Partial Friend Class DictionaryAddIn
                 AddHandler SyCompanyOptionsWindow.AfterModalDialog, AddressOf FormEventHandlers.RecordSyCompanyOptionsPromptAnswer
 
                 'Internet Addresses
-                MenuHandler067 = New EventHandler(AddressOf FormEventHandlers.ShowAddressReport)
-                CoINetAddrsEntryHookedForm.AddMenuHandler(MenuHandler067, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                CoINetAddrsEntryExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.ShowAddressReport)
+                CoINetAddrsEntryHookedForm.AddMenuHandler(CoINetAddrsEntryExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler InternetAddressesWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.OpenMasterLookup
                 AddHandler InternetAddressesWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseEditorForm
 
                 'Payment Terms Setup
-                MenuHandler068 = New EventHandler(AddressOf FormEventHandlers.OnPaymentTermsLookup)
-                SyPaymentTermsHookedForm.AddMenuHandler(MenuHandler068, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                SyPaymentTermsExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnPaymentTermsLookup)
+                SyPaymentTermsHookedForm.AddMenuHandler(SyPaymentTermsExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler SyPaymentTermsWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageAuthorValidating
                 AddHandler SyPaymentTermsWindow.PaymentTermsId.Change, AddressOf FormEventHandlers.TransferPaymentTerms
                 AddHandler SyPaymentTermsWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessPaymentTerms
                 AddHandler SyPaymentTermsWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseViewerForm
 
                 'User Setup
-                MenuHandler069 = New EventHandler(AddressOf FormEventHandlers.OnUserLookup)
-                EnterUserNamesHookedForm.AddMenuHandler(MenuHandler069, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                EnterUserNamesExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnUserLookup)
+                EnterUserNamesHookedForm.AddMenuHandler(EnterUserNamesExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler EnterUserNamesWindow.OpenAfterOriginal, AddressOf FormEventHandlers.CaptureWindowAndParent
                 AddHandler EnterUserNamesWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageVersionValidating
                 AddHandler EnterUserNamesWindow.UserId.Change, AddressOf FormEventHandlers.TransferUser
@@ -1122,8 +1122,8 @@ Partial Friend Class DictionaryAddIn
 
             If ProjectAccountingInstalled And CanAddMenuHandlers And FlagBit0 Then
                 'Employee Maintenance
-                MenuHandler070 = New EventHandler(AddressOf FormEventHandlers.OnEmployeeLookup)
-                PaUprEmployeeMntHookedForm.AddMenuHandler(MenuHandler070, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PaUprEmployeeMntExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnEmployeeLookup)
+                PaUprEmployeeMntHookedForm.AddMenuHandler(PaUprEmployeeMntExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PaUprEmployeeMntWindow.OpenAfterOriginal, AddressOf FormEventHandlers.OnPageSourceValidating
                 AddHandler PaUprEmployeeMntWindow.EmployeeId.Change, AddressOf FormEventHandlers.TransferEmployee
                 AddHandler PaUprEmployeeMntWindow.SaveButton.ClickAfterOriginal, AddressOf FormEventHandlers.ProcessEmployeeRecord
@@ -1132,8 +1132,8 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PaUprEmployeeMntWindow.CloseAfterOriginal, AddressOf FormEventHandlers.ClosePreviewForm
 
                 'Cash Receipts Apply
-                MenuHandler071 = New EventHandler(AddressOf FormEventHandlers.OnAppliedDocumentFormLoaded)
-                PaRmCashApplyHookedForm.AddMenuHandler(MenuHandler071, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PaRmCashApplyExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.OnAppliedDocumentFormLoaded)
+                PaRmCashApplyHookedForm.AddMenuHandler(PaRmCashApplyExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PaRmApplyDocumentWindow.RmAppliedDocumentScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowAppliedDocument
                 AddHandler PaRmApplyDocumentWindow.CloseAfterOriginal, AddressOf FormEventHandlers.CloseFilterForm
 
@@ -1151,15 +1151,15 @@ Partial Friend Class DictionaryAddIn
                 AddHandler PopReceiptScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseStatusForm
 
                 'Void Historical Payments
-                MenuHandler072 = New EventHandler(AddressOf FormEventHandlers.PaymentFormLoaded)
-                PaPmVoidPaymentsHookedForm.AddMenuHandler(MenuHandler072, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PaPmVoidPaymentsExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.PaymentFormLoaded)
+                PaPmVoidPaymentsHookedForm.AddMenuHandler(PaPmVoidPaymentsExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler PaymentScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowPaymentDocument
                 AddHandler PaymentScroll.DocumentNumber.Change, AddressOf FormEventHandlers.LaunchPaymentInquiry
                 AddHandler PaymentScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseTreeForm
 
                 'Void Open Vouchers
-                MenuHandler073 = New EventHandler(AddressOf FormEventHandlers.TransactionsFormLoaded)
-                PaPmVoidVouchersHookedForm.AddMenuHandler(MenuHandler073, StringTable.ReadString(107708), StringTable.ReadString(107747))
+                PaPmVoidVouchersExtensionMenuHandler = New EventHandler(AddressOf FormEventHandlers.TransactionsFormLoaded)
+                PaPmVoidVouchersHookedForm.AddMenuHandler(PaPmVoidVouchersExtensionMenuHandler, StringTable.ReadString(107708), StringTable.ReadString(107747))
                 AddHandler TransactionsScroll.LineEnterAfterOriginal, AddressOf FormEventHandlers.ShowVendorTransaction
                 AddHandler TransactionsScroll.DocumentNumber.Change, AddressOf FormEventHandlers.LaunchTransactionsInquiry
                 AddHandler TransactionsScreen.CloseAfterOriginal, AddressOf FormEventHandlers.CloseChartForm

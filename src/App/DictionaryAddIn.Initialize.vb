@@ -26,9 +26,9 @@ Partial Friend Class DictionaryAddIn
             AddHandler tmrTurnOn.Tick, AddressOf OnTurnOnTick
 
             ' The configuration item, on the company options and about windows before the licence check, as the other version has it
-            MenuHandler136 = New EventHandler(AddressOf ShowWindowOnClick)
-            SyCompanyOptions.AddMenuHandler(MenuHandler136, StringTable.ReadString(107672))
-            AboutBox.AddMenuHandler(MenuHandler136, StringTable.ReadString(107672))
+            ConfigurationMenuHandler = New EventHandler(AddressOf ShowWindowOnClick)
+            SyCompanyOptions.AddMenuHandler(ConfigurationMenuHandler, StringTable.ReadString(107672))
+            AboutBox.AddMenuHandler(ConfigurationMenuHandler, StringTable.ReadString(107672))
 
             Try
                 ResetConnections()

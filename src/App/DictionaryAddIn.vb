@@ -653,92 +653,92 @@ Partial Friend Class DictionaryAddIn
     ''' stays reachable, so clearing the field after removing the handler lets the target be
     ''' collected.
     ''' </summary>
-    Private Shared MenuHandler001 As EventHandler
-    Private Shared MenuHandler002 As EventHandler
-    Private Shared MenuHandler003 As EventHandler
-    Private Shared MenuHandler004 As EventHandler
-    Private Shared MenuHandler005 As EventHandler
-    Private Shared MenuHandler006 As EventHandler
-    Private Shared MenuHandler007 As EventHandler
-    Private Shared MenuHandler008 As EventHandler
-    Private Shared MenuHandler009 As EventHandler
-    Private Shared MenuHandler010 As EventHandler
-    Private Shared MenuHandler011 As EventHandler
-    Private Shared MenuHandler012 As EventHandler
-    Private Shared MenuHandler013 As EventHandler
-    Private Shared MenuHandler014 As EventHandler
-    Private Shared MenuHandler015 As EventHandler
-    Private Shared MenuHandler016 As EventHandler
-    Private Shared MenuHandler017 As EventHandler
+    Private Shared GlAccountMaintenanceExtensionMenuHandler As EventHandler
+    Private Shared GlSegmentMaintenanceExtensionMenuHandler As EventHandler
+    Private Shared GlTransactionEntryExtensionMenuHandler As EventHandler
+    Private Shared GlBusinessFormEntryExtensionMenuHandler As EventHandler
+    Private Shared CmTransactionEntryExtensionMenuHandler As EventHandler
+    Private Shared GlJournalEntryInquiryExtensionMenuHandler As EventHandler
+    Private Shared GlZoomHistoryTransactionExtensionMenuHandler As EventHandler
+    Private Shared CmTransferEntryExtensionMenuHandler As EventHandler
+    Private Shared RmCustomerMaintenanceExtensionMenuHandler As EventHandler
+    Private Shared RmCustomerInquiryExtensionMenuHandler As EventHandler
+    Private Shared RmCustomerAddressExtensionMenuHandler As EventHandler
+    Private Shared SopCustomerItemMntExtensionMenuHandler As EventHandler
+    Private Shared SopProspectMaintenanceExtensionMenuHandler As EventHandler
+    Private Shared RmSalespersonExtensionMenuHandler As EventHandler
+    Private Shared RmSalesTerritoryExtensionMenuHandler As EventHandler
+    Private Shared SopEntryExtensionMenuHandler As EventHandler
+    Private Shared SopLotEntryExtensionMenuHandler As EventHandler
 
-    Private Shared MenuHandler018 As EventHandler
-    Private Shared MenuHandler019 As EventHandler
-    Private Shared MenuHandler020 As EventHandler
+    Private Shared SopSerialEntryExtensionMenuHandler As EventHandler
+    Private Shared SopInquiryExtensionMenuHandler As EventHandler
+    Private Shared RmSalesEntryExtensionMenuHandler As EventHandler
     Private Shared CompaniesGenerator As GenerateCompaniesForm
-    Private Shared MenuHandler021 As EventHandler
-    Private Shared MenuHandler022 As EventHandler
-    Private Shared MenuHandler023 As EventHandler
-    Private Shared MenuHandler024 As EventHandler
-    Private Shared MenuHandler025 As EventHandler
-    Private Shared MenuHandler026 As EventHandler
-    Private Shared MenuHandler027 As EventHandler
-    Private Shared MenuHandler028 As EventHandler
-    Private Shared MenuHandler029 As EventHandler
-    Private Shared MenuHandler030 As EventHandler
-    Private Shared MenuHandler031 As EventHandler
-    Private Shared MenuHandler032 As EventHandler
-    Private Shared MenuHandler033 As EventHandler
-    Private Shared MenuHandler034 As EventHandler
-    Private Shared MenuHandler035 As EventHandler
-    Private Shared MenuHandler036 As EventHandler
-    Private Shared MenuHandler037 As EventHandler
-    Private Shared MenuHandler038 As EventHandler
+    Private Shared RmSalesInquiryExtensionMenuHandler As EventHandler
+    Private Shared PmVendorInquiryExtensionMenuHandler As EventHandler
+    Private Shared PmVendorAddressExtensionMenuHandler As EventHandler
+    Private Shared PmTransactionEntryExtensionMenuHandler As EventHandler
+    Private Shared PmTransactionEntryDistributionExtensionMenuHandler As EventHandler
+    Private Shared PmDistributionZoomExtensionMenuHandler As EventHandler
+    Private Shared PmEditCheckBatchExtensionMenuHandler As EventHandler
+    Private Shared PmTransactionEntryZoomExtensionMenuHandler As EventHandler
+    Private Shared PmManualPaymentsZoomExtensionMenuHandler As EventHandler
+    Private Shared PopPoEntryExtensionMenuHandler As EventHandler
+    Private Shared PopInquiryPoEntryExtensionMenuHandler As EventHandler
+    Private Shared PopRequisitionEntryExtensionMenuHandler As EventHandler
+    Private Shared PopRequisitionInquiryZoomExtensionMenuHandler As EventHandler
+    Private Shared PopReceivingsEntryExtensionMenuHandler As EventHandler
+    Private Shared PopInquiryReceivingsEntryExtensionMenuHandler As EventHandler
+    Private Shared PorReturnsEntryExtensionMenuHandler As EventHandler
+    Private Shared PopLotEntryExtensionMenuHandler As EventHandler
+    Private Shared PopSerialEntryExtensionMenuHandler As EventHandler
     Private Shared TransferEntryMenuHandler As EventHandler
     Private Shared SerialMaintenanceMenuHandler As EventHandler
-    Private Shared MenuHandler039 As EventHandler
+    Private Shared PopInquirySerialLotExtensionMenuHandler As EventHandler
 
-    Private Shared MenuHandler040 As EventHandler
-    Private Shared MenuHandler041 As EventHandler
-    Private Shared MenuHandler042 As EventHandler
-    Private Shared MenuHandler043 As EventHandler
-    Private Shared MenuHandler044 As EventHandler
-    Private Shared MenuHandler045 As EventHandler
-    Private Shared MenuHandler046 As EventHandler
-    Private Shared MenuHandler047 As EventHandler
-    Private Shared MenuHandler048 As EventHandler
-    Private Shared MenuHandler049 As EventHandler
-    Private Shared MenuHandler050 As EventHandler
-    Private Shared MenuHandler051 As EventHandler
-    Private Shared MenuHandler052 As EventHandler
-    Private Shared MenuHandler053 As EventHandler
-    Private Shared MenuHandler054 As EventHandler
-    Private Shared MenuHandler055 As EventHandler
-    Private Shared MenuHandler056 As EventHandler
-    Private Shared MenuHandler057 As EventHandler
-    Private Shared MenuHandler058 As EventHandler
-    Private Shared MenuHandler059 As EventHandler
-    Private Shared MenuHandler060 As EventHandler
+    Private Shared PopDistributionEntryExtensionMenuHandler As EventHandler
+    Private Shared PopInvoiceEntryExtensionMenuHandler As EventHandler
+    Private Shared PopInquiryInvoiceEntryExtensionMenuHandler As EventHandler
+    Private Shared IvItemMaintenanceExtensionMenuHandler As EventHandler
+    Private Shared IvItemInquiryExtensionMenuHandler As EventHandler
+    Private Shared IvLotNumberInquiryExtensionMenuHandler As EventHandler
+    Private Shared IvSerialNumberInquiryExtensionMenuHandler As EventHandler
+    Private Shared IvItemQtysLocsExtensionMenuHandler As EventHandler
+    Private Shared IvLocationSetupExtensionMenuHandler As EventHandler
+    Private Shared IvSiteBinMntExtensionMenuHandler As EventHandler
+    Private Shared IvRpItemSiteMntExtensionMenuHandler As EventHandler
+    Private Shared IvItemVendorsExtensionMenuHandler As EventHandler
+    Private Shared SopPriceSheetMaintenanceExtensionMenuHandler As EventHandler
+    Private Shared IvItemPriceListMntExtensionMenuHandler As EventHandler
+    Private Shared IvStockCountEntryExtensionMenuHandler As EventHandler
+    Private Shared BmBillMaintenanceExtensionMenuHandler As EventHandler
+    Private Shared BmTrxEntryExtensionMenuHandler As EventHandler
+    Private Shared BmTrxInquiryExtensionMenuHandler As EventHandler
+    Private Shared IvTransactionEntryExtensionMenuHandler As EventHandler
+    Private Shared IvTransactionInquiryExtensionMenuHandler As EventHandler
+    Private Shared IvTransferEntryExtensionMenuHandler As EventHandler
 
-    Private Shared MenuHandler061 As EventHandler
-    Private Shared MenuHandler062 As EventHandler
-    Private Shared MenuHandler063 As EventHandler
-    Private Shared MenuHandler064 As EventHandler
-    Private Shared MenuHandler065 As EventHandler
-    Private Shared MenuHandler066 As EventHandler
-    Private Shared MenuHandler067 As EventHandler
-    Private Shared MenuHandler068 As EventHandler
+    Private Shared IvBinToBinTransferEntryExtensionMenuHandler As EventHandler
+    Private Shared IvBinToBinTransferInquiryExtensionMenuHandler As EventHandler
+    Private Shared UprInquiryEmployeeExtensionMenuHandler As EventHandler
+    Private Shared UprEmployeeMntDeductionExtensionMenuHandler As EventHandler
+    Private Shared UprEmployeeMntBenefitExtensionMenuHandler As EventHandler
+    Private Shared SyCompanyOptionsExtensionMenuHandler As EventHandler
+    Private Shared CoINetAddrsEntryExtensionMenuHandler As EventHandler
+    Private Shared SyPaymentTermsExtensionMenuHandler As EventHandler
     Private Shared FaGeneralMenuHandler As EventHandler
 
     Private Shared FaBookMenuHandler As EventHandler
     Private Shared RmaUpdateMenuHandler As EventHandler
     Private Shared ContractMaintenanceMenuHandler As EventHandler
     Private Shared ServiceEntryMenuHandler As EventHandler
-    Private Shared MenuHandler069 As EventHandler
-    Private Shared MenuHandler070 As EventHandler
-    Private Shared MenuHandler071 As EventHandler
-    Private Shared MenuHandler072 As EventHandler
+    Private Shared EnterUserNamesExtensionMenuHandler As EventHandler
+    Private Shared PaUprEmployeeMntExtensionMenuHandler As EventHandler
+    Private Shared PaRmCashApplyExtensionMenuHandler As EventHandler
+    Private Shared PaPmVoidPaymentsExtensionMenuHandler As EventHandler
 
-    Private Shared MenuHandler073 As EventHandler
+    Private Shared PaPmVoidVouchersExtensionMenuHandler As EventHandler
     Private Shared MenuHandler074 As EventHandler
     Private Shared MenuHandler075 As EventHandler
     Private Shared MenuHandler076 As EventHandler
@@ -919,7 +919,7 @@ Partial Friend Class DictionaryAddIn
     Private Shared MenuHandler128 As EventHandler
     Private Shared MenuHandler129 As EventHandler
     Private Shared MenuHandler130 As EventHandler, MenuHandler131 As EventHandler
-    Private Shared MenuHandler132 As EventHandler, MenuHandler133 As EventHandler, MenuHandler134 As EventHandler, MenuHandler135 As EventHandler, MenuHandler136 As EventHandler, MenuHandler137 As EventHandler, MenuHandler138 As EventHandler, MenuHandler139 As EventHandler
+    Private Shared MenuHandler132 As EventHandler, MenuHandler133 As EventHandler, MenuHandler134 As EventHandler, MenuHandler135 As EventHandler, ConfigurationMenuHandler As EventHandler, PmVendorMaintenanceExtensionMenuHandler As EventHandler, IvItemMaintenanceNextIdMenuHandler As EventHandler, SopProspectMaintenanceNextIdMenuHandler As EventHandler
 
     Friend Shared PmVendorMaintenance As ProjectAccountingDictionary.PmVendorMaintenanceForm
     Friend Shared PmVendorMaintenanceWindow As ProjectAccountingDictionary.PmVendorMaintenanceForm.PmVendorMaintenanceWindow
@@ -973,31 +973,31 @@ Partial Friend Class DictionaryAddIn
     Public Shared PopInquiryInvoiceEntryWindow2 As ProjectAccountingDictionary.PopInquiryInvoiceEntryForm.PopInquiryInvoiceEntryWindow
     Public Shared PopInquiryDistribution As PopInquiryDistributionForm  'POP Inquiry Invoice Distribution Form
     Public Shared PopInquiryDistributionWindow As PopInquiryDistributionForm.PopInquiryDistributionWindow
-    Private Shared MenuHandler140 As EventHandler
+    Private Shared PmVendorMaintenanceNextIdMenuHandler As EventHandler
 
 
     Public Shared PmTransactionEntry As PmTransactionEntryForm = Dynamics.Forms.PmTransactionEntry        'Payables Management Transaction Entry
     Public Shared VoucherScreen As PmTransactionEntryForm.PmTransactionEntryWindow = PmTransactionEntry.PmTransactionEntry
-    Private Shared MenuHandler141 As EventHandler
+    Private Shared UprEmployeeMntNextIdMenuHandler As EventHandler
     Public Shared PmManualPayments As PmManualPaymentsForm = Dynamics.Forms.PmManualPayments
     Public Shared PmManualPaymentsWindow As PmManualPaymentsForm.PmManualPaymentsWindow = PmManualPayments.PmManualPayments
-    Private Shared MenuHandler142 As EventHandler
+    Private Shared RmCustomerMaintenanceNextIdMenuHandler As EventHandler
     Public Shared PmTransactionEntryDistribution As PmTransactionEntryDistributionForm = Dynamics.Forms.PmTransactionEntryDistribution  'PM Distribution Data Entry Form
     Public Shared DistributionScreen As PmTransactionEntryDistributionForm.PmTransactionEntryDistributionWindow = PmTransactionEntryDistribution.PmTransactionEntryDistribution
-    Private Shared MenuHandler143 As EventHandler
+    Private Shared IvTransferEntrySaveToExcelMenuHandler As EventHandler
 
 
     Public Shared PmEditCheckBatch As PmEditCheckBatchForm = Dynamics.Forms.PmEditCheckBatch
     Public Shared BatchScreen As PmEditCheckBatchForm.EditCheckBatchWindow = PmEditCheckBatch.EditCheckBatch
-    Private Shared MenuHandler144 As EventHandler
+    Private Shared IvTransactionEntrySaveToExcelMenuHandler As EventHandler
 
     Public Shared PmTransactionEntryZoom As PmTransactionEntryZoomForm = Dynamics.Forms.PmTransactionEntryZoom
     Public Shared PmTransactionEntryZoomWindow As PmTransactionEntryZoomForm.PmTransactionEntryZoomWindow = PmTransactionEntryZoom.PmTransactionEntryZoom
-    Private Shared MenuHandler145 As EventHandler
+    Private Shared PopReceivingsEntrySaveToExcelMenuHandler As EventHandler
 
     Public Shared PmManualPaymentsZoom As PmManualPaymentsZoomForm = Dynamics.Forms.PmManualPaymentsZoom
     Public Shared VendorVoucherScreen As PmManualPaymentsZoomForm.PmManualPaymentsZoomWindow = PmManualPaymentsZoom.PmManualPaymentsZoom
-    Private Shared MenuHandler146 As EventHandler
+    Private Shared PopPoEntrySaveToExcelMenuHandler As EventHandler
 
     Public Shared PmDistributionZoom As PmDistributionZoomForm = Dynamics.Forms.PmDistributionZoom        'PM Distribution Zoom Window
     Public Shared PayablesScreen As PmDistributionZoomForm.PmDistributionZoomWindow = PmDistributionZoom.PmDistributionZoom
@@ -1030,8 +1030,8 @@ Partial Friend Class DictionaryAddIn
     Public Shared RmSeriesPost As RmSeriesPostForm = Dynamics.Forms.RmSeriesPost
     Public Shared RmSeriesPostWindow As RmSeriesPostForm.RmSeriesPostWindow = RmSeriesPost.RmSeriesPost
 #Region "Inventory Item Maintenance Form Item Class Maintenance Forms"
-    Private Shared MenuHandler147 As EventHandler
-    Private Shared MenuHandler148 As EventHandler
+    Private Shared GlTransactionEntrySaveToExcelMenuHandler As EventHandler
+    Private Shared SopEntrySaveToExcelMenuHandler As EventHandler
     Public Shared IvItemMaintenance As IvItemMaintenanceForm = Dynamics.Forms.IvItemMaintenance
     Public Shared IvItemMaintenanceWindow As IvItemMaintenanceForm.IvItemMaintenanceWindow = IvItemMaintenance.IvItemMaintenance
     Public Shared IvItemAdditionalInfoWindow As IvItemMaintenanceForm.IvItemAdditionalInfoWindow = IvItemMaintenance.IvItemAdditionalInfo
@@ -1040,27 +1040,27 @@ Partial Friend Class DictionaryAddIn
     Public Shared IvItemCurrMnt As IvItemCurrMntForm = Dynamics.Forms.IvItemCurrMnt
     Public Shared IvItemCurrMntWindow As IvItemCurrMntForm.IvItemCurrMntWindow = IvItemCurrMnt.IvItemCurrMnt
 
-    Private Shared MenuHandler149 As EventHandler
+    Private Shared PaRmCashApplyCopyMenuHandler As EventHandler
     Public Shared IvLocationSetup As IvLocationSetupForm = Dynamics.Forms.IvLocationSetup
     Public Shared IvLocationSetupWindow As IvLocationSetupForm.IvLocationSetupWindow = IvLocationSetup.IvLocationSetup
-    Private Shared MenuHandler150 As EventHandler
+    Private Shared PaPopInvoiceEntryCopyMenuHandler As EventHandler
 
     Public Shared IvRpItemSiteMnt As IvRpItemSiteMntForm = Dynamics.Forms.IvRpItemSiteMnt
     Public Shared IvRpItemSiteMntWindow As IvRpItemSiteMntForm.IvRpItemSiteMntWindow = IvRpItemSiteMnt.IvRpItemSiteMnt
-    Private Shared MenuHandler151 As EventHandler
+    Private Shared GlBusinessFormEntryCopyMenuHandler As EventHandler
 #End Region
     Public Shared IvItemQtysLocs As IvItemQtysLocsForm = Dynamics.Forms.IvItemQtysLocs        'Item Quantities Maintenance Form
     Public Shared IvItemQtysLocsWindow As IvItemQtysLocsForm.IvItemQtysLocsWindow = IvItemQtysLocs.IvItemQtysLocs
-    Private Shared MenuHandler152 As EventHandler
+    Private Shared RmBatchEntryCopyMenuHandler As EventHandler
     Public Shared IvItemVendors As IvItemVendorsForm = Dynamics.Forms.IvItemVendors          'Item Vendor Form.
     Public Shared IvItemVendorsWindow As IvItemVendorsForm.IvItemVendorsWindow = IvItemVendors.IvItemVendors
-    Private Shared MenuHandler153 As EventHandler
+    Private Shared PmBatchEntryCopyMenuHandler As EventHandler
 #Region "Inventory Transaction Entry Form"
     Public Shared IvTransactionEntry As IvTransactionEntryForm = Dynamics.Forms.IvTransactionEntry
     Public Shared InventoryVoucherScreen As IvTransactionEntryForm.IvTransactionEntryWindow = IvTransactionEntry.IvTransactionEntry
     Public Shared SerialSelectionScreen As IvTransactionEntryForm.IvTransactionSerialNumbersWindow = IvTransactionEntry.IvTransactionSerialNumbers
     Public Shared LotSelectionScreen As IvTransactionEntryForm.IvTransactionLotNumbersWindow = IvTransactionEntry.IvTransactionLotNumbers
-    Private Shared MenuHandler154 As EventHandler
+    Private Shared BmBillMaintenanceCopyMenuHandler As EventHandler
 #End Region
 
 #Region "Inventory Transfer Entry Form"
@@ -1068,7 +1068,7 @@ Partial Friend Class DictionaryAddIn
     Public Shared TransferScreen As IvTransferEntryForm.IvTransferEntryWindow = IvTransferEntry.IvTransferEntry
     Public Shared IvTransferSerialNumbersWindow As IvTransferEntryForm.IvTransferSerialNumbersWindow = IvTransferEntry.IvTransferSerialNumbers
     Public Shared IvTransferLotNumbersWindow As IvTransferEntryForm.IvTransferLotNumbersWindow = IvTransferEntry.IvTransferLotNumbers
-    Private Shared MenuHandler155 As EventHandler
+    Private Shared IvStockCountScheduleMntCopyMenuHandler As EventHandler
 #End Region
 
 #Region "Inventory Transaction Inquiry"
@@ -1076,7 +1076,7 @@ Partial Friend Class DictionaryAddIn
     Public Shared InventoryDocumentScreen As IvTransactionInquiryForm.IvTransactionInquiryWindow = IvTransactionInquiry.IvTransactionInquiry
     Public Shared SerialInquiryScreen As IvTransactionInquiryForm.IvTransactionInquirySerialsWindow = IvTransactionInquiry.IvTransactionInquirySerials
     Public Shared LotInquiryScreen As IvTransactionInquiryForm.IvTransactionInquiryLotsWindow = IvTransactionInquiry.IvTransactionInquiryLots
-    Private Shared MenuHandler156 As EventHandler
+    Private Shared IvStockCountEntryCopyMenuHandler As EventHandler
 #End Region
 
 #Region "Inventory Bin-to-Bin Transfer Form"
@@ -1084,7 +1084,7 @@ Partial Friend Class DictionaryAddIn
     Public Shared IvBinToBinTransferEntryWindow As IvBinToBinTransferEntryForm.IvBinToBinTransferEntryWindow = IvBinToBinTransferEntry.IvBinToBinTransferEntry
     Public Shared IvBinToBinLotEntryWindow As IvBinToBinTransferEntryForm.IvBinToBinLotEntryWindow = IvBinToBinTransferEntry.IvBinToBinLotEntry
     Public Shared IvBinToBinSerialEntryWindow As IvBinToBinTransferEntryForm.IvBinToBinSerialEntryWindow = IvBinToBinTransferEntry.IvBinToBinSerialEntry
-    Private Shared MenuHandler157 As EventHandler
+    Private Shared IvTransferEntryCopyMenuHandler As EventHandler
 #End Region
 #Region "Inventory Bin-to-Bin Transfer Inquiry"
     Public Shared IvBinToBinTransferInquiry As IvBinToBinTransferInquiryForm = Dynamics.Forms.IvBinToBinTransferInquiry      'Inventory Bin to Bin Transfer inquiry
@@ -1092,47 +1092,47 @@ Partial Friend Class DictionaryAddIn
     Public Shared IvBinToBinTransferInquiryWindow As IvBinToBinTransferInquiryForm.IvBinToBinTransferInquiryWindow = IvBinToBinTransferInquiry.IvBinToBinTransferInquiry
     Public Shared IvBinToBinLotInquiryWindow As IvBinToBinTransferInquiryForm.IvBinToBinLotInquiryWindow = IvBinToBinTransferInquiry.IvBinToBinLotInquiry
     Public Shared IvBinToBinSerialInquiryWindow As IvBinToBinTransferInquiryForm.IvBinToBinSerialInquiryWindow = IvBinToBinTransferInquiry.IvBinToBinSerialInquiry
-    Private Shared MenuHandler158 As EventHandler
+    Private Shared IvTransactionEntryCopyMenuHandler As EventHandler
 #End Region
     Public Shared IvItemPriceListMnt As IvItemPriceListMntForm = Dynamics.Forms.IvItemPriceListMnt        'Item Pricing Maintenance Form
     Public Shared IvItemPriceListMntWindow As IvItemPriceListMntForm.IvItemPriceListMntWindow = IvItemPriceListMnt.IvItemPriceListMnt
-    Private Shared MenuHandler159 As EventHandler
+    Private Shared PopReceivingsEntryCopyMenuHandler As EventHandler
     Public Shared BmTrxEntry As BmTrxEntryForm = Dynamics.Forms.BmTrxEntry
     Public Shared BmTrxEntryWindow As BmTrxEntryForm.BmTrxEntryWindow = BmTrxEntry.BmTrxEntry
-    Private Shared MenuHandler160 As EventHandler
+    Private Shared PopPoEntryCopyMenuHandler As EventHandler
     Public Shared BmTrxInquiry As BmTrxInquiryForm = Dynamics.Forms.BmTrxInquiry
     Public Shared BmTrxInquiryWindow As BmTrxInquiryForm.BmTrxInquiryWindow = BmTrxInquiry.BmTrxInquiry
-    Private Shared MenuHandler161 As EventHandler
+    Private Shared SopInquiryCopyMenuHandler As EventHandler
 
 #Region "Inventory Physical Count"
     Public Shared IvStockCountScheduleMnt As IvStockCountScheduleMntForm = Dynamics.Forms.IvStockCountScheduleMnt
     Public Shared IvStockCountScheduleMntWindow As IvStockCountScheduleMntForm.IvStockCountScheduleMntWindow = IvStockCountScheduleMnt.IvStockCountScheduleMnt
-    Private Shared MenuHandler162 As EventHandler
+    Private Shared SopPriceSheetMaintenanceCopyMenuHandler As EventHandler
 
     Public Shared IvStockCountEntry As IvStockCountEntryForm = Dynamics.Forms.IvStockCountEntry
     Public Shared IvStockCountEntryWindow As IvStockCountEntryForm.IvStockCountEntryWindow = IvStockCountEntry.IvStockCountEntry
     Public Shared StockCountLineScroll As IvStockCountEntryForm.LineScrollScrollingWindow = IvStockCountEntryWindow.LineScroll
-    Private Shared MenuHandler163 As EventHandler
+    Private Shared SopEntryCopyMenuHandler As EventHandler
 
 #End Region
 
     Public Shared BmBillMaintenance As BmBillMaintenanceForm = Dynamics.Forms.BmBillMaintenance             'Bill Maintenance Form
     Public Shared BmBillMaintenanceWindow As BmBillMaintenanceForm.BmBillMaintenanceWindow = BmBillMaintenance.BmBillMaintenance
-    Private Shared MenuHandler164 As EventHandler
+    Private Shared GlJournalEntryInquiryCopyMenuHandler As EventHandler
 
     Public Shared IvBatchEntry As IvBatchEntryForm = Dynamics.Forms.IvBatchEntry        'Inventory Batch Entry Window
     Public Shared IvBatchEntryWindow As IvBatchEntryForm.IvBatchEntryWindow = IvBatchEntry.IvBatchEntry
-    Private Shared MenuHandler165 As EventHandler
+    Private Shared GlTransactionEntryCopyMenuHandler As EventHandler
 
     Public Shared IvSiteBinMnt As IvSiteBinMntForm = Dynamics.Forms.IvSiteBinMnt
     Public Shared IvSiteBinMntWindow As IvSiteBinMntForm.IvSiteBinMntWindow = IvSiteBinMnt.IvSiteBinMnt
 
     Public Shared IvItemStandardCostChange As IvItemStandardCostChangeForm = Dynamics.Forms.IvItemStandardCostChange           'Item Standard Cost Change Form
     Public Shared IvItemStandardCostChangeWindow As IvItemStandardCostChangeForm.IvItemStandardCostChangeWindow = IvItemStandardCostChange.IvItemStandardCostChange
-    Private Shared MenuHandler166 As EventHandler
-    Private Shared MenuHandler167 As EventHandler
-    Private Shared MenuHandler168 As EventHandler
-    Private Shared MenuHandler169 As EventHandler
+    Private Shared PaPopInvoiceEntryPasteMenuHandler As EventHandler
+    Private Shared UprEmployeeMntBenefitPasteMenuHandler As EventHandler
+    Private Shared PaUprEmployeeMntPasteMenuHandler As EventHandler
+    Private Shared PaRmCashApplyPasteMenuHandler As EventHandler
 
     Public Shared UprEmpAddr As UprEmpAddrForm = Dynamics.Forms.UprEmpAddr
     Private Shared AaTrxMenuHandler As EventHandler
@@ -1165,19 +1165,19 @@ Partial Friend Class DictionaryAddIn
     Public Shared PaMiscellaneousLogEntryWindow As ProjectAccountingDictionary.PaMiscellaneousLogEntryForm.PaMiscellaneousLogEntryWindow
     Public Shared PaInventoryTransferEntry As ProjectAccountingDictionary.PaInventoryTransferEntryForm
     Public Shared PaInventoryTransferEntryWindow As ProjectAccountingDictionary.PaInventoryTransferEntryForm.PaInventoryTransferEntryWindow
-    Private Shared MenuHandler170 As EventHandler
+    Private Shared IvItemMaintenancePasteMenuHandler As EventHandler
     Public Shared PaContractMaintenance As ProjectAccountingDictionary.PaContractMaintenanceForm
     Public Shared PaContractMaintenanceWindow As ProjectAccountingDictionary.PaContractMaintenanceForm.PaContractMaintenanceWindow
-    Private Shared MenuHandler171 As EventHandler
+    Private Shared SopEntryPasteMenuHandler As EventHandler
     Public Shared PaProjectMaintenance As ProjectAccountingDictionary.PaProjectMaintenanceForm
     Public Shared PaProjectMaintenanceWindow As ProjectAccountingDictionary.PaProjectMaintenanceForm.PaProjectMaintenanceWindow
-    Private Shared MenuHandler172 As EventHandler
-    Private Shared MenuHandler173 As EventHandler
-    Private Shared MenuHandler174 As EventHandler
-    Private Shared MenuHandler175 As EventHandler
-    Private Shared MenuHandler176 As EventHandler
-    Private Shared MenuHandler177 As EventHandler
-    Private Shared MenuHandler178 As EventHandler
+    Private Shared IvTransactionEntryPasteMenuHandler As EventHandler
+    Private Shared IvStockCountEntryPasteMenuHandler As EventHandler
+    Private Shared PopReceivingsEntryPasteMenuHandler As EventHandler
+    Private Shared BmBillMaintenancePasteMenuHandler As EventHandler
+    Private Shared SopPriceSheetMaintenancePasteMenuHandler As EventHandler
+    Private Shared SopCustomerItemMntPasteMenuHandler As EventHandler
+    Private Shared PopPoEntryPasteMenuHandler As EventHandler
 #End Region
 #Region "HUMAN RESOURCES FORMS"
     Public Shared HrApplicant As HumanResourcesDictionary.HrApplicantForm
@@ -1230,12 +1230,12 @@ Partial Friend Class DictionaryAddIn
 
     Public Shared SerialMaintenanceForm As FieldServiceDictionary.SvcSerialMaintenanceForm
     Public Shared SerialMaintenanceWindow As FieldServiceDictionary.SvcSerialMaintenanceForm.SvcSerialMaintenanceWindow
-    Private Shared MenuHandler179 As EventHandler
-    Private Shared MenuHandler180 As EventHandler
-    Private Shared MenuHandler181 As EventHandler
-    Private Shared MenuHandler182 As EventHandler
-    Private Shared MenuHandler183 As EventHandler
-    Private Shared MenuHandler184 As EventHandler
+    Private Shared IvLocationSetupPasteMenuHandler As EventHandler
+    Private Shared IvItemCurrMntPasteMenuHandler As EventHandler
+    Private Shared CmTransactionEntryPasteMenuHandler As EventHandler
+    Private Shared PmManualPaymentsPasteMenuHandler As EventHandler
+    Private Shared UprEmployeeMntPayTypePasteMenuHandler As EventHandler
+    Private Shared RmCashReceiptsPasteMenuHandler As EventHandler
 
 #End Region
     Public Shared WoEntry As ManufacturingDictionary.WoEntryForm
@@ -1257,14 +1257,14 @@ Partial Friend Class DictionaryAddIn
 
     Public Shared MopReceiptEntry As ManufacturingDictionary.MopReceiptEntryForm
     Public Shared MopReceiptEntryWindow As ManufacturingDictionary.MopReceiptEntryForm.MopReceiptEntryWindow
-    Private Shared MenuHandler185 As EventHandler
+    Private Shared IvBinToBinTransferEntryPasteMenuHandler As EventHandler
 
 
 
 #Region "Payment Terms Form"
     Public Shared SyPaymentTerms As SyPaymentTermsForm = Dynamics.Forms.SyPaymentTerms
     Public Shared SyPaymentTermsWindow As SyPaymentTermsForm.SyPaymentTermsWindow = SyPaymentTerms.SyPaymentTerms
-    Private Shared MenuHandler186 As EventHandler
+    Private Shared BmTrxEntryPasteMenuHandler As EventHandler
 #End Region
 
     Public Shared EnterUserNames As EnterUserNamesForm = Dynamics.Forms.EnterUserNames
