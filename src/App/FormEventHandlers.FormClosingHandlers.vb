@@ -2,8 +2,8 @@ Namespace App
 Partial Friend Class FormEventHandlers
     ''' <summary>
     ''' The signature matches EventHandler so the handler can be attached to the host window's close
-    ''' event. Sender and e are never read, so the number in the handler name alone decides which
-    ''' slot is cleaned up. Handlers 02 to 32 keep the same order: skip check, close and forget the
+    ''' event. Sender and e are never read, so the handler alone decides which
+    ''' slot is cleaned up. The other close handlers of this file keep the same order: skip check, close and forget the
     ''' companion form, then reset the open flag.
     ''' </summary>
     Public Shared Sub OnPmEditCheckBatchClose(ByVal sender As Object, ByVal e As System.EventArgs)
@@ -33,7 +33,7 @@ Partial Friend Class FormEventHandlers
     End Sub
 
     Public Shared Sub OnPmTransactionEntryZoomClose(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' As in handler 01, the flag is cleared before leaving, so it suppresses exactly one close
+        ' As in OnPmEditCheckBatchClose, the flag is cleared before leaving, so it suppresses exactly one close
         ' of this window.
         If DictionaryAddIn.SkipPmTransactionEntryZoomClose Then
             DictionaryAddIn.SkipPmTransactionEntryZoomClose = False
@@ -195,7 +195,7 @@ Partial Friend Class FormEventHandlers
     End Sub
 
     Public Shared Sub OnPopInvoiceEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' Handlers 15 to 18 have no skip check. Every call closes PopInvoiceEntryCompanion if it is set and
+        ' This handler and the next three have no skip check. Every call closes PopInvoiceEntryCompanion if it is set and
         ' resets PopInvoiceEntryCompanionOpen.
         If DictionaryAddIn.PopInvoiceEntryCompanion IsNot Nothing Then
             CType(DictionaryAddIn.PopInvoiceEntryCompanion, System.Windows.Forms.Form).Close()
@@ -205,7 +205,7 @@ Partial Friend Class FormEventHandlers
     End Sub
 
     Public Shared Sub OnPopInquiryInvoiceEntryClose(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' As in handler 15, there is no skip flag here, so every close of this window runs the
+        ' As in OnPopInvoiceEntryClose, there is no skip flag here, so every close of this window runs the
         ' cleanup.
         If DictionaryAddIn.PopInquiryInvoiceEntryCompanion IsNot Nothing Then
             CType(DictionaryAddIn.PopInquiryInvoiceEntryCompanion, System.Windows.Forms.Form).Close()
@@ -215,7 +215,7 @@ Partial Friend Class FormEventHandlers
     End Sub
 
     Public Shared Sub OnIvItemInquiryClose(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' As in handler 15, there is no skip flag here, so every close of this window runs the
+        ' As in OnPopInvoiceEntryClose, there is no skip flag here, so every close of this window runs the
         ' cleanup.
         If DictionaryAddIn.IvItemInquiryCompanion IsNot Nothing Then
             CType(DictionaryAddIn.IvItemInquiryCompanion, System.Windows.Forms.Form).Close()
@@ -225,7 +225,7 @@ Partial Friend Class FormEventHandlers
     End Sub
 
     Public Shared Sub OnIvLotNumberInquiryClose(ByVal sender As Object, ByVal e As System.EventArgs)
-        ' As in handler 15, there is no skip flag here, so every close of this window runs the
+        ' As in OnPopInvoiceEntryClose, there is no skip flag here, so every close of this window runs the
         ' cleanup.
         If DictionaryAddIn.IvLotNumberInquiryCompanion IsNot Nothing Then
             CType(DictionaryAddIn.IvLotNumberInquiryCompanion, System.Windows.Forms.Form).Close()

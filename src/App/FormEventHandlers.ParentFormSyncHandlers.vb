@@ -4,7 +4,7 @@ Namespace App
     Partial Friend Class FormEventHandlers
         ''' <summary>
         ''' Runs when one of the watched screens opens. It records that screen's parent form, then
-        ''' schedules the paired extended window if the per-screen setting is on. Handlers 02 to 17
+        ''' schedules the paired extended window if the per-screen setting is on. The other handlers of this file
         ''' follow the same pattern with their own key and window, so keep any change consistent
         ''' across them.
         ''' </summary>
@@ -30,7 +30,7 @@ Namespace App
         End Sub
 
         ''' <summary>
-        ''' Same steps as handler 01, using ScreenTitleSkipR and ElasticForm02.
+        ''' Same steps as OnIvTransactionEntryOpenExtend, using ScreenTitleSkipR and ElasticForm02.
         ''' </summary>
         Public Shared Sub OnIvTransactionLotNumbersOpenExtend(sender As Object, e As EventArgs)
             Try
@@ -66,7 +66,7 @@ Namespace App
         End Sub
 
         ''' <summary>
-        ''' Same steps as handler 01, keyed by ScreenTitleKey05 and paired with ElasticForm05.
+        ''' Same steps as OnIvTransactionEntryOpenExtend, keyed by ScreenTitleKey05 and paired with ElasticForm05.
         ''' </summary>
         Public Shared Sub OnIvTransactionInquiryLotsOpenExtend(sender As Object, e As EventArgs)
             Try
@@ -146,7 +146,7 @@ Namespace App
         End Sub
 
         ''' <summary>
-        ''' Like handler 11, it stores no parent form and only checks the setting for
+        ''' Like OnIvBinToBinLotEntryOpenExtend, it stores no parent form and only checks the setting for
         ''' ScreenTitleSkipAe and ElasticForm12.
         ''' </summary>
         Public Shared Sub OnIvBinToBinSerialEntryOpenExtend(sender As Object, e As EventArgs)
