@@ -107,9 +107,9 @@ Public Class frmElastic
         End If
         Try
             Dim windowName As New System.Text.StringBuilder(256)
-            Dim HWndDesctop As IntPtr = App.DictionaryAddIn.GetForegroundWindow()
+            Dim foregroundHwnd As IntPtr = App.DictionaryAddIn.GetForegroundWindow()
             Dim result As Integer = 0
-            If HWndDesctop = ParentHwnd Or HWndDesctop = MyBase.Handle Then
+            If foregroundHwnd = ParentHwnd Or foregroundHwnd = MyBase.Handle Then
                 If Not (MyBase.TopMost) Then
                     result = 1 ' Not Topmost
                 End If
@@ -277,27 +277,27 @@ Public Class frmElastic
     End Sub
 
     Private Sub LinkVelveTia_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkVelveTia.LinkClicked
-        Dim send As System.Diagnostics.Process = System.Diagnostics.Process.Start("https://www.vendor.example")
+        Dim browserProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start("https://www.vendor.example")
     End Sub
 
     Private Function CheckIfUsingParent(ByVal hWndParent As IntPtr) As Boolean
-        Dim HWndDesctop As IntPtr = App.DictionaryAddIn.GetTopWindow(IntPtr.Zero)
+        Dim windowHwnd As IntPtr = App.DictionaryAddIn.GetTopWindow(IntPtr.Zero)
         Dim DesktopCount As Integer = 1
 
         While (True)
-            HWndDesctop = App.DictionaryAddIn.GetWindow(HWndDesctop, 2)
+            windowHwnd = App.DictionaryAddIn.GetWindow(windowHwnd, 2)
 
-            If (HWndDesctop = hWndParent) Then
+            If (windowHwnd = hWndParent) Then
                 Exit While
             End If
 
-            If (HWndDesctop = IntPtr.Zero) Then
+            If (windowHwnd = IntPtr.Zero) Then
                 Return False
             End If
 
-            If (App.DictionaryAddIn.IsWindowVisible(HWndDesctop)) Then
-                Dim lptrText As New System.Text.StringBuilder(App.DictionaryAddIn.GetWindowTextLength(HWndDesctop) + 1)
-                Dim rslt As Integer = App.DictionaryAddIn.GetWindowText(HWndDesctop, lptrText, lptrText.Capacity)
+            If (App.DictionaryAddIn.IsWindowVisible(windowHwnd)) Then
+                Dim lptrText As New System.Text.StringBuilder(App.DictionaryAddIn.GetWindowTextLength(windowHwnd) + 1)
+                Dim rslt As Integer = App.DictionaryAddIn.GetWindowText(windowHwnd, lptrText, lptrText.Capacity)
                 If rslt <> 0 Then
                     DesktopCount += 1
                 End If
@@ -328,7 +328,7 @@ Public Class frmElastic
         Try
 
             LinkVelveTia.Links.Clear()
-            Dim link2 As System.Windows.Forms.LinkLabel.Link = LinkVelveTia.Links.Add(0, Me.LinkVelveTia.Text.Length, "https://www.vendor.example")
+            Dim siteLink As System.Windows.Forms.LinkLabel.Link = LinkVelveTia.Links.Add(0, Me.LinkVelveTia.Text.Length, "https://www.vendor.example")
 
             'AutoLoad matches how elastic was set up on startup
             AutoLoad = False
@@ -458,14 +458,14 @@ Public Class frmElastic
                 lstItem.Group = lstGrp
                 lstItem.SubItems.Add(SQLObjectName.Item(c))
 
-                Dim idx As ListViewItem = lstSpecs.Items.Add(lstItem)
+                Dim addedItem As ListViewItem = lstSpecs.Items.Add(lstItem)
                 lstItem = Nothing
                 lstItem = New ListViewItem
 
                 lstItem.Text = "Type"
                 lstItem.Group = lstGrp
                 lstItem.SubItems.Add(SQLObjectType.Item(c))
-                idx = lstSpecs.Items.Add(lstItem)
+                addedItem = lstSpecs.Items.Add(lstItem)
 
             Next
 
@@ -662,7 +662,7 @@ Public Class frmElastic
     End Sub
 
     Private Sub btnEdit_Click(sender As Object, e As EventArgs) Handles btnEdit.Click
-        Dim EditCommand As String = ""
+        Dim selectedTabName As String = ""
 
         Try
             Dim NewEditScreen As New App.ControlDesignerForm
@@ -670,7 +670,7 @@ Public Class frmElastic
 
             If Not Me.advTabControl.SelectedTab Is Nothing Then
                 If Not Me.advTabControl.SelectedTab.Name Is Nothing Then
-                    EditCommand = Me.advTabControl.SelectedTab.Name
+                    selectedTabName = Me.advTabControl.SelectedTab.Name
                 End If
                 NewEditScreen._selectedWindowName = App.StringTable.ReadString(786182) & pScreenTitle.Replace(" (Button)", "") & _
                                "]" & Me.advTabControl.SelectedTab.Name
@@ -678,7 +678,7 @@ Public Class frmElastic
 
             NewEditScreen.Show()
         Catch ex As Exception
-            App.DictionaryAddIn.WriteSessionLog(App.StringTable.ReadString(3925697), App.StringTable.ReadString(779764), pScreenTitle & EditCommand, ex.Message)
+            App.DictionaryAddIn.WriteSessionLog(App.StringTable.ReadString(3925697), App.StringTable.ReadString(779764), pScreenTitle & selectedTabName, ex.Message)
         End Try
 
     End Sub
