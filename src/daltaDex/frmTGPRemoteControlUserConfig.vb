@@ -3,13 +3,13 @@ Imports TenTec.Windows.iGridLib
 
 Namespace daltaDex
 Public Class frmTGPRemoteControlUserConfig
-    Private Shared fFilter As Filtering.iGAutoFilterManager
-    Private Shared fFilter_H As Filtering.iGAutoFilterManager
+    Private Shared windowStatusFilter As Filtering.iGAutoFilterManager
+    Private Shared historyFilter As Filtering.iGAutoFilterManager
     Private Shared nProcessId As Integer
     Private hShellWindow As IntPtr = DictionaryAddIn.GetShellWindow()
     Private WithEvents fColumnChooser1 As New ColumnChooser
     Private WithEvents fColumnChooser2 As New ColumnChooser
-    Dim listFlag As Integer = 0
+    Dim statusTickCount As Integer = 0
     ''' <summary>
     ''' Shared by all instances: EnumerateWindows clears and refills this same dictionary on every
     ''' call, so a caller must finish with one result before asking for the next process.
@@ -182,9 +182,9 @@ Public Class frmTGPRemoteControlUserConfig
                 Next
                 ' The grid has just been refilled, so a new filter manager is bound on every visit
                 ' to the tab.
-                fFilter = Nothing
-                fFilter = New Filtering.iGAutoFilterManager
-                fFilter.Grid = IGridWindowStatus
+                windowStatusFilter = Nothing
+                windowStatusFilter = New Filtering.iGAutoFilterManager
+                windowStatusFilter.Grid = IGridWindowStatus
             End If
             If sender.SelectedIndex() = 2 Then
                 cmd = New Data.SqlClient.SqlCommand
@@ -194,11 +194,11 @@ Public Class frmTGPRemoteControlUserConfig
                 ' Ordering by user, window handle and change time keeps each window's changes
                 ' together and in time order.
                 cmd.CommandText = "select * from " + DictionaryAddIn.ClientName + " order by  [User],cWindowHandle,Staus_Changed_Time"
-                Dim o As New Data.DataSet
-                Dim oAdapter = New Data.SqlClient.SqlDataAdapter(cmd)
-                Dim NUMRECORDS As Integer = oAdapter.Fill(o)
-                If o.Tables.Count > 0 Then
-                    IGridHistory.FillWithData(o.Tables(0))
+                Dim historyData As New Data.DataSet
+                Dim historyAdapter = New Data.SqlClient.SqlDataAdapter(cmd)
+                Dim NUMRECORDS As Integer = historyAdapter.Fill(historyData)
+                If historyData.Tables.Count > 0 Then
+                    IGridHistory.FillWithData(historyData.Tables(0))
                 End If
                 IGridHistory.AutoWidthColMode = iGAutoWidthColMode.HeaderAndCells
                 For Each iGCol1 In IGridHistory.Cols
@@ -213,12 +213,12 @@ Public Class frmTGPRemoteControlUserConfig
                 ' The query orders by [User], so a table without that column fails at Fill before
                 ' reaching this line.
                 IGridHistory.Cols("User").Visible = False
-                fFilter_H = Nothing
-                fFilter_H = New Filtering.iGAutoFilterManager
-                fFilter_H.Grid = IGridHistory
+                historyFilter = Nothing
+                historyFilter = New Filtering.iGAutoFilterManager
+                historyFilter.Grid = IGridHistory
             End If
-        Catch q As Exception
-            DictionaryAddIn.ShowMessage("Unable to load data " + q.Message, StringTable.ReadString(4179653), 0, 0, "", Color.Red, StringTable.ReadString(12546))
+        Catch ex As Exception
+            DictionaryAddIn.ShowMessage("Unable to load data " + ex.Message, StringTable.ReadString(4179653), 0, 0, "", Color.Red, StringTable.ReadString(12546))
         End Try
 
 
@@ -238,19 +238,19 @@ Public Class frmTGPRemoteControlUserConfig
             TargetComponent.GetType.GetProperty(StringTable.ReadString(4179730))
             WinformTypeMember = ""
             For Each p In Process.GetProcessesByName("Dynamics")
-                Dim dictionary2 As IDictionary(Of IntPtr, String) = EnumerateWindows(p.Id)
+                Dim processWindows As IDictionary(Of IntPtr, String) = EnumerateWindows(p.Id)
                 WinformTypeMember += "Entering PId: " + p.ProcessName + vbCrLf
-                For Each kvPair As KeyValuePair(Of IntPtr, String) In dictionary2
+                For Each kvPair As KeyValuePair(Of IntPtr, String) In processWindows
                     If kvPair.Value.ToString.Contains("Internal") = False Then
-                        Dim masterGrouping() As String = LookupHandlers.QueryNameAndCode(kvPair.Value.ToString.Trim)
+                        Dim nameAndCode() As String = LookupHandlers.QueryNameAndCode(kvPair.Value.ToString.Trim)
                         InternalName = ""
                         ' An unresolved title leaves both names empty and falls through to the
                         ' Dynamics product case.
-                        If masterGrouping Is Nothing Then
+                        If nameAndCode Is Nothing Then
                             WinformName = ""
                         Else
-                            WinformName = masterGrouping(0)
-                            InternalName = masterGrouping(1)
+                            WinformName = nameAndCode(0)
+                            InternalName = nameAndCode(1)
                         End If
                         Dim InternalName2 As String = InternalName.Replace(StringTable.ReadString(108849), "")
                         Select Case InternalName2
@@ -295,8 +295,8 @@ Public Class frmTGPRemoteControlUserConfig
 
             Next
             Me.TextBox1.Text = WinformTypeMember
-        Catch x As Exception
-            DictionaryAddIn.ShowMessage(StringTable.ReadString(4180069) + x.Message, "Button1", 0, 0, "", Color.Red, StringTable.ReadString(12546))
+        Catch ex As Exception
+            DictionaryAddIn.ShowMessage(StringTable.ReadString(4180069) + ex.Message, "Button1", 0, 0, "", Color.Red, StringTable.ReadString(12546))
         End Try
     End Sub
     Private Function EnumerateWindows(ByVal processId As Integer) As IDictionary(Of IntPtr, String)
@@ -370,8 +370,8 @@ Public Class frmTGPRemoteControlUserConfig
             Else
                 Dim result As DialogResult = MessageBox.Show("OneSecond after we perform a task no activity performed")
             End If
-        Catch q As Exception
-            Dim result As DialogResult = MessageBox.Show("Stopping thread error, " + q.Message, "Stop Thread")
+        Catch ex As Exception
+            Dim result As DialogResult = MessageBox.Show("Stopping thread error, " + ex.Message, "Stop Thread")
         End Try
 
 
@@ -388,7 +388,7 @@ Public Class frmTGPRemoteControlUserConfig
             ' The tick count is never reset. At a 10000 ms interval, ticks 1 to 24 (up to 240 s)
             ' only run the first query; from tick 25 (250 s) on, every tick also runs the stored
             ' command and refreshes window status.
-            listFlag += 1
+            statusTickCount += 1
             Label1.Text = Now.ToString
             cmd.Connection = DictionaryAddIn.FourthConnection
             cmd.CommandType = CommandType.Text
@@ -396,13 +396,13 @@ Public Class frmTGPRemoteControlUserConfig
             ' error is swallowed, but the tick has already been counted.
             cmd.CommandText = "select@@IDENTITY"
             cmd.ExecuteNonQuery()
-            If listFlag > 24 Then
+            If statusTickCount > 24 Then
                 cmd.CommandText = StringTable.ReadString(4181115)
                 Dim RowsAffected As Integer = cmd.ExecuteNonQuery()
                 LookupHandlers.RefreshWindowStatus()
             End If
 
-        Catch q As Exception
+        Catch ex As Exception
         End Try
     End Sub
 
@@ -568,18 +568,18 @@ Public Class frmTGPRemoteControlUserConfig
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
         TextBox1.Text += Now.ToString & vbCrLf
         Dim msg As String = "Postive and positive equals negative " + vbCrLf
-        Dim obj As Microsoft.Dexterity.Applications.Dynamics.DynamicsForms = Microsoft.Dexterity.Applications.Dynamics.Forms
-        For Each pi As Reflection.PropertyInfo In obj.GetType().GetProperties
-            Dim n As String = pi.Name
+        Dim allForms As Microsoft.Dexterity.Applications.Dynamics.DynamicsForms = Microsoft.Dexterity.Applications.Dynamics.Forms
+        For Each pi As Reflection.PropertyInfo In allForms.GetType().GetProperties
+            Dim propertyName As String = pi.Name
             Dim ctlId As String = pi.Name
             ' msg holds only the failure notes, so a property whose name appears in an earlier
             ' note is skipped.
             If msg.Contains(ctlId) = False Then
-                Dim myWinform As Reflection.PropertyInfo = obj.GetType.GetProperty(n)
-                If myWinform IsNot Nothing Then
+                Dim formProperty As Reflection.PropertyInfo = allForms.GetType.GetProperty(propertyName)
+                If formProperty IsNot Nothing Then
                     Dim DexWindow As Microsoft.Dexterity.Bridge.FormProxy
                     Try
-                        DexWindow = myWinform.GetValue(obj)
+                        DexWindow = formProperty.GetValue(allForms)
                     Catch ex As System.Reflection.TargetInvocationException
                         msg += "F" + "An exception occured (as expected on inproper window containers as part of recording initialization, winform =" + ctlId
                         Continue For
