@@ -6,7 +6,7 @@ Public Class frmLabelPrinting
 
     Dim SqlCmd As SqlCommand
     Dim SSQLRdr As SqlDataReader
-    Dim CommandLineArgs As String = ""
+    Dim tagsArgument As String = ""
     ''' <summary>
     ''' Open and history receipt lines are joined with UNION ALL, so a receipt found in both keeps
     ''' every line. The LEFT JOIN keeps lines that have no lot rows; they get an empty SerLotNumber
@@ -121,30 +121,30 @@ Public Class frmLabelPrinting
             For Each command As String In commandLine
 
                 If command.ToString().Contains("TAGS:") Then
-                    CommandLineArgs = command
+                    tagsArgument = command
                 End If
             Next
 
-            If Not (CommandLineArgs = "") Then
+            If Not (tagsArgument = "") Then
                 ' The first four characters pick the mode, and everything after them becomes the
                 ' document number.
-                If CommandLineArgs.ToString.Substring(0, 4) = "RCV=" Then
+                If tagsArgument.ToString.Substring(0, 4) = "RCV=" Then
                     ' The radio button is checked before the document number is set because its
                     ' CheckedChanged runs ClearSelection, which empties the combo text and enables
                     ' only the combo of the checked mode.
                     rdReceiving.Checked = True
-                    cmbReceivingTransaction.Text = CommandLineArgs.ToString.Substring(4)
+                    cmbReceivingTransaction.Text = tagsArgument.ToString.Substring(4)
                     ManageLabels("Receiving", cmbReceivingTransaction.Text.ToString)
 
                 End If
-                If CommandLineArgs.ToString.Substring(0, 4) = "INV=" Then
+                If tagsArgument.ToString.Substring(0, 4) = "INV=" Then
                     rdItemTransaction.Checked = True
-                    cmbInvTransaction.Text = CommandLineArgs.ToString.Substring(4)
+                    cmbInvTransaction.Text = tagsArgument.ToString.Substring(4)
                     ManageLabels("ItemTransaction", cmbInvTransaction.Text.ToString)
                 End If
-                If CommandLineArgs.ToString.Substring(0, 4) = "AMB=" Then
+                If tagsArgument.ToString.Substring(0, 4) = "AMB=" Then
                     rdAssembly.Checked = True
-                    cmbAssembly.Text = CommandLineArgs.ToString.Substring(4)
+                    cmbAssembly.Text = tagsArgument.ToString.Substring(4)
                     ManageLabels("Assembly", cmbAssembly.Text.ToString)
                 End If
             End If
@@ -170,18 +170,18 @@ Public Class frmLabelPrinting
 
 #Region "Procedures - GridView"
     ''' <summary>
-    ''' SqlstrCmd picks the query; for "CustomScript", DocNumber holds the SQL text itself. Any
+    ''' labelSource picks the query; for "CustomScript", DocNumber holds the SQL text itself. Any
     ''' other value leaves the command text empty, and ExecuteReader throws into the catch below.
     ''' </summary>
-    Private Sub ManageLabels(SqlstrCmd As String, DocNumber As String)
+    Private Sub ManageLabels(labelSource As String, DocNumber As String)
         Try
             Dim Sqlstr As String = ""
             ' Trimming applies to custom script text as well as document numbers.
             DocNumber = DocNumber.Trim
-            If SqlstrCmd = "Receiving" Then
+            If labelSource = "Receiving" Then
                 Sqlstr = ReceiveCreateARSql
             End If
-            If SqlstrCmd = "ItemTransaction" Then
+            If labelSource = "ItemTransaction" Then
                 Sqlstr = Sqlstr & "SELECT IVLINE.DOCNUMBR , " &
                 "       RTRIM(IVLINE.ITEMNMBR), " &
                 "       RTRIM(IVLINE.ITEMDESC) ItemName, " &
@@ -212,7 +212,7 @@ Public Class frmLabelPrinting
             ' Each assembly transaction lists its built item and its components together. Lot rows
             ' come only from IV30300, matched on transfer number and item, and an empty lot number
             ' shows as N/A.
-            If SqlstrCmd = "Assembly" Then
+            If labelSource = "Assembly" Then
                 Sqlstr = "SELECT BOTH.BMCTRLNO DocumentNo, " &
                  "RTRIM(BOTH.ITEMNMBR) ItemNo, " &
                 "RTRIM(BOTH.ITEMDESC) Description, " &
@@ -236,7 +236,7 @@ Public Class frmLabelPrinting
                     " LEFT JOIN IV30300 Lot ON BOTH.ITXFRNUM = Lot.DOCNUMBR AND LOT.ITEMNMBR = BOTH.ITEMNMBR" &
                     " WHERE BOTH.BMCTRLNO = @DocumentNo "
             End If
-            If SqlstrCmd = "CustomScript" Then
+            If labelSource = "CustomScript" Then
                 Sqlstr = DocNumber
             End If
             SqlCmd = New SqlCommand
@@ -257,7 +257,7 @@ Public Class frmLabelPrinting
                 dgvLabels.DataSource = Nothing
             End If
 
-            If SqlstrCmd = "Inventory" And txtDescription.Text.Trim = "" Then
+            If labelSource = "Inventory" And txtDescription.Text.Trim = "" Then
                 txtDescription.Text = dgvLabels.Rows(0).Cells(5).Value.ToString
             End If
             SSQLRdr.Close()
@@ -276,7 +276,7 @@ Public Class frmLabelPrinting
 #End Region
 
     Private Sub btnSelectPrinter_Click(sender As Object, e As EventArgs) Handles btnSelectPrinter.Click
-        Dim ds As DialogResult = PrintDialog1.ShowDialog()
+        Dim printDialogResult As DialogResult = PrintDialog1.ShowDialog()
         txtPrinter.Text = PrintDialog1.PrinterSettings.PrinterName
         ' Saved so the next Load restores this printer.
         Dim r As String = LookupHandlers.ExecuteWrite("printername", "Printing", DictionaryAddIn.ClientName, PrintDialog1.PrinterSettings.PrinterName, False)
@@ -477,26 +477,26 @@ Public Class frmLabelPrinting
     Private Sub btnLabelConfigAdd_Click(sender As Object, e As EventArgs) Handles btnLabelConfigAdd.Click
         ' Every key below ends with this fixed suffix, so the stored keys do not depend on the
         ' chosen form, and each save replaces the previous values.
-        Dim Gp_Form As String = "{Header}"
+        Dim keySuffix As String = "{Header}"
         Dim bAlreadyExists As Boolean = False
 
         Try
-            LookupHandlers.ExecuteWrite("GPForm" & Gp_Form, "Printing", "", cmbGPForm.Text, False)
-            LookupHandlers.ExecuteWrite("|Printer|" & Gp_Form, "Printing", "", txtPrinter.Text, False)
-            Dim Print As String = LookupHandlers.ExecuteWrite("Labelfile" & Gp_Form, "Printing", "", txtLabelFile.Text, False)
-            Print = LookupHandlers.ExecuteWrite("Enabled" & Gp_Form, "Printing", "", chkEnabled.Checked.ToString, False)
+            LookupHandlers.ExecuteWrite("GPForm" & keySuffix, "Printing", "", cmbGPForm.Text, False)
+            LookupHandlers.ExecuteWrite("|Printer|" & keySuffix, "Printing", "", txtPrinter.Text, False)
+            Dim writeResult As String = LookupHandlers.ExecuteWrite("Labelfile" & keySuffix, "Printing", "", txtLabelFile.Text, False)
+            writeResult = LookupHandlers.ExecuteWrite("Enabled" & keySuffix, "Printing", "", chkEnabled.Checked.ToString, False)
 
-            Print = LookupHandlers.ExecuteWrite("NumberOfSets" & Gp_Form, "Printing", "", txtNumberOFSets.Text, False)
-            Print = LookupHandlers.ExecuteWrite("QuantityField" & Gp_Form, "Printing", "", cmbQuantityField.Text, False)
+            writeResult = LookupHandlers.ExecuteWrite("NumberOfSets" & keySuffix, "Printing", "", txtNumberOFSets.Text, False)
+            writeResult = LookupHandlers.ExecuteWrite("QuantityField" & keySuffix, "Printing", "", cmbQuantityField.Text, False)
 
-            Print = LookupHandlers.ExecuteWrite("|AutoprintSave|" & Gp_Form, "Printing", "", chkAutoprintSave.Checked.ToString, False)
-            Print = LookupHandlers.ExecuteWrite("|AutoprintPost|" & Gp_Form, "Printing", "", chkAutoprintPost.Checked.ToString, False)
+            writeResult = LookupHandlers.ExecuteWrite("|AutoprintSave|" & keySuffix, "Printing", "", chkAutoprintSave.Checked.ToString, False)
+            writeResult = LookupHandlers.ExecuteWrite("|AutoprintPost|" & keySuffix, "Printing", "", chkAutoprintPost.Checked.ToString, False)
 
-            LookupHandlers.ExecuteWrite("SQLScript" & Gp_Form, "Printing", "", txtSQLScript.Text, False)
+            LookupHandlers.ExecuteWrite("SQLScript" & keySuffix, "Printing", "", txtSQLScript.Text, False)
 
             For Each row As DataGridViewRow In dgvConfig.Rows
                 If Not (row.Cells("GPForm").Value Is Nothing) Then
-                    If row.Cells(1).Value.ToString = "GPForm" & Gp_Form Then
+                    If row.Cells(1).Value.ToString = "GPForm" & keySuffix Then
                         bAlreadyExists = True
                         row.Cells("GPForm").Value = cmbGPForm.Text
                         row.Cells("Printer").Value = txtPrinter.Text
@@ -548,7 +548,7 @@ Public Class frmLabelPrinting
             dgvConfig.Rows.Clear()
 
             ' Save writes cells by these column names, so renaming one here breaks that lookup.
-            Dim colCheck As Integer = dgvConfig.Columns.Add("ID", "ID")
+            Dim colConfigID As Integer = dgvConfig.Columns.Add("ID", "ID")
             Dim colConfigGPForm As Integer = dgvConfig.Columns.Add("GPForm", "GP Form")
             dgvConfig.Columns.Add("Printer", "Printer")
             Dim colConfigLabelFile As Integer = dgvConfig.Columns.Add("Labelfile", "Label File")
