@@ -120,7 +120,7 @@ Public Class frmLabelPrinting
             ' Only arguments containing "TAGS:" are kept; with several, the last one wins.
             For Each command As String In commandLine
 
-                If command.ToString().Contains("TAGS:") Then
+                If command.Contains("TAGS:") Then
                     tagsArgument = command
                 End If
             Next
@@ -128,24 +128,24 @@ Public Class frmLabelPrinting
             If Not (tagsArgument = "") Then
                 ' The first four characters pick the mode, and everything after them becomes the
                 ' document number.
-                If tagsArgument.ToString.Substring(0, 4) = "RCV=" Then
+                If tagsArgument.Substring(0, 4) = "RCV=" Then
                     ' The radio button is checked before the document number is set because its
                     ' CheckedChanged runs ClearSelection, which empties the combo text and enables
                     ' only the combo of the checked mode.
                     rdReceiving.Checked = True
-                    cmbReceivingTransaction.Text = tagsArgument.ToString.Substring(4)
-                    ManageLabels("Receiving", cmbReceivingTransaction.Text.ToString)
+                    cmbReceivingTransaction.Text = tagsArgument.Substring(4)
+                    ManageLabels("Receiving", cmbReceivingTransaction.Text)
 
                 End If
-                If tagsArgument.ToString.Substring(0, 4) = "INV=" Then
+                If tagsArgument.Substring(0, 4) = "INV=" Then
                     rdItemTransaction.Checked = True
-                    cmbInvTransaction.Text = tagsArgument.ToString.Substring(4)
-                    ManageLabels("ItemTransaction", cmbInvTransaction.Text.ToString)
+                    cmbInvTransaction.Text = tagsArgument.Substring(4)
+                    ManageLabels("ItemTransaction", cmbInvTransaction.Text)
                 End If
-                If tagsArgument.ToString.Substring(0, 4) = "AMB=" Then
+                If tagsArgument.Substring(0, 4) = "AMB=" Then
                     rdAssembly.Checked = True
-                    cmbAssembly.Text = tagsArgument.ToString.Substring(4)
-                    ManageLabels("Assembly", cmbAssembly.Text.ToString)
+                    cmbAssembly.Text = tagsArgument.Substring(4)
+                    ManageLabels("Assembly", cmbAssembly.Text)
                 End If
             End If
 
