@@ -54,7 +54,7 @@ Namespace App
 		Friend Shared Function HasMultipleRecords() As Boolean
 			Dim SQLCmd As New SqlCommand
 			Dim SQLReader As SqlDataReader
-			Dim values As Integer = 0
+			Dim recordCount As Integer = 0
 
 			Try
 
@@ -67,10 +67,10 @@ Namespace App
 				SQLCmd.Connection = DictionaryAddIn.Connection
 				SQLReader = SQLCmd.ExecuteReader
 				If SQLReader.Read() Then
-					values = SQLReader(0)
+					recordCount = SQLReader(0)
 				End If
 				SQLReader.Close()
-				Return values > 1
+				Return recordCount > 1
 			Catch ex As Exception
 			End Try
 		End Function
@@ -82,7 +82,7 @@ Namespace App
 		Friend Shared Function HasAnyRecords() As Boolean
 			Dim SQLCmd As New SqlCommand
 			Dim SQLReader As SqlDataReader
-			Dim values As Integer = 0
+			Dim recordCount As Integer = 0
 
 			Try
 
@@ -95,10 +95,10 @@ Namespace App
 				SQLCmd.Connection = DictionaryAddIn.Connection
 				SQLReader = SQLCmd.ExecuteReader
 				If SQLReader.Read() Then
-					values = SQLReader(0)
+					recordCount = SQLReader(0)
 				End If
 				SQLReader.Close()
-				Return values > 0
+				Return recordCount > 0
 			Catch ex As Exception
 			End Try
 		End Function
@@ -109,7 +109,7 @@ Namespace App
 		Friend Shared Function CountRecords() As Integer
 			Dim SQLCmd As New SqlCommand
 			Dim SQLReader As SqlDataReader
-			Dim values As Integer = 0
+			Dim recordCount As Integer = 0
 
 			Try
 				DictionaryAddIn.EnsureConnected(False)
@@ -119,11 +119,11 @@ Namespace App
 				SQLCmd.Connection = DictionaryAddIn.Connection
 				SQLReader = SQLCmd.ExecuteReader
 				If SQLReader.Read() Then
-					values = SQLReader(0)
+					recordCount = SQLReader(0)
 				End If
 				SQLReader.Close()
 			Catch ex As Exception
-			Finally : CountRecords = values
+			Finally : CountRecords = recordCount
 			End Try
 
 		End Function
