@@ -2,11 +2,11 @@ Imports System.Drawing
 
 Namespace daltaDex
 ''' <summary>
-''' A yes/no switch built from a picture and two labels rather than a CheckBox; dValue holds the
+''' A yes/no switch built from a picture and two labels rather than a CheckBox; dChecked holds the
 ''' state, and the picture and lblValue only display it.
 ''' </summary>
 Class advCheckBox
-    Private dValue As Boolean = False
+    Private dChecked As Boolean = False
     Private dLabel As String = ""
     Private dOrigValue As String = ""
     Private dFieldname As String = ""
@@ -48,12 +48,12 @@ Class advCheckBox
 
     Public Property Checked() As Boolean
         Get
-            Return Me.dValue
+            Return Me.dChecked
         End Get
         Set(ByVal value As Boolean)
             ' Redraws at once, which also replaces any grey picture left by Enabled1 or
             ' ShowAsReadOnly.
-            Me.dValue = value
+            Me.dChecked = value
             ProcessCheckBox()
         End Set
     End Property
@@ -63,7 +63,7 @@ Class advCheckBox
         End Get
         Set(ByVal value As Boolean)
             Me.dEnabled = value
-            ' Greying leaves dValue unchanged, so setting this back to True shows the value held
+            ' Greying leaves dChecked unchanged, so setting this back to True shows the value held
             ' before.
             If Not dEnabled Then
                 picToggle.Image = App.ImageResources.tglGray
@@ -170,7 +170,7 @@ Class advCheckBox
     End Sub
 
     Private Sub ProcessCheckBox()
-        If dValue Then
+        If dChecked Then
             picToggle.Image = App.ImageResources.tglYes
             lblValue.Text = "Yes"
         Else
