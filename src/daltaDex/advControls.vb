@@ -258,27 +258,27 @@ End Class
 Public Class advTreeView
     Inherits TreeView
 
-    Dim dScript As String
-    Dim dTable As String
+    Dim dPrimaryText As String
+    Dim dSecondaryText As String
 
     ''' <summary>
-    ''' Backed by dScript, while SecondaryText is backed by dTable.
+    ''' Backed by dPrimaryText, while SecondaryText is backed by dSecondaryText.
     ''' </summary>
     Friend Property PrimaryText() As String
         Get
-            Return Me.dScript
+            Return Me.dPrimaryText
         End Get
         Set(ByVal Value As String)
-            Me.dScript = Value
+            Me.dPrimaryText = Value
         End Set
     End Property
 
     Friend Property SecondaryText() As String
         Get
-            Return Me.dTable
+            Return Me.dSecondaryText
         End Get
         Set(ByVal Value As String)
-            Me.dTable = Value
+            Me.dSecondaryText = Value
         End Set
     End Property
 
