@@ -19,15 +19,15 @@ Partial Class advNotes
     ''' Height the selected row expands to. It starts at 80 and follows the user's last resize of an
     ''' expanded row.
     ''' </summary>
-    Private rHeight As Integer = 80
+    Private expandedRowHeight As Integer = 80
 
     Public Sub New()
         InitializeComponent()
-        Dim dgvSQ As New DataGridViewCellStyle
-        dgvSQ.Font = New Font(StringTable.ReadString(17123), 8, FontStyle.Regular)
+        Dim timeColumnStyle As New DataGridViewCellStyle
+        timeColumnStyle.Font = New Font(StringTable.ReadString(17123), 8, FontStyle.Regular)
         ' Column 0 is TimeS because of the AddRange order in InitializeComponent. Reordering the
         ' columns moves this font to another column.
-        dgvNotes.Columns.Item(0).DefaultCellStyle = dgvSQ
+        dgvNotes.Columns.Item(0).DefaultCellStyle = timeColumnStyle
     End Sub
 
     Public Event NoteSelected As EventHandler(Of NoteSelectedEventArgs)
@@ -74,7 +74,7 @@ Partial Class advNotes
         End If
 
         ' Expands the row being entered to the remembered height. CellLeave shrinks it back to 21.
-        dgvNotes.CurrentRow.Height = rHeight
+        dgvNotes.CurrentRow.Height = expandedRowHeight
     End Sub
 
     Private Sub dgvNotes_CellLeave(sender As Object, e As DataGridViewCellEventArgs) Handles dgvNotes.CellLeave
@@ -111,7 +111,7 @@ Partial Class advNotes
         ' 21 is the collapsed row height that CellLeave sets, so it is not stored. Otherwise
         ' collapsing a row would overwrite the expanded height the user last dragged to.
         If dgvNotes.CurrentRow.Height <> 21 Then
-            rHeight = dgvNotes.CurrentRow.Height
+            expandedRowHeight = dgvNotes.CurrentRow.Height
         End If
     End Sub
 
