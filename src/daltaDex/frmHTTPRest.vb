@@ -16,11 +16,11 @@ Public Class frmHTTPRest
 
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
 
-        Dim s As String = "HTTPRESTURL"
+        Dim settingName As String = "HTTPRESTURL"
         Dim UIID As String = sFormName & "|RESTurl"
 
         ' Keys must match those read in Load.
-        Dim sResult As String = LookupHandlers.ExecuteWrite(s, UIID, "", txtURL.Text, False)
+        Dim sResult As String = LookupHandlers.ExecuteWrite(settingName, UIID, "", txtURL.Text, False)
 
     End Sub
 
