@@ -33,7 +33,7 @@ Partial Public Class frmSearchList
       SmallIconList.Images.Add("SearchDB.ICO", My.Resources.database_2_48)
       SmallIconList.Images.Add("ProposedCase.ICO", My.Resources.iconTesting)
 
-    Catch oexp As Exception
+    Catch ex As Exception
       ' Any failure skips the remaining setup steps.
       DexError()
     End Try
