@@ -81,7 +81,7 @@ Namespace App
                         ' the values just entered.
                         SaveFormData(form, form.Key1, form.Key2, form.Key3, form.Key4, form.Key5, form.Key6)
                         clickedCBTab = sender.Parent.Parent.Parent
-                        form.AmIChanged = True
+                        form.HasUnsavedChanges = True
                         ' IsReloading is held False while the controls are refilled, so combo
                         ' change events raised by the refill skip marking and relabeling. The old
                         ' value is put back afterwards.
@@ -136,7 +136,7 @@ Namespace App
 
                 Dim parent_form_tabctrl As TabControl
                 parent_form_tabctrl = sender.Parent.Parent.Parent
-                form.AmIChanged = True
+                form.HasUnsavedChanges = True
             Catch ex As Exception
                 If DictionaryAddIn.ShowErrorMessages Then
                 End If

@@ -341,7 +341,7 @@ Namespace App
                     ' Requires the control to sit exactly four containers below an frmElastic; any
                     ' other nesting makes this cast throw, and because it runs in Finally that
                     ' exception reaches the caller.
-                    CType(targetControl.Parent.Parent.Parent.Parent, frmElastic).AmIChanged = True
+                    CType(targetControl.Parent.Parent.Parent.Parent, frmElastic).HasUnsavedChanges = True
                 End If
 
             End Try

@@ -1081,7 +1081,7 @@ Optional key6 As String = "") As Object
 			' indicators are cleared only here.
 			SaveElasticData = True
 
-			elasticForm.AmIChanged = False
+			elasticForm.HasUnsavedChanges = False
 			elasticForm.lblChanged.Visible = False
 			elasticForm.pChanged.Visible = False
 
@@ -1098,7 +1098,7 @@ Optional key6 As String = "") As Object
 			CType(elasticForm, Form).TopMost = False
 
 			' An error whose message contains this text gets its own message and clears
-			' AmIChanged, so the form stops reporting unsaved changes. Any other error leaves the
+			' HasUnsavedChanges, so the form stops reporting unsaved changes. Any other error leaves the
 			' flag set.
 			If ex.Message.ToLower.Contains(StringTable.ReadString(827748)) = False Then
 				Dim answer As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(828348) & ex.Message & StringTable.ReadString(814268) & sqlErrors, _
@@ -1106,7 +1106,7 @@ Optional key6 As String = "") As Object
 			Else
 				Dim answer As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(828442) & sqlErrors,
 					StringTable.ReadString(828415), 0, vbCritical, "", Nothing, StringTable.ReadString(12546))
-				elasticForm.AmIChanged = False
+				elasticForm.HasUnsavedChanges = False
 			End If
 
 

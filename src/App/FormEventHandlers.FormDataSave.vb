@@ -11,7 +11,7 @@ Partial Friend Class FormEventHandlers
         If frm.Controls(StringTable.ReadString(783426)) Is Nothing Then Return True
 
         'Are we changed?
-        If frm.AmIChanged = False Then Return True
+        If frm.HasUnsavedChanges = False Then Return True
 
         'Check if we are allowed to Save
         If DictionaryAddIn.IsReloading = False Then Return False
@@ -1042,7 +1042,7 @@ Partial Friend Class FormEventHandlers
             tableReader.Close()
             If SaveFormData IsNot Nothing Then Return SaveFormData
             SaveFormData = True
-            frm.AmIChanged = False
+            frm.HasUnsavedChanges = False
             frm.lblChanged.Visible = False
             frm.pChanged.Visible = False
 
@@ -1057,10 +1057,10 @@ Partial Friend Class FormEventHandlers
 
                 If Not ex.Message.ToLower.Contains(StringTable.ReadString(827748)) Then
                     Dim shown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(827827) & tableName & StringTable.ReadString(827894) & ex.Message & StringTable.ReadString(814268) & errorDetails & StringTable.ReadString(827899), StringTable.ReadString(827207), 0, 16, "", Color.Red, StringTable.ReadString(12546))
-                    frm.AmIChanged = False
+                    frm.HasUnsavedChanges = False
                 Else
                     Dim shownDetails As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(827952) & errorDetails, StringTable.ReadString(827207), 0, 16, "", Nothing, StringTable.ReadString(12546))
-                    frm.AmIChanged = False
+                    frm.HasUnsavedChanges = False
                 End If
 
             End If

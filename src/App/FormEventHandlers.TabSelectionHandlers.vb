@@ -36,7 +36,7 @@ Partial Class FormEventHandlers
                         Dim elasticForm As frmElastic = sender.Frm
                         ' Pending edits are saved first so the reload below does not overwrite
                         ' them.
-                        If elasticForm.AmIChanged Then
+                        If elasticForm.HasUnsavedChanges Then
                             Dim saved = SaveFormData(elasticForm, elasticForm.Key1, elasticForm.Key2, elasticForm.Key3, elasticForm.Key4, elasticForm.Key5, elasticForm.Key6)
                         End If
 

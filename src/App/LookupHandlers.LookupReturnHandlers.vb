@@ -27,7 +27,7 @@ Partial Friend Class LookupHandlers
                 CType(targetForm.Controls(StringTable.ReadString(783426)).Controls(parts(1)).Controls(0).Controls(parts(2)), TextBox).Text = lookupValue
                 ' Flags the form as edited, because setting Text from code here does not go
                 ' through the user's own typing.
-                targetForm.AmIChanged = True
+                targetForm.HasUnsavedChanges = True
                 ' The pending flag is cleared only after the copy succeeds, so a failed copy
                 ' leaves the request open.
                 DictionaryAddIn.CustomerPending = False
@@ -78,7 +78,7 @@ Partial Friend Class LookupHandlers
                 DictionaryAddIn.ItemTarget = ""
                 Dim targetForm As daltaDex.frmElastic = FormEventHandlers.ResolveForm(parts(0))
                 CType(targetForm.Controls(StringTable.ReadString(783426)).Controls(parts(1)).Controls(0).Controls(parts(2)), TextBox).Text = lookupValue
-                targetForm.AmIChanged = True
+                targetForm.HasUnsavedChanges = True
                 DictionaryAddIn.ItemPending = False
             End If
 
@@ -113,7 +113,7 @@ Partial Friend Class LookupHandlers
                 DictionaryAddIn.VendorTarget = ""
                 Dim targetForm As daltaDex.frmElastic = FormEventHandlers.ResolveForm(parts(0))
                 CType(targetForm.Controls(StringTable.ReadString(783426)).Controls(parts(1)).Controls(0).Controls(parts(2)), TextBox).Text = lookupValue
-                targetForm.AmIChanged = True
+                targetForm.HasUnsavedChanges = True
                 DictionaryAddIn.VendorPending = False
             End If
         Catch ex As Exception
@@ -133,7 +133,7 @@ Partial Friend Class LookupHandlers
                 DictionaryAddIn.PoTarget = ""
                 Dim targetForm As daltaDex.frmElastic = FormEventHandlers.ResolveForm(parts(0))
                 CType(targetForm.Controls(StringTable.ReadString(783426)).Controls(parts(1)).Controls(0).Controls(parts(2)), TextBox).Text = lookupValue
-                targetForm.AmIChanged = True
+                targetForm.HasUnsavedChanges = True
                 DictionaryAddIn.PoPending = False
             End If
         Catch ex As Exception
@@ -151,7 +151,7 @@ Partial Friend Class LookupHandlers
                 DictionaryAddIn.SopTarget = ""
                 Dim targetForm As daltaDex.frmElastic = FormEventHandlers.ResolveForm(parts(0))
                 CType(targetForm.Controls(StringTable.ReadString(783426)).Controls(parts(1)).Controls(0).Controls(parts(2)), TextBox).Text = lookupValue
-                targetForm.AmIChanged = True
+                targetForm.HasUnsavedChanges = True
                 DictionaryAddIn.SopPending = False
             End If
         Catch ex As Exception
@@ -172,7 +172,7 @@ Partial Friend Class LookupHandlers
             DictionaryAddIn.ProspectTarget = ""
             Dim targetForm As daltaDex.frmElastic = FormEventHandlers.ResolveForm(parts(0))
             CType(targetForm.Controls(StringTable.ReadString(783426)).Controls(parts(1)).Controls(0).Controls(parts(2)), TextBox).Text = lookupValue
-            targetForm.AmIChanged = True
+            targetForm.HasUnsavedChanges = True
             DictionaryAddIn.ProspectPending = False
         End If
 
@@ -191,7 +191,7 @@ Partial Friend Class LookupHandlers
             DictionaryAddIn.AssetTarget = ""
             Dim targetForm As daltaDex.frmElastic = FormEventHandlers.ResolveForm(parts(0))
             CType(targetForm.Controls(StringTable.ReadString(783426)).Controls(parts(1)).Controls(0).Controls(parts(2)), TextBox).Text = lookupValue
-            targetForm.AmIChanged = True
+            targetForm.HasUnsavedChanges = True
             DictionaryAddIn.AssetPending = False
         End If
 
@@ -207,14 +207,14 @@ Partial Friend Class LookupHandlers
             DictionaryAddIn.LocationTarget = ""
             Dim targetForm As daltaDex.frmElastic = FormEventHandlers.ResolveForm(parts(0))
             CType(targetForm.Controls(StringTable.ReadString(783426)).Controls(parts(1)).Controls(0).Controls(parts(2)), TextBox).Text = lookupValue
-            targetForm.AmIChanged = True
+            targetForm.HasUnsavedChanges = True
             DictionaryAddIn.LocationPending = False
         End If
     End Sub
 
     Public Shared Sub ApplyClassId(ByVal sender As Object, ByVal e As EventArgs)
         ' Class lookups write straight to a known form's tClass box rather than through a split
-        ' target, and they do not set AmIChanged.
+        ' target, and they do not set HasUnsavedChanges.
         If DictionaryAddIn.ClassPending Then
             Try
                 Dim lookupValue As String = DictionaryAddIn.CustomerClassLookup.ClassLookup.ClassLookupScroll.ClassId.Value

@@ -13,7 +13,7 @@ Public Class frmElastic
     Public ElasticStatus As String = ""
     Public InDockmode As Boolean
     Public ElasticMenu As New ContextMenuStrip
-    Public AmIChanged As Boolean = False
+    Public HasUnsavedChanges As Boolean = False
     Public ElasticName As New ArrayList
     Public SQLObjectName As New ArrayList
     Public SQLObjectType As New ArrayList
