@@ -33,7 +33,7 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
     ''' Passes the current code and customer as starting selections, reads them back whatever the
     ''' dialog result, then loads the row for that code.
     ''' </summary>
-    Private Sub CO_btnCodeLookup_Click(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs) Handles CO_btnCodeLookup.Click
+    Private Sub CO_btnCodeLookup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnCodeLookup.Click
         Dim CO_thisForm As CO_advTitaniumGP_frmListLookup
 
         CO_thisForm = New CO_advTitaniumGP_frmListLookup
@@ -55,12 +55,12 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
     ''' Refreshed on every activation, since CO_lmtable is public and can be set after the form has
     ''' loaded.
     ''' </summary>
-    Private Sub CO_frmListMaintGP_Activated(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs) Handles MyBase.Activated
+    Private Sub CO_frmListMaintGP_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
         CO_lblSQLTableList.Text = "Current Table List Entry =  " & CO_lmtable
 
     End Sub
 
-    Private Sub CO_frmListMaintGP_FormClosing(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub CO_frmListMaintGP_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         Dim ret As Integer
         ' Asks only when something changed and a code is present, since a blank code has nothing
         ' to save. Cancel is the default button.
@@ -73,7 +73,7 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
 
             ' Cancel keeps the window open; No lets it close without saving.
             If ret = DialogResult.Cancel Then
-                CO_eEventArgs.Cancel = True
+                e.Cancel = True
                 Exit Sub
 
             ElseIf ret = DialogResult.Yes Then
@@ -81,7 +81,7 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
                 Call CO_UpdateListRecord()
                 ' After saving, the close is cancelled and the form is only hidden, so the same
                 ' instance can be shown again.
-                CO_eEventArgs.Cancel = True
+                e.Cancel = True
                 Me.Hide()
             End If
 
@@ -89,7 +89,7 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
 
     End Sub
 
-    Private Sub CO_frmListMaintGP_Load(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs) Handles MyBase.Load
+    Private Sub CO_frmListMaintGP_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' The customer field, label and lookup button start hidden.
             CO_txtCustomer.Visible = False
@@ -287,7 +287,7 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
 
     End Sub
 
-    Private Sub CO_txtCode_Leave(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs) Handles CO_txtCode.Leave
+    Private Sub CO_txtCode_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_txtCode.Leave
         CO_tgpCode = CO_txtCode.Text
 
         Call CO_DisplayListRecord()
@@ -305,20 +305,20 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
 
     End Sub
 
-    Private Sub CO_btnClear_Click(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs) Handles CO_btnClear.Click
+    Private Sub CO_btnClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnClear.Click
 
         Call CO_ClearListWindow()
 
     End Sub
 
-    Private Sub CO_txtDescription_TextChanged(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs) Handles CO_txtDescription.TextChanged
+    Private Sub CO_txtDescription_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_txtDescription.TextChanged
 
         CO_IsChanged = True
 
 
     End Sub
 
-    Private Sub CO_btnSave_Click(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs) Handles CO_btnSave.Click
+    Private Sub CO_btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnSave.Click
         If CO_tgpCode.Trim = "" Then
             MessageBox.Show("Validation Error:  Code is required", "Update List Record", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
@@ -327,10 +327,10 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
 
     End Sub
 
-    Private Sub CO_btnDelete_Click(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs) Handles CO_btnDelete.Click
+    Private Sub CO_btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnDelete.Click
         Call CO_DeleteListRecord()
     End Sub
-    Private Sub CO_btnCustomer_Click(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs)
+    Private Sub CO_btnCustomer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim CO_SOPNumber As String
         Dim ex1 As Exception
         Dim result As DialogResult
@@ -354,7 +354,7 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
 
     End Sub
 
-    Public Sub CO_CustomerLookup_Click(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs) Handles CO_btnCustomer.Click
+    Public Sub CO_CustomerLookup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnCustomer.Click
         Dim CO_SOPNumber As String
         Dim ex1 As Exception
         Dim result As DialogResult
@@ -381,19 +381,19 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
     ''' Keeps CO_tgpCode equal to the box on every keystroke, so save and delete act on the code
     ''' shown.
     ''' </summary>
-    Private Sub CO_txtCode_TextChanged(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs) Handles CO_txtCode.TextChanged
+    Private Sub CO_txtCode_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_txtCode.TextChanged
         CO_tgpCode = CO_txtCode.Text
         CO_IsChanged = True
 
     End Sub
 
-    Private Sub CO_txtCustomer_TextChanged(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs) Handles CO_txtCustomer.TextChanged
+    Private Sub CO_txtCustomer_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_txtCustomer.TextChanged
         CO_IsChanged = True
 
 
     End Sub
 
-    Private Sub CO_btnGrid_Click(ByVal CO_eEventSender As System.Object, ByVal CO_eEventArgs As System.EventArgs) Handles CO_btnGrid.Click
+    Private Sub CO_btnGrid_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnGrid.Click
 
 
     End Sub
