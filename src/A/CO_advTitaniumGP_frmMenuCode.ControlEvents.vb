@@ -10,10 +10,10 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
 
 #Region " Event Handlers "
 
-    Private Sub CO_frmMenuCode_FormClosing(ByVal CO_sender As Object, ByVal CO_e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub CO_frmMenuCode_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
         Try
             ' The close is cancelled so the window stays open and is only restored to normal size.
-            CO_e.Cancel = True
+            e.Cancel = True
             Me.WindowState = FormWindowState.Normal
         Catch ex As Exception
         End Try
@@ -39,7 +39,7 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
 
     ' When the picture box is clicked show the control desk
 
-    Private Sub CO_PictureBox1_Click(ByVal CO_sender As Object, ByVal CO_e As EventArgs) Handles CO_PictureBox1.Click
+    Private Sub CO_PictureBox1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CO_PictureBox1.Click
         Try
             If CO_advTitaniumGP_TitaniumGP.CO_fTitaniumGPConfig Is Nothing Then
 
@@ -61,44 +61,44 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
         End Try
     End Sub
 
-    Private Sub CO_picVelveTia_Click(ByVal CO_sender As Object, ByVal CO_e As EventArgs) Handles CO_picTitaniumGP.Click
+    Private Sub CO_picVelveTia_Click(ByVal sender As Object, ByVal e As EventArgs) Handles CO_picTitaniumGP.Click
         Me.CO_Tooltip.IsBalloon = True
         Process.Start("http://www.vendor.example")
     End Sub
 
-    Private Sub CO_PictureBox1_MouseHover(ByVal CO_sender As Object, ByVal CO_e As EventArgs) Handles CO_PictureBox1.MouseHover
+    Private Sub CO_PictureBox1_MouseHover(ByVal sender As Object, ByVal e As EventArgs) Handles CO_PictureBox1.MouseHover
         Me.CO_Tooltip.IsBalloon = True
     End Sub
 
 #Region " Search Textbox Events"
-    Private Sub CO_txtSearchCode_LostFocus(ByVal CO_sender As Object, ByVal CO_e As EventArgs) Handles CO_txtSearchCode.LostFocus
+    Private Sub CO_txtSearchCode_LostFocus(ByVal sender As Object, ByVal e As EventArgs) Handles CO_txtSearchCode.LostFocus
         Me.BackgroundImage = My.Resources.SearchLG
         If Me.CO_txtSearchCode.Text.Trim() <> "" = False Then
             Me.CO_txtSearchCode.Text = "Type something to find the relevant window"
             Me.CO_txtSearchCode.ForeColor = System.Drawing.Color.DarkGray
         End If
     End Sub
-    Private Sub CO_txtSearchCode_MouseDown(ByVal CO_sender As Object, ByVal CO_e As MouseEventArgs) Handles CO_txtSearchCode.MouseDown
-        Me.CO_MouseDownLoc.X = CO_e.X
-        Me.CO_MouseDownLoc.Y = CO_e.Y
+    Private Sub CO_txtSearchCode_MouseDown(ByVal sender As Object, ByVal e As MouseEventArgs) Handles CO_txtSearchCode.MouseDown
+        Me.CO_MouseDownLoc.X = e.X
+        Me.CO_MouseDownLoc.Y = e.Y
     End Sub
-    Private Sub CO_txtSearchCode_MouseMove(ByVal CO_sender As Object, ByVal CO_e As MouseEventArgs) Handles CO_txtSearchCode.MouseMove
+    Private Sub CO_txtSearchCode_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs) Handles CO_txtSearchCode.MouseMove
         ' Dragging works only while the box is empty or shows the placeholder; this text must
         ' match the placeholder set on losing focus.
         If Me.CO_txtSearchCode.Text.Trim() = "" Or Me.CO_txtSearchCode.Text.Trim() = "Type something to find the relevant window" Then
-            If CO_e.Button = MouseButtons.Left Then
+            If e.Button = MouseButtons.Left Then
                 ' The form moves by how far the pointer has travelled from the press point, e.g.
                 ' pressed at X=10, now at X=25, so the form moves 15 px right.
-                Me.Left = (Me.Left + (CO_e.X - CO_MouseDownLoc.X))
-                Me.Top = (Me.Top + (CO_e.Y - CO_MouseDownLoc.Y))
+                Me.Left = (Me.Left + (e.X - CO_MouseDownLoc.X))
+                Me.Top = (Me.Top + (e.Y - CO_MouseDownLoc.Y))
             End If
         End If
     End Sub
-    Private Sub CO_txtSearchCode_TextChanged(ByVal CO_sender As Object, ByVal CO_e As EventArgs) Handles CO_txtSearchCode.TextChanged
+    Private Sub CO_txtSearchCode_TextChanged(ByVal sender As Object, ByVal e As EventArgs) Handles CO_txtSearchCode.TextChanged
         Me.CO_Tooltip.IsBalloon = True
     End Sub
 
-    Private Sub CO_tmrSearch_Tick(ByVal CO_sender As Object, ByVal CO_e As EventArgs) Handles CO_tmrSearch.Tick
+    Private Sub CO_tmrSearch_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles CO_tmrSearch.Tick
         ' One tick is 100 ns, so 200000 ticks is 20 ms. The search is held back only while both
         ' hold: the last check was under 20 ms ago and the last key was caret movement, Delete or
         ' a bare Shift/Ctrl.
@@ -110,7 +110,7 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
     End Sub
 #End Region
 
-    Private Sub CO_frmMenuCode_GotFocus(ByVal CO_sender As Object, ByVal CO_e As EventArgs) Handles Me.GotFocus
+    Private Sub CO_frmMenuCode_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles Me.GotFocus
         Me.BackgroundImage = My.Resources.SearchBK
     End Sub
 
