@@ -22,7 +22,7 @@ Partial Public Class CO_advTitaniumGP_frmMessage
     ''' <summary>
     ''' Hides and clears instead of closing. Only Escape closes the form.
     ''' </summary>
-    Private Sub CO_btnOK_Click(ByVal CO_sender As System.Object, ByVal CO_e As System.EventArgs) Handles CO_btnOK.Click
+    Private Sub CO_btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnOK.Click
         Try
             'do what you need to do OK'ing the screen here
             CO_lMessage.Text = ""
@@ -32,7 +32,7 @@ Partial Public Class CO_advTitaniumGP_frmMessage
         End Try
     End Sub
 
-    Private Sub CO_btnCancel_Click(ByVal CO_sender As System.Object, ByVal CO_e As System.EventArgs) Handles CO_btnCancel.Click
+    Private Sub CO_btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnCancel.Click
         Try
             'do what you need to do with Cancel
             CO_lMessage.Text = ""
@@ -45,24 +45,24 @@ Partial Public Class CO_advTitaniumGP_frmMessage
     ''' <summary>
     ''' The raw message is copied, so an RTF message copies its markup.
     ''' </summary>
-    Private Sub CO_btnCopytoClipboard_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_btnCopytoClipboard.Click
+    Private Sub CO_btnCopytoClipboard_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnCopytoClipboard.Click
         'copy current message text to clipboard
         System.Windows.Forms.Clipboard.SetData(System.Windows.Forms.DataFormats.Text, CO_Header & vbTab & CO_Message)
     End Sub
 
-    Private Sub CO_frmMessage_KeyDown(ByVal CO_sender As Object, ByVal CO_e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
-        If CO_e.KeyCode = Keys.Escape Then
+    Private Sub CO_frmMessage_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
+        If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
-    Private Sub CO_frmMessage_Resize(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles Me.Resize
+    Private Sub CO_frmMessage_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         ' Undoes minimise and maximise so the form stays at normal size.
         If Me.WindowState = FormWindowState.Minimized Or Me.WindowState = FormWindowState.Maximized Then Me.WindowState = FormWindowState.Normal
     End Sub
 
 
-    Private Sub CO_frmMessage_Load(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles Me.Load
+    Private Sub CO_frmMessage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             Dim CO_strArr As Array
             Dim CO_i As Integer
@@ -123,9 +123,9 @@ Partial Public Class CO_advTitaniumGP_frmMessage
         End Try
     End Sub
 
-    Private Sub CO_LinkVelveTia_LinkClicked(ByVal CO_sender As Object, ByVal CO_e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles CO_LinkVelveTia.LinkClicked
+    Private Sub CO_LinkVelveTia_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles CO_LinkVelveTia.LinkClicked
         Try
-            Dim CO_Target As String = CStr(CO_e.Link.LinkData)
+            Dim CO_Target As String = CStr(e.Link.LinkData)
             If CO_Target IsNot Nothing Then
                 System.Diagnostics.Process.Start(CO_Target)
             End If
@@ -138,14 +138,14 @@ Partial Public Class CO_advTitaniumGP_frmMessage
     ''' The form's KeyDown misses keys sent to a focused button unless KeyPreview is set, so the
     ''' buttons handle Escape as well.
     ''' </summary>
-    Private Sub CO_btnOK_KeyDown(ByVal CO_sender As Object, ByVal CO_e As System.Windows.Forms.KeyEventArgs) Handles CO_btnOK.KeyDown
-        If CO_e.KeyCode = Keys.Escape Then
+    Private Sub CO_btnOK_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CO_btnOK.KeyDown
+        If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
 
-    Private Sub CO_btnCancel_KeyDown(ByVal CO_sender As Object, ByVal CO_e As System.Windows.Forms.KeyEventArgs) Handles CO_btnCancel.KeyDown
-        If CO_e.KeyCode = Keys.Escape Then
+    Private Sub CO_btnCancel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CO_btnCancel.KeyDown
+        If e.KeyCode = Keys.Escape Then
             Me.Close()
         End If
     End Sub
