@@ -17,7 +17,7 @@ Public Class CO_advTitaniumGP_frmNextID
         CO_InitializeComponent()
     End Sub
 
-    Private Sub CO_tnNextID_Load(ByVal CO_sender As System.Object, ByVal CO_e As System.EventArgs) Handles Me.Load
+    Private Sub CO_tnNextID_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
 
             Dim CO_SqlCommand As New SqlClient.SqlCommand
@@ -113,12 +113,12 @@ Public Class CO_advTitaniumGP_frmNextID
         End Try
     End Sub
 
-    Private Sub CO_btnCancel_Click(ByVal CO_sender As System.Object, ByVal CO_e As System.EventArgs) Handles CO_btnCancel.Click
+    Private Sub CO_btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnCancel.Click
         Me.Close()
     End Sub
 
 
-    Private Sub CO_btnInsert_Click(ByVal CO_sender As System.Object, ByVal CO_e As System.EventArgs) Handles CO_btnInsert.Click
+    Private Sub CO_btnInsert_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnInsert.Click
         CO_InsertNextID()
     End Sub
 
@@ -272,7 +272,7 @@ Public Class CO_advTitaniumGP_frmNextID
     ''' Runs in this order: generate, then similar names, then the exact duplicate check. Each step
     ''' catches and reports its own errors, so a failure in one step does not stop the next.
     ''' </summary>
-    Private Sub CO_btnGenerate_Click(ByVal CO_sender As System.Object, ByVal CO_e As System.EventArgs) Handles CO_btnGenerate.Click
+    Private Sub CO_btnGenerate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnGenerate.Click
         CO_GenerateID()
         CO_GetSoundex()
         CO_GetMatch()
@@ -338,21 +338,21 @@ Public Class CO_advTitaniumGP_frmNextID
         End Try
     End Sub
 
-    Private Sub CO_btnLookup_Click(ByVal CO_sender As System.Object, ByVal CO_e As System.EventArgs) Handles CO_btnLookup.Click
+    Private Sub CO_btnLookup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnLookup.Click
         Try
             ' OTHER and PROSPECT have no class lookup here, so the button does nothing for them.
-            If CO_Entity = "CUSTOMER" Then CO_advTitaniumGP_tgpFunctions.CO_CustomerClassLookup_Click(CO_sender, CO_e)
-            If CO_Entity = "EMPLOYEE" Then CO_advTitaniumGP_tgpFunctions.CO_EmployeeClassLookup_Click(CO_sender, CO_e)
-            If CO_Entity = "VENDOR" Then CO_advTitaniumGP_tgpFunctions.CO_VendorClassLookup_Click(CO_sender, CO_e)
-            If CO_Entity = "ITEM" Then CO_advTitaniumGP_tgpFunctions.CO_ItemClassLookup_Click(CO_sender, CO_e)
+            If CO_Entity = "CUSTOMER" Then CO_advTitaniumGP_tgpFunctions.CO_CustomerClassLookup_Click(sender, e)
+            If CO_Entity = "EMPLOYEE" Then CO_advTitaniumGP_tgpFunctions.CO_EmployeeClassLookup_Click(sender, e)
+            If CO_Entity = "VENDOR" Then CO_advTitaniumGP_tgpFunctions.CO_VendorClassLookup_Click(sender, e)
+            If CO_Entity = "ITEM" Then CO_advTitaniumGP_tgpFunctions.CO_ItemClassLookup_Click(sender, e)
         Catch CO_Exception As Exception
             CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error in process!" & ControlChars.CrLf & CO_Exception.Message, "Class lookup", 0, 0, "", Nothing, "OK")
         End Try
     End Sub
 
-    Private Sub CO_tName_KeyUp(ByVal CO_sender As Object, ByVal CO_e As System.Windows.Forms.KeyEventArgs) Handles CO_tName.KeyUp
+    Private Sub CO_tName_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CO_tName.KeyUp
         ' F7 in the name box does the same work as the Generate button.
-        If CO_e.KeyCode = Keys.F7 Then
+        If e.KeyCode = Keys.F7 Then
             CO_GenerateID()
             CO_GetSoundex()
             CO_GetMatch()
