@@ -12,7 +12,7 @@ Public Class CO_advTitaniumGP_frmProgressBar
         CO_InitializeComponent()
     End Sub
 
-    Private Sub CO_Timer1_Tick(ByVal CO_sender As Object, ByVal CO_e As EventArgs) Handles CO_Timer1.Tick
+    Private Sub CO_Timer1_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles CO_Timer1.Tick
         Try
             ' Stops the timer while a tick runs. It is re-enabled only while the paste is still
             ' running, so polling ends once "Done" is seen.
@@ -44,7 +44,7 @@ Public Class CO_advTitaniumGP_frmProgressBar
             Me.Close()
         End If
     End Sub
-    Private Sub CO_frmProgressBar_Load(ByVal CO_sender As Object, ByVal CO_e As EventArgs) Handles MyBase.Load
+    Private Sub CO_frmProgressBar_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         If CO_advTitaniumGP_TitaniumGP.CO_rForPastePosition.CO_left <> 0 Then
             Me.Left = CO_advTitaniumGP_TitaniumGP.CO_rForPastePosition.CO_left + 10
             Me.Top = CO_advTitaniumGP_TitaniumGP.CO_rForPastePosition.CO_top + 115
