@@ -19,8 +19,8 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
     Friend WithEvents CO_cmbSecurity As System.Windows.Forms.ComboBox
     Friend WithEvents CO_PropertyGrid1 As System.Windows.Forms.PropertyGrid
 
-    Private Sub CO_txtSQLTitle_Enter(ByVal e As Object, _
-    ByVal g As EventArgs) Handles CO_txtSQLTitle.Enter
+    Private Sub CO_txtSQLTitle_Enter(ByVal sender As Object, _
+    ByVal e As EventArgs) Handles CO_txtSQLTitle.Enter
         Try
             ' Cleared only when the trimmed text equals the hint, so a real entry identical to the
             ' hint text is also emptied on focus.
@@ -29,12 +29,12 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
                 CO_txtSQLTitle.ForeColor = Color.Black
             End If
         Catch ex As Exception
-            ErrorCheck(ex, Me, e.ToString, g.ToString)
+            ErrorCheck(ex, Me, sender.ToString, e.ToString)
         End Try
 
     End Sub
-    Private Sub CO_txtSQLTitle_Leave(ByVal e As Object, _
-    ByVal g As EventArgs) Handles CO_txtSQLTitle.Leave
+    Private Sub CO_txtSQLTitle_Leave(ByVal sender As Object, _
+    ByVal e As EventArgs) Handles CO_txtSQLTitle.Leave
         Try
             ' Whitespace-only text counts as empty and is replaced by the grey hint, so hint text
             ' is what stays in the box when it is left blank.
@@ -46,24 +46,24 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
             ' title edit.
             CO_PropertyGrid1.Refresh()
         Catch ex As Exception
-            ErrorCheck(ex, Me, e.ToString, g.ToString)
+            ErrorCheck(ex, Me, sender.ToString, e.ToString)
         End Try
 
     End Sub
-    Private Sub CO_txtTGPEDescription_Enter(ByVal e As Object, _
-    ByVal g As EventArgs) Handles CO_txtTGPEDescription.Enter
+    Private Sub CO_txtTGPEDescription_Enter(ByVal sender As Object, _
+    ByVal e As EventArgs) Handles CO_txtTGPEDescription.Enter
         Try
             If CO_txtTGPEDescription.Text.Trim = CO_txtTGPEDescription_Default Then
                 CO_txtTGPEDescription.Text = ""
                 CO_txtTGPEDescription.ForeColor = Color.Black
             End If
         Catch dx As Exception
-            ErrorCheck(dx, Me, e.ToString, g.ToString)
+            ErrorCheck(dx, Me, sender.ToString, e.ToString)
         End Try
 
     End Sub
-    Private Sub CO_txtTGPEDescription_Leave(ByVal e As Object, _
-    ByVal g As EventArgs) Handles CO_txtTGPEDescription.Leave
+    Private Sub CO_txtTGPEDescription_Leave(ByVal sender As Object, _
+    ByVal e As EventArgs) Handles CO_txtTGPEDescription.Leave
         Try
             If CO_txtTGPEDescription.Text.Trim = "" Then
                 CO_txtTGPEDescription.Text = CO_txtTGPEDescription_Default
@@ -71,12 +71,12 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
             End If
             CO_PropertyGrid1.Refresh()
         Catch dx As Exception
-            ErrorCheck(dx, Me, e.ToString, g.ToString)
+            ErrorCheck(dx, Me, sender.ToString, e.ToString)
         End Try
 
     End Sub
-    Private Sub CO_txtTGPEScript_Enter(ByVal e As Object, _
-    ByVal g As EventArgs) Handles CO_txtTGPEScript.Enter
+    Private Sub CO_txtTGPEScript_Enter(ByVal sender As Object, _
+    ByVal e As EventArgs) Handles CO_txtTGPEScript.Enter
         Try
             If CO_txtTGPEScript.Text.Trim = CO_txtTGPEScript_Default Then
                 CO_txtTGPEScript.Text = ""
@@ -84,12 +84,12 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
                 CO_txtTGPEScript.ForeColor = Color.Blue
             End If
         Catch ex As Exception
-            ErrorCheck(ex, Me, e.ToString, g.ToString)
+            ErrorCheck(ex, Me, sender.ToString, e.ToString)
         End Try
 
     End Sub
-    Private Sub CO_txtTGPEScript_Leave(ByVal e As Object, _
-    ByVal g As EventArgs) Handles CO_txtTGPEScript.Leave
+    Private Sub CO_txtTGPEScript_Leave(ByVal sender As Object, _
+    ByVal e As EventArgs) Handles CO_txtTGPEScript.Leave
         Try
             ' Unlike title and description, leaving the script box does not refresh the settings
             ' panel.
@@ -98,7 +98,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
                 CO_txtTGPEScript.ForeColor = Color.DarkGray
             End If
         Catch ex As Exception
-            ErrorCheck(ex, Me, e.ToString, g.ToString)
+            ErrorCheck(ex, Me, sender.ToString, e.ToString)
         End Try
 
     End Sub
