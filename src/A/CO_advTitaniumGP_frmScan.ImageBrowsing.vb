@@ -50,42 +50,42 @@ Partial Public Class CO_advTitaniumGP_frmScan
         CO_checkImageCount()
     End Sub
 
-    Private Sub CO_picboxFirst_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxFirst.Click
+    Private Sub CO_picboxFirst_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxFirst.Click
         CO_ShowImage(0)
     End Sub
 
-    Private Sub CO_picboxPrevious_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxPrevious.Click
+    Private Sub CO_picboxPrevious_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxPrevious.Click
         CO_ShowImage(CO_DynamicDotNetTwain1.CurrentImageIndexInBuffer - 1)
     End Sub
 
-    Private Sub CO_picboxNext_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxNext.Click
+    Private Sub CO_picboxNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxNext.Click
         CO_ShowImage(CO_DynamicDotNetTwain1.CurrentImageIndexInBuffer + 1)
     End Sub
 
-    Private Sub CO_picboxLast_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxLast.Click
+    Private Sub CO_picboxLast_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxLast.Click
         CO_ShowImage(CO_DynamicDotNetTwain1.HowManyImagesInBuffer - 1)
     End Sub
 
-    Private Sub CO_picboxDelete_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxDelete.Click
+    Private Sub CO_picboxDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxDelete.Click
         If CO_DynamicDotNetTwain1.HowManyImagesInBuffer = 0 Then Exit Sub
         CO_DynamicDotNetTwain1.RemoveImage(CO_DynamicDotNetTwain1.CurrentImageIndexInBuffer)
         CO_checkImageCount()
     End Sub
 
-    Private Sub CO_picboxDeleteAll_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxDeleteAll.Click
+    Private Sub CO_picboxDeleteAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxDeleteAll.Click
         CO_DynamicDotNetTwain1.RemoveAllImages()
         CO_checkImageCount()
     End Sub
 
     ''' <summary>A zoom icon leaves the fitted view mode for a free zoom.</summary>
-    Private Sub CO_picboxZoomIn_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxZoomIn.Click
+    Private Sub CO_picboxZoomIn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxZoomIn.Click
         If Not CO_picboxZoomIn.Enabled Then Exit Sub
         CO_DynamicDotNetTwain1.IfFitWindow = False
         CO_DynamicDotNetTwain1.Zoom = CO_DynamicDotNetTwain1.Zoom * CO_ZoomStep
         CO_checkZoom()
     End Sub
 
-    Private Sub CO_picboxZoomOut_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxZoomOut.Click
+    Private Sub CO_picboxZoomOut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxZoomOut.Click
         If Not CO_picboxZoomOut.Enabled Then Exit Sub
         CO_DynamicDotNetTwain1.IfFitWindow = False
         CO_DynamicDotNetTwain1.Zoom = CO_DynamicDotNetTwain1.Zoom / CO_ZoomStep
@@ -96,7 +96,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
     ''' The view modes CO_InitUI lists: fit to window, fit to width, fit to height, 50% and the
     ''' image's true size.
     ''' </summary>
-    Private Sub CO_cbxViewMode_SelectedIndexChanged(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_cbxViewMode.SelectedIndexChanged
+    Private Sub CO_cbxViewMode_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_cbxViewMode.SelectedIndexChanged
         Select Case CO_cbxViewMode.SelectedIndex
             Case 0
                 CO_DynamicDotNetTwain1.IfFitWindow = True
@@ -121,7 +121,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
     End Sub
 
     ''' <summary>The source bar opens and closes the source options under it.</summary>
-    Private Sub CO_lbTWAINSourceBar_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_lbTWAINSourceBar.Click
+    Private Sub CO_lbTWAINSourceBar_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_lbTWAINSourceBar.Click
         Dim show As Boolean = Not CO_cbxSource.Visible
         For Each c As Control In CO_panelSource.Controls
             If c IsNot CO_lbTWAINSourceBar AndAlso c IsNot CO_picBoxScan AndAlso c IsNot CO_picboxLoadImage AndAlso c IsNot CO_lbLoadImageInfo Then c.Visible = show
@@ -132,7 +132,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
     ''' Hands the current page to the picture box of the extension window that opened the scanner
     ''' (CO_btnPicScanner_Click set it) and closes the scanner.
     ''' </summary>
-    Private Sub CO_btnReturn_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_btnReturn.Click
+    Private Sub CO_btnReturn_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnReturn.Click
         Dim img As Image = CO_GetCurrentImage()
         If img IsNot Nothing Then CO_advTitaniumGP_tgpElasticWindows.CO_ReceiveImage(img)
         Me.Close()

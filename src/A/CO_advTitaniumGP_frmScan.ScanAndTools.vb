@@ -6,7 +6,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
 
     Private CO_mouse_offset As Point
 
-    Private Sub CO_picbox_MouseUp(ByVal CO_sender As Object, ByVal CO_e As MouseEventArgs) Handles _
+    Private Sub CO_picbox_MouseUp(ByVal sender As Object, ByVal e As MouseEventArgs) Handles _
     CO_picboxLoadImage.MouseUp, _
     CO_picboxFirst.MouseUp, _
     CO_picboxPrevious.MouseUp, _
@@ -32,7 +32,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
             Try
                 ' A sender that is not a PictureBox throws InvalidCastException, which the empty
                 ' inner catch swallows.
-                cc = CType(CO_sender, PictureBox)
+                cc = CType(sender, PictureBox)
                 If cc.Enabled Then
                 End If
             Catch ex
@@ -75,9 +75,9 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_lbMoveBar_MouseMove(ByVal CO_sender As Object, ByVal CO_e As MouseEventArgs)
+    Private Sub CO_lbMoveBar_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
         Try
-            If CType(CO_e.Button, Int32) = MouseButtons.Left Then
+            If CType(e.Button, Int32) = MouseButtons.Left Then
                 Dim p As Point
                 p = Control.MousePosition
                 ' The form is placed at the screen cursor position shifted by CO_mouse_offset. For
@@ -91,7 +91,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_picboxClose_MouseClick(ByVal CO_sender As Object, ByVal CO_e As System.Windows.Forms.MouseEventArgs)
+    Private Sub CO_picboxClose_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Try
             ' Closes only this window and leaves the rest of the application running.
             Me.Close()
@@ -100,7 +100,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_picboxMin_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs)
+    Private Sub CO_picboxMin_Click(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Me.WindowState = FormWindowState.Minimized
         Catch
@@ -108,7 +108,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_picboxLoadImage_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxLoadImage.Click
+    Private Sub CO_picboxLoadImage_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxLoadImage.Click
         Try
             CO_OpenFileDialog1.Filter = "Image Files|*.bmp;*.gif;*.jpg;*.jpeg;*.png;*.tif;*.tiff|All Files|*.*"
             CO_OpenFileDialog1.FilterIndex = 1
@@ -129,7 +129,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_picBoxScan_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picBoxScan.Click
+    Private Sub CO_picBoxScan_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picBoxScan.Click
         Try
             ' A SelectedIndex of -1 means no source is chosen, and CO_AcquireImage passes this
             ' index straight to SelectSourceByIndex.
@@ -189,12 +189,12 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_rdbtnMultiPage_CheckedChanged(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs)
+    Private Sub CO_rdbtnMultiPage_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim cc As RadioButton
             Dim ex As Exception
             Try
-                cc = CType(CO_sender, RadioButton)
+                cc = CType(sender, RadioButton)
                 If cc.Checked Then
                     ' Both page-mode radio buttons leave the checkbox enabled. Only its checked
                     ' state changes, and the save step reads that state.
@@ -208,12 +208,12 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_rdbtnSinglePage_CheckedChanged(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs)
+    Private Sub CO_rdbtnSinglePage_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
             Dim cc As RadioButton
             Dim ex As Exception
             Try
-                cc = CType(CO_sender, RadioButton)
+                cc = CType(sender, RadioButton)
                 If cc.Checked Then
                     CO_chkMultiPage.Enabled = True
                     CO_chkMultiPage.Checked = False
@@ -243,7 +243,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Function
 
-    Private Sub CO_btnSave_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs)
+    Private Sub CO_btnSave_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Try
 
@@ -325,7 +325,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
             Throw
         End Try
     End Sub
-    Private Sub CO_picboxPoint_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxPoint.Click
+    Private Sub CO_picboxPoint_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxPoint.Click
         Try
             ' Pointer turns hand mode off so a selection can be drawn. Turning the annotation type
             ' off stops mouse drags from drawing shapes.
@@ -336,7 +336,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_picboxHand_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxHand.Click
+    Private Sub CO_picboxHand_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxHand.Click
         Try
             CO_DynamicDotNetTwain1.MouseShape = True
             CO_DynamicDotNetTwain1.AnnotationType = Dynamsoft.DotNet.TWAIN.Enums.DWTAnnotationType.TWAT_NONE
@@ -345,11 +345,11 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_picboxCrop_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxCrop.Click
+    Private Sub CO_picboxCrop_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxCrop.Click
         Try
             ' Switches back to pointer mode with no annotation type before reading the selection
             ' rectangle.
-            CO_picboxPoint_Click(CO_sender, Nothing)
+            CO_picboxPoint_Click(sender, Nothing)
             Dim r As Rectangle
             r = CO_DynamicDotNetTwain1.GetSelectionRect(Me.CO_DynamicDotNetTwain1.CurrentImageIndexInBuffer)
             ' With no selection, the user is told and the page is left as it is.
@@ -376,7 +376,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_picboxRotateLeft_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxRotateLeft.Click
+    Private Sub CO_picboxRotateLeft_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxRotateLeft.Click
         Try
             CO_DynamicDotNetTwain1.RotateLeft(CO_DynamicDotNetTwain1.CurrentImageIndexInBuffer)
         Catch
@@ -384,7 +384,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_picboxRotateRight_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxRotateRight.Click
+    Private Sub CO_picboxRotateRight_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxRotateRight.Click
         Try
             Dim rotateresult As Boolean
             rotateresult = CO_DynamicDotNetTwain1.RotateRight(CO_DynamicDotNetTwain1.CurrentImageIndexInBuffer)
@@ -393,7 +393,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_picboxMirror_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxMirror.Click
+    Private Sub CO_picboxMirror_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxMirror.Click
         Try
             Dim mirrorresult As Boolean
             mirrorresult = CO_DynamicDotNetTwain1.Mirror(CO_DynamicDotNetTwain1.CurrentImageIndexInBuffer)
@@ -402,7 +402,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_picboxFlip_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxFlip.Click
+    Private Sub CO_picboxFlip_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxFlip.Click
         Try
             Dim flipresult As Boolean
             flipresult = CO_DynamicDotNetTwain1.Flip(CO_DynamicDotNetTwain1.CurrentImageIndexInBuffer)
@@ -411,7 +411,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_picboxLine_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxLine.Click
+    Private Sub CO_picboxLine_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxLine.Click
         Try
             CO_DynamicDotNetTwain1.MouseShape = True
             ' A new Pen is created on every click.
@@ -422,7 +422,7 @@ Partial Public Class CO_advTitaniumGP_frmScan
         End Try
     End Sub
 
-    Private Sub CO_picboxEllipse_Click(ByVal CO_sender As Object, ByVal CO_e As System.EventArgs) Handles CO_picboxEllipse.Click
+    Private Sub CO_picboxEllipse_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_picboxEllipse.Click
         Try
             CO_DynamicDotNetTwain1.MouseShape = True
             ' The ellipse gets a 2-pixel black outline and a blue fill.
