@@ -14,8 +14,8 @@ Partial Public Class CO_advTitaniumGP_frmTGPSecurity
     End Sub
 
     ' ===========================================================================================================================
-    Private Sub CO_frmTGPSecurity_Load(ByVal CO_sender As System.Object, _
-                                       ByVal CO_e As System.EventArgs) Handles Me.Load
+    Private Sub CO_frmTGPSecurity_Load(ByVal sender As System.Object, _
+                                       ByVal e As System.EventArgs) Handles Me.Load
 
         ' set the datagridview properties
         CO_dgvExecSecurity.EnableHeadersVisualStyles = CBool(0)
@@ -144,8 +144,8 @@ Partial Public Class CO_advTitaniumGP_frmTGPSecurity
     End Sub
 
     ' ===========================================================================================================================
-    Private Sub CO_dgvExecSecurity_CurrentCellDirtyStateChanged(ByVal CO_sender As Object, _
-                                                      ByVal CO_e As System.EventArgs) Handles CO_dgvExecSecurity.CurrentCellDirtyStateChanged
+    Private Sub CO_dgvExecSecurity_CurrentCellDirtyStateChanged(ByVal sender As Object, _
+                                                      ByVal e As System.EventArgs) Handles CO_dgvExecSecurity.CurrentCellDirtyStateChanged
         ' updates the backend record based on checkbox switch
         If CO_dgvExecSecurity.IsCurrentCellDirty Then
             ' Commits the checkbox at once so CellValueChanged fires on the click instead of
@@ -155,10 +155,10 @@ Partial Public Class CO_advTitaniumGP_frmTGPSecurity
     End Sub
 
     ' ===========================================================================================================================
-    Private Sub CO_dgvExecSecurity_CellValueChanged(ByVal CO_sender As Object, _
-                                      ByVal CO_e As System.Windows.Forms.DataGridViewCellEventArgs) Handles CO_dgvExecSecurity.CellValueChanged
+    Private Sub CO_dgvExecSecurity_CellValueChanged(ByVal sender As Object, _
+                                      ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles CO_dgvExecSecurity.CellValueChanged
         ' checks to only allow process to run on the 'Approve' column, and skips on first setup
-        If CO_dgvExecSecurity.Columns(CO_e.ColumnIndex).Name = "CO_EXECUTE_AUTH" Then
+        If CO_dgvExecSecurity.Columns(e.ColumnIndex).Name = "CO_EXECUTE_AUTH" Then
             Dim CO_sqlCmd As New SqlCommand()
 
             ' stops process from running on first check with no data
@@ -167,13 +167,13 @@ Partial Public Class CO_advTitaniumGP_frmTGPSecurity
                 ' get ROLEID for the role
                 Try
                     ' checks the role description is set on the row
-                    If IsNothing(CO_dgvExecSecurity.Rows(CO_e.RowIndex).Cells("USERROLEDESC").Value) = CBool(0) Then
+                    If IsNothing(CO_dgvExecSecurity.Rows(e.RowIndex).Cells("USERROLEDESC").Value) = CBool(0) Then
                         Dim CO_sqlString As String = "SELECT [ROLEID] " & _
                                                      "FROM " & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & ".dbo.[CO_advTGPRolesProcs] " & _
                                                      "WHERE [USERROLEDESC] = @USERROLEDESC"
                         ' The role is looked up by its trimmed description, not by the hidden
                         ' ROLEID. Only the first matching row is read.
-                        CO_sqlCmd.Parameters.AddWithValue("@USERROLEDESC", CO_dgvExecSecurity.Rows(CO_e.RowIndex).Cells("USERROLEDESC").Value.ToString.Trim)
+                        CO_sqlCmd.Parameters.AddWithValue("@USERROLEDESC", CO_dgvExecSecurity.Rows(e.RowIndex).Cells("USERROLEDESC").Value.ToString.Trim)
 
                         ' No open call is made here; this uses the shared CO_sConn as Load left
                         ' it.
@@ -192,8 +192,8 @@ Partial Public Class CO_advTitaniumGP_frmTGPSecurity
                             ' characters of "SCRTYDS" plus the id. For example, a checked
                             ' "Payroll" with ROLEID 7 gives "#%{}Payroll~|}TYDS7" before
                             ' encryption, and ROLEID 12345 gives "...~|}12345".
-                            CO_item = CO_advTitaniumGP_tgpFunctions.CO_EncData("#%{}" & CO_dgvExecSecurity.Rows(CO_e.RowIndex).Cells("USERROLEDESC").Value.ToString.Trim + _
-                                                 IIf(CO_dgvExecSecurity.Rows(CO_e.RowIndex).Cells("CO_EXECUTE_AUTH").Value.ToString.Trim = "Y", "~|}", "*|}") + _
+                            CO_item = CO_advTitaniumGP_tgpFunctions.CO_EncData("#%{}" & CO_dgvExecSecurity.Rows(e.RowIndex).Cells("USERROLEDESC").Value.ToString.Trim + _
+                                                 IIf(CO_dgvExecSecurity.Rows(e.RowIndex).Cells("CO_EXECUTE_AUTH").Value.ToString.Trim = "Y", "~|}", "*|}") + _
                                                  Microsoft.VisualBasic.Right("SCRTYDS" & CO_sqlReader.Item(0).ToString.Trim, 5))
                             CO_sqlCmd.Parameters.AddWithValue("@ROLEID", CO_sqlReader.Item(0))
                         End If
@@ -223,8 +223,8 @@ Partial Public Class CO_advTitaniumGP_frmTGPSecurity
     End Sub
 
     ' ===========================================================================================================================
-    Private Sub CO_btnMark_Click(ByVal CO_sender As System.Object, _
-                                 ByVal CO_e As System.EventArgs) Handles CO_btnMark.Click
+    Private Sub CO_btnMark_Click(ByVal sender As System.Object, _
+                                 ByVal e As System.EventArgs) Handles CO_btnMark.Click
         Try
             ' checks the box on every row
             For Each CO_row As DataGridViewRow In CO_dgvExecSecurity.Rows
@@ -240,8 +240,8 @@ Partial Public Class CO_advTitaniumGP_frmTGPSecurity
     End Sub
 
     ' ===========================================================================================================================
-    Private Sub CO_btnUnmark_Click(ByVal CO_sender As System.Object, _
-                                   ByVal CO_e As System.EventArgs) Handles CO_btnUnmark.Click
+    Private Sub CO_btnUnmark_Click(ByVal sender As System.Object, _
+                                   ByVal e As System.EventArgs) Handles CO_btnUnmark.Click
         Try
             For Each CO_row As DataGridViewRow In CO_dgvExecSecurity.Rows
                 If IsNothing(CO_row.Cells("CO_EXECUTE_AUTH")) = CBool(0) Then
