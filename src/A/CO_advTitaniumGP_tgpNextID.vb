@@ -10,7 +10,7 @@ Namespace A
 Public Class CO_advTitaniumGP_tgpNextID
 
     '------ Customer ------
-    Public Shared Sub CO_NextCustID(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_NextCustID(ByVal sender As Object, ByVal e As EventArgs)
 
         ' Left at its default Color value; the three check messages pass it unchanged, and only
         ' the error path passes Red.
@@ -65,7 +65,7 @@ Public Class CO_advTitaniumGP_tgpNextID
 
     End Sub
     '------ Employee ------
-    Public Shared Sub CO_NextEmplID(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_NextEmplID(ByVal sender As Object, ByVal e As EventArgs)
 
         ' Same three checks and window reuse as CO_NextCustID, using CO_fNextEmplID and Employee
         ' Maintenance.
@@ -112,7 +112,7 @@ Public Class CO_advTitaniumGP_tgpNextID
     End Sub
 
     '------ Vendor ------
-    Public Shared Sub CO_NextVendorID(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_NextVendorID(ByVal sender As Object, ByVal e As EventArgs)
 
         ' Same checks and window reuse as CO_NextCustID, using CO_fNextVendID and Vendor
         ' Maintenance.
@@ -158,7 +158,7 @@ Public Class CO_advTitaniumGP_tgpNextID
 
     End Sub
     '------ Sales Prospect ------
-    Public Shared Sub CO_NextProspectID(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_NextProspectID(ByVal sender As Object, ByVal e As EventArgs)
 
         ' Same checks and window reuse as CO_NextCustID, using CO_fNextProspectID and Prospect
         ' Maintenance.
@@ -204,7 +204,7 @@ Public Class CO_advTitaniumGP_tgpNextID
 
     End Sub
     '------ Item ------
-    Public Shared Sub CO_NextItemID(ByVal e As Object, ByVal g As EventArgs)
+    Public Shared Sub CO_NextItemID(ByVal sender As Object, ByVal e As EventArgs)
 
         ' Same checks and window reuse as CO_NextCustID, using CO_fNextItemID and Item
         ' Maintenance.
