@@ -25,7 +25,7 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
         Dim fCat As Short = 11
         Dim fSup As Short = 15
         Dim fDpt As Short = 11
-        Dim lText As String = ""
+        Dim typedText As String = ""
 
         If CO_advTitaniumGP_TitaniumGP.CO_FreeVersion Then
         Else
@@ -52,11 +52,11 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
                     Else
                         Dim fSearch As String = Replace(Replace(CO_txtSearchCode.Text, vbTab, ""), "'", "", , , CompareMethod.Text)
 
-                        Dim fFields() As String = Split(fSearch, ",", , CompareMethod.Text)
+                        Dim searchTerms() As String = Split(fSearch, ",", , CompareMethod.Text)
                         Dim fSearchParty As String = ""
-                        Dim lPos As Integer = 0
-                        For Each fFieldParty In fFields
-                            fSearchParty = fSearchParty & "'" & fFieldParty & "'" + ","
+                        Dim caretPosition As Integer = 0
+                        For Each searchTerm In searchTerms
+                            fSearchParty = fSearchParty & "'" & searchTerm & "'" + ","
                         Next
                         fSearchParty = Mid(fSearchParty, 1, Len(fSearchParty) - 1)
                         Dim fSQL As String = ""
@@ -144,8 +144,8 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
                         Dim fDataExists As Boolean = False
                         Dim fRows As Integer = 0
                         CO_fSearchList.lstSearchList.Items.Clear()
-                        lText = CO_txtSearchCode.Text
-                        lPos = CO_txtSearchCode.SelectionStart
+                        typedText = CO_txtSearchCode.Text
+                        caretPosition = CO_txtSearchCode.SelectionStart
                         fRows = 0
                         While CO_sReader.Read
                             CO_fSearchList.lstSearchList.Groups.Add(CO_sReader("SORT").ToString.Trim, CO_sReader("SORT").ToString.Trim)
@@ -162,8 +162,8 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
                             CO_fSearchList.Left = Me.Left + CO_txtSearchCode.Left + 11
                             CO_fSearchList.Top = Me.Top + CO_txtSearchCode.Top + CO_txtSearchCode.Height + 25
                             Me.Focus()
-                            CO_txtSearchCode.Text = lText
-                            CO_txtSearchCode.SelectionStart = lPos
+                            CO_txtSearchCode.Text = typedText
+                            CO_txtSearchCode.SelectionStart = caretPosition
                             CO_txtSearchCode.Focus()
                         Else
                             CO_fSearchList.lstSearchList.Items.Clear()
@@ -205,7 +205,7 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
             Catch eError2 As Exception
                 If CO_sReader IsNot Nothing AndAlso Not CO_sReader.IsClosed Then CO_sReader.Close()
                 CO_txtSearchCode.Text = ""
-                MessageBox.Show("Error calling SearchList" & vbCrLf & lText & vbCrLf & eError2.Message & vbCrLf & "Tell advTGP Support", "Error Form (advTGP_CO_ExecSearch)", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                MessageBox.Show("Error calling SearchList" & vbCrLf & typedText & vbCrLf & eError2.Message & vbCrLf & "Tell advTGP Support", "Error Form (advTGP_CO_ExecSearch)", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Try
         End If
     End Sub
