@@ -18,13 +18,6 @@ Partial Public Class CO_advTitaniumGP_frmMenuCode
     End Sub
 
     Public Sub CO_ExecSearch()
-        Dim fScr As String = ""
-        Dim fTip As String = ""
-        Dim fSKU As Short = 31
-        Dim fDES As Short = 101
-        Dim fCat As Short = 11
-        Dim fSup As Short = 15
-        Dim fDpt As Short = 11
         Dim typedText As String = ""
 
         If CO_advTitaniumGP_TitaniumGP.CO_FreeVersion Then
