@@ -2,9 +2,8 @@ Namespace A
 Public Class CO_advTitaniumGP_frmProgressBar
 
 
-    'VM-1089 - Pasting copied records in a grid extremely slow
     Public CO_Message As String = ""
-    'VM-1089 - Pasting copied records in a grid extremely slow
+    ' Set when the form runs on its own thread, so it closes through CO_CloseMe.
     Public CO_InAThread As Boolean = False
     Public CO_FormTitle As String = ""
 
@@ -16,7 +15,7 @@ Public Class CO_advTitaniumGP_frmProgressBar
         Try
             ' Stops the timer while a tick runs. It is re-enabled only while the paste is still
             ' running, so polling ends once "Done" is seen.
-            Me.CO_Timer1.Enabled = False 'VM-1089 - Pasting copied records in a grid extremely slow
+            Me.CO_Timer1.Enabled = False
             If CO_advTitaniumGP_TitaniumGP.CO_tgpPasteRecords = "Done" Then
                 ' Clears the shared status so the next progress window does not close at once.
                 CO_advTitaniumGP_TitaniumGP.CO_tgpPasteRecords = ""
@@ -27,10 +26,10 @@ Public Class CO_advTitaniumGP_frmProgressBar
                 End If
             Else
                 Me.CO_lblMessage.Text = CO_advTitaniumGP_TitaniumGP.CO_tgpPasteRecords
-                Me.CO_Timer1.Enabled = True 'VM-1089 - Pasting copied records in a grid extremely slow
+                Me.CO_Timer1.Enabled = True
             End If
         Catch ex As Exception
-            'VM-1089 - Pasting copied records in a grid extremely slow
+            ' A failed poll is ignored; the timer then stays off.
         End Try
     End Sub
     ''' <summary>
