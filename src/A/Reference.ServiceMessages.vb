@@ -1,5 +1,5 @@
 ' The message contracts that the service clients of Reference.EmailAndUpdates.vb and
-' Reference.LicenseAndSubscriptions.vb send and receive and that the first commit does not hold; written after their
+' Reference.LicenseAndSubscriptions.vb send and receive, written after their
 ' siblings there.
 Namespace A
 
