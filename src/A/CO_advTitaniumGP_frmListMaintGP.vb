@@ -331,14 +331,14 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
         Call CO_DeleteListRecord()
     End Sub
     Private Sub CO_btnCustomer_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim CO_SOPNumber As String
+        Dim customerNumber As String
         Dim ex1 As Exception
         Dim result As DialogResult
 
         If CO_ReturnToCustomerLookup = True Then
             Try
-                CO_SOPNumber = CO_advTitaniumGP_TitaniumGP.CO_CustomerLookupForm.CustomerLookup.CustomerLookupScroll.CustomerNumber.Value
-                CO_advTitaniumGP_TitaniumGP.CO_fShowList.CO_txtCustomer.Text = CO_SOPNumber
+                customerNumber = CO_advTitaniumGP_TitaniumGP.CO_CustomerLookupForm.CustomerLookup.CustomerLookupScroll.CustomerNumber.Value
+                CO_advTitaniumGP_TitaniumGP.CO_fShowList.CO_txtCustomer.Text = customerNumber
                 CO_IsChanged = True
 
                 CO_ReturnToCustomerLookup = False
@@ -355,12 +355,12 @@ Partial Public Class CO_advTitaniumGP_frmListMaintGP
     End Sub
 
     Public Sub CO_CustomerLookup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnCustomer.Click
-        Dim CO_SOPNumber As String
+        Dim customerNumber As String
         Dim ex1 As Exception
         Dim result As DialogResult
 
         Try
-            CO_SOPNumber = CO_txtCustomer.Text
+            customerNumber = CO_txtCustomer.Text
 
             ' Arms the flag so the next customer number from the lookup is accepted.
             CO_ReturnToCustomerLookup = True
