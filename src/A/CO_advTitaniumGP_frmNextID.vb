@@ -62,46 +62,46 @@ Public Class CO_advTitaniumGP_frmNextID
 
             'Last ID
             CO_SqlCommand.CommandTimeout = 0
-            Dim AO_SqlDataReader As SqlDataReader = CO_SqlCommand.ExecuteReader()
+            Dim reader As SqlDataReader = CO_SqlCommand.ExecuteReader()
             ' With no row, Read returns False and the last ID box stays blank.
-            AO_SqlDataReader.Read()
-            If AO_SqlDataReader.HasRows Then
-                CO_tLastID.Text = AO_SqlDataReader("LastID").ToString
+            reader.Read()
+            If reader.HasRows Then
+                CO_tLastID.Text = reader("LastID").ToString
             End If
-            AO_SqlDataReader.Close()
+            reader.Close()
 
             'Configuration ID
             CO_SqlCommand.CommandText = "SELECT * FROM CO_NextIDConfig WHERE Entity = @Entity"
             CO_SqlCommand.Parameters.AddWithValue("@Entity", CO_Entity)
             CO_SqlCommand.CommandTimeout = 0
-            AO_SqlDataReader = CO_SqlCommand.ExecuteReader()
-            While AO_SqlDataReader.Read()
+            reader = CO_SqlCommand.ExecuteReader()
+            While reader.Read()
                 ' Every value comes back as text and is keyed by field name. Unknown names are
                 ' ignored. The leading-zeros setting is not among these fields, so it starts
                 ' unchecked on every open.
-                Select Case AO_SqlDataReader("NextIDField")
+                Select Case reader("NextIDField")
                     Case "NameBased"
                         ' Only the exact text "True" checks the box. Any other value leaves it
                         ' unchecked.
-                        CO_chkOnName.Checked = If(AO_SqlDataReader("FieldValue") = "True", True, False)
+                        CO_chkOnName.Checked = If(reader("FieldValue") = "True", True, False)
                     Case "NumberOfChars"
                         ' Val gives 0 for non-numeric text. A value outside the control's
                         ' Minimum..Maximum range (0..100 by default) throws. The catch below then
                         ' shows the error, and the rows after it are not applied.
-                        CO_nCharCount.Value = Val(AO_SqlDataReader("FieldValue").ToString)
+                        CO_nCharCount.Value = Val(reader("FieldValue").ToString)
                     Case "NumberOfDigits"
-                        CO_nDigitCount.Value = Val(AO_SqlDataReader("FieldValue").ToString)
+                        CO_nDigitCount.Value = Val(reader("FieldValue").ToString)
                     Case "ExcludeBefore"
-                        CO_tExcludeBefore.Text = AO_SqlDataReader("FieldValue").ToString
+                        CO_tExcludeBefore.Text = reader("FieldValue").ToString
                     Case "ExcludeAfter"
-                        CO_tExcludeAfter.Text = AO_SqlDataReader("FieldValue").ToString
+                        CO_tExcludeAfter.Text = reader("FieldValue").ToString
                     Case "ClassBased"
-                        CO_chkByClass.Checked = If(AO_SqlDataReader("FieldValue") = "True", True, False)
+                        CO_chkByClass.Checked = If(reader("FieldValue") = "True", True, False)
                     Case "Class"
-                        CO_tClass.Text = AO_SqlDataReader("FieldValue").ToString
+                        CO_tClass.Text = reader("FieldValue").ToString
                 End Select
             End While
-            AO_SqlDataReader.Close()
+            reader.Close()
             ' When the ID is name-based, focus goes to the name box so the user can type a name
             ' right away.
             If CO_chkOnName.Checked Then
@@ -187,13 +187,13 @@ Public Class CO_advTitaniumGP_frmNextID
             Dim CO_Param6 As SqlParameter = CO_SqlCommand.Parameters.AddWithValue("@bUseClass", CO_chkByClass.Checked)
             Dim CO_Param7 As SqlParameter = CO_SqlCommand.Parameters.AddWithValue("@sClass", CO_tClass.Text)
             Dim CO_Param9 As SqlParameter = CO_SqlCommand.Parameters.AddWithValue("@bAgainst", CO_chkAgainst.Checked)
-            Dim CO_Param10 As SqlParameter = CO_SqlCommand.Parameters.Add("@nNextID", SqlDbType.Decimal, 20, "")
-            CO_Param10.Direction = ParameterDirection.Output
+            Dim nextIdParameter As SqlParameter = CO_SqlCommand.Parameters.Add("@nNextID", SqlDbType.Decimal, 20, "")
+            nextIdParameter.Direction = ParameterDirection.Output
             CO_SqlCommand.CommandTimeout = 0
             Dim nRows As Integer = CO_SqlCommand.ExecuteNonQuery()
             ' A NULL output turns into an empty string. Focus then goes back to the name so the
             ' user can change the input and retry.
-            CO_tNextID.Text = CO_Param10.Value.ToString
+            CO_tNextID.Text = nextIdParameter.Value.ToString
             If Not CO_tNextID.Text.Trim = "" Then
                 CO_btnInsert.Select()
             Else
