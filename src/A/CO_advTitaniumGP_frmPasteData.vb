@@ -19,10 +19,10 @@ Public Class CO_advTitaniumGP_frmPasteData
 
     Private Sub CO_ExecuteResults()
         Dim _Cancel As Boolean = True
-        Dim oSplitPago As SplitContainer = Nothing
+        Dim parentSplit As SplitContainer = Nothing
         Dim oSplit As SplitContainer = Nothing
         Dim intTop As Integer = 25
-        Dim iSubFolder As Integer = 0
+        Dim resultSetCount As Integer = 0
         Dim oConnectionProyectos As New SqlClient.SqlConnection
         Dim oCommandProyectos As New SqlClient.SqlCommand
         Dim oPanelPadre As Panel
@@ -33,21 +33,21 @@ Public Class CO_advTitaniumGP_frmPasteData
         ' adding a grid. Each pass handles exactly one non-empty set.
         While (CO_sReaderResults.HasRows OrElse CO_sReaderResults.NextResult())
             Dim oDGV As New System.Windows.Forms.DataGridView
-            Dim oFe As New System.Windows.Forms.BindingSource
+            Dim gridBinding As New System.Windows.Forms.BindingSource
 
-            iSubFolder = iSubFolder + 1
+            resultSetCount = resultSetCount + 1
             Dim oDataTable As New System.Data.DataTable
             ' DataTable.Load reads the current result set to its end and leaves the reader on the
             ' next one, or closes it when none remain. That is why the loop exits on IsClosed
             ' below.
             oDataTable.Load(CO_sReaderResults)
 
-            oDGV.DataSource = oFe
-            oFe.DataSource = oDataTable
+            oDGV.DataSource = gridBinding
+            gridBinding.DataSource = oDataTable
             oDGV.Name = "dgvFetchResults"
             ' Name is the same for every grid so lookups by name work. Tag carries the 1-based
             ' result-set number.
-            oDGV.Tag = "dgvFetchResults" & iSubFolder.ToString.Trim
+            oDGV.Tag = "dgvFetchResults" & resultSetCount.ToString.Trim
             oDGV.EnableHeadersVisualStyles = False
 
             oDGV.AllowUserToAddRows = False
@@ -78,15 +78,15 @@ Public Class CO_advTitaniumGP_frmPasteData
             oSplitNuevo = New SplitContainer()
             oSplitNuevo.Orientation = Orientation.Horizontal
             oSplitNuevo.Name = "dvgExecute"
-            oSplitNuevo.Tag = "dvgExecute" & iSubFolder.ToString.Trim
+            oSplitNuevo.Tag = "dvgExecute" & resultSetCount.ToString.Trim
             oPanelPadre = CO_Panel1
             ' All splits share the name "dvgExecute", and each Panel2 holds at most one split. The
             ' lookup by name therefore walks the chain down to the deepest Panel2, where the new
             ' split is nested.
             If CO_Panel1.Controls("dvgExecute") IsNot Nothing Then
-                oSplitPago = CO_Panel1.Controls("dvgExecute")
-                oPanelPadre = oSplitPago.Panel2
-                Dim oPanelCorrect As Panel = oSplitPago.Panel2
+                parentSplit = CO_Panel1.Controls("dvgExecute")
+                oPanelPadre = parentSplit.Panel2
+                Dim oPanelCorrect As Panel = parentSplit.Panel2
                 While (oPanelCorrect.Controls("dvgExecute") IsNot Nothing)
                     oSplit = oPanelCorrect.Controls("dvgExecute")
                     oPanelCorrect = oSplit.Panel2
@@ -124,27 +124,27 @@ Public Class CO_advTitaniumGP_frmPasteData
 
         oPanelPadre = CO_Panel1
         If CO_Panel1.Controls("dvgExecute") IsNot Nothing Then
-            oSplitPago = CO_Panel1.Controls("dvgExecute")
+            parentSplit = CO_Panel1.Controls("dvgExecute")
             oSplit = CO_Panel1.Controls("dvgExecute")
             oPanelPadre = oSplit.Panel2
             Dim oPanelCorrect As Panel = oSplit.Panel2
             ' Each split gets an equal share of the panel height. For example, 420 pixels and 3
             ' result sets give 140. CInt rounds to the nearest even number on .5.
-            oSplit.SplitterDistance = CInt(CO_Panel1.Height / iSubFolder)
+            oSplit.SplitterDistance = CInt(CO_Panel1.Height / resultSetCount)
             While (oPanelCorrect.Controls("dvgExecute") IsNot Nothing)
-                ' On exit, oSplit is the deepest split and oSplitPago is its parent. With a single
+                ' On exit, oSplit is the deepest split and parentSplit is its parent. With a single
                 ' split, both are the same split.
-                oSplitPago = oSplit
+                parentSplit = oSplit
                 oSplit = oPanelCorrect.Controls("dvgExecute")
                 oPanelCorrect = oSplit.Panel2
                 oPanelPadre = oPanelCorrect
-                oSplit.SplitterDistance = CInt(CO_Panel1.Height / iSubFolder)
+                oSplit.SplitterDistance = CInt(CO_Panel1.Height / resultSetCount)
             End While
         End If
 
         ' The deepest split would leave an empty bottom pane. Its grid and label are moved up into
         ' the parent panel, and the split is removed.
-        If iSubFolder = 1 Then
+        If resultSetCount = 1 Then
             If oSplit IsNot Nothing Then
                 ' Adding a control to another collection takes it out of its old one, so this
                 ' moves the grid rather than copying it.
@@ -155,12 +155,12 @@ Public Class CO_advTitaniumGP_frmPasteData
                 CO_Panel1.Controls.Remove(oSplit)
             End If
         Else
-            If oSplitPago IsNot Nothing Then
-                oSplitPago.Panel2.Controls.Add(oSplit.Panel1.Controls("dgvFetchResults"))
-                oSplitPago.Panel2.Controls.Add(oSplit.Panel1.Controls("lblTotals"))
-                oSplitPago.Panel2.Controls("dgvFetchResults").Height = oSplitPago.Panel2.Height - 21
+            If parentSplit IsNot Nothing Then
+                parentSplit.Panel2.Controls.Add(oSplit.Panel1.Controls("dgvFetchResults"))
+                parentSplit.Panel2.Controls.Add(oSplit.Panel1.Controls("lblTotals"))
+                parentSplit.Panel2.Controls("dgvFetchResults").Height = parentSplit.Panel2.Height - 21
 
-                oSplitPago.Panel2.Controls.Remove(oSplit)
+                parentSplit.Panel2.Controls.Remove(oSplit)
             End If
         End If
     End Sub
@@ -173,19 +173,19 @@ Public Class CO_advTitaniumGP_frmPasteData
         Dim _Cancel As Boolean = True
         Dim oSplit As SplitContainer = Nothing
         Dim intTop As Integer = 25
-        Dim iSubFolder As Integer = 0
+        Dim resultSetCount As Integer = 0
 
         If CO_sReaderResults Is Nothing Then Exit Sub
         While (CO_sReaderResults.HasRows OrElse CO_sReaderResults.NextResult())
             Dim oDGV As New System.Windows.Forms.DataGridView
-            Dim oFe As New System.Windows.Forms.BindingSource
+            Dim gridBinding As New System.Windows.Forms.BindingSource
 
-            iSubFolder = iSubFolder + 1
+            resultSetCount = resultSetCount + 1
             Dim oDataTable As New System.Data.DataTable
             oDataTable.Load(CO_sReaderResults)
 
-            oDGV.DataSource = oFe
-            oFe.DataSource = oDataTable
+            oDGV.DataSource = gridBinding
+            gridBinding.DataSource = oDataTable
 
             oDGV.EnableHeadersVisualStyles = False
 
@@ -238,7 +238,7 @@ Public Class CO_advTitaniumGP_frmPasteData
 
             oDGV = Nothing
             oLbl = Nothing
-            oFe = Nothing
+            gridBinding = Nothing
             oDataTable = Nothing
             ' After Load, a closed reader means no result sets remain.
             If (CO_sReaderResults.IsClosed) Then Exit While
