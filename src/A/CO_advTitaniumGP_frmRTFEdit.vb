@@ -66,7 +66,7 @@ Public Class CO_advTitaniumGP_frmRTFEdit
         End If
         ' Focus goes back to the editor so typing continues at the selection after a toolbar
         ' click.
-        Dim bNothing As Boolean = Me.CO_RichTextBox1.Focus()
+        Me.CO_RichTextBox1.Focus()
     End Sub
 
     ' <summary>
@@ -104,7 +104,7 @@ Public Class CO_advTitaniumGP_frmRTFEdit
                                            Me.CO_RichTextBox1.SelectionFont.Style Or System.Drawing.FontStyle.Italic)
             End If
         End If
-        Dim bNothing As Boolean = Me.CO_RichTextBox1.Focus()
+        Me.CO_RichTextBox1.Focus()
     End Sub
 
     Private Sub CO_FontButton_Click(ByVal sender As System.Object, _
@@ -120,7 +120,7 @@ Public Class CO_advTitaniumGP_frmRTFEdit
         Dim dr As DialogResult = FontDialog1.ShowDialog()
 
         Me.CO_RichTextBox1.SelectionFont = FontDialog1.Font
-        Dim bNothing As Boolean = Me.CO_RichTextBox1.Focus()
+        Me.CO_RichTextBox1.Focus()
     End Sub
 
     Private Sub CO_ChangeFontColorButton_Click(ByVal sender As System.Object, _
@@ -135,7 +135,7 @@ Public Class CO_advTitaniumGP_frmRTFEdit
         Dim dr As DialogResult = ColorDialog1.ShowDialog()
         Me.CO_RichTextBox1.SelectionColor = ColorDialog1.Color
 
-        Dim bNothing As Boolean = Me.CO_RichTextBox1.Focus()
+        Me.CO_RichTextBox1.Focus()
     End Sub
 
     Private Sub CO_ChangeHighliterColorButton_Click(ByVal sender As System.Object, _
@@ -149,7 +149,7 @@ Public Class CO_advTitaniumGP_frmRTFEdit
         ' Display the dialog and update the value of the RichTextBox.
         Dim dr As DialogResult = ColorDialog1.ShowDialog()
         Me.CO_RichTextBox1.SelectionBackColor = ColorDialog1.Color
-        Dim bNothing As Boolean = Me.CO_RichTextBox1.Focus()
+        Me.CO_RichTextBox1.Focus()
 
     End Sub
 
@@ -183,7 +183,7 @@ ByVal e As System.EventArgs) Handles CO_btnRedo.Click
 
 
         Me.CO_RichTextBox1.Redo()
-        Dim bNothing As Boolean = Me.CO_RichTextBox1.Focus()
+        Me.CO_RichTextBox1.Focus()
 
     End Sub
 
@@ -203,7 +203,7 @@ ByVal e As System.EventArgs) Handles CO_btnIncrease.Click
 
         End Try
 
-        Dim bNothing As Boolean = Me.CO_RichTextBox1.Focus()
+        Me.CO_RichTextBox1.Focus()
 
     End Sub
 
@@ -223,7 +223,7 @@ ByVal e As System.EventArgs) Handles CO_btnDecrease.Click
 
         End Try
 
-        Dim bNothing As Boolean = Me.CO_RichTextBox1.Focus()
+        Me.CO_RichTextBox1.Focus()
     End Sub
 
 
