@@ -15,22 +15,22 @@ Public Class CO_advTitaniumGP_frmSQLObjects
 
     Private Sub CO_frmSQLObjects_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim I As Integer
-        Dim sSQL As SqlCommand
+        Dim companiesCommand As SqlCommand
         Dim SQLReader As SqlDataReader
 
-        sSQL = New SqlCommand
+        companiesCommand = New SqlCommand
         CO_chkSelectAll.Checked = False
 
         CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(False)
-        sSQL.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
-        sSQL.CommandType = CommandType.Text
-        sSQL.CommandText = "SELECT * FROM [DYNAMICS]..[SY01500] WHERE [INTERID] <> @SystemDatabase "
+        companiesCommand.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
+        companiesCommand.CommandType = CommandType.Text
+        companiesCommand.CommandText = "SELECT * FROM [DYNAMICS]..[SY01500] WHERE [INTERID] <> @SystemDatabase "
         ' Concatenating with "" turns Nothing into an empty string, so the parameter always
         ' carries a value.
-        sSQL.Parameters.AddWithValue("@SystemDatabase", CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "")
+        companiesCommand.Parameters.AddWithValue("@SystemDatabase", CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "")
         ' A timeout of 0 makes the query wait with no time limit.
-        sSQL.CommandTimeout = 0
-        SQLReader = sSQL.ExecuteReader
+        companiesCommand.CommandTimeout = 0
+        SQLReader = companiesCommand.ExecuteReader
 
         Do While SQLReader.Read
             'Create Row
@@ -79,7 +79,7 @@ Public Class CO_advTitaniumGP_frmSQLObjects
         Dim CO_Databases As String
         Dim I As Integer
         Dim CO_clsTitaniumGP As New CO_advTitaniumGP_TGPConfig
-        Dim btnColor As System.Drawing.Color
+        Dim statusColor As System.Drawing.Color
 
         'Final User Warning Before SQL Objects Are Imported
         CO_CreateSampleData = False
@@ -109,7 +109,7 @@ Public Class CO_advTitaniumGP_frmSQLObjects
             If Not CO_clsTitaniumGP.CO_CreateSQLObjects(CO_Databases, CO_CreateSampleData) Then
 
                 'Warning Message
-                CO_advMessage("ERRORS WERE ENCOUNTERED WHERE TITANIUM GP WAS NOT INSTALLED PROPERLY. PLEASE TALK TO YOUR FRIENDLY CONSULTANT AND REPORT THE FOLLOWING ERROR(S): " & Mid(CO_clsTitaniumGP.CO_ErrorMessage, 3, 1000), "Error", False, False, "", btnColor, "error")
+                CO_advMessage("ERRORS WERE ENCOUNTERED WHERE TITANIUM GP WAS NOT INSTALLED PROPERLY. PLEASE TALK TO YOUR FRIENDLY CONSULTANT AND REPORT THE FOLLOWING ERROR(S): " & Mid(CO_clsTitaniumGP.CO_ErrorMessage, 3, 1000), "Error", False, False, "", statusColor, "error")
 
             Else
 
