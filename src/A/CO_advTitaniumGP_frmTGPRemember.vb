@@ -8,7 +8,7 @@ Partial Public Class CO_advTitaniumGP_frmTGPRemember
     End Sub
 
     Private Sub CO_frmTGPRemember_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim dgvs As DataGridViewCellStyle
+        Dim alternatingRowStyle As DataGridViewCellStyle
 
         Dim cmd As New SqlClient.SqlCommand
 
@@ -20,12 +20,12 @@ Partial Public Class CO_advTitaniumGP_frmTGPRemember
         cmd.CommandText = "select table_name from INFORMATION_SCHEMA.COLUMNS group by table_name"
         cmd.CommandTimeout = CO_advTitaniumGP_TitaniumGP.CO_TGPSQLTimeout
 
-        Dim cds As SqlClient.SqlDataReader
-        cds = cmd.ExecuteReader
-        While cds.Read
-            Me.CO_cmbTables.Items.Add(cds(0))
+        Dim tableNamesReader As SqlClient.SqlDataReader
+        tableNamesReader = cmd.ExecuteReader
+        While tableNamesReader.Read
+            Me.CO_cmbTables.Items.Add(tableNamesReader(0))
         End While
-        cds.Close()
+        tableNamesReader.Close()
         cmd = Nothing
 
         ' Start is midnight yesterday, because the round trip through a short date string drops
@@ -33,13 +33,13 @@ Partial Public Class CO_advTitaniumGP_frmTGPRemember
         Me.CO_dtStartDate.Value = (Today.AddDays(-1)).ToShortDateString
         Me.CO_dtEndDate.Value = (Today.AddDays(1)).AddSeconds(-1)
 
-        dgvs = New DataGridViewCellStyle
-        dgvs.BackColor = Color.FromArgb(220, 220, 220)
+        alternatingRowStyle = New DataGridViewCellStyle
+        alternatingRowStyle.BackColor = Color.FromArgb(220, 220, 220)
         Me.CO_dgvRemember.EnableHeadersVisualStyles = False
         Me.CO_dgvRemember.ColumnHeadersDefaultCellStyle.BackColor = Color.LightBlue
         ' This overrides the copy mode set in the designer.
         Me.CO_dgvRemember.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithAutoHeaderText
-        Me.CO_dgvRemember.AlternatingRowsDefaultCellStyle = dgvs
+        Me.CO_dgvRemember.AlternatingRowsDefaultCellStyle = alternatingRowStyle
         AddHandler Me.CO_dgvRemember.RowPostPaint, AddressOf CO_dvgs_RowPostPaint
     End Sub
 
@@ -47,16 +47,16 @@ Partial Public Class CO_advTitaniumGP_frmTGPRemember
 #Region "Button Events"
     Private Sub CO_btnExecute_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnExecute.Click
         Dim EndDate As Date
-        Dim PreviousValue As Date
-        Dim dr As System.Data.DataTable
+        Dim startDate As Date
+        Dim historyTable As System.Data.DataTable
         Dim cmd As SqlClient.SqlCommand
         Dim KeyFields As String
-        Dim drGP As SqlClient.SqlDataReader
+        Dim historyReader As SqlClient.SqlDataReader
         Dim ex As Exception
         Dim clrForeColor As Color
 
         cmd = New SqlClient.SqlCommand
-        dr = New DataTable
+        historyTable = New DataTable
         Try
             KeyFields = ""
             ' Only field names from column 0 are joined; the Value column is not read. Fields A
@@ -70,9 +70,9 @@ Partial Public Class CO_advTitaniumGP_frmTGPRemember
             Next
             ' An unchecked picker falls back to a fixed outer bound instead of its shown value.
             If CO_dtStartDate.Checked Then
-                PreviousValue = CO_dtStartDate.Value
+                startDate = CO_dtStartDate.Value
             Else
-                PreviousValue = "1900-01-01"
+                startDate = "1900-01-01"
             End If
             If CO_dtEndDate.Checked Then
                 EndDate = CO_dtEndDate.Value
@@ -88,7 +88,7 @@ Partial Public Class CO_advTitaniumGP_frmTGPRemember
 
             ' The placeholder is replaced in the command text itself before any parameters are
             ' bound.
-            cmd.CommandText = CO_advTitaniumGP_gsReqTable.Replace(CO_advTitaniumGP_gsResultPatternKeyFields, CStr(CO_advTitaniumGP_tgpFunctions.CO_TGPOldValue()))
+            cmd.CommandText = CO_RememberQuery.Replace(CO_HistoryStorePlaceholder, CStr(CO_advTitaniumGP_tgpFunctions.CO_TGPOldValue()))
 
             cmd.Parameters.Add("@CO_advTitaniumGP_gsTable", SqlDbType.NVarChar)
             cmd.Parameters("@CO_advTitaniumGP_gsTable").Direction = ParameterDirection.Input
@@ -101,7 +101,7 @@ Partial Public Class CO_advTitaniumGP_frmTGPRemember
             cmd.Parameters.Add("@CO_advTitaniumGP_gsPreviousValue", SqlDbType.NVarChar).Direction = ParameterDirection.Input
             ' The dates are sent as text without a time. An end value of 23:59:59 becomes that
             ' day's date alone. MMM uses the invariant culture's month abbreviations.
-            cmd.Parameters("@CO_advTitaniumGP_gsPreviousValue").Value = PreviousValue.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture)
+            cmd.Parameters("@CO_advTitaniumGP_gsPreviousValue").Value = startDate.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture)
 
             cmd.Parameters.Add("@CO_advTitaniumGP_gsEndDate", SqlDbType.NVarChar).Direction = ParameterDirection.Input
             cmd.Parameters("@CO_advTitaniumGP_gsEndDate").Value = EndDate.ToString("dd-MMM-yyyy", System.Globalization.CultureInfo.InvariantCulture)
@@ -110,18 +110,18 @@ Partial Public Class CO_advTitaniumGP_frmTGPRemember
             cmd.Parameters("@CO_advTitaniumGP_giValue").Direction = ParameterDirection.Input
             cmd.Parameters("@CO_advTitaniumGP_giValue").Value = 1
 
-            drGP = cmd.ExecuteReader
-            dr.Clear()
+            historyReader = cmd.ExecuteReader
+            historyTable.Clear()
             ' Binding and then unbinding drops the previous table's columns before the new reader
             ' is loaded. AutoGenerateColumns can then build columns for whatever the new query
             ' returns.
-            CO_dgvRemember.DataSource = dr
+            CO_dgvRemember.DataSource = historyTable
             CO_dgvRemember.DataSource = Nothing
-            dr.Load(drGP)
+            historyTable.Load(historyReader)
             CO_dgvRemember.AutoGenerateColumns = True
-            CO_dgvRemember.DataSource = dr
+            CO_dgvRemember.DataSource = historyTable
             CO_dgvRemember.Refresh()
-            drGP.Close()
+            historyReader.Close()
             cmd = Nothing
             If CO_dgvRemember.Columns.Count > 1 Then
                 CO_dgvRemember.Columns(1).Width = 170
@@ -140,8 +140,8 @@ Partial Public Class CO_advTitaniumGP_frmTGPRemember
         Catch ex
             CO_advTitaniumGP_TitaniumGP.CO_advMessage("Error: " & ex.Message, "Custom Code (Execute Button Event)", True, False, "", clrForeColor, "Component")
         Finally
-            If drGP IsNot Nothing AndAlso Not drGP.IsClosed Then
-                drGP.Close()
+            If historyReader IsNot Nothing AndAlso Not historyReader.IsClosed Then
+                historyReader.Close()
             End If
         End Try
     End Sub
@@ -190,7 +190,7 @@ Partial Public Class CO_advTitaniumGP_frmTGPRemember
 #End Region
     Private Sub CO_GetKeyFields()
         Dim cmd As SqlClient.SqlCommand
-        Dim drGP As SqlClient.SqlDataReader
+        Dim keyFieldsReader As SqlClient.SqlDataReader
         Dim ex As Exception
         Dim clrForeColor As Color
 
@@ -210,11 +210,11 @@ Partial Public Class CO_advTitaniumGP_frmTGPRemember
             cmd.CommandText = "select column_name from INFORMATION_SCHEMA.COLUMNS where TABLE_NAME = @TableName and IS_NULLABLE='NO' group by column_name"
             cmd.Parameters.AddWithValue("@TableName", CO_cmbTables.Text.Trim)
 
-            drGP = cmd.ExecuteReader
-            While drGP.Read
-                CO_dgvPrimaryKeyFields.Rows.Add(drGP(0), "")
+            keyFieldsReader = cmd.ExecuteReader
+            While keyFieldsReader.Read
+                CO_dgvPrimaryKeyFields.Rows.Add(keyFieldsReader(0), "")
             End While
-            drGP.Close()
+            keyFieldsReader.Close()
             cmd = Nothing
 
             If CO_dgvPrimaryKeyFields.ColumnCount > 1 Then
