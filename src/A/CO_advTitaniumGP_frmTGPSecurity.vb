@@ -81,8 +81,8 @@ Partial Public Class CO_advTitaniumGP_frmTGPSecurity
 
             ' These names come from the query's field names, because the grid builds its columns
             ' from the bound table. Renaming a field in the SELECT breaks these lookups.
-            CO_dgvExecSecurity.Columns("EXECUTE_AUTH").Visible = CBool(0)                      '### PJ006
-            CO_dgvExecSecurity.Columns("ROLEID").Visible = CBool(0)                            '### PJ006
+            CO_dgvExecSecurity.Columns("EXECUTE_AUTH").Visible = CBool(0)
+            CO_dgvExecSecurity.Columns("ROLEID").Visible = CBool(0)
 
             '------------------------------------------------------------------------------------------
             ' add a new 'Execute_Auth' field, used for approval
