@@ -87,20 +87,20 @@ Partial Public Class CO_advTitaniumGP_frmTGPSecurity
             '------------------------------------------------------------------------------------------
             ' add a new 'Execute_Auth' field, used for approval
             '------------------------------------------------------------------------------------------
-            Dim CO_GLcheckBoxCol As New DataGridViewCheckBoxColumn()
+            Dim CO_executeAuthColumn As New DataGridViewCheckBoxColumn()
             ' The handlers and both buttons find this column by name. It is unbound, so its values
             ' live only in the grid.
-            CO_GLcheckBoxCol.Name = "CO_EXECUTE_AUTH"
-            CO_GLcheckBoxCol.HeaderText = "CO_EXECUTE_AUTH"
+            CO_executeAuthColumn.Name = "CO_EXECUTE_AUTH"
+            CO_executeAuthColumn.HeaderText = "CO_EXECUTE_AUTH"
             ' The cells hold the strings "" or "Y", not Booleans. CellValueChanged tests for "Y"
             ' when it builds the record.
-            CO_GLcheckBoxCol.FalseValue = ""
-            CO_GLcheckBoxCol.TrueValue = "Y"
+            CO_executeAuthColumn.FalseValue = ""
+            CO_executeAuthColumn.TrueValue = "Y"
             ' 4.5 * 20 = 90 pixels.
-            CO_GLcheckBoxCol.Width = (4.5 * 20)
+            CO_executeAuthColumn.Width = (4.5 * 20)
 
             'This code causes a 'CellValueChanged' event
-            Dim CO_addCheckBoxResult As Integer = CO_dgvExecSecurity.Columns.Add(CO_GLcheckBoxCol)
+            Dim CO_addCheckBoxResult As Integer = CO_dgvExecSecurity.Columns.Add(CO_executeAuthColumn)
             CO_dgvExecSecurity.Columns("CO_EXECUTE_AUTH").Width = (4.5 * 20)
 
             ' populate the new "Approve_true/false" column based on user records
