@@ -65,20 +65,20 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
 
 
             'add the checkbox column at the end of the table
-            Dim combo As New DataGridViewCheckBoxColumn
+            Dim accessCheckColumn As New DataGridViewCheckBoxColumn
             'name the checkbox column
-            combo.Name = "CO_SY"
+            accessCheckColumn.Name = "CO_SY"
             'give a column header for the check box
-            combo.HeaderText = "CO_SY"
+            accessCheckColumn.HeaderText = "CO_SY"
             ' These strings match what the Mark and Unmark buttons and the save handler write and
             ' compare against.
-            combo.FalseValue = ""
-            combo.TrueValue = "True"
-            combo.Width = 70
+            accessCheckColumn.FalseValue = ""
+            accessCheckColumn.TrueValue = "True"
+            accessCheckColumn.Width = 70
 
 
             'actually add the column to the dgv
-            Dim ii As Integer = CO_dgvExecSecurity.Columns.Add(combo)
+            Dim ii As Integer = CO_dgvExecSecurity.Columns.Add(accessCheckColumn)
 
             CO_dgvExecSecurity.Columns("CO_SY").Width = 70
 
@@ -86,12 +86,12 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
                 c.Cells("CO_SY").Value = ""
                 ' Rows with no detail row hold DBNull, whose text is empty, so they stay unticked.
                 If c.Cells("sy00501_Security2").Value.ToString.Trim <> "" = True Then
-                    Dim SYo As String = c.Cells("sy00501_Security2").Value.ToString.Trim
-                    SYo = CO_advTitaniumGP_tgpFunctions.CO_DecData(SYo)
+                    Dim securityEntry As String = c.Cells("sy00501_Security2").Value.ToString.Trim
+                    securityEntry = CO_advTitaniumGP_tgpFunctions.CO_DecData(securityEntry)
                     ' The user ID prefix is removed before looking for the "True" flag.
-                    SYo = SYo.Replace(CO_advTitaniumGP_TitaniumGP.CO_UserID, "")
+                    securityEntry = securityEntry.Replace(CO_advTitaniumGP_TitaniumGP.CO_UserID, "")
 
-                    If SYo.Contains("True") Then
+                    If securityEntry.Contains("True") Then
                         c.Cells("CO_SY").Value = "True"
                     End If
                 End If
@@ -190,10 +190,10 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
     ''' reported to the user.
     ''' </summary>
     Private Sub CO_btnMark_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnMark.Click
-        Dim securitycontrol As DataGridViewRow
+        Dim securityRow As DataGridViewRow
         Try
-            For Each securitycontrol In CO_dgvExecSecurity.Rows
-                securitycontrol.Cells("CO_SY").Value = "True"
+            For Each securityRow In CO_dgvExecSecurity.Rows
+                securityRow.Cells("CO_SY").Value = "True"
             Next
         Catch ex As Exception
             CO_advTitaniumGP_TitaniumGP.CO_advMessage(CO_ErrorMsg & ex.Message, "Screen: advTitaniumGP_frmSQLLibrary: Sub CO_btnMark_Click", CO_SQLMessageBox, CO_vbCriticalSqlMessageBox)
@@ -201,10 +201,10 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
     End Sub
 
     Private Sub CO_btnUnmark_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnUnmark.Click
-        Dim securitycontrol As DataGridViewRow
+        Dim securityRow As DataGridViewRow
         Try
-            For Each securitycontrol In CO_dgvExecSecurity.Rows
-                securitycontrol.Cells("CO_SY").Value = ""
+            For Each securityRow In CO_dgvExecSecurity.Rows
+                securityRow.Cells("CO_SY").Value = ""
             Next
         Catch ex As Exception
             CO_advTitaniumGP_TitaniumGP.CO_advMessage(CO_ErrorMsg & ex.Message, "Screen: advTitaniumGP_frmSQLLibrary: Sub CO_btnUnmark_Click", CO_SQLMessageBox, CO_vbCriticalSqlMessageBox)
