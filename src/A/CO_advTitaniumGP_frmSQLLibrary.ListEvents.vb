@@ -75,14 +75,14 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
             Co_SqlCommString = "SET NOEXEC ON;  " + Me.CO_txtTGPEScript.Text + "; SET NOEXEC OFF;"
             Co_SqlCommand.CommandText = Co_SqlCommString
             i = Co_SqlCommand.ExecuteNonQuery()
-        Catch sex As SqlException
+        Catch sqlEx As SqlException
             Dim err As SqlError
-            Dim err_temp As String
-            err_temp = "Script did not compile successfully.  Resulted in " + sex.Errors.Count.ToString + " error(s).  Error numbers and messages listed below."
-            For Each err In sex.Errors
-                err_temp = err_temp + err.Number.ToString + " " + err.Message + vbCrLf
+            Dim compileErrors As String
+            compileErrors = "Script did not compile successfully.  Resulted in " + sqlEx.Errors.Count.ToString + " error(s).  Error numbers and messages listed below."
+            For Each err In sqlEx.Errors
+                compileErrors = compileErrors + err.Number.ToString + " " + err.Message + vbCrLf
             Next
-            Dim Result As DialogResult = MessageBox.Show("Compile Error:  " + err_temp, "Returning to Form")
+            Dim Result As DialogResult = MessageBox.Show("Compile Error:  " + compileErrors, "Returning to Form")
         Catch ex As Exception
             MessageBox.Show("Not compiled:  " + ex.Message, "Returning to Form")
         Finally
@@ -104,13 +104,13 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
 
     Private Sub CO_btnActivate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnActivate.Click
         Dim Co_SpName As String
-        Dim Co_ListItem As Integer
+        Dim Co_ListIndex As Integer
         Dim Co_SqlCommand As SqlCommand
         Dim Co_SqlCommString As String
         Co_SqlCommand = New SqlCommand
         Try
             If Me.CO_lbStoredProcs.SelectedIndex >= 0 = True Then
-                Co_ListItem = Me.CO_lbStoredProcs.SelectedIndex
+                Co_ListIndex = Me.CO_lbStoredProcs.SelectedIndex
                 Co_SpName = Me.CO_lbStoredProcs.SelectedItem.ToString
                 Co_SqlCommString = "BEGIN IF NOT EXISTS(SELECT 1 FROM sys.procedures" + _
                         " WHERE Name = @SpName)" + _
@@ -122,7 +122,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
                 Co_SqlCommand.Parameters.AddWithValue("@SpName", Co_SpName)
                 Co_SqlCommand.ExecuteNonQuery()
                 Me.CO_lbActiveSPs.Items.Add(Co_SpName)
-                Me.CO_lbStoredProcs.Items.RemoveAt(Co_ListItem)
+                Me.CO_lbStoredProcs.Items.RemoveAt(Co_ListIndex)
                 Me.CO_cmbSecurity.Items.Add(Co_SpName)
             End If
         Catch ex As Exception
@@ -132,13 +132,13 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
 
     Private Sub CO_btnDeactivate_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CO_btnDeactivate.Click
         Dim Co_SpName As String
-        Dim Co_ListItem As Integer
+        Dim Co_ListIndex As Integer
         Dim Co_SqlCommand As SqlCommand
         Dim Co_SqlCommString As String
         Co_SqlCommand = New SqlCommand
         Try
             If Me.CO_lbActiveSPs.SelectedIndex >= 0 = True Then
-                Co_ListItem = Me.CO_lbActiveSPs.SelectedIndex
+                Co_ListIndex = Me.CO_lbActiveSPs.SelectedIndex
                 Co_SpName = Me.CO_lbActiveSPs.SelectedItem.ToString
                 Co_SqlCommString = "BEGIN IF NOT EXISTS(SELECT 1 FROM sys.procedures" + _
                         " WHERE Name = @SpName)" + _
@@ -151,7 +151,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
                 Dim Co_UpdateReturnValue As Integer
                 Co_UpdateReturnValue = Co_SqlCommand.ExecuteNonQuery()
                 Me.CO_lbStoredProcs.Items.Add(Co_SpName)
-                Me.CO_lbActiveSPs.Items.RemoveAt(Co_ListItem)
+                Me.CO_lbActiveSPs.Items.RemoveAt(Co_ListIndex)
                 Me.CO_cmbSecurity.Items.Remove(Co_SpName)
             End If
         Catch ex As Exception

@@ -19,7 +19,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
 #Region "[ Sql PropertyGrid ]"
 
 #Region "[ Get Procedure Description]"
-  Private Sub CO_GetSPDescription(ByVal e As String)
+  Private Sub CO_GetSPDescription(ByVal procedureName As String)
     Dim sSql As String
     Dim CO_SqlDescription As New SqlCommand
     Dim readerObj As SqlClient.SqlDataReader
@@ -41,7 +41,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
       CO_SqlDescription.CommandText = sSql
       CO_SqlDescription.CommandType = CommandType.Text
       ' A null name is sent as an empty string, which matches no object, so the label stays empty.
-      CO_SqlDescription.Parameters.AddWithValue("@Name", If(e, ""))
+      CO_SqlDescription.Parameters.AddWithValue("@Name", If(procedureName, ""))
       readerObj = CO_SqlDescription.ExecuteReader
       ' Every object-level property of the object yields a row, and only the first row read is
       ' shown.
