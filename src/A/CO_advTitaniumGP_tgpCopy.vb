@@ -59,7 +59,6 @@ Public Class CO_advTitaniumGP_tgpCopy
         CO_ScreenOver(CO_sWNPOPInvoices, CInt(CO_tnPOPInvoiceWindow.CurrencyViewButton.Value.ToString.Trim), CO_tnPOPInvoiceWindow.PopReceiptNumber.Value.ToString)
     End Sub
 
-    'Bug01 - Start
     'Inventory Item Transaction Entry
     Public Shared Sub CO_ITGridView(ByVal sender As Object, ByVal e As System.EventArgs)
         CO_ScreenOver(CO_sWNItemTransactionEntry, 16772, CO_tnInvTransactionWindow.IvDocumentType.Value.ToString, CO_tnInvTransactionWindow.IvDocumentNumber.Value.ToString)
@@ -102,14 +101,11 @@ Public Class CO_advTitaniumGP_tgpCopy
     Public Shared Sub CO_RMBatchGridView(ByVal sender As Object, ByVal e As System.EventArgs)
         CO_ScreenOver(CO_sWNRMBatch, 16800, CO_tnRMBatchWindow.BatchNumber.Value.ToString.Trim, CO_tnRMBatchWindow.Origin.Value.ToString.Trim)
     End Sub
-    'Bug01 - End
 
-    'Bug02 - Start
     'Quick Journal
     Public Shared Sub CO_QuickJournalGridView(ByVal sender As Object, ByVal e As System.EventArgs)
         CO_ScreenOver(CO_sWNQuickJournal, 16804, CO_tnQuickJournal.BusinessFormId.Value.ToString)
     End Sub
-    'Bug02 - End
 
     Public Shared Sub CO_ScreenOver(ByVal gridType As String, ByVal currencyCode As Integer, ByVal key1 As String, Optional ByVal key2 As String = "")
         Dim wholder2 As IntPtr
