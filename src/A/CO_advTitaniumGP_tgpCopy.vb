@@ -108,7 +108,7 @@ Public Class CO_advTitaniumGP_tgpCopy
     End Sub
 
     Public Shared Sub CO_ScreenOver(ByVal gridType As String, ByVal currencyCode As Integer, ByVal key1 As String, Optional ByVal key2 As String = "")
-        Dim wholder2 As IntPtr
+        Dim hostWindowHandle As IntPtr
         Dim sucessfully As Integer
         Dim repositionflag As Boolean
 
@@ -119,18 +119,18 @@ Public Class CO_advTitaniumGP_tgpCopy
         Dim intWidth As Integer
         Dim intHeight As Integer
         Dim frmattributes As Imaging.ImageAttributes
-        Dim pt As Size
-        Dim threshold As Rectangle
+        Dim captureSize As Size
+        Dim drawBounds As Rectangle
         Dim bmap As Bitmap
         Dim question As Integer
 
         Try
-            wholder2 = CO_GetWindowHandle(gridType)
+            hostWindowHandle = CO_GetWindowHandle(gridType)
             Try
-                repositionflag = CO_GetWindowRect(wholder2, CO_r)
+                repositionflag = CO_GetWindowRect(hostWindowHandle, CO_r)
                 ' The target window is raised before the capture so that the copied pixels are its
                 ' own and not those of an overlapping window.
-                sucessfully = CO_BringWindowToTop(wholder2)
+                sucessfully = CO_BringWindowToTop(hostWindowHandle)
             Catch ex As Exception When TypeOf ex Is DllNotFoundException OrElse TypeOf ex Is EntryPointNotFoundException
                 ' Where the platform has no user32 the host window's place is not known: the grid
                 ' opens over the screen's working area instead.
@@ -146,12 +146,12 @@ Public Class CO_advTitaniumGP_tgpCopy
                 ' New Bitmap throw, and the Catch below reports it.
                 intWidth = CO_r.CO_right - CO_r.CO_left
                 intHeight = CO_r.CO_bottom - CO_r.CO_top
-                pt = New Size(intWidth, intHeight)
+                captureSize = New Size(intWidth, intHeight)
                 bmap = New Bitmap(intWidth, intHeight)
                 frmgraphics = Graphics.FromImage(bmap)
                 ' The capture must come before the grid is shown at the same position, or the
                 ' snapshot would contain the grid itself.
-                frmgraphics.CopyFromScreen(New Point(CO_r.CO_left, CO_r.CO_top), New Point(0, 0), pt)
+                frmgraphics.CopyFromScreen(New Point(CO_r.CO_left, CO_r.CO_top), New Point(0, 0), captureSize)
                 'Declare form
                 'CO_advTitaniumGP_frmGrid.vb         
                 If CO_fGrid Is Nothing Then
@@ -180,10 +180,10 @@ Public Class CO_advTitaniumGP_tgpCopy
                 shading = New Single(4)() {New Single() {1, 0, 0, 0, 0}, New Single() {0, 1, 0, 0, 0}, New Single() {0, 0, 1, 0, 0}, New Single() {0, 0, 0, 0.7, 0}, New Single() {alphavalues, alphavalues, alphavalues, 0, 1}}
                 shade = New Imaging.ColorMatrix(shading)
                 frmattributes = New Imaging.ImageAttributes
-                threshold = New Rectangle(0, 0, intWidth, intHeight)
+                drawBounds = New Rectangle(0, 0, intWidth, intHeight)
                 'Transparent
                 frmattributes.SetColorMatrix(shade, Imaging.ColorMatrixFlag.[Default], Imaging.ColorAdjustType.Bitmap)
-                frmgraphics.DrawImage(bmap, threshold, 0, 0, bmap.Width, bmap.Height, GraphicsUnit.Pixel, frmattributes)
+                frmgraphics.DrawImage(bmap, drawBounds, 0, 0, bmap.Width, bmap.Height, GraphicsUnit.Pixel, frmattributes)
                 frmgraphics.Dispose()
                 frmattributes.Dispose()
                 Dim oldImage As Image = CO_fGrid.BackgroundImage
