@@ -48,7 +48,7 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
         Dim xlApp As Excel.Application = New Excel.ApplicationClass
         Dim xlBk As Excel.Workbook = xlApp.Workbooks.Add(misValue)
         Dim xlSheet As Excel.Worksheet = xlBk.Sheets("Sheet1")
-        Dim l1 As Integer = 0
+        Dim sheetRow As Integer = 0
         Dim iCol As Integer
         Try
             xlSheet.Name = strSheet
@@ -65,8 +65,8 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
                 cmd.Parameters.AddWithValue("@Company", Dynamics.Globals.CompanyId.Value)
                 Using dr As SqlDataReader = cmd.ExecuteReader
                     If dr.Read() Then
-                        l1 += 1 : xlSheet.Cells(l1, 1) = dr.Item("ID")
-                        l1 += 1 : xlSheet.Cells(l1, 1) = dr.Item("Name")
+                        sheetRow += 1 : xlSheet.Cells(sheetRow, 1) = dr.Item("ID")
+                        sheetRow += 1 : xlSheet.Cells(sheetRow, 1) = dr.Item("Name")
                     End If
                 End Using
 
@@ -78,21 +78,21 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
                             xlSheet.Cells(iCol + 1, 5) = dr.Item(iCol).ToString.Trim
                         Next
                         xlSheet.Range(xlSheet.Cells(1, 4), xlSheet.Cells(dr.FieldCount, 4)).Font.Bold = True
-                        l1 = Math.Max(l1, dr.FieldCount)
+                        sheetRow = Math.Max(sheetRow, dr.FieldCount)
                     End If
                 End Using
 
                 cmd.CommandText = strLinesSql
                 Using dr As SqlDataReader = cmd.ExecuteReader
-                    l1 += 2
+                    sheetRow += 2
                     For iCol = 0 To dr.FieldCount - 1
-                        xlSheet.Cells(l1, iCol + 1) = dr.GetName(iCol)
+                        xlSheet.Cells(sheetRow, iCol + 1) = dr.GetName(iCol)
                     Next
-                    xlSheet.Range(xlSheet.Cells(l1, 1), xlSheet.Cells(l1, dr.FieldCount)).Font.Bold = True
+                    xlSheet.Range(xlSheet.Cells(sheetRow, 1), xlSheet.Cells(sheetRow, dr.FieldCount)).Font.Bold = True
                     While dr.Read()
-                        l1 += 1
+                        sheetRow += 1
                         For iCol = 0 To dr.FieldCount - 1
-                            xlSheet.Cells(l1, iCol + 1) = If(TypeOf dr.Item(iCol) Is String, dr.Item(iCol).ToString.Trim, dr.Item(iCol))
+                            xlSheet.Cells(sheetRow, iCol + 1) = If(TypeOf dr.Item(iCol) Is String, dr.Item(iCol).ToString.Trim, dr.Item(iCol))
                         Next
                     End While
                 End Using
