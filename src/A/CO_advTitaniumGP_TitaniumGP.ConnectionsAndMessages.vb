@@ -198,7 +198,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
 
 
       Dim CO_MsgBox1 As DialogResult = CO_advTemplateFrm.ShowDialog
-      CO_advMessage = CO_advTemplateFrm.CO_bAnswer
+      CO_advMessage = CO_advTemplateFrm.CO_TemplateAnswer
 
     End If
 

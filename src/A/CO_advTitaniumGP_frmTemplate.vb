@@ -4,11 +4,11 @@ Imports System.Text.RegularExpressions
 Namespace A
 ''' <summary>
 ''' Dialog that asks whether to build a template. On Yes it writes the chosen options to the shared
-''' settings on CO_advTitaniumGP_TitaniumGP. The caller reads CO_bAnswer after the dialog closes.
+''' settings on CO_advTitaniumGP_TitaniumGP. The caller reads CO_TemplateAnswer after the dialog closes.
 ''' </summary>
 Public Class CO_advTitaniumGP_frmTemplate
     'Members
-    Public CO_bAnswer As Int32
+    Public CO_TemplateAnswer As Int32
     '
     Public CO_bExtended As Boolean = False
     Public CO_bMultiDoc As Boolean = False
@@ -64,7 +64,7 @@ Public Class CO_advTitaniumGP_frmTemplate
         End If
         ' Set before Close so the caller sees 1 for Yes, 2 for No, and the value unchanged when
         ' the window is closed any other way.
-        CO_bAnswer = 1
+        CO_TemplateAnswer = 1
         Me.Close()
 
     End Sub
@@ -73,7 +73,7 @@ Public Class CO_advTitaniumGP_frmTemplate
 
         RecordMacroItem("Window", "btnCancel_Click")
 
-        CO_bAnswer = 2
+        CO_TemplateAnswer = 2
         Me.Close()
     End Sub
 

@@ -126,7 +126,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
             Dim result = CO_advTitaniumGP_TitaniumGP.CO_advTemplateFrm.ShowDialog
 
-            bAnswer = CO_advTitaniumGP_TitaniumGP.CO_advTemplateFrm.CO_bAnswer
+            bAnswer = CO_advTitaniumGP_TitaniumGP.CO_advTemplateFrm.CO_TemplateAnswer
 
         End If
 
