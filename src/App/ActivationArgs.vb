@@ -2,7 +2,7 @@ Namespace App
 
     ''' <summary>
     ''' The data of a note chosen in a notes list, as the ActivateOrOpen handlers read it: the note's
-    ''' record id. No file of the first commit holds it.
+    ''' record id.
     ''' </summary>
     Friend Class ActivationArgs
         Inherits EventArgs
