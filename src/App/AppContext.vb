@@ -2,7 +2,7 @@ Namespace App
 
     ''' <summary>
     ''' The add-in's view of the machine it runs on, read by the session log and the file explorer
-    ''' (VbFileServices.Name is the computer's name); no file of the first commit holds it.
+    ''' (VbFileServices.Name is the computer's name).
     ''' </summary>
     Friend NotInheritable Class AppContext
         Private Sub New()
