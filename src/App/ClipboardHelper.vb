@@ -3,8 +3,8 @@ Imports TenTec.Windows.iGridLib
 Namespace App
 
     ''' <summary>
-    ''' Copies the cells selected in one grid to the clipboard as text, on the grids' Ctrl+C; no file
-    ''' of the first commit holds it. Each selected row becomes a line and its selected cells are
+    ''' Copies the cells selected in one grid to the clipboard as text, on the grids' Ctrl+C. Each
+    ''' selected row becomes a line and its selected cells are
     ''' separated by tabs, in column order, so the text pastes into a spreadsheet as it appeared.
     ''' </summary>
     Friend Class ClipboardHelper
