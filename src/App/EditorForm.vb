@@ -3,7 +3,7 @@ Namespace App
     ''' <summary>
     ''' The larger editor a rich-text field of an extension window opens in (EditRichText): the
     ''' caller puts the field's text in RichTextBox1, shows the window modally and takes the text back
-    ''' when it closes. No file of the first commit holds it.
+    ''' when it closes.
     ''' </summary>
     Friend Class EditorForm
         Inherits Form
