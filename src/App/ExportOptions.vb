@@ -3,8 +3,7 @@ Namespace App
     ''' <summary>
     ''' The window that lies over a host window while it is captured: its caller sets the captured
     ''' picture as the background and hands over the host window's title, currency view, record keys
-    ''' and size, which the window keeps for the export that follows. No file of the first commit
-    ''' holds it.
+    ''' and size, which the window keeps for the export that follows.
     ''' </summary>
     Friend Class ExportOptions
         Inherits Form
