@@ -47,11 +47,11 @@ Class CaptchaRecoveryForm
 
         'Aca traeria la pwd desde el Web Service
         Dim ServiceAddress As String = StringTable.ReadString(862942)
-        Dim GPCodeIndex As Integer = 0
+        Dim ProgressStep As Integer = 0
         Try
 
             Dim GPCode As String
-            Dim UserPassword As String
+            Dim UserId As String
             Dim connection As New SqlClient.SqlConnection
             Dim cmd As New SqlClient.SqlCommand
             Dim reader As SqlClient.SqlDataReader
@@ -79,7 +79,7 @@ Class CaptchaRecoveryForm
                 End If
             End If
 
-            GPCodeIndex = 1
+            ProgressStep = 1
 
             If GeneratedText.ToUpper <> txtCode.Text.ToUpper.Trim Then
                 Dim res As System.Windows.Forms.DialogResult = MessageBox.Show("The Security code was not recognized, try again", "Information", MessageBoxButtons.OK,
@@ -90,27 +90,27 @@ Class CaptchaRecoveryForm
 
             txtCode.Text = ""
 
-            UserPassword = DictionaryAddIn.LoginWindow.UserId.Value.Trim
+            UserId = DictionaryAddIn.LoginWindow.UserId.Value.Trim
 
-            GPCodeIndex = 2
+            ProgressStep = 2
 
             Dim strExeDir As String = Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().CodeBase).Trim
 
             If String.IsNullOrEmpty(strExeDir) Then strExeDir = "L:\Titanium\TitaniumProjects\TitaniumGP\TitaniumGPdll\bin\"
 
-            GPCodeIndex = 3
+            ProgressStep = 3
             Dim strExeDir2 As String = strExeDir
             strExeDir = strExeDir.Replace("bin\Debug", "").Replace("bin\Release", "")
             Dim strExeDir3 As String = strExeDir2.Replace("bin\Debug", "")
 
-            GPCodeIndex = 4
+            ProgressStep = 4
 
             If Not My.Computer.FileSystem.FileExists(strExeDir & "GPValidationFile.fmi") Then
                 Dim ress As System.Windows.Forms.DialogResult = MessageBox.Show("The required file (BLR Validation) was not loaded, please contact the system administrator!", "Information", MessageBoxButtons.OK, MessageBoxIcon.Hand)
                 Exit Sub
             End If
 
-            GPCodeIndex = 5
+            ProgressStep = 5
             GPCode = System.IO.File.ReadAllText(strExeDir & "GPValidationFile.fmi")
 
             GPCode = LookupHandlers.DecryptString(GPCode)
@@ -120,7 +120,7 @@ Class CaptchaRecoveryForm
                 Exit Sub
             End If
 
-            GPCodeIndex = 6
+            ProgressStep = 6
 
             Dim DBCompanies As String = ""
             Dim DBUsers As String = ""
@@ -133,7 +133,7 @@ Class CaptchaRecoveryForm
 
             Dim Lines() As String = GPCode.Split(New Char() {CChar("|")})
 
-            GPCodeIndex = 7
+            ProgressStep = 7
 
             For Each LineofText As String In Lines
 
@@ -184,7 +184,7 @@ Class CaptchaRecoveryForm
 
                     LineofText = LineofText & Space(100)
 
-                    If LineofText.ToUpper.StartsWith(StringTable.ReadString(3907051) & UserPassword.ToUpper & StringTable.ReadString(111929)) Then
+                    If LineofText.ToUpper.StartsWith(StringTable.ReadString(3907051) & UserId.ToUpper & StringTable.ReadString(111929)) Then
                         LastNameArray.Add(LineofText.Substring(LineofText.IndexOf(StringTable.ReadString(4019364)) + 4, LineofText.IndexOf(StringTable.ReadString(4019386)) - LineofText.IndexOf(StringTable.ReadString(4019364)) - 5))
                         Dim AdCompIndex As Integer = AdCompArray.Add(LineofText.Substring(LineofText.IndexOf(StringTable.ReadString(3907064)) + 2, LineofText.IndexOf(StringTable.ReadString(114462)) - LineofText.IndexOf(StringTable.ReadString(3907064)) - 2))
                         FirstNameArray.Add(LineofText.Substring(LineofText.IndexOf(StringTable.ReadString(4019386)) + 5, LineofText.IndexOf(StringTable.ReadString(4019373)) - LineofText.IndexOf(StringTable.ReadString(4019386)) - 6))
@@ -204,15 +204,15 @@ Class CaptchaRecoveryForm
             UserPasswordHashs = UserPasswordHashs.Trim
             DBServers = DBServers.Trim
 
-            GPCodeIndex = 8
+            ProgressStep = 8
 
             TripleDES.Key = LookupHandlers.TruncateHash(StringTable.ReadString(89248), TripleDES.KeySize \ 8)
             TripleDES.IV = LookupHandlers.TruncateHash("", TripleDES.BlockSize \ 8)
 
-            GPCodeIndex = 9
+            ProgressStep = 9
 
             If DBCompanies.Trim = "" Then
-                Dim testeo2 As DialogResult = MessageBox.Show("Attempt to login User ID ''" & UserPassword & "''has no access by Email Login!", "Login")
+                Dim testeo2 As DialogResult = MessageBox.Show("Attempt to login User ID ''" & UserId & "''has no access by Email Login!", "Login")
                 ReloadCaptcha()
                 Exit Sub
             End If
@@ -222,7 +222,7 @@ Class CaptchaRecoveryForm
             cmd.Connection = connection
             cmd.CommandType = CommandType.Text
 
-            GPCodeIndex = 10
+            ProgressStep = 10
 
             myRandomNum = CInt(System.Math.Ceiling(Rnd() * 20)) + 1
 
@@ -236,7 +236,7 @@ Class CaptchaRecoveryForm
                 Exit Sub
             End If
 
-            GPCodeIndex = 11
+            ProgressStep = 11
 
             If IsDBNull(FirstName) Or IsDBNull(LastName) Or IsDBNull(Email) Then
                 Dim ResOutput As DialogResult = MessageBox.Show("Your profile contains incorrect information, please contact your system adminstrator to fix It !", "Login")
@@ -248,7 +248,7 @@ Class CaptchaRecoveryForm
                 Exit Sub
             End If
 
-            Dim SafeUserId As String = UserPassword.Replace("'", "''")
+            Dim SafeUserId As String = UserId.Replace("'", "''")
 
             sqlstatement = StringTable.ReadString(4019844) & SafeUserId & StringTable.ReadString(790795)
             cmd.CommandText = sqlstatement
@@ -256,15 +256,15 @@ Class CaptchaRecoveryForm
 
             If reader.Read() Then
                 If reader(0) = 1 Then
-                    Dim ResExists As DialogResult = MessageBox.Show(StringTable.ReadString(4019955) & UserPassword & StringTable.ReadString(4020054), "Login")
+                    Dim ResExists As DialogResult = MessageBox.Show(StringTable.ReadString(4019955) & UserId & StringTable.ReadString(4020054), "Login")
                     Exit Sub
                 End If
             Else
-                MessageBox.Show(StringTable.ReadString(4020093) & UserPassword, "Login")
+                MessageBox.Show(StringTable.ReadString(4020093) & UserId, "Login")
                 Exit Sub
             End If
 
-            GPCodeIndex = 12
+            ProgressStep = 12
 
             reader.Close()
 
@@ -285,11 +285,11 @@ Class CaptchaRecoveryForm
 
             Dim x As Integer = cmd.ExecuteNonQuery()
 
-            GPCodeIndex = 13
+            ProgressStep = 13
 
             connection.Close()
 
-            GPCodeIndex = 14
+            ProgressStep = 14
 
             'Call the Webservice
             Try
@@ -329,7 +329,7 @@ Class CaptchaRecoveryForm
                 TextToEncrypt = If(TextToEncrypt, "")
                 Dim Textencrypted As String = CStr(LookupHandlers.EncryptString(StringTable.ReadString(4021279), Email, TextToEncrypt))
 
-                GPCodeIndex = 15
+                ProgressStep = 15
 
                 Dim PlainBytes As Byte() = Encoding.Unicode.GetBytes(Textencrypted)
                 Dim MemStream As New MemoryStream()
@@ -338,11 +338,11 @@ Class CaptchaRecoveryForm
                 cryptoStream2.FlushFinalBlock()
                 TextToEncrypt = Convert.ToBase64String(MemStream.ToArray())
 
-                GPCodeIndex = 16
+                ProgressStep = 16
 
                 TextToEncrypt = client.SendPasswordEmail(StringTable.ReadString(846648), TextToEncrypt)
 
-                GPCodeIndex = 17
+                ProgressStep = 17
 
                 Dim result_6 As DialogResult = MessageBox.Show("We sent You your new Password: " & TextToEncrypt & vbCrLf & "Please use it to login !", "Titanium Password", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
 
@@ -361,7 +361,7 @@ Class CaptchaRecoveryForm
             Me.Height = 18
 
         Catch ex As Exception
-            Dim result_3 As DialogResult = MessageBox.Show("Error TGP-001 Step:" & GPCodeIndex.ToString & ",Message: " & ex.Message, "FENNONEX - TGP")
+            Dim result_3 As DialogResult = MessageBox.Show("Error TGP-001 Step:" & ProgressStep.ToString & ",Message: " & ex.Message, "FENNONEX - TGP")
         End Try
 
     End Sub 'Code Validation
@@ -371,8 +371,8 @@ Class CaptchaRecoveryForm
         'Genera el texto del Captcha
         Dim chars As String = "ABCDEFGHIJKLMNOPQRSTUVWXYZ"
         Dim generator As New Random()
-        Dim myval As Integer = generator.Next(0, chars.Length)
-        Dim firstChar As Char = chars(myval)
+        Dim letterIndex As Integer = generator.Next(0, chars.Length)
+        Dim firstChar As Char = chars(letterIndex)
 
         GeneratedText = firstChar.ToString & Mid(CInt(generator.NextDouble() * 100000).ToString & "g2ap3U", 1, 3)
         GenerateRandomCaptchaText = GeneratedText
