@@ -13,7 +13,7 @@ Partial Class IdGeneratorForm
 
     Private Sub SoundexSearch_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Dim oCmd As New SqlClient.SqlCommand
-        Dim oSoundexSQL As String
+        Dim sLastIdSQL As String
 
 
         Try
@@ -28,22 +28,22 @@ Partial Class IdGeneratorForm
             ' blank.
             Select Case EntityType
                 Case "Customer"
-                    oSoundexSQL = "SELECT CUSTNMID AS 'LastID' FROM SY00801 " & _
+                    sLastIdSQL = "SELECT CUSTNMID AS 'LastID' FROM SY00801 " & _
                         "WHERE DOCID = 'PM_CUSTNMBR'"
                 Case "Employee"
-                    oSoundexSQL = "SELECT EMPLYIDN AS 'LastID' FROM SY02401 " & _
+                    sLastIdSQL = "SELECT EMPLYIDN AS 'LastID' FROM SY02401 " & _
                         "WHERE DOCID = 'EMPLYIDN'"
                 Case "Vendor"
-                    oSoundexSQL = "SELECT VENDID AS 'LastID' FROM SY02101 " & _
+                    sLastIdSQL = "SELECT VENDID AS 'LastID' FROM SY02101 " & _
                         "WHERE DOCID = 'VEND'"
                 Case "Item"
-                    oSoundexSQL = "SELECT ITEMNMBR AS 'LastID' FROM SY00802 " & _
+                    sLastIdSQL = "SELECT ITEMNMBR AS 'LastID' FROM SY00802 " & _
                         "WHERE DOCID = 'IV_ITEMNMBR_SEQ'"
                 Case "Salesperson"
-                    oSoundexSQL = "SELECT SLPRSNID AS 'LastID' FROM SY02801 " & _
+                    sLastIdSQL = "SELECT SLPRSNID AS 'LastID' FROM SY02801 " & _
                         "WHERE DOCID = 'SALESPERSON'"
                 Case "Prospect"
-                    oSoundexSQL = "SELECT PRSPCTID AS 'LastID' FROM SY02701 " & _
+                    sLastIdSQL = "SELECT PRSPCTID AS 'LastID' FROM SY02701 " & _
                         "WHERE DOCID = 'SOP_PROSPECT'"
                 Case Else
                     Exit Sub
@@ -53,7 +53,7 @@ Partial Class IdGeneratorForm
             DictionaryAddIn.EnsureConnected(False)
             oCmd.Connection = DictionaryAddIn.Connection
             oCmd.CommandType = CommandType.Text
-            oCmd.CommandText = oSoundexSQL
+            oCmd.CommandText = sLastIdSQL
             oCmd.CommandTimeout = 60
             Dim oRdr As SqlDataReader = oCmd.ExecuteReader
             ' Read comes before HasRows, so only the first row is used. If there is no row, Last
@@ -299,9 +299,9 @@ Partial Class IdGeneratorForm
     End Sub
 
     ''' <summary>
-    ''' bnClear only suppresses the error message. Every call shown passes False.
+    ''' bnSilent only suppresses the error message. Every call shown passes False.
     ''' </summary>
-    Private Sub SaveSoundex(Optional ByVal bnClear As Boolean = False)
+    Private Sub SaveSoundex(Optional ByVal bnSilent As Boolean = False)
         Dim sSQL As String
         Dim sParmArray() As String = New String() {"cbCharsChk", _
             "NameChars", _
@@ -330,7 +330,7 @@ Partial Class IdGeneratorForm
                     "values (0, 'Soundex', @Parameter, @Specific, @Recordtype)"
                 oCmd.CommandText = sSQL
                 Dim pRecordType As SqlParameter = oCmd.Parameters.AddWithValue("@Recordtype", "DEF-" & EntityType)
-                Dim pParameterList As SqlParameter = oCmd.Parameters.AddWithValue("@Parameter", sParmArray(iPtr))
+                Dim pParameterName As SqlParameter = oCmd.Parameters.AddWithValue("@Parameter", sParmArray(iPtr))
 
                 Select Case sParmArray(iPtr)
                     Case "cbCharsChk"
@@ -362,7 +362,7 @@ Partial Class IdGeneratorForm
                 oCmd.Parameters.Clear()
             Next
         Catch ex As Exception
-            If Not bnClear Then
+            If Not bnSilent Then
                 Dim bnShown As Boolean = DictionaryAddIn.ShowMessage("There was an error: " + ex.Message, "Save Soundex Settings", 0, 0, "", Nothing, "Error")
             End If
         End Try
