@@ -128,14 +128,14 @@ Partial Friend Class FileExplorerForm
         Dim sqlDs As New DataSet
         Try
             Dim sSQLString As String
-            Dim iContextGrid2 As iGrid
+            Dim iClickedGrid As iGrid
 
             If sender.GetType = GetType(iGrid) Then
-                iContextGrid2 = CType(sender, iGrid)
+                iClickedGrid = CType(sender, iGrid)
             Else
                 Exit Sub
             End If
-            If iContextGrid2.SelectedCells.Count = 0 Then
+            If iClickedGrid.SelectedCells.Count = 0 Then
                 Exit Sub
 
 
@@ -143,8 +143,8 @@ Partial Friend Class FileExplorerForm
             tsSearchGrids.Text = ""
             sSQLString = "SELECT *, CASE WHEN MainKey IS NULL THEN 'TGP_TR' ELSE CAST(MainKey AS VARCHAR(500)) END AS Folder" & DictionaryAddIn.ServerName2 & ".dbo.FileExplorertab" _
                          & vbCrLf
-            If Not iContextGrid2.SelectedCells.Item(0).Row Is Nothing Then
-                Select Case iContextGrid2.SelectedCells.Item(0).Row.Level
+            If Not iClickedGrid.SelectedCells.Item(0).Row Is Nothing Then
+                Select Case iClickedGrid.SelectedCells.Item(0).Row.Level
                     Case 0
                         sSQLString = sSQLString & " WHERE Series = "
                     Case 1
@@ -155,7 +155,7 @@ Partial Friend Class FileExplorerForm
             End If
 
 
-            sSQLString += StringTable.ReadString(2982925) + iContextGrid2.SelectedCells.Item(0).Value + "'"
+            sSQLString += StringTable.ReadString(2982925) + iClickedGrid.SelectedCells.Item(0).Value + "'"
 
             dtGridFiles2.Clear()
             Cmd.Connection = DictionaryAddIn.Connection
@@ -171,7 +171,7 @@ Partial Friend Class FileExplorerForm
             IGrid2.FillWithData(dtGridFiles2)
             fColumnChooser.SetTargetGrid(IGrid2)
 
-            HideColumnsGrid(iContextGrid2.SelectedCells.Item(0).Row.Level)
+            HideColumnsGrid(iClickedGrid.SelectedCells.Item(0).Row.Level)
             Cmd = Nothing
         Catch ex As Exception
             Dim b As Boolean = DictionaryAddIn.ShowMessage("Grid Fill: " & ex.Message, StringTable.ReadString(3975056), 0, 0, "", Nothing, StringTable.ReadString(12546))
@@ -231,12 +231,12 @@ Partial Friend Class FileExplorerForm
     End Sub
 
     Private Sub FilterGrid()
-        Dim hiddenCols(25) As Boolean, colWidths(25) As Integer
+        Dim visibleCols(25) As Boolean, colWidths(25) As Integer
         Try
 
             IGrid2.SuspendLayout()
             For Each col As iGCol In IGrid2.Cols
-                hiddenCols(col.Index) = col.Visible
+                visibleCols(col.Index) = col.Visible
                 colWidths(col.Index) = col.Width
             Next
 
@@ -244,7 +244,7 @@ Partial Friend Class FileExplorerForm
             IGrid2.FillWithData(dtGridFiles2.DefaultView)
             If colWidths(0) > 0 Then
                 For Each col As iGCol In IGrid2.Cols
-                    col.Visible = hiddenCols(col.Index)
+                    col.Visible = visibleCols(col.Index)
                     col.Width = colWidths(col.Index)
                 Next
             End If
@@ -268,7 +268,7 @@ Partial Friend Class FileExplorerForm
         Dim sSQLString As String
         Dim Cmd As New SqlClient.SqlCommand
         Dim dr As SqlClient.SqlDataReader = Nothing
-        Dim iListView As ListViewItem
+        Dim iListItem As ListViewItem
         Dim CurFileInfo As FileInfo
         Dim sIcon As System.Drawing.Icon
         Dim CurFileName As String = ""
@@ -276,9 +276,9 @@ Partial Friend Class FileExplorerForm
         Dim Bin As Byte()
         Dim CurImageFile As Byte() = Nothing
         Try
-            iListView = CType(sender, ListViewItem)
+            iListItem = CType(sender, ListViewItem)
 
-            CurFileName = CStr(iListView.Tag)
+            CurFileName = CStr(iListItem.Tag)
             If Not File.Exists(CurFileName) Then Exit Sub
 
             CurFileInfo = New FileInfo(CurFileName)
@@ -337,12 +337,12 @@ Partial Friend Class FileExplorerForm
             sSQLString &= StringTable.ReadString(794957)
             sSQLString &= StringTable.ReadString(794962)
 
-            Cmd.Parameters.Add("@FolderControl", SqlDbType.VarChar, 100).Value = iListView.SubItems("Folder").Text
-            Cmd.Parameters.Add("@DeskControl", SqlDbType.VarChar, 75).Value = iListView.SubItems("Desk").Text
+            Cmd.Parameters.Add("@FolderControl", SqlDbType.VarChar, 100).Value = iListItem.SubItems("Folder").Text
+            Cmd.Parameters.Add("@DeskControl", SqlDbType.VarChar, 75).Value = iListItem.SubItems("Desk").Text
             Cmd.Parameters.Add("@PathControl", SqlDbType.VarChar, 250).Value = CurFileName
-            Cmd.Parameters.Add("@SeriesControl", SqlDbType.VarChar, 65).Value = iListView.SubItems("Time").Text
+            Cmd.Parameters.Add("@SeriesControl", SqlDbType.VarChar, 65).Value = iListItem.SubItems("Time").Text
             Cmd.Parameters.Add("@Company", SqlDbType.VarChar, 65).Value = AppContext.VbFileServices.Name
-            Cmd.Parameters.Add("@UserID", SqlDbType.VarChar, 10).Value = iListView.SubItems("Series").Text
+            Cmd.Parameters.Add("@UserID", SqlDbType.VarChar, 10).Value = iListItem.SubItems("Series").Text
             Cmd.Parameters.Add("@FileNameControl", SqlDbType.VarChar, 250).Value = CurFileInfo.Name
             Cmd.Parameters.Add("@FileExtension", SqlDbType.VarChar, 50).Value = CurFileInfo.Extension
             If Not CurImageFile Is Nothing Then
@@ -357,7 +357,7 @@ Partial Friend Class FileExplorerForm
             dr = Cmd.ExecuteReader
 
             If dr.Read Then
-                iListView.SubItems("ID").Text = dr("ID").ToString
+                iListItem.SubItems("ID").Text = dr("ID").ToString
             End If
         Catch ex As Exception
             Dim b As Boolean = DictionaryAddIn.ShowMessage("UpLoad" & vbCrLf & CurFileName & vbCrLf & ex.Message, StringTable.ReadString(3975933), 0, 0, "", Color.Red, StringTable.ReadString(12546))
@@ -572,16 +572,16 @@ Partial Friend Class FileExplorerForm
 
     Private Sub IGrid2_DoubleClick(sender As Object, e As EventArgs) Handles IGrid2.DoubleClick
         Try
-            Dim iContext As iGrid
+            Dim iClickedGrid As iGrid
 
             If sender.GetType = GetType(iGrid) Then
-                iContext = CType(sender, iGrid)
+                iClickedGrid = CType(sender, iGrid)
             Else
                 Exit Sub
             End If
 
 
-            FillDataFromAFileTab(CInt(Val(iContext.SelectedRows(0).Cells("ID").Value)))
+            FillDataFromAFileTab(CInt(Val(iClickedGrid.SelectedRows(0).Cells("ID").Value)))
         Catch ex As Exception
             Dim b As Boolean = DictionaryAddIn.ShowMessage("Paste .: " & ex.Message, StringTable.ReadString(3976015), 0, 0, "", Nothing, StringTable.ReadString(12546))
         End Try
