@@ -8,9 +8,9 @@ Friend Class FileInfoForm
     Dim dpTimeCtrl1 As System.Windows.Forms.DateTimePicker
     Private Sub FileInfoForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim cmdGETFileInfo As New SqlClient.SqlCommand
-        Dim da As New SqlClient.SqlDataAdapter
-        Dim dt As New DataTable
-        Dim bs As New BindingSource
+        Dim fileInfoDataAdapter As New SqlClient.SqlDataAdapter
+        Dim fileInfoDataTable As New DataTable
+        Dim fileInfoBindingSource As New BindingSource
 
 
         Dim customInfoDataAdapter As New SqlClient.SqlDataAdapter
@@ -28,13 +28,13 @@ Friend Class FileInfoForm
             cmdGETFileInfo.CommandText = "SELECT * FROM AMDATA_FILE Where AMSQLRECORDINDEX = " & Me.RecordId.ToString & ""
             cmdGETFileInfo.CommandType = CommandType.Text
             '=====================================================================
-            bs.DataSource = "SELECT * FROM AMDATA_FILE Where AMSQLRECORDINDEX = " & Me.RecordId.ToString & ""
-            da.SelectCommand = cmdGETFileInfo
-            Dim countRow As Integer = da.Fill(dt)
+            fileInfoBindingSource.DataSource = "SELECT * FROM AMDATA_FILE Where AMSQLRECORDINDEX = " & Me.RecordId.ToString & ""
+            fileInfoDataAdapter.SelectCommand = cmdGETFileInfo
+            Dim countRow As Integer = fileInfoDataAdapter.Fill(fileInfoDataTable)
             ' This replaces the query string assigned just above, so the grid binds to the filled
             ' table.
-            bs.DataSource = dt
-            Me.dgvFileInfo.DataSource = bs
+            fileInfoBindingSource.DataSource = fileInfoDataTable
+            Me.dgvFileInfo.DataSource = fileInfoBindingSource
             Me.dgvFileInfo.AutoResizeColumns()
             Me.dgvFileInfo.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
             For Each column As DataGridViewColumn In Me.dgvFileInfo.Columns
@@ -142,16 +142,16 @@ Friend Class FileInfoForm
         End Try
     End Sub
     Private Sub dgvFileInfo_CellFormatting(sender As Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs)
-        Dim s As String
+        Dim maskedText As String
         Try
             ' Shows the eighth column as one ● per character, e.g. a 6-character value shows six
             ' dots. Only the displayed text changes; the raw value is kept in the row Tag.
             If e.ColumnIndex = 7 Then
                 If e.Value IsNot Nothing Then
                     DirectCast(sender, DataGridView).Rows(e.RowIndex).Tag = e.Value
-                    Dim num As Integer = e.Value.ToString().Length
-                    s = New String("●"c, num)
-                    e.Value = s
+                    Dim valueLength As Integer = e.Value.ToString().Length
+                    maskedText = New String("●"c, valueLength)
+                    e.Value = maskedText
                 End If
             End If
         Catch ex As Exception
@@ -183,9 +183,9 @@ Friend Class FileInfoForm
                     AddHandler dpTimeCtrl1.CloseUp, AddressOf dpTimeCtrl_CloseUp
                     AddHandler dpTimeCtrl1.TextChanged, AddressOf dpTimeCtrl1_TextChanged
                 End If
-                Dim oRectangle As Rectangle = dgvCustomInfo.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, True)
-                dpTimeCtrl1.Size = New Size(oRectangle.Width, oRectangle.Height)
-                dpTimeCtrl1.Location = New Point(oRectangle.X, oRectangle.Y)
+                Dim cellRectangle As Rectangle = dgvCustomInfo.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, True)
+                dpTimeCtrl1.Size = New Size(cellRectangle.Width, cellRectangle.Height)
+                dpTimeCtrl1.Location = New Point(cellRectangle.X, cellRectangle.Y)
                 dpTimeCtrl1.Visible = True
             End If
         End If
