@@ -18,7 +18,7 @@ Friend Class FileInfoForm
         Dim customInfoBindingSource As New BindingSource
 
         Try
-            'STEP3. OPEN THE CONNECTION
+            ' Open the connection
 
             DictionaryAddIn.EnsureConnected(False)
             ' creating command
