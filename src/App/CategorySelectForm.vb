@@ -125,19 +125,19 @@ Friend Class CategorySelectForm
             End If
             found = False
             Dim CategoryArray() As String = SelectedCategories.Split("|"c)
-            For Each xCat As String In CategoryArray
+            For Each categoryCode As String In CategoryArray
                 For Each LvwItem In Me.lvCategories.Items
                     ' Ticks an item when the entry, ignoring case and spaces, equals the item's
                     ' code.
-                    If xCat.Trim() <> "" And xCat.ToUpper.Trim = LvwItem.Text.ToUpper.Trim Then
+                    If categoryCode.Trim() <> "" And categoryCode.ToUpper.Trim = LvwItem.Text.ToUpper.Trim Then
                         LvwItem.Checked = True
                         found = True
                     End If
                 Next
                 ' Codes not found in the table are still listed and ticked, without a description,
                 ' so they survive to OK.
-                If xCat.Trim() <> "" And found = False Then
-                    lvCategories.Items.Add(xCat).Checked = True
+                If categoryCode.Trim() <> "" And found = False Then
+                    lvCategories.Items.Add(categoryCode).Checked = True
                 End If
                 found = False
             Next
