@@ -348,9 +348,9 @@ Friend Class ColumnChooser
     ''' </summary>
     Private Sub ColumnSelection_Clicked(sender As Object, e As EventArgs)
         Dim LSelectedItem As ToolStripMenuItem = sender
-        Dim LEntry As Integer = CType(LSelectedItem.Tag, Integer)
+        Dim LColumnIndex As Integer = CType(LSelectedItem.Tag, Integer)
 
-        fTargetGrid.Cols(LEntry).Visible = LSelectedItem.Checked
+        fTargetGrid.Cols(LColumnIndex).Visible = LSelectedItem.Checked
     End Sub
 
     ''' <summary>
