@@ -32,7 +32,7 @@ Namespace App
         ''' <summary>
         ''' The clip is restored only once; later calls do nothing.
         ''' </summary>
-        Protected Overridable Sub Dispose2(ByVal disposing As Boolean)
+        Protected Overridable Sub Release(ByVal disposing As Boolean)
             If Not Me._disposed Then
                 If disposing Then
                     Me._graphics.Clip = Me._previousClip
@@ -43,7 +43,7 @@ Namespace App
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
-            Me.Dispose2(True)
+            Me.Release(True)
             GC.SuppressFinalize(Me)
         End Sub
     End Class
