@@ -30,7 +30,7 @@ Friend Class DatabaseInstaller
         Dim cDR As SqlClient.SqlDataReader
 
         Dim i As Integer
-        Dim r_params As String
+        Dim r_DatabaseName As String
         Dim commands(4000) As String
         Dim siteNames As String()
         Dim currentSite As String = ""
@@ -53,7 +53,7 @@ Friend Class DatabaseInstaller
             End If
             ' Captured before any site command runs. It is sent after string 19014 as the last
             ' command of the second batch, and each site batch also starts with that string.
-            r_params = DictionaryAddIn.DatabaseName.ToString.Trim
+            r_DatabaseName = DictionaryAddIn.DatabaseName.ToString.Trim
             DictionaryAddIn.EnsureConnected(False)
             cCmd.Connection = DictionaryAddIn.Connection
             cCmd.CommandType = CommandType.Text
@@ -168,12 +168,12 @@ Friend Class DatabaseInstaller
                 fieldPrefixes(3) = StringTable.ReadString(39011)
                 fieldPrefixes(4) = StringTable.ReadString(12739)
                 fieldPrefixes(5) = StringTable.ReadString(11077)
-                For qq As Integer = 0 To 23
+                For keyIndex As Integer = 0 To 23
 
-                    For xx As Integer = 0 To 5
+                    For prefixIndex As Integer = 0 To 5
                         ' One command per key and prefix pair. When the prefix equals string
                         ' 11077, the command gets 39348 in place of 39355.
-                        commands(i) = StringTable.ReadString(39024) + fieldPrefixes(xx) + StringTable.ReadString(39131) + fieldKeys(qq) + StringTable.ReadString(39164) + fieldPrefixes(xx) + StringTable.ReadString(39328) + fieldKeys(qq) + StringTable.ReadString(39335) + IIf(fieldPrefixes(xx) = StringTable.ReadString(11077), StringTable.ReadString(39348), StringTable.ReadString(39355)) + StringTable.ReadString(39364)
+                        commands(i) = StringTable.ReadString(39024) + fieldPrefixes(prefixIndex) + StringTable.ReadString(39131) + fieldKeys(keyIndex) + StringTable.ReadString(39164) + fieldPrefixes(prefixIndex) + StringTable.ReadString(39328) + fieldKeys(keyIndex) + StringTable.ReadString(39335) + IIf(fieldPrefixes(prefixIndex) = StringTable.ReadString(11077), StringTable.ReadString(39348), StringTable.ReadString(39355)) + StringTable.ReadString(39364)
                         i = i + 1
                     Next
                 Next
@@ -334,18 +334,18 @@ Friend Class DatabaseInstaller
                 ' Slot i is never filled in this pass, so the loop up to i meets a Nothing there.
                 ' ProgressBar1.Value therefore never passes Maximum.
                 waitForm.ProgressBar1.Maximum = i
-                For cc As Integer = 0 To i
+                For commandIndex As Integer = 0 To i
                     ' Nothing and blank slots are skipped without executing or moving the progress
                     ' bar.
-                    If commands(cc) IsNot Nothing Then
-                        If commands(cc).Trim <> "" Then
-                            cCmd.CommandText = commands(cc)
+                    If commands(commandIndex) IsNot Nothing Then
+                        If commands(commandIndex).Trim <> "" Then
+                            cCmd.CommandText = commands(commandIndex)
                             ' Set before execution so that the Catch block can name the failing
                             ' command.
-                            LastCommand = commands(cc)
+                            LastCommand = commands(commandIndex)
                             cCmd.CommandTimeout = 60
                             Dim RecordsAffected As Integer = cCmd.ExecuteNonQuery
-                            waitForm.ProgressBar1.Value = cc
+                            waitForm.ProgressBar1.Value = commandIndex
 
                         End If
                     End If
@@ -377,14 +377,14 @@ Friend Class DatabaseInstaller
             i = i + 1
             commands(i) = StringTable.ReadString(75788) & DictionaryAddIn.ServerName2 & StringTable.ReadString(79911)
             i = i + 1
-            commands(i) = StringTable.ReadString(19014) & r_params
+            commands(i) = StringTable.ReadString(19014) & r_DatabaseName
             ' Nothing in this batch updates the progress bar, so the form is only repainted.
             waitForm.Refresh()
-            For cc As Integer = 0 To i
-                If commands(cc) IsNot Nothing Then
-                    If commands(cc).Trim <> "" Then
-                        cCmd.CommandText = commands(cc)
-                        LastCommand = commands(cc)
+            For commandIndex As Integer = 0 To i
+                If commands(commandIndex) IsNot Nothing Then
+                    If commands(commandIndex).Trim <> "" Then
+                        cCmd.CommandText = commands(commandIndex)
+                        LastCommand = commands(commandIndex)
                         cCmd.CommandTimeout = 60
                         Dim RecordsAffected As Integer = cCmd.ExecuteNonQuery
                     End If
@@ -548,7 +548,7 @@ Friend Class DatabaseInstaller
 
             r_SQL_COMMAND.Connection = DictionaryAddIn.Connection
 
-            ' DatabaseName is read again here rather than taken from r_params.
+            ' DatabaseName is read again here rather than taken from r_DatabaseName.
             r_SQL_COMMAND.CommandText = StringTable.ReadString(19014) & DictionaryAddIn.DatabaseName.ToString.Trim
             r_SQL_COMMAND.ExecuteNonQuery()
             result = True
