@@ -61,9 +61,7 @@ ByVal saturation As Integer, ByVal brightness As Integer)
         End Get
         Set(ByVal value As Integer)
             Dim maxValue As Integer = 255
-            Dim aValue As Integer = value
-            Dim clampedValue = System.Math.Min(aValue, maxValue)
-            redValue = clampedValue
+            redValue = System.Math.Min(value, maxValue)
         End Set
     End Property
 
@@ -73,9 +71,7 @@ ByVal saturation As Integer, ByVal brightness As Integer)
         End Get
         Set(ByVal value As Integer)
             Dim maxValue As Integer = 255
-            Dim aValue As Integer = value
-            Dim clampedValue = System.Math.Min(aValue, maxValue)
-            greenValue = clampedValue
+            greenValue = System.Math.Min(value, maxValue)
         End Set
     End Property
 
@@ -85,9 +81,7 @@ ByVal saturation As Integer, ByVal brightness As Integer)
         End Get
         Set(ByVal value As Integer)
             Dim maxValue As Integer = 255
-            Dim aValue As Integer = value
-            Dim clampedValue = System.Math.Min(aValue, maxValue)
-            blueValue = clampedValue
+            blueValue = System.Math.Min(value, maxValue)
         End Set
     End Property
 
@@ -236,8 +230,7 @@ ByVal saturation As Integer, ByVal brightness As Integer)
         FindMaxChannel()
         ' Brightness is the strongest channel as a percentage. A channel value of 200 gives 78.43,
         ' which ComputeHsv rounds to 78.
-        Dim valuePercent As Double = 100 * maxChannelValue / 255.0
-        Return valuePercent
+        Return 100 * maxChannelValue / 255.0
     End Function
 
     Function GetSaturation() As Object
@@ -256,9 +249,7 @@ ByVal saturation As Integer, ByVal brightness As Integer)
         ratio = CDec(minChannelValue) / CDec(maxChannelValue)
         ratio = 1D - CDec(ratio)
         ratio = CDec(ratio) * 100D
-        Dim saturationPercent As UInt16
-        saturationPercent = System.Convert.ToUInt16(ratio)
-        Return saturationPercent
+        Return System.Convert.ToUInt16(ratio)
     End Function
 
     Function GetHue() As UInt16
