@@ -57,7 +57,7 @@ Friend Class ExcelGridExporter
                 Next
 
                 ' Row 1 holds the headers, so data starts at row 2.
-                Dim holder = 2
+                Dim sheetRow = 2
                 For Each row As iGRow In grid.Rows
                     If Not row.Visible Then
                     Else
@@ -65,11 +65,11 @@ Friend Class ExcelGridExporter
                         Select Case row.Type
 
                             Case iGRowType.AutoGroupRow, iGRowType.ManualGroupRow
-                                Dim firstCell = CallByName(Ac, StringTable.ReadString(798861), CallType.Get, holder, row.Level + 1)
+                                Dim firstCell = CallByName(Ac, StringTable.ReadString(798861), CallType.Get, sheetRow, row.Level + 1)
                                 ' The heading starts one column further right per nesting level
                                 ' and spans to the last exported column. Example: 6 columns, 2
                                 ' grouped, 1 hidden gives 6 - 3 + 2 = 5.
-                                Dim groupRange = CallByName(Ac, StringTable.ReadString(865044), CallType.Get, firstCell, CallByName(Ac, StringTable.ReadString(798861), CallType.Get, holder, grid.Cols.Count - hiddenCount + grid.GroupObject.Count))
+                                Dim groupRange = CallByName(Ac, StringTable.ReadString(865044), CallType.Get, firstCell, CallByName(Ac, StringTable.ReadString(798861), CallType.Get, sheetRow, grid.Cols.Count - hiddenCount + grid.GroupObject.Count))
                                 CallByName(groupRange, StringTable.ReadString(865055), CallType.Method)
                                 CallByName(CallByName(groupRange, StringTable.ReadString(864973), CallType.Get), StringTable.ReadString(864988), CallType.Let, 1)
                                 Dim textCell As iGCell = row.RowTextCell
@@ -78,7 +78,7 @@ Friend Class ExcelGridExporter
                             Case iGRowType.Normal
                                 For Each cell As iGCell In row.Cells
                                     If IsExportable(grid, cell.ColIndex) Then
-                                        Dim target = CallByName(Ac, StringTable.ReadString(798861), CallType.Get, holder, columnPositions(cell.ColIndex))
+                                        Dim target = CallByName(Ac, StringTable.ReadString(798861), CallType.Get, sheetRow, columnPositions(cell.ColIndex))
                                         CallByName(target, StringTable.ReadString(111736), CallType.Let, cell.Value)
                                         CallByName(CallByName(target, StringTable.ReadString(864973), CallType.Get), StringTable.ReadString(864988), CallType.Let, 1)
                                         SetColors(target, cell.EffectiveForeColor, cell.EffectiveBackColor)
@@ -87,7 +87,7 @@ Friend Class ExcelGridExporter
                         End Select
                         ' Advances only for visible rows, so collapsed or hidden rows leave no
                         ' blank lines.
-                        holder = holder + 1
+                        sheetRow = sheetRow + 1
                     End If
                 Next
 
