@@ -107,7 +107,7 @@ Friend Class ExcelGridExporter
     Private Shared Function ToOleColor(ByVal value As System.Drawing.Color) As Integer
         ' OLE colours pack red in the low byte and blue in the high byte, and alpha is dropped.
         ' LightGray (211,211,211) becomes 13882323.
-        Return CType(value.R + CInt(value.G) * 256 + CInt(value.B) * 65536, Integer)
+        Return value.R + CInt(value.G) * 256 + CInt(value.B) * 65536
     End Function
     Private Shared Sub SetColors(ByVal target As Object, ByVal foreColor As System.Drawing.Color, ByVal backColor As System.Drawing.Color)
         ' Empty colours are skipped, so the cell keeps the spreadsheet's default.
