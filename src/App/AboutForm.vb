@@ -63,14 +63,14 @@ Partial Friend Class AboutForm
                 intDpi = CInt(gr.DpiX)
             End Using
 
-            Dim mySqlerCmdUpdates As New SqlClient.SqlCommand
+            Dim aboutQueryCommand As New SqlClient.SqlCommand
             Dim rdrSta As SqlClient.SqlDataReader
             Dim strWarningMsg As String = ""
 
             ' The connection must be ready before it is assigned to the command below.
             DictionaryAddIn.EnsureConnected(False)
 
-            With mySqlerCmdUpdates
+            With aboutQueryCommand
                 .CommandType = CommandType.Text
                 .CommandText = strSql
                 ' The timeout is in seconds; 160 replaces the 30-second default.
@@ -101,7 +101,7 @@ Partial Friend Class AboutForm
 
             Finally
                 rdrSta.Close()
-                mySqlerCmdUpdates.Dispose()
+                aboutQueryCommand.Dispose()
             End Try
 
             strWarningMsg &= "  Current Culture: " & System.Globalization.CultureInfo.CurrentCulture.ToString & ControlChars.CrLf
