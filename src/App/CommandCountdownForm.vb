@@ -12,7 +12,7 @@ Partial Class CommandCountdownForm
     Public Message As String
     Public Command As String
     Private WithEvents tmrCommand As New System.Windows.Forms.Timer
-    Dim mnCounter As Integer = 10
+    Dim mnSecondsLeft As Integer = 10
     Private _CallError As Integer
 
     Private Sub btnCancelCommand_Click(sender As Object, e As EventArgs) Handles btnCancelCommand.Click
@@ -53,9 +53,9 @@ Partial Class CommandCountdownForm
 
             ' Counter starts at 10 and ticks every 1000 ms, so the command fires on the tenth
             ' tick, about ten seconds after load.
-            mnCounter = mnCounter - 1
+            mnSecondsLeft = mnSecondsLeft - 1
 
-            lblTimer.Text = mnCounter.ToString.Trim
+            lblTimer.Text = mnSecondsLeft.ToString.Trim
 
             ' Checked on every tick before the counter, so log-off can happen before the countdown
             ' ends, and the branch below may still run on the same tick.
@@ -66,7 +66,7 @@ Partial Class CommandCountdownForm
                 Me.Close()
             End If
 
-            If mnCounter < 1 Then
+            If mnSecondsLeft < 1 Then
 
                 tmrCommand.Enabled = False
                 DialogResult = DialogResult.No
@@ -99,7 +99,7 @@ Partial Class CommandCountdownForm
 
         Catch x As Exception
             _CallError = False
-            If mnCounter < 1 Then
+            If mnSecondsLeft < 1 Then
                 System.Windows.Forms.MessageBox.Show(x.Message, Me.Text)
                 Me.Close()
             End If
