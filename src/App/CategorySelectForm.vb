@@ -6,7 +6,7 @@ Namespace App
 ''' </summary>
 Friend Class CategorySelectForm
 
-    Friend BaseFolder As String
+    Friend CategoryDatabase As String
     ''' <summary>
     ''' Holds "A, B" style text going in and out, but the pipe form "A|B|" while the dialog is open.
     ''' </summary>
@@ -23,8 +23,8 @@ Friend Class CategorySelectForm
                         If e.KeyCode = Keys.Delete Then
                             Select Case DictionaryAddIn.PromptLogin("Do you wish to delete " & SelectedItem.Text & "?", "Category File", "", 4, 0, "", Nothing, , "", "", "")
                                 Case DialogResult.Yes
-                                    LookupHandlers.ExecuteGuardedWrite(SelectedItem.Text, BaseFolder & ".", "", SelectedItem.Text, False)
-                                    LookupHandlers.ExecuteGuardedWrite(SelectedItem.Text, BaseFolder & "..", "", "", False)
+                                    LookupHandlers.ExecuteGuardedWrite(SelectedItem.Text, CategoryDatabase & ".", "", SelectedItem.Text, False)
+                                    LookupHandlers.ExecuteGuardedWrite(SelectedItem.Text, CategoryDatabase & "..", "", "", False)
                                     ' This runs only after a delete, and it re-ticks from
                                     ' SelectedCategories, so ticks changed since loading are replaced.
                                     RefreshLV()
@@ -46,8 +46,8 @@ Friend Class CategorySelectForm
             LvwItem.Text = txtCategory.Text
             LvwItem.SubItems.Add(txtDescription.Text)
             lvCategories.Items.Add(LvwItem)
-            LookupHandlers.ExecuteWrite(txtCategory.Text, BaseFolder & ".", "", txtCategory.Text, False)
-            LookupHandlers.ExecuteWrite(txtCategory.Text, BaseFolder & "..", "", txtDescription.Text, False)
+            LookupHandlers.ExecuteWrite(txtCategory.Text, CategoryDatabase & ".", "", txtCategory.Text, False)
+            LookupHandlers.ExecuteWrite(txtCategory.Text, CategoryDatabase & "..", "", txtDescription.Text, False)
             txtCategory.Text = ""
             txtDescription.Text = ""
         Catch ex As Exception
@@ -83,7 +83,7 @@ Friend Class CategorySelectForm
             Me.Close()
 
         Catch ex As Exception
-            Call DictionaryAddIn.ShowMessage("Sale Category Error: " & ex.Message, BaseFolder & " Sale Categories", 0, 0, "", Nothing)
+            Call DictionaryAddIn.ShowMessage("Sale Category Error: " & ex.Message, CategoryDatabase & " Sale Categories", 0, 0, "", Nothing)
         End Try
 
     End Sub
@@ -91,8 +91,8 @@ Friend Class CategorySelectForm
     Private Sub CategorySelectForm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Any caller value is replaced, so queries and writes always use the TIC database.
-        If BaseFolder <> "TIC" Then
-            BaseFolder = "TIC"
+        If CategoryDatabase <> "TIC" Then
+            CategoryDatabase = "TIC"
         End If
         Call RefreshLV()
 
@@ -108,7 +108,7 @@ Friend Class CategorySelectForm
             lvCategories.Items.Clear()
             ' The IF guard means a missing database or table gives an empty list instead of a
             ' query error.
-            cmd.CommandText = "IF DB_ID('" & BaseFolder & "') IS NOT NULL AND OBJECT_ID('" & BaseFolder & "..CategoryCodes') IS NOT NULL Select CategoryNo,CategoryDesc from " & BaseFolder & "..CategoryCodes Order by CategoryNo"
+            cmd.CommandText = "IF DB_ID('" & CategoryDatabase & "') IS NOT NULL AND OBJECT_ID('" & CategoryDatabase & "..CategoryCodes') IS NOT NULL Select CategoryNo,CategoryDesc from " & CategoryDatabase & "..CategoryCodes Order by CategoryNo"
             cmd.CommandType = CommandType.Text
             Call DictionaryAddIn.EnsureConnected(False)
 

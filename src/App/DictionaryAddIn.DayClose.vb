@@ -337,7 +337,7 @@ Partial Friend Class DictionaryAddIn
             If closeNow Then
                 DisplayController.StartDayClose()
             Else
-                DisplayController.UpdateStatus(False)
+                DisplayController.ScheduleDayClose(False)
             End If
         Catch ex As Exception
             WriteSessionLog(StringTable.ReadString(92019), StringTable.ReadString(95060), StringTable.ReadString(95093), ex.Message)
@@ -392,7 +392,7 @@ Partial Friend Class DictionaryAddIn
             End If
             DBread.Close()
             DBcom.Dispose()
-            DisplayController.UpdateStatus(False)
+            DisplayController.ScheduleDayClose(False)
         Catch ex As Exception
         End Try
     End Sub

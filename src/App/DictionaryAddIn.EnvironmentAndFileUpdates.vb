@@ -278,7 +278,7 @@ Implements Microsoft.Dexterity.Bridge.IDexterityAddIn
 
             DictionaryAddIn.IsDailyReportEnabled = True
 
-            Call DisplayController.ResetImportFlags()
+            Call DisplayController.HandleRemoteDisconnect()
 
         End If
 
@@ -290,7 +290,7 @@ Implements Microsoft.Dexterity.Bridge.IDexterityAddIn
 
             ' Import flags are reset on lock and on remote disconnect, but nothing restores them
             ' on unlock.
-            Call DisplayController.ResetImportFlags()
+            Call DisplayController.HandleRemoteDisconnect()
 
         End If
 

@@ -185,13 +185,13 @@ Partial Friend Class DictionaryAddIn
 
                 ' AddressOf binds to the object EventRelay.Instance returns at this moment. Later
                 ' changes to Instance do not redirect this handler.
-                Dim pteclk As EventHandler = AddressOf EventRelay.Instance.HandleStart
+                Dim pteclk As EventHandler = AddressOf EventRelay.Instance.PasteAttendanceTransactions
                 pteclaimsCLK = pteclk
                 CType(TaTransactionEntryForm, FormProxy).AddMenuHandler(pteclaimsCLK, StringTable.ReadString(107653), StringTable.ReadString(5582))
 
-                ' Pay type maintenance gets HandleStop and transaction entry gets HandleStart,
+                ' Pay type maintenance gets PasteEmployeeAttendance and transaction entry gets PasteAttendanceTransactions,
                 ' under the same menu text.
-                Dim pteleaveclk As EventHandler = AddressOf EventRelay.Instance.HandleStop
+                Dim pteleaveclk As EventHandler = AddressOf EventRelay.Instance.PasteEmployeeAttendance
                 pteLeaveCLK = pteleaveclk
                 CType(TaEmployeeMntPayTypeForm, FormProxy).AddMenuHandler(pteLeaveCLK, StringTable.ReadString(107653), StringTable.ReadString(5582))
 

@@ -50,7 +50,7 @@ Namespace App
         End Sub
 
         ''' <summary>Sets the day-close timer again from the stored day-close settings.</summary>
-        Friend Shared Sub UpdateStatus(ByVal skipChecks As Boolean)
+        Friend Shared Sub ScheduleDayClose(ByVal skipChecks As Boolean)
             A.CO_advTitaniumGP_TGPRemote.CO_SetDayClose(skipChecks)
         End Sub
 
@@ -65,7 +65,7 @@ Namespace App
         End Sub
 
         ''' <summary>The session was locked or remotely disconnected.</summary>
-        Friend Shared Sub ResetImportFlags()
+        Friend Shared Sub HandleRemoteDisconnect()
             A.CO_advTitaniumGP_TGPRemote.CO_GotRemoteDisconnected()
         End Sub
 

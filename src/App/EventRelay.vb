@@ -3,7 +3,7 @@ Namespace App
     ''' <summary>
     ''' The menu handlers App adds to the two time-and-attendance windows (InitializeHumanResourcesHandlers):
     ''' they hand the click on to the paste routines that A holds for these windows, which App does
-    ''' not hold itself. HandleStart serves the attendance transaction entry window, HandleStop the
+    ''' not hold itself. PasteAttendanceTransactions serves the attendance transaction entry window, PasteEmployeeAttendance the
     ''' employee pay type maintenance window.
     ''' </summary>
     Friend NotInheritable Class EventRelay
@@ -12,11 +12,11 @@ Namespace App
         Private Sub New()
         End Sub
 
-        Friend Sub HandleStart(ByVal sender As Object, ByVal e As EventArgs)
+        Friend Sub PasteAttendanceTransactions(ByVal sender As Object, ByVal e As EventArgs)
             A.CO_advTitaniumGP_tgpPaste.CO_AttendanceTransactionEntryPaste()
         End Sub
 
-        Friend Sub HandleStop(ByVal sender As Object, ByVal e As EventArgs)
+        Friend Sub PasteEmployeeAttendance(ByVal sender As Object, ByVal e As EventArgs)
             A.CO_advTitaniumGP_tgpPaste.CO_EmployeeAttendanceMaintPaste()
         End Sub
     End Class

@@ -128,15 +128,15 @@ Partial Friend Class FormEventHandlers
             ReDim tagParts(2)
             ' Tag holds the form name, panel name and control name, in that order.
             tagParts = sender.Tag.Split("|")
-            fileViewer.changed = tagParts(0)
+            fileViewer.ExtensionFormName = tagParts(0)
             Dim elasticForm As frmElastic = ResolveForm(tagParts(0))
             elasticForm.TopMost = False
             ' Only the exact advFiles type counts, so any other sender is treated as the photo.
             If sender.GetType Is GetType(advFiles) Then
-                fileViewer.fld = "FILES"
+                fileViewer.ScanTarget = "FILES"
                 Attachments = sender
             Else
-                fileViewer.fld = "PHOTO"
+                fileViewer.ScanTarget = "PHOTO"
                 Preview = elasticForm.Controls("pnlBody").Controls(tagParts(1)).Controls(0).Controls(tagParts(2))
             End If
             ' The record is marked changed as soon as the viewer opens, before anything is edited.

@@ -347,7 +347,7 @@ Friend Class NoteEditForm
     Private Sub btnCategory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCategory.Click
 
         Dim f As New CategorySelectForm
-        f.BaseFolder = "Note"
+        f.CategoryDatabase = "Note"
         f.SelectedCategories = ""
         ' The current category text, with a trailing space, is passed in as the starting
         ' selection.
