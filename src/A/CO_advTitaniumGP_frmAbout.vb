@@ -20,7 +20,7 @@ Public Class CO_advTitaniumGP_frmAbout
     ''' Builds the whole About text in a single pass when the form loads. Nothing refreshes it
     ''' afterwards.
     ''' </summary>
-    Private Sub CO_frmAbout_Load(ByVal e As System.Object, ByVal g As System.EventArgs) Handles MyBase.Load
+    Private Sub CO_frmAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim SQLcommand As SqlClient.SqlCommand
             Dim Sqlreader As SqlClient.SqlDataReader
