@@ -10,11 +10,11 @@ Public Class CO_advTitaniumGP_frmCalendar
     Private Sub CO_frmCalendar_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Text that is not a date leaves the calendar on its own default selection.
         If IsDate(CO_advTitaniumGP_TitaniumGP.CO_ReturnDate) Then
-            Dim Today As Date = CDate(CO_advTitaniumGP_TitaniumGP.CO_ReturnDate)
+            Dim CO_initialDate As Date = CDate(CO_advTitaniumGP_TitaniumGP.CO_ReturnDate)
             ' A time-only value converts to midnight on 1 January of year 1, the empty date, so an
             ' unset date opens on today.
-            If CDate(CO_advTitaniumGP_TitaniumGP.CO_ReturnDate) = CDate("#12:00:00 AM#") Then Today = Now.Date
-            CO_MonthCalendar1.SelectionStart = Today
+            If CDate(CO_advTitaniumGP_TitaniumGP.CO_ReturnDate) = CDate("#12:00:00 AM#") Then CO_initialDate = Now.Date
+            CO_MonthCalendar1.SelectionStart = CO_initialDate
             CO_MonthCalendar1.SelectionEnd = CO_MonthCalendar1.SelectionStart
         End If
     End Sub
