@@ -26,7 +26,7 @@ Public Class CO_advTitaniumGP_frmListLookup
     End Sub
 
     Private Sub CO_frmLookup_Load(ByVal CO_sender As System.Object, ByVal CO_e As System.EventArgs) Handles MyBase.Load
-        Dim CO_sFieldName As String = ""
+        Dim CO_sLookupQuery As String = ""
 
         ' CO_SelectedValue1 is both the initial search text and the returned value.
         Me.CO_txtFind.Text = CO_SelectedValue1
@@ -39,9 +39,9 @@ Public Class CO_advTitaniumGP_frmListLookup
         ' first result set, so column 0 holds the list's Code (the column list maintenance
         ' writes). For example, CO_lmTable = "Cust" gives "Select Code from Cust Order by Code
         ' Select * from Cust Order by Code".
-        CO_sFieldName = "Select" & " " & "Code" & " " & "from" & " " & CO_lmTable & " " & "Order by" & " " & "Code"
-        CO_sFieldName = CO_sFieldName + " " + "Select * from" & " " & CO_lmTable & " " & "Order by" & " " & "Code"
-        CO_sAdapter = New SqlClient.SqlDataAdapter(CO_sFieldName, CO_sConn)
+        CO_sLookupQuery = "Select" & " " & "Code" & " " & "from" & " " & CO_lmTable & " " & "Order by" & " " & "Code"
+        CO_sLookupQuery = CO_sLookupQuery + " " + "Select * from" & " " & CO_lmTable & " " & "Order by" & " " & "Code"
+        CO_sAdapter = New SqlClient.SqlDataAdapter(CO_sLookupQuery, CO_sConn)
         CO_sAdapter.Fill(CO_sTable)
         CO_sBinding.DataSource = CO_sTable
         ' The grid is bound once the binding holds the rows: a grid bound before does not show
