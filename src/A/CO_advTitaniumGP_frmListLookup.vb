@@ -165,14 +165,14 @@ Public Class CO_advTitaniumGP_frmListLookup
     Private Sub CO_txtFind_KeyUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles CO_txtFind.KeyUp
         ' Enter accepts the dialog and also runs a search. F4 only searches, and its key press is
         ' suppressed.
-        If e.KeyCode = 13 Then
+        If e.KeyCode = Keys.Enter Then
             If Me.CO_DataGridView1.RowCount > 0 Then
                 Me.CO_SelectedValue1 = Me.CO_DataGridView1.SelectedRows(0).Cells(0).Value.ToString()
             End If
             Me.DialogResult = DialogResult.OK
         End If
-        If e.KeyCode = 13 Or e.KeyCode = 115 Then
-            If e.KeyCode = 115 Then
+        If e.KeyCode = Keys.Enter Or e.KeyCode = Keys.F4 Then
+            If e.KeyCode = Keys.F4 Then
                 e.SuppressKeyPress = True
                 e.Handled = True
             End If
