@@ -151,10 +151,10 @@ Class CO_advTitaniumGP_frmGPUnlock
 
             Dim CO_sSQL As String = ""
             Dim cobjSearchCmd As New SqlClient.SqlCommand
-            Dim dadHeader As New SqlClient.SqlDataAdapter
-            Dim dadDetail As New SqlClient.SqlDataAdapter
-            Dim dtHeader As DataTable
-            Dim dtDetail As New DataTable
+            Dim dadLockedDocs As New SqlClient.SqlDataAdapter
+            Dim dadLockedBatches As New SqlClient.SqlDataAdapter
+            Dim dtLockedDocs As DataTable
+            Dim dtLockedBatches As New DataTable
             Dim nRowsAffected As Integer
             Dim cobjBtnCol As DataGridViewButtonColumn
             Dim cobjBtnCol2 As DataGridViewButtonColumn
@@ -178,13 +178,13 @@ Class CO_advTitaniumGP_frmGPUnlock
 
             Dim cobjParam As SqlClient.SqlParameter = cobjSearchCmd.Parameters.AddWithValue("@CO_CMPID", Dynamics.Globals.CompanyId.Value.ToString)
 
-            dadHeader.SelectCommand = cobjSearchCmd
-            dtHeader = New DataTable
+            dadLockedDocs.SelectCommand = cobjSearchCmd
+            dtLockedDocs = New DataTable
             ' The invariant culture makes sorting and comparison in the table the same on every
             ' machine.
-            dtHeader.Locale = Globalization.CultureInfo.InvariantCulture
-            nRowsAffected = dadHeader.Fill(dtHeader)
-            Me.CO_dgvLockedDocs.DataSource = dtHeader
+            dtLockedDocs.Locale = Globalization.CultureInfo.InvariantCulture
+            nRowsAffected = dadLockedDocs.Fill(dtLockedDocs)
+            Me.CO_dgvLockedDocs.DataSource = dtLockedDocs
 
             'Add the buttons
             cobjBtnCol = New DataGridViewButtonColumn()
@@ -217,10 +217,10 @@ Class CO_advTitaniumGP_frmGPUnlock
             cobjSearchCmd.CommandText = CO_sSQL
             cobjSearchCmd.CommandType = Data.CommandType.Text
 
-            dtDetail.Locale = Globalization.CultureInfo.InvariantCulture
-            dadDetail.SelectCommand = cobjSearchCmd
-            nRowsAffected = dadDetail.Fill(dtDetail)
-            Me.CO_dgvLockedBatches.DataSource = dtDetail
+            dtLockedBatches.Locale = Globalization.CultureInfo.InvariantCulture
+            dadLockedBatches.SelectCommand = cobjSearchCmd
+            nRowsAffected = dadLockedBatches.Fill(dtLockedBatches)
+            Me.CO_dgvLockedBatches.DataSource = dtLockedBatches
 
 
             'Add the buttons
