@@ -94,12 +94,12 @@ Public Class CO_advTitaniumGP_frmElasticGrid
             ' Each m_datasource row names one column in FIELDS to lock. The 200 pixel width cap is
             ' only applied when at least one such row exists.
             While readerSelect.Read()
-                For Each columns As DataGridViewColumn In CO_dgvEWView.Columns
-                    If readerSelect("FIELDS") = columns.Name Then
-                        columns.ReadOnly = True
+                For Each CO_column As DataGridViewColumn In CO_dgvEWView.Columns
+                    If readerSelect("FIELDS") = CO_column.Name Then
+                        CO_column.ReadOnly = True
                     End If
-                    If columns.Width > 200 Then
-                        columns.Width = 200
+                    If CO_column.Width > 200 Then
+                        CO_column.Width = 200
                     End If
                 Next
 
@@ -112,11 +112,11 @@ Public Class CO_advTitaniumGP_frmElasticGrid
     End Sub
     Private Sub CO_dvgs_RowPostPaint(ByVal CO_sender As Object, ByVal e As DataGridViewRowPostPaintEventArgs)
 
-        Using CO_useFont As SolidBrush = New SolidBrush(CO_sender.RowHeadersDefaultCellStyle.ForeColor)
+        Using CO_textBrush As SolidBrush = New SolidBrush(CO_sender.RowHeadersDefaultCellStyle.ForeColor)
             ' Draw the row number on the RowHeader, in the grid's font where the row style names none.
             e.Graphics.DrawString((e.RowIndex + 1).ToString, _
                                   If(e.InheritedRowStyle.Font, CO_sender.Font), _
-                                  CO_useFont, _
+                                  CO_textBrush, _
                                   e.RowBounds.Location.X + 15, _
                                   e.RowBounds.Location.Y + 4)
         End Using
@@ -334,17 +334,17 @@ Public Class CO_advTitaniumGP_frmElasticGrid
     Private Sub CO_btnAddRecords_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnAddRecords.Click
         Dim sqlcmdInsert As New SqlCommand
         Try
-            Dim sCl As String = "INSERT INTO " & CO_EWTable
+            Dim CO_sInsertSql As String = "INSERT INTO " & CO_EWTable
 
-            sCl = sCl & " SELECT  *"
-            sCl = sCl & " FROM " & If(CO_InSystemDB, CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "..", "") & CO_GPTable1 & ""
+            CO_sInsertSql = CO_sInsertSql & " SELECT  *"
+            CO_sInsertSql = CO_sInsertSql & " FROM " & If(CO_InSystemDB, CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "..", "") & CO_GPTable1 & ""
             ' The cutoff is midnight of the day holding the latest CREATDDT already present, since
             ' style 101 keeps only the date part. SELECT * relies on both tables having the same
             ' columns in the same order.
-            sCl = sCl & " WHERE CREATDDT >= (select convert(datetime,convert(varchar(10),max(CREATDDT),101))  from " & CO_EWTable & " )"
+            CO_sInsertSql = CO_sInsertSql & " WHERE CREATDDT >= (select convert(datetime,convert(varchar(10),max(CREATDDT),101))  from " & CO_EWTable & " )"
 
             sqlcmdInsert.CommandType = CommandType.Text
-            sqlcmdInsert.CommandText = sCl
+            sqlcmdInsert.CommandText = CO_sInsertSql
             sqlcmdInsert.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
             Dim CO_irows As Integer = sqlcmdInsert.ExecuteNonQuery()
 
