@@ -17,20 +17,20 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
         ' ======================
         ' DLL Import
         ' ======================
-        Public Declare Function CO_BitBlt Lib "gdi32.dll" Alias "BitBlt" (ByVal p0 As IntPtr, ByVal p1 As Integer _
-        , ByVal p2 As Integer, ByVal p3 As Integer, ByVal p4 As Integer, ByVal p5 As IntPtr _
-        , ByVal p6 As Integer, ByVal p7 As Integer, ByVal p8 As Integer) As Integer
+        Public Declare Function CO_BitBlt Lib "gdi32.dll" Alias "BitBlt" (ByVal hdcDest As IntPtr, ByVal nXDest As Integer _
+        , ByVal nYDest As Integer, ByVal nWidth As Integer, ByVal nHeight As Integer, ByVal hdcSrc As IntPtr _
+        , ByVal nXSrc As Integer, ByVal nYSrc As Integer, ByVal dwRop As Integer) As Integer
 
-        Public Declare Function CO_CreateCompatibleBitmap Lib "gdi32.dll" Alias "CreateCompatibleBitmap" (ByVal p0 As IntPtr, ByVal p1 As Integer _
-                                                      , ByVal p2 As Integer) As IntPtr
+        Public Declare Function CO_CreateCompatibleBitmap Lib "gdi32.dll" Alias "CreateCompatibleBitmap" (ByVal hdc As IntPtr, ByVal nWidth As Integer _
+                                                      , ByVal nHeight As Integer) As IntPtr
 
-        Public Declare Function CO_CreateCompatibleDC Lib "gdi32.dll" Alias "CreateCompatibleDC" (ByVal p0 As IntPtr) As IntPtr
+        Public Declare Function CO_CreateCompatibleDC Lib "gdi32.dll" Alias "CreateCompatibleDC" (ByVal hdc As IntPtr) As IntPtr
 
-        Public Declare Function CO_DeleteDC Lib "gdi32.dll" Alias "DeleteDC" (ByVal p0 As IntPtr) As Integer
+        Public Declare Function CO_DeleteDC Lib "gdi32.dll" Alias "DeleteDC" (ByVal hdc As IntPtr) As Integer
 
-        Public Declare Function CO_DeleteObject Lib "gdi32.dll" Alias "DeleteObject" (ByVal p0 As IntPtr) As Integer
+        Public Declare Function CO_DeleteObject Lib "gdi32.dll" Alias "DeleteObject" (ByVal hObject As IntPtr) As Integer
 
-        Public Declare Function CO_SelectObject Lib "gdi32.dll" Alias "SelectObject" (ByVal p0 As IntPtr, ByVal p1 As IntPtr) As IntPtr
+        Public Declare Function CO_SelectObject Lib "gdi32.dll" Alias "SelectObject" (ByVal hdc As IntPtr, ByVal hgdiobj As IntPtr) As IntPtr
 
         ''' <summary>
         ''' Same raster code as rasterOp in CO_CaptureWindow: a straight copy of source pixels.
@@ -63,11 +63,11 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
 
         Public Declare Function CO_GetDesktopWindow Lib "user32.dll" Alias "GetDesktopWindow" () As IntPtr
 
-        Public Declare Function CO_GetWindowDC Lib "user32.dll" Alias "GetWindowDC" (ByVal p0 As IntPtr) As IntPtr
+        Public Declare Function CO_GetWindowDC Lib "user32.dll" Alias "GetWindowDC" (ByVal hWnd As IntPtr) As IntPtr
 
-        Public Declare Function CO_ReleaseDC Lib "user32.dll" Alias "ReleaseDC" (ByVal p0 As IntPtr, ByVal p1 As IntPtr) As Integer
+        Public Declare Function CO_ReleaseDC Lib "user32.dll" Alias "ReleaseDC" (ByVal hWnd As IntPtr, ByVal hDC As IntPtr) As Integer
 
-        Public Declare Function CO_GetWindowRect Lib "user32.dll" Alias "GetWindowRect" (ByVal p0 As IntPtr, ByRef p1 As RECT) As Integer
+        Public Declare Function CO_GetWindowRect Lib "user32.dll" Alias "GetWindowRect" (ByVal hWnd As IntPtr, ByRef lpRect As RECT) As Integer
     End Class
 
     ''' <summary>
