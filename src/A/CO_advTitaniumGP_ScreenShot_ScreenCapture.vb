@@ -89,9 +89,9 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
     ''' <summary>
     ''' Create an image from a window on the screen.
     ''' </summary>
-    ''' <param name="p0">the pointer to the window to create the image of</param>
+    ''' <param name="CO_hWnd">the pointer to the window to create the image of</param>
     ''' <returns>a valid image of the window</returns>
-    Public Function CO_CaptureWindow(ByVal p0 As IntPtr) As Image
+    Public Function CO_CaptureWindow(ByVal CO_hWnd As IntPtr) As Image
 
         Dim ptr As IntPtr                                                                           ' create a device context we can copy to
         Dim bmp As IntPtr                                                                           ' create a bitmap we can copy it to,using GetDeviceCaps to get the width / height
@@ -109,13 +109,13 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
             rasterOp = &HCC0020
 
             ' get a device context for the window
-            win_ptr = User.CO_GetWindowDC(p0)
+            win_ptr = User.CO_GetWindowDC(CO_hWnd)
 
             ' Get the x,y values through getwindowrect
             rect = New User.RECT()
             ' GetWindowRect gives screen coordinates of the whole window including its frame, the
             ' same area GetWindowDC covers. Example: left 100 and right 900 give a width of 800.
-            Dim CO_gpc_IBM_Rtn As Integer = User.CO_GetWindowRect(p0, rect)                         ' get the size
+            Dim CO_gpc_IBM_Rtn As Integer = User.CO_GetWindowRect(CO_hWnd, rect)                         ' get the size
             width = rect.CO_right - rect.CO_left
             height = rect.CO_bottom - rect.CO_top
 
@@ -139,7 +139,7 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
             Dim CO_gpc_DeleteDCRtn As Integer = OS.CO_DeleteDC(ptr)                                 ' release the device context
 
             ' ReleaseDC must receive the same window handle that GetWindowDC was given.
-            Dim CO_gpc_ReleaseDCRtn As Integer = User.CO_ReleaseDC(p0, win_ptr)                     ' release the window's DC
+            Dim CO_gpc_ReleaseDCRtn As Integer = User.CO_ReleaseDC(CO_hWnd, win_ptr)                     ' release the window's DC
 
             img = Bitmap.FromHbitmap(bmp)                                                           ' create an image from the bitmap
 
@@ -159,18 +159,18 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
     ''' <summary>
     ''' Get an image from a specific window on the screen and save it to file
     ''' </summary>
-    ''' <param name="p0">the pointer to the window</param>
-    ''' <param name="p1">the filename to save as</param>
-    ''' <param name="p2">the ImageFormat to save as</param>
-    Public Sub CO_CaptureWindowToFile(ByVal p0 As IntPtr, ByVal p1 As String, ByVal p2 As Imaging.ImageFormat)
+    ''' <param name="CO_hWnd">the pointer to the window</param>
+    ''' <param name="CO_fileName">the filename to save as</param>
+    ''' <param name="CO_format">the ImageFormat to save as</param>
+    Public Sub CO_CaptureWindowToFile(ByVal CO_hWnd As IntPtr, ByVal CO_fileName As String, ByVal CO_format As Imaging.ImageFormat)
 
         Dim img As Image
 
         Try
 
-            img = CO_CaptureWindow(p0)                                                   ' Create a screen image of the window 
-            ' The image is saved in format p2 regardless of the extension in p1.
-            img.Save(p1, p2)                                                             ' Save the image to file
+            img = CO_CaptureWindow(CO_hWnd)                                                   ' Create a screen image of the window 
+            ' The image is saved in format CO_format regardless of the extension in CO_fileName.
+            img.Save(CO_fileName, CO_format)                                                             ' Save the image to file
 
         Catch ex As Exception
             Throw
@@ -181,15 +181,15 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
     ''' <summary>
     ''' Create an image from a window on the screen,and return it.
     ''' </summary>
-    ''' <param name="p0">the pointer to the window to create the image of</param>
+    ''' <param name="CO_hWnd">the pointer to the window to create the image of</param>
     ''' <returns>a valid image of the window</returns>
-    Public Function CO_CaptureWindowToImage(ByVal p0 As IntPtr) As Image
+    Public Function CO_CaptureWindowToImage(ByVal CO_hWnd As IntPtr) As Image
 
         Dim img As Image
 
         Try
 
-            img = CO_CaptureWindow(p0)
+            img = CO_CaptureWindow(CO_hWnd)
             Return img
 
         Catch ex As Exception
@@ -202,15 +202,15 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
     ''' Create an image from the entire screen hopefully using the primairy screen.
     ''' then save it to file,in the selected format.
     ''' </summary>
-    ''' <param name="p0">the filename to save as</param>
-    ''' <param name="p1">ImageFormat to save the image as</param>
-    Public Sub CO_CaptureScreenToFile(ByVal p0 As String, ByVal p1 As Imaging.ImageFormat)
+    ''' <param name="CO_fileName">the filename to save as</param>
+    ''' <param name="CO_format">ImageFormat to save the image as</param>
+    Public Sub CO_CaptureScreenToFile(ByVal CO_fileName As String, ByVal CO_format As Imaging.ImageFormat)
         Dim img As Image                                                                            ' Create a screen image of the window 
         Try
 
             img = CO_CaptureScreen()                                                                ' Create a screen image of the window 
-            ' Saved in format p1 regardless of the file name's extension.
-            img.Save(p0, p1)                                                                        ' Save the image to file
+            ' Saved in format CO_format regardless of the file name's extension.
+            img.Save(CO_fileName, CO_format)                                                                        ' Save the image to file
 
         Catch ex As Exception
             Throw
@@ -222,10 +222,11 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
 
 
     ''' <summary>
-    ''' Copies a p1 by p2 pixel block from a full desktop capture. Only the X and Y of p0 are used;
-    ''' its Width and Height are ignored. The caller owns the returned bitmap.
+    ''' Copies a CO_width by CO_height pixel block from a full desktop capture. Only the X and Y of
+    ''' CO_sourceRectangle are used; its Width and Height are ignored. The caller owns the returned
+    ''' bitmap.
     ''' </summary>
-    Public Function CO_CaptureDeskTopRectangle(ByVal p0 As Rectangle, ByVal p1 As Integer, ByVal p2 As Integer) As Bitmap
+    Public Function CO_CaptureDeskTopRectangle(ByVal CO_sourceRectangle As Rectangle, ByVal CO_width As Integer, ByVal CO_height As Integer) As Bitmap
         Dim CO_tgpc_BitmapOnDesktop As Bitmap                                                       ' Create an Image object 
         Dim CO_tgpc_OriginalScreenShot As Bitmap                                                    ' Create an Image object    
         Dim CO_tgpc_GraphicThing As Graphics                                                        '  Gets the "Graphics" stuff from the ScreenShotImage 
@@ -241,13 +242,13 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
             CO_tgpc_Capture.Dispose()
 
             ' Keeps the result in the capture's pixel format.
-            CO_tgpc_BitmapOnDesktop = New Bitmap(p1, p2, CO_tgpc_OriginalScreenShot.PixelFormat)    ' The smaller Bitmap 
-            CO_tgpc_SelectionRectangle = New Rectangle(p0.X, p0.Y, p1, p2)                          ' Define the selection rectangle 
+            CO_tgpc_BitmapOnDesktop = New Bitmap(CO_width, CO_height, CO_tgpc_OriginalScreenShot.PixelFormat)    ' The smaller Bitmap 
+            CO_tgpc_SelectionRectangle = New Rectangle(CO_sourceRectangle.X, CO_sourceRectangle.Y, CO_width, CO_height)                          ' Define the selection rectangle 
             CO_tgpc_GraphicThing = Graphics.FromImage(CO_tgpc_BitmapOnDesktop)                      '  Gets the "Graphics" stuff from the ScreenShotImage 
 
-            CO_tgpc_Rectangle = New Rectangle(0, 0, p1, p2)                                         '  Create the Rectangle. Starts at 0,0. As the size was already matched 
-            ' Example: p0 at (50, 40) with p1 = 200 and p2 = 100 copies desktop pixels 50-249
-            ' across and 40-139 down into the result at (0, 0).
+            CO_tgpc_Rectangle = New Rectangle(0, 0, CO_width, CO_height)                                         '  Create the Rectangle. Starts at 0,0. As the size was already matched 
+            ' Example: CO_sourceRectangle at (50, 40) with CO_width = 200 and CO_height = 100 copies
+            ' desktop pixels 50-249 across and 40-139 down into the result at (0, 0).
             CO_tgpc_GraphicThing.DrawImage(CO_tgpc_OriginalScreenShot, CO_tgpc_Rectangle, CO_tgpc_SelectionRectangle.X, CO_tgpc_SelectionRectangle.Y, CO_tgpc_SelectionRectangle.Width, CO_tgpc_SelectionRectangle.Height, GraphicsUnit.Pixel)
             CO_tgpc_GraphicThing.Dispose()
             CO_tgpc_OriginalScreenShot.Dispose()
