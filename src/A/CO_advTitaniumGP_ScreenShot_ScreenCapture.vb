@@ -93,9 +93,9 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
     ''' <returns>a valid image of the window</returns>
     Public Function CO_CaptureWindow(ByVal CO_hWnd As IntPtr) As Image
 
-        Dim ptr As IntPtr                                                                           ' create a device context we can copy to
-        Dim bmp As IntPtr                                                                           ' create a bitmap we can copy it to,using GetDeviceCaps to get the width / height
-        Dim win_ptr As IntPtr                                                                       ' Get a pointer to the window context
+        Dim CO_hdcMemory As IntPtr                                                                  ' create a device context we can copy to
+        Dim CO_hBitmap As IntPtr                                                                    ' create a bitmap we can copy it to,using GetDeviceCaps to get the width / height
+        Dim CO_hdcWindow As IntPtr                                                                  ' Get a pointer to the window context
         Dim height As Integer
         Dim old_obj As IntPtr                                                                       ' store object
         Dim img As Image                                                                            ' bitmap in .net not img
@@ -109,43 +109,43 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
             rasterOp = &HCC0020
 
             ' get a device context for the window
-            win_ptr = User.CO_GetWindowDC(CO_hWnd)
+            CO_hdcWindow = User.CO_GetWindowDC(CO_hWnd)
 
             ' Get the x,y values through getwindowrect
             rect = New User.RECT()
             ' GetWindowRect gives screen coordinates of the whole window including its frame, the
             ' same area GetWindowDC covers. Example: left 100 and right 900 give a width of 800.
-            Dim CO_gpc_IBM_Rtn As Integer = User.CO_GetWindowRect(CO_hWnd, rect)                         ' get the size
+            Dim CO_gpc_IBM_Rtn As Integer = User.CO_GetWindowRect(CO_hWnd, rect)                    ' get the size
             width = rect.CO_right - rect.CO_left
             height = rect.CO_bottom - rect.CO_top
 
             ' create a device context we can copy to
-            ptr = OS.CO_CreateCompatibleDC(win_ptr)
+            CO_hdcMemory = OS.CO_CreateCompatibleDC(CO_hdcWindow)
 
             ' create a bitmap we can copy it to,using GetDeviceCaps to get the width/height
-            bmp = OS.CO_CreateCompatibleBitmap(win_ptr, width, height)
+            CO_hBitmap = OS.CO_CreateCompatibleBitmap(CO_hdcWindow, width, height)
 
             ' select the bitmap object
-            old_obj = OS.CO_SelectObject(ptr, bmp)
+            old_obj = OS.CO_SelectObject(CO_hdcMemory, CO_hBitmap)
 
             ' bitblt over
-            OS.CO_BitBlt(ptr, 0, 0, width, height, win_ptr, 0, 0, rasterOp)
+            OS.CO_BitBlt(CO_hdcMemory, 0, 0, width, height, CO_hdcWindow, 0, 0, rasterOp)
 
             ' restore the context
-            Dim CO_gpc_IBM_Select As IntPtr = OS.CO_SelectObject(ptr, old_obj)
+            Dim CO_gpc_IBM_Select As IntPtr = OS.CO_SelectObject(CO_hdcMemory, old_obj)
 
             ' By now the bitmap has been selected back out of the memory DC, which must happen
             ' before the DC is deleted and before FromHbitmap reads the bitmap.
-            Dim CO_gpc_DeleteDCRtn As Integer = OS.CO_DeleteDC(ptr)                                 ' release the device context
+            Dim CO_gpc_DeleteDCRtn As Integer = OS.CO_DeleteDC(CO_hdcMemory)                        ' release the device context
 
             ' ReleaseDC must receive the same window handle that GetWindowDC was given.
-            Dim CO_gpc_ReleaseDCRtn As Integer = User.CO_ReleaseDC(CO_hWnd, win_ptr)                     ' release the window's DC
+            Dim CO_gpc_ReleaseDCRtn As Integer = User.CO_ReleaseDC(CO_hWnd, CO_hdcWindow)           ' release the window's DC
 
-            img = Bitmap.FromHbitmap(bmp)                                                           ' create an image from the bitmap
+            img = Bitmap.FromHbitmap(CO_hBitmap)                                                    ' create an image from the bitmap
 
             ' FromHbitmap made its own copy, so the GDI bitmap is deleted here; keeping it would
             ' leak one GDI handle per capture.
-            Dim CO_gpc_DeleteObjectRtn As Integer = OS.CO_DeleteObject(bmp)                         ' don't forget to delete the bitmap
+            Dim CO_gpc_DeleteObjectRtn As Integer = OS.CO_DeleteObject(CO_hBitmap)                  ' don't forget to delete the bitmap
 
             Return img
 
@@ -168,9 +168,9 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
 
         Try
 
-            img = CO_CaptureWindow(CO_hWnd)                                                   ' Create a screen image of the window 
+            img = CO_CaptureWindow(CO_hWnd)                                              ' Create a screen image of the window 
             ' The image is saved in format CO_format regardless of the extension in CO_fileName.
-            img.Save(CO_fileName, CO_format)                                                             ' Save the image to file
+            img.Save(CO_fileName, CO_format)                                             ' Save the image to file
 
         Catch ex As Exception
             Throw
@@ -210,7 +210,7 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
 
             img = CO_CaptureScreen()                                                                ' Create a screen image of the window 
             ' Saved in format CO_format regardless of the file name's extension.
-            img.Save(CO_fileName, CO_format)                                                                        ' Save the image to file
+            img.Save(CO_fileName, CO_format)                                                        ' Save the image to file
 
         Catch ex As Exception
             Throw
@@ -242,11 +242,11 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
             CO_tgpc_Capture.Dispose()
 
             ' Keeps the result in the capture's pixel format.
-            CO_tgpc_BitmapOnDesktop = New Bitmap(CO_width, CO_height, CO_tgpc_OriginalScreenShot.PixelFormat)    ' The smaller Bitmap 
-            CO_tgpc_SelectionRectangle = New Rectangle(CO_sourceRectangle.X, CO_sourceRectangle.Y, CO_width, CO_height)                          ' Define the selection rectangle 
+            CO_tgpc_BitmapOnDesktop = New Bitmap(CO_width, CO_height, CO_tgpc_OriginalScreenShot.PixelFormat)  ' The smaller Bitmap 
+            CO_tgpc_SelectionRectangle = New Rectangle(CO_sourceRectangle.X, CO_sourceRectangle.Y, CO_width, CO_height)  ' Define the selection rectangle 
             CO_tgpc_GraphicThing = Graphics.FromImage(CO_tgpc_BitmapOnDesktop)                      '  Gets the "Graphics" stuff from the ScreenShotImage 
 
-            CO_tgpc_Rectangle = New Rectangle(0, 0, CO_width, CO_height)                                         '  Create the Rectangle. Starts at 0,0. As the size was already matched 
+            CO_tgpc_Rectangle = New Rectangle(0, 0, CO_width, CO_height)                            '  Create the Rectangle. Starts at 0,0. As the size was already matched 
             ' Example: CO_sourceRectangle at (50, 40) with CO_width = 200 and CO_height = 100 copies
             ' desktop pixels 50-249 across and 40-139 down into the result at (0, 0).
             CO_tgpc_GraphicThing.DrawImage(CO_tgpc_OriginalScreenShot, CO_tgpc_Rectangle, CO_tgpc_SelectionRectangle.X, CO_tgpc_SelectionRectangle.Y, CO_tgpc_SelectionRectangle.Width, CO_tgpc_SelectionRectangle.Height, GraphicsUnit.Pixel)
