@@ -115,7 +115,7 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
             rect = New User.RECT()
             ' GetWindowRect gives screen coordinates of the whole window including its frame, the
             ' same area GetWindowDC covers. Example: left 100 and right 900 give a width of 800.
-            Dim CO_gpc_IBM_Rtn As Integer = User.CO_GetWindowRect(CO_hWnd, rect)                    ' get the size
+            User.CO_GetWindowRect(CO_hWnd, rect)                                                    ' get the size
             width = rect.CO_right - rect.CO_left
             height = rect.CO_bottom - rect.CO_top
 
@@ -132,20 +132,20 @@ Public Class CO_advTitaniumGP_ScreenShot_ScreenCapture
             OS.CO_BitBlt(CO_hdcMemory, 0, 0, width, height, CO_hdcWindow, 0, 0, rasterOp)
 
             ' restore the context
-            Dim CO_gpc_IBM_Select As IntPtr = OS.CO_SelectObject(CO_hdcMemory, old_obj)
+            OS.CO_SelectObject(CO_hdcMemory, old_obj)
 
             ' By now the bitmap has been selected back out of the memory DC, which must happen
             ' before the DC is deleted and before FromHbitmap reads the bitmap.
-            Dim CO_gpc_DeleteDCRtn As Integer = OS.CO_DeleteDC(CO_hdcMemory)                        ' release the device context
+            OS.CO_DeleteDC(CO_hdcMemory)                                                            ' release the device context
 
             ' ReleaseDC must receive the same window handle that GetWindowDC was given.
-            Dim CO_gpc_ReleaseDCRtn As Integer = User.CO_ReleaseDC(CO_hWnd, CO_hdcWindow)           ' release the window's DC
+            User.CO_ReleaseDC(CO_hWnd, CO_hdcWindow)                                                ' release the window's DC
 
             img = Bitmap.FromHbitmap(CO_hBitmap)                                                    ' create an image from the bitmap
 
             ' FromHbitmap made its own copy, so the GDI bitmap is deleted here; keeping it would
             ' leak one GDI handle per capture.
-            Dim CO_gpc_DeleteObjectRtn As Integer = OS.CO_DeleteObject(CO_hBitmap)                  ' don't forget to delete the bitmap
+            OS.CO_DeleteObject(CO_hBitmap)                                                          ' don't forget to delete the bitmap
 
             Return img
 
