@@ -1300,26 +1300,26 @@ Namespace A
         End Function
 
         Public Shared Sub CO_SetDayClose(Optional ByVal bNoChecking As Boolean = False)
-            Dim CO_sDBDCt As String = ""
-            Dim CO_sDBDCh As String = ""
-            Dim CO_sDBDCm As String = ""
-            Dim CO_sDBDCDOW As String = ""
+            Dim CO_sDayCloseDays As String = ""
+            Dim CO_sDayCloseHour As String = ""
+            Dim CO_sDayCloseMinutes As String = ""
+            Dim CO_sDayCloseFirstDayOnly As String = ""
             Dim CO_sDBDCBD As String = ""
 
             Try
-                CO_sDBDCt = CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("Day Close To Value", "FValue", "", "")
-                CO_sDBDCh = CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("Day Close Hour Value", "FValue", "", "")
-                CO_sDBDCm = CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("Day Close Minutes Value", "FValue", "", "")
-                CO_sDBDCDOW = CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("Day Close First Day Only", "FValue", "", "")
+                CO_sDayCloseDays = CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("Day Close To Value", "FValue", "", "")
+                CO_sDayCloseHour = CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("Day Close Hour Value", "FValue", "", "")
+                CO_sDayCloseMinutes = CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("Day Close Minutes Value", "FValue", "", "")
+                CO_sDayCloseFirstDayOnly = CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("Day Close First Day Only", "FValue", "", "")
 
                 Try
-                    If (bNoChecking Or (Today.DayOfWeek = DayOfWeek.Monday And CO_sDBDCt.Substring(0, 1) = True) Or (Today.DayOfWeek = DayOfWeek.Tuesday And CO_sDBDCt.Substring(1, 1) = True) Or (Today.DayOfWeek = DayOfWeek.Wednesday And CO_sDBDCt.Substring(2, 1) = True) Or (Today.DayOfWeek = DayOfWeek.Thursday And CO_sDBDCt.Substring(3, 1) = True) Or (Today.DayOfWeek = DayOfWeek.Friday And CO_sDBDCt.Substring(4, 1) = True) Or (Today.DayOfWeek = DayOfWeek.Saturday And CO_sDBDCt.Substring(5, 1) = True) Or (Today.DayOfWeek = DayOfWeek.Sunday And CO_sDBDCt.Substring(6, 1) = True) Or (CO_IsLastBusinessDay() And CO_sDBDCt.Substring(11, 1) = True) Or (CO_IsFirst3BusinessDays() And CO_sDBDCt.Substring(10, 1) = True)) Then
+                    If (bNoChecking Or (Today.DayOfWeek = DayOfWeek.Monday And CO_sDayCloseDays.Substring(0, 1) = True) Or (Today.DayOfWeek = DayOfWeek.Tuesday And CO_sDayCloseDays.Substring(1, 1) = True) Or (Today.DayOfWeek = DayOfWeek.Wednesday And CO_sDayCloseDays.Substring(2, 1) = True) Or (Today.DayOfWeek = DayOfWeek.Thursday And CO_sDayCloseDays.Substring(3, 1) = True) Or (Today.DayOfWeek = DayOfWeek.Friday And CO_sDayCloseDays.Substring(4, 1) = True) Or (Today.DayOfWeek = DayOfWeek.Saturday And CO_sDayCloseDays.Substring(5, 1) = True) Or (Today.DayOfWeek = DayOfWeek.Sunday And CO_sDayCloseDays.Substring(6, 1) = True) Or (CO_IsLastBusinessDay() And CO_sDayCloseDays.Substring(11, 1) = True) Or (CO_IsFirst3BusinessDays() And CO_sDayCloseDays.Substring(10, 1) = True)) Then
 
                         Dim CO_moment As Date
                         Dim CO_tsRemain As System.TimeSpan
 
-                        If (((Val(CO_sDBDCh) >= 0 And Val(CO_sDBDCh) <= 23) And (Val(CO_sDBDCm) >= 0 And Val(CO_sDBDCm) <= 59))) Then
-                            CO_moment = Today.AddHours(Val(CO_sDBDCh)).AddMinutes(Val(CO_sDBDCm))
+                        If (((Val(CO_sDayCloseHour) >= 0 And Val(CO_sDayCloseHour) <= 23) And (Val(CO_sDayCloseMinutes) >= 0 And Val(CO_sDayCloseMinutes) <= 59))) Then
+                            CO_moment = Today.AddHours(Val(CO_sDayCloseHour)).AddMinutes(Val(CO_sDayCloseMinutes))
                             CO_tsRemain = CO_moment - Now
                             If CO_tsRemain.TotalSeconds > 0 Then
                                 CO_advTitaniumGP_TitaniumGP.CO_tmrDayClose.Enabled = False
