@@ -1343,24 +1343,24 @@ Namespace A
 
         Public Shared Function CO_IsFirst3BusinessDays() As Boolean
             Dim CO_result As Boolean
-            Dim tmpDate As Date
-            Dim tmpDate1 As Date
+            Dim CO_cutoffDay As Date
+            Dim CO_firstOfMonth As Date
             Dim CO_ex As Exception
 
             Try
-                tmpDate1 = New DateTime(Today.Year, Today.Month, 1)
+                CO_firstOfMonth = New DateTime(Today.Year, Today.Month, 1)
 
-                If tmpDate1.DayOfWeek = DayOfWeek.Monday Then
-                    tmpDate = tmpDate1.AddDays(2)
-                ElseIf tmpDate1.DayOfWeek = DayOfWeek.Saturday Then
-                    tmpDate = tmpDate1.AddDays(2)
-                ElseIf tmpDate1.DayOfWeek = DayOfWeek.Sunday Then
-                    tmpDate = tmpDate1.AddDays(1)
+                If CO_firstOfMonth.DayOfWeek = DayOfWeek.Monday Then
+                    CO_cutoffDay = CO_firstOfMonth.AddDays(2)
+                ElseIf CO_firstOfMonth.DayOfWeek = DayOfWeek.Saturday Then
+                    CO_cutoffDay = CO_firstOfMonth.AddDays(2)
+                ElseIf CO_firstOfMonth.DayOfWeek = DayOfWeek.Sunday Then
+                    CO_cutoffDay = CO_firstOfMonth.AddDays(1)
                 Else
-                    tmpDate = tmpDate1
+                    CO_cutoffDay = CO_firstOfMonth
                 End If
 
-                CO_result = Today.Day <= tmpDate.Day And Today.Month = tmpDate.Month And Today.Year = tmpDate.Year
+                CO_result = Today.Day <= CO_cutoffDay.Day And Today.Month = CO_cutoffDay.Month And Today.Year = CO_cutoffDay.Year
 
             Catch ex As Exception
                 CO_ex = ex
@@ -1372,23 +1372,23 @@ Namespace A
 
         Public Shared Function CO_IsLastBusinessDay() As Boolean
             Dim CO_result As Boolean
-            Dim tmpDate As Date
-            Dim tmpDate1 As Date
+            Dim CO_lastBusinessDay As Date
+            Dim CO_lastOfMonth As Date
             Dim CO_ex As Exception
 
             Try
 
-                tmpDate1 = New DateTime(Today.Year, Today.Month, Date.DaysInMonth(Today.Year, Today.Month))
+                CO_lastOfMonth = New DateTime(Today.Year, Today.Month, Date.DaysInMonth(Today.Year, Today.Month))
 
-                If tmpDate1.DayOfWeek = DayOfWeek.Sunday Then
-                    tmpDate = tmpDate1.AddDays(-2)
-                ElseIf tmpDate1.DayOfWeek = DayOfWeek.Saturday Then
-                    tmpDate = tmpDate1.AddDays(-1)
+                If CO_lastOfMonth.DayOfWeek = DayOfWeek.Sunday Then
+                    CO_lastBusinessDay = CO_lastOfMonth.AddDays(-2)
+                ElseIf CO_lastOfMonth.DayOfWeek = DayOfWeek.Saturday Then
+                    CO_lastBusinessDay = CO_lastOfMonth.AddDays(-1)
                 Else
-                    tmpDate = tmpDate1
+                    CO_lastBusinessDay = CO_lastOfMonth
                 End If
 
-                CO_result = tmpDate = Today
+                CO_result = CO_lastBusinessDay = Today
 
             Catch ex As Exception
                 CO_ex = ex
