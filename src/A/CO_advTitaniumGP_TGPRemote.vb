@@ -971,9 +971,9 @@ Namespace A
 
         Public Shared Sub CO_TGPRemote_Receive_YesListening(ByRef CO_cmd As TGPCommand)
 
-            Dim CO_c2 As New DataGridViewButtonCell
-            Dim CO_c4 As New DataGridViewButtonCell
-            Dim CO_c5 As New DataGridViewImageCell
+            Dim CO_disconnectCell As New DataGridViewButtonCell
+            Dim CO_closeGPCell As New DataGridViewButtonCell
+            Dim CO_linkCell As New DataGridViewImageCell
 
             Dim CO_dgvr As DataGridViewRow
             Dim CO_ex As Exception
@@ -991,25 +991,25 @@ Namespace A
                             If Not String.IsNullOrEmpty(CStr(CO_dgvr.Cells(1).Value)) And Not String.IsNullOrEmpty(CO_dgvr.Cells(6).Value.ToString) Then
                                 If CO_dgvr.Cells(1).Value = CO_cmd.FromSQLSessionID And CO_dgvr.Cells(6).Value = CO_cmd.FromID Then
                                     If CO_advTitaniumGP_TitaniumGP.CO_fTitaniumGPConfig.CO_dgvActivity.Columns.Contains("CO_colLink") Then
-                                        CO_c5 = CType(CO_dgvr.Cells("CO_colLink"), DataGridViewImageCell)
-                                        CO_c5.Value = My.Resources.Connected
-                                        CO_c5.ImageLayout = DataGridViewImageCellLayout.Zoom
+                                        CO_linkCell = CType(CO_dgvr.Cells("CO_colLink"), DataGridViewImageCell)
+                                        CO_linkCell.Value = My.Resources.Connected
+                                        CO_linkCell.ImageLayout = DataGridViewImageCellLayout.Zoom
                                     End If
 
                                     If CO_advTitaniumGP_TitaniumGP.CO_fTitaniumGPConfig.CO_dgvActivity.Columns.Contains("CO_colDisconnect") Then
-                                        CO_c2 = CType(CO_dgvr.Cells("CO_colDisconnect"), DataGridViewButtonCell)
+                                        CO_disconnectCell = CType(CO_dgvr.Cells("CO_colDisconnect"), DataGridViewButtonCell)
                                         CO_dgvr.Cells("CO_colDisconnect").Value = "Disconnect"
-                                        CO_c2.Value = "Disconnect"
+                                        CO_disconnectCell.Value = "Disconnect"
 
-                                        CO_c2.FlatStyle = FlatStyle.Flat
-                                        CO_c2.UseColumnTextForButtonValue = True
+                                        CO_disconnectCell.FlatStyle = FlatStyle.Flat
+                                        CO_disconnectCell.UseColumnTextForButtonValue = True
                                     End If
 
                                     If CO_advTitaniumGP_TitaniumGP.CO_fTitaniumGPConfig.CO_dgvActivity.Columns.Contains("CO_colCloseGP") Then
-                                        CO_c4 = CType(CO_dgvr.Cells("CO_colCloseGP"), DataGridViewButtonCell)
-                                        CO_c4.Value = "CloseGP"
-                                        CO_c4.ErrorText = ""
-                                        CO_c4.FlatStyle = FlatStyle.Flat
+                                        CO_closeGPCell = CType(CO_dgvr.Cells("CO_colCloseGP"), DataGridViewButtonCell)
+                                        CO_closeGPCell.Value = "CloseGP"
+                                        CO_closeGPCell.ErrorText = ""
+                                        CO_closeGPCell.FlatStyle = FlatStyle.Flat
                                     End If
 
                                     If CO_cmd.IdleTime.Trim <> "" And CO_dgvr.Cells("CO_colIdleTime").Value.ToString.Trim = "" Then
