@@ -979,8 +979,7 @@ Namespace A
             Dim CO_ex As Exception
             Try
 
-                Dim CO_tf = (CO_advTitaniumGP_TitaniumGP.CO_fTitaniumGPConfig Is Nothing)
-                If CO_tf Then
+                If CO_advTitaniumGP_TitaniumGP.CO_fTitaniumGPConfig Is Nothing Then
 
                 Else
                     If CO_advTitaniumGP_TitaniumGP.CO_fTitaniumGPConfig.IsDisposed Then
@@ -1137,7 +1136,6 @@ Namespace A
 
         Public Shared Function CO_ValidateTGPCommand(ByRef CO_TGPCommand As TGPCommand) As Boolean
             Dim CO_fTGPCommandIsGood As Boolean
-            Dim CO_returnBool As Boolean
 
             Try
                 CO_fTGPCommandIsGood = True
@@ -1150,8 +1148,7 @@ Namespace A
                     CO_fTGPCommandIsGood = False
                 End If
 
-                CO_returnBool = CO_fTGPCommandIsGood
-                Return CO_returnBool
+                Return CO_fTGPCommandIsGood
             Catch
                 Throw
             End Try
