@@ -192,23 +192,23 @@ Namespace A
             Dim CO_sConstDBValue As String
 
             Try
-                Dim tRHS As String = CO_advTitaniumGP_TitaniumGP.CO_sConn.ConnectionString
-                Dim CO_arrPWDStuff() As String = tRHS.Split(";"c)
+                Dim CO_sMainConnString As String = CO_advTitaniumGP_TitaniumGP.CO_sConn.ConnectionString
+                Dim CO_arrConnStringParts() As String = CO_sMainConnString.Split(";"c)
                 CO_SConnMSGConnectionString = ""
-                For Each x As String In CO_arrPWDStuff
-                    Dim tmpX As String = x
-                    If tmpX.Trim.Length > 7 Then
-                        If Mid(tmpX.Trim, 1, 7).ToLower = "user id" Then
-                            tmpX = "user id=" & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase
+                For Each x As String In CO_arrConnStringParts
+                    Dim CO_sConnStringPart As String = x
+                    If CO_sConnStringPart.Trim.Length > 7 Then
+                        If Mid(CO_sConnStringPart.Trim, 1, 7).ToLower = "user id" Then
+                            CO_sConnStringPart = "user id=" & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase
                         End If
                     End If
-                    If tmpX.Length > 11 Then
-                        If Mid(tmpX, 1, 11) = "Persist Sec" Then
-                            tmpX = "Persist Security Info=True"
+                    If CO_sConnStringPart.Length > 11 Then
+                        If Mid(CO_sConnStringPart, 1, 11) = "Persist Sec" Then
+                            CO_sConnStringPart = "Persist Security Info=True"
                         End If
                     End If
 
-                    CO_SConnMSGConnectionString = CO_SConnMSGConnectionString & tmpX & ";"
+                    CO_SConnMSGConnectionString = CO_SConnMSGConnectionString & CO_sConnStringPart & ";"
                 Next
 
                 CO_sDBValue = "150190"
@@ -1506,7 +1506,7 @@ Namespace A
             Dim CO_listId As List(Of String)
 
             Dim CO_sCmd As SqlClient.SqlCommand
-            Dim CO_pos As String
+            Dim CO_newExtras As String
             Dim CO_strExtras As String
             Dim CO_srdr As SqlClient.SqlDataReader
 
@@ -1519,7 +1519,7 @@ Namespace A
                 CO_listString = New List(Of String)
                 CO_listId = New List(Of String)
                 CO_strExtras = ""
-                CO_pos = ""
+                CO_newExtras = ""
 
                 CO_sCmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sCon2
                 Try
@@ -1556,10 +1556,10 @@ Namespace A
                         End If
                     Next
 
-                    CO_pos = ""
+                    CO_newExtras = ""
 
                     For CO_idx = 0 To CO_listId.Count - 1
-                        CO_pos = CO_pos & CO_listId(CO_idx) & "=" & CO_listString(CO_idx) & ";"
+                        CO_newExtras = CO_newExtras & CO_listId(CO_idx) & "=" & CO_listString(CO_idx) & ";"
                     Next
 
                     CO_sCmdString = "update " & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & "..TGP_ExtraValues set Extra4 = @Extra4 where SQL_Session_ID = @SessionID"
@@ -1567,7 +1567,7 @@ Namespace A
                     CO_sCmdString = CO_sCmdString & ";"
 
                     CO_sCmd.CommandText = CO_sCmdString
-                    CO_sCmd.Parameters.AddWithValue("@Extra4", CO_pos)
+                    CO_sCmd.Parameters.AddWithValue("@Extra4", CO_newExtras)
                     CO_sCmd.Parameters.AddWithValue("@SessionID", CO_SQLID)
                     Dim CO_rowcount As Integer = CO_sCmd.ExecuteNonQuery
 
