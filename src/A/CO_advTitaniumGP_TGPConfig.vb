@@ -73,8 +73,7 @@ Public Class CO_advTitaniumGP_TGPConfig
             CO_sConnOpen(1)
 
             CO_SQLCommand.Connection = CO_sConn
-            ' CommandType 1 is CommandType.Text.
-            CO_SQLCommand.CommandType = 1
+            CO_SQLCommand.CommandType = CommandType.Text
             CO_SQLCommand.CommandText = "SELECT * FROM [" & CO_TGPSystemDatabase & "].[dbo].[Companies]"
             ' A timeout of 0 makes ADO.NET wait without limit. DDL over large tables can run long.
             CO_SQLCommand.CommandTimeout = 0
