@@ -448,7 +448,7 @@ Public Class CO_advTitaniumGP_TGPConfig
                     ' Each slot is sent as its own batch with no transaction around the loop. When
                     ' a statement fails, control goes straight to the Catch and everything that
                     ' already ran stays applied.
-                    Dim result = CO_SQLCommand.ExecuteNonQuery()
+                    CO_SQLCommand.ExecuteNonQuery()
 
                     CO_frmProgressBar.CO_ProgressBar1.Value = X
                 Next
@@ -568,7 +568,7 @@ Public Class CO_advTitaniumGP_TGPConfig
                 CO_SQLCommand.CommandText = CO_SQLObjects(X)
                 CO_SQLString = CO_SQLObjects(X)
                 CO_SQLCommand.CommandTimeout = 0
-                Dim result = CO_SQLCommand.ExecuteNonQuery()
+                CO_SQLCommand.ExecuteNonQuery()
                 CO_frmProgressBar.CO_ProgressBar1.Value = X
             Next
             CO_SQLString = ""
@@ -584,7 +584,7 @@ Public Class CO_advTitaniumGP_TGPConfig
                 ' Clears CompanyImage in the Materia database before the default pictures are
                 ' inserted.
                 CO_ImageSaveCommand.CommandText = "DELETE FROM " & CO_MateriaSystemDatabase & ".[dbo].[CompanyImage]"
-                Dim result = CO_ImageSaveCommand.ExecuteNonQuery()
+                CO_ImageSaveCommand.ExecuteNonQuery()
 
                 CO_ImageSaveCommand.CommandText = "INSERT INTO " & CO_MAINSystemDatabase & ".[dbo].[CompanyImage] (CMPNYNAM " _
                         & ", FreightIMG " _
@@ -603,7 +603,7 @@ Public Class CO_advTitaniumGP_TGPConfig
                 CO_SelectedPicture = CO_ImageToSave.ToArray
 
                 CO_ImageSaveCommand.Parameters.Add("@TAXID", SqlDbType.Image, CO_SelectedPicture.Length).Value = CO_SelectedPicture
-                Dim result2 = CO_ImageSaveCommand.ExecuteNonQuery()
+                CO_ImageSaveCommand.ExecuteNonQuery()
                 CO_ImageSaveCommand.Parameters.Clear()
                 CO_ImageSaveCommand = Nothing
 
@@ -672,7 +672,7 @@ Public Class CO_advTitaniumGP_TGPConfig
                 CO_SelectedPicture = CO_ImageToSave.ToArray
 
                 CO_ImageSaveCommand.Parameters.Add("@TAXID", SqlDbType.Image, CO_SelectedPicture.Length).Value = CO_SelectedPicture
-                Dim result3 = CO_ImageSaveCommand.ExecuteNonQuery()
+                CO_ImageSaveCommand.ExecuteNonQuery()
                 CO_ImageSaveCommand.Parameters.Clear()
                 CO_ImageSaveCommand = Nothing
 
@@ -718,7 +718,7 @@ Public Class CO_advTitaniumGP_TGPConfig
                 CO_SelectedPicture = CO_ImageToSave.ToArray
 
                 CO_ImageSaveCommand.Parameters.Add("@TAXID", SqlDbType.Image, CO_SelectedPicture.Length).Value = CO_SelectedPicture
-                Dim result4 = CO_ImageSaveCommand.ExecuteNonQuery()
+                CO_ImageSaveCommand.ExecuteNonQuery()
                 CO_ImageSaveCommand.Parameters.Clear()
                 CO_ImageSaveCommand = Nothing
 
@@ -787,7 +787,7 @@ Public Class CO_advTitaniumGP_TGPConfig
                 CO_SelectedPicture = CO_ImageToSave.ToArray
 
                 CO_ImageSaveCommand.Parameters.Add("@TAXID", SqlDbType.Image, CO_SelectedPicture.Length).Value = CO_SelectedPicture
-                Dim result5 = CO_ImageSaveCommand.ExecuteNonQuery()
+                CO_ImageSaveCommand.ExecuteNonQuery()
                 CO_ImageSaveCommand.Parameters.Clear()
                 CO_ImageSaveCommand = Nothing
 
