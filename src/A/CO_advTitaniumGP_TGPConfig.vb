@@ -33,7 +33,7 @@ Public Class CO_advTitaniumGP_TGPConfig
         Dim CO_SQLCommand As SqlClient.SqlCommand = Nothing
         Dim CO_SQLObjects() As String = Nothing
         Dim CO_SQLDataReader As SqlClient.SqlDataReader = Nothing
-        Dim CO_WN As String = Nothing
+        Dim CO_LastMaintModule As String = Nothing
         Dim CO_BusinessModule As String = Nothing
         Dim CO_WithMaint As Boolean = Nothing
         Dim CO_SelectedPicture() As Byte = Nothing
@@ -47,7 +47,7 @@ Public Class CO_advTitaniumGP_TGPConfig
         ' 3, Y ends at 35. The 15420 slots hold a batch for at most 2567 entries before the index
         ' overflows.
         ReDim CO_SQLObjects(15419)
-        CO_WN = ""
+        CO_LastMaintModule = ""
 
         Dim CO_frmProgressBar = New CO_advTitaniumGP_frmProgressBar
 
@@ -323,14 +323,14 @@ Public Class CO_advTitaniumGP_TGPConfig
                         Exit For
                     End If
                     ' CO_WithMaint is 1 only on the first inner pass for a module different from
-                    ' CO_WN, and that pass records the module in CO_WN. With two or more entries
-                    ' this means 1 on the first entry and 0 afterwards. With a single entry the
-                    ' value stays 1 into the next module and becomes 0 there, so it alternates
-                    ' between modules.
-                    CO_WithMaint = IIf(CO_BusinessModule <> CO_WN _
+                    ' CO_LastMaintModule, and that pass records the module in CO_LastMaintModule.
+                    ' With two or more entries this means 1 on the first entry and 0 afterwards.
+                    ' With a single entry the value stays 1 into the next module and becomes 0
+                    ' there, so it alternates between modules.
+                    CO_WithMaint = IIf(CO_BusinessModule <> CO_LastMaintModule _
                         And CO_WithMaint = 0, 1, 0)
                     If CO_WithMaint Then
-                        CO_WN = CO_BusinessModule
+                        CO_LastMaintModule = CO_BusinessModule
                     End If
 
                     Dim CO_C2Id As String = CO_QuoteIdentifier(CO2)
