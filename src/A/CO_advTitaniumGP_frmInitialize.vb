@@ -290,11 +290,11 @@ Public Class CO_advTitaniumGP_frmInitialize
     End Sub
     Private Function CO_GetPassCode()
         Try
-            Dim CO_Captchar As String = "BGVWAGASFCVDSABGAHDDDDDSABHAJJAJUJWHGWYASCBWEGTKDS"
-            Dim CO_ramdom As New Random()
-            Dim iPos As Integer = CO_ramdom.Next(0, CO_Captchar.Length)
-            Dim sNum As Char = CO_Captchar(iPos)
-            CO_sCaptcha = sNum.ToString & Strings.Mid((CType(CO_ramdom.NextDouble * 1000000000, Integer)).ToString & "ABABSAASCCCFGDSSVSBSBABDDDDDDFGATAHDGGSFGSDDDAAASSDSDSSSSSJJJAAADDDSGASHSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSGDGDGDGDGDGDGDGDGDGDDGHDDHFHFHFKFKF", 4, 4)
+            Dim CO_captchaLetters As String = "BGVWAGASFCVDSABGAHDDDDDSABHAJJAJUJWHGWYASCBWEGTKDS"
+            Dim CO_random As New Random()
+            Dim iPos As Integer = CO_random.Next(0, CO_captchaLetters.Length)
+            Dim sLetter As Char = CO_captchaLetters(iPos)
+            CO_sCaptcha = sLetter.ToString & Strings.Mid((CType(CO_random.NextDouble * 1000000000, Integer)).ToString & "ABABSAASCCCFGDSSVSBSBABDDDDDDFGATAHDGGSFGSDDDAAASSDSDSSSSSJJJAAADDDSGASHSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSSGDGDGDGDGDGDGDGDGDGDDGHDDHFHFHFKFKF", 4, 4)
             Return CO_sCaptcha
         Catch
             Throw
