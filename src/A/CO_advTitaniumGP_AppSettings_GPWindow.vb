@@ -168,11 +168,11 @@ Public Class CO_advTitaniumGP_EWPosition
     Private CO__adjustLocation As Point
     Private CO__adjustSize As Size
 
-    Public Sub New(ByVal val1 As Integer, ByVal val2 As Integer, ByVal val3 As Integer, ByVal val4 As Integer)
-        Me.CO_AdjustLocation = New Point(val1, val2)
-        ' The width comes from val4 and the height from val3, the reverse of the parameter order,
-        ' so callers must pass height before width.
-        Me.CO_AdjustSize = New Size(val4, val3)
+    Public Sub New(ByVal CO_x As Integer, ByVal CO_y As Integer, ByVal CO_height As Integer, ByVal CO_width As Integer)
+        Me.CO_AdjustLocation = New Point(CO_x, CO_y)
+        ' The height comes before the width in the parameter order, the reverse of Size's, so
+        ' callers must pass height before width.
+        Me.CO_AdjustSize = New Size(CO_width, CO_height)
     End Sub
 
     <CategoryAttribute("Global Settings")> _
