@@ -27,7 +27,7 @@
             Private CO_maxval As Integer = 0
             Private CO_minval As Integer = 0
             Private CO_CompMax As CO_advTitaniumGP_MBColor.k
-            Private CO_CompMain As k
+            Private CO_CompMin As k
 
 
             ''' <summary>
@@ -110,7 +110,7 @@
 
             Public Function CO_GetColor() As System.Drawing.Color
 
-                Dim CO_red As Integer
+                Dim CO_minChannel As Integer
                 Dim CO_grey As Integer
 
                 Dim Hi As Double
@@ -133,39 +133,39 @@
                 Else
                     ' This is the smallest channel value, e.g. S = 0.5 and V = 1 give 127.5, which
                     ' the Integer conversion rounds to 128.
-                    CO_red = (255 * (1.0 - S) * V)
+                    CO_minChannel = (255 * (1.0 - S) * V)
                     Select Case (CO__hc \ 60) Mod 6
                         Case 0
 
                             ' These assignments go through the channel properties, so any value
                             ' above 255 is stored as 255.
                             CO_RC = (255 * V)
-                            CO_GC = (((255 * V) - CO_red) * ((CO_HC Mod 60.0F) / 60.0F) + CO_red)
-                            CO_BC = CO_red
+                            CO_GC = (((255 * V) - CO_minChannel) * ((CO_HC Mod 60.0F) / 60.0F) + CO_minChannel)
+                            CO_BC = CO_minChannel
                         Case 1
 
-                            CO_RC = (((255 * V) - CO_red) * ((60.0F - (CO_HC Mod 60.0F)) / 60.0F) + CO_red)
+                            CO_RC = (((255 * V) - CO_minChannel) * ((60.0F - (CO_HC Mod 60.0F)) / 60.0F) + CO_minChannel)
                             CO_GC = (255 * V)
-                            CO_BC = CO_red
+                            CO_BC = CO_minChannel
                         Case 2
 
-                            CO_RC = CO_red
+                            CO_RC = CO_minChannel
                             CO_GC = (255 * V)
-                            CO_BC = (((255 * V) - CO_red) * ((CO_HC Mod 60.0F) / 60.0F) + CO_red)
+                            CO_BC = (((255 * V) - CO_minChannel) * ((CO_HC Mod 60.0F) / 60.0F) + CO_minChannel)
                         Case 3
 
-                            CO_RC = CO_red
-                            CO_GC = (((255 * V) - CO_red) * ((60.0F - (CO_HC Mod 60.0F)) / 60.0F) + CO_red)
+                            CO_RC = CO_minChannel
+                            CO_GC = (((255 * V) - CO_minChannel) * ((60.0F - (CO_HC Mod 60.0F)) / 60.0F) + CO_minChannel)
                             CO_BC = (255 * V)
                         Case 4
 
-                            CO_RC = (((255 * V) - CO_red) * ((CO_HC Mod 60.0F) / 60.0F) + CO_red)
-                            CO_GC = CO_red
+                            CO_RC = (((255 * V) - CO_minChannel) * ((CO_HC Mod 60.0F) / 60.0F) + CO_minChannel)
+                            CO_GC = CO_minChannel
                             CO_BC = (255 * V)
                         Case 5
                             CO_RC = (255 * V)
-                            CO_GC = CO_red
-                            CO_BC = (((255 * V) - CO_red) * ((60.0F - (CO_HC Mod 60.0F)) / 60.0F) + CO_red)
+                            CO_GC = CO_minChannel
+                            CO_BC = (((255 * V) - CO_minChannel) * ((60.0F - (CO_HC Mod 60.0F)) / 60.0F) + CO_minChannel)
                     End Select
                     Return System.Drawing.Color.FromArgb(CO__ac, CO__rc, CO__gc, CO__bc)
                 End If
@@ -242,18 +242,18 @@
                 If CO__rc < CO__gc Then
                     If CO__rc > CO__bc Then
                         CO_minval = CO__bc
-                        CO_CompMain = CO_advTitaniumGP_MBColor.k.CO_BLUE
+                        CO_CompMin = CO_advTitaniumGP_MBColor.k.CO_BLUE
                     Else
                         CO_minval = CO__rc
-                        CO_CompMain = CO_advTitaniumGP_MBColor.k.CO_RED
+                        CO_CompMin = CO_advTitaniumGP_MBColor.k.CO_RED
                     End If
                 Else
                     If CO__gc > CO__bc Then
                         CO_minval = CO__bc
-                        CO_CompMain = CO_advTitaniumGP_MBColor.k.CO_BLUE
+                        CO_CompMin = CO_advTitaniumGP_MBColor.k.CO_BLUE
                     Else
                         CO_minval = CO__gc
-                        CO_CompMain = CO_advTitaniumGP_MBColor.k.CO_GREEN
+                        CO_CompMin = CO_advTitaniumGP_MBColor.k.CO_GREEN
                     End If
                 End If
             End Sub
