@@ -20,8 +20,8 @@ Friend Class CO_advTitaniumGP_UseAntiAlias
     Private CO__g As Graphics
     Private CO__old As SmoothingMode
 
-    Sub New(ByVal e As Graphics)
-        CO__g = e
+    Sub New(ByVal CO_graphics As Graphics)
+        CO__g = CO_graphics
 
         ' Captured before the overwrite. In the other order the restore would put back AntiAlias.
         CO__old = CO__g.SmoothingMode
@@ -68,8 +68,8 @@ Friend Class CO_advTitaniumGP_UseClearTypeGridFit
     Private CO__g As Graphics
     Private CO__old As TextRenderingHint
 
-    Sub New(ByVal e As Graphics)
-        CO__g = e
+    Sub New(ByVal CO_graphics As Graphics)
+        CO__g = CO_graphics
 
         CO__old = CO__g.TextRenderingHint
         CO__g.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
@@ -113,27 +113,27 @@ Friend Class CO_advTitaniumGP_UseClipping
     Private CO__g As Graphics
     Private CO__old As Region
 
-    Sub New(ByVal e As Graphics, ByVal g As GraphicsPath)
-        CO__g = e
+    Sub New(ByVal CO_graphics As Graphics, ByVal CO_clipPath As GraphicsPath)
+        CO__g = CO_graphics
 
-        CO__old = e.Clip
+        CO__old = CO_graphics.Clip
 
         ' Intersect changes its region in place, so it works on a clone to keep CO__old intact for
         ' the restore.
         Dim tmp_region As Region = CO__old.Clone()
-        tmp_region.Intersect(g)
+        tmp_region.Intersect(CO_clipPath)
         CO__g.Clip = tmp_region
         tmp_region.Dispose()
     End Sub
 
 
-    Sub New(ByVal e As Graphics, ByVal g As Region)
-        CO__g = e
+    Sub New(ByVal CO_graphics As Graphics, ByVal CO_clipRegion As Region)
+        CO__g = CO_graphics
 
-        CO__old = e.Clip
+        CO__old = CO_graphics.Clip
 
         Dim tmp_region As Region = CO__old.Clone()
-        tmp_region.Intersect(g)
+        tmp_region.Intersect(CO_clipRegion)
         CO__g.Clip = tmp_region
         tmp_region.Dispose()
     End Sub
