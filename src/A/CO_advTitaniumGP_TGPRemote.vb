@@ -656,7 +656,7 @@ Namespace A
             Dim iUDPClient As UdpClient
 
             Dim iBufferArray() As Byte
-            Dim iUtf8EncodedString As String
+            Dim iReceivedText As String
 
             Try
 
@@ -679,9 +679,9 @@ Namespace A
 
                         iBufferArray = iUDPClient.Receive(iLocalEP)
 
-                        iUtf8EncodedString = System.Text.Encoding.ASCII.GetString(iBufferArray)
-                        iUtf8EncodedString = CO_advTitaniumGP_tgpFunctions.CO_DecData(iUtf8EncodedString)
-                        CO_GetRemoteControlDataUDP(iUtf8EncodedString)
+                        iReceivedText = System.Text.Encoding.ASCII.GetString(iBufferArray)
+                        iReceivedText = CO_advTitaniumGP_tgpFunctions.CO_DecData(iReceivedText)
+                        CO_GetRemoteControlDataUDP(iReceivedText)
 
                     End While
                 Catch iSocketException As SocketException
@@ -1184,19 +1184,19 @@ Namespace A
             Return CO_result
         End Function
 
-        Public Shared Function CO_GetText(ByVal CO_Ptr As IntPtr) As String
+        Public Shared Function CO_GetText(ByVal CO_hWnd As IntPtr) As String
             ' Allocate correct string length first.
             Dim CO_length As Integer
             Dim CO_Builder As StringBuilder
             Dim CO_ex As Exception
 
             Try
-                If CO_Ptr.ToInt32 > 0 Then
+                If CO_hWnd.ToInt32 > 0 Then
                 Else
                     Return Nothing
                 End If
 
-                CO_length = CO_GetWindowTextLength(CO_Ptr)
+                CO_length = CO_GetWindowTextLength(CO_hWnd)
 
                 If CO_length = 0 Then
                     Return Nothing
@@ -1204,7 +1204,7 @@ Namespace A
 
                 CO_Builder = New StringBuilder("", CO_length + 1)
 
-                CO_GetWindowText(CO_Ptr, CO_Builder, CO_Builder.Capacity)
+                CO_GetWindowText(CO_hWnd, CO_Builder, CO_Builder.Capacity)
 
                 Return CO_Builder.ToString()
             Catch ex As Exception
@@ -1250,7 +1250,7 @@ Namespace A
             End Try
         End Function
 
-        Public Shared Function CO_GetWindowStatus(ByVal CO_ptr As IntPtr) As String
+        Public Shared Function CO_GetWindowStatus(ByVal CO_hWnd As IntPtr) As String
             Dim CO_tmpStatus As Integer
             Dim CO_result As String
             Dim CO_status As String
@@ -1264,7 +1264,7 @@ Namespace A
                 ' this is needed for the showCmd Member.
                 tWindowPlacement1.CO_length = Len(tWindowPlacement1)
 
-                CO_tmpStatus = CO_GetWindowPlacement(CType(CO_ptr, Integer), tWindowPlacement1)
+                CO_tmpStatus = CO_GetWindowPlacement(CType(CO_hWnd, Integer), tWindowPlacement1)
 
                 If tWindowPlacement1.CO_showCmd = 2 Then
                     CO_result = "S_SHOWMINIMIZED"
