@@ -6,7 +6,7 @@ Imports System.Windows.Forms.Keys
 Namespace A
 Public Class CO_advTitaniumGP_frmElasticGrid
 
-    Dim CO_dsDataTable As DataTable = New DataTable
+    Dim CO_dtGridData As DataTable = New DataTable
     Dim CO_daETable As SqlDataAdapter
 
     Dim CO_sqlCmd As SqlCommand
@@ -42,7 +42,7 @@ Public Class CO_advTitaniumGP_frmElasticGrid
         ' A grid extension shows a table already filled by the caller, so no query, context menu
         ' or read-only setup runs.
         If CO_IsGridExtension Then
-            Me.CO_dgvEWView.DataSource = CO_dsDataTable
+            Me.CO_dgvEWView.DataSource = CO_dtGridData
         Else
             CO_EWDataInit()
         End If
@@ -165,8 +165,8 @@ Public Class CO_advTitaniumGP_frmElasticGrid
             Dim scb As SqlCommandBuilder = New SqlCommandBuilder(CO_daETable)
 
             ' Cleared before filling so a refresh after appending records does not duplicate rows.
-            Me.CO_dsDataTable.Clear()
-            Dim iRows As Integer = CO_daETable.Fill(CO_dsDataTable)
+            Me.CO_dtGridData.Clear()
+            Dim iRows As Integer = CO_daETable.Fill(CO_dtGridData)
             ' Commands are built after Fill so the builder works from the loaded schema. A table
             ' without a primary key makes these calls throw InvalidOperationException, handled
             ' below.
@@ -182,14 +182,14 @@ Public Class CO_advTitaniumGP_frmElasticGrid
         Catch ex As Exception
             CO_advTitaniumGP_TitaniumGP.CO_advMessage(ex.Message)
         End Try
-        Return Me.CO_dsDataTable
+        Return Me.CO_dtGridData
     End Function
 
     Private Sub CO_btnUpdateGrid_Click(ByVal CO_sender As System.Object, ByVal e As System.EventArgs) Handles CO_btnUpdateGrid.Click
         Try
-            Dim updateCount As Integer = CO_daETable.Update(CO_dsDataTable)
+            Dim updateCount As Integer = CO_daETable.Update(CO_dtGridData)
             ' Marks the saved rows unchanged so the next Update does not send them again.
-            CO_dsDataTable.AcceptChanges()
+            CO_dtGridData.AcceptChanges()
             CO_IsDataGridChanged = False
         Catch ex As Exception
             CO_advTitaniumGP_TitaniumGP.CO_advMessage("Update Error:" & ex.Message, "Paste Error")
