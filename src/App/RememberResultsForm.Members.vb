@@ -1,6 +1,6 @@
 Namespace App
 Partial Friend Class RememberResultsForm
-    ' Names the form reads and the first commit does not hold, written from their uses.
+    ' The placeholder texts, history-cell prefixes and key fields the form's queries and handlers read.
 
     ' Placeholders a query text may carry: the server prefix (caracterPesos, cCarEsp) and the
     ' separators (cSerieStd, cLetraNI, cCarApos, cCaracterPesosScript) that the queries swap for
