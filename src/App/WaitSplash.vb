@@ -1,9 +1,9 @@
 Namespace App
 
     ''' <summary>
-    ''' The small "please wait" window the long-running routines create, show and close; no file of
-    ''' the first commit holds it. It shows its Title above a progress bar that its callers move, and
-    ''' stays up until its caller closes it.
+    ''' The small "please wait" window the long-running routines create, show and close. It shows
+    ''' its Title above a progress bar that its callers move, and stays up until its caller closes
+    ''' it.
     ''' </summary>
     Friend Class WaitSplash
         Inherits Form
