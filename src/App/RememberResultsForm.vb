@@ -305,17 +305,17 @@ Partial Friend Class RememberResultsForm
     ''' list unchanged.
     ''' </summary>
     Private Sub CargarListaTableCode()
-        Dim localX As DataRow
+        Dim tableRow As DataRow
         Try
             temporar = Me.cmbTables.Text
             Me.SuspendLayout()
             If Me.cmbTables.Text.Length >= 3 Then
                 cmbTables.Items.Clear()
-                For Each localX In DtNuevo.Rows
-                    If localX(0).ToString.ToUpper.Contains(temporar.ToUpper) Then
-                        cmbTables.Items.Add(localX.Item(0).ToString)
+                For Each tableRow In DtNuevo.Rows
+                    If tableRow(0).ToString.ToUpper.Contains(temporar.ToUpper) Then
+                        cmbTables.Items.Add(tableRow.Item(0).ToString)
                     End If
-                Next localX
+                Next tableRow
                 If cmbTables.Items.Count > 0 Then
                     Me.cmbTables.DroppedDown = True
                 End If
@@ -470,9 +470,9 @@ Partial Friend Class RememberResultsForm
     Friend Sub LoadRememberGrid()
         Dim cmd As New SqlClient.SqlCommand
         Dim fila As iGRow
-        Dim l As Integer = 0
+        Dim itemParamNumber As Integer = 0
         Dim langCellStyle As New DataGridViewCellStyle()
-        Dim Nat As String
+        Dim tableCode As String
 
         Try
 
@@ -501,19 +501,19 @@ Partial Friend Class RememberResultsForm
             Me.IGridTGPRemember.Rows.Clear()
 
             Try
-                Nat = tnrLocal
+                tableCode = tnrLocal
                 Dim tnrNumVarGP As Integer = 1
-                Dim Items As String = ""
+                Dim keyText As String = ""
 
                 For Each drv As DataGridViewRow In dgvPrimaryKeyFields.Rows
                     If Not drv.Cells(2).Value Is Nothing Then
                         If drv.Cells(2).Value.ToString.Trim = "" Then
-                            Items = Items & "'' "
+                            keyText = keyText & "'' "
                         Else
-                            Items = Items & drv.Cells(2).Value.ToString.Trim & " AND "
+                            keyText = keyText & drv.Cells(2).Value.ToString.Trim & " AND "
                         End If
                     Else
-                        Items = Items & "'' "
+                        keyText = keyText & "'' "
                     End If
                 Next drv
                 ' Non-empty values are joined with " AND ", and an empty or missing value adds "''
@@ -521,8 +521,8 @@ Partial Friend Class RememberResultsForm
                 ' trim turns into "A AND '' B". The query compares TGP_KeyDescription with >=
                 ' against this text, so it returns every key description that sorts at or after
                 ' it, not only exact matches.
-                If Items.EndsWith(" AND ") Then
-                    Items = Items.Substring(0, Items.Length - 5)
+                If keyText.EndsWith(" AND ") Then
+                    keyText = keyText.Substring(0, keyText.Length - 5)
                 End If
 
                 If Not IsNumeric(Me.txtRows.Text) Then
@@ -533,11 +533,11 @@ Partial Friend Class RememberResultsForm
                 cmd.CommandText = ("SET DATEFORMAT MDY SELECT * FROM TGP_Update " & _
                     "WHERE TGP_Tabla = @TableCode AND TGP_KeyDescription >= @StrItems AND TGP_NR >= @lowTNR AND TGP_EjectionDate >= @StartDate AND TGP_EjectionDate <= @EndDate ORDER BY TGP_EjectionDate").Replace(cCarEsp, DictionaryAddIn.ServerName2).Replace(cCarApos, DictionaryAddIn.Space2).Replace(cSerieStd, DictionaryAddIn.Tab2).Replace(cLetraNI, DictionaryAddIn.Tab2).Replace(cCaracterPesosScript, DictionaryAddIn.Space2)
 
-                Dim paramTGP_Tabla As SqlParameter = cmd.Parameters.AddWithValue("@TableCode", Nat)
+                Dim paramTGP_Tabla As SqlParameter = cmd.Parameters.AddWithValue("@TableCode", tableCode)
 
                 cmd.Parameters.AddWithValue("@TGP_NR", "")
 
-                Dim paramTGP_Tabla2 As SqlParameter = cmd.Parameters.AddWithValue("@StrItems", Items)
+                Dim paramTGP_Tabla2 As SqlParameter = cmd.Parameters.AddWithValue("@StrItems", keyText)
 
                 Dim paramTGP_Tabla3 As SqlParameter = cmd.Parameters.AddWithValue("@lowTNR", 0)
 
@@ -545,35 +545,35 @@ Partial Friend Class RememberResultsForm
 
                 Dim paramTGP_Tabla5 As SqlParameter = cmd.Parameters.AddWithValue("@EndDate", dtLocalEndDate)
 
-                l = 0
-                l = 1
+                itemParamNumber = 0
+                itemParamNumber = 1
                 ' All ten @StrItemN and @StrItemValN parameters are always added with empty
                 ' values, so the command carries the same parameter set in both field modes.
                 Do
-                    Dim pVar As SqlParameter = cmd.Parameters.Add("@StrItem" & l.ToString.Trim, SqlDbType.VarChar)
-                    cmd.Parameters("@StrItem" & l.ToString.Trim).Direction = ParameterDirection.Input
-                    cmd.Parameters("@StrItem" & l.ToString.Trim).Value = ""
-                    Dim pVar2 As SqlParameter = cmd.Parameters.Add("@StrItemVal" & l.ToString.Trim, SqlDbType.VarChar)
-                    cmd.Parameters("@StrItemVal" & l.ToString.Trim).Direction = ParameterDirection.Input
-                    cmd.Parameters("@StrItemVal" & l.ToString.Trim).Value = ""
-                    l = l + 1
-                Loop Until l > 5
+                    Dim pVar As SqlParameter = cmd.Parameters.Add("@StrItem" & itemParamNumber.ToString.Trim, SqlDbType.VarChar)
+                    cmd.Parameters("@StrItem" & itemParamNumber.ToString.Trim).Direction = ParameterDirection.Input
+                    cmd.Parameters("@StrItem" & itemParamNumber.ToString.Trim).Value = ""
+                    Dim pVar2 As SqlParameter = cmd.Parameters.Add("@StrItemVal" & itemParamNumber.ToString.Trim, SqlDbType.VarChar)
+                    cmd.Parameters("@StrItemVal" & itemParamNumber.ToString.Trim).Direction = ParameterDirection.Input
+                    cmd.Parameters("@StrItemVal" & itemParamNumber.ToString.Trim).Value = ""
+                    itemParamNumber = itemParamNumber + 1
+                Loop Until itemParamNumber > 5
 
                 ' In All Fields mode, the first five rows that have a non-empty value fill the
                 ' @StrItemN / @StrItemValN pairs with the description and the value. The loop
                 ' stops at five because only parameters 1 to 5 exist. A sixth value would look up
                 ' an @StrItem6 that was never added.
                 If rbAllFields.Checked Then
-                    l = 0
+                    itemParamNumber = 0
                     For Each drv As Object In dgvPrimaryKeyFields.Rows
                         If Not drv.Cells(2).Value Is Nothing Then
 
                             If drv.Cells(2).Value.ToString.Trim <> "" Then
-                                l = l + 1
-                                cmd.Parameters("@StrItem" & l.ToString.Trim).Value = drv.Cells(1).Value.ToString.Trim
-                                cmd.Parameters("@StrItemVal" & l.ToString.Trim).Value = drv.Cells(2).Value.ToString.Trim
+                                itemParamNumber = itemParamNumber + 1
+                                cmd.Parameters("@StrItem" & itemParamNumber.ToString.Trim).Value = drv.Cells(1).Value.ToString.Trim
+                                cmd.Parameters("@StrItemVal" & itemParamNumber.ToString.Trim).Value = drv.Cells(2).Value.ToString.Trim
                             End If
-                            If l = 5 Then
+                            If itemParamNumber = 5 Then
                                 Exit For
                             End If
                         End If
@@ -635,23 +635,23 @@ Partial Friend Class RememberResultsForm
                         Imgli.Images.Add(ImageResources.TGPR_update)
                         Imgli.Images.SetKeyName(0, "update")
 
-                        Dim localCS3 As Object = fila.Cells("TABLERELATIONINDEX").Value
+                        Dim relationIndex As Object = fila.Cells("TABLERELATIONINDEX").Value
 
                         ' The icon in the IMAGEN column is picked by matching TABLERELATIONINDEX
                         ' against fixed codes. A code that matches no branch leaves the cell
                         ' without an icon.
-                        If localCS3 = "50" Then
+                        If relationIndex = "50" Then
                             fila.Cells("IMAGEN").ImageIndex = Imgli.Images.IndexOfKey("attachments")
                         Else
-                            If localCS3 = "44" Then
+                            If relationIndex = "44" Then
                                 fila.Cells("IMAGEN").ImageIndex = Imgli.Images.IndexOfKey("notes")
                             Else
-                                If localCS3 = "66" Then
+                                If relationIndex = "66" Then
                                 Else
-                                    If localCS3 = "53" Then
+                                    If relationIndex = "53" Then
                                         fila.Cells("IMAGEN").ImageIndex = Imgli.Images.IndexOfKey("documents")
                                     Else
-                                        If localCS3 = "22" Then
+                                        If relationIndex = "22" Then
                                             fila.Cells("IMAGEN").ImageIndex = Imgli.Images.IndexOfKey("notes")
                                         End If
                                     End If
@@ -718,16 +718,16 @@ Partial Friend Class RememberResultsForm
                 Dim MergeColList As String() = {"TGP_Header", "TABLERELATIONINDEX", "IMAGEN"}
                 grid.MergeCellsInCols(MergeColList, IGCellStyleDesign1)
                 grid.Cols(0).CellStyle.FitContentsInViewport = CType(2, iGCellFitContentsInViewport)
-                Dim NroTemp As String = ""
+                Dim lastMergedValue As String = ""
                 For Each filaPintar As Object In grid.Rows
-                    ' NroTemp holds the column-1 value of the last row whose cell 1 belongs to a
-                    ' merge. Rows sharing that value get height 22 and all others 44. For example,
-                    ' with values X, X, Y where only the X cells are merged, both X rows become 22
-                    ' px high and the Y row 44 px.
+                    ' lastMergedValue holds the column-1 value of the last row whose cell 1
+                    ' belongs to a merge. Rows sharing that value get height 22 and all others 44.
+                    ' For example, with values X, X, Y where only the X cells are merged, both X
+                    ' rows become 22 px high and the Y row 44 px.
                     If grid.MergedCells.Contains(filaPintar.Cells(1)) Then
-                        NroTemp = filaPintar.Cells(1).Value
+                        lastMergedValue = filaPintar.Cells(1).Value
                     End If
-                    If (filaPintar.Cells(1).Value = NroTemp) Then
+                    If (filaPintar.Cells(1).Value = lastMergedValue) Then
                         filaPintar.Height = 22
                     Else
                         filaPintar.Height = 44
@@ -863,9 +863,9 @@ Partial Friend Class RememberResultsForm
     ''' TGP_Header, ordered by LINENMBR.
     ''' </summary>
     Private Sub IGridTGPRemember_CellClick(sender As Object, e As TenTec.Windows.iGridLib.iGCellClickEventArgs) Handles IGridTGPRemember.CellClick
-        Dim globaGrid As iGrid = CType(sender, iGrid)
-        Dim grillaCell As iGCell = globaGrid.Rows(e.RowIndex).Cells(e.ColIndex)
-        Dim grillaRow As iGRow = globaGrid.Rows(e.RowIndex)
+        Dim grid As iGrid = CType(sender, iGrid)
+        Dim grillaCell As iGCell = grid.Rows(e.RowIndex).Cells(e.ColIndex)
+        Dim grillaRow As iGRow = grid.Rows(e.RowIndex)
 
         If grillaCell.Value.ToString.Trim.Length > 9 Then
             If (grillaCell.Value.ToString.StartsWith(cLetraATR) Or grillaCell.Value.ToString.StartsWith(cLetraNO)) Then
@@ -877,22 +877,22 @@ Partial Friend Class RememberResultsForm
                 ' The header parameter is added only while the text still contains @TGP_Header
                 ' after the replacements.
                 If (QueryCmd.Contains("@TGP_Header")) Then
-                    Dim ParamPwd As SqlParameter = cmd.Parameters.AddWithValue("@TGP_Header", grillaRow.Cells("TGP_Header").Value)
+                    Dim headerParam As SqlParameter = cmd.Parameters.AddWithValue("@TGP_Header", grillaRow.Cells("TGP_Header").Value)
                 End If
 
-                Dim reader As New DataSet()
+                Dim detailData As New DataSet()
                 Dim objDA As New SqlClient.SqlDataAdapter(cmd)
                 Me.IGridDet.Cols.Clear()
                 Me.IGridDet.Rows.Clear()
 
                 Try
-                    objDA.Fill(reader)
+                    objDA.Fill(detailData)
                     IGridDet.BeginUpdate()
 
                     Me.IGridDet.Header.Appearance = CType(0, TenTec.Windows.iGridLib.iGControlPaintAppearance)
                     Me.IGridDet.BackgroundImage = Nothing
 
-                    IGridDet.FillWithData(reader.Tables(0))
+                    IGridDet.FillWithData(detailData.Tables(0))
 
                     For Each colitem As TenTec.Windows.iGridLib.iGCol In IGridDet.Cols
 
