@@ -22,6 +22,6 @@ Partial Friend Class RememberResultsForm
 
     ' Key fields that get a lookup button: the item and customer numbers that
     ' dgvPrimaryKeyFields_CellClick opens the host's lookups for.
-    Private Shared ReadOnly _CharactersToRemember As String() = {"ITEMNMBR", "CUSTNMBR"}
+    Private Shared ReadOnly _lookupKeyFields As String() = {"ITEMNMBR", "CUSTNMBR"}
 End Class
 End Namespace

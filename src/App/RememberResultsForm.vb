@@ -4,19 +4,19 @@ Imports TenTec.Windows.iGridLib
 Namespace App
 Partial Friend Class RememberResultsForm
     ''' <summary>
-    ''' Working state of the window. temporar keeps the combo text across list rebuilds, DtNuevo the
-    ''' full table list, tnrLocal the table code used by the queries, ds the last result set and
-    ''' Imgli the row icons.
+    ''' Working state of the window. savedTableText keeps the combo text across list rebuilds,
+    ''' tableList the full table list, selectedTableCode the table code used by the queries, ds the
+    ''' last result set and Imgli the row icons.
     ''' </summary>
-    Dim temporar As String
-    Dim DtNuevo As DataTable
+    Dim savedTableText As String
+    Dim tableList As DataTable
     Private WithEvents fColumnChooser As New ColumnChooser()
     Dim oFilter As TenTec.Windows.iGridLib.Filtering.iGAutoFilterManager
     Dim ds As New DataSet
     Dim objDA As SqlDataAdapter
     Dim dtLocalStartDate As Date
     Dim dtLocalEndDate As Date
-    Dim tnrLocal As String = ""
+    Dim selectedTableCode As String = ""
     Dim Imgli As New ImageList
     Dim cCommand As String
     Private WithEvents IGCellStyleDesign2 As New TenTec.Windows.iGridLib.iGCellStyleDesign()
@@ -44,14 +44,14 @@ Partial Friend Class RememberResultsForm
                                 "GROUP BY GP_Tablas.TGP_Tabla, GP_TablasEspañol.TGP_Tabla ORDER BY GP_Tablas.TGP_Tabla"
             cmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
             Dim myReaderTgpTables As SqlDataReader = cmd.ExecuteReader()
-            DtNuevo = New DataTable()
-            ' DtNuevo keeps the full "CODE-Description" list. CargarListaTableCode and
+            tableList = New DataTable()
+            ' tableList keeps the full "CODE-Description" list. CargarListaTableCode and
             ' cmbTables_DropDownClosed rebuild the combo items from it, so its text has to match
             ' the combo items exactly.
-            Dim TableCode As DataColumn = DtNuevo.Columns.Add("TABLE CODE")
+            Dim TableCode As DataColumn = tableList.Columns.Add("TABLE CODE")
             While myReaderTgpTables.Read()
                 cmbTables.Items.Add(RTrim(myReaderTgpTables.Item(0).ToString.Trim) + "-" + myReaderTgpTables.Item(1).ToString.Trim)
-                DtNuevo.Rows.Add(New Object() {RTrim(myReaderTgpTables.Item(0).ToString.Trim) + "-" + myReaderTgpTables.Item(1).ToString.Trim})
+                tableList.Rows.Add(New Object() {RTrim(myReaderTgpTables.Item(0).ToString.Trim) + "-" + myReaderTgpTables.Item(1).ToString.Trim})
             End While
             myReaderTgpTables.Close()
             cmd = Nothing
@@ -76,7 +76,7 @@ Partial Friend Class RememberResultsForm
     End Sub
 
     ''' <summary>
-    ''' After the drop-down closes, the full list is restored from DtNuevo and the chosen entry is
+    ''' After the drop-down closes, the full list is restored from tableList and the chosen entry is
     ''' selected again. Selecting index 0 leaves the list as it is.
     ''' </summary>
     Private Sub cmbTables_DropDownClosed(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbTables.DropDownClosed
@@ -85,19 +85,19 @@ Partial Friend Class RememberResultsForm
                 Exit Sub
             End If
             Me.SuspendLayout()
-            temporar = ""
+            savedTableText = ""
             If cmbTables.SelectedItem IsNot Nothing Then
-                Me.temporar = cmbTables.SelectedItem
+                Me.savedTableText = cmbTables.SelectedItem
             End If
             ' Clearing the items drops the selection, which is why the chosen text is saved in
-            ' temporar first.
+            ' savedTableText first.
             cmbTables.Items.Clear()
-            For Each drLocal As DataRow In DtNuevo.Rows
+            For Each drLocal As DataRow In tableList.Rows
                 Dim indexLocal As Integer = cmbTables.Items.Add(drLocal.Item(0).ToString)
             Next
-            ' When temporar matches an item, this changes the selected index and raises
+            ' When savedTableText matches an item, this changes the selected index and raises
             ' SelectedIndexChanged, which reloads the key fields.
-            cmbTables.SelectedItem = temporar
+            cmbTables.SelectedItem = savedTableText
             Me.ResumeLayout()
         Catch ex As Exception
             Dim response As DialogResult = MessageBox.Show(ex.Message, "Selected Table")
@@ -141,7 +141,7 @@ Partial Friend Class RememberResultsForm
             ' The table code is the text before the first "-" of the combo entry. For example,
             ' "AB10-Some table" gives "AB10". The Load query builds every entry as code, "-",
             ' description.
-            tnrLocal = cmbTables.Text.Trim.Split("-"c)(0)
+            selectedTableCode = cmbTables.Text.Trim.Split("-"c)(0)
             cmd.CommandType = CommandType.Text
             cmd.Connection = DictionaryAddIn.Connection
 
@@ -164,13 +164,13 @@ Partial Friend Class RememberResultsForm
                                "ORDER BY TGP_IndiceN, dbo.GP_TablasIndices.TGP_Orden"
             End If
             cmd.CommandText = cCommand.Replace(cCarEsp, DictionaryAddIn.ServerName2)
-            cmd.Parameters.AddWithValue("@TableCode", tnrLocal)
+            cmd.Parameters.AddWithValue("@TableCode", selectedTableCode)
             dr = cmd.ExecuteReader()
 
             While dr.Read
                 ' The field name is upper-cased and trimmed before this check, so only entries
                 ' stored in that form match.
-                If _CharactersToRemember.Contains(dr(0).ToString.ToUpper.Trim) Then
+                If _lookupKeyFields.Contains(dr(0).ToString.ToUpper.Trim) Then
                     newCol = New DataGridViewButtonCell
                     newCol.Value = ""
                     Dim rowId As Integer = dgvPrimaryKeyFields.Rows.Add(New Object() {dr(0), dr(1), ""})
@@ -307,12 +307,12 @@ Partial Friend Class RememberResultsForm
     Private Sub CargarListaTableCode()
         Dim tableRow As DataRow
         Try
-            temporar = Me.cmbTables.Text
+            savedTableText = Me.cmbTables.Text
             Me.SuspendLayout()
             If Me.cmbTables.Text.Length >= 3 Then
                 cmbTables.Items.Clear()
-                For Each tableRow In DtNuevo.Rows
-                    If tableRow(0).ToString.ToUpper.Contains(temporar.ToUpper) Then
+                For Each tableRow In tableList.Rows
+                    If tableRow(0).ToString.ToUpper.Contains(savedTableText.ToUpper) Then
                         cmbTables.Items.Add(tableRow.Item(0).ToString)
                     End If
                 Next tableRow
@@ -321,7 +321,7 @@ Partial Friend Class RememberResultsForm
                 End If
                 ' The typed text is put back and the caret is moved to the end, so typing
                 ' continues after the text when the list is rebuilt and dropped down.
-                cmbTables.Text = temporar
+                cmbTables.Text = savedTableText
                 cmbTables.SelectionStart = cmbTables.Text.Length
 
             End If
@@ -397,7 +397,7 @@ Partial Friend Class RememberResultsForm
 
             Dim TGP_NRparam As SqlParameter = cmd.Parameters.Add("@TableCode", SqlDbType.VarChar)
             cmd.Parameters("@TableCode").Direction = ParameterDirection.Input
-            cmd.Parameters("@TableCode").Value = tnrLocal
+            cmd.Parameters("@TableCode").Value = selectedTableCode
 
             If rbKeyFields.Checked Then
                 For Each drv As DataGridViewRow In dgvPrimaryKeyFields.Rows
@@ -501,7 +501,7 @@ Partial Friend Class RememberResultsForm
             Me.IGridTGPRemember.Rows.Clear()
 
             Try
-                tableCode = tnrLocal
+                tableCode = selectedTableCode
                 Dim tnrNumVarGP As Integer = 1
                 Dim keyText As String = ""
 
