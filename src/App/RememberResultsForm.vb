@@ -1145,7 +1145,7 @@ Partial Friend Class RememberResultsForm
         End Try
     End Sub
 
-    Friend Shared Sub OpenEntryForm(sender As Object, e As EventArgs)
+    Friend Shared Sub OpenEmployeeClassLookup(sender As Object, e As EventArgs)
         Try
             DictionaryAddIn.EmployeeClassPending = True
             DictionaryAddIn.frmLookupEmployeeClass.Open()
@@ -1154,7 +1154,7 @@ Partial Friend Class RememberResultsForm
         End Try
     End Sub
 
-    Friend Shared Sub OpenLinkedForm(sender As Object, e As EventArgs)
+    Friend Shared Sub OpenVendorClassLookup(sender As Object, e As EventArgs)
         Try
             DictionaryAddIn.VendorClassPending = True
             DictionaryAddIn.frmLookupVendorClass.Open()
@@ -1163,7 +1163,7 @@ Partial Friend Class RememberResultsForm
         End Try
     End Sub
 
-    Friend Shared Sub OpenSecondaryForm(sender As Object, e As EventArgs)
+    Friend Shared Sub OpenItemClassLookup(sender As Object, e As EventArgs)
         Try
             DictionaryAddIn.ItemClassPending = True
             DictionaryAddIn.frmLookupItemClass.Open()
