@@ -53,7 +53,7 @@ Friend Class MessageDialog
             If MessageContent.StartsWith("{\rtf", StringComparison.Ordinal) Then
                 lMessage.Rtf = MessageContent
             Else
-                Dim t As Array = MessageContent.Split(New String() {vbCrLf}, StringSplitOptions.None)
+                Dim lines As Array = MessageContent.Split(New String() {vbCrLf}, StringSplitOptions.None)
                 ' A non-blank ExtraNote adds a leading blank line. Every split piece gets a
                 ' trailing CRLF.
                 If ExtraNote.Trim <> "" Then
@@ -61,8 +61,8 @@ Friend Class MessageDialog
                 Else
                     lMessage.Text = ""
                 End If
-                For x As Integer = 0 To t.Length - 1
-                    lMessage.Text = lMessage.Text + t(x) + vbCrLf
+                For x As Integer = 0 To lines.Length - 1
+                    lMessage.Text = lMessage.Text + lines(x) + vbCrLf
                 Next
             End If
 
@@ -205,14 +205,14 @@ Friend Class MessageDialog
 
     Private Sub btnCopytoClipboard_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCopytoClipboard.Click
         Try
-            Dim amsg As String = MessageContent
+            Dim copiedText As String = MessageContent
             ' This check is case-sensitive. Only such headers prefix the copied text with the
             ' header and CopyHeading.
             If HeaderText.Contains("Investigate") Then
-                amsg = HeaderText & vbCrLf & CopyHeading & ": " & MessageContent
+                copiedText = HeaderText & vbCrLf & CopyHeading & ": " & MessageContent
             End If
 
-            Clipboard.SetData(DataFormats.Text, amsg & vbCrLf & vbCrLf & "Thunder Message" & vbCrLf & vbCrLf &
+            Clipboard.SetData(DataFormats.Text, copiedText & vbCrLf & vbCrLf & "Thunder Message" & vbCrLf & vbCrLf &
         " App No: " & DictionaryAddIn.ClientName & "(" & DictionaryAddIn.ClientName.ToString.Trim & ") " & vbCrLf &
         " Action Group No: " & DictionaryAddIn.DatabaseName & vbCrLf &
         " Alert No: " & DictionaryAddIn.CompanyName & vbCrLf &
