@@ -346,16 +346,16 @@ Friend Class NoteEditForm
     End Sub
     Private Sub btnCategory_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCategory.Click
 
-        Dim f As New CategorySelectForm
-        f.CategoryDatabase = "Note"
-        f.SelectedCategories = ""
+        Dim categoryForm As New CategorySelectForm
+        categoryForm.CategoryDatabase = "Note"
+        categoryForm.SelectedCategories = ""
         ' The current category text, with a trailing space, is passed in as the starting
         ' selection.
-        f.SelectedCategories &= txtCategory.Text & " " & ""
-        If f.ShowDialog() = DialogResult.OK Then
+        categoryForm.SelectedCategories &= txtCategory.Text & " " & ""
+        If categoryForm.ShowDialog() = DialogResult.OK Then
             ' A blank selection leaves the existing category unchanged.
-            If f.SelectedCategories.Trim <> "" Then
-                txtCategory.Text = f.SelectedCategories.Trim
+            If categoryForm.SelectedCategories.Trim <> "" Then
+                txtCategory.Text = categoryForm.SelectedCategories.Trim
             End If
         End If
     End Sub
