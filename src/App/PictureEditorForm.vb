@@ -85,7 +85,7 @@ Friend Class PictureEditorForm
     End Sub
 
     Private Sub frmOCR_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim bol As Boolean = GPPicture.Focus
+        Dim pictureFocused As Boolean = GPPicture.Focus
         ToolStripStatusLabel1.Text = GPPicture.SizeMode.ToString
 
     End Sub
@@ -93,12 +93,12 @@ Friend Class PictureEditorForm
     Private Sub btnRotate_Click(sender As System.Object, e As System.EventArgs) Handles btnRotate.Click
 
         'Rotate the image view 90 degrees.
-        Dim bmpNew As Bitmap = CType(GPPicture.Image, Bitmap)
-        If bmpNew IsNot Nothing Then
+        Dim shownBitmap As Bitmap = CType(GPPicture.Image, Bitmap)
+        If shownBitmap IsNot Nothing Then
             ' RotateFlip changes this bitmap in place, turning it 90 degrees clockwise. Four
             ' clicks restore the original, and a later save writes the rotated image.
-            bmpNew.RotateFlip(RotateFlipType.Rotate90FlipNone)
-            GPPicture.Image = bmpNew
+            shownBitmap.RotateFlip(RotateFlipType.Rotate90FlipNone)
+            GPPicture.Image = shownBitmap
         End If
     End Sub
 
