@@ -42,11 +42,11 @@ Partial Class PropertiesForm
         Dim tableName As String = ""
         Dim firstLoop As Boolean = False
         Dim WindowName As String = ""
-        Dim indvWindow As String = ""
+        Dim firstWindowName As String = ""
         ' These three are shared by every element of every window and sub-window and are
         ' cleared at the start of each element, so no element keeps the previous element's value.
         Dim xfieldName As String = ""
-        Dim xfieldValue As String = ""
+        Dim fieldTypeName As String = ""
         Dim xDefValue As String = ""
         Dim errorShown As Boolean = False
         Dim formHeader As String = ""
@@ -82,7 +82,7 @@ Partial Class PropertiesForm
                 'get all visual elements first
                 For Each vis As Object In w.VisibleFocusOrder
                     xfieldName = ""
-                    xfieldValue = ""
+                    fieldTypeName = ""
                     xDefValue = ""
                     Try
                         For Each proper As Object In vis.GetType.GetProperties
@@ -90,7 +90,7 @@ Partial Class PropertiesForm
                             If pName = "Name" Then
                                 xfieldName = proper.GetValue(vis, Nothing).ToString
                             ElseIf pName = "FieldID" Then
-                                xfieldValue = vis.GetType.ToString
+                                fieldTypeName = vis.GetType.ToString
                             ElseIf pName = StringTable.ReadString(111736) Then
                                 xDefValue = ""
                                 Try
@@ -120,7 +120,7 @@ Partial Class PropertiesForm
 
                     If xfieldName <> "" Then
 
-                        If Not String.IsNullOrEmpty(xfieldValue) Then
+                        If Not String.IsNullOrEmpty(fieldTypeName) Then
                             If Not String.IsNullOrEmpty(xDefValue) Then
 
                                 Dim dr As DataRow = dt.NewRow()
@@ -137,7 +137,7 @@ Partial Class PropertiesForm
                                 ' InStr is 1-based and the offset is 7, so the cut starts eight
                                 ' characters into "Navigation". If the type name lacks it, InStr
                                 ' gives 0 and only the first seven characters are dropped.
-                                dr("FieldName") = xfieldValue.Substring((InStr(xfieldValue, "Navigation") + 7)).Replace("Window", "")
+                                dr("FieldName") = fieldTypeName.Substring((InStr(fieldTypeName, "Navigation") + 7)).Replace("Window", "")
                                 dr(StringTable.ReadString(111736)) = xDefValue
 
                                 If chkIncludeAllWindows.Checked = True Then
@@ -149,7 +149,7 @@ Partial Class PropertiesForm
                                     strAllText_WithDefault = xfieldName
                                 End If
 
-                                design = xfieldValue.Substring((InStr(xfieldValue, "Navigation") + 7)).Replace("Window", "")
+                                design = fieldTypeName.Substring((InStr(fieldTypeName, "Navigation") + 7)).Replace("Window", "")
 
                                 tableName = ""
                                 Select Case design
@@ -167,10 +167,10 @@ Partial Class PropertiesForm
 
                                 dt.Rows.Add(dr)
 
-                                ' indvWindow is set only after the first window's loop ends. With
-                                ' the box unchecked, only the first window feeds the text and
-                                ' JSON, while grid rows come from every window.
-                                If chkIncludeAllWindows.Checked = True Or indvWindow = "" Then
+                                ' firstWindowName is set only after the first window's loop
+                                ' ends. With the box unchecked, only the first window feeds the
+                                ' text and JSON, while grid rows come from every window.
+                                If chkIncludeAllWindows.Checked = True Or firstWindowName = "" Then
                                     strAllText_WithDefault = strAllText_WithDefault.Replace(StringTable.ReadString(113198), "").Replace("Window", "").Replace(StringTable.ReadString(113201), "").Replace(StringTable.ReadString(12139), "").Replace(StringTable.ReadString(108101), "").Replace(vbTab, "")
                                     ' Designs containing this resource text stay out of the JSON
                                     ' but can still produce a text line.
@@ -216,7 +216,7 @@ Partial Class PropertiesForm
                     For Each subWindow As Object In CallByName(w, StringTable.ReadString(111932), CallType.Get)
                         For Each vis As Object In subWindow.VisibleFocusOrder
                             xfieldName = ""
-                            xfieldValue = ""
+                            fieldTypeName = ""
                             xDefValue = ""
                             Try
                                 For Each proper As Object In vis.GetType.GetProperties
@@ -224,7 +224,7 @@ Partial Class PropertiesForm
                                     If pName = "Name" Then
                                         xfieldName = proper.GetValue(vis, Nothing).ToString
                                     ElseIf pName = "FieldID" Then
-                                        xfieldValue = vis.GetType.ToString
+                                        fieldTypeName = vis.GetType.ToString
                                     ElseIf pName = StringTable.ReadString(111736) Then
                                         xDefValue = ""
                                         Try
@@ -245,7 +245,7 @@ Partial Class PropertiesForm
 
                             Try
                                 If xfieldName <> "" Then
-                                    If Not String.IsNullOrEmpty(xfieldValue) Then
+                                    If Not String.IsNullOrEmpty(fieldTypeName) Then
                                         If Not String.IsNullOrEmpty(xDefValue) Then
 
                                             Dim dr As DataRow = dt.NewRow()
@@ -257,7 +257,7 @@ Partial Class PropertiesForm
                                             WindowName = WindowName.Substring(0, InStr(WindowName, "populations") - 1)
                                             dr("Property") = WindowName
                                             dr("AllProperty") = xfieldName
-                                            dr("FieldName") = xfieldValue.Substring((InStr(xfieldValue, "Navigation") + 7)).Replace("Window", "")
+                                            dr("FieldName") = fieldTypeName.Substring((InStr(fieldTypeName, "Navigation") + 7)).Replace("Window", "")
                                             dr(StringTable.ReadString(111736)) = xDefValue
 
                                             If chkIncludeAllWindows.Checked = True Then
@@ -266,7 +266,7 @@ Partial Class PropertiesForm
                                                 strAllText_WithDefault = xfieldName
                                             End If
 
-                                            design = xfieldValue.Substring((InStr(xfieldValue, "Navigation") + 7)).Replace("Window", "")
+                                            design = fieldTypeName.Substring((InStr(fieldTypeName, "Navigation") + 7)).Replace("Window", "")
 
                                             tableName = ""
                                             Select Case design
@@ -317,8 +317,8 @@ Partial Class PropertiesForm
                     Next
                 End If
 
-                If indvWindow = "" Then
-                    indvWindow = w.FullName
+                If firstWindowName = "" Then
+                    firstWindowName = w.FullName
                 End If
             Next
 
@@ -373,7 +373,7 @@ Partial Class PropertiesForm
 
         For Each f In _window.Fields
             Dim xfieldName As String = ""
-            Dim xfieldValue As String = ""
+            Dim fieldTypeName As String = ""
             Dim xDefValue As String = ""
             Try
                 For Each proper As Object In f.GetType.GetProperties
@@ -383,7 +383,7 @@ Partial Class PropertiesForm
                     If pName = "Name" Then
                         xfieldName = proper.GetValue(f, Nothing).ToString
                     ElseIf pName = "FieldID" Then
-                        xfieldValue = f.GetType.ToString
+                        fieldTypeName = f.GetType.ToString
 
                     ElseIf pName = StringTable.ReadString(111736) Then
                         xDefValue = ""
@@ -404,7 +404,7 @@ Partial Class PropertiesForm
 
             If xfieldName <> "" Then
 
-                If Not String.IsNullOrEmpty(xfieldValue) Then
+                If Not String.IsNullOrEmpty(fieldTypeName) Then
                     If Not String.IsNullOrEmpty(xDefValue) Then
 
                         Dim dr As DataRow = dt.NewRow()
@@ -415,7 +415,7 @@ Partial Class PropertiesForm
                         WindowName = WindowName.Substring(0, InStr(WindowName, "populations") - 1)
                         dr("Property") = WindowName
                         dr("AllProperty") = xfieldName
-                        dr("FieldName") = xfieldValue.Substring((InStr(xfieldValue, "Navigation") + 7)).Replace("Window", "")
+                        dr("FieldName") = fieldTypeName.Substring((InStr(fieldTypeName, "Navigation") + 7)).Replace("Window", "")
                         dr(StringTable.ReadString(111736)) = xDefValue
 
                         ' The header is written at the first qualifying field so it can use that
@@ -432,7 +432,7 @@ Partial Class PropertiesForm
                             strAllText_WithDefault = xfieldName
                         End If
 
-                        design = xfieldValue.Substring((InStr(xfieldValue, "Navigation") + 7)).Replace("Window", "")
+                        design = fieldTypeName.Substring((InStr(fieldTypeName, "Navigation") + 7)).Replace("Window", "")
 
                         ' Designs not listed keep their own text, so every qualifying field
                         ' produces a line.
@@ -493,14 +493,14 @@ Partial Class PropertiesForm
             End If
 
             lstWindows.Items.Clear()
-            Dim s As String
-            For Each x In _dictionaryForm.Windows
-                s = x.FullName
+            Dim windowName As String
+            For Each formWindow In _dictionaryForm.Windows
+                windowName = formWindow.FullName
                 ' Same two-occurrence rule. A throw lands in the Load catch and skips the URL, the
                 ' spec list and the labels below.
-                s = s.Substring(InStr(s, "populations"))
-                s = s.Substring(0, InStr(s, "populations") - 1)
-                lstWindows.Items.Add(s)
+                windowName = windowName.Substring(InStr(windowName, "populations"))
+                windowName = windowName.Substring(0, InStr(windowName, "populations") - 1)
+                lstWindows.Items.Add(windowName)
             Next
 
             ' Items(0) throws if the form has no windows, and the catch then skips the spec list
@@ -508,8 +508,8 @@ Partial Class PropertiesForm
             txtURL.Text = LookupHandlers.LookupValue2(StringTable.ReadString(113662), lstWindows.Items(0).ToString & StringTable.ReadString(108101) & _windowSuffix & StringTable.ReadString(113693), "", "", False, False)
 
             lstSpecs.Clear()
-            Dim a As ListViewItem = New ListViewItem
-            Dim b As ListViewGroup
+            Dim specItem As ListViewItem = New ListViewItem
+            Dim specGroup As ListViewGroup
             With lstSpecs
                 Dim c1 As ColumnHeader
                 c1 = .Columns.Add("Type")
@@ -524,32 +524,32 @@ Partial Class PropertiesForm
             ' _specNames sets the count. _groupHeaders, _specValues and _specOptions are read by
             ' the same index and must be at least as long, or the Load catch ends setup here.
             For y As Integer = 0 To _specNames.Count - 1
-                b = Nothing
-                b = New ListViewGroup
+                specGroup = Nothing
+                specGroup = New ListViewGroup
                 ' For example, index 2 with header "Totals" shows "Spec 2: Totals". Each group
                 ' holds three rows: Key, Value and Library.
-                b.Header = "Spec " + y.ToString.Trim + ": " + _groupHeaders(y)
-                Dim g1 = lstSpecs.Groups.Add(b)
-                a = Nothing
-                a = New ListViewItem
-                a.Text = "Key"
-                a.Group = b
-                a.SubItems.Add(_specNames(y))
-                Dim c1 As ListViewItem = lstSpecs.Items.Add(a)
+                specGroup.Header = "Spec " + y.ToString.Trim + ": " + _groupHeaders(y)
+                Dim g1 = lstSpecs.Groups.Add(specGroup)
+                specItem = Nothing
+                specItem = New ListViewItem
+                specItem.Text = "Key"
+                specItem.Group = specGroup
+                specItem.SubItems.Add(_specNames(y))
+                Dim c1 As ListViewItem = lstSpecs.Items.Add(specItem)
 
-                a = Nothing
-                a = New ListViewItem
-                a.Text = "Value"
-                a.Group = b
-                a.SubItems.Add(_specValues(y))
-                Dim c2 As ListViewItem = lstSpecs.Items.Add(a)
+                specItem = Nothing
+                specItem = New ListViewItem
+                specItem.Text = "Value"
+                specItem.Group = specGroup
+                specItem.SubItems.Add(_specValues(y))
+                Dim c2 As ListViewItem = lstSpecs.Items.Add(specItem)
 
-                a = Nothing
-                a = New ListViewItem
-                a.Text = "Library"
-                a.Group = b
-                a.SubItems.Add(_specOptions(y))
-                lstSpecs.Items.Add(a)
+                specItem = Nothing
+                specItem = New ListViewItem
+                specItem.Text = "Library"
+                specItem.Group = specGroup
+                specItem.SubItems.Add(_specOptions(y))
+                lstSpecs.Items.Add(specItem)
 
             Next
 
@@ -574,8 +574,8 @@ Partial Class PropertiesForm
 
 
     Private Sub dgvFormData_RowPostPaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPostPaintEventArgs) Handles dgvFormData.RowPostPaint
-        Dim bColor = CType(sender.RowsDefaultCellStyle.ForeColor, Color)
-        Using textColor As SolidBrush = New SolidBrush(bColor)
+        Dim rowForeColor = CType(sender.RowsDefaultCellStyle.ForeColor, Color)
+        Using textColor As SolidBrush = New SolidBrush(rowForeColor)
             e.Graphics.DrawString((e.RowIndex + 1).ToString(), e.InheritedRowStyle.Font, textColor, e.RowBounds.Location.X + 10, e.RowBounds.Location.Y + 4)
         End Using
     End Sub
