@@ -20,7 +20,7 @@ Partial Class SecurityAuditForm
     Private Const cnt_Comments As Integer = 11
     Private Const CLs_Process_1 As String = "Who has access to a GP Window?"
     Private Const CLs_Process_2 As String = "In what RoleIDs Or TaskIDs does a GP Window belong?"
-    Private Const Lbl_Security_Process_3 As String = "Users who have a RoleID Or TaskID"
+    Private Const CLs_Process_3 As String = "Users who have a RoleID Or TaskID"
     Private Const CLs_Process_4 As String = "Who has access to 2 windows?"
     Private Const CLs_Process_5 As String = "Who Opened or Closed Fiscal Periods?"
     Private Const CLs_Process_6 As String = "Who is a Power User?"
@@ -104,7 +104,7 @@ Partial Class SecurityAuditForm
                 txtValue2.Visible = False
                 AutoCompleteTxt(1, "<KEY 1>")
             End If
-            If cmbProcess.SelectedItem = Lbl_Security_Process_3 Then
+            If cmbProcess.SelectedItem = CLs_Process_3 Then
                 lblProcessDescription.Text = "<LABEL 2>"
                 lblInstructions.Text = "Add Two Window Names and all userIDs with access to both windows will be displayed"
                 txtValue1.Text = ""
@@ -246,7 +246,7 @@ Partial Class SecurityAuditForm
             fColumnChooser.SetTargetGrid(IGrid1)
             TxtSecurity(0) = CLs_Process_1
             TxtSecurity(1) = CLs_Process_2
-            TxtSecurity(2) = Lbl_Security_Process_3
+            TxtSecurity(2) = CLs_Process_3
             TxtSecurity(3) = CLs_Process_4
             TxtSecurity(4) = CLs_Process_5
             TxtSecurity(5) = CLs_Process_6
@@ -309,7 +309,7 @@ Partial Class SecurityAuditForm
         If cmbProcess.SelectedItem = CLs_Process_2 Then
             mySQL = TxtSecurity_sql(1)
         End If
-        If cmbProcess.SelectedItem = Lbl_Security_Process_3 Then
+        If cmbProcess.SelectedItem = CLs_Process_3 Then
             mySQL = TxtSecurity_sql(2)
         End If
         If cmbProcess.SelectedItem = CLs_Process_4 Then
@@ -387,7 +387,7 @@ Partial Class SecurityAuditForm
                 Dim sortObject As iGSortItem = IGrid1.GroupObject.Add(0)
                 IGrid1.Group()
             End If
-            If cmbProcess.SelectedItem = Lbl_Security_Process_3 Then
+            If cmbProcess.SelectedItem = CLs_Process_3 Then
                 ' This needs at least five result columns. A shorter result throws, and the Catch
                 ' below reports it.
                 IGrid1.Cols(3).Visible = False
@@ -462,11 +462,11 @@ Partial Class SecurityAuditForm
 
     End Sub
     ''' <summary>
-    ''' Fills the autocomplete list of txtValue1 (colIndex 1) or txtValue2 (colIndex 2). Any other
-    ''' colIndex, or a key other than the two handled, leaves both boxes unchanged. Nothing happens
-    ''' when the connection is not ready, and failures are shown rather than thrown.
+    ''' Fills the autocomplete list of txtValue1 (boxNumber 1) or txtValue2 (boxNumber 2). Any
+    ''' other boxNumber, or a listKey other than the two handled, leaves both boxes unchanged.
+    ''' Nothing happens when the connection is not ready, and failures are shown rather than thrown.
     ''' </summary>
-    Private Sub AutoCompleteTxt(ByVal colIndex As Integer, ByVal SqlStatement As String)
+    Private Sub AutoCompleteTxt(ByVal boxNumber As Integer, ByVal listKey As String)
         Dim mycmd1 As New SqlCommand
         Dim Ds As New DataSet
         Dim MyCollection As AutoCompleteStringCollection
@@ -477,7 +477,7 @@ Partial Class SecurityAuditForm
 
             Try
 
-                If SqlStatement = "<KEY 1>" Then
+                If listKey = "<KEY 1>" Then
                     ' GROUP BY returns each window name once.
                     mySQL = "SELECT  [WindowName] FROM [" & DictionaryAddIn.ServerName2 & "].[dbo].[GP_Window_List] Group by [WindowName] "
                     mycmd1 = New SqlCommand(mySQL, DictionaryAddIn.Connection)
@@ -487,18 +487,18 @@ Partial Class SecurityAuditForm
                     For X As Integer = 0 To Ds.Tables(0).Rows.Count - 1
                         MyCollection.Add(Ds.Tables(0).Rows(X)(0).ToString())
                     Next
-                    If colIndex = 1 Then
+                    If boxNumber = 1 Then
                         txtValue1.AutoCompleteSource = AutoCompleteSource.CustomSource
                         txtValue1.AutoCompleteCustomSource = MyCollection
                         txtValue1.AutoCompleteMode = AutoCompleteMode.SuggestAppend
                     End If
-                    If colIndex = 2 Then
+                    If boxNumber = 2 Then
                         txtValue2.AutoCompleteSource = AutoCompleteSource.CustomSource
                         txtValue2.AutoCompleteCustomSource = MyCollection
                         txtValue2.AutoCompleteMode = AutoCompleteMode.SuggestAppend
                     End If
                 End If
-                If SqlStatement = "<KEY 2>" Then
+                If listKey = "<KEY 2>" Then
                     ' This gives one entry per user ID, in ascending order.
                     mySQL = "SELECT [UserID] FROM [" & DictionaryAddIn.ServerName2 & "].[dbo].[GP_User_Properties] Group by [UserID] order by [UserID] asc"
                     mycmd1 = New SqlCommand(mySQL, DictionaryAddIn.Connection)
@@ -508,12 +508,12 @@ Partial Class SecurityAuditForm
                     For X As Integer = 0 To Ds.Tables(0).Rows.Count - 1
                         MyCollection.Add(Ds.Tables(0).Rows(X)(0).ToString())
                     Next
-                    If colIndex = 1 Then
+                    If boxNumber = 1 Then
                         txtValue1.AutoCompleteSource = AutoCompleteSource.CustomSource
                         txtValue1.AutoCompleteCustomSource = MyCollection
                         txtValue1.AutoCompleteMode = AutoCompleteMode.SuggestAppend
                     End If
-                    If colIndex = 2 Then
+                    If boxNumber = 2 Then
                         txtValue2.AutoCompleteSource = AutoCompleteSource.CustomSource
                         txtValue2.AutoCompleteCustomSource = MyCollection
                         txtValue2.AutoCompleteMode = AutoCompleteMode.SuggestAppend
@@ -531,7 +531,7 @@ Partial Class SecurityAuditForm
     'See Sub Grid Building in Intermediary form regarding ellipses, buttons and file
     Private Sub iGrid_Configure(ByVal grid As iGrid, ByVal Horizontal As Boolean)
         ' The fixed seed makes the sample contents identical on every call.
-        Dim myr As New Random(23)
+        Dim sampleRandom As New Random(23)
         With grid
             .BeginUpdate()
             ' Change some properties to show Focus Row
@@ -580,19 +580,19 @@ Partial Class SecurityAuditForm
                 If cell.ColIndex = 0 Then ' Column 0 will be Text
 
                     ' Next(1, 4) returns 1 to 3, which covers the three 1-based options of Choose.
-                    cell.Value = Choose(myr.Next(1, 4), "Text", "Numbers", "Dates")
+                    cell.Value = Choose(sampleRandom.Next(1, 4), "Text", "Numbers", "Dates")
 
                 Else
 
                     ' We set cell values to Integers, Strings and Dates
-                    Select Case myr.Next(1, 4)
+                    Select Case sampleRandom.Next(1, 4)
                         Case 1
-                            cell.Value = myr.Next(100, 1000) ' Numbers
+                            cell.Value = sampleRandom.Next(100, 1000) ' Numbers
                         Case 2
                             cell.Value = "String data " ' Text
                         Case 3
                             ' Next(1, 32) gives days 1 to 31, and January has 31 days.
-                            cell.Value = New Date(2013, 1, myr.Next(1, 32)) ' Dates
+                            cell.Value = New Date(2013, 1, sampleRandom.Next(1, 32)) ' Dates
                     End Select
 
                     If cell.ColIndex = 1 Then
@@ -602,7 +602,7 @@ Partial Class SecurityAuditForm
                 End If
 
                 ' We set BackColor
-                If myr.Next(0, 4) > 2 Then
+                If sampleRandom.Next(0, 4) > 2 Then
                     cell.BackColor = Color.Aqua
                 End If
             Next
@@ -727,8 +727,8 @@ Partial Class SecurityAuditForm
         End Try
     End Sub
     Private Sub btnSafe3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSafe3.Click
-        Dim mySafe1 As String = ""
-        Dim mySafe As String = ""
+        Dim upgradeError As String = ""
+        Dim safeReport As String = ""
         Dim mySqlVolumn As String = ""
         Try
 
@@ -745,22 +745,22 @@ Partial Class SecurityAuditForm
                     ' Nothing, which compares as False, so that row takes the unchecked branch.
                     If row.Cells("Safe").Value = True Then
                         'safe update
-                        Select Case SchemaUpgrader.UpgradeDatabase(False, mySqlVolumn, mySafe1, "TitaniumGP")
+                        Select Case SchemaUpgrader.UpgradeDatabase(False, mySqlVolumn, upgradeError, "TitaniumGP")
                             Case 1
-                                mySafe &= vbCrLf & "Saved: " & mySqlVolumn & "..."
+                                safeReport &= vbCrLf & "Saved: " & mySqlVolumn & "..."
                             Case 2
-                                mySafe &= vbCrLf & "Saved: " & mySqlVolumn & " remark" & mySafe1 & "..."
+                                safeReport &= vbCrLf & "Saved: " & mySqlVolumn & " remark" & upgradeError & "..."
                             Case 5
-                                mySafe &= vbCrLf & "Saved: " & mySqlVolumn & "modules updated to (VN,VT,FA)..."
+                                safeReport &= vbCrLf & "Saved: " & mySqlVolumn & "modules updated to (VN,VT,FA)..."
                         End Select
 
                     Else
                         'Deleting By Marking Safe=false    
                         Select Case SchemaUpgrader.ApplyDatabaseObjects(False, mySqlVolumn)
                             Case 1
-                                mySafe &= vbCrLf & "Saved: " & mySqlVolumn & " (Changes Saved)..."
+                                safeReport &= vbCrLf & "Saved: " & mySqlVolumn & " (Changes Saved)..."
                             Case 2
-                                mySafe &= vbCrLf & "Saved: " & mySqlVolumn & " (DB Frozen)..."
+                                safeReport &= vbCrLf & "Saved: " & mySqlVolumn & " (DB Frozen)..."
                         End Select
                     End If
                 End If
@@ -768,7 +768,7 @@ Partial Class SecurityAuditForm
             Next
             'now reload
             GetSQLValues()
-            DictionaryAddIn.ShowMessage("Update_Safe:" & vbCrLf & mySafe, "<TITLE 2>", 0, 0, "", Nothing, "0")
+            DictionaryAddIn.ShowMessage("Update_Safe:" & vbCrLf & safeReport, "<TITLE 2>", 0, 0, "", Nothing, "0")
 
         Catch ex As Exception
             ' Only a fixed text is shown here. The exception message is not included.
@@ -915,9 +915,9 @@ Partial Class SecurityAuditForm
         If sender.Name = "txtValue1" Then
             If e.KeyCode = Keys.Enter Then
                 list = txtValue1.AutoCompleteCustomSource
-                For Each vr As Object In list
-                    If txtValue1.Text.ToUpper.Trim = vr.ToString.ToUpper.Trim Then
-                        txtValue1.Text = vr
+                For Each suggestion As Object In list
+                    If txtValue1.Text.ToUpper.Trim = suggestion.ToString.ToUpper.Trim Then
+                        txtValue1.Text = suggestion
                     End If
                 Next
                 If txtValue2.Visible = False Then
@@ -931,9 +931,9 @@ Partial Class SecurityAuditForm
         If sender.Name = "txtValue2" Then
             If e.KeyCode = Keys.Enter Then
                 list = txtValue2.AutoCompleteCustomSource
-                For Each vr As Object In list
-                    If txtValue2.Text = vr Then
-                        txtValue2.Text = vr
+                For Each suggestion As Object In list
+                    If txtValue2.Text = suggestion Then
+                        txtValue2.Text = suggestion
                     End If
                 Next
                 ' Enter in the second box always runs the query.
