@@ -58,8 +58,8 @@ Friend Class SchemaUpgrader
                 StringTable.ReadString(39364)
                 rdSql = .ExecuteReader
                 While rdSql.Read
-                    Dim vr As New Version(CStr(rdSql(0)))
-                    If vr.CompareTo(DictionaryAddIn.TGPScriptVersion) < 0 Then
+                    Dim storedVersion As New Version(CStr(rdSql(0)))
+                    If storedVersion.CompareTo(DictionaryAddIn.TGPScriptVersion) < 0 Then
                         Dim vi As Integer = ApplyDatabaseObjects(mode, Cmd)
                         UpgradeDatabase = 5
                     End If
@@ -123,7 +123,7 @@ Friend Class SchemaUpgrader
                 .Parameters(StringTable.ReadString(3741241)).Direction = ParameterDirection.Input
                 Dim filterParam As SqlParameter = .Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                 .Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
-                Dim i6 As Integer = .ExecuteNonQuery
+                Dim rowsAffected As Integer = .ExecuteNonQuery
                 .CommandText = _
                 StringTable.ReadString(839977) & _
                 If(InParamDb, DictionaryAddIn.ServerName2 & StringTable.ReadString(96365), "") & _
@@ -215,7 +215,7 @@ Friend Class SchemaUpgrader
                 StringTable.ReadString(3741981) & Cmd.Trim() & _
                 StringTable.ReadString(3742050) & Cmd.Trim() & _
                 StringTable.ReadString(114462)
-                Dim wo As Integer = .ExecuteNonQuery
+                Dim rowsAffected As Integer = .ExecuteNonQuery
                 .CommandText = _
                 StringTable.ReadString(839977) & _
                 If(Exists, DictionaryAddIn.ServerName2 & StringTable.ReadString(96365), "") & _
@@ -235,7 +235,7 @@ Friend Class SchemaUpgrader
                 StringTable.ReadString(3742245) & Cmd.Trim() & _
                 StringTable.ReadString(3742322) & Cmd.Trim() & _
                 StringTable.ReadString(114462)
-                wo = .ExecuteNonQuery
+                rowsAffected = .ExecuteNonQuery
                 .CommandText = _
                 StringTable.ReadString(839977) & _
                 If(Exists, DictionaryAddIn.ServerName2 & StringTable.ReadString(96365), "") & _
@@ -255,7 +255,7 @@ Friend Class SchemaUpgrader
                 StringTable.ReadString(3742525) & Cmd.Trim() & _
                 StringTable.ReadString(3742602) & Cmd.Trim() & _
                 StringTable.ReadString(114462)
-                wo = .ExecuteNonQuery
+                rowsAffected = .ExecuteNonQuery
                 DictionaryAddIn.EnsureConnected(False)
                 DictionaryAddIn.WriteSessionLog(StringTable.ReadString(91956), StringTable.ReadString(3741258), "", StringTable.ReadString(3742701) & Who & StringTable.ReadString(3742738) & Cmd.Trim() & StringTable.ReadString(108849))
             End With
@@ -280,7 +280,7 @@ Friend Class SchemaUpgrader
             CmdVerMstNew.Connection = DictionaryAddIn.Connection
             CmdVerMstNew.CommandType = CommandType.Text
             CmdVerMstNew.CommandText = LoadStored
-            Dim iVerAdvanceNew As Integer = CmdVerMstNew.ExecuteNonQuery()
+            Dim rowsAffected As Integer = CmdVerMstNew.ExecuteNonQuery()
 
             LoadStored = _
             StringTable.ReadString(74489) & DictionaryAddIn.ServerName2 & _
@@ -290,14 +290,14 @@ Friend Class SchemaUpgrader
             CmdVerMstNew.Connection = DictionaryAddIn.Connection
             CmdVerMstNew.CommandType = CommandType.Text
             CmdVerMstNew.CommandText = LoadStored
-            iVerAdvanceNew = CmdVerMstNew.ExecuteNonQuery()
+            rowsAffected = CmdVerMstNew.ExecuteNonQuery()
 
             LoadStored = StringTable.ReadString(3744436)
 
             CmdVerMstNew.Connection = DictionaryAddIn.Connection
             CmdVerMstNew.CommandType = CommandType.Text
             CmdVerMstNew.CommandText = LoadStored
-            iVerAdvanceNew = CmdVerMstNew.ExecuteNonQuery()
+            rowsAffected = CmdVerMstNew.ExecuteNonQuery()
 
             CmdVerMstNew.CommandText = StringTable.ReadString(3744738)
             CmdVerMstNew.Connection = DictionaryAddIn.Connection
@@ -310,7 +310,7 @@ Friend Class SchemaUpgrader
                     CmdVerMstNew.Connection = DictionaryAddIn.Connection
                     CmdVerMstNew.CommandType = CommandType.Text
                     CmdVerMstNew.CommandText = LoadStored
-                    iVerAdvanceNew = CmdVerMstNew.ExecuteNonQuery()
+                    rowsAffected = CmdVerMstNew.ExecuteNonQuery()
                 Else
                     rdSql.Close()
                 End If
@@ -337,21 +337,21 @@ Friend Class SchemaUpgrader
             CmdVerMstNew.Connection = DictionaryAddIn.Connection
             CmdVerMstNew.CommandType = CommandType.Text
             CmdVerMstNew.CommandText = LoadStored
-            iVerAdvanceNew = CmdVerMstNew.ExecuteNonQuery()
+            rowsAffected = CmdVerMstNew.ExecuteNonQuery()
 
             LoadStored = StringTable.ReadString(3746714)
 
             CmdVerMstNew.Connection = DictionaryAddIn.Connection
             CmdVerMstNew.CommandType = CommandType.Text
             CmdVerMstNew.CommandText = LoadStored
-            iVerAdvanceNew = CmdVerMstNew.ExecuteNonQuery()
+            rowsAffected = CmdVerMstNew.ExecuteNonQuery()
 
             LoadStored = StringTable.ReadString(3747362)
 
             CmdVerMstNew.Connection = DictionaryAddIn.Connection
             CmdVerMstNew.CommandType = CommandType.Text
             CmdVerMstNew.CommandText = LoadStored
-            iVerAdvanceNew = CmdVerMstNew.ExecuteNonQuery()
+            rowsAffected = CmdVerMstNew.ExecuteNonQuery()
 
             LoadStored = _
             StringTable.ReadString(98391) & DictionaryAddIn.ServerName2 & _
@@ -373,7 +373,7 @@ Friend Class SchemaUpgrader
             CmdVerMstNew.Connection = DictionaryAddIn.Connection
             CmdVerMstNew.CommandType = CommandType.Text
             CmdVerMstNew.CommandText = LoadStored
-            iVerAdvanceNew = CmdVerMstNew.ExecuteNonQuery()
+            rowsAffected = CmdVerMstNew.ExecuteNonQuery()
 
             LoadStored = _
             StringTable.ReadString(3749049) & DictionaryAddIn.ServerName2 & _
@@ -383,7 +383,7 @@ Friend Class SchemaUpgrader
             CmdVerMstNew.Connection = DictionaryAddIn.Connection
             CmdVerMstNew.CommandType = CommandType.Text
             CmdVerMstNew.CommandText = LoadStored
-            iVerAdvanceNew = CmdVerMstNew.ExecuteNonQuery()
+            rowsAffected = CmdVerMstNew.ExecuteNonQuery()
 
         Catch ex As Exception
             Dim exit_e As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3749728) & ex.Message, StringTable.ReadString(807550), 0, 0, "", Nothing, StringTable.ReadString(12546))
