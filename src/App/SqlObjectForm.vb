@@ -126,8 +126,8 @@ Partial Friend Class SqlObjectForm
             scriptSettings.IsDirty = False
         Catch ex As Exception
 
-            Dim message As Boolean
-            message = DictionaryAddIn.ShowMessage(ex.Message, "SQL Object Error", 0, 0, "", Nothing, StringTable.ReadString(12546))
+            Dim messageShown As Boolean
+            messageShown = DictionaryAddIn.ShowMessage(ex.Message, "SQL Object Error", 0, 0, "", Nothing, StringTable.ReadString(12546))
 
         End Try
     End Sub
@@ -209,8 +209,8 @@ Partial Friend Class SqlObjectForm
             End If
 
         Catch ex As Exception
-            Dim message As Boolean
-            message = DictionaryAddIn.ShowMessage("Error => " & ex.Message, StringTable.ReadString(4144274), 0, 0, "", Nothing, StringTable.ReadString(12546))
+            Dim messageShown As Boolean
+            messageShown = DictionaryAddIn.ShowMessage("Error => " & ex.Message, StringTable.ReadString(4144274), 0, 0, "", Nothing, StringTable.ReadString(12546))
 
         End Try
 
@@ -241,8 +241,8 @@ Partial Friend Class SqlObjectForm
             End If
 
         Catch ex As Exception
-            Dim message As Boolean
-            message = DictionaryAddIn.ShowMessage("Error => " & ex.Message, StringTable.ReadString(4144763), 0, 0, "", Nothing, StringTable.ReadString(12546))
+            Dim messageShown As Boolean
+            messageShown = DictionaryAddIn.ShowMessage("Error => " & ex.Message, StringTable.ReadString(4144763), 0, 0, "", Nothing, StringTable.ReadString(12546))
 
         End Try
 
@@ -298,8 +298,8 @@ Partial Friend Class SqlObjectForm
                 Next
 
             Catch ex As Exception
-                Dim message As Boolean
-                message = DictionaryAddIn.ShowMessage(StringTable.ReadString(95348) & ex.Message, StringTable.ReadString(4145390), 0, 0, "", Nothing, StringTable.ReadString(12546))
+                Dim messageShown As Boolean
+                messageShown = DictionaryAddIn.ShowMessage(StringTable.ReadString(95348) & ex.Message, StringTable.ReadString(4145390), 0, 0, "", Nothing, StringTable.ReadString(12546))
             Finally
                 Me.isLoadingGrid = False
             End Try
@@ -349,8 +349,8 @@ Partial Friend Class SqlObjectForm
                 End If
 
             Catch ex As Exception
-                Dim message As Boolean
-                message = DictionaryAddIn.ShowMessage(StringTable.ReadString(95348) & ex.Message, StringTable.ReadString(4145837), 0, 0, "", Nothing, StringTable.ReadString(12546))
+                Dim messageShown As Boolean
+                messageShown = DictionaryAddIn.ShowMessage(StringTable.ReadString(95348) & ex.Message, StringTable.ReadString(4145837), 0, 0, "", Nothing, StringTable.ReadString(12546))
             End Try
 
         End If
@@ -404,8 +404,8 @@ Partial Friend Class SqlObjectForm
             reader.Close()
 
         Catch ex As Exception
-            Dim message As Boolean
-            message = DictionaryAddIn.ShowMessage("Error => " & ex.Message, StringTable.ReadString(4145920), 0, 0, "", Nothing, StringTable.ReadString(12546))
+            Dim messageShown As Boolean
+            messageShown = DictionaryAddIn.ShowMessage("Error => " & ex.Message, StringTable.ReadString(4145920), 0, 0, "", Nothing, StringTable.ReadString(12546))
         End Try
 
 
@@ -469,8 +469,8 @@ Partial Friend Class SqlObjectForm
 
         Catch ex As Exception
             scriptSettings.IsDirty = True
-            Dim message As Boolean
-            message = DictionaryAddIn.ShowMessage("Error => " & ex.Message, "Error", 0, 0, "", Nothing, StringTable.ReadString(12546))
+            Dim messageShown As Boolean
+            messageShown = DictionaryAddIn.ShowMessage("Error => " & ex.Message, "Error", 0, 0, "", Nothing, StringTable.ReadString(12546))
         End Try
 
 
