@@ -38,7 +38,7 @@ Namespace App
             ' therefore lines up with the outer rectangle that GetWindowRect returns.
             Dim hDC As IntPtr = UserNative.GetWindowDC(hWnd)
 
-            Dim clrBack As Int32 = &HCC0020
+            Dim rasterOperation As Int32 = &HCC0020
 
             Dim windowRectangle As New UserNative.WindowRect()
 
@@ -56,7 +56,7 @@ Namespace App
 
             Dim hOld As IntPtr = GdiNative.SelectObject(hDestDC, hBitmap)
 
-            Dim r As Integer = GdiNative.BitBlt(hDestDC, 0, 0, width, height, hDC, 0, 0, clrBack)
+            Dim r As Integer = GdiNative.BitBlt(hDestDC, 0, 0, width, height, hDC, 0, 0, rasterOperation)
 
             ' The original object is put back before DeleteDC so the bitmap is no longer selected
             ' when the DC is destroyed.
@@ -115,8 +115,8 @@ Namespace App
         ''' across and 20..219 down.
         ''' </summary>
         Public Function CropDesktop(ByVal rectFrom As Rectangle, ByVal intWidth As Integer, ByVal intHeight As Integer) As Bitmap
-            Dim v As New WindowCapture
-            Using desktop As Image = v.GetDesktopImage(), bmpFrom As Bitmap = New Bitmap(desktop)
+            Dim capture As New WindowCapture
+            Using desktop As Image = capture.GetDesktopImage(), bmpFrom As Bitmap = New Bitmap(desktop)
                 Dim bmpTo As Bitmap = New Bitmap(intWidth, intHeight, bmpFrom.PixelFormat)
                 Dim rectTo As Rectangle = New Rectangle(rectFrom.X, rectFrom.Y, intWidth, intHeight)
                 Using gh As Graphics = Graphics.FromImage(bmpTo)
