@@ -88,9 +88,7 @@ Namespace App
 
         Public Function GetWindowImage(ByVal handle As IntPtr) As Image
 
-            Dim img As Image = CaptureWindow(handle)
-
-            Return img
+            Return CaptureWindow(handle)
 
 
         End Function
