@@ -224,14 +224,14 @@ Namespace App
                 ' Pin the structure that is going to be passed as lParam to the
                 ' EM_FORMATRANGE message
                 ' This blocks the runtime from moving the references, thereby fixing the address
-                Dim m As Boolean = False
+                Dim render As Boolean = False
                 ' The RTF must be loaded before EM_FORMATRANGE, because the message formats the
                 ' control's current content.
                 rich_text_box().Rtf = text
                 Dim pin As Runtime.InteropServices.GCHandle = Runtime.InteropServices.GCHandle.Alloc(fmtRange, Runtime.InteropServices.GCHandleType.Pinned)
                 Try
                     ' Send the msg to the control without rendering
-                    rich_text_box().SendNativeMessage(EM_FORMATRANGE, New IntPtr(Convert.ToInt32(m)), pin.AddrOfPinnedObject())
+                    rich_text_box().SendNativeMessage(EM_FORMATRANGE, New IntPtr(Convert.ToInt32(render)), pin.AddrOfPinnedObject())
                     ' Read back the pinned copy, which the control has updated
                     fmtRange = CType(pin.Target, FormatRange)
                 Finally
@@ -392,7 +392,7 @@ Namespace App
             ' Show the editor.
             rtbEdit.Visible = True
             ' Set the focus to the editor.
-            Dim salida As Boolean = rtbEdit.Focus()
+            Dim focusTaken As Boolean = rtbEdit.Focus()
             ' Changes are kept when the editor loses focus, unless Escape is pressed.
             preserveEditing = True
             ' Both settings are reset in Edit_Leave when the editor is hidden.
@@ -416,13 +416,13 @@ Namespace App
                         Return
                     End If
 
-                    Dim salida As Boolean = grid.Focus() ' Moves the focus back to the grid; Edit_Leave then stores the value in the edited cell.
+                    Dim focusTaken As Boolean = grid.Focus() ' Moves the focus back to the grid; Edit_Leave then stores the value in the edited cell.
                     e.Handled = True
                     Return
 
                 Case Keys.Escape
                     preserveEditing = False
-                    Dim salida As Boolean = grid.Focus() ' Moves the focus back to the grid; Edit_Leave then hides the editor.
+                    Dim focusTaken As Boolean = grid.Focus() ' Moves the focus back to the grid; Edit_Leave then hides the editor.
                     e.Handled = True
                     Return
             End Select
