@@ -15,7 +15,7 @@ Partial Friend Class ResultsForm2
 
         Dim conexion As New SqlConnection
         Dim comando As New SqlCommand
-        Dim filas As Int32 = 0
+        Dim resultSetCount As Int32 = 0
         Dim dt As DataTable
 
         ' iniciar DataGridView 
@@ -35,7 +35,7 @@ Partial Friend Class ResultsForm2
             Dim lblcount As New Label
             Dim dataGridView1 As DataGridView = New DataGridView
             Dim bSource As BindingSource = New BindingSource()
-            filas += 1
+            resultSetCount += 1
             dt = New DataTable()
             dt.Load(_reader)
 
@@ -44,7 +44,7 @@ Partial Friend Class ResultsForm2
             ' Every grid has the same Name, and the lookups further down find it by that name. The
             ' Tag is what tells the grids apart.
             dataGridView1.Name = "datos"
-            dataGridView1.Tag = "datos" & filas.ToString.Trim
+            dataGridView1.Tag = "datos" & resultSetCount.ToString.Trim
             dataGridView1.EnableHeadersVisualStyles = False
 
             dataGridView1.AllowUserToAddRows = False
@@ -85,7 +85,7 @@ Partial Friend Class ResultsForm2
             Dim splitcont As New SplitContainer
             splitcont.Orientation = System.Windows.Forms.Orientation.Horizontal
             splitcont.Name = "splitcont"
-            splitcont.Tag = "splitcont" & filas.ToString.Trim
+            splitcont.Tag = "splitcont" & resultSetCount.ToString.Trim
 
             ' Each new split container is nested in the Panel2 of the previous one. Follow the
             ' chain of controls named "splitcont" to the innermost Panel2 and add the new pane
@@ -156,15 +156,15 @@ Partial Friend Class ResultsForm2
             contactual = splcont.Panel2
             ' Every pane gets an equal share of the outer panel's height. For example, 423 pixels
             ' and 3 result sets give a splitter distance of 141. This runs only when at least one
-            ' split exists, so filas is at least 1.
-            splcont.SplitterDistance = CInt(Panel1.Height / filas)
+            ' split exists, so resultSetCount is at least 1.
+            splcont.SplitterDistance = CInt(Panel1.Height / resultSetCount)
             Do While contactual IsNot Nothing
                 If contactual.Controls("splitcont") IsNot Nothing Then
                     splparent = splcont
                     splcont = DirectCast(contactual.Controls("splitcont"), SplitContainer)
                     contactual = splcont.Panel2
                     contparentes = contactual
-                    splcont.SplitterDistance = CInt(Panel1.Height / filas)
+                    splcont.SplitterDistance = CInt(Panel1.Height / resultSetCount)
                 Else
                     contactual = Nothing
                 End If
@@ -173,7 +173,7 @@ Partial Friend Class ResultsForm2
 
         ' The innermost split's Panel2 is always empty. Its grid and count label are moved up into
         ' the enclosing pane and the split is removed, so no blank pane is left at the bottom.
-        If filas = 1 Then
+        If resultSetCount = 1 Then
             If splcont IsNot Nothing Then
                 ' Adding a control to another collection takes it out of its old parent, so the
                 ' grid and label leave splcont before splcont is removed.
