@@ -204,7 +204,7 @@ Namespace App
                                         ElseIf sInventoryItemValue > 0 And sInventoryItemValue <= 2000 Then
                                             iResult = DictionaryAddIn.PromptLogin(StringTable.ReadString(113397) & sInventoryItemValue.ToString.Trim & StringTable.ReadString(113414) & sItemDescValue.Trim & StringTable.ReadString(108849) & sValuationValue.Trim, StringTable.ReadString(111671), "", 4, 16, "", Color.Gold, StringTable.ReadString(12546), sKeyFld, StringTable.ReadString(113421), sKeyFieldValues)
                                             sValuationValue = ""
-                                            If iResult = 6 Then
+                                            If iResult = DialogResult.Yes Then
                                                 RunProcedure = True
                                                 sInventoryItemValue = CInt(0)
                                             Else
@@ -228,7 +228,7 @@ Namespace App
                                             DictionaryAddIn.WriteSessionLog(StringTable.ReadString(113642) & sTable & StringTable.ReadString(3718381), StringTable.ReadString(111671), StringTable.ReadString(113655) & sKeyFld & StringTable.ReadString(16995) & sKeyFieldValues, sKeyVal)
                                         End If
                                     End If
-                                    If iResult = 6 Then
+                                    If iResult = DialogResult.Yes Then
                                         RunProcedure = True
                                         sInventoryItemValue = CInt(0)
                                     Else

@@ -415,7 +415,7 @@ Partial Friend Class DictionaryAddIn
                         ' The info text was already part of this prompt, so it is cleared to keep
                         ' it from showing again.
                         sInfoMsg = ""
-                        If iAnswer = 6 Then
+                        If iAnswer = DialogResult.Yes Then
                             bIsVoid = True
                             iErrNumber = 0
                         Else

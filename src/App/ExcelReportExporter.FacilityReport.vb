@@ -615,9 +615,9 @@ Namespace App
                 saveDialog.CheckFileExists = False
                 result = saveDialog.ShowDialog
 
-                ' ShowDialog returns DialogResult.Cancel (2) or DialogResult.No (7) when the user
+                ' ShowDialog returns DialogResult.Cancel or DialogResult.No when the user
                 ' does not pick a file, and in either case nothing is saved.
-                If result = 2 Or result = 7 Then
+                If result = DialogResult.Cancel Or result = DialogResult.No Then
                     workbook.Close(False, oMissing, oMissing)
                     excelApp.Quit()
                     ReleaseCom(oWS)

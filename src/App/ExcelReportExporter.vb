@@ -921,10 +921,10 @@ Partial Friend Class ExcelReportExporter
 			saveDialog.FileName = account & StringTable.ReadString(3760619) & accountCode
 
 			dialogResultValue = saveDialog.ShowDialog
-			' ShowDialog returns a DialogResult, where 2 is Cancel and 7 is No. Leaving here means
+			' ShowDialog returns a DialogResult: on Cancel or No, leaving here means
 			' SaveAs never runs and no file is written. Excel is closed and released and the logo
 			' deleted here, because the steps after End Try do not run.
-			If dialogResultValue = 2 Or dialogResultValue = 7 Then
+			If dialogResultValue = DialogResult.Cancel Or dialogResultValue = DialogResult.No Then
 				workbook.Close(False, missingValue, missingValue)
 				excelApp.Quit()
 				ReleaseCom(worksheet)

@@ -479,7 +479,7 @@ Friend Class NoteEditForm
             ' Deleting never removes the row; it only sets Completed to 1. A declined prompt runs
             ' nothing and leaves the form open; a new note has no row, so Yes only closes the form.
             Dim answer As Integer = DictionaryAddIn.PromptLogin("Delete Note?", StringTable.ReadString(4095283), "", 4, 0, "", Nothing, StringTable.ReadString(12546), "", "", "")
-            If _recordId <> -1 And answer = 6 Then
+            If _recordId <> -1 And answer = DialogResult.Yes Then
 
                 sql = ""
                 sql &= "UPDATE [SCH_USER_NOTE] "
@@ -487,7 +487,7 @@ Friend Class NoteEditForm
                 sql &= "Completed = 1 "
                 sql &= "WHERE [KEY] = " & _recordId.ToString
 
-            ElseIf answer <> 6 Then
+            ElseIf answer <> DialogResult.Yes Then
                 Exit Sub
             End If
 
