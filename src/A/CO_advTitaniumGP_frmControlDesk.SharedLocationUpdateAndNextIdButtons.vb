@@ -24,7 +24,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 #End Region
 
     Private Sub CO_btn_Upd_SharedLocation_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CO_btn_Upd_SharedLocation.Click
-        Dim myNewLocation As String = ""
+        Dim myNewLocation As String = uLblTGPWebService
         Dim myTempfolder As String = System.IO.Path.GetTempPath
         Dim myMemoryStream As New System.IO.MemoryStream
         Dim myTempfile As String = System.IO.Path.GetTempFileName
