@@ -20,14 +20,14 @@ Partial Friend Class LookupHandlers
                 If (DictionaryAddIn.LinkedTables.Contains(TableName.ToUpper.Trim & StringTable.ReadString(836873)) Or DictionaryAddIn.LinkedKeys.Contains(KeyName.ToUpper.Trim & StringTable.ReadString(836873))) And DictionaryAddIn.IsCloseSucceeded Then
                     _Query = StringTable.ReadString(791655) & DictionaryAddIn.ServerName2 & StringTable.ReadString(93509) & DictionaryAddIn.ServerName2 & StringTable.ReadString(836878)
                     _Query = _Query & StringTable.ReadString(836963) & TableName.Replace(StringTable.ReadString(108849), "") & StringTable.ReadString(98022) & DictionaryAddIn.ServerName2 _
-                            & StringTable.ReadString(837010) & TableName.ToUpper & StringTable.ReadString(837117) & RTrim(KeyName).ToUpper & StringTable.ReadString(121241) _
-                            & If(RTrim(Filter.ToUpper) = "", StringTable.ReadString(837292), StringTable.ReadString(837164) & RTrim(Filter).ToUpper & StringTable.ReadString(837225)) _
+                            & StringTable.ReadString(837010) & TableName.ToUpper.Replace("'", "''") & StringTable.ReadString(837117) & RTrim(KeyName).ToUpper.Replace("'", "''") & StringTable.ReadString(121241) _
+                            & If(RTrim(Filter.ToUpper) = "", StringTable.ReadString(837292), StringTable.ReadString(837164) & RTrim(Filter).ToUpper.Replace("'", "''") & StringTable.ReadString(837225)) _
                             & StringTable.ReadString(837355)
                 Else
                     _Query = StringTable.ReadString(837404)
-                    _Query = _Query & StringTable.ReadString(837664) & TableName.Replace(StringTable.ReadString(108849), "") & StringTable.ReadString(837713) & TableName.ToUpper.Trim _
-                            & StringTable.ReadString(837836) & KeyName.ToUpper.Trim & StringTable.ReadString(121241) _
-                            & If(RTrim(Filter.ToUpper) = "", StringTable.ReadString(837292), StringTable.ReadString(837164) & RTrim(Filter).ToUpper & StringTable.ReadString(837225)) _
+                    _Query = _Query & StringTable.ReadString(837664) & TableName.Replace(StringTable.ReadString(108849), "") & StringTable.ReadString(837713) & TableName.ToUpper.Trim.Replace("'", "''") _
+                            & StringTable.ReadString(837836) & KeyName.ToUpper.Trim.Replace("'", "''") & StringTable.ReadString(121241) _
+                            & If(RTrim(Filter.ToUpper) = "", StringTable.ReadString(837292), StringTable.ReadString(837164) & RTrim(Filter).ToUpper.Replace("'", "''") & StringTable.ReadString(837225)) _
                             & StringTable.ReadString(837355)
                 End If
                 If Not DryRun Then
