@@ -98,18 +98,18 @@ Partial Friend Class LookupHandlers
                 End If
                 Dim _Query As String
                 If (DictionaryAddIn.LinkedTables.Contains(TableName.ToUpper.Trim & StringTable.ReadString(836873)) Or DictionaryAddIn.LinkedKeys.Contains(KeyName.ToUpper.Trim & StringTable.ReadString(836873))) And DictionaryAddIn.IsCloseSucceeded Then
-                    _Query = StringTable.ReadString(837941) & DictionaryAddIn.ServerName2 & StringTable.ReadString(838000) & TableName & StringTable.ReadString(39131) & RTrim(KeyName) & StringTable.ReadString(121241) _
-                            & If(RTrim(Filter) = "", "", StringTable.ReadString(838065) & Filter & StringTable.ReadString(39364)) _
-                            & StringTable.ReadString(826771) & DictionaryAddIn.ServerName2 & StringTable.ReadString(838142) & TableName & StringTable.ReadString(835741) & RTrim(KeyName) _
-                            & StringTable.ReadString(835741) & RTrim(Filter) & StringTable.ReadString(838253) & DictionaryAddIn.ServerName2 & StringTable.ReadString(838284) & NewValue.Trim _
-                            & StringTable.ReadString(838343) & TableName & StringTable.ReadString(39131) & RTrim(KeyName) & StringTable.ReadString(121241) _
-                            & If(RTrim(Filter) = "", StringTable.ReadString(838409), StringTable.ReadString(838376) & Filter & StringTable.ReadString(39364))
+                    _Query = StringTable.ReadString(837941) & DictionaryAddIn.ServerName2 & StringTable.ReadString(838000) & TableName.Replace("'", "''") & StringTable.ReadString(39131) & RTrim(KeyName).Replace("'", "''") & StringTable.ReadString(121241) _
+                            & If(RTrim(Filter) = "", "", StringTable.ReadString(838065) & Filter.Replace("'", "''") & StringTable.ReadString(39364)) _
+                            & StringTable.ReadString(826771) & DictionaryAddIn.ServerName2 & StringTable.ReadString(838142) & TableName.Replace("'", "''") & StringTable.ReadString(835741) & RTrim(KeyName).Replace("'", "''") _
+                            & StringTable.ReadString(835741) & RTrim(Filter).Replace("'", "''") & StringTable.ReadString(838253) & DictionaryAddIn.ServerName2 & StringTable.ReadString(838284) & NewValue.Trim.Replace("'", "''") _
+                            & StringTable.ReadString(838343) & TableName.Replace("'", "''") & StringTable.ReadString(39131) & RTrim(KeyName).Replace("'", "''") & StringTable.ReadString(121241) _
+                            & If(RTrim(Filter) = "", StringTable.ReadString(838409), StringTable.ReadString(838376) & Filter.Replace("'", "''") & StringTable.ReadString(39364))
                 Else
-                    _Query = StringTable.ReadString(838458) & TableName & StringTable.ReadString(39131) & RTrim(KeyName) & StringTable.ReadString(121241) _
-                            & If(RTrim(Filter) = "", StringTable.ReadString(838409), StringTable.ReadString(838376) & Filter & StringTable.ReadString(790795)) _
-                            & StringTable.ReadString(838571) & TableName & StringTable.ReadString(835741) & RTrim(KeyName) & StringTable.ReadString(835741) & RTrim(Filter) _
-                            & StringTable.ReadString(838701) & NewValue.Trim & StringTable.ReadString(838343) & TableName & StringTable.ReadString(39131) & RTrim(KeyName) & StringTable.ReadString(121241) _
-                            & If(RTrim(Filter) = "", StringTable.ReadString(838409), StringTable.ReadString(838376) & Filter & StringTable.ReadString(121241))
+                    _Query = StringTable.ReadString(838458) & TableName.Replace("'", "''") & StringTable.ReadString(39131) & RTrim(KeyName).Replace("'", "''") & StringTable.ReadString(121241) _
+                            & If(RTrim(Filter) = "", StringTable.ReadString(838409), StringTable.ReadString(838376) & Filter.Replace("'", "''") & StringTable.ReadString(790795)) _
+                            & StringTable.ReadString(838571) & TableName.Replace("'", "''") & StringTable.ReadString(835741) & RTrim(KeyName).Replace("'", "''") & StringTable.ReadString(835741) & RTrim(Filter).Replace("'", "''") _
+                            & StringTable.ReadString(838701) & NewValue.Trim.Replace("'", "''") & StringTable.ReadString(838343) & TableName.Replace("'", "''") & StringTable.ReadString(39131) & RTrim(KeyName).Replace("'", "''") & StringTable.ReadString(121241) _
+                            & If(RTrim(Filter) = "", StringTable.ReadString(838409), StringTable.ReadString(838376) & Filter.Replace("'", "''") & StringTable.ReadString(121241))
                 End If
                 If Not DryRun Then
                     _SqlCommand.CommandType = CommandType.Text
