@@ -153,13 +153,13 @@ Partial Friend Class LookupHandlers
                 End If
                 Dim _Query As String
                 If (DictionaryAddIn.LinkedTables.Contains(TableName.ToUpper.Trim & StringTable.ReadString(836873)) Or DictionaryAddIn.LinkedKeys.Contains(KeyName.ToUpper.Trim & StringTable.ReadString(836873))) And DictionaryAddIn.IsCloseSucceeded Then
-                    _Query = StringTable.ReadString(98297) & DictionaryAddIn.ServerName2 & StringTable.ReadString(838800) & TableName & StringTable.ReadString(39131) & RTrim(KeyName) & StringTable.ReadString(121241) _
-                            & If(RTrim(Filter) = "", "", StringTable.ReadString(838065) & Filter & StringTable.ReadString(39364)) _
-                            & If(RTrim(NewValue) = "", "", StringTable.ReadString(838861) & NewValue & StringTable.ReadString(121241))
+                    _Query = StringTable.ReadString(98297) & DictionaryAddIn.ServerName2 & StringTable.ReadString(838800) & TableName.Replace("'", "''") & StringTable.ReadString(39131) & RTrim(KeyName).Replace("'", "''") & StringTable.ReadString(121241) _
+                            & If(RTrim(Filter) = "", "", StringTable.ReadString(838065) & Filter.Replace("'", "''") & StringTable.ReadString(39364)) _
+                            & If(RTrim(NewValue) = "", "", StringTable.ReadString(838861) & NewValue.Replace("'", "''") & StringTable.ReadString(121241))
                 Else
-                    _Query = StringTable.ReadString(838904) & TableName & StringTable.ReadString(39131) & RTrim(KeyName) & StringTable.ReadString(121241) _
-                            & If(RTrim(Filter) = "", "", StringTable.ReadString(838065) & Filter & StringTable.ReadString(39364)) _
-                            & If(RTrim(NewValue) = "", "", StringTable.ReadString(838861) & NewValue & StringTable.ReadString(121241))
+                    _Query = StringTable.ReadString(838904) & TableName.Replace("'", "''") & StringTable.ReadString(39131) & RTrim(KeyName).Replace("'", "''") & StringTable.ReadString(121241) _
+                            & If(RTrim(Filter) = "", "", StringTable.ReadString(838065) & Filter.Replace("'", "''") & StringTable.ReadString(39364)) _
+                            & If(RTrim(NewValue) = "", "", StringTable.ReadString(838861) & NewValue.Replace("'", "''") & StringTable.ReadString(121241))
                 End If
                 If Not DryRun Then
                     _SqlCommand.CommandType = CommandType.Text
