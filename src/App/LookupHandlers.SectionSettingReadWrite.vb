@@ -133,9 +133,9 @@ Namespace App
                     End If
                     Dim sSQL As String
                     If (DictionaryAddIn.SharedSections.Contains(pSection.ToUpper().Trim() & StringTable.ReadString(836873)) Or DictionaryAddIn.SharedKeys.Contains(pKey.ToUpper().Trim() & StringTable.ReadString(836873))) And DictionaryAddIn.IsCloseSucceeded Then
-                        sSQL = StringTable.ReadString(98297) & DictionaryAddIn.ServerName2 & StringTable.ReadString(838800) & pSection & StringTable.ReadString(39131) & RTrim(pKey) & StringTable.ReadString(121241) & If(RTrim(pSubKey) = "", "", StringTable.ReadString(838065) & pSubKey & StringTable.ReadString(39364)) & If(RTrim(pValue) = "", "", StringTable.ReadString(838861) & pValue & StringTable.ReadString(121241))
+                        sSQL = StringTable.ReadString(98297) & DictionaryAddIn.ServerName2 & StringTable.ReadString(838800) & pSection.Replace("'", "''") & StringTable.ReadString(39131) & RTrim(pKey).Replace("'", "''") & StringTable.ReadString(121241) & If(RTrim(pSubKey) = "", "", StringTable.ReadString(838065) & pSubKey.Replace("'", "''") & StringTable.ReadString(39364)) & If(RTrim(pValue) = "", "", StringTable.ReadString(838861) & pValue.Replace("'", "''") & StringTable.ReadString(121241))
                     Else
-                        sSQL = StringTable.ReadString(838904) & pSection & StringTable.ReadString(39131) & RTrim(pKey) & StringTable.ReadString(121241) & If(RTrim(pSubKey) = "", "", StringTable.ReadString(838065) & pSubKey & StringTable.ReadString(39364)) & If(RTrim(pValue) = "", "", StringTable.ReadString(838861) & pValue & StringTable.ReadString(121241))
+                        sSQL = StringTable.ReadString(838904) & pSection.Replace("'", "''") & StringTable.ReadString(39131) & RTrim(pKey).Replace("'", "''") & StringTable.ReadString(121241) & If(RTrim(pSubKey) = "", "", StringTable.ReadString(838065) & pSubKey.Replace("'", "''") & StringTable.ReadString(39364)) & If(RTrim(pValue) = "", "", StringTable.ReadString(838861) & pValue.Replace("'", "''") & StringTable.ReadString(121241))
                     End If
                     If Not pReturnSql Then
                         cmd.CommandType = CommandType.Text
