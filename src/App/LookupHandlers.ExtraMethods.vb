@@ -70,7 +70,7 @@ Namespace App
                 RSMaster.Close()
 
                 If strAccountDescription = "" Then
-                    CMD.CommandText = StringTable.ReadString(840189) & DictionaryAddIn.ServerName2.Trim() & StringTable.ReadString(840238) & pstrAccountNumber & StringTable.ReadString(840313) & pstrDBName & StringTable.ReadString(121241)
+                    CMD.CommandText = StringTable.ReadString(840189) & DictionaryAddIn.ServerName2.Trim() & StringTable.ReadString(840238) & pstrAccountNumber.Replace("'", "''") & StringTable.ReadString(840313) & pstrDBName & StringTable.ReadString(121241)
                     RSMaster = CMD.ExecuteReader
                     If RSMaster.Read Then
                         strAccountDescription = RSMaster(0).ToString()
