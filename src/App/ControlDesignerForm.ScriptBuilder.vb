@@ -348,9 +348,9 @@ Namespace App
                                     traceId = StringTable.ReadString(3936195)
                                     If Not item.SQLScript Is Nothing Then
                                         If item.SQLScript <> "" Then
-                                            ' One substring of the SQL script is replaced before
-                                            ' the script is passed on.
-                                            _tempFileName += LookupHandlers.BuildAndExecuteUpdate(tabHeader, StringTable.ReadString(791621), item.SQLScript.ToString.Trim.Replace(StringTable.ReadString(18808), StringTable.ReadString(841538)), _currentMode, item.FieldName, False)
+                                            ' The SQL script is passed on as it is;
+                                            ' BuildAndExecuteUpdate doubles its quotes.
+                                            _tempFileName += LookupHandlers.BuildAndExecuteUpdate(tabHeader, StringTable.ReadString(791621), item.SQLScript.ToString.Trim, _currentMode, item.FieldName, False)
                                         End If
                                     End If
 

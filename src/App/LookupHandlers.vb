@@ -180,7 +180,7 @@ Partial Friend Class LookupHandlers
             If SqlOutput Is Nothing Then Exit Function
 
             AssignValue = AssignValue.ToUpper.Trim
-            VariableType = Replace(Replace(VariableType.Trim, StringTable.ReadString(113198), ""), StringTable.ReadString(111929), "")
+            VariableType = Replace(Replace(VariableType.Trim, StringTable.ReadString(113198), ""), StringTable.ReadString(111929), "").Replace("'", "''")
             SqlOutput = Replace(Replace(SqlOutput.Trim, StringTable.ReadString(113198), ""), StringTable.ReadString(111929), "")
 
             DictionaryAddIn.EnsureConnected(False)
@@ -216,7 +216,7 @@ Partial Friend Class LookupHandlers
             If Variable_Value.Trim <> "" Then
                 AssignValueText = StringTable.ReadString(836233) _
                 & PadOrTruncate(StringTable.ReadString(18808) & Variable_Name.Trim & StringTable.ReadString(18808), 14) & StringTable.ReadString(836316) _
-                & Variable_Value.Trim & StringTable.ReadString(836351) & AssignValue.ToLower.Trim & StringTable.ReadString(836089) & VariableType & StringTable.ReadString(18808)
+                & Variable_Value.Trim.Replace("'", "''") & StringTable.ReadString(836351) & AssignValue.ToLower.Trim & StringTable.ReadString(836089) & VariableType & StringTable.ReadString(18808)
 
                 If (SqlOutput.Trim) <> "" And (AssignValue.ToUpper.Trim = StringTable.ReadString(835750) Or AssignValue.ToUpper.Trim = StringTable.ReadString(786279)) Then
                     AssignValueText = AssignValueText & StringTable.ReadString(836483) & SqlOutput & StringTable.ReadString(836566)
