@@ -391,7 +391,7 @@ Namespace App
                                 SourceDocStr = LookupHandlers.ExtractLeadingSegment(TempDT.Rows(i)(StringTable.ReadString(2978556)).ToString.Trim, 30, "")
                             End If
                             sInsert = sInsert + StringTable.ReadString(2982961) + Right(StringTable.ReadString(123825) + LTrim(RTrim(Str(LinecountWork))), 8) + StringTable.ReadString(835741) +
-                                LookupHandlers.LookupAccountNumber(TempDT.Rows(i)(StringTable.ReadString(2983281)).ToString.Trim, "") + StringTable.ReadString(827095) +
+                                EscapeSqlText(CStr(LookupHandlers.LookupAccountNumber(TempDT.Rows(i)(StringTable.ReadString(2983281)).ToString.Trim, ""))) + StringTable.ReadString(827095) +
                                 If(TempDT.Rows(i)(StringTable.ReadString(2982937)).ToString.Trim = "" Or TempDT.Rows(i)(StringTable.ReadString(2982937)).ToString.Trim = StringTable.ReadString(108101), StringTable.ReadString(13378), FormatNumber(TempDT.Rows(i)(StringTable.ReadString(2982937)).ToString.Trim, 2, TriState.UseDefault, TriState.UseDefault, TriState.False)) + StringTable.ReadString(96368) +
                                 If(TempDT.Rows(i)(StringTable.ReadString(2982948)).ToString.Trim = "" Or TempDT.Rows(i)(StringTable.ReadString(2982948)).ToString.Trim = StringTable.ReadString(108101), StringTable.ReadString(13378), FormatNumber(TempDT.Rows(i)(StringTable.ReadString(2982948)).ToString.Trim, 2, TriState.UseDefault, TriState.UseDefault, TriState.False)) + StringTable.ReadString(807734) +
                                 LookupHandlers.ExtractLeadingSegment(TempDT.Rows(i)(StringTable.ReadString(2983296)).ToString.Trim, 30, "") + StringTable.ReadString(827095)
@@ -418,7 +418,7 @@ Namespace App
                                 TempDT.Rows(i).SetColumnError(3, StringTable.ReadString(2806213))
                             End If
                             sInsert = sInsert + StringTable.ReadString(2983315) + Right(StringTable.ReadString(123825) + LTrim(RTrim(Str(LinecountWork))), 8) + StringTable.ReadString(39328) +
-                                LookupHandlers.LookupAccountNumber(TempDT.Rows(i)(StringTable.ReadString(2983281)).ToString.Trim, "") + StringTable.ReadString(827095) +
+                                EscapeSqlText(CStr(LookupHandlers.LookupAccountNumber(TempDT.Rows(i)(StringTable.ReadString(2983281)).ToString.Trim, ""))) + StringTable.ReadString(827095) +
                                 If(TempDT.Rows(i)(StringTable.ReadString(2982937)).ToString.Trim = "" Or TempDT.Rows(i)(StringTable.ReadString(2982937)).ToString.Trim = StringTable.ReadString(108101), StringTable.ReadString(13378), FormatNumber(TempDT.Rows(i)(StringTable.ReadString(2982937)).ToString.Trim, 2, TriState.UseDefault, TriState.UseDefault, TriState.False)) + StringTable.ReadString(96368) +
                                 If(TempDT.Rows(i)(StringTable.ReadString(2982948)).ToString.Trim = "" Or TempDT.Rows(i)(StringTable.ReadString(2982948)).ToString.Trim = StringTable.ReadString(108101), StringTable.ReadString(13378), FormatNumber(TempDT.Rows(i)(StringTable.ReadString(2982948)).ToString.Trim, 2, TriState.UseDefault, TriState.UseDefault, TriState.False)) + StringTable.ReadString(807734) +
                                 LookupHandlers.ExtractLeadingSegment(TempDT.Rows(i)(StringTable.ReadString(2983296)).ToString.Trim, 30, "") + StringTable.ReadString(39364)
