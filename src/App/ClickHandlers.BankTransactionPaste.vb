@@ -291,15 +291,15 @@ Namespace App
                         End If
                         ReceiptType = DictionaryAddIn.CmTransactionWindow.LocalType.Value
                         Trxdate = CDate(LookupHandlers.FormatDate(CStr(DictionaryAddIn.CmTransactionWindow.TrxDate.Value), ""))
-                        CheckBookID = DictionaryAddIn.CmTransactionWindow.CheckbookId.Value.ToString.Trim
-                        CurrencyID = DictionaryAddIn.CmTransactionWindow.CurrencyId.Value.ToString.Trim
-                        CMTRXNumber = DictionaryAddIn.CmTransactionWindow.CmTrxNumber.Value.ToString.Trim
-                        Cardname = DictionaryAddIn.CmTransactionWindow.CardName.Value.ToString.Trim
-                        PaidTo = DictionaryAddIn.CmTransactionWindow.PaidTo.Value.ToString.Trim
-                        Description = DictionaryAddIn.CmTransactionWindow.Description.Value.ToString.Trim
+                        CheckBookID = EscapeSqlText(DictionaryAddIn.CmTransactionWindow.CheckbookId.Value.ToString.Trim)
+                        CurrencyID = EscapeSqlText(DictionaryAddIn.CmTransactionWindow.CurrencyId.Value.ToString.Trim)
+                        CMTRXNumber = EscapeSqlText(DictionaryAddIn.CmTransactionWindow.CmTrxNumber.Value.ToString.Trim)
+                        Cardname = EscapeSqlText(DictionaryAddIn.CmTransactionWindow.CardName.Value.ToString.Trim)
+                        PaidTo = EscapeSqlText(DictionaryAddIn.CmTransactionWindow.PaidTo.Value.ToString.Trim)
+                        Description = EscapeSqlText(DictionaryAddIn.CmTransactionWindow.Description.Value.ToString.Trim)
                         LocalTRXAmount = DictionaryAddIn.CmTransactionWindow.LocalTrxAmount.Value
                         PostingDate = DictionaryAddIn.CmTransactionWindow.PostingDate.Value
-                        TrxtypeDesc = DictionaryAddIn.CmTransactionWindow.Description.Value.ToString.Trim
+                        TrxtypeDesc = EscapeSqlText(DictionaryAddIn.CmTransactionWindow.Description.Value.ToString.Trim)
                         ScreenSeries4 = ""
                         ScreenSeries5 = ""
                         ScreenSeries6 = ""
