@@ -842,7 +842,7 @@ Partial Friend Class ClickHandlers
                         If oneColumnParentTypes(intCount) = StringTable.ReadString(107892) Then
                             lcHeaderSQL = lcHeaderSQL + LookupHandlers.FormatAmount2(dt.Rows(intRow)(oneColumnParentFields(intCount)).ToString().Trim(), StringTable.ReadString(841564), 2) + StringTable.ReadString(798982)
                         ElseIf oneColumnParentTypes(intCount) = StringTable.ReadString(1160277) Then
-                            lcHeaderSQL = lcHeaderSQL + StringTable.ReadString(18808) + LookupHandlers.LookupAccountNumber(dt.Rows(intRow)(oneColumnParentFields(intCount)).ToString().Trim(), "") + StringTable.ReadString(827095)
+                            lcHeaderSQL = lcHeaderSQL + StringTable.ReadString(18808) + EscapeSqlText(CStr(LookupHandlers.LookupAccountNumber(dt.Rows(intRow)(oneColumnParentFields(intCount)).ToString().Trim(), ""))) + StringTable.ReadString(827095)
                         ElseIf oneColumnParentTypes(intCount) = StringTable.ReadString(842010) Then
                             lcHeaderSQL = lcHeaderSQL + LookupHandlers.FormatAmount(dt.Rows(intRow)(oneColumnParentFields(intCount)).ToString().Trim(), StringTable.ReadString(841564), 2) + StringTable.ReadString(798982)
                         ElseIf oneColumnParentTypes(intCount) = StringTable.ReadString(107705) Then
@@ -891,7 +891,7 @@ Partial Friend Class ClickHandlers
                         If oneColumnLineItemTypes(intCount) = StringTable.ReadString(107892) Then
                             lcLineSQL = lcLineSQL + LookupHandlers.FormatAmount2(dt.Rows(intRow)(oneColumnLineItemFields(intCount)).ToString().Trim(), StringTable.ReadString(841564), 2) + StringTable.ReadString(798982)
                         ElseIf oneColumnLineItemTypes(intCount) = StringTable.ReadString(1160277) Then
-                            lcLineSQL = lcLineSQL + StringTable.ReadString(18808) + LookupHandlers.LookupAccountNumber(dt.Rows(intRow)(oneColumnLineItemFields(intCount)).ToString().Trim(), "") + StringTable.ReadString(827095)
+                            lcLineSQL = lcLineSQL + StringTable.ReadString(18808) + EscapeSqlText(CStr(LookupHandlers.LookupAccountNumber(dt.Rows(intRow)(oneColumnLineItemFields(intCount)).ToString().Trim(), ""))) + StringTable.ReadString(827095)
                         ElseIf oneColumnLineItemTypes(intCount) = StringTable.ReadString(842010) Then
                             lcLineSQL = lcLineSQL + LookupHandlers.FormatAmount(dt.Rows(intRow)(oneColumnLineItemFields(intCount)).ToString().Trim(), StringTable.ReadString(841564), 2) + StringTable.ReadString(798982)
                         ElseIf oneColumnLineItemTypes(intCount) = StringTable.ReadString(107705) Then
