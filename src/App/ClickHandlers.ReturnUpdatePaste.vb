@@ -848,7 +848,7 @@ Partial Friend Class ClickHandlers
                         ElseIf oneColumnParentTypes(intCount) = StringTable.ReadString(107705) Then
                             lcHeaderSQL = lcHeaderSQL & If(dt.Rows(intRow)(oneColumnParentFields(intCount)).ToString().Trim() = "", StringTable.ReadString(841564), StringTable.ReadString(928979) & LookupHandlers.FormatDate(dt.Rows(intRow)(oneColumnParentFields(intCount)).ToString().Trim(), StringTable.ReadString(95327)) & StringTable.ReadString(892273)) & StringTable.ReadString(798982)
                         ElseIf oneColumnParentTypes(intCount) = StringTable.ReadString(95057) Then
-                            lcHeaderSQL = lcHeaderSQL & LookupHandlers.ExtractLeadingSegment(dt.Rows(intRow)(oneColumnParentFields(intCount)).ToString().Trim(), oneColumnParentSizes(intCount), StringTable.ReadString(841564)) & StringTable.ReadString(798982)
+                            lcHeaderSQL = lcHeaderSQL & LookupHandlers.FormatQuotedSegment(dt.Rows(intRow)(oneColumnParentFields(intCount)).ToString().Trim(), oneColumnParentSizes(intCount), StringTable.ReadString(841564)) & StringTable.ReadString(798982)
                         Else
                             lcHeaderSQL = lcHeaderSQL & StringTable.ReadString(18808) & LookupHandlers.ExtractLeadingSegment(dt.Rows(intRow)(oneColumnParentFields(intCount)).ToString().Trim(), oneColumnParentSizes(intCount), "") & StringTable.ReadString(827095)
                         End If
