@@ -44,7 +44,7 @@ Namespace App
                     .CommandType = CommandType.Text
                     .CommandText = StringTable.ReadString(3711057)
                     iRetCol = .ExecuteNonQuery()
-                    sCMD = sFields & sCMD & StringTable.ReadString(3711213) & pTableName & StringTable.ReadString(3712367) & pImportedFileName & StringTable.ReadString(3712497)
+                    sCMD = sFields & sCMD & StringTable.ReadString(3711213) & EscapeSqlText(pTableName) & StringTable.ReadString(3712367) & EscapeSqlText(pImportedFileName) & StringTable.ReadString(3712497)
                     .CommandText = sCMD
                     iRetCol = .ExecuteNonQuery()
 
