@@ -599,7 +599,7 @@ Namespace App
                                 If bAccount And bAmount Then
                                     sSQL = sSQL & StringTable.ReadString(1827422) & Right(StringTable.ReadString(1209933) & RTrim(LTrim(CStr(iHeaderRow))), 8) & StringTable.ReadString(794799)
                                     sSQL = CStr(sSQL + iDistType.ToString() + StringTable.ReadString(1827754) +
-                                        LookupHandlers.LookupAccountNumber(sAccount.Trim(), "") + StringTable.ReadString(794799) +
+                                        EscapeSqlText(CStr(LookupHandlers.LookupAccountNumber(sAccount.Trim(), ""))) + StringTable.ReadString(794799) +
                                         LookupHandlers.FormatAmount2(Str(dAmount), StringTable.ReadString(13378), 2) + StringTable.ReadString(96368) +
                                         LookupHandlers.FormatAmount2(Str(dDebit), StringTable.ReadString(13378), 2) + StringTable.ReadString(96368) +
                                         LookupHandlers.FormatAmount2(Str(dCredit), StringTable.ReadString(13378), 2) + StringTable.ReadString(807734) +

@@ -1000,7 +1000,7 @@ Namespace App
                                     lineSeq = 0
                                     sql = sql & StringTable.ReadString(1714854) & Right(StringTable.ReadString(1209933) & RTrim(LTrim(CStr(groupRow))), 8) & StringTable.ReadString(794799)
                                     sql = sql + distType.ToString + StringTable.ReadString(96368) + groupSeq.ToString + StringTable.ReadString(807734) +
-                                        LookupHandlers.LookupAccountNumber(accountNumber.Trim, "") + StringTable.ReadString(794799) +
+                                        EscapeSqlText(CStr(LookupHandlers.LookupAccountNumber(accountNumber.Trim, ""))) + StringTable.ReadString(794799) +
                                         LookupHandlers.FormatAmount2(Str(amount1), StringTable.ReadString(13378), 2) + StringTable.ReadString(96368) +
                                         LookupHandlers.FormatAmount2(Str(amount2), StringTable.ReadString(13378), 2) + StringTable.ReadString(96368) +
                                         LookupHandlers.FormatAmount2(Str(amount3), StringTable.ReadString(13378), 2) + StringTable.ReadString(807734) +
