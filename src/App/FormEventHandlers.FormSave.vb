@@ -653,7 +653,7 @@ Partial Class FormEventHandlers
                     End If
 
                     If _Component1Updated And (Not bLimitColumns Or bLimitColumns And _i2App >= 1) Then
-                        _DataSQLstmt = _DataSQLstmt + StringTable.ReadString(113198) + _Component1 + StringTable.ReadString(827063) + sValue1 + StringTable.ReadString(18808)
+                        _DataSQLstmt = _DataSQLstmt + StringTable.ReadString(113198) + _Component1 + StringTable.ReadString(827063) + EscapeSqlText(sValue1) + StringTable.ReadString(18808)
                     End If
 
                     If _Component1Updated And _Component2Updated And (Not bLimitColumns Or bLimitColumns And _i2App >= 2) Then
@@ -661,7 +661,7 @@ Partial Class FormEventHandlers
                     End If
 
                     If _Component2Updated And (Not bLimitColumns Or bLimitColumns And _i2App >= 2) Then
-                        _DataSQLstmt = _DataSQLstmt + StringTable.ReadString(113198) + _Component2 + StringTable.ReadString(827063) + sValue2 + StringTable.ReadString(18808)
+                        _DataSQLstmt = _DataSQLstmt + StringTable.ReadString(113198) + _Component2 + StringTable.ReadString(827063) + EscapeSqlText(sValue2) + StringTable.ReadString(18808)
                     End If
 
                     If (_Component1Updated Or _Component2Updated) And _Component3Updated And (Not bLimitColumns Or bLimitColumns And _i2App >= 3) Then
@@ -669,7 +669,7 @@ Partial Class FormEventHandlers
                     End If
 
                     If _Component3Updated And (Not bLimitColumns Or bLimitColumns And _i2App >= 3) Then
-                        _DataSQLstmt = _DataSQLstmt + StringTable.ReadString(113198) + _Component3 + StringTable.ReadString(827063) + sValue3 + StringTable.ReadString(18808)
+                        _DataSQLstmt = _DataSQLstmt + StringTable.ReadString(113198) + _Component3 + StringTable.ReadString(827063) + EscapeSqlText(sValue3) + StringTable.ReadString(18808)
                     End If
 
                     If (_Component1Updated Or _Component2Updated Or _Component3Updated) And _Component4Updated And (Not bLimitColumns Or bLimitColumns And _i2App >= 4) Then
@@ -677,7 +677,7 @@ Partial Class FormEventHandlers
                     End If
 
                     If _Component4Updated And (Not bLimitColumns Or bLimitColumns And _i2App >= 4) Then
-                        _DataSQLstmt = _DataSQLstmt + StringTable.ReadString(113198) + _Component4 + StringTable.ReadString(827063) + sValue4 + StringTable.ReadString(18808)
+                        _DataSQLstmt = _DataSQLstmt + StringTable.ReadString(113198) + _Component4 + StringTable.ReadString(827063) + EscapeSqlText(sValue4) + StringTable.ReadString(18808)
                     End If
 
                     If (_Component1Updated Or _Component2Updated Or _Component3Updated Or _Component4Updated) And _Component5Updated And (Not bLimitColumns Or bLimitColumns And _i2App >= 5) Then
@@ -685,7 +685,7 @@ Partial Class FormEventHandlers
                     End If
 
                     If _Component5Updated And (Not bLimitColumns Or bLimitColumns And _i2App >= 5) Then
-                        _DataSQLstmt = _DataSQLstmt + StringTable.ReadString(113198) + _Component5 + StringTable.ReadString(827063) + sValue5 + StringTable.ReadString(18808)
+                        _DataSQLstmt = _DataSQLstmt + StringTable.ReadString(113198) + _Component5 + StringTable.ReadString(827063) + EscapeSqlText(sValue5) + StringTable.ReadString(18808)
                     End If
 
                     If (_Component1Updated Or _Component2Updated Or _Component3Updated Or _Component4Updated Or _Component5Updated) And _Component6Updated And (Not bLimitColumns Or bLimitColumns And _i2App >= 6) Then
@@ -693,7 +693,7 @@ Partial Class FormEventHandlers
                     End If
 
                     If _Component6Updated And (Not bLimitColumns Or bLimitColumns And _i2App >= 6) Then
-                        _DataSQLstmt = _DataSQLstmt + StringTable.ReadString(113198) + _Component6 + StringTable.ReadString(827063) + sValue6 + StringTable.ReadString(18808)
+                        _DataSQLstmt = _DataSQLstmt + StringTable.ReadString(113198) + _Component6 + StringTable.ReadString(827063) + EscapeSqlText(sValue6) + StringTable.ReadString(18808)
                     End If
 
                     Dim iTabNo As Integer = 6
