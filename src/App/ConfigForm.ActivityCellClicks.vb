@@ -189,10 +189,10 @@ Partial Friend Class ConfigForm
 
                         SQLCMD.CommandText = StringTable.ReadString(3848518) &
                                              dgvLockedDocs.Rows(e.RowIndex).Cells(
-                                                 StringTable.ReadString(3752273)).Value.ToString.Trim &
+                                                 StringTable.ReadString(3752273)).Value.ToString.Trim.Replace("'", "''") &
                                              StringTable.ReadString(3848621) &
                                              dgvLockedDocs.Rows(e.RowIndex).Cells(
-                                                 StringTable.ReadString(3848650)).Value.ToString.Trim
+                                                 StringTable.ReadString(3848650)).Value.ToString.Trim.Replace("'", "''")
                         Dim RecCount As Integer = SQLCMD.ExecuteNonQuery()
                     End If
 
