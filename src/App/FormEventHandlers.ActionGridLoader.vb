@@ -111,8 +111,8 @@ Partial Class FormEventHandlers
             Try
                 GPTable1 = parentForm.GPTable1
                 GPTable2 = parentForm.GPTable2
-                Key1 = parentForm.Key1
-                Key2 = parentForm.Key2
+                Key1 = EscapeSqlText(parentForm.Key1)
+                Key2 = EscapeSqlText(parentForm.Key2)
 
                 ' Rows whose area value differs from this key are greyed in the loop below.
                 INTCompAreaKey = 1
