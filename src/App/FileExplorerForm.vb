@@ -155,7 +155,7 @@ Partial Friend Class FileExplorerForm
             End If
 
 
-            sSQLString += StringTable.ReadString(2982925) + iClickedGrid.SelectedCells.Item(0).Value + "'"
+            sSQLString += StringTable.ReadString(2982925) + iClickedGrid.SelectedCells.Item(0).Value.ToString.Replace("'", "''") + "'"
 
             dtGridFiles2.Clear()
             Cmd.Connection = DictionaryAddIn.Connection
