@@ -132,7 +132,7 @@ Partial Public Class CO_advTitaniumGP_frmGrid
             ' The transfer number is also placed in quotes in the WHERE clauses, so it gets the
             ' same quote doubling as the cursor.
             TransferNO = Replace(TransferNO, "'", "''")
-            sqlcmdCursor = "SELECT  "" + TransferNO + "" as InventoryTransfereNo, " & _
+            sqlcmdCursor = "SELECT  '" + TransferNO + "' as InventoryTransfereNo, " & _
                            "ITEMNMBR, " & _
                            "ITEMDESC, " & _
                            "TRXLOCTNCODE, " & _
@@ -141,7 +141,7 @@ Partial Public Class CO_advTitaniumGP_frmGrid
                            "FROM  INVENTORYITEMSXML  " & _
                            "WHERE CursorID = " & "'" & strCursor & "'" & _
                            " AND TransferNo = " & "'" & TransferNO & "'" & _
-                           " UNION SELECT  "" + TransferNO + "" as InventoryTransfereNo, " & _
+                           " UNION SELECT  '" + TransferNO + "' as InventoryTransfereNo, " & _
                            "ITEMNMBR, " & _
                            "ITEMDESC, " & _
                            "TRXLOCTNCODE, " & _
