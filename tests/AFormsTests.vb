@@ -139,6 +139,32 @@ Public Class AFormsTests
                        End Sub)
     End Sub
 
+    ''' <summary>Copy on Item Transaction Entry gives the grid the document's lines and offset lines, each with the document's number.</summary>
+    <Fact>
+    Public Sub CopyOnItemTransactionEntryGivesTheGridTheDocumentsLines()
+        Using c = AMenuItems.Open(), cmd As New SqlClient.SqlCommand("CREATE TABLE INVENTORYITEMSXML (CursorID varchar(30), TransferNo varchar(30), ITEMNMBR varchar(30), ITEMDESC varchar(100), TRXLOCTNCODE varchar(10), UOFM varchar(10), QTY numeric(19, 5)); " &
+                                                                 "CREATE TABLE INVENTORYITEMSOFFSETXML (CursorID varchar(30), TransferNo varchar(30), ITEMNMBR varchar(30), ITEMDESC varchar(100), TRXLOCTNCODE varchar(10), UOFM varchar(10), QTY numeric(19, 5)); " &
+                                                                 "CREATE TABLE InventoryTransferXML (CursorID varchar(30), TransferNo varchar(30), DOCID varchar(30), ITEMNMBR varchar(30), ITEMDESC varchar(100), FROMSITE varchar(10), TOSITE varchar(10)); " &
+                                                                 "INSERT INTO INVENTORYITEMSXML VALUES ('1', 'IADJ3001', '100XLG', 'Green Phone', 'WAREHOUSE', 'Each', 2); " &
+                                                                 "INSERT INTO INVENTORYITEMSOFFSETXML VALUES ('1', 'IADJ3001', '128 SDRAM', 'Memory', 'NORTH', 'Each', -2)", c)
+            cmd.ExecuteNonQuery()
+        End Using
+        Dim window = A.CO_advTitaniumGP_TitaniumGP.CO_tnInvTransactionWindow
+        Try
+            window.IvDocumentType.Value = 1
+            window.IvDocumentNumber.Value = "IADJ3001"
+            AMenuItems.Run(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmInvTran, "Copy")
+            ' (the rows the grid is given: Mono's grid makes no columns for data its binding source gets after binding)
+            Dim lines = DirectCast(DirectCast(A.CO_advTitaniumGP_TitaniumGP.CO_fGrid.CO_dGrid.DataSource, BindingSource).DataSource, Data.DataTable)
+
+            Assert.Equal({"IADJ3001 100XLG", "IADJ3001 128 SDRAM"}, lines.Rows.Cast(Of Data.DataRow)().Select(Function(r) r(0) & " " & r("ITEMNMBR")).OrderBy(Function(l) l).ToArray())
+        Finally
+            window.IvDocumentType.Clear()
+            window.IvDocumentNumber.Clear()
+            If A.CO_advTitaniumGP_TitaniumGP.CO_fGrid IsNot Nothing AndAlso Not A.CO_advTitaniumGP_TitaniumGP.CO_fGrid.IsDisposed Then A.CO_advTitaniumGP_TitaniumGP.CO_fGrid.Dispose()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub StartPasswordResetTurnsTheResetOnOnlyWhenTheFeatureIsLicensed()
         A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True

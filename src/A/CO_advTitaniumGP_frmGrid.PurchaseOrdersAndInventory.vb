@@ -132,6 +132,8 @@ Partial Public Class CO_advTitaniumGP_frmGrid
             ' The transfer number is also placed in quotes in the WHERE clauses, so it gets the
             ' same quote doubling as the cursor.
             TransferNO = Replace(TransferNO, "'", "''")
+            ' The maximum lengths after the rows are a statement of their own; the grid is given the
+            ' first result, the rows.
             sqlcmdCursor = "SELECT  '" + TransferNO + "' as InventoryTransfereNo, " & _
                            "ITEMNMBR, " & _
                            "ITEMDESC, " & _
@@ -150,7 +152,7 @@ Partial Public Class CO_advTitaniumGP_frmGrid
                            "FROM  INVENTORYITEMSOFFSETXML  " & _
                            "WHERE CursorID = " & "'" & strCursor & "'" & _
                            " AND TransferNo = " & "'" & TransferNO & "'" & _
-                           " UNION " & _
+                           "; " & _
                            "SELECT MAX(LEN(TransferNO)) " & _
                            "  FROM InventoryTransferXML " & _
                            " WHERE CursorID = " & "'" & strCursor & "'" & _
