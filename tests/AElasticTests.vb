@@ -406,4 +406,33 @@ Public Class AElasticTests
                            End Try
                        End Sub)
     End Sub
+
+    ''' <summary>
+    ''' The extension data grid closed with an edited row asks to save it: Yes saves the edit to the
+    ''' table and the window closes.
+    ''' </summary>
+    <Fact>
+    Public Sub DataGridClosedWithAnEditSavesItOnYes()
+        AFormsTests.OnWindowThread(Sub()
+                           Company("CREATE TABLE TGPMRP02 (ITEMNMBR char(31) NOT NULL PRIMARY KEY, BUYERNOTE nvarchar(60) NULL)",
+                                   "INSERT INTO TGPMRP02 VALUES ('ZZTOP', 'Order in pairs')",
+                                   "INSERT INTO TGPMRP02 VALUES ('ZZTOP2', 'Order in threes')")
+                           Dim answer = Answering(Sub(f)
+                                                      If f.GetType().Name <> "MessageBoxForm" Then Return
+                                                      f.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
+                                                  End Sub)
+                           Try
+                               Dim grid As New A.CO_advTitaniumGP_frmElasticGrid With {.CO_EWTable = "TGPMRP02"}
+                               grid.Show()
+                               grid.CO_dgvEWView.Rows(0).Cells("BUYERNOTE").Value = "Order in fours"
+                               grid.CO_dgvEWView.CurrentCell = grid.CO_dgvEWView.Rows(1).Cells("BUYERNOTE")
+                               grid.Close()
+                               Assert.True(grid.IsDisposed)
+                               Assert.Equal("Order in fours", CompanyValue("SELECT BUYERNOTE FROM TGPMRP02 WHERE ITEMNMBR = 'ZZTOP'"))
+                           Finally
+                               answer.Stop()
+                               Company("DROP TABLE TGPMRP02")
+                           End Try
+                       End Sub)
+    End Sub
 End Class

@@ -33,7 +33,13 @@ Public Class CO_advTitaniumGP_frmElasticGrid
 
     Private Sub CO_frmElasticGrid_FormClosing(ByVal CO_sender As System.Object, ByVal CO_e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If CO_IsDataGridChanged Then
-            If MessageBox.Show("Data Grid has been changed ! Save the Change Now ?", "Warning", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning) = System.Windows.Forms.DialogResult.Yes Then
+            ' Yes saves the edits (a failed save keeps the window open), No closes without saving,
+            ' Cancel keeps the window open.
+            Dim CO_answer As DialogResult = MessageBox.Show("Data Grid has been changed ! Save the Change Now ?", "Warning", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Warning)
+            If CO_answer = System.Windows.Forms.DialogResult.Yes Then
+                CO_btnUpdateGrid_Click(CO_sender, CO_e)
+                CO_e.Cancel = CO_IsDataGridChanged
+            ElseIf CO_answer = System.Windows.Forms.DialogResult.Cancel Then
                 CO_e.Cancel = True
             End If
         End If
