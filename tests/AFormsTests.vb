@@ -248,4 +248,16 @@ Public Class AFormsTests
                        End Sub)
     End Sub
 
+    ''' <summary>The rich-text editor opened at its normal size shows its text box inside the window.</summary>
+    <Fact>
+    Public Sub RichTextEditorOpensWithItsBoxInsideTheWindow()
+        OnWindowThread(Sub()
+                           Using editor As New A.CO_advTitaniumGP_frmRTFEdit
+                               editor.Show()
+                               Assert.InRange(editor.CO_RichTextBox1.Left, 0, editor.ClientSize.Width)
+                               Assert.InRange(editor.CO_RichTextBox1.Right, 1, editor.ClientSize.Width)
+                           End Using
+                       End Sub)
+    End Sub
+
 End Class

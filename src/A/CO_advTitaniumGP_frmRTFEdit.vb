@@ -11,7 +11,7 @@ Public Class CO_advTitaniumGP_frmRTFEdit
     ''' This is the width the editor is held to while the form is wide enough. The resize handlers
     ''' centre the box at this width and narrow it only when the form is narrower.
     ''' </summary>
-    Private CO_RichTextBoxSize As Integer = 334908
+    Private CO_RichTextBoxSize As Integer = 319
     Public CO_RTFContents As String
     Public CO_Origin As String
 
