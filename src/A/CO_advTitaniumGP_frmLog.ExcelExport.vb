@@ -127,8 +127,8 @@ Namespace A
                         End If
                     Next
 
-                    If xlShowPageNo > CO_0_INT Then
-                        xlShowPageNo = CO_TRUE_INT
+                    If xlShowPageNo < CO_FIX_INT_02 Then
+                        xlShowPageNo = CO_FIX_INT_02
                     End If
 
                     If xlShowPageNo < CO_TRUE_INT Then
@@ -148,8 +148,8 @@ Namespace A
                     xlSheet.Range(xlSheet.Cells.Item(CO_FIX_INT_02, CO_FIX_INT_02), xlSheet.Cells.Item(CO_FIX_INT_02, xlShowPageNo)).BorderAround(, Excel.XlBorderWeight.xlThin, Excel.XlColorIndex.xlColorIndexAutomatic)
                     xlSheet.Range(xlSheet.Cells.Item(CO_FIX_INT_03, CO_FIX_INT_02), xlSheet.Cells.Item(xlColEnd + CO_TRUE_INT, xlShowPageNo)).Columns.AutoFit()
                     For columnWidthEx = CO_FIX_INT_02 To xlShowPageNo
-                        If xlSheet.Columns.Item(columnWidthEx, Missing.Value).Width > CO_10_INT Then
-                            xlSheet.Columns.Item(columnWidthEx, Missing.Value).Width = CO_TRUE_INT
+                        If xlSheet.Columns.Item(columnWidthEx, Missing.Value).ColumnWidth > CO_10_INT Then
+                            xlSheet.Columns.Item(columnWidthEx, Missing.Value).ColumnWidth = CO_10_INT
                         End If
                     Next
 
