@@ -141,7 +141,7 @@ Partial Friend Class FileExplorerForm
 
             End If
             tsSearchGrids.Text = ""
-            sSQLString = "SELECT *, CASE WHEN MainKey IS NULL THEN 'TGP_TR' ELSE CAST(MainKey AS VARCHAR(500)) END AS Folder" & DictionaryAddIn.ServerName2 & ".dbo.FileExplorertab" _
+            sSQLString = "SELECT *, CASE WHEN MainKey IS NULL THEN 'TGP_TR' ELSE CAST(MainKey AS VARCHAR(500)) END AS Folder FROM " & DictionaryAddIn.ServerName2 & ".dbo.FileExplorertab" _
                          & vbCrLf
             If Not iClickedGrid.SelectedCells.Item(0).Row Is Nothing Then
                 Select Case iClickedGrid.SelectedCells.Item(0).Row.Level
