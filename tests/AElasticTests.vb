@@ -435,4 +435,30 @@ Public Class AElasticTests
                            End Try
                        End Sub)
     End Sub
+
+    ''' <summary>
+    ''' One column pasted into the extension data grid with Ctrl+V writes its values into the cells
+    ''' from the current one down, without the line breaks.
+    ''' </summary>
+    <Fact>
+    Public Sub DataGridPastesASingleColumnIntoItsCells()
+        AFormsTests.OnWindowThread(Sub()
+                           Company("CREATE TABLE TGPMRP02 (ITEMNMBR char(31) NOT NULL PRIMARY KEY, BUYERNOTE nvarchar(60) NULL)",
+                                   "INSERT INTO TGPMRP02 VALUES ('ZZTOP', 'Order in pairs')",
+                                   "INSERT INTO TGPMRP02 VALUES ('ZZTOP2', 'Order in threes')")
+                           Try
+                               Using grid As New A.CO_advTitaniumGP_frmElasticGrid With {.CO_EWTable = "TGPMRP02"}
+                                   grid.Show()
+                                   grid.CO_dgvEWView.CurrentCell = grid.CO_dgvEWView.Rows(0).Cells("BUYERNOTE")
+                                   Clipboard.SetText("Order in fours" & vbCrLf & "Order in fives" & vbCrLf)
+                                   grid.CO_dgvEWView.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grid.CO_dgvEWView, {New KeyEventArgs(Keys.Control Or Keys.V)})
+                                   Assert.Equal("Order in fours", grid.CO_dgvEWView.Rows(0).Cells("BUYERNOTE").Value)
+                                   Assert.Equal("Order in fives", grid.CO_dgvEWView.Rows(1).Cells("BUYERNOTE").Value)
+                                   grid.CO_IsDataGridChanged = False
+                               End Using
+                           Finally
+                               Company("DROP TABLE TGPMRP02")
+                           End Try
+                       End Sub)
+    End Sub
 End Class

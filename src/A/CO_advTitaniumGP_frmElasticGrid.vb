@@ -321,10 +321,10 @@ Public Class CO_advTitaniumGP_frmElasticGrid
 
             CO_copyValues(CO_iRow) = New Dictionary(Of Integer, String)
 
-            Dim CO_values() As String = CO_lines(CO_iRow).Split(New Char() {ControlChars.Tab})
+            Dim CO_values() As String = CO_lines(CO_iRow).TrimEnd(ControlChars.Cr).Split(New Char() {ControlChars.Tab})
 
             If CO_values.Length = 1 Then
-                CO_copyValues(CO_iRow)(0) = String.Empty
+                CO_copyValues(CO_iRow)(0) = CO_values(0)
             Else
                 For CO_i As Integer = 0 To CO_values.Length - 1
                     CO_copyValues(CO_iRow)(CO_i) = CO_values(CO_i)
