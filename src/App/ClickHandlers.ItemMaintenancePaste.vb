@@ -639,11 +639,11 @@ Partial Friend Class ClickHandlers
                     cmd.CommandType = CommandType.Text
                     DictionaryAddIn.BypassTriggers = True
                     cmd.CommandText = strSQL
-                    DictionaryAddIn.BypassTriggers = False
                     cmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                     cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                     cmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
                     Dim rowsInserted As Integer = cmd.ExecuteNonQuery()
+                    DictionaryAddIn.BypassTriggers = False
                     Dim resultText As String = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
 
                     cmd.CommandText = StringTable.ReadString(910211)
@@ -653,6 +653,7 @@ Partial Friend Class ClickHandlers
                     Clipboard.Clear()
 
                 Catch ex As Exception
+                    DictionaryAddIn.BypassTriggers = False
                     Dim result As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(3024503), 0, 16, "", Color.Red, StringTable.ReadString(12546))
                 End Try
             End If
