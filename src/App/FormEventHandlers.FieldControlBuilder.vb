@@ -712,7 +712,7 @@ Namespace App
                     HTextBoxLabel = CInt(LookupColumnValue(srcTable, nDictIndex, StringTable.ReadString(791097), StringTable.ReadString(13378)))
                     VTextBoxLabel = CInt(LookupColumnValue(srcTable, nDictIndex, StringTable.ReadString(791108), StringTable.ReadString(13378)))
                     VTextBoxText = CInt(LookupColumnValue(srcTable, nDictIndex, StringTable.ReadString(791121), StringTable.ReadString(13378)))
-                    HTextBoxLabel = CInt(LookupColumnValue(srcTable, nDictIndex, StringTable.ReadString(791097), StringTable.ReadString(13378)))
+                    HTextBoxText = CInt(LookupColumnValue(srcTable, nDictIndex, StringTable.ReadString(814347), StringTable.ReadString(13378)))
 
                     ' A comma list overrides the four settings above in the order top, left,
                     ' width, height, with an optional fifth value as a column offset. A list with
