@@ -101,13 +101,11 @@ Partial Friend Class FormEventHandlers
                     DictionaryAddIn.Flag41 = False
                 Case DictionaryAddIn.MessageKey23
                     DictionaryAddIn.Flag42 = False
-                ' MessageKey24 is also tested further down for Flag45. Because the first match
-                ' wins, this case is the one that runs for that name.
                 Case DictionaryAddIn.MessageKey24
                     DictionaryAddIn.Flag43 = False
                 Case DictionaryAddIn.Choice18
                     DictionaryAddIn.Flag44 = False
-                Case DictionaryAddIn.MessageKey24
+                Case DictionaryAddIn.ScreenTitleSkipAu
                     DictionaryAddIn.Flag45 = False
                 Case DictionaryAddIn.MessageKey06
                     DictionaryAddIn.Flag46 = False
