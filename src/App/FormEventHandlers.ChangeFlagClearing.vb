@@ -123,8 +123,8 @@ Namespace App
                         CType(DictionaryAddIn.ProxyWindow46, WindowProxy).IsChanged = False
                     Case DictionaryAddIn.MessageKey23
                         CType(DictionaryAddIn.ProxyWindow47, WindowProxy).IsChanged = False
-                    Case DictionaryAddIn.MessageKey23
-                        CType(DictionaryAddIn.ProxyWindow47, WindowProxy).IsChanged = False
+                    Case DictionaryAddIn.MessageKey24
+                        CType(DictionaryAddIn.PayablesDistributionWindow, WindowProxy).IsChanged = False
                     Case DictionaryAddIn.Choice18
                         CType(DictionaryAddIn.ProxyWindow49, WindowProxy).IsChanged = False
                     Case DictionaryAddIn.MessageKey06
