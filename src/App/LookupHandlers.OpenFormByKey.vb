@@ -65,7 +65,7 @@ Partial Friend Class LookupHandlers
                     DictionaryAddIn.CreditCardConfigurationForm.Open()
                     selectedForm = DictionaryAddIn.CreditCardSecuritySetupDefinition
 
-                Case DictionaryAddIn.MessageKey03
+                Case DictionaryAddIn.MessageKey04
                     DictionaryAddIn.CreditCardViewerSetupForm.Open()
                     selectedForm = DictionaryAddIn.CreditCardViewerSetupDefinition
 
