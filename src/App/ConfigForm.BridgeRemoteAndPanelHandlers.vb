@@ -33,10 +33,10 @@ Partial Friend Class ConfigForm
             ' Existing folders are skipped. CreateDirectory also builds any missing parents, so
             ' the list order does not matter for nesting.
             For Each xFolder In folderNames
-                If System.IO.Directory.Exists(bridgeRoot + xFolder) Then
+                If System.IO.Directory.Exists(System.IO.Path.Combine(bridgeRoot, xFolder)) Then
                 Else
                     ' Try to create the directory.
-                    Dim di As System.IO.DirectoryInfo = System.IO.Directory.CreateDirectory(bridgeRoot + xFolder)
+                    Dim di As System.IO.DirectoryInfo = System.IO.Directory.CreateDirectory(System.IO.Path.Combine(bridgeRoot, xFolder))
                 End If
             Next xFolder
 
