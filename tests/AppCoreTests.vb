@@ -26,4 +26,25 @@ Public Class AppCoreTests
         Assert.Equal("", App.FormEventHandlers.NormalizeDateText("12"))
     End Sub
 
+    ''' <summary>
+    ''' A table printed for debugging gives a line for each row, with the row's values in column order.
+    ''' </summary>
+    <Fact>
+    Public Sub ATablePrintedForDebuggingGivesALineForEachRow()
+        Dim tb As New System.Data.DataTable
+        tb.Columns.Add("Item") : tb.Columns.Add("Qty")
+        tb.Rows.Add("A100", "7") : tb.Rows.Add("B200", "3")
+        Dim written As New IO.StringWriter
+        Dim listener As New System.Diagnostics.TextWriterTraceListener(written)
+        System.Diagnostics.Trace.Listeners.Add(listener)
+        Try
+            GetType(App.ClickHandlers).GetMethod("FormatRows", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, New Object() {tb})
+        Finally
+            System.Diagnostics.Trace.Listeners.Remove(listener)
+        End Try
+        Dim lines = written.ToString.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Contains(lines, Function(l) l.StartsWith("A100" & App.StringTable.ReadString(798982) & "7"))
+        Assert.Contains(lines, Function(l) l.StartsWith("B200" & App.StringTable.ReadString(798982) & "3"))
+    End Sub
+
 End Class

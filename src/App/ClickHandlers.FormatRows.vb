@@ -16,6 +16,7 @@ Partial Friend Class ClickHandlers
             If sLine.Length > 2 Then
                 sLine = sLine.Substring(0, sLine.Length - 2)
             End If
+            Debug.Print(sLine)
         Next
 
 
