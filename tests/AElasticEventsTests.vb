@@ -228,4 +228,43 @@ Public Class AElasticEventsTests
                                    End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Customer Address Maintenance's address verification tab: Yes to replacing the window's address with an invoice's
+    ''' puts the invoice's address lines, city, state and zip each into the window's field of that name; the country,
+    ''' which the invoice has none of, stays.
+    ''' </summary>
+    <Fact>
+    Public Sub YesToAnInvoiceAddressPutsEachValueInItsOwnAddressField()
+        AFormsTests.OnWindowThread(Sub()
+                                       Company("INSERT INTO tgp_FormTabs (SQLWindow, SQLTable, SQLType, PostImage, WindowCaption) VALUES ('Customer Address Maintenance', 'TGPADDR01', 'MasterDetail', 'Master', 'Verify')", "CREATE TABLE TGPADDR01 (CUSTNMBR char(15) NOT NULL, ADRSCODE char(15) NOT NULL)")
+                                       Dim answer As New Timer With {.Interval = 250}
+                                       AddHandler answer.Tick, Sub()
+                                                                   For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                                                                       If f.GetType().Name = "MessageBoxForm" Then f.Controls.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Yes").PerformClick()
+                                                                   Next
+                                                               End Sub
+                                       answer.Start()
+                                       Dim address = TGP.CO_tnCustAddrWindow
+                                       Try
+                                           TGP.CO_EnabledElastic = True : TGP.CO_rFeatureElastic = True
+                                           TGP.CO_TurnOnTitanium()
+                                           TGP.CO_tmrDayChange.Enabled = False : TGP.CO_tmrTGPCheckUpdates.Enabled = False
+                                           address.Open()
+                                           address.Country.Value = "USA"
+                                           Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is TGP.CO_tn_frmCustAddr AndAlso m.Caption = "Extension Maintenance").Run()
+                                           Dim grid = CType(TGP.CO_fExtCustAddr.Controls.Find("dgAddressVerification", True)(0), DataGridView)
+                                           grid.Columns.Add("Invoice", "Invoice")
+                                           grid.Rows.Add("<Address><Name>Aaron Fitness</Name><Address1>One Main Street</Address1><Address2>Suite 5</Address2><City>Fargo</City><State>ND</State><Zip>58102</Zip></Address>")
+                                           GetType(DataGridView).GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(grid, New Object() {New DataGridViewCellEventArgs(0, 0)})
+                                           Assert.Equal({"One Main Street", "Suite 5", "Fargo", "ND", "58102", "USA"}, {address.Address1.Value, address.Address2.Value, address.City.Value, address.State.Value, address.Zip.Value, address.Country.Value})
+                                       Finally
+                                           answer.Stop()
+                                           address.Close()
+                                           TGP.CO_EnabledElastic = False : TGP.CO_rFeatureElastic = False
+                                           If TGP.CO_fExtCustAddr IsNot Nothing Then TGP.CO_fExtCustAddr.Close()
+                                           Company("DROP TABLE TGPADDR01", "DELETE FROM tgp_FormTabs WHERE SQLWindow = 'Customer Address Maintenance'")
+                                       End Try
+                                   End Sub)
+    End Sub
+
 End Class

@@ -53,14 +53,14 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                                 oTableRow("Address2").InnerXml.Trim & ", " & oTableRow("City").InnerXml.Trim & ", " &
                                 oTableRow("State").InnerXml.Trim & ", " & oTableRow("Zip").InnerXml.Trim,
                                 "Address Check", MessageBoxButtons.YesNo, MessageBoxIcon.Information, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.Yes Then
+                ' Each invoice value goes into the window field of its name; the name is only shown.
                 ' A blank invoice value leaves that window field unchanged. The blank check trims,
                 ' but the stored value is the untrimmed InnerText.
-                If oTableRow("Name").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Address1.Value = oTableRow("Name").InnerText
-                If oTableRow("Address1").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Address2.Value = oTableRow("Address1").InnerText
-                If oTableRow("Address2").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.City.Value = oTableRow("Address2").InnerText
-                If oTableRow("City").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.State.Value = oTableRow("City").InnerText
-                If oTableRow("State").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Zip.Value = oTableRow("State").InnerText
-                If oTableRow("Zip").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Country.Value = oTableRow("Zip").InnerText
+                If oTableRow("Address1").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Address1.Value = oTableRow("Address1").InnerText
+                If oTableRow("Address2").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Address2.Value = oTableRow("Address2").InnerText
+                If oTableRow("City").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.City.Value = oTableRow("City").InnerText
+                If oTableRow("State").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.State.Value = oTableRow("State").InnerText
+                If oTableRow("Zip").InnerXml.Trim <> "" Then CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Zip.Value = oTableRow("Zip").InnerText
                 ' Runs only after the Yes branch has written the fields.
                 CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.IsChanged = True
             End If
