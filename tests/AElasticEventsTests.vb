@@ -267,4 +267,40 @@ Public Class AElasticEventsTests
                                    End Sub)
     End Sub
 
+    ''' <summary>
+    ''' RMA Entry with its extension window open (one tab keyed by the return, customer and line item): each return line
+    ''' shows its own record, so moving to a line with none shows an empty field.
+    ''' </summary>
+    <Fact>
+    Public Sub EachReturnLineOfRmaEntryShowsItsOwnExtensionRecord()
+        AFormsTests.OnWindowThread(Sub()
+                                       Company("CREATE TABLE TGPRMA01 (RMARTNNM char(15) NOT NULL, CUSTNMBR char(15) NOT NULL, ITEMNMBR char(31) NOT NULL, BINNOTE nvarchar(30) NULL)",
+                                               "INSERT INTO TGPRMA01 VALUES ('RMA1001', 'AARONFIT0001', '100XLG', 'Shelf 2')",
+                                               "INSERT INTO tgp_FormTabs (SQLWindow, SQLTable, SQLType, PostImage, WindowCaption) VALUES ('RMA Entry', 'TGPRMA01', 'Master', '', 'Returns')")
+                                       Try
+                                           TGP.CO_EnabledElastic = True : TGP.CO_rFeatureElastic = True
+                                           TGP.CO_TurnOnTitanium()
+                                           TGP.CO_tmrDayChange.Enabled = False : TGP.CO_tmrTGPCheckUpdates.Enabled = False
+                                           TGP.CO_tgpFieldService = True
+                                           TGP.CO_TurnOnFieldService()
+                                           Dim rma = TGP.CO_tnRMAEntryUpdateWindow
+                                           rma.Open()
+                                           rma.ReturnDocumentId.Value = "RMA1001"
+                                           rma.CustomerNumber.Value = "AARONFIT0001"
+                                           rma.SvcRmaLineScroll.ReturnItemNumber.Value = "100XLG"
+                                           Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is TGP.CO_tn_frmRMAEntryUpdate AndAlso m.Caption = "Extension Maintenance").Run()
+                                           Dim note As Control = TGP.CO_fExtRMAEntryUpdate.Controls.Find("BINNOTE", True)(0)
+                                           Assert.Equal("Shelf 2", note.Text)
+                                           rma.SvcRmaLineScroll.ReturnItemNumber.Value = "ZZTOP"
+                                           Assert.Equal("", note.Text)
+                                       Finally
+                                           TGP.CO_tnRMAEntryUpdateWindow.Close()
+                                           TGP.CO_tgpFieldService = False
+                                           TGP.CO_EnabledElastic = False : TGP.CO_rFeatureElastic = False
+                                           If TGP.CO_fExtRMAEntryUpdate IsNot Nothing Then TGP.CO_fExtRMAEntryUpdate.Close()
+                                           Company("DROP TABLE TGPRMA01", "DELETE FROM tgp_FormTabs WHERE SQLWindow = 'RMA Entry'")
+                                       End Try
+                                   End Sub)
+    End Sub
+
 End Class

@@ -146,8 +146,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 sKeys = CO_sKYCustomerMaintenance
             Case CO_sWNAATrxDimCodeMnt
                 sKeys = CO_sKYAnalyticalTrxDimCode
+            ' RMA Entry hands its extension the return, customer and current line's item.
             Case CO_sWNRMAEntry
-                sKeys = CO_sKYRMAEntry
+                sKeys = CO_sKYRMAEntryLine
             Case CO_sWNInTransit
                 sKeys = CO_sKYInTransit
             Case CO_sWNRMAEntry
