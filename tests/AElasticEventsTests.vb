@@ -303,4 +303,29 @@ Public Class AElasticEventsTests
                                    End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Prospect Maintenance's extension window opened from its Extension Maintenance item: the window then counts as
+    ''' extended, and no longer once the host window has closed (so the item opens it again).
+    ''' </summary>
+    <Fact>
+    Public Sub ProspectMaintenanceIsExtendedUntilItsWindowCloses()
+        AFormsTests.OnWindowThread(Sub()
+                                       Dim prospect = TGP.CO_tnProspectsWindow
+                                       Try
+                                           TGP.CO_EnabledElastic = True : TGP.CO_rFeatureElastic = True
+                                           TGP.CO_TurnOnTitanium()
+                                           TGP.CO_tmrDayChange.Enabled = False : TGP.CO_tmrTGPCheckUpdates.Enabled = False
+                                           prospect.Open()
+                                           Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is TGP.CO_tn_frmProspects AndAlso m.Caption = "Extension Maintenance").Run()
+                                           Assert.True(A.CO_advTitaniumGP_tgpElasticWindows.CO_IsWindowsExtended(TGP.CO_sWNSalesProspectMaintenance))
+                                           prospect.Close()
+                                           Assert.False(A.CO_advTitaniumGP_tgpElasticWindows.CO_IsWindowsExtended(TGP.CO_sWNSalesProspectMaintenance))
+                                       Finally
+                                           prospect.Close()
+                                           TGP.CO_EnabledElastic = False : TGP.CO_rFeatureElastic = False
+                                           If TGP.CO_fExtProspects IsNot Nothing Then TGP.CO_fExtProspects.Close()
+                                       End Try
+                                   End Sub)
+    End Sub
+
 End Class

@@ -45,7 +45,7 @@ Namespace A
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNVendorInquiry : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsVendorInquiryExtended
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNEmployeeInquiry : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsEmployeeInquiryExtended
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerAddressMaintenance : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsCustomerAddressMaintenanceExtended
-                    Case CO_advTitaniumGP_TitaniumGP.CO_sWNSalesProspectMaintenance : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsProspectsExtended
+                    Case CO_advTitaniumGP_TitaniumGP.CO_sWNSalesProspectMaintenance : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsSalesProspectMaintenanceExtended
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNCustomerItemMaintenance : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsCustomerItemMaintenanceExtended
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNSalespersonMaintenance : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsSalespersonMaintenanceExtended
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNSalesTerritoryMaintenance : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsSalesTerritoryMaintenanceExtended

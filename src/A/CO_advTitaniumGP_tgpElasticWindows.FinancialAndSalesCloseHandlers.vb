@@ -623,12 +623,12 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 Exit Sub
             End If
             If CO_advTitaniumGP_TitaniumGP.CO_fExtProspects Is Nothing Then
-                CO_advTitaniumGP_TitaniumGP.CO_IsProspectsExtended = False
+                CO_advTitaniumGP_TitaniumGP.CO_IsSalesProspectMaintenanceExtended = False
                 Exit Sub
             End If
             CO_advTitaniumGP_TitaniumGP.CO_fExtProspects.Close()
             CO_advTitaniumGP_TitaniumGP.CO_fExtProspects = Nothing
-            CO_advTitaniumGP_TitaniumGP.CO_IsProspectsExtended = False
+            CO_advTitaniumGP_TitaniumGP.CO_IsSalesProspectMaintenanceExtended = False
 
         Catch Ex As Exception
             CO_ErrorHandler(Ex, sender, e)
