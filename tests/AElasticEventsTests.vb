@@ -328,4 +328,27 @@ Public Class AElasticEventsTests
                                    End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Purchasing Lot Number Entry opened after Purchasing Distribution Entry: its open records its form as the lot
+    ''' window's, and the distribution entry's form stays recorded as that window's.
+    ''' </summary>
+    <Fact>
+    Public Sub OpeningTheReceivingsLotWindowRecordsItsOwnForm()
+        AFormsTests.OnWindowThread(Sub()
+                                       Try
+                                           TGP.CO_EnabledElastic = True : TGP.CO_rFeatureElastic = True
+                                           TGP.CO_TurnOnTitanium()
+                                           TGP.CO_tmrDayChange.Enabled = False : TGP.CO_tmrTGPCheckUpdates.Enabled = False
+                                           TGP.CO_tnPOPDistributionEntryWindow.Open()
+                                           TGP.CO_tnPOPLotWindow.Open()
+                                           Assert.Same(TGP.CO_tn_frmPOPDistributionEntry, TGP.CO_TGPPOPDistributionsEntry_Sender)
+                                           Assert.Same(TGP.CO_tn_frmPopLot, TGP.CO_TGPRecLotTransactionEntry_Sender)
+                                       Finally
+                                           TGP.CO_tnPOPLotWindow.Close()
+                                           TGP.CO_tnPOPDistributionEntryWindow.Close()
+                                           TGP.CO_EnabledElastic = False : TGP.CO_rFeatureElastic = False
+                                       End Try
+                                   End Sub)
+    End Sub
+
 End Class

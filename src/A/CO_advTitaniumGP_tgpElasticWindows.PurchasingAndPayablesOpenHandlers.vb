@@ -175,7 +175,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
         Dim fWindow As Window
         Try
             fWindow = TryCast(sender, Window)
-            CO_advTitaniumGP_TitaniumGP.CO_TGPPOPDistributionsEntry_Sender = CType(CType(fWindow, Microsoft.Dexterity.Bridge.DictionaryElement).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
+            CO_advTitaniumGP_TitaniumGP.CO_TGPRecLotTransactionEntry_Sender = CType(CType(fWindow, Microsoft.Dexterity.Bridge.DictionaryElement).Parent, Microsoft.Dexterity.Bridge.DictionaryForm)
         Catch ex As Exception
 
         End Try
