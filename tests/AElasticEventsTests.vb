@@ -329,6 +329,31 @@ Public Class AElasticEventsTests
     End Sub
 
     ''' <summary>
+    ''' Item Vendor Maintenance's extension window opened from its Extension Maintenance item counts as extended until
+    ''' the host window closes.
+    ''' </summary>
+    <Fact>
+    Public Sub ItemVendorMaintenanceIsExtendedUntilItsWindowCloses()
+        AFormsTests.OnWindowThread(Sub()
+                                       Dim itemVendor = TGP.CO_tnItemVendorWindow
+                                       Try
+                                           TGP.CO_EnabledElastic = True : TGP.CO_rFeatureElastic = True
+                                           TGP.CO_TurnOnTitanium()
+                                           TGP.CO_tmrDayChange.Enabled = False : TGP.CO_tmrTGPCheckUpdates.Enabled = False
+                                           itemVendor.Open()
+                                           Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is TGP.CO_tn_frmItemVendor AndAlso m.Caption = "Extension Maintenance").Run()
+                                           Assert.True(A.CO_advTitaniumGP_tgpElasticWindows.CO_IsWindowsExtended(TGP.CO_sWNItemVendorMaintenance))
+                                           itemVendor.Close()
+                                           Assert.False(A.CO_advTitaniumGP_tgpElasticWindows.CO_IsWindowsExtended(TGP.CO_sWNItemVendorMaintenance))
+                                       Finally
+                                           itemVendor.Close()
+                                           TGP.CO_EnabledElastic = False : TGP.CO_rFeatureElastic = False
+                                           If TGP.CO_fExtItemVendor IsNot Nothing Then TGP.CO_fExtItemVendor.Close()
+                                       End Try
+                                   End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Purchasing Lot Number Entry opened after Purchasing Distribution Entry: its open records its form as the lot
     ''' window's, and the distribution entry's form stays recorded as that window's.
     ''' </summary>

@@ -86,7 +86,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
                     Case CO_sWNItemCurrency
                         CO_IsItemCurrencyExtended = (112 = 112)
                     Case CO_sWNItemVendorMaintenance
-                        CO_IsItemVendorExtended = (128 = 128)
+                        CO_IsItemVendorMaintenanceExtended = (128 = 128)
                     Case CO_sWNSiteMaintenance
                         CO_IsSiteMaintenanceExtended = (129 = 129)
                     Case CO_sWNItemResourcePlanning

@@ -187,7 +187,7 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
                 
             End If
             
-            CO_advTitaniumGP_TitaniumGP.CO_IsItemVendorExtended = False
+            CO_advTitaniumGP_TitaniumGP.CO_IsItemVendorMaintenanceExtended = False
             
         End If
 
