@@ -280,7 +280,12 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         Next
 
                         strSqlInsert += vbNewLine & vbTab & "Select * From SOP10100"
-                        strSqlInsert += vbNewLine & vbTab & "Delete From SOP10100"
+                        strSqlInsert += vbNewLine & vbTab & "Delete From SOP10100 Where 1=0"
+                        For i = 1 To tblClipboard.Rows.Count - 1
+                            strSqlInsert += " Or (ITEMNMBR = @ITEMNMBR" & i & " And VENDORID = @VENDORID" & i & ")"
+                            cmdSql.Parameters.AddWithValue("@ITEMNMBR" & i, tblClipboard.Rows(i).Item("ITEMNMBR").ToString.Trim)
+                            cmdSql.Parameters.AddWithValue("@VENDORID" & i, tblClipboard.Rows(i).Item("VENDORID").ToString.Trim)
+                        Next
                         strSqlInsert += vbNewLine & vbTab & "Set @tmpVar = @tmpRows"
 
                         CO_advTitaniumGP_TitaniumGP.CO_sConnOpen()
