@@ -258,6 +258,9 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                 sSQL += " CREATE TABLE #TGPDC_01 (Counter int Identity(1, 1), "
                 sSQL += vbCrLf
                 sSQL += "LineNumber varchar(5), DistType int, DistAccount varchar(max), DistDebit numeric(19, 5), DistCredit numeric(19, 5), DistAmount numeric(19, 5), DistDescription varchar(max), "
+                For iName = 0 To sFieldNames.Length - 1
+                    sSQL += "[" & sFieldNames(iName) & "] varchar(max), "
+                Next
                 sSQL += "HeaderData varchar(max));"
                 sFieldValue = ""
 
@@ -268,7 +271,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         sFirstPaymentField = dtClipBoard.Rows(iRow)("Date").ToString.Trim
                         sSQL += " INSERT INTO #TGPDC_01 (LineNumber, "
                         For iName = 0 To sFieldNames.Length - 1
-                            sSQL = sSQL & sFieldNames(iName).ToString.Trim & ","
+                            sSQL = sSQL & "[" & sFieldNames(iName).ToString.Trim & "],"
                         Next
                         sSQL = Mid(sSQL, 1, Len(sSQL) - 1) & ") VALUES ('" & Right("00000" & RTrim(LTrim(CStr(iRow))), 5) & "', "
                         For iValue = 0 To sFieldNames.Length - 1
