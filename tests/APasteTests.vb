@@ -231,6 +231,38 @@ Public Class APasteTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' On a blank expense window (no type, number, date or employee) the copied lines go to the expense work table and
+    ''' the batch number is shown.
+    ''' </summary>
+    <Fact>
+    Public Sub ExpensePasteOnABlankWindowWritesTheCopiedLines()
+        ' the expense form as the project accounting turn-on binds it, with the paste item it gives the form
+        Dim form = Microsoft.Dexterity.Applications.ProjectAccounting.Forms.PaEmployeeExpenseEntry
+        A.CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow = form.PaEmployeeExpenseEntry
+        form.AddMenuHandler(New EventHandler(AddressOf A.CO_advTitaniumGP_tgpPaste.CO_PAExpensePaste), "Paste", "Edit")
+        Dim columns = "ExpenseType,DocumentNo,EmployeeId,ActDate,PayID,PayCodeID,CurrencyId,LineNumber,CostCategoryId,ReferenceDocumentNo,Quantity,UnitOfMeasure,BatchId,UnitCost,TaxOption,Comment,ExtendedCost,TaxAmount,BillingStatus,Reimbursable,Markup,LineType,AccruedRevenue,Description,VendorId,ProjectNumber,ContractNumber,CustomerNumber,TaxScheduleId,TotalCost,BilledQuantity,ItemNumber,ProfitAmount,ExchangeRate,DiscountAmount,TaxDetailId,BaseUnitCost,OrigUnitCost,OrigExtendedCost,OrigTaxAmount,OrigTotalCost,OrigAccruedRevenue,AccountNumber,OverheadAccount,PostingDate,Location,BillingRate,OverheadAmount,ShipToAddress,ReceiptDate,ReceiptNumber,RateTableId,PayrollCode,Mileage,TripDate,TripFrom,TripTo,Notes"
+        Using c = AMenuItems.Open(), cmd As New SqlCommand("CREATE TABLE TGP_PAExpenseUI (LineSequence int, " & columns.Replace(",", " varchar(60), ") & " varchar(60))", c)
+            cmd.ExecuteNonQuery()
+        End Using
+        Try
+            AFormsTests.OnWindowThread(Sub() Clipboard.SetText("PayID" & vbTab & "Description" & vbTab & "Quantity" & vbTab & "BatchId" & vbCrLf &
+                                                               "MEALS" & vbTab & "Lunch" & vbTab & "2" & vbTab & "B01" & vbCrLf))
+
+            Dim messages = AMenuItems.Run(form, "Paste")
+
+            Assert.Equal({"Copy and Paste UI | Batch Number B01"}, messages)
+            Using c = AMenuItems.Open(), cmd As New SqlCommand("SELECT COUNT(*) FROM TGP_PAExpenseUI", c)
+                Assert.Equal(1, CInt(cmd.ExecuteScalar()))
+            End Using
+        Finally
+            A.CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow = Nothing
+            Using c = AMenuItems.Open(), cmd As New SqlCommand("DROP TABLE TGP_PAExpenseUI", c)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Try
+    End Sub
+
     ''' <summary>The rows a query gives, each as its values joined with "/" (numbers without trailing zeros).</summary>
     Private Shared Function Rows(ByVal cmd As SqlCommand) As List(Of String)
         Dim list As New List(Of String)

@@ -53,7 +53,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         End If
         ' Any value already in the type, number, date or employee fields stops the paste, so it
         ' only runs on a blank window.
-        myCheck = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaEmplExpenseTrxType.Value.ToString.Trim <> "" Or CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaEmplExpenseDocumentNo.Value.Trim <> "" Or CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaDocumentDate.Value.ToString <> "" Or CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.EmployeeId.Value.ToString.Trim <> "" Or CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.EmployeeId.Value.ToString.Trim <> ""
+        myCheck = CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaEmplExpenseTrxType.IsEmpty = False Or CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaEmplExpenseDocumentNo.Value.Trim <> "" Or CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.PaDocumentDate.IsEmpty = False Or CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.EmployeeId.Value.ToString.Trim <> "" Or CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow.EmployeeId.Value.ToString.Trim <> ""
         If myCheck Then
             CO_advTitaniumGP_TitaniumGP.CO_advMessage("Missing Parameters", "This Expense already has a number or a type defined or it has descriptive information.", 30000, 12, "Because numbering is automated, the expense must be DELETED to use Copy and Paste.", Drawing.Color.Gold)
             Exit Sub
