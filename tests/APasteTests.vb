@@ -252,8 +252,8 @@ Public Class APasteTests
             Dim messages = AMenuItems.Run(form, "Paste")
 
             Assert.Equal({"Copy and Paste UI | Batch Number B01"}, messages)
-            Using c = AMenuItems.Open(), cmd As New SqlCommand("SELECT COUNT(*) FROM TGP_PAExpenseUI", c)
-                Assert.Equal(1, CInt(cmd.ExecuteScalar()))
+            Using c = AMenuItems.Open(), cmd As New SqlCommand("SELECT PayID, Description FROM TGP_PAExpenseUI", c)
+                Assert.Equal({"MEALS/Lunch"}, Rows(cmd))
             End Using
         Finally
             A.CO_advTitaniumGP_TitaniumGP.CO_tnPAExpenseWindow = Nothing

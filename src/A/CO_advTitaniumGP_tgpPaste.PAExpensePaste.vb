@@ -188,8 +188,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
         UpdateColFormatLst(56) = "S"
         UpdateColFormatLst(57) = "S"
 
-        ' Only entries whose format is not N or D reach CO_PrepSql, so the type code only matters
-        ' for those.
+        ' These are type codes, not lengths: the entries whose format is not N or D reach CO_PrepSql
+        ' whole.
         UpdateColTypeLst(0) = 2
         UpdateColTypeLst(1) = 3
         UpdateColTypeLst(2) = 3
@@ -532,7 +532,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                                 If UpdateColFormatLst(T) = "T" Then
                                     sColumnValue = If(sColumnValue = "", "'1900-01-01'", "'" & CO_advTitaniumGP_tgpFunctions.CO_PrepDate(sColumnValue) & "'")
                                 Else
-                                    sColumnValue = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(sColumnValue, UpdateColTypeLst(T), "")
+                                    sColumnValue = CO_advTitaniumGP_tgpFunctions.CO_PrepSql(sColumnValue, -1, "")
                                 End If
                             End If
                         End If
