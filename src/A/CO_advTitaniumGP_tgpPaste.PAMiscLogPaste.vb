@@ -522,7 +522,7 @@ Namespace A
                     SqlCmd.CommandType = CommandType.Text
                     SqlCmd.CommandText() = "DECLARE @TempTable VarChar(60)"
                     SqlCmd.ExecuteNonQuery()
-                    SqlCmd.CommandText() = "SET @TempTable = ''"
+                    SqlCmd.CommandText() = "DECLARE @TempTable VarChar(60) SET @TempTable = ''"
                     SqlCmd.ExecuteNonQuery()
                     SqlCmd.CommandText = FileLine
                     SqlCmd.Parameters.Add("TempTable", SqlDbType.VarChar, 60)
