@@ -201,17 +201,17 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     ElseIf CO_tiTransferredLastEntryDate_F.Contains(sTable) = _
                     True And sTable.Length > 0 Then
                         dtPaste.Columns(iCol).ColumnName = CO_iTransferredLastEntryDate_F
-                    ElseIf CO_tiTransferredLastEntryDate_F.Contains(sTable) = True _
+                    ElseIf CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(CO_sTransferLastEntryTrxNo_F).Contains(sTable) = True _
                     And sTable.Length > 0 Then
                         dtPaste.Columns(iCol).ColumnName = _
                             CO_sTransferLastEntryTrxNo_F
-                    ElseIf CO_tiTransferredLastEntryDate_F.Contains(sTable) = _
+                    ElseIf CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(CO_iTransferredFirstEntryDate_F).Contains(sTable) = _
                     True And sTable.Length > 0 Then
                         dtPaste.Columns(iCol).ColumnName = CO_iTransferredFirstEntryDate_F
-                    ElseIf CO_tiTransferredLastEntryDate_F.Contains(sTable) = True _
+                    ElseIf CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(CO_sTransferFirstEntryTrxNo_F).Contains(sTable) = True _
                     And sTable.Length > 0 Then
                         dtPaste.Columns(iCol).ColumnName = CO_sTransferFirstEntryTrxNo_F
-                    ElseIf CO_tiTransferredLastEntryDate_F.Contains(sTable) = True _
+                    ElseIf CO_advTitaniumGP_tgpFunctions.CO_FixColumnName(CO_iSuspendStartDate_F).Contains(sTable) = True _
                     And sTable.Length > 0 Then
                         dtPaste.Columns(iCol).ColumnName = CO_iSuspendStartDate_F
                     End If
