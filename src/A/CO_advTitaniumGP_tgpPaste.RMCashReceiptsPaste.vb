@@ -430,7 +430,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                         Next
                         If bAccount And bType And bAmount Then
                             sSQL = sSQL & " INSERT INTO #TGPDC_01 (LineNumber, DistType, DistAccount, DistDebit, DistCredit, DistAmount, DistDescription) VALUES ('" & Right("00000" & RTrim(LTrim(CStr(iFirstRow))), 5) & "', "
-                            sSQL = sSQL + iDistType.ToString + ", '" + CO_advTitaniumGP_tgpFunctions.CO_PrepAccount(sAccount.Trim, "") + "', " + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(Str(dDebit), "0", 2) + ", " + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(Str(dCredit), "0", 2) + ", " + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(Str(dAmount), "0", 2) + ", '" + CO_advTitaniumGP_tgpFunctions.CO_PrepSql(sDescrip.Trim, 0, "") + "');"
+                            sSQL = sSQL + iDistType.ToString + ", '" + CO_advTitaniumGP_tgpFunctions.CO_PrepAccount(sAccount.Trim, "") + "', " + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(Str(dDebit), "0", 2) + ", " + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(Str(dCredit), "0", 2) + ", " + CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(Str(dAmount), "0", 2) + ", '" + CO_advTitaniumGP_tgpFunctions.CO_PrepSql(sDescrip.Trim, -1, "") + "');"
                         End If
                     Next
                     sSQL = Mid(sSQL, 1, Len(sSQL) - 1) & ";"
