@@ -199,6 +199,21 @@ Public Class SqlExecuteTests
                        End Sub)
     End Sub
 
+    ''' <summary>A procedure chosen by its name, as the list gives it, shows its last change as its version.</summary>
+    <Fact>
+    Public Sub AChosenProceduresVersionIsShown()
+        A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
+        AFormsTests.OnWindowThread(Sub()
+                           Dim name As String = CreateProcedure("SELECT ITEMNMBR FROM {t}")
+                           Using form As New A.CO_advTitaniumGP_frmSQLExecute
+                               ShowForm(form)
+                               ChooseProcedure(form, name)
+                               Assert.StartsWith("Version: " & DateTime.Today.Year, form.CO_lblVersion.Text)
+                               form.Hide()
+                           End Using
+                       End Sub)
+    End Sub
+
     <Fact>
     Public Sub AStatementWithASyntaxErrorShowsTheServersMessageInTheResults()
         A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True

@@ -108,11 +108,11 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
         Try
 
-            ' Names are compared in schema.name form (for example "dbo.MyProc"), so a name without
-            ' its schema finds no row.
+            ' OBJECT_ID finds the procedure by its name with or without its schema (MyProc or
+            ' dbo.MyProc); the parameters query takes the name without it.
             MyExecuteSQLStr = "select modify_date as [Modified Date],schema_name(schema_id) +'.'+name as Name" _
                               & " from [sys].[procedures]" _
-                            & " where schema_name(schema_id) +'.'+name = @SPName"
+                            & " where object_id = OBJECT_ID(@SPName)"
 
             m_cmdSelect.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
 
