@@ -199,6 +199,32 @@ Public Class SqlExecuteTests
                        End Sub)
     End Sub
 
+    ''' <summary>Choosing a procedure lists its parameters from the server's catalog: a field for each, and no error box.</summary>
+    <Fact>
+    Public Sub AProceduresParametersAreListedWithoutAnError()
+        A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
+        AFormsTests.OnWindowThread(Sub()
+                           Dim name As String = CreateProcedure("SELECT ITEMNMBR FROM {t}", "@Qty int, @Since datetime")
+                           Dim boxes As New List(Of String)
+                           Dim answer As New Timer With {.Interval = 100}
+                           AddHandler answer.Tick, Sub()
+                                                       For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
+                                                           boxes.Add(box.Text) : box.Close()
+                                                       Next
+                                                   End Sub
+                           answer.Start()
+                           Using form As New A.CO_advTitaniumGP_frmSQLExecute
+                               ShowForm(form)
+                               ChooseProcedure(form, name)
+                               answer.Stop()
+                               Assert.Empty(boxes)
+                               Assert.Equal({"@Qty"}, form.CO_Panel1.Controls.OfType(Of daltaDex.advTextBox)().Select(Function(f) f.FieldName).ToArray())
+                               Assert.Equal({"@Since"}, form.CO_Panel1.Controls.OfType(Of daltaDex.advDatePicker)().Select(Function(f) f.FieldName).ToArray())
+                               form.Hide()
+                           End Using
+                       End Sub)
+    End Sub
+
     ''' <summary>A procedure chosen by its name, as the list gives it, shows its last change as its version.</summary>
     <Fact>
     Public Sub AChosenProceduresVersionIsShown()

@@ -62,15 +62,15 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                 + " SELECT syscolumns.name AS ColName, " _
                 + " systypes.name AS DataType, " _
                 + " sysobjects.name AS StoredProcName," _
-                + " sysprocedures.grantor AS Defaults, " _
+                + " parameters.default_value AS Defaults, " _
                 + " CASE WHEN syscolumns.length < 0 THEN systypes.length WHEN systypes.name IN ('nchar','nvarchar') THEN syscolumns.length / 2 ELSE syscolumns.length END AS length, " _
                 + " syscolumns.collationid AS DefaultValue, " _
-                + " sysprocedures.sequence AS Precision, " _
+                + " parameters.precision AS [Precision], " _
                 + " syscolumns.isoutparam AS IsOutputParameter " _
                 + " FROM sysobjects " _
                 + " LEFT JOIN syscolumns ON syscolumns.id = sysobjects.id " _
                 + " LEFT JOIN systypes ON syscolumns.xusertype = systypes.xusertype " _
-                + " LEFT JOIN sysprocedures ON sysobjects.id = sysprocedures.id " _
+                + " LEFT JOIN sys.parameters parameters ON parameters.object_id = sysobjects.id AND parameters.parameter_id = syscolumns.colid " _
                 + " WHERE sysobjects.xtype = 'P' " _
                 + " AND syscolumns.name like '%' " _
                 + " AND sysobjects.name = '" & procedureName.Replace("'", "''") & "'"
@@ -104,13 +104,12 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
                 Dim sType As String = ""
 
-                ' Reads the parameter name as a column of an object named procedureName, with "]" doubled
-                ' inside the brackets. The first row's trimmed value becomes sType, which later
-                ' overrides the defaults; with no rows sType stays "".
+                ' Reads the parameter's default value from the server's catalog. The first row's trimmed
+                ' value becomes sType, which later overrides the defaults; with no value sType stays "".
                 s = "" _
-                    + " SELECT " _
-                    + " [" + oSqlDataReader.Item("ColName").ToString.Replace("]", "]]") + "]" _
-                    + " FROM [" + procedureName.Replace("]", "]]") + "]"
+                    + " SELECT default_value" _
+                    + " FROM sys.parameters" _
+                    + " WHERE object_id = OBJECT_ID(@ProcedureName) AND name = @ParameterName"
 
                 ' A second connection is needed because oSqlDataReader keeps CO_sConn busy until
                 ' it is closed.
@@ -118,8 +117,11 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
                 oSqlCommand1.CommandText = s
 
                 oSqlCommand1.CommandType = CommandType.Text
-                ' A procedure is no object to select from: the server refuses the lookup, and the
-                ' field keeps its default rather than the whole panel failing.
+                oSqlCommand1.Parameters.Clear()
+                oSqlCommand1.Parameters.AddWithValue("@ProcedureName", procedureName)
+                oSqlCommand1.Parameters.AddWithValue("@ParameterName", oSqlDataReader.Item("ColName").ToString)
+                ' Should the server refuse the lookup, the field keeps its default rather than the
+                ' whole panel failing.
                 Try
                     oSqlDataReader1 = oSqlCommand1.ExecuteReader
 
@@ -193,7 +195,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
 
 
                         ' "DefaultValue" is syscolumns.collationid and "Defaults" is
-                        ' sysprocedures.grantor, as aliased in the query; only a value of 1
+                        ' sys.parameters.default_value, as aliased in the query; only a value of 1
                         ' applies the default. The server sends no collation (NULL) for the
                         ' types below, which then keep no default.
                         If oSqlDataReader.Item("DefaultValue") = 1 Then

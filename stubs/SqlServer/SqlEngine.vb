@@ -130,7 +130,7 @@ Public Class SqlEngine
         CreateCatalogViews(schemaAlias, schemaAlias & "$", database)
     End Sub
 
-    ''' <summary>The catalog views the add-in reads (sysobjects, syscolumns, systypes, sysprocedures, sys.*, INFORMATION_SCHEMA.*), over SQLite's own.</summary>
+    ''' <summary>The catalog views the add-in reads (sysobjects, syscolumns, systypes, sys.*, INFORMATION_SCHEMA.*), over SQLite's own.</summary>
     Private Sub CreateCatalogViews(schema As String, prefix As String, database As String)
         Dim procedures As String = If(schema = "temp", "SELECT NULL AS name, NULL AS rowid, NULL AS body, NULL AS params, NULL AS modified WHERE 0", "SELECT name, rowid, body, params, modified FROM """ & schema & """.__procedures")
         Dim s As String = """" & schema & """"
@@ -145,9 +145,9 @@ Public Class SqlEngine
             {"sysobjects", "SELECT name, id, xtype, xtype AS type, 1 AS uid, 0 AS parent_obj FROM (" & objects & ")"},
             {"syscolumns", "SELECT id, name, xusertype AS xtype, xusertype, COALESCE(declared, typelength, 0) AS length, CASE WHEN ischar THEN 872468488 END AS collationid, isout AS isoutparam, colid, CASE nn WHEN 1 THEN 0 ELSE 1 END AS isnullable FROM (" & typed & ")"},
             {"systypes", SystemTypes},
-            {"sysprocedures", "SELECT 1000000 + rowid AS id, NULL AS grantor, 1 AS sequence FROM (" & procedures & ")"},
             {"sys_objects", "SELECT name, id AS object_id, xtype AS type, CASE xtype WHEN 'U' THEN 'USER_TABLE' WHEN 'V' THEN 'VIEW' WHEN 'P' THEN 'SQL_STORED_PROCEDURE' WHEN 'TR' THEN 'SQL_TRIGGER' ELSE 'INDEX' END AS type_desc, 1 AS schema_id FROM (" & objects & ")"},
             {"sys_tables", "SELECT name, id AS object_id, 1 AS schema_id FROM (" & objects & ") WHERE xtype = 'U'"},
+            {"sys_parameters", "SELECT id AS object_id, name, colid AS parameter_id, isout AS is_output, 0 AS precision, 0 AS has_default_value, NULL AS default_value FROM (" & parameters & ")"},
             {"sys_procedures", "SELECT name, 1000000 + rowid AS object_id, 1 AS schema_id, 'P' AS type, 'SQL_STORED_PROCEDURE' AS type_desc, modified AS create_date, modified AS modify_date, 0 AS is_ms_shipped FROM (" & procedures & ")"},
             {"sys_views", "SELECT name, id AS object_id, 1 AS schema_id, 'V' AS type, 'VIEW' AS type_desc, NULL AS create_date, NULL AS modify_date, 0 AS is_ms_shipped FROM (" & objects & ") WHERE xtype = 'V'"},
             {"sys_sql_modules", "SELECT 1000000 + rowid AS object_id, 'CREATE PROCEDURE ' || name || ' ' || IFNULL(params, '') || ' AS ' || body AS definition FROM (" & procedures & ") UNION ALL SELECT rowid, sql FROM " & s & ".sqlite_master WHERE type = 'view'"},

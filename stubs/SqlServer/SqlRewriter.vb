@@ -17,7 +17,7 @@ End Interface
 Public Module SqlRewriter
 
     ''' <summary>The system catalog views every connection gets (see SqlEngine.CreateCatalogViews).</summary>
-    Public ReadOnly CatalogViews As String() = {"sysobjects", "syscolumns", "systypes", "sysprocedures", "sys_objects", "sys_tables", "sys_columns", "sys_procedures", "sys_views", "sys_sql_modules", "sys_extended_properties", "sys_dm_exec_cached_plans", "INFORMATION_SCHEMA_TABLES", "INFORMATION_SCHEMA_COLUMNS", "INFORMATION_SCHEMA_ROUTINES"}
+    Public ReadOnly CatalogViews As String() = {"sysobjects", "syscolumns", "systypes", "sys_objects", "sys_tables", "sys_columns", "sys_parameters", "sys_procedures", "sys_views", "sys_sql_modules", "sys_extended_properties", "sys_dm_exec_cached_plans", "INFORMATION_SCHEMA_TABLES", "INFORMATION_SCHEMA_COLUMNS", "INFORMATION_SCHEMA_ROUTINES"}
 
     Private ReadOnly TableHints As New HashSet(Of String)({"NOLOCK", "READPAST", "ROWLOCK", "UPDLOCK", "HOLDLOCK", "NOWAIT", "READUNCOMMITTED", "READCOMMITTED", "TABLOCK", "TABLOCKX", "PAGLOCK", "XLOCK", "SERIALIZABLE", "REPEATABLEREAD"}, StringComparer.OrdinalIgnoreCase)
     Private ReadOnly DateParts As New HashSet(Of String)({"year", "yy", "yyyy", "quarter", "qq", "q", "month", "mm", "m", "dayofyear", "dy", "y", "day", "dd", "d", "week", "wk", "ww", "weekday", "dw", "hour", "hh", "minute", "mi", "n", "second", "ss", "s", "millisecond", "ms"}, StringComparer.OrdinalIgnoreCase)
