@@ -91,6 +91,31 @@ Public Class ACoreTests
     End Sub
 
     ''' <summary>
+    ''' A property saved with execution enabled lands on the table, or on the column given, and a second save of it keeps
+    ''' the new value.
+    ''' </summary>
+    <Fact>
+    Public Sub SavedExtendedPropertiesLandOnTheTableAndItsColumn()
+        A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
+        Dim table As String = "tst_ExtProp_" & Guid.NewGuid().ToString("N").Substring(0, 6)
+        A.CO_advTitaniumGP_TitaniumGP.CO_sConnOpen(True)
+        Using cmd As New System.Data.SqlClient.SqlCommand("CREATE TABLE " & table & " (ITEMNMBR varchar(31))", A.CO_advTitaniumGP_TitaniumGP.CO_sConn)
+            cmd.ExecuteNonQuery()
+            A.CO_advTitaniumGP_tgpFunctions.CO_SaveExtendedProperty(table, "Title", "Items", "USER_TABLE")
+            A.CO_advTitaniumGP_tgpFunctions.CO_SaveExtendedProperty(table, "Title", "Stock items", "USER_TABLE")
+            A.CO_advTitaniumGP_tgpFunctions.CO_SaveExtendedProperty(table, "Caption", "Item", "Character", "ITEMNMBR")
+            cmd.CommandText = "SELECT name + '=' + CONVERT(varchar(100), value) + ' on ' + CONVERT(varchar(10), minor_id) FROM sys.extended_properties WHERE major_id = OBJECT_ID('" & table & "') ORDER BY name"
+            Dim saved As New List(Of String)
+            Using reader = cmd.ExecuteReader()
+                While reader.Read()
+                    saved.Add(reader.GetString(0))
+                End While
+            End Using
+            Assert.Equal({"Caption=Item on 1", "Title=Stock items on 0"}, saved.ToArray())
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Turning the tray notification on a second time replaces the icon and disposes the earlier one,
     ''' so only one icon stays in the tray.
     ''' </summary>

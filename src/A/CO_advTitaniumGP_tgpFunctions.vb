@@ -114,7 +114,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
     End Function
 
     Public Shared Function CO_SaveExtendedProperty(ByVal sTableName As String, ByVal sColumnName As String, ByVal sColumnValue As String, ByVal sPropertyName As String, Optional ByVal sNote As String = "", Optional ByVal bExecute As Boolean = True)
-        Dim sSql As String, sScript As String
+        Dim sSql As String, sScript As String, sLevels As String, sExists As String
         sSql = "" : sScript = ""
         CO_SaveExtendedProperty = ""
         Dim oCmd As SqlCommand
@@ -130,7 +130,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
 
             sPropertyName = sPropertyName.ToUpper.Trim
             sTableName = Replace(Replace(sTableName.Trim, Chr(34), ""), Chr(39), "")
-            sNote = Replace(Replace(sNote.Trim, Chr(34), ""), Chr(39), "")
+            sNote = sNote.Trim.Replace(Chr(34), "").Replace(Chr(39), "")
             sPropertyName = sPropertyName.Replace("'", "''")
             sColumnValue = sColumnValue.Replace("'", "''")
             If sColumnName Is Nothing Then sColumnName = "" Else sColumnName = sColumnName.Replace("'", "''")
@@ -149,14 +149,18 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
                 sSql = sSql + ";  "
             End If
 
-            ' Create extended property on table
-            sSql = sSql + "; EXEC SP_ADDEXTENDEDPROPERTY @name=N'COLUMN',  @value = " + CO_PadString("'" + sColumnName.Trim + "'", 100) + ", " +
-                "@level0type = N'Schema', @level0name = 'dbo', @level1type = N'VIEW',  @level1name = N'" + sPropertyName.ToLower.Trim + "', " +
-                "@level2type = N'Table',  @level2name = '" + sTableName.Trim + "'"
+            ' Create extended property on table: sColumnName with the value sColumnValue, on the table or on its
+            ' column sNote (a note property's sNote is its value), updated where it is there already
+            sLevels = "@level0type = N'Schema', @level0name = 'dbo', @level1type = N'Table',  @level1name = N'" + sTableName.Trim + "'" +
+                IIf(sNote.Trim <> "" And sPropertyName <> "NOTE_KEY_20230101" And sPropertyName <> "NOTE_DATA_20230101", ", @level2type = N'Column',  @level2name = N'" + sNote.Trim + "'", "")
+            sExists = "EXISTS (SELECT * FROM [sys].[extended_properties] WHERE [class] = 1 AND [major_id] = OBJECT_ID(N'dbo." + sTableName.Trim + "') AND [name] = N'" + sColumnName.Trim + "' " +
+                "AND [minor_id] = ISNULL((SELECT [column_id] FROM [sys].[columns] WHERE [object_id] = [major_id] AND [name] = N'" + sNote.Trim + "'), 0))"
+            sSql = sSql + "; IF " + sExists + " EXEC SP_UPDATEEXTENDEDPROPERTY @name=N'" + sColumnName.Trim + "',  @value=N'" + sColumnValue.Trim + "', " + sLevels +
+                " ELSE EXEC SP_ADDEXTENDEDPROPERTY @name=N'" + sColumnName.Trim + "',  @value=N'" + sColumnValue.Trim + "', " + sLevels
             If (sNote.Trim <> "") = True And (sPropertyName.ToUpper.Trim = "NOTE_KEY_20230101" Or sPropertyName.ToUpper.Trim = "NOTE_DATA_20230101") Then
-                sSql = sSql + ", EXEC SP_ADDEXTENDEDPROPERTY @name=N'COLUMN',  @value=N'" + sNote.Trim + "', @level0type = N'Schema', @level0name = 'dbo'"
+                sSql = sSql + "; EXEC SP_ADDEXTENDEDPROPERTY @name=N'COLUMN',  @value=N'" + sNote.Trim + "', @level0type = N'Schema', @level0name = 'dbo'"
             End If
-            sSql = sSql + ";  GO " + vbNewLine
+            sSql = sSql + ";  " + vbNewLine
 
             sScript = sScript + sSql
             oCmd.CommandText = sSql
@@ -165,16 +169,11 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
             End If
 
             If (sColumnValue.Trim <> "") = True Then
-                sSql = "IF EXISTS (SELECT * FROM [sys].[extended_properties] WHERE " +
-                "CONVERT(TEXT,[name]) = " + CO_PadString("'" + sColumnName.Trim + "'", 100) + " " +
-                "AND CONVERT(TEXT,[value]) = '" + sColumnValue.Trim + "' " +
-                "AND CONVERT(TEXT,[minor_id]) = '0' " +
-                ") EXEC SP_dropextendedproperty @name=N'COLUMN', @level0type = N'Schema', @level0name = 'dbo', @level1type = N'VIEW', @level1name = N'" + sPropertyName.ToLower.Trim + "', " +
-                "@level2type = N'Table',  @level2name = '" + sTableName + "'"
+                sSql = "IF " + sExists + " EXEC SP_UPDATEEXTENDEDPROPERTY @name=N'" + sColumnName.Trim + "',  @value=N'" + sColumnValue.Trim + "', " + sLevels
                 If (sNote.Trim <> "") = True And (sPropertyName.ToUpper.Trim = "NOTE_KEY_20230101" Or sPropertyName.ToUpper.Trim = "NOTE_DATA_20230101") Then
-                    sSql = sSql + ", EXEC SP_ADDEXTENDEDPROPERTY @name=N'COLUMN',  @value=N'" + sNote + "', @level0type = N'Schema', @level0name = 'dbo', @level1type = N'VIEW'"
+                    sSql = sSql + "; EXEC SP_UPDATEEXTENDEDPROPERTY @name=N'COLUMN',  @value=N'" + sNote + "', @level0type = N'Schema', @level0name = 'dbo'"
                 End If
-                sSql = sSql + ";  GO " + vbNewLine
+                sSql = sSql + ";  " + vbNewLine
                 sScript = sScript + sSql
                 oCmd.CommandText = sSql
                 If bExecute Then

@@ -14,6 +14,9 @@ Public Class DatabaseStore
     Public Const ProceduresColumns As String = "(name TEXT COLLATE NOCASE PRIMARY KEY, params TEXT, body TEXT, modified TEXT DEFAULT (strftime('%Y-%m-%d %H:%M:%f', 'now', 'localtime')))"
     ' The table each database keeps its triggers in: the table each is on, its events and its body.
     Public Const TriggersColumns As String = "(name TEXT COLLATE NOCASE PRIMARY KEY, tbl TEXT COLLATE NOCASE, events TEXT, body TEXT)"
+    ' The table each database keeps its extended properties in (sys.extended_properties): class 1 an object's or its
+    ' column's (minor_id the column's id, else 0), class 3 the schema's.
+    Public Const ExtendedPropertiesColumns As String = "(class INTEGER, major_id INTEGER, minor_id INTEGER, name TEXT COLLATE NOCASE, value, PRIMARY KEY (class, major_id, minor_id, name))"
     Private Shared ReadOnly GenericSchemas As String() = {"system", "company"}
 
     Public Sub New(folder As String, systemDatabase As String)

@@ -103,6 +103,7 @@ Public Class SqlEngine
         _attached.Clear()
         Exec("CREATE TABLE IF NOT EXISTS main.__procedures " & DatabaseStore.ProceduresColumns)
         Exec("CREATE TABLE IF NOT EXISTS main.__triggers " & DatabaseStore.TriggersColumns)
+        Exec("CREATE TABLE IF NOT EXISTS main.__extended_properties " & DatabaseStore.ExtendedPropertiesColumns)
         CreateCatalogViews("main", "", name)
         CreateCatalogViews("temp", "tempdb$", "tempdb")
         ' The other databases are attached now, so that a statement inside a transaction can name them.
@@ -127,6 +128,7 @@ Public Class SqlEngine
         _attached(database) = schemaAlias
         Exec("CREATE TABLE IF NOT EXISTS """ & schemaAlias & """.__procedures " & DatabaseStore.ProceduresColumns)
         Exec("CREATE TABLE IF NOT EXISTS """ & schemaAlias & """.__triggers " & DatabaseStore.TriggersColumns)
+        Exec("CREATE TABLE IF NOT EXISTS """ & schemaAlias & """.__extended_properties " & DatabaseStore.ExtendedPropertiesColumns)
         CreateCatalogViews(schemaAlias, schemaAlias & "$", database)
     End Sub
 
@@ -136,8 +138,8 @@ Public Class SqlEngine
         Dim s As String = """" & schema & """"
         Dim triggers As String = If(schema = "temp", "SELECT NULL AS name, NULL AS rowid WHERE 0", "SELECT name, rowid FROM " & s & ".__triggers")
         Dim db As String = "'" & database.Replace("'", "''") & "'"
-        Dim objects As String = "SELECT m.name AS name, m.rowid AS id, CASE m.type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' WHEN 'trigger' THEN 'TR' ELSE 'K' END AS xtype FROM " & s & ".sqlite_master m WHERE m.name NOT LIKE 'sqlite%' AND m.name NOT IN ('__procedures', '__triggers') UNION ALL SELECT p.name, 1000000 + p.rowid, 'P' FROM (" & procedures & ") p UNION ALL SELECT g.name, 2000000 + g.rowid, 'TR' FROM (" & triggers & ") g"
-        Dim columns As String = "SELECT m.rowid AS id, m.name AS table_name, c.name AS name, c.type AS type, c.cid + 1 AS colid, c.""notnull"" AS nn, c.dflt_value AS dflt FROM " & s & ".sqlite_master m JOIN pragma_table_info(m.name, '" & schema & "') c WHERE m.type IN ('table','view') AND m.name NOT LIKE 'sqlite%' AND m.name NOT IN ('__procedures', '__triggers')"
+        Dim objects As String = "SELECT m.name AS name, m.rowid AS id, CASE m.type WHEN 'table' THEN 'U' WHEN 'view' THEN 'V' WHEN 'trigger' THEN 'TR' ELSE 'K' END AS xtype FROM " & s & ".sqlite_master m WHERE m.name NOT LIKE 'sqlite%' AND m.name NOT IN ('__procedures', '__triggers', '__extended_properties') UNION ALL SELECT p.name, 1000000 + p.rowid, 'P' FROM (" & procedures & ") p UNION ALL SELECT g.name, 2000000 + g.rowid, 'TR' FROM (" & triggers & ") g"
+        Dim columns As String = "SELECT m.rowid AS id, m.name AS table_name, c.name AS name, c.type AS type, c.cid + 1 AS colid, c.""notnull"" AS nn, c.dflt_value AS dflt FROM " & s & ".sqlite_master m JOIN pragma_table_info(m.name, '" & schema & "') c WHERE m.type IN ('table','view') AND m.name NOT LIKE 'sqlite%' AND m.name NOT IN ('__procedures', '__triggers', '__extended_properties')"
         ' A procedure's parameters are its columns in syscolumns (tsql_param reads them from its parameter list).
         Dim parameters As String = "SELECT 1000000 + p.rowid AS id, p.name AS table_name, tsql_param(p.params, n.n, 'name') AS name, tsql_param(p.params, n.n, 'type') AS type, n.n AS colid, 0 AS nn, NULL AS dflt, tsql_param(p.params, n.n, 'output') AS isout FROM (" & procedures & ") p JOIN (WITH RECURSIVE k(n) AS (SELECT 1 UNION ALL SELECT n + 1 FROM k WHERE n < 256) SELECT n FROM k) n ON tsql_param(p.params, n.n, 'name') IS NOT NULL"
         Dim typed As String = "SELECT c.*, t.xusertype, t.length AS typelength, CASE WHEN instr(c.type, '(') > 0 THEN CAST(substr(c.type, instr(c.type, '(') + 1) AS INTEGER) * CASE WHEN t.name IN ('nchar','nvarchar') THEN 2 ELSE 1 END END AS declared, t.name IN ('char','varchar','nchar','nvarchar','text','ntext','sysname') AS ischar FROM (SELECT *, 0 AS isout FROM (" & columns & ") UNION ALL " & parameters & ") c LEFT JOIN (" & SystemTypes & ") t ON t.name = lower(trim(CASE WHEN instr(c.type, '(') > 0 THEN substr(c.type, 1, instr(c.type, '(') - 1) ELSE c.type END))"
@@ -151,7 +153,7 @@ Public Class SqlEngine
             {"sys_procedures", "SELECT name, 1000000 + rowid AS object_id, 1 AS schema_id, 'P' AS type, 'SQL_STORED_PROCEDURE' AS type_desc, modified AS create_date, modified AS modify_date, 0 AS is_ms_shipped FROM (" & procedures & ")"},
             {"sys_views", "SELECT name, id AS object_id, 1 AS schema_id, 'V' AS type, 'VIEW' AS type_desc, NULL AS create_date, NULL AS modify_date, 0 AS is_ms_shipped FROM (" & objects & ") WHERE xtype = 'V'"},
             {"sys_sql_modules", "SELECT 1000000 + rowid AS object_id, 'CREATE PROCEDURE ' || name || ' ' || IFNULL(params, '') || ' AS ' || body AS definition FROM (" & procedures & ") UNION ALL SELECT rowid, sql FROM " & s & ".sqlite_master WHERE type = 'view'"},
-            {"sys_extended_properties", "SELECT 1 AS class, NULL AS major_id, 0 AS minor_id, NULL AS name, NULL AS value WHERE 0"},
+            {"sys_extended_properties", If(schema = "temp", "SELECT 1 AS class, NULL AS major_id, 0 AS minor_id, NULL AS name, NULL AS value WHERE 0", "SELECT class, major_id, minor_id, name, value FROM " & s & ".__extended_properties")},
             {"sys_dm_exec_cached_plans", "SELECT NULL AS plan_handle, NULL AS objid WHERE 0"},
             {"sys_columns", "SELECT id AS object_id, name, colid AS column_id, CASE nn WHEN 1 THEN 0 ELSE 1 END AS is_nullable FROM (" & columns & ")"},
             {"INFORMATION_SCHEMA_TABLES", "SELECT " & db & " AS TABLE_CATALOG, 'dbo' AS TABLE_SCHEMA, name AS TABLE_NAME, CASE xtype WHEN 'V' THEN 'VIEW' ELSE 'BASE TABLE' END AS TABLE_TYPE FROM (" & objects & ") WHERE xtype IN ('U','V')"},
@@ -619,6 +621,12 @@ Public Class SqlEngine
             outputs = values
             Return 0
         End If
+        Dim verb As String = {"add", "update", "drop"}.FirstOrDefault(Function(v) name.Equals("sp_" & v & "extendedproperty", StringComparison.OrdinalIgnoreCase))
+        If verb IsNot Nothing Then
+            ExtendedProperty(verb, args)
+            outputs = New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
+            Return 0
+        End If
         Dim table As String = "__procedures"
         If parts.Count >= 3 AndAlso parts(0) <> "" Then
             Dim schema As String = SchemaOf(parts(0))
@@ -680,6 +688,44 @@ Public Class SqlEngine
         outputs = vars
         Return result
     End Function
+
+    ''' <summary>
+    ''' sp_addextendedproperty, sp_updateextendedproperty, sp_dropextendedproperty (arguments by name or by place): a
+    ''' property of the current database's table, view or procedure (level 1), of its column or parameter (level 2), or
+    ''' of the schema (level 0 only), as sys.extended_properties lists it.
+    ''' </summary>
+    Private Sub ExtendedProperty(verb As String, args As List(Of KeyValuePair(Of String, Object)))
+        Dim places As New List(Of String) From {"@name", "@value", "@level0type", "@level0name", "@level1type", "@level1name", "@level2type", "@level2name"}
+        If verb = "drop" Then places.Remove("@value")
+        Dim given As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+        For k As Integer = 0 To args.Count - 1
+            Dim key As String = If(args(k).Key <> "", args(k).Key, If(k < places.Count, places(k), ""))
+            If args(k).Value IsNot Nothing AndAlso Not IsDBNull(args(k).Value) Then given(key) = Convert.ToString(args(k).Value)
+        Next
+        Dim arg = Function(key As String) If(given.ContainsKey(key), given(key), Nothing)
+        Dim kinds As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {{"TABLE", "U"}, {"VIEW", "V"}, {"PROCEDURE", "P"}}
+        Dim objectName As String = If(arg("@level1name"), arg("@level0name"))
+        Dim cls As Integer = If(arg("@level1type") Is Nothing, 3, 1)
+        Dim major As Object = 1 ' the schema dbo
+        Dim minor As Object = 0
+        If cls = 1 Then
+            major = If(kinds.ContainsKey(arg("@level1type")), Scalar(Tokenize("SELECT id FROM ""sysobjects"" WHERE name = " & Token.Literal(If(objectName, "")).Text & " AND xtype = " & Token.Literal(kinds(arg("@level1type"))).Text)), DBNull.Value)
+            If arg("@level2type") IsNot Nothing AndAlso Not IsDBNull(major) Then minor = Scalar(Tokenize("SELECT colid FROM ""syscolumns"" WHERE id = " & major.ToString() & " AND name = " & Token.Literal(If(arg("@level2name"), "")).Text))
+        End If
+        If IsDBNull(major) OrElse IsDBNull(minor) Then Throw New SqlError(15135, "Object is invalid. Extended properties are not permitted on '" & objectName & "', or the object does not exist.")
+        Dim where As String = " WHERE class = " & cls & " AND major_id = " & major.ToString() & " AND minor_id = " & minor.ToString() & " AND name = " & Token.Literal(If(arg("@name"), "")).Text
+        Dim exists As Boolean = Query(Tokenize("SELECT 1 FROM __extended_properties" & where), False).Rows.Count > 0
+        If verb = "add" AndAlso exists Then Throw New SqlError(15233, "Property cannot be added. Property '" & arg("@name") & "' already exists for '" & objectName & "'.")
+        If verb <> "add" AndAlso Not exists Then Throw New SqlError(15217, "Property cannot be updated or deleted. Property '" & arg("@name") & "' does not exist for '" & objectName & "'.")
+        Dim value As String = If(arg("@value") Is Nothing, "NULL", Token.Literal(arg("@value")).Text)
+        If verb = "add" Then
+            Query(Tokenize("INSERT INTO __extended_properties (class, major_id, minor_id, name, value) VALUES (" & cls & ", " & major.ToString() & ", " & minor.ToString() & ", " & Token.Literal(If(arg("@name"), "")).Text & ", " & value & ")"), False)
+        ElseIf verb = "update" Then
+            Query(Tokenize("UPDATE __extended_properties SET value = " & value & where), False)
+        Else
+            Query(Tokenize("DELETE FROM __extended_properties" & where), False)
+        End If
+    End Sub
 
     ''' <summary>EXEC proc args, EXEC @r = proc args, EXEC (sql text).</summary>
     Private Sub ExecStatement(t As List(Of Token), sink As TokenSink)

@@ -238,9 +238,11 @@ Public Module SqlRewriter
     End Sub
 
     ''' <summary>
-    ''' OBJECT_DEFINITION(id) reads the object's text from sys.sql_modules; fn_listextendedproperty(...) lists the
-    ''' extended properties, of which this server keeps none (sys.extended_properties is empty); OBJECTPROPERTY(id,
-    ''' 'IsTrigger'|'IsProcedure') is 1 when the current database's object of that id is of that kind, else 0.
+    ''' OBJECT_DEFINITION(id) reads the object's text from sys.sql_modules; fn_listextendedproperty(name, level0type,
+    ''' level0name, level1type, level1name, level2type, level2name) lists the properties of that name (any name for NULL
+    ''' or default) of the current database's object named at level 1, or of its column or parameter named at level 2;
+    ''' OBJECTPROPERTY(id, 'IsTrigger'|'IsProcedure') is 1 when the current database's object of that id is of that
+    ''' kind, else 0.
     ''' </summary>
     Private Sub ReplaceCatalogFunctions(t As List(Of Token))
         Dim kinds As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase) From {{"IsTrigger", "TR"}, {"IsProcedure", "P"}}
@@ -258,7 +260,13 @@ Public Module SqlRewriter
                 repl.AddRange(t.GetRange(i + 2, close - i - 2))
                 repl.AddRange(Tokenize("))"))
             Else
-                repl = Tokenize("(SELECT NULL AS objtype, NULL AS objname, name, value FROM ""sys_extended_properties"")")
+                Dim args As List(Of List(Of Token)) = SplitCommas(t, i + 2, close)
+                Dim arg = Function(k As Integer) If(k >= args.Count OrElse (args(k).Count = 1 AndAlso args(k)(0).IsWord("default")), Tokenize("NULL"), args(k).Select(Function(x) New Token(x.Kind, x.Text)).ToList())
+                repl = Tokenize("(SELECT NULL AS objtype, NULL AS objname, name, value FROM ""sys_extended_properties"" WHERE class = 1 AND (")
+                repl.AddRange(arg(0)) : repl.AddRange(Tokenize(" IS NULL OR name = ")) : repl.AddRange(arg(0))
+                repl.AddRange(Tokenize(") AND major_id = (SELECT id FROM ""sysobjects"" WHERE name = ")) : repl.AddRange(arg(4))
+                repl.AddRange(Tokenize(") AND minor_id = IFNULL((SELECT colid FROM ""syscolumns"" WHERE id = major_id AND name = ")) : repl.AddRange(arg(6))
+                repl.AddRange(Tokenize("), 0))"))
             End If
             repl(0).SpaceBefore = t(i).SpaceBefore
             t.RemoveRange(i, close - i + 1)
