@@ -431,13 +431,16 @@ Public Class frmLabelPrinting
 
 
     ''' <summary>
-    ''' Picking a listed document reloads the grid at once.
+    ''' Picking a listed document reloads the grid at once; when ClearSelection empties the box, no
+    ''' document is selected and nothing is loaded.
     ''' </summary>
     Private Sub cmbInvTransaction_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbInvTransaction.SelectedIndexChanged
+        If cmbInvTransaction.SelectedItem Is Nothing Then Exit Sub
         ManageLabels("ItemTransaction", cmbInvTransaction.SelectedItem.ToString)
     End Sub
 
     Private Sub cmbReceivingTransaction_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbReceivingTransaction.SelectedIndexChanged
+        If cmbReceivingTransaction.SelectedItem Is Nothing Then Exit Sub
         ManageLabels("Receiving", cmbReceivingTransaction.SelectedItem.ToString)
     End Sub
 
