@@ -95,7 +95,7 @@ Public Class frmTGPRemoteControlUserConfig
     Sub SetTGPRemoteButtons()
         Try
             Dim msg As String = "'TGPRemote' dictionary variable is currently"
-            If DictionaryAddIn.FlagsSuppressed Then
+            If Not DictionaryAddIn.FlagsSuppressed Then
                 msg += " set to TRUE"
             Else
                 msg += " set to FALSE."
@@ -112,7 +112,7 @@ Public Class frmTGPRemoteControlUserConfig
                 End If
             End If
             lblTGPRStatus.Text = msg
-            If DictionaryAddIn.FlagsSuppressed Then
+            If Not DictionaryAddIn.FlagsSuppressed Then
                 btnTGPRemoteE.BackColor = SystemColors.ControlLight
                 btnTGPRemoteE.ForeColor = Color.Green
                 btnTGPRemoteE.Text = "Already TRUE"
