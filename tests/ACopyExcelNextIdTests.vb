@@ -58,7 +58,7 @@ Public Class ACopyExcelNextIdTests
 
     ''' <summary>
     ''' Save to Excel on Inventory Transaction Entry writes the adjustment's lines to the file, and the menu handler ends
-    ''' though no program here opens the saved file, also after a missing document's failed export.
+    ''' though no program here opens the saved file; a missing document's failed export shows its message and opens no file.
     ''' </summary>
     <Fact>
     Public Sub SaveToExcelOnAnInventoryAdjustmentWritesItsLinesToTheFile()
@@ -67,8 +67,8 @@ Public Class ACopyExcelNextIdTests
         Try
             window.IvDocumentType.Value = 1
             window.IvDocumentNumber.Value = "IADJ9999"
-            ' (the failed export ends as the first commit has it: its message, then no file name to open)
-            Assert.Throws(Of InvalidOperationException)(Function() AMenuItems.Run(TGP.CO_tn_frmInvTran, "Save to Excel", saveAs:=file))
+            Dim failed = AMenuItems.Run(TGP.CO_tn_frmInvTran, "Save to Excel", saveAs:=file)
+            Assert.True(failed.Count = 1, String.Join(" ~ ", failed))
             window.IvDocumentNumber.Value = "IADJ0001"
             Dim messages = AMenuItems.Run(TGP.CO_tn_frmInvTran, "Save to Excel", saveAs:=file, reconnect:=False)
 

@@ -45,6 +45,7 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
         Dim ImgData As Byte()
         Dim imag As Image
         Dim msImg As MemoryStream
+        Dim bSaved As Boolean
 
         Try
 
@@ -392,6 +393,7 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
                 ' SaveChanges is True, so the workbook is written again to the path just used.
                 xlBk.Close(True, misValue, misValue)
                 xlApp.Quit()
+                bSaved = True
 
             Catch err As Exception
                 Dim myResponse As System.Windows.Forms.DialogResult
@@ -414,9 +416,10 @@ Partial Public Class CO_advTitaniumGP_tgpReportGeneration
             If System.IO.File.Exists(sImageFile) = True Then
                 System.IO.File.Delete(sImageFile)
             End If
+            ' After a failure of the inner Try (its message shown) there is no saved file to open.
+            If bSaved = False Then Exit Sub
             Dim psInfo As System.Diagnostics.Process
-            ' This runs even when the inner Try failed. It opens whatever name the dialog holds
-            ' with the program associated with its extension.
+            ' Opens the saved file with the program associated with its extension.
             Try
                 psInfo = Diagnostics.Process.Start(sf.FileName)
             Catch ex As System.ComponentModel.Win32Exception
