@@ -99,15 +99,18 @@ Partial Friend Class FormEventHandlers
                 ' value from ending the SQL literal early. The sender's property is read
                 ' late-bound by name.
                 cmd.CommandText = StringTable.ReadString(780967) & DictionaryAddIn.WoEntryWindow.ManufactureOrder.Value.ToString.Replace("'", "''") & StringTable.ReadString(781251) & CallByName(sender, StringTable.ReadString(111830), CallType.Get).ToString.Replace("'", "''") & StringTable.ReadString(121241)
-                ' The command must run first; if it throws, the catch skips the panel reload and
-                ' the status text below. The affected-row count is not checked.
+                ' The command must run first; if it throws, the catch shows the error and skips the
+                ' panel reload and the status text below. The affected-row count is not checked.
                 Dim rowsUpdated As Integer = cmd.ExecuteNonQuery()
                 ' This is the only call here that passes True to OpenSpecs, and it runs only after
                 ' the update command.
                 OpenSpecs(DictionaryAddIn.ManufactureOrderElastic, True, DictionaryAddIn.WoEntryWindow.ManufactureOrder.Value.ToString, DictionaryAddIn.WoEntryWindow.ItemNumber.Value.ToString, "", "", "", "", "")
-                DictionaryAddIn.ManufactureOrderElastic.lElasticStatus.Text = StringTable.ReadString(780942)
+                ' As OpenSpecs leaves a panel that isn't open alone, the status is written only to an
+                ' open one, so a saved update shows no error.
+                If DictionaryAddIn.ManufactureOrderElastic IsNot Nothing Then DictionaryAddIn.ManufactureOrderElastic.lElasticStatus.Text = StringTable.ReadString(780942)
             End If
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
