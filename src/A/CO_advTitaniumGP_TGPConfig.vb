@@ -107,6 +107,11 @@ Public Class CO_advTitaniumGP_TGPConfig
             ' the long loop starts.
             Application.DoEvents()
 
+            ' The procedures below are created with these options. They are set on the session in a
+            ' batch of their own, as CREATE PROCEDURE must be the first statement of its batch.
+            CO_SQLCommand.CommandText = "SET ANSI_NULLS ON SET QUOTED_IDENTIFIER OFF"
+            CO_SQLCommand.ExecuteNonQuery()
+
             For Each CO_BusinessModule In CO_SQLObjects2
                 If CO_BusinessModule.Trim = "" Then
                     Exit For
@@ -176,8 +181,6 @@ Public Class CO_advTitaniumGP_TGPConfig
                 ' message, which covers the primary-key text as well. Rows whose message is NULL
                 ' match neither test and are left alone.
                 CO_SQLObjects(Y) = "/****** Object  StoredProcedure [dbo].[adv_" & CO_BMNote & "_Sync]    Script Date: 11/25/2009 18:19:05 ******/ " _
-& "SET ANSI_NULLS ON " _
-& "SET QUOTED_IDENTIFIER OFF " _
 & "CREATE PROCEDURE [dbo].[adv_" & CO_BMId & "_Sync] " _
 & "AS " _
 & "SET LOCK_TIMEOUT 0 " _
@@ -192,8 +195,6 @@ Public Class CO_advTitaniumGP_TGPConfig
                 Y = Y + 1
 
                 CO_SQLObjects(Y) = "/****** Object  StoredProcedure [dbo].[adv_" & CO_BMNote & "AUD_Sync]    Script Date: 11/25/2009 18:19:05 ******/ " _
-& "SET ANSI_NULLS ON " _
-& "SET QUOTED_IDENTIFIER OFF " _
 & "CREATE PROCEDURE [dbo].[adv_" & CO_BMId & "AUD_Sync] " _
 & "AS " _
 & "SET LOCK_TIMEOUT 0 " _
@@ -210,8 +211,6 @@ Public Class CO_advTitaniumGP_TGPConfig
                 ' The _Del procedures remove only rows whose message is exactly ''. Rows holding
                 ' any message or NULL stay, and all of them are limited to CMPANYID '0'.
                 CO_SQLObjects(Y + 0) = "/****** Object  StoredProcedure [dbo].[adv_" & CO_BMNote & "AUD_Del]    Script Date: 11/25/2009 18:19:05 ******/ " _
-& "SET ANSI_NULLS ON " _
-& "SET QUOTED_IDENTIFIER OFF " _
 & "CREATE PROCEDURE [dbo].[adv_" & CO_BMId & "AUD_Del] " _
 & "AS " _
 & "SET LOCK_TIMEOUT 0 " _
@@ -221,8 +220,6 @@ Public Class CO_advTitaniumGP_TGPConfig
 & "ERRORMESSAGE = '' and CMPANYID = '0' " _
 & "END"
                 CO_SQLObjects(Y + 1) = "/****** Object  StoredProcedure [dbo].[adv_" & CO_BMNote & "_Del]    Script Date: 11/25/2009 18:19:05 ******/ " _
-& "SET ANSI_NULLS ON " _
-& "SET QUOTED_IDENTIFIER OFF " _
 & "CREATE PROCEDURE [dbo].[adv_" & CO_BMId & "_Del] " _
 & "AS " _
 & "SET LOCK_TIMEOUT 0 " _
@@ -231,8 +228,6 @@ Public Class CO_advTitaniumGP_TGPConfig
 & "WHERE ERRORMESSAGE = '' and CMPANYID = '0' " _
 & "END"
                 CO_SQLObjects(Y + 2) = "/****** Object  StoredProcedure [dbo].[adv_" & CO_BMNote & "_Count_AUD]    Script Date: 11/25/2009 18:19:05 ******/ " _
-& "SET ANSI_NULLS ON " _
-& "SET QUOTED_IDENTIFIER OFF " _
 & "CREATE PROCEDURE [dbo].[adv_" & CO_BMId & "_Count_AUD] " _
 & "@O_Count int output " _
 & "AS " _
@@ -285,8 +280,6 @@ Public Class CO_advTitaniumGP_TGPConfig
                 Y = Y + 6
 
                 CO_SQLObjects(Y) = "/****** Object  StoredProcedure [dbo].[adv_" & CO_BMNote & "_Cleanup]    Script Date: 11/25/2009 18:19:05 ******/ " _
-& "SET ANSI_NULLS ON " _
-& "SET QUOTED_IDENTIFIER OFF " _
 & "CREATE PROCEDURE [dbo].[adv_" & CO_BMId & "_Cleanup] " _
 & "AS " _
 & "SET LOCK_TIMEOUT 0 " _
@@ -297,8 +290,6 @@ Public Class CO_advTitaniumGP_TGPConfig
 & "END"
 
                 CO_SQLObjects(Y + 1) = "/****** Object  StoredProcedure [dbo].[adv_" & CO_BMNote & "AUD_Cleanup]    Script Date: 11/25/2009 18:19:05 ******/ " _
-& "SET ANSI_NULLS ON " _
-& "SET QUOTED_IDENTIFIER OFF " _
 & "CREATE PROCEDURE [dbo].[adv_" & CO_BMId & "AUD_Cleanup] " _
 & "AS " _
 & "SET LOCK_TIMEOUT 0 " _
@@ -374,8 +365,6 @@ Public Class CO_advTitaniumGP_TGPConfig
                     ' Resets rows flagged by the trigger once ROWCNT is non-zero. SQL Server
                     ' converts '' to 0 for the int ERRORCODE column.
                     CO_SQLObjects(Y) = "/****** Object  StoredProcedure [dbo].[adv_" & CO_BMNote & "_Sync_" & CO_C2Note & "]    Script Date: 11/25/2009 18:19:05 ******/ " _
-                    & "SET ANSI_NULLS ON " _
-                    & "SET QUOTED_IDENTIFIER OFF " _
                         & "CREATE PROCEDURE [dbo].[adv_" & CO_BMId & "_Sync_" & CO_C2Id & "] " _
                     & "AS " _
                     & "SET LOCK_TIMEOUT 0 " _
@@ -392,8 +381,6 @@ Public Class CO_advTitaniumGP_TGPConfig
                     ' Removes flagged rows, but only those belonging to the current company
                     ' CO_FromCompany, even though the procedure is named after the list entry.
                     CO_SQLObjects(Y) = "/****** Object  StoredProcedure [dbo].[adv_" & CO_BMNote & "_Cleanup_" & CO_C2Note & "]    Script Date: 11/25/2009 18:19:05 ******/ " _
-                    & "SET ANSI_NULLS ON " _
-                    & "SET QUOTED_IDENTIFIER OFF " _
                         & "CREATE PROCEDURE [dbo].[adv_" & CO_BMId & "_Cleanup_" & CO_C2Id & "] " _
                         & "AS " _
                         & "SET LOCK_TIMEOUT 0 " _
@@ -411,8 +398,6 @@ Public Class CO_advTitaniumGP_TGPConfig
                 ' Cleanup procedure named after the current company and joined to its DYNAMICS
                 ' table. It is created once per module after the per-entry objects.
                 CO_SQLObjects(Y) = "/****** Object  StoredProcedure [dbo].[adv_" & CO_BMNote & "_Cleanup_" & CO_FromCompany & "]    Script Date: 11/26/2009 08:35:43 ******/ " _
-                & "SET ANSI_NULLS ON " _
-                & "SET QUOTED_IDENTIFIER OFF " _
                     & "CREATE PROCEDURE [dbo].[adv_" & CO_BMId & "_Cleanup_" & CO_FromCompany & "] " _
                 & "AS " _
                 & "SET LOCK_TIMEOUT 0 " _

@@ -282,6 +282,11 @@ Public Class SqlEngine
             Return st
         End If
         If first.IsWord("CREATE", "ALTER") AndAlso i + 1 < t.Count AndAlso t(i + 1).IsWord("PROCEDURE", "PROC", "FUNCTION", "TRIGGER", "VIEW") Then
+            ' As SQL Server, such a statement runs only as the first of its batch (comments aside).
+            If t.Take(i).Any(Function(x) Not x.IsSym(";")) Then
+                Dim kind As String = If(t(i + 1).IsWord("PROC"), "PROCEDURE", t(i + 1).Text.ToUpperInvariant())
+                Throw New SqlError(111, "'" & If(kind = "PROCEDURE", "CREATE/ALTER", first.Text.ToUpperInvariant()) & " " & kind & "' must be the first statement in a query batch.")
+            End If
             Dim all As New Statement With {.Tokens = t.GetRange(i, t.Count - i)}
             i = t.Count
             Return all
