@@ -89,6 +89,24 @@ Public Class AControlDeskTests
     End Sub
 
     <Fact>
+    Public Sub EnableSearchAndTheSwitchListKeepTheirOwnValues()
+        AFormsTests.OnWindowThread(Sub()
+                                       Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                           desk.Show()
+                                           desk.CO_lvConfig.Items("146313").Checked = True
+                                           desk.CO_chkEnableSearch.Checked = False
+                                           desk.Close()
+                                       End Using
+                                       Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                           desk.Show()
+                                           Assert.True(desk.CO_lvConfig.Items("146313").Checked)
+                                           Assert.False(desk.CO_chkEnableSearch.Checked)
+                                           desk.Hide()
+                                       End Using
+                                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PreferencesAreReadAfterTheInstallationCheckOfEachCompanySwitch()
         Dim company = Microsoft.Dexterity.Applications.Dynamics.Globals.IntercompanyId
         Dim switchCompany = Microsoft.Dexterity.Applications.Dynamics.Forms.SwitchCompany

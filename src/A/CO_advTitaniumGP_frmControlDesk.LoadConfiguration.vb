@@ -63,7 +63,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
 
         ' For the whole system.
         CO_chkTitaniumGP.Checked = CO_ReadConfig("TITANIUMGP", "", "TRUE") = "TRUE"
-        CO_chkEnableSearch.Checked = CO_ReadConfig("146313", "", "FALSE") = "TRUE"
+        CO_chkEnableSearch.Checked = CO_ReadConfig("ENABLESEARCH", "", "FALSE") = "TRUE"
         CO_txtSaveToExcelLoc.Text = CO_ReadConfig("3305862", "", "")
         CO_chkPerformUpdate.Checked = CO_ReadConfig("156197", "", "FALSE") = "TRUE"
         CO_txtNewDLLLocation.Text = CO_ReadConfig("156230", "", CO_advTitaniumGP_TitaniumGP.CO_tgpUpdateLocation)

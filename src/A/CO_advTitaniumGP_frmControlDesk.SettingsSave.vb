@@ -165,7 +165,7 @@ Partial Public Class CO_advTitaniumGP_frmControlDesk
                         CompName = ""
                         CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig(TitaniumGP, CompName, "", IIf(CO_lvConfig.Items("146313").Checked = True, "TRUE", "FALSE"), True)
 
-                        TitaniumGP = "146313"
+                        TitaniumGP = "ENABLESEARCH"
                         ' Company Name
                         CompName = ""
                         CO_advTitaniumGP_tgpFunctions.CO_tgpSaveConfig(TitaniumGP, CompName, "", IIf(CO_chkEnableSearch.Checked = True, "TRUE", "FALSE"), True)
