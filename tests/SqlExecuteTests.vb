@@ -240,6 +240,26 @@ Public Class SqlExecuteTests
                        End Sub)
     End Sub
 
+    ''' <summary>A procedure with a description in the session's #VSASV table shows that description.</summary>
+    <Fact>
+    Public Sub AChosenProceduresDescriptionIsShown()
+        A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True
+        AFormsTests.OnWindowThread(Sub()
+                           Dim name As String = CreateProcedure("SELECT ITEMNMBR FROM {t}")
+                           Using cmd As New SqlCommand("CREATE TABLE #VSASV (NomeApplicazione varchar(128), VB varchar(100))", A.CO_advTitaniumGP_TitaniumGP.CO_sConn)
+                               cmd.ExecuteNonQuery()
+                               cmd.CommandText = "INSERT INTO #VSASV (NomeApplicazione, VB) VALUES ('" & name & "', 'Lists the items')"
+                               cmd.ExecuteNonQuery()
+                           End Using
+                           Using form As New A.CO_advTitaniumGP_frmSQLExecute
+                               ShowForm(form)
+                               ChooseProcedure(form, name)
+                               Assert.Equal("Description: Lists the items", form.CO_lblSPDescription.Text)
+                               form.Hide()
+                           End Using
+                       End Sub)
+    End Sub
+
     <Fact>
     Public Sub AStatementWithASyntaxErrorShowsTheServersMessageInTheResults()
         A.CO_advTitaniumGP_TitaniumGP.CO_InWebClient = True

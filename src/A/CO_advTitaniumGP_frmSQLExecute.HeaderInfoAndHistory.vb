@@ -146,7 +146,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLExecute
             m_rsSelect = m_cmdSelect.ExecuteReader()
 
             If m_rsSelect.Read Then
-                CO_lblSPDescription.Text = "Description: " + m_rsSelect.Item("Modified Date")
+                CO_lblSPDescription.Text = "Description: " + m_rsSelect.Item("VB")
 
             Else
                 CO_lblSPDescription.Text = "No Information Found"
