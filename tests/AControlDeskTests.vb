@@ -238,6 +238,31 @@ Public Class AControlDeskTests
     End Sub
 
     <Fact>
+    Public Sub SecurityUnmarkAfterMarkLeavesOneUnmarkedRow()
+        Dim db As String = A.CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase
+        Scalar("DELETE FROM " & db & ".dbo.CO_advTGPUserSecurity")
+        Scalar("DELETE FROM " & db & ".dbo.CO_advTGPRolesProcs")
+        Scalar("INSERT INTO " & db & ".dbo.CO_advTGPRolesProcs (ROLEID, USERROLEDESC) VALUES (7, 'PAYROLL')")
+        AFormsTests.OnWindowThread(Sub()
+                                       Using desk As New A.CO_advTitaniumGP_frmControlDesk
+                                           desk.Show()
+                                           desk.CO_btnDash.PerformClick()
+                                           desk.CO_btnDisableUsers.PerformClick()
+                                           Dim security = Opened(Of A.CO_advTitaniumGP_frmTGPSecurity)()
+                                           security.CO_btnMark.PerformClick()
+                                           security.CO_btnUnmark.PerformClick()
+                                           security.Close()
+                                           desk.CO_btnDisableUsers.PerformClick()
+                                           security = Opened(Of A.CO_advTitaniumGP_frmTGPSecurity)()
+                                           Dim row = security.CO_dgvExecSecurity.Rows.Cast(Of Windows.Forms.DataGridViewRow)().Single(Function(r) Not r.IsNewRow)
+                                           Assert.Equal("", CStr(row.Cells("CO_EXECUTE_AUTH").Value))
+                                           security.Close()
+                                           desk.Hide()
+                                       End Using
+                                   End Sub)
+    End Sub
+
+    <Fact>
     Public Sub LicenceDownloadIsRefusedByTheServices()
         Scalar("INSERT INTO TitaniumGPSecurity..CO00100 (CO_sLicName, CO_SN, CO_Expires, CO_nUsers) VALUES ('Site', 'KEY-ON-FILE', '', 1)")
         WithServices(Sub(mail)

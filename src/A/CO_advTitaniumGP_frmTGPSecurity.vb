@@ -201,8 +201,9 @@ Partial Public Class CO_advTitaniumGP_frmTGPSecurity
                         ' Must close before the INSERT runs on the same connection.
                         CO_sqlReader.Close()
 
-                        ' insert the records
-                        CO_sqlString = "INSERT INTO " & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & ".dbo.[CO_advTGPUserSecurity] " & _
+                        ' insert the records, in place of the role's records this window wrote before
+                        CO_sqlString = "DELETE FROM " & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & ".dbo.[CO_advTGPUserSecurity] WHERE [ROLEID] = @ROLEID AND [WINUSER_ID] IS NULL; " & _
+                                       "INSERT INTO " & CO_advTitaniumGP_TitaniumGP.CO_TGPSystemDatabase & ".dbo.[CO_advTGPUserSecurity] " & _
                                        "( [EXECUTE_AUTH], [ROLEID] ) VALUES ( @ITEM, @ROLEID ) "
                         ' @ROLEID holds the role id the lookup read.
                         CO_sqlCmd.Parameters.AddWithValue("@ITEM", CO_item)
@@ -210,8 +211,8 @@ Partial Public Class CO_advTitaniumGP_frmTGPSecurity
                         CO_sqlCmd.Connection = CO_advTitaniumGP_TitaniumGP.CO_sConn
                         CO_sqlCmd.CommandType = CommandType.Text
                         CO_sqlCmd.CommandText = CO_sqlString
-                        ' Every change adds a new record. Nothing here updates or removes earlier
-                        ' ones.
+                        ' Every change replaces the role's earlier record; records of a user
+                        ' (WINUSER_ID set) stay.
                         Dim CO_count As Integer = CO_sqlCmd.ExecuteNonQuery()
                     End If
                 Catch CO_err As Exception
