@@ -129,7 +129,7 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
             CO_tvScripts.ExpandAll()
             reader.Close()
             ' Procedures with no cached plan still appear, with a NULL plan_handle. A procedure
-            ' with several cached plans appears once per plan.
+            ' with several cached plans comes once per plan and is listed once.
             sql = "SELECT plan_handle, name " + vbCrLf + _
                 "FROM sys.procedures p " + vbCrLf + _
                 "LEFT JOIN sys.dm_exec_cached_plans c " + vbCrLf + _
@@ -144,11 +144,11 @@ Partial Public Class CO_advTitaniumGP_frmSQLLibrary
             While reader.Read = True
                 ' Every procedure is listed, but only privileged users get the names in
                 ' CO_cmbSecurity.
-                CO_lbActiveSPs.Items.Add(reader("name"))
+                If Not CO_lbActiveSPs.Items.Contains(reader("name")) Then CO_lbActiveSPs.Items.Add(reader("name"))
                 If Dynamics.Globals.PowerUser.Value = True Or _
                   Dynamics.Globals.SqlSaUser.Value = True Or _
                   CO_advTitaniumGP_TitaniumGP.CO_IsSysAdmin = True Then
-                    CO_cmbSecurity.Items.Add(reader("name"))
+                    If Not CO_cmbSecurity.Items.Contains(reader("name")) Then CO_cmbSecurity.Items.Add(reader("name"))
                 End If
             End While
             reader.Close()
