@@ -326,9 +326,11 @@ Public Class AControlDeskTests
                                        End Using
                                    End Sub)
         Assert.Equal(24L, CLng(Scalar("SELECT JobCode FROM CO00302 WHERE JobType = 'CS'")))
-        Dim text As String = IO.Directory.GetFiles(IO.Path.Combine(IO.Path.GetTempPath(), "Excel"), "*.csv").Select(Function(f) IO.File.ReadAllText(f)).Last(Function(t) t.Contains("Log: CO_Input Log"))
+        Dim text As String = IO.Directory.GetFiles(IO.Path.Combine(IO.Path.GetTempPath(), "Excel"), "*.csv").OrderBy(Function(f) IO.File.GetLastWriteTimeUtc(f)).Select(Function(f) IO.File.ReadAllText(f)).Last(Function(t) t.Contains("Log: CO_Input Log"))
         Assert.Contains("AARONFIT0001", text)
         Assert.Contains("Chicago", text)
+        ' the log's details stand above the row of the grid's column names, not over it
+        Assert.InRange(text.IndexOf(",Field,Value"), text.IndexOf("Log: CO_Input Log"), Integer.MaxValue)
     End Sub
 
     <Fact>

@@ -153,11 +153,11 @@ Namespace A
                         End If
                     Next
 
-                    xlSheet.Cells.Item(CO_FIX_INT_02, CO_TRUE_INT) = Dynamics.Globals.CompanyName.Value.ToString.Trim
-                    xlSheet.Cells.Item(CO_FIX_INT_02, CO_FIX_INT_02) = CO_CompanyName_CONST & logName & CO_LINBRK & CO_UserComments_CONST & CO_lblProcess.Text & CO_LINBRK & CO_lblProgram.Text
-                    xlSheet.Cells.Item(CO_FIX_INT_02, CO_FIX_INT_03) = CO_Error_Page_CONST & _
+                    xlSheet.Cells.Item(CO_TRUE_INT, CO_TRUE_INT) = Dynamics.Globals.CompanyName.Value.ToString.Trim
+                    xlSheet.Cells.Item(CO_TRUE_INT, CO_FIX_INT_02) = CO_CompanyName_CONST & logName & CO_LINBRK & CO_UserComments_CONST & CO_lblProcess.Text & CO_LINBRK & CO_lblProgram.Text
+                    xlSheet.Cells.Item(CO_TRUE_INT, CO_FIX_INT_03) = CO_Error_Page_CONST & _
                                                                         Now.ToLongDateString() & CO_EMPTY_STRING_CONST & Now.ToLongTimeString()
-                    xlSheet.Cells.Item(CO_FIX_INT_02, CO_FIX_INT_04) = CO_UserID_CONST & CO_lblUserID.Text & CO_TRAN_DATE_CONST & CO_lblDate.Text & CO_TRAN_TIME_CONST & CO_lblTime.Text & CO_EventLog_CONST & CO_lblEventID.Text
+                    xlSheet.Cells.Item(CO_TRUE_INT, CO_FIX_INT_04) = CO_UserID_CONST & CO_lblUserID.Text & CO_TRAN_DATE_CONST & CO_lblDate.Text & CO_TRAN_TIME_CONST & CO_lblTime.Text & CO_EventLog_CONST & CO_lblEventID.Text
 
                     xlSheet.Range(CO_A_CONST, CO_A_CONST).Font.Bold = CBool(CO_TRUE_INT)
 
