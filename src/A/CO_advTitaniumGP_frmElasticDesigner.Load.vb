@@ -414,6 +414,7 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             CO_tsStatusBar.Text = CO_sReady
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, CO_sTitaniumServicesTitle, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
