@@ -354,6 +354,33 @@ Public Class AElasticEventsTests
     End Sub
 
     ''' <summary>
+    ''' Collections Management's extension window closes with its host window while Site Maintenance's close is
+    ''' cancelled, and that cancel stays for Site Maintenance.
+    ''' </summary>
+    <Fact>
+    Public Sub ClosingCollectionsManagementLeavesSiteMaintenancesCloseCancel()
+        AFormsTests.OnWindowThread(Sub()
+                                       Try
+                                           TGP.CO_EnabledElastic = True : TGP.CO_rFeatureElastic = True : TGP.CO_tgpCollections = True
+                                           TGP.CO_TurnOnCollections()
+                                           TGP.CO_tnCollectMgtWindow.Open()
+                                           Microsoft.Dexterity.Bridge.HostRegistry.MenuItems.Last(Function(m) m.Form Is TGP.CO_tn_frmCollectMgt).Run()
+                                           Assert.NotNull(TGP.CO_fExtCollMgt)
+                                           TGP.CO_CancelWindowClose_Site = True
+                                           TGP.CO_tnCollectMgtWindow.Close()
+                                           Assert.Null(TGP.CO_fExtCollMgt)
+                                           Assert.True(TGP.CO_CancelWindowClose_Site)
+                                       Finally
+                                           TGP.CO_tnCollectMgtWindow.Close()
+                                           TGP.CO_CancelWindowClose_Site = False
+                                           TGP.CO_EnabledElastic = False : TGP.CO_rFeatureElastic = False : TGP.CO_tgpCollections = False
+                                           If TGP.CO_fExtCollMgt IsNot Nothing Then TGP.CO_fExtCollMgt.Close()
+                                           TGP.CO_fExtCollMgt = Nothing
+                                       End Try
+                                   End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Purchasing Lot Number Entry opened after Purchasing Distribution Entry: its open records its form as the lot
     ''' window's, and the distribution entry's form stays recorded as that window's.
     ''' </summary>

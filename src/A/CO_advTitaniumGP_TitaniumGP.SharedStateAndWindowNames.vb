@@ -63,6 +63,7 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
     Public Shared CO_CancelWindowClose_PriceSheet As Boolean = False
     Public Shared CO_CancelWindowClose_ItemPriceList As Boolean = False
     Public Shared CO_CancelWindowClose_Site As Boolean = False
+    Public Shared CO_CancelWindowClose_CollMgt As Boolean = False
     Public Shared CO_CancelWindowClose_ItemResourcePlanning As Boolean = False
     Public Shared CO_CancelWindowClose_ItemQuantities As Boolean = False
     Public Shared CO_CancelWindowClose_InvTran As Boolean = False

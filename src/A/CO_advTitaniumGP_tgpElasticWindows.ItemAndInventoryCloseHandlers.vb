@@ -194,8 +194,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
     End Sub
     
     Public Shared Sub CO_CloseCollMgtExtensionWindow(ByVal sender As Object, ByVal e As System.EventArgs)
-        If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Site Then
-            CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_Site = False
+        If CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_CollMgt Then
+            CO_advTitaniumGP_TitaniumGP.CO_CancelWindowClose_CollMgt = False
         Else
             If CO_advTitaniumGP_TitaniumGP.CO_fExtCollMgt IsNot Nothing Then
                 CO_advTitaniumGP_TitaniumGP.CO_fExtCollMgt.Close
