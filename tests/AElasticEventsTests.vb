@@ -381,6 +381,33 @@ Public Class AElasticEventsTests
     End Sub
 
     ''' <summary>
+    ''' Purchasing Serial Lot Inquiry extended once its window has opened shows the record of the inquiry's own receipt,
+    ''' item and serial/lot number, with Purchasing Lot Number Entry closed and empty.
+    ''' </summary>
+    <Fact>
+    Public Sub TheDelayedPurchasingSerialLotInquiryExtensionShowsTheInquirysOwnRecord()
+        AFormsTests.OnWindowThread(Sub()
+                                       Dim inquiry = TGP.CO_tnPOInquirySerialLotWindow
+                                       Try
+                                           TGP.CO_EnabledElastic = True : TGP.CO_rFeatureElastic = True
+                                           inquiry.Open()
+                                           inquiry.PopReceiptNumber.Value = "RCT1001"
+                                           inquiry.ItemNumber.Value = "100XLG"
+                                           inquiry.SerialLotScroll.SerialLotNumber.Value = "LOT7"
+                                           TGP.CO_DelayedWindowTitle = TGP.CO_sWNPOInquirySerialLot
+                                           A.CO_advTitaniumGP_tgpElasticWindows.CO_tmrDelayExtend_Tick(Nothing, EventArgs.Empty)
+                                           Dim ext = TGP.CO_fExtPOInquirySerialLot
+                                           Assert.Equal({"RCT1001", "", "100XLG", "LOT7"}, {ext.CO_Key1, ext.CO_Key2, ext.CO_Key3, ext.CO_Key4})
+                                       Finally
+                                           inquiry.Close()
+                                           TGP.CO_EnabledElastic = False : TGP.CO_rFeatureElastic = False
+                                           If TGP.CO_fExtPOInquirySerialLot IsNot Nothing Then TGP.CO_fExtPOInquirySerialLot.Close()
+                                           TGP.CO_fExtPOInquirySerialLot = Nothing
+                                       End Try
+                                   End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Purchasing Lot Number Entry opened after Purchasing Distribution Entry: its open records its form as the lot
     ''' window's, and the distribution entry's form stays recorded as that window's.
     ''' </summary>

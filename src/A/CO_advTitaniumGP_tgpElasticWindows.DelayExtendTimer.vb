@@ -259,8 +259,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
                     Case CO_sWNPOInquirySerialLot
                         CO_ExtendWindow(CO_DelayedWindowTitle, CO_fExtPOInquirySerialLot)
-                        If CO_tnPOInquirySerialLotWindow.PopReceiptNumber.Value.ToString <> "" And CO_tnPOPLotWindow.PopReceiptLineData.ReceiptLineNumber.Value.ToString <> "" Then
-                            CO_DisplayRecord(CO_fExtPOInquirySerialLot, False, CO_tnPOInquirySerialLotWindow.PopReceiptNumber.Value.ToString, CO_tnPOInquirySerialLotWindow.SerialLotScroll.SerialLotNumber.Value.ToString, CO_tnPOPLotWindow.ItemNumber.Value.ToString, CO_tnPOPLotWindow.SelectedScroll.SerialLotNumber.Value.ToString, "", "")
+                        If CO_tnPOInquirySerialLotWindow.PopReceiptNumber.Value.ToString <> "" And CO_tnPOInquirySerialLotWindow.ItemNumber.Value.ToString <> "" Then
+                            CO_DisplayRecord(CO_fExtPOInquirySerialLot, False, CO_tnPOInquirySerialLotWindow.PopReceiptNumber.Value.ToString, "", CO_tnPOInquirySerialLotWindow.ItemNumber.Value.ToString, CO_tnPOInquirySerialLotWindow.SerialLotScroll.SerialLotNumber.Value.ToString, "", "")
                         End If
 
 
