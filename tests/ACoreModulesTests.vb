@@ -195,6 +195,22 @@ Public Class ACoreModulesTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' With validation on, the line validation of Sales Transaction Entry's lines records their scrolling window as the
+    ''' sales entry's grid before the line's procedures run.
+    ''' </summary>
+    <Fact>
+    Public Sub ValidatingASalesLineRecordsItsGrid()
+        Dim lines As ScrollingWindow = TGP.CO_tnSOPEntryWindow.LineScroll
+        Try
+            TGP.CO_EnabledValidate = True : TGP.CO_TGPSalesTransactionEntry_Scroll_Sender = Nothing
+            DialogsShownBy(Sub() TGP.CO_TGPValidateLineCall(lines, New System.ComponentModel.CancelEventArgs()))
+            Assert.Same(lines, TGP.CO_TGPSalesTransactionEntry_Scroll_Sender)
+        Finally
+            TGP.CO_EnabledValidate = False
+        End Try
+    End Sub
+
     ''' <summary>The day-change tick reads the server date from the company's row for it.</summary>
     <Fact>
     Public Sub TheDayChangeTickReadsTheServerDate()

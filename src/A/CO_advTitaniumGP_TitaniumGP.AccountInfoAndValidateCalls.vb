@@ -106,26 +106,26 @@ Partial Public Class CO_advTitaniumGP_TitaniumGP
         Dim ex As Exception
         Try
             Select Case CO_EnabledValidate
-                Case True
+                Case False
                 Case Else
-                    If sender.ParentForm.ParentForm.[GetType]() Is GetType(DictionaryForm) Then
+                    If TypeOf sender.ParentForm.ParentForm Is DictionaryForm Then
                         dictForm = DirectCast(sender.ParentForm.ParentForm, DictionaryForm)
                     Else
-                        If sender.ParentForm.[GetType]() Is GetType(DictionaryForm) Then
+                        If TypeOf sender.ParentForm Is DictionaryForm Then
                             dictForm = DirectCast(sender.ParentForm, DictionaryForm)
                         Else
                             dictForm = Nothing
                         End If
                     End If
                     ' The grid search looks at the grandparent, then the parent, then the sender
-                    ' itself, and the first exact ScrollingWindow match wins.
-                    If sender.ParentForm.ParentForm.[GetType]() Is GetType(ScrollingWindow) Then
+                    ' itself, and the first ScrollingWindow found wins.
+                    If TypeOf sender.ParentForm.ParentForm Is ScrollingWindow Then
                         scroller = DirectCast(sender.ParentForm.ParentForm, ScrollingWindow)
                     Else
-                        If sender.ParentForm.[GetType]() Is GetType(ScrollingWindow) Then
+                        If TypeOf sender.ParentForm Is ScrollingWindow Then
                             scroller = DirectCast(sender.ParentForm, ScrollingWindow)
                         Else
-                            If sender.[GetType]() Is GetType(ScrollingWindow) Then
+                            If TypeOf sender Is ScrollingWindow Then
                                 scroller = DirectCast(sender, ScrollingWindow)
                             Else
                                 scroller = Nothing
