@@ -30,9 +30,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
       str(10) = CO_advTitaniumGP_TitaniumGP.CO_tnCustAddrWindow.Country.Value.ToString.Trim
       Dim strToMelissa As String = String.Concat(str)
 
-      Dim myService As New AddressCheckContainer(New Uri(CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("Paths", "Melissa DataConfig", Dynamics.Globals.UserId.Value.ToString(), "", False, False)))
-      Dim featureString As String = CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("Paths", "Melissa DataConfig", Dynamics.Globals.UserId.Value.ToString(), "", False, False)
-      myService.Credentials = New NetworkCredential(featureString, CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("Paths", "Melissa DataConfig", Dynamics.Globals.UserId.Value.ToString(), "", False, False).ToString)
+      Dim myService As New AddressCheckContainer(New Uri(CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("MelissaData_WeBServiceURL", "PASS", Dynamics.Globals.UserId.Value.ToString(), "", False, False)))
+      Dim featureString As String = CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("MelissaData_WeBServiceUser", "PASS", Dynamics.Globals.UserId.Value.ToString(), "", False, False)
+      myService.Credentials = New NetworkCredential(featureString, CO_advTitaniumGP_tgpFunctions.CO_tgpCheckConfig("MelissaData_WebServicePWD", "PASS", Dynamics.Globals.UserId.Value.ToString(), "", False, False).ToString)
 
       whereClause = "166"
 
