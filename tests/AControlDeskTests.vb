@@ -321,6 +321,8 @@ Public Class AControlDeskTests
                                            Next
                                            log.CO_dgvInputLog.DataSource = rows
                                            log.CO_btnExcel_I.PerformClick()
+                                           ' the Undo log's export button is usable again once the export is done
+                                           Assert.True(log.CO_btnExcel_U.Enabled)
                                            log.Close()
                                            desk.Hide()
                                        End Using

@@ -35,7 +35,7 @@ Namespace A
                 ' creates a default workbook.
                 xlObj = Missing.Value
 
-                CO_btnExcel_U.Enabled = (CO_TRUE_INT = 1)
+                CO_btnExcel_U.Enabled = (CO_FALSE_INT = 1)
 
                 CO_ToolStripStatusLabel1.Text = CO_MsgStatus_MultiPurpose_InputTextBox_CONST
 
@@ -190,7 +190,7 @@ _CO_NoExportPossible:
                 CO_ToolStripStatusLabel1.Text = CO_Ready_CONST
             Finally
                 ' Runs after success, after the early jump and after an exception.
-                CO_btnExcel_U.Enabled = (CO_FALSE_INT = 1)
+                CO_btnExcel_U.Enabled = (CO_TRUE_INT = 1)
             End Try
         End Sub
 
