@@ -304,6 +304,17 @@ Public Class APasteTests
                        End Sub)
     End Sub
 
+    ''' <summary>The Item Vendor template ends its heading row and each sample row, so each sits on a row of its own.</summary>
+    <Fact>
+    Public Sub ItemVendorTemplatePutsTheHeadingAndEachSampleOnItsOwnRow()
+        AFormsTests.OnWindowThread(Sub()
+                                       A.CO_advTitaniumGP_tgpPasteTemplates.CO_GetItemVendorsTemplate()
+                                       Dim text = Clipboard.GetText()
+                                       Assert.Contains("Link Availability at Vendor" & vbCrLf & "P" & vbTab & "00000" & vbTab, text)
+                                       Assert.Contains("BOX 2" & vbCrLf & "P" & vbTab & "00000" & vbTab, text)
+                                   End Sub)
+    End Sub
+
     <Fact>
     Public Sub UnmatchedColumnsNamesEachPastedHeaderThatMapsToNoKnownColumn()
         ' The handlers rename the columns they recognise; the others keep their default names.
