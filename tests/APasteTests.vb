@@ -315,6 +315,19 @@ Public Class APasteTests
                                    End Sub)
     End Sub
 
+    ''' <summary>The price sheet, purchasing invoice and stock count templates end each sample row with a row break too.</summary>
+    <Fact>
+    Public Sub PriceSheetInvoiceAndStockCountTemplatesPutEachSampleOnItsOwnRow()
+        AFormsTests.OnWindowThread(Sub()
+                                       A.CO_advTitaniumGP_tgpPasteTemplates.CO_GetPriceSheetTemplate()
+                                       Assert.Contains("0" & vbCrLf & "S" & vbTab & "CT01001", Clipboard.GetText())
+                                       A.CO_advTitaniumGP_tgpPasteTemplates.CO_GetPurchasingInvoicesTemplate()
+                                       Assert.Contains("D" & vbTab & vbCrLf & "S" & vbTab & "00004", Clipboard.GetText())
+                                       A.CO_advTitaniumGP_tgpPasteTemplates.CO_GetStockCountEntryTemplate()
+                                       Assert.Contains("PCE" & vbCrLf & "T" & vbTab & "CP-00000110", Clipboard.GetText())
+                                   End Sub)
+    End Sub
+
     <Fact>
     Public Sub UnmatchedColumnsNamesEachPastedHeaderThatMapsToNoKnownColumn()
         ' The handlers rename the columns they recognise; the others keep their default names.
