@@ -467,9 +467,8 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                     macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242063)
                     macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242178, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_83541).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
                     macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242295)
-                    ' The condition reads one column but writes another column's value. Both are
-                    ' columns added or renamed above, so the read never throws.
-                    If dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_1113339).ToString.Trim <> "" Then macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242400, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_204912).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
+                    ' As the other values, this one is written only when its own cell has text.
+                    If dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_204912).ToString.Trim <> "" Then macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330323, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242400, dt.Rows(fila).Item(AT_M00_Varios_Campos.nCampos_204912).ToString.Trim, AT_M00_Varios_Campos.nCampos_330443)
                     macroText = String.Concat(macroText, AT_M00_Varios_Campos.nCampos_330205, rowindex.ToString.Trim, AT_M00_Varios_Campos.nCampos_1242507)
                     ' importe.ToString uses the current culture, so the decimal separator written
                     ' into the macro follows the regional settings of the machine running the
