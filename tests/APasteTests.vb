@@ -28,9 +28,9 @@ Public Class APasteTests
                                A.CO_advTitaniumGP_TitaniumGP.CO_tgpPasteBuffer = ""
                                A.CO_advTitaniumGP_TitaniumGP.CO_rFeatureCopyPaste = True
                                ' as a spreadsheet puts a header and two rows on the clipboard: each row ends in CRLF
-                               Clipboard.SetText("Class ID" & vbTab & "DESCRIPTN" & vbTab & "U of M" & vbCrLf &
-                                                 "METAL" & vbTab & "Metals" & vbTab & "Each" & vbCrLf &
-                                                 "PACK" & vbTab & "Boxes" & vbTab & "Box" & vbCrLf)
+                               Clipboard.SetText("Class ID" & vbTab & "DESCRIPTN" & vbTab & "U of M" & vbTab & "SOPTYPE2" & vbTab & "SOPTYPE4" & vbCrLf &
+                                                 "METAL" & vbTab & "Metals" & vbTab & "Each" & vbTab & "Case" & vbTab & "1" & vbCrLf &
+                                                 "PACK" & vbTab & "Boxes" & vbTab & "Box" & vbTab & "Box" & vbTab & "2" & vbCrLf)
                                Dim answer As New Timer With {.Interval = 100}
                                AddHandler answer.Tick, Sub()
                                                            Dim shown = A.CO_advTitaniumGP_TitaniumGP.CO_advMessageFrm
@@ -49,14 +49,9 @@ Public Class APasteTests
                            End Sub)
 
             Assert.Equal({"Successfully Created  | 2 Item Class(es)"}, messages)
-            Using c = _db.Open(company), cmd As New SqlCommand("SELECT CLASSID, DESCRIPTN, UOFM FROM tglItemClass ORDER BY CLASSID", c)
-                Dim rows As New List(Of String)
-                Using r = cmd.ExecuteReader()
-                    While r.Read()
-                        rows.Add(r(0).ToString() & "/" & r(1).ToString() & "/" & r(2).ToString())
-                    End While
-                End Using
-                Assert.Equal({"METAL/Metals/Each", "PACK/Boxes/Box"}, rows)
+            ' SOPTYPE2 and SOPTYPE4 each land in their own column, not in SOPTYPE26 or SOPTYPE4RTN
+            Using c = _db.Open(company), cmd As New SqlCommand("SELECT CLASSID, DESCRIPTN, UOFM, SOPTYPE2, SOPTYPE4 FROM tglItemClass ORDER BY CLASSID", c)
+                Assert.Equal({"METAL/Metals/Each/Case/1", "PACK/Boxes/Box/Box/2"}, Rows(cmd))
             End Using
         Finally
             For Each c As SqlConnection In {A.CO_advTitaniumGP_TitaniumGP.CO_sConn, A.CO_advTitaniumGP_TitaniumGP.CO_sCon1, A.CO_advTitaniumGP_TitaniumGP.CO_sCon2}

@@ -217,10 +217,11 @@ Namespace A
           TD(54) = 6
           TD(55) = 7
 
-          ' Branch order decides ties. A header contained in several names takes the first one
-          ' listed, so "SOPTYPE2" is tested against "SOPTYPE26" before "SOPTYPE2". If two pasted
-          ' headers map to the same name, the second rename raises DuplicateNameException, and the
-          ' Catch below reports it.
+          ' A header that is a known name itself, such as "SOPTYPE2", takes that name. For any
+          ' other header branch order decides ties: CO_FixColumnName drops digits, so a header
+          ' contained in several names takes the first one listed. If two pasted headers map to
+          ' the same name, the second rename raises DuplicateNameException, and the Catch below
+          ' reports it.
           For i = 0 To dtPaste.Columns.Count - 1
             ' Column names come from the first pasted row, not from the DataTable's own names.
             sColName = CO_FixColumnName(dtPaste.Rows(0)(i).ToString)
@@ -228,7 +229,9 @@ Namespace A
             ' blank header would otherwise be renamed to CLASSID. The test is reversed: a pasted
             ' header matches when it is part of a known name, so "CLASS" or "ID" both become
             ' CLASSID.
-            If "CLASSID".Contains(sColName) And sColName.Length > 0 Then
+            If Array.IndexOf(Items, dtPaste.Rows(0)(i).ToString.Trim.ToUpper) >= 0 Then
+              dtPaste.Columns(i).ColumnName = dtPaste.Rows(0)(i).ToString.Trim.ToUpper
+            ElseIf "CLASSID".Contains(sColName) And sColName.Length > 0 Then
               dtPaste.Columns(i).ColumnName = "CLASSID"
             ElseIf "DESCRIPTN".Contains(sColName) And sColName.Length > 0 Then
               dtPaste.Columns(i).ColumnName = "DESCRIPTN"
