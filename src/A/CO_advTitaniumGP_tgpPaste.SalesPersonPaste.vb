@@ -329,7 +329,7 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             vCommand.Parameters(("@OUTVALUE")).Direction = ParameterDirection.Output
                             vCommand.ExecuteNonQuery()
                             vDocNumber = vCommand.Parameters(("@OUTVALUE")).Value.ToString
-                            vCommand.CommandText = "-- " & vbCrLf & "EXEC CO_spDiableTriggers -1" & vbCrLf & "-- "
+                            vCommand.CommandText = "-- " & vbCrLf & "EXEC CO_spDiableTriggers 0" & vbCrLf & "-- "
                             vCommand.ExecuteNonQuery()
                             CO_advTitaniumGP_TitaniumGP.CO_advMessage("SlspersnID " & vDocNumber.Trim, "Saved Successful", 0, 0, "", System.Drawing.Color.LimeGreen)
                             Clipboard.Clear()
