@@ -322,15 +322,18 @@ Partial Public Class CO_advTitaniumGP_tgpPaste
                             vCommand.CommandType = CommandType.Text
                             vCommand.CommandText = "-- " & vbCrLf & "EXEC CO_spDiableTriggers -1" & vbCrLf & "-- "
                             vCommand.ExecuteNonQuery()
-                            vCommand.CommandText = ("SET ANSI_WARNINGS OFF")
-                            vCommand.ExecuteNonQuery()
-                            vCommand.CommandText = vSql
-                            vCommand.Parameters.Add(("@OUTVALUE"), SqlDbType.NVarChar, 21)
-                            vCommand.Parameters(("@OUTVALUE")).Direction = ParameterDirection.Output
-                            vCommand.ExecuteNonQuery()
-                            vDocNumber = vCommand.Parameters(("@OUTVALUE")).Value.ToString
-                            vCommand.CommandText = "-- " & vbCrLf & "EXEC CO_spDiableTriggers 0" & vbCrLf & "-- "
-                            vCommand.ExecuteNonQuery()
+                            Try
+                                vCommand.CommandText = ("SET ANSI_WARNINGS OFF")
+                                vCommand.ExecuteNonQuery()
+                                vCommand.CommandText = vSql
+                                vCommand.Parameters.Add(("@OUTVALUE"), SqlDbType.NVarChar, 21)
+                                vCommand.Parameters(("@OUTVALUE")).Direction = ParameterDirection.Output
+                                vCommand.ExecuteNonQuery()
+                                vDocNumber = vCommand.Parameters(("@OUTVALUE")).Value.ToString
+                            Finally
+                                vCommand.CommandText = "-- " & vbCrLf & "EXEC CO_spDiableTriggers 0" & vbCrLf & "-- "
+                                vCommand.ExecuteNonQuery()
+                            End Try
                             CO_advTitaniumGP_TitaniumGP.CO_advMessage("SlspersnID " & vDocNumber.Trim, "Saved Successful", 0, 0, "", System.Drawing.Color.LimeGreen)
                             Clipboard.Clear()
                         End If
