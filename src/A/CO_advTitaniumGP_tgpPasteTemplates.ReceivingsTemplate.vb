@@ -124,15 +124,6 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
                 sResults &= "<td>" & vbLf
                 sResults &= "<td>" & vbLf
                 sResults &= "<td>" & vbLf
-                sResults &= "<td>" & vbLf
-                sResults &= "<td>" & vbLf
-                sResults &= "<td>" & vbLf
-                sResults &= "<td>" & vbLf
-                sResults &= "<td>" & vbLf
-                sResults &= "<td>" & vbLf
-                sResults &= "<td>" & vbLf
-                sResults &= "<td>" & vbLf
-                sResults &= "<td>" & vbLf
 
                 If CO_advTitaniumGP_TitaniumGP.CO_TemplateExtended Then '2
 
