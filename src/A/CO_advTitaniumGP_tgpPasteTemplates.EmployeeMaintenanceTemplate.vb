@@ -172,17 +172,14 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
                 sHtml = sHtml & "<td>" & "UPR00100" & "</td>"
 
                 sHtml = sHtml & "<td>" & rs("EmplId").ToString.Trim & "</td>"
+                sHtml = sHtml & "<td>" & "" & "</td>"
+                sHtml = sHtml & "<td>" & CO_HTMLEscape(rs("Empllast").ToString.Trim) & "</td>"
                 sHtml = sHtml & "<td>" & CO_HTMLEscape(rs("Emplfname").ToString.Trim) & "</td>"
                 sHtml = sHtml & "<td>" & CO_HTMLEscape(rs("Emplmname").ToString.Trim) & "</td>"
 
-                sHtml = sHtml & "<td>" & CO_HTMLEscape(rs("Empllast").ToString.Trim) & "</td>"
                 ' Cells are matched to headings only by position, so blank cells must stay in
                 ' place to keep the later values under the right column.
                 sHtml = sHtml & "<td>" & "" & "</td>"
-                sHtml = sHtml & "<td>" & "" & "</td>"
-                sHtml = sHtml & "<td>" & "" & "</td>"
-                sHtml = sHtml & "<td>" & "" & "</td>"
-
                 sHtml = sHtml & "<td>" & "" & "</td>"
 
                 'reference 
@@ -193,7 +190,6 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
 
                 'Address 1 - Address 2 - City - State - Zip Code - Country - Phone - Phone 2 - Phone 3 - Fax 
 
-                sHtml = sHtml & "<td>" & "" & "</td>"
                 sHtml = sHtml & "<td colspan=1>" & CO_HTMLEscape(rs("Emplad11").ToString.Trim) & "</td>"
                 sHtml = sHtml & "<td colspan=1>" & CO_HTMLEscape(rs("Emplad12").ToString.Trim) & "</td>"
                 sHtml = sHtml & "<td colspan=1>" & CO_HTMLEscape(rs("Emplcity").ToString.Trim) & "</td>"
@@ -206,8 +202,11 @@ Partial Public Class CO_advTitaniumGP_tgpPasteTemplates
                 sHtml = sHtml & "<td colspan=1>" & CO_HTMLEscape(rs("EMPFAXNM").ToString.Trim) & "</td>"
 
 
+                sHtml = sHtml & "<td colspan=1>" & "" & "</td>"
+                sHtml = sHtml & "<td colspan=1>" & "" & "</td>"
                 sHtml = sHtml & "<td colspan=1>" & CO_HTMLEscape(rs("SUTATXBL").ToString.Trim) & "</td>"
                 sHtml = sHtml & "<td colspan=1>" & CO_HTMLEscape(rs("NTWRFCTA").ToString.Trim) & "</td>"
+                sHtml = sHtml & "<td colspan=1>" & "" & "</td>"
 
                 sHtml = sHtml & "<td colspan=1>" & CO_HTMLEscape(rs("Actvdate").ToString.Trim) & "</td>"
                 sHtml = sHtml & "<td colspan=1>" & CO_HTMLEscape(rs("TERMINATIONDATE").ToString.Trim) & "</td>"
