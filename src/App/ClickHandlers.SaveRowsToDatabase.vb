@@ -405,13 +405,15 @@ Namespace App
                     sqlcmd.Parameters(StringTable.ReadString(912677)).Direction = Data.ParameterDirection.Output
                     sqlcmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
                     DictionaryAddIn.BypassTriggers = True
-                    x = sqlcmd.ExecuteNonQuery
-                    DictionaryAddIn.BypassTriggers = False
                     Dim salidamsg As String
-                    salidamsg = sqlcmd.Parameters(StringTable.ReadString(912677)).Value.ToString
-
-                    sqlcmd.CommandText = StringTable.ReadString(910211)
-                    x = sqlcmd.ExecuteNonQuery
+                    Try
+                        x = sqlcmd.ExecuteNonQuery
+                        salidamsg = sqlcmd.Parameters(StringTable.ReadString(912677)).Value.ToString
+                    Finally
+                        DictionaryAddIn.BypassTriggers = False
+                        sqlcmd.CommandText = StringTable.ReadString(910211)
+                        x = sqlcmd.ExecuteNonQuery
+                    End Try
 
                     DictionaryAddIn.ShowMessage(salidamsg.Trim, StringTable.ReadString(3148183), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 
