@@ -171,12 +171,15 @@ Partial Class ClickHandlers
                 Cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                 Cmd.CommandTimeout = DictionaryAddIn.CommandTimeout
                 DictionaryAddIn.BypassTriggers = True
-                Dim loadedRows As Integer = Cmd.ExecuteNonQuery
-                DictionaryAddIn.BypassTriggers = False
-
-                Dim respuestaxml As String = Cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
-                Cmd.CommandText = StringTable.ReadString(910211)
-                Dim clearedRows As Integer = Cmd.ExecuteNonQuery
+                Dim respuestaxml As String
+                Try
+                    Dim loadedRows As Integer = Cmd.ExecuteNonQuery
+                    respuestaxml = Cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
+                Finally
+                    DictionaryAddIn.BypassTriggers = False
+                    Cmd.CommandText = StringTable.ReadString(910211)
+                    Dim clearedRows As Integer = Cmd.ExecuteNonQuery
+                End Try
 
                 Dim resultShown As Boolean = DictionaryAddIn.ShowMessage(respuestaxml.Trim, StringTable.ReadString(912704), 0, 0, "", Drawing.Color.LimeGreen, StringTable.ReadString(12546))
                 System.Windows.Forms.Clipboard.Clear()
