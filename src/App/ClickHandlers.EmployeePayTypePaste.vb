@@ -912,12 +912,14 @@ Partial Class ClickHandlers
                     myCmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
 
                     DictionaryAddIn.BypassTriggers = True
-                    myCmd.ExecuteNonQuery()
-                    DictionaryAddIn.BypassTriggers = False
-                    resultMessage = myCmd.Parameters(StringTable.ReadString(912677)).Value.ToString
-
-                    myCmd.CommandText = StringTable.ReadString(910211)
-                    rowNumber = myCmd.ExecuteNonQuery()
+                    Try
+                        myCmd.ExecuteNonQuery()
+                        resultMessage = myCmd.Parameters(StringTable.ReadString(912677)).Value.ToString
+                    Finally
+                        DictionaryAddIn.BypassTriggers = False
+                        myCmd.CommandText = StringTable.ReadString(910211)
+                        rowNumber = myCmd.ExecuteNonQuery()
+                    End Try
 
                     DictionaryAddIn.ShowMessage(resultMessage.Trim, StringTable.ReadString(1672077), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 
