@@ -312,11 +312,6 @@ Namespace App
                 ' Starts at 1 because row 0 holds the headings; with only a heading row the batch
                 ' holds just its opening and closing parts.
                 For x As Integer = 1 To table.Rows.Count - 1
-                    ' Overwrites any pasted value in this column with 16384 times the per-document
-                    ' line counter, e.g. counter values 1, 2 and 3 give 16384, 32768 and 49152. It
-                    ' is written before the group check below resets and advances the counter, so
-                    ' moving this line changes every number sent.
-                    table.Rows(x)(StringTable.ReadString(787853)) = 16384 * (lvseq)
                     query &= StringTable.ReadString(1160167)
                     For y As Integer = 0 To headers.Length - 1
                         query &= headers(y).ToString().Trim() & StringTable.ReadString(798982)
@@ -332,13 +327,17 @@ Namespace App
                     ' row with both blank stays in the current group.
                     If (table.Rows(x)(StringTable.ReadString(787819)).ToString.Trim <> "" And Currclass <> table.Rows(x)(StringTable.ReadString(787819)).ToString.ToUpper.Trim) Or table.Rows(x)(StringTable.ReadString(787819)).ToString.Trim = "" And table.Rows(x)(StringTable.ReadString(787492)).ToString.Trim <> "" Then
                         plcount = plcount + 1
-                        lvseq = 0
+                        lvseq = 1
                     End If
                     ' Str gives a positive number a leading space, hence the trims. Right keeps
                     ' the last 7 characters of prefix plus count, so the group number has a fixed
                     ' width of 7 while the prefix supplies enough leading characters. A count
                     ' above 7 digits would lose its leading digits.
                     query &= Right(StringTable.ReadString(123825) & LTrim(RTrim(Str(plcount))), 7) & StringTable.ReadString(928970)
+                    ' Overwrites any pasted value in this column with 16384 times the line's number
+                    ' in its document, set after the group check above restarts it at 1, so a
+                    ' document's lines get 16384, 32768, 49152 and so on.
+                    table.Rows(x)(StringTable.ReadString(787853)) = 16384 * (lvseq)
                     lvseq = lvseq + 1
 
                     For y As Integer = 0 To headers.Length - 1
