@@ -349,13 +349,12 @@ Partial Friend Class ClickHandlers
                 Dim loadedRows As Integer
                 Try
                     loadedRows = cmd.ExecuteNonQuery
+                    sError = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
                 Finally
                     DictionaryAddIn.BypassTriggers = False
+                    cmd.CommandText = StringTable.ReadString(910211)
+                    Dim cleanupRows As Integer = cmd.ExecuteNonQuery
                 End Try
-                sError = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
-
-                cmd.CommandText = StringTable.ReadString(910211)
-                Dim cleanupRows As Integer = cmd.ExecuteNonQuery
 
                 If DictionaryAddIn.ShowMessage(StringTable.ReadString(3289914) & sError.Trim, StringTable.ReadString(3579222), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546)) Then
                 End If

@@ -428,15 +428,15 @@ Namespace App
 
                     sqlcmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
                     DictionaryAddIn.BypassTriggers = True
+                    Dim strResultV As String
                     Try
                         sqlcmd.ExecuteNonQuery()
+                        strResultV = sqlcmd.Parameters(StringTable.ReadString(912677)).Value.ToString
                     Finally
                         DictionaryAddIn.BypassTriggers = False
+                        sqlcmd.CommandText = StringTable.ReadString(910211)
+                        sqlcmd.ExecuteNonQuery()
                     End Try
-                    Dim strResultV As String
-                    strResultV = sqlcmd.Parameters(StringTable.ReadString(912677)).Value.ToString
-                    sqlcmd.CommandText = StringTable.ReadString(910211)
-                    sqlcmd.ExecuteNonQuery()
 
                     DictionaryAddIn.ShowMessage(strResultV.Trim, StringTable.ReadString(3681411), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 

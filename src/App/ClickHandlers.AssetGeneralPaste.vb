@@ -509,15 +509,15 @@ Namespace App
                     .CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
                     DictionaryAddIn.BypassTriggers = True
                     Dim importedRows As Integer
+                    Dim resultMessage As String
                     Try
                         importedRows = .ExecuteNonQuery()
+                        resultMessage = .Parameters(StringTable.ReadString(912677)).Value.ToString()
                     Finally
                         DictionaryAddIn.BypassTriggers = False
+                        .CommandText = StringTable.ReadString(910211)
+                        .ExecuteNonQuery()
                     End Try
-                    Dim resultMessage As String = .Parameters(StringTable.ReadString(912677)).Value.ToString()
-
-                    .CommandText = StringTable.ReadString(910211)
-                    .ExecuteNonQuery()
 
                     If DictionaryAddIn.UseDexWarnings = False Then
                         DictionaryAddIn.StatusMessage = StringTable.ReadString(1822096)

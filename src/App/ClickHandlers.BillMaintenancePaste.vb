@@ -488,14 +488,16 @@ Partial Friend Class ClickHandlers
 
                     ' Set only around the batch call.
                     DictionaryAddIn.BypassTriggers = True
-                    Dim j As Integer = cmd.ExecuteNonQuery
-                    DictionaryAddIn.BypassTriggers = False
-                    ErrorMessage = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
-                    SQLNUMBER = cmd.Parameters(StringTable.ReadString(3222053)).Value.ToString
-                    SQLSTATE = cmd.Parameters(StringTable.ReadString(3222070)).Value.ToString
-
-                    cmd.CommandText = StringTable.ReadString(910211)
-                    Dim cleared As Integer = cmd.ExecuteNonQuery()
+                    Try
+                        Dim j As Integer = cmd.ExecuteNonQuery
+                        ErrorMessage = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
+                        SQLNUMBER = cmd.Parameters(StringTable.ReadString(3222053)).Value.ToString
+                        SQLSTATE = cmd.Parameters(StringTable.ReadString(3222070)).Value.ToString
+                    Finally
+                        DictionaryAddIn.BypassTriggers = False
+                        cmd.CommandText = StringTable.ReadString(910211)
+                        Dim cleared As Integer = cmd.ExecuteNonQuery()
+                    End Try
 
                     ' A returned number means success: it and the status are loaded into the
                     ' window, and RunValidate makes the window react as if they were typed.

@@ -355,13 +355,14 @@ Namespace App
 
                 DictionaryAddIn.BypassTriggers = True
 
-                Dim loadedRows = CmdInsert.ExecuteNonQuery()
-                DictionaryAddIn.BypassTriggers = False
-
-                resultMessage = CmdInsert.Parameters(StringTable.ReadString(912677)).Value.ToString
-
-                CmdInsert.CommandText = StringTable.ReadString(910211)
-                CmdInsert.ExecuteNonQuery()
+                Try
+                    Dim loadedRows = CmdInsert.ExecuteNonQuery()
+                    resultMessage = CmdInsert.Parameters(StringTable.ReadString(912677)).Value.ToString
+                Finally
+                    DictionaryAddIn.BypassTriggers = False
+                    CmdInsert.CommandText = StringTable.ReadString(910211)
+                    CmdInsert.ExecuteNonQuery()
+                End Try
 
                 If resultMessage.Trim <> "" Then
                     DictionaryAddIn.ShowMessage(resultMessage.Trim, StringTable.ReadString(1256651), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))

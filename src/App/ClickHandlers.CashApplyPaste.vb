@@ -245,14 +245,12 @@ Namespace App
 
                 Try
                     Dim affectedRows As Integer = command.ExecuteNonQuery()
+                    message = command.Parameters("@ProcessingMessage_RET").Value.ToString()
                 Finally
                     DictionaryAddIn.BypassTriggers = False
+                    command.CommandText = StringTable.ReadString(910211)
+                    Dim finalResult As Integer = command.ExecuteNonQuery()
                 End Try
-
-                message = command.Parameters("@ProcessingMessage_RET").Value.ToString()
-
-                command.CommandText = StringTable.ReadString(910211)
-                Dim finalResult As Integer = command.ExecuteNonQuery()
 
                 Dim completed As Boolean = DictionaryAddIn.ShowMessage("Batch Upload completed." + vbCrLf + message.Trim(), StringTable.ReadString(1445722), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
                 Clipboard.Clear()

@@ -507,14 +507,12 @@ Namespace App
                         Dim result As Integer
                         Try
                             result = cmd.ExecuteNonQuery()
+                            lsResult = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
                         Finally
                             DictionaryAddIn.BypassTriggers = False
+                            cmd.CommandText = StringTable.ReadString(910211)
+                            cmd.ExecuteNonQuery()
                         End Try
-
-                        lsResult = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
-
-                        cmd.CommandText = StringTable.ReadString(910211)
-                        cmd.ExecuteNonQuery()
 
                         DictionaryAddIn.ShowMessage(StringTable.ReadString(1423506) & lsResult.Trim, StringTable.ReadString(1423589), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 

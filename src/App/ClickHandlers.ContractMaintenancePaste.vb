@@ -411,13 +411,14 @@ Namespace App
                                     Dim returnParameter As SqlParameter = cmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                                     cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                                     DictionaryAddIn.BypassTriggers = True
-                                    resultados2 = cmd.ExecuteNonQuery
-                                    DictionaryAddIn.BypassTriggers = False
-
-
-                                    resultMessage = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
-                                    cmd.CommandText = StringTable.ReadString(910211)
-                                    resultados2 = cmd.ExecuteNonQuery
+                                    Try
+                                        resultados2 = cmd.ExecuteNonQuery
+                                        resultMessage = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
+                                    Finally
+                                        DictionaryAddIn.BypassTriggers = False
+                                        cmd.CommandText = StringTable.ReadString(910211)
+                                        resultados2 = cmd.ExecuteNonQuery
+                                    End Try
 
                                     DictionaryAddIn.ShowMessage(StringTable.ReadString(2013053) & resultMessage.Trim, StringTable.ReadString(2013092), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 

@@ -187,15 +187,15 @@ Partial Friend Class ClickHandlers
                     .CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
                     DictionaryAddIn.BypassTriggers = True
 
-                    Dim loadedRows As Integer = importCommand.ExecuteNonQuery()
-
-                    DictionaryAddIn.BypassTriggers = False
-
-                    Dim resultMessage As String = .Parameters(StringTable.ReadString(912677)).Value.ToString
-
-                    .CommandText = StringTable.ReadString(910211)
-
-                    Dim cleanupRows As Integer = importCommand.ExecuteNonQuery()
+                    Dim resultMessage As String
+                    Try
+                        Dim loadedRows As Integer = importCommand.ExecuteNonQuery()
+                        resultMessage = .Parameters(StringTable.ReadString(912677)).Value.ToString
+                    Finally
+                        DictionaryAddIn.BypassTriggers = False
+                        .CommandText = StringTable.ReadString(910211)
+                        Dim cleanupRows As Integer = importCommand.ExecuteNonQuery()
+                    End Try
 
                     Dim shown As Boolean = DictionaryAddIn.ShowMessage(resultMessage.Trim(), StringTable.ReadString(3426024), 0, 0, "", System.Drawing.Color.LimeGreen, StringTable.ReadString(12546))
 

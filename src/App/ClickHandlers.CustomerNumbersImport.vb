@@ -755,14 +755,15 @@ Partial Friend Class ClickHandlers
             cmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
             DictionaryAddIn.BypassTriggers = True
             Dim rowsAffected As Integer
+            Dim returned As String
             Try
                 rowsAffected = cmd.ExecuteNonQuery()
+                returned = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString()
             Finally
                 DictionaryAddIn.BypassTriggers = False
+                cmd.CommandText = StringTable.ReadString(910211)
+                Dim cleanupRows As Integer = cmd.ExecuteNonQuery()
             End Try
-            Dim returned As String = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString()
-            cmd.CommandText = StringTable.ReadString(910211)
-            Dim cleanupRows As Integer = cmd.ExecuteNonQuery()
             DictionaryAddIn.ShowMessage(returned.Trim, StringTable.ReadString(3368890), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
             Clipboard.Clear()
         Catch ex As Exception

@@ -323,10 +323,16 @@ Partial Friend Class ClickHandlers
                     oSqlCmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                     oSqlCmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                     DictionaryAddIn.PaEmplExpense.SaveButton.RunValidate()
-                    DictionaryAddIn.BypassTriggers = True : Dim m As Integer = oSqlCmd.ExecuteNonQuery() : DictionaryAddIn.BypassTriggers = False
-                    Dim resultMessage As String = oSqlCmd.Parameters(StringTable.ReadString(912677)).Value.ToString()
-                    oSqlCmd.CommandText = StringTable.ReadString(910211)
-                    Dim cleanupRows As Integer = oSqlCmd.ExecuteNonQuery()
+                    DictionaryAddIn.BypassTriggers = True
+                    Dim resultMessage As String
+                    Try
+                        Dim m As Integer = oSqlCmd.ExecuteNonQuery()
+                        resultMessage = oSqlCmd.Parameters(StringTable.ReadString(912677)).Value.ToString()
+                    Finally
+                        DictionaryAddIn.BypassTriggers = False
+                        oSqlCmd.CommandText = StringTable.ReadString(910211)
+                        Dim cleanupRows As Integer = oSqlCmd.ExecuteNonQuery()
+                    End Try
                     DictionaryAddIn.PaEmplExpense.PaEmplExpenseTrxType.Value = iExpenseTaxType
                     DictionaryAddIn.PaEmplExpense.PaEmplExpenseTrxType.RunValidate()
                     DictionaryAddIn.PaEmplExpense.PaEmplExpenseDocumentNo.Value = sExpenseDocumentNo

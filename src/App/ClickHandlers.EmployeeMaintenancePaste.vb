@@ -715,15 +715,14 @@ Partial Friend Class ClickHandlers
                 DictionaryAddIn.BypassTriggers = True
                 Try
                     Dim insertResult As Integer = importCommand.ExecuteNonQuery()
+                    resultMessage = importCommand.Parameters(StringTable.ReadString(912677)).Value.ToString()
                 Finally
                     DictionaryAddIn.BypassTriggers = False
+                    ' Runs the same text as the first setup command once the batch has finished,
+                    ' also when it throws.
+                    importCommand.CommandText = StringTable.ReadString(910211)
+                    Dim lastResult As Integer = importCommand.ExecuteNonQuery()
                 End Try
-                resultMessage = importCommand.Parameters(StringTable.ReadString(912677)).Value.ToString()
-
-                ' Runs the same text as the first setup command once the batch has finished.
-                importCommand.CommandText = StringTable.ReadString(910211)
-
-                Dim lastResult As Integer = importCommand.ExecuteNonQuery()
 
                 ' Shows the server's result text, trimmed, after all four commands have run.
                 Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(1599409) & resultMessage.Trim(), StringTable.ReadString(1599520), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
@@ -732,7 +731,7 @@ Partial Friend Class ClickHandlers
             Catch ex As Exception
                 ' Any exception from header mapping, SQL building or the commands ends here. The
                 ' handler shows the error text and returns, and none of the remaining steps in the
-                ' Try block run.
+                ' Try block run but the closing command of a failed batch.
                 Dim messageShown As Boolean = DictionaryAddIn.ShowMessage(ex.Message, StringTable.ReadString(1547708), 0, 16, "", Color.Red, StringTable.ReadString(12546))
                 Exit Sub
             End Try

@@ -200,15 +200,12 @@ Namespace App
                                 DictionaryAddIn.BypassTriggers = True
                                 Try
                                     rowCount = cmdCarga.ExecuteNonQuery()
+                                    outParamResultadosparamValue = cmdCarga.Parameters(StringTable.ReadString(912677)).Value.ToString()
                                 Finally
                                     DictionaryAddIn.BypassTriggers = False
+                                    cmdCarga.CommandText = StringTable.ReadString(910211)
+                                    rowCount = cmdCarga.ExecuteNonQuery
                                 End Try
-
-                                outParamResultadosparamValue = cmdCarga.Parameters(StringTable.ReadString(912677)).Value.ToString()
-
-                                cmdCarga.CommandText = StringTable.ReadString(910211)
-
-                                rowCount = cmdCarga.ExecuteNonQuery
                                 Dim mensaje As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3616178) & outParamResultadosparamValue.Trim(), StringTable.ReadString(3616235), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
                                 System.Windows.Forms.Clipboard.Clear()
                             Catch ex As Exception

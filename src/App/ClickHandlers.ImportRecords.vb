@@ -856,13 +856,12 @@ Namespace App
                         Dim registros_afectados As Integer
                         Try
                             registros_afectados = sqlcmd.ExecuteNonQuery
+                            msg_Notificacion = sqlcmd.Parameters(StringTable.ReadString(912677)).Value.ToString
                         Finally
                             DictionaryAddIn.BypassTriggers = False
+                            sqlcmd.CommandText = StringTable.ReadString(910211)
+                            Dim registros_finales As Integer = sqlcmd.ExecuteNonQuery
                         End Try
-
-                        msg_Notificacion = sqlcmd.Parameters(StringTable.ReadString(912677)).Value.ToString
-                        sqlcmd.CommandText = StringTable.ReadString(910211)
-                        Dim registros_finales As Integer = sqlcmd.ExecuteNonQuery
 
                         Dim doneShown As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(3494887) & msg_Notificacion.Trim, StringTable.ReadString(3494942), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
                         Clipboard.Clear()

@@ -360,15 +360,14 @@ Namespace App
                     DictionaryAddIn.BypassTriggers = True
                     Try
                         Dim loadedRows As Integer = cmd.ExecuteNonQuery() ' run the sql command
+                        ' The output value is read after ExecuteNonQuery returns. A DBNull value gives
+                        ' an empty string.
+                        sOutput = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString() ' the output parameter value
                     Finally
                         DictionaryAddIn.BypassTriggers = False
+                        cmd.CommandText = StringTable.ReadString(910211)
+                        Dim cleanupRows As Integer = cmd.ExecuteNonQuery()
                     End Try
-
-                    ' The output value is read after ExecuteNonQuery returns. A DBNull value gives
-                    ' an empty string.
-                    sOutput = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString() ' the output parameter value
-                    cmd.CommandText = StringTable.ReadString(910211)
-                    Dim cleanupRows As Integer = cmd.ExecuteNonQuery()
                     Dim bDone As Boolean = DictionaryAddIn.ShowMessage(StringTable.ReadString(1699994) & sOutput.Trim, StringTable.ReadString(1700103), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 
                     ' The clipboard is cleared only after a successful run. If anything fails, the

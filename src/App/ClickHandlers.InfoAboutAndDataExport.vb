@@ -245,13 +245,12 @@ Partial Friend Class ClickHandlers
             DictionaryAddIn.BypassTriggers = True
             Try
                 Dim insertResult As Integer = command.ExecuteNonQuery
+                resultMessage = command.Parameters.Item(StringTable.ReadString(912677)).Value.ToString
             Finally
                 DictionaryAddIn.BypassTriggers = False
+                command.CommandText = StringTable.ReadString(910211)
+                Dim finalResult As Integer = command.ExecuteNonQuery
             End Try
-            resultMessage = command.Parameters.Item(StringTable.ReadString(912677)).Value.ToString
-
-            command.CommandText = StringTable.ReadString(910211)
-            Dim finalResult As Integer = command.ExecuteNonQuery
 
             DictionaryAddIn.ShowMessage(StringTable.ReadString(3317551) & resultMessage.Trim, StringTable.ReadString(3317610), 0, 0, "", Drawing.Color.LimeGreen, StringTable.ReadString(12546))
 

@@ -456,8 +456,8 @@ Namespace App
                 sqlCommand1.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
                 sqlCommand1.CommandType = CommandType.Text
 
-                ' This statement runs once before the batch and again right after it; if the batch
-                ' throws, the second run is skipped.
+                ' This statement runs once before the batch and again right after it, also when the
+                ' batch throws.
                 sqlCommand1.CommandText = StringTable.ReadString(910211)
                 setupRows = sqlCommand1.ExecuteNonQuery()
 
@@ -476,14 +476,17 @@ Namespace App
                 sqlCommand1.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
 
                 ' BypassTriggers is raised just before the batch and lowered right after it
-                ' returns.
+                ' returns or throws.
                 DictionaryAddIn.BypassTriggers = True
-                Dim inserted As Integer = sqlCommand1.ExecuteNonQuery()
-                DictionaryAddIn.BypassTriggers = False
-                Dim msg As String = sqlCommand1.Parameters(StringTable.ReadString(912677)).Value.ToString
-
-                sqlCommand1.CommandText = StringTable.ReadString(910211)
-                Dim clearedRows As Integer = sqlCommand1.ExecuteNonQuery()
+                Dim msg As String
+                Try
+                    Dim inserted As Integer = sqlCommand1.ExecuteNonQuery()
+                    msg = sqlCommand1.Parameters(StringTable.ReadString(912677)).Value.ToString
+                Finally
+                    DictionaryAddIn.BypassTriggers = False
+                    sqlCommand1.CommandText = StringTable.ReadString(910211)
+                    Dim clearedRows As Integer = sqlCommand1.ExecuteNonQuery()
+                End Try
 
                 ' Puts the captured type and number back into the window and validates them; the
                 ' Catch does the same, so the window is restored on failure too.

@@ -175,15 +175,15 @@ Partial Friend Class ClickHandlers
                 SQLCmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
 
                 DictionaryAddIn.BypassTriggers = True
-                Dim loadedRows As Integer = SQLCmd.ExecuteNonQuery
-                DictionaryAddIn.BypassTriggers = False
-
                 Dim ErrorString As String
-                ErrorString = SQLCmd.Parameters(StringTable.ReadString(912677)).Value.ToString()
-
-                SQLCmd.CommandText = StringTable.ReadString(910211)
-
-                Dim cleanupRows As Integer = SQLCmd.ExecuteNonQuery
+                Try
+                    Dim loadedRows As Integer = SQLCmd.ExecuteNonQuery
+                    ErrorString = SQLCmd.Parameters(StringTable.ReadString(912677)).Value.ToString()
+                Finally
+                    DictionaryAddIn.BypassTriggers = False
+                    SQLCmd.CommandText = StringTable.ReadString(910211)
+                    Dim cleanupRows As Integer = SQLCmd.ExecuteNonQuery
+                End Try
 
                 Dim Done As Boolean = DictionaryAddIn.ShowMessage(ErrorString.Trim, StringTable.ReadString(3108199), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 

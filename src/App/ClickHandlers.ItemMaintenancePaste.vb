@@ -642,12 +642,15 @@ Partial Friend Class ClickHandlers
                     cmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                     cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                     cmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
-                    Dim rowsInserted As Integer = cmd.ExecuteNonQuery()
-                    DictionaryAddIn.BypassTriggers = False
-                    Dim resultText As String = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
-
-                    cmd.CommandText = StringTable.ReadString(910211)
-                    cmd.ExecuteNonQuery()
+                    Dim resultText As String
+                    Try
+                        Dim rowsInserted As Integer = cmd.ExecuteNonQuery()
+                        resultText = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
+                    Finally
+                        DictionaryAddIn.BypassTriggers = False
+                        cmd.CommandText = StringTable.ReadString(910211)
+                        cmd.ExecuteNonQuery()
+                    End Try
 
                     DictionaryAddIn.ShowMessage(resultText.Trim, StringTable.ReadString(3094822), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
                     Clipboard.Clear()

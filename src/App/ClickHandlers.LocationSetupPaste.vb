@@ -317,16 +317,15 @@ Partial Friend Class ClickHandlers
             oSqlCommand.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
 
             DictionaryAddIn.BypassTriggers = True
+            Dim resultMessage As String
             Try
                 oSqlCommand.ExecuteNonQuery()
+                resultMessage = oSqlCommand.Parameters(StringTable.ReadString(912677)).Value.ToString
             Finally
                 DictionaryAddIn.BypassTriggers = False
+                oSqlCommand.CommandText = StringTable.ReadString(910211)
+                QueryResult = oSqlCommand.ExecuteNonQuery()
             End Try
-
-            Dim resultMessage = oSqlCommand.Parameters(StringTable.ReadString(912677)).Value.ToString
-
-            oSqlCommand.CommandText = StringTable.ReadString(910211)
-            QueryResult = oSqlCommand.ExecuteNonQuery()
 
             Dim bResp = DictionaryAddIn.ShowMessage(resultMessage.Trim, StringTable.ReadString(3175271), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 

@@ -591,12 +591,12 @@ Namespace App
                 DictionaryAddIn.BypassTriggers = True
                 Try
                     SQLCommand.ExecuteNonQuery()
+                    DocNumber = SQLCommand.Parameters(StringTable.ReadString(912677)).Value.ToString
                 Finally
                     DictionaryAddIn.BypassTriggers = False
+                    SQLCommand.CommandText = StringTable.ReadString(910211)
+                    Dim result1 = SQLCommand.ExecuteNonQuery()
                 End Try
-                DocNumber = SQLCommand.Parameters(StringTable.ReadString(912677)).Value.ToString
-                SQLCommand.CommandText = StringTable.ReadString(910211)
-                Dim result1 = SQLCommand.ExecuteNonQuery()
                 SQLCommand.CommandText = StringTable.ReadString(910211)
                 Dim result2 = SQLCommand.ExecuteNonQuery()
 

@@ -715,8 +715,8 @@ Namespace App
                 cmd.Connection = DictionaryAddIn.Connection
                 cmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
                 cmd.CommandType = CommandType.Text
-                ' The same statement runs before the script and again after it. If the script
-                ' throws, the second run is skipped and control goes to the catch.
+                ' The same statement runs before the script and again after it, also when the
+                ' script throws, before control goes to the catch.
                 cmd.CommandText = StringTable.ReadString(910211)
                 Dim Result As Integer = cmd.ExecuteNonQuery
                 cmd.CommandText = StringTable.ReadString(910425)
@@ -726,15 +726,18 @@ Namespace App
                 Dim outputParameter As SqlParameter = cmd.Parameters.Add(StringTable.ReadString(912677), SqlDbType.VarChar, 4000)
                 cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                 DictionaryAddIn.BypassTriggers = True
-                Result = cmd.ExecuteNonQuery
-                DictionaryAddIn.BypassTriggers = False
-                With cmd.Parameters(StringTable.ReadString(912677))
-                    ' If the script never sets the parameter its value is DBNull, which reads as
-                    ' "", so no message is shown and the clipboard is kept.
-                    resultMessage = .Value.ToString
-                End With
-                cmd.CommandText = StringTable.ReadString(910211)
-                Result = cmd.ExecuteNonQuery()
+                Try
+                    Result = cmd.ExecuteNonQuery
+                    With cmd.Parameters(StringTable.ReadString(912677))
+                        ' If the script never sets the parameter its value is DBNull, which reads as
+                        ' "", so no message is shown and the clipboard is kept.
+                        resultMessage = .Value.ToString
+                    End With
+                Finally
+                    DictionaryAddIn.BypassTriggers = False
+                    cmd.CommandText = StringTable.ReadString(910211)
+                    Result = cmd.ExecuteNonQuery()
+                End Try
                 ' The clipboard is cleared only when a message comes back; otherwise the same
                 ' paste stays available for another click.
                 If resultMessage.Trim <> "" Then

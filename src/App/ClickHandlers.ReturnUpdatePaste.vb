@@ -941,14 +941,12 @@ Partial Friend Class ClickHandlers
             DictionaryAddIn.BypassTriggers = True
             Try
                 oCom.ExecuteNonQuery()
+                lcResult = oCom.Parameters(StringTable.ReadString(912677)).Value.ToString()
             Finally
                 DictionaryAddIn.BypassTriggers = False
+                oCom.CommandText = StringTable.ReadString(910211)
+                Dim cleanupRows As Integer = oCom.ExecuteNonQuery()
             End Try
-
-            lcResult = oCom.Parameters(StringTable.ReadString(912677)).Value.ToString()
-
-            oCom.CommandText = StringTable.ReadString(910211)
-            Dim cleanupRows As Integer = oCom.ExecuteNonQuery()
 
             If lcNewDocNo.Trim() <> "" Then
                 DictionaryAddIn.RmaEntryDropDownWindow.ReturnDocumentId.Value = lcNewDocNo

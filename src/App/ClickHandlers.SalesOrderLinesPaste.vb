@@ -287,11 +287,15 @@ Partial Friend Class ClickHandlers
 				cmd.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
 				cmd.CommandTimeout = DictionaryAddIn.CommandTimeoutSeconds
 				DictionaryAddIn.BypassTriggers = True
-				rowsAffected = cmd.ExecuteNonQuery()
-				DictionaryAddIn.BypassTriggers = False
-				Dim outputMessage As String = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
-				cmd.CommandText = StringTable.ReadString(910211)
-				resultBefore = cmd.ExecuteNonQuery
+				Dim outputMessage As String
+				Try
+					rowsAffected = cmd.ExecuteNonQuery()
+					outputMessage = cmd.Parameters(StringTable.ReadString(912677)).Value.ToString
+				Finally
+					DictionaryAddIn.BypassTriggers = False
+					cmd.CommandText = StringTable.ReadString(910211)
+					resultBefore = cmd.ExecuteNonQuery
+				End Try
 
 				DictionaryAddIn.ShowMessage(outputMessage.Trim, StringTable.ReadString(3450725), 0, 0, "", Color.LimeGreen, StringTable.ReadString(12546))
 

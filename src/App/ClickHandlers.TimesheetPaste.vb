@@ -362,11 +362,15 @@ Namespace App
                         Comm.Parameters(StringTable.ReadString(912677)).Direction = ParameterDirection.Output
                         DictionaryAddIn.PayrollEntryTable.SaveButton.RunValidate()
                         DictionaryAddIn.BypassTriggers = True
-                        Dim loadedRows As Integer = Comm.ExecuteNonQuery()
-                        DictionaryAddIn.BypassTriggers = False
-                        Dim sOutput As String = Comm.Parameters(StringTable.ReadString(912677)).Value.ToString
-                        Comm.CommandText = StringTable.ReadString(910211)
-                        Comm.ExecuteNonQuery()
+                        Dim sOutput As String
+                        Try
+                            Dim loadedRows As Integer = Comm.ExecuteNonQuery()
+                            sOutput = Comm.Parameters(StringTable.ReadString(912677)).Value.ToString
+                        Finally
+                            DictionaryAddIn.BypassTriggers = False
+                            Comm.CommandText = StringTable.ReadString(910211)
+                            Comm.ExecuteNonQuery()
+                        End Try
 
                         DictionaryAddIn.PayrollEntryTable.PaTimesheetTrxType.Value = SavedTsTy
                         DictionaryAddIn.PayrollEntryTable.PaTimesheetTrxType.RunValidate()
