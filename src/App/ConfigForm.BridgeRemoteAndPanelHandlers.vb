@@ -43,7 +43,7 @@ Partial Friend Class ConfigForm
             '----------- SQL Server
             Dim keyA As String = "TGPBridge"
             Dim keyB As String = "SQLName"
-            Dim sqlNameResult As String = LookupHandlers.ExecuteWrite(keyA, keyB, "", "", False)
+            Dim sqlNameResult As String = LookupHandlers.ExecuteWrite(keyB, keyA, "", "", False)
             keyB = "SQLServer"
             keyA = "TGPBridge"
             ' keyA and keyB swap roles from block to block. Each call passes the setting name
