@@ -177,9 +177,9 @@ Partial Friend Class FormEventHandlers
     ''' </summary>
     Public Shared Sub CancelClose(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
         Dim success As Boolean = DictionaryAddIn.IsSopEntryForm(DictionaryAddIn.ParentDictionaryForm)
-        ' The close is cancelled on every call, whatever IsSopEntryForm returns, so the window
-        ' this handler is attached to cannot be closed through this event.
-        e.Cancel = True
+        ' The close goes ahead when IsSopEntryForm allows it and is cancelled when it returns
+        ' False, as HandleFormClosing does with the procedure's answer.
+        e.Cancel = Not success
     End Sub
 
     Public Shared Sub CloseWindowAndResetPending(ByVal sender As Object, ByVal e As EventArgs)

@@ -36,9 +36,8 @@ Namespace App
         Public Shared Sub OnWindowClosing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
             Try
                 Dim isSopForm As Boolean = DictionaryAddIn.IsSopEntryForm(DictionaryAddIn.ActiveEntryForm)
-                ' Closing is cancelled on every call, whatever form is active, so the window stays
-                ' open while this handler is attached.
-                e.Cancel = True
+                ' Closing is cancelled only when IsSopEntryForm returns False for the active form.
+                e.Cancel = Not isSopForm
             Catch ex As Exception
             End Try
         End Sub
