@@ -123,7 +123,7 @@ Namespace App
 
     Public Shared Sub ShowVendorAddressInquiry(ByVal sender As Object, ByVal e As System.EventArgs)
       If CallByName(sender, StringTable.ReadString(111830), CallType.Get) = True Then
-        SaveFormData(DictionaryAddIn.FourthGridForm, DictionaryAddIn.VendorMaintenanceWindow.VendorId.Value.ToString(), DictionaryAddIn.VendorAddressMaintenanceWindow.AddressCode.Value.ToString(), "", "", "", "")
+        SaveFormData(DictionaryAddIn.FourthGridForm, DictionaryAddIn.VendorAddressMaintenanceWindow.VendorId.Value.ToString(), DictionaryAddIn.VendorAddressMaintenanceWindow.AddressCode.Value.ToString(), "", "", "", "")
         ClearForm(DictionaryAddIn.FourthGridForm)
       End If
     End Sub
