@@ -29,7 +29,8 @@ Partial Friend Class FormEventHandlers
 
 
         Catch ex As Exception
-
+            ' A failed query leaves the item without its extra columns, so the failure is shown.
+            Dim messageResult As Boolean = DictionaryAddIn.ShowMessage(ex.Message, "File Extra Fields", 0, 0, "", System.Drawing.Color.Red, StringTable.ReadString(12546))
         Finally
             If rs IsNot Nothing Then rs.Close()
         End Try
