@@ -316,7 +316,8 @@ Public Class AControlDeskTests
                                            Dim rows As New DataTable("advEventLog")
                                            rows.Columns.Add("Field")
                                            rows.Columns.Add("Value")
-                                           For Each r In {"CUSTNMBR|AARONFIT0001", "CUSTNAME|Aaron Fitz", "CITY|Chicago"}
+                                           rows.Columns.Add("Qty", GetType(Integer))
+                                           For Each r In {"CUSTNMBR|AARONFIT0001|1", "CUSTNAME|Aaron Fitz|2", "CITY|Chicago|4"}
                                                rows.Rows.Add(r.Split("|"c))
                                            Next
                                            log.CO_dgvInputLog.DataSource = rows
@@ -333,6 +334,8 @@ Public Class AControlDeskTests
         Assert.Contains("Chicago", text)
         ' the log's details stand above the row of the grid's column names, not over it
         Assert.InRange(text.IndexOf(",Field,Value"), text.IndexOf("Log: CO_Input Log"), Integer.MaxValue)
+        ' the Integer column's total, below the three pasted rows (3 to 5), sums all three
+        Assert.Contains("=SUM($D$3:$D$5)", text)
     End Sub
 
     <Fact>

@@ -103,10 +103,11 @@ Namespace A
                         ElseIf cmn.ValueType Is GetType(Integer) Then
                             xlSheet.Range(xlSheet.Cells.Item(CO_FIX_INT_02, xlShowPageNo), xlSheet.Cells.Item(xlAllRange.Rows.Count + CO_TRUE_INT, xlShowPageNo)).NumberFormat = CO_NUMFORMAT_ONLYNUMBER_CONST
                             ' xlAllRange.Item is relative to the pasted block, so the total goes
-                            ' in the row just below it.
-                            xlAllRange.Item(xlAllRange.Rows.Count + CO_TRUE_INT, xlShowPageNo).Formula = CO_EQUALS_CHAR_CONST & CO_XLSUMF_CONST & CO_OPEN_PARENTHESIS_CONST & xlSheet.Cells.Item(CO_FIX_INT_03, xlShowPageNo).Address + CO_COLON_CONST + xlSheet.Cells.Item(xlAllRange.Rows.Count + CO_TRUE_INT, xlShowPageNo).Address & CO_CLOSE_BRACE_CONST
+                            ' in the row just below it. It sums the block from row 3 to its last row,
+                            ' Rows.Count + 2.
+                            xlAllRange.Item(xlAllRange.Rows.Count + CO_TRUE_INT, xlShowPageNo).Formula = CO_EQUALS_CHAR_CONST & CO_XLSUMF_CONST & CO_OPEN_PARENTHESIS_CONST & xlSheet.Cells.Item(CO_FIX_INT_03, xlShowPageNo).Address + CO_COLON_CONST + xlSheet.Cells.Item(xlAllRange.Rows.Count + CO_FIX_INT_02, xlShowPageNo).Address & CO_CLOSE_BRACE_CONST
                         ElseIf cmn.ValueType Is GetType(Decimal) Then
-                            xlAllRange.Item(xlAllRange.Rows.Count + CO_TRUE_INT, xlShowPageNo).Formula = CO_EQUALS_CHAR_CONST & CO_XLSUMF_CONST & CO_OPEN_PARENTHESIS_CONST & xlSheet.Cells.Item(CO_FIX_INT_03, xlShowPageNo).Address + CO_COLON_CONST + xlSheet.Cells.Item(xlAllRange.Rows.Count + CO_TRUE_INT, xlShowPageNo).Address & CO_CLOSE_BRACE_CONST
+                            xlAllRange.Item(xlAllRange.Rows.Count + CO_TRUE_INT, xlShowPageNo).Formula = CO_EQUALS_CHAR_CONST & CO_XLSUMF_CONST & CO_OPEN_PARENTHESIS_CONST & xlSheet.Cells.Item(CO_FIX_INT_03, xlShowPageNo).Address + CO_COLON_CONST + xlSheet.Cells.Item(xlAllRange.Rows.Count + CO_FIX_INT_02, xlShowPageNo).Address & CO_CLOSE_BRACE_CONST
                             xlSheet.Range(xlSheet.Cells.Item(CO_FIX_INT_03, xlShowPageNo), xlSheet.Cells.Item(xlAllRange.Rows.Count + CO_TRUE_INT, xlShowPageNo)).NumberFormat = CO_NUMFORMAT_CURRENCY_CONST
 
                             ' A thin top border and a thick double bottom border mark the currency
