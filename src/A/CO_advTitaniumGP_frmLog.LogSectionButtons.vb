@@ -137,7 +137,7 @@ Partial Public Class CO_advTitaniumGP_frmLog
                 SQLQuery &= "FromDate,FreqCode,LastExecution,"
                 SQLQuery &= "LastOcc,Category,User_name,Enabled"
                 SQLQuery &= ")"
-                SQLQuery &= " select 'CS',codeId,"
+                SQLQuery &= " select distinct 'CS',codeId,"
                 SQLQuery &= "@CmpanyId,0, "
                 ' FromDate is set an hour back and LastExecution to 1900-01-01.
                 SQLQuery &= "dateadd(hh,-1,getdate()),'Hourly','1900-01-01',"
