@@ -224,6 +224,24 @@ Public Class AElasticTests
         Return form.Controls.Find(name, True)(0)
     End Function
 
+    ''' <summary>The designer's load that fails on a saved row (here one without a window name) shows the error and leaves the add-in's connection free for the next command.</summary>
+    <Fact>
+    Public Sub DesignerLoadThatFailsOnARowLeavesTheConnectionFree()
+        AFormsTests.OnWindowThread(Sub()
+                           Company("INSERT INTO TGPElasticFormDefine (WINDOW) VALUES (NULL)")
+                           Dim answer = Answering(Sub(f) If f.GetType().Name = "MessageBoxForm" Then f.Close())
+                           Try
+                               Using designer As New A.CO_advTitaniumGP_frmElasticDesigner
+                                   designer.Show()
+                               End Using
+                               Assert.Equal(1L, CLng(CompanyValue("SELECT COUNT(*) FROM TGPElasticFormDefine WHERE WINDOW IS NULL")))
+                           Finally
+                               answer.Stop()
+                               Company("DELETE FROM TGPElasticFormDefine WHERE WINDOW IS NULL")
+                           End Try
+                       End Sub)
+    End Sub
+
     ''' <summary>
     ''' The designer: a text box dropped from the toolbox lands on the design surface with its
     ''' settings in the property grid, and a field name changed in the grid renames the control.

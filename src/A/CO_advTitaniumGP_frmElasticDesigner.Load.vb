@@ -369,44 +369,47 @@ Partial Public Class CO_advTitaniumGP_frmElasticDesigner
             ' CO_Company_ElasticObjectName.
             CO_dr = CO_cmdElasticWindows.ExecuteReader()
             Dim CO_tnNode As TreeNode
-            While CO_dr.Read()
-                ' Module and window both come from the same object name. The window has the
-                ' caption extender removed so it matches the child keys built above.
-                CO_sModule = CO_GetModulefromElasticObj(CO_dr.Item(CO_Company_ElasticObjectName.ToString))
-                CO_sGPWindow = CO_GetGPWindowfromElasticObj(CO_dr.Item(CO_Company_ElasticObjectName.ToString)).ToString.Replace(CO_sElasticCaptionExtender, "")
-                ' Rows yielding an empty module or window are skipped. And evaluates both sides,
-                ' which only costs a second string compare here.
-                If CO_sModule <> "" And CO_sGPWindow <> "" Then
-                    ' AndAlso matters here: when the module key is absent the first lookup yields
-                    ' Nothing, and the second lookup would throw if it ran. Rows whose module or
-                    ' window has no node in the fixed tree above are passed over with no message.
-                    If CO_tvElasticWindows.Nodes.Item(CO_sModule) IsNot Nothing AndAlso CO_tvElasticWindows.Nodes.Item(CO_sModule).Nodes.Item(CO_sGPWindow) IsNot Nothing Then
-                        ' The display name is the full object name with every occurrence of one
-                        ' string removed: CO_sElasticCaptionExtenderRemove, then the window name
-                        ' with trailing spaces trimmed, then CO_sElasticClosingParanthesis.
-                        ' Replace compares case-sensitively here, so a stored name that differs
-                        ' only in case keeps its whole text.
-                        CO_sWindowName = Replace(CO_dr.Item(CO_Company_ElasticObjectName.ToString).ToString, CO_sElasticCaptionExtenderRemove & RTrim(Replace(CO_sGPWindow, CO_sElasticCaptionExtender, "")) & CO_sElasticClosingParanthesis, "")
-                        ' Added without a key, so two saved rows with the same display name both
-                        ' appear. The Tag, not the text, holds the full object name.
-                        CO_tnNode = CO_tvElasticWindows.Nodes.Item(CO_sModule).Nodes.Item(CO_sGPWindow).Nodes.Add(CO_sWindowName)
-                        CO_tnNode.Tag = CO_dr.Item(CO_Company_ElasticObjectName.ToString)
-                        ' Bold sets saved customizations apart from the fixed module and window
-                        ' nodes, which keep the tree font.
-                        CO_tnNode.NodeFont = New Font(CO_tvElasticWindows.Font, FontStyle.Bold)
-                        ' Tag is an Object, so this compares the stored object name with
-                        ' CO_ElasticWindow at run time. Each matching row overwrites the
-                        ' selection, so with duplicates the last row read stays selected. With no
-                        ' match the selection is left as it was.
-                        If CO_tnNode.Tag = CO_ElasticWindow Then
-                            CO_tvElasticWindows.SelectedNode = CO_tnNode
+            Try
+                While CO_dr.Read()
+                    ' Module and window both come from the same object name. The window has the
+                    ' caption extender removed so it matches the child keys built above.
+                    CO_sModule = CO_GetModulefromElasticObj(CO_dr.Item(CO_Company_ElasticObjectName.ToString))
+                    CO_sGPWindow = CO_GetGPWindowfromElasticObj(CO_dr.Item(CO_Company_ElasticObjectName.ToString)).ToString.Replace(CO_sElasticCaptionExtender, "")
+                    ' Rows yielding an empty module or window are skipped. And evaluates both sides,
+                    ' which only costs a second string compare here.
+                    If CO_sModule <> "" And CO_sGPWindow <> "" Then
+                        ' AndAlso matters here: when the module key is absent the first lookup yields
+                        ' Nothing, and the second lookup would throw if it ran. Rows whose module or
+                        ' window has no node in the fixed tree above are passed over with no message.
+                        If CO_tvElasticWindows.Nodes.Item(CO_sModule) IsNot Nothing AndAlso CO_tvElasticWindows.Nodes.Item(CO_sModule).Nodes.Item(CO_sGPWindow) IsNot Nothing Then
+                            ' The display name is the full object name with every occurrence of one
+                            ' string removed: CO_sElasticCaptionExtenderRemove, then the window name
+                            ' with trailing spaces trimmed, then CO_sElasticClosingParanthesis.
+                            ' Replace compares case-sensitively here, so a stored name that differs
+                            ' only in case keeps its whole text.
+                            CO_sWindowName = Replace(CO_dr.Item(CO_Company_ElasticObjectName.ToString).ToString, CO_sElasticCaptionExtenderRemove & RTrim(Replace(CO_sGPWindow, CO_sElasticCaptionExtender, "")) & CO_sElasticClosingParanthesis, "")
+                            ' Added without a key, so two saved rows with the same display name both
+                            ' appear. The Tag, not the text, holds the full object name.
+                            CO_tnNode = CO_tvElasticWindows.Nodes.Item(CO_sModule).Nodes.Item(CO_sGPWindow).Nodes.Add(CO_sWindowName)
+                            CO_tnNode.Tag = CO_dr.Item(CO_Company_ElasticObjectName.ToString)
+                            ' Bold sets saved customizations apart from the fixed module and window
+                            ' nodes, which keep the tree font.
+                            CO_tnNode.NodeFont = New Font(CO_tvElasticWindows.Font, FontStyle.Bold)
+                            ' Tag is an Object, so this compares the stored object name with
+                            ' CO_ElasticWindow at run time. Each matching row overwrites the
+                            ' selection, so with duplicates the last row read stays selected. With no
+                            ' match the selection is left as it was.
+                            If CO_tnNode.Tag = CO_ElasticWindow Then
+                                CO_tvElasticWindows.SelectedNode = CO_tnNode
+                            End If
                         End If
                     End If
-                End If
-            End While
-            ' CO_sConn takes the designer's next commands (selecting a window node) only once this
-            ' reader is closed.
-            CO_dr.Close()
+                End While
+            Finally
+                ' CO_sConn takes the designer's next commands (selecting a window node) only once
+                ' this reader is closed, also when a row read above throws.
+                CO_dr.Close()
+            End Try
 
             ' Runs after the tree is complete, so the count includes the saved customizations.
             CO_ShowTreeCount()
