@@ -299,6 +299,7 @@ Public Class AControlDeskTests
                                        End Sub)
             Assert.Equal("TWO", CStr(Scalar("SELECT Config_CompanyID FROM TitaniumGPSecurity.dbo.tblConfigOption")).Trim)
             Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM sysobjects WHERE name = 'adv_Test Company_Cleanup_TWO' AND xtype = 'P'")))
+            Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM TitaniumGPSecurity.dbo.sysobjects WHERE name = 'TRTest CompanyTest Company' AND xtype = 'TR'")))
         Finally
             A.CO_advTitaniumGP_TitaniumGP.CO_IsSysAdmin = sysAdmin
         End Try

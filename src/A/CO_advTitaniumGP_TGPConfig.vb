@@ -142,21 +142,22 @@ Public Class CO_advTitaniumGP_TGPConfig
                 ' therefore gets one pair of triggers per list entry: 3 entries give 6 triggers
                 ' per table and 18 across all three tables. Both name forms, TR<entry><module> and
                 ' TR<entry>_<module>, are dropped first because CREATE TRIGGER raises an error
-                ' when the name already exists.
+                ' when the name already exists. A trigger name takes no database, so each trigger
+                ' statement runs in the TGP system database through its sp_executesql.
                 For Each CO2 In CO_SQLObjects2
                     If CO2.Trim = "" Then
                         Exit For
                     End If
                     Dim CO_C2Id As String = CO_QuoteIdentifier(CO2)
                     Dim CO_C2IdLit As String = CO_QuoteLiteral(CO_C2Id)
-                    CO_SQLObjects(Y) = "" _
+                    CO_SQLObjects(Y) = "EXEC [" & CO_TGPSystemDatabase & "].[dbo].[sp_executesql] N'" & CO_QuoteLiteral("" _
 & "if exists (select * from [" & CO_TGPSystemDatabase & "].[dbo].sysobjects where id = object_id(N'[" & CO_TGPSystemDatabase & "].[dbo].[TR" & CO_C2IdLit & CO_BMIdLit & "]') and OBJECTPROPERTY(id, N'IsTrigger') = 1) " _
-& "drop trigger [" & CO_TGPSystemDatabase & "].[dbo].[TR" & CO_C2Id & CO_BMId & "]"
+& "drop trigger [dbo].[TR" & CO_C2Id & CO_BMId & "]") & "'"
                     Y = Y + 1
 
-                    CO_SQLObjects(Y) = "" _
+                    CO_SQLObjects(Y) = "EXEC [" & CO_TGPSystemDatabase & "].[dbo].[sp_executesql] N'" & CO_QuoteLiteral("" _
 & "if exists (select * from [" & CO_TGPSystemDatabase & "].[dbo].sysobjects where id = object_id(N'[" & CO_TGPSystemDatabase & "].[dbo].[TR" & CO_C2IdLit & "_" & CO_BMIdLit & "]') and OBJECTPROPERTY(id, N'IsTrigger') = 1) " _
-& "drop trigger [" & CO_TGPSystemDatabase & "].[dbo].[TR" & CO_C2Id & "_" & CO_BMId & "]"
+& "drop trigger [dbo].[TR" & CO_C2Id & "_" & CO_BMId & "]") & "'"
                     Y = Y + 1
                 Next
 
@@ -174,7 +175,7 @@ Public Class CO_advTitaniumGP_TGPConfig
 
                 CO_SQLObjects(Y) = "" _
 & "if exists (select * from [" & CO_TGPSystemDatabase & "].[dbo].sysobjects where id = object_id(N'[dbo].[adv_" & CO_BMIdLit & "_Sync]') and OBJECTPROPERTY(id, N'IsProcedure') = 1) " _
-& "DROP PROCEDURE [" & CO_TGPSystemDatabase & "].[dbo].[adv_" & CO_BMId & "_Sync]"
+& "DROP PROCEDURE [dbo].[adv_" & CO_BMId & "_Sync]"
                 Y = Y + 1
 
                 ' In these WHERE clauses, ERRORMESSAGE not like '' already matches every non-empty
@@ -333,8 +334,8 @@ Public Class CO_advTitaniumGP_TGPConfig
                     ' The _Sync_ and _Cleanup_ procedures below build their LIKE pattern from the
                     ' same 'Record in [...] is open. ' text, so a change to the wording here must
                     ' be made there too.
-                    CO_SQLObjects(Y) = "" _
-                    & "CREATE TRIGGER [" & CO_TGPSystemDatabase & "].[dbo].[TR" & CO_C2Id & CO_BMId & "]" _
+                    CO_SQLObjects(Y) = "EXEC [" & CO_TGPSystemDatabase & "].[dbo].[sp_executesql] N'" & CO_QuoteLiteral("" _
+                    & "CREATE TRIGGER [dbo].[TR" & CO_C2Id & CO_BMId & "]" _
                     & " ON [" & CO_TGPSystemDatabase & "].[dbo].[" & CO_BMId & "] " _
                     & "FOR UPDATE AS " _
                     & "SET LOCK_TIMEOUT 0 " _
@@ -345,10 +346,10 @@ Public Class CO_advTitaniumGP_TGPConfig
                     & "FROM [" & CO_TGPSystemDatabase & "].[dbo].[" & CO_BMId & "] a JOIN DYNAMICS.[dbo].[" & CO_C2Id & "]" _
                     & " b " _
                     & "ON a.CMPANYID = b.INTERID " _
-                    & "WHERE a.CMPANYID <> '0' AND LINESEQ = 16384 END"
+                    & "WHERE a.CMPANYID <> '0' AND LINESEQ = 16384 END") & "'"
                     Y = Y + 1
-                    CO_SQLObjects(Y) = "" _
-                    & "CREATE TRIGGER [" & CO_TGPSystemDatabase & "].[dbo].[TR" & CO_C2Id & "_" & CO_BMId & "]" _
+                    CO_SQLObjects(Y) = "EXEC [" & CO_TGPSystemDatabase & "].[dbo].[sp_executesql] N'" & CO_QuoteLiteral("" _
+                    & "CREATE TRIGGER [dbo].[TR" & CO_C2Id & "_" & CO_BMId & "]" _
                     & " ON [" & CO_TGPSystemDatabase & "].[dbo].[" & CO_BMId & "] " _
                     & "FOR UPDATE AS " _
                     & "SET LOCK_TIMEOUT 0 " _
@@ -359,7 +360,7 @@ Public Class CO_advTitaniumGP_TGPConfig
                     & "FROM [" & CO_TGPSystemDatabase & "].[dbo].[" & CO_BMId & "] a JOIN DYNAMICS.[dbo].[" & CO_C2Id & "]" _
                     & " b " _
                     & "ON a.CMPANYID = b.INTERID " _
-                    & "WHERE a.CMPANYID <> '0' AND LINESEQ = 16384 END"
+                    & "WHERE a.CMPANYID <> '0' AND LINESEQ = 16384 END") & "'"
                     Y = Y + 1
 
                     ' Resets rows flagged by the trigger once ROWCNT is non-zero. SQL Server
@@ -472,8 +473,8 @@ Public Class CO_advTitaniumGP_TGPConfig
                     & "from [" & CO_TGPSystemDatabase & "].[dbo].[sysobjects] " _
                     & "WHERE name = 'Companies_AUD') " _
                     & "SELECT TOP 0 * into [" & CO_TGPSystemDatabase & "].[dbo].[Companies_AUD] " _
-                    & "from [" & CO_MateriaSystemDatabase & "].[dbo].[Companies]", "" _
-                    & "create trigger [" & CO_TGPSystemDatabase & "].[dbo].[TRInsCompanies] on [" _
+                    & "from [" & CO_MateriaSystemDatabase & "].[dbo].[Companies]", "EXEC [" & CO_TGPSystemDatabase & "].[dbo].[sp_executesql] N'" & CO_QuoteLiteral("" _
+                    & "create trigger [dbo].[TRInsCompanies] on [" _
                 & CO_TGPSystemDatabase & "].[dbo].[Companies] for INSERT AS SET LOCK_TIMEOUT 0 " _
                     & "begin insert into [" & CO_TGPSystemDatabase & "].[dbo].[Companies_AUD] " _
                     & "([INTERID] " _
@@ -517,7 +518,7 @@ Public Class CO_advTitaniumGP_TGPConfig
                     & ", inserted.AUDTIME " _
                     & ", inserted.AUDSERIALVALUE " _
                     & ", inserted.AUDRECTYPEID)" _
-                    & " end"}
+                    & " end") & "'"}
 
             ' All three statements are added only when CO_MateriaSystemDatabase is set. An empty
             ' statement ends the copying early.

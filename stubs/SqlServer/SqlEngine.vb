@@ -292,6 +292,11 @@ Public Class SqlEngine
             Return all
         End If
         Dim stopAt As Integer = StatementEnd(t, i + 1, first.Text.ToUpperInvariant())
+        ' As SQL Server, DROP TRIGGER and DROP PROCEDURE name no database (error 166), even in an IF that does not run.
+        If first.IsWord("DROP") AndAlso i + 1 < stopAt AndAlso t(i + 1).IsWord("TRIGGER", "PROCEDURE", "PROC") AndAlso
+           SplitCommas(t, i + 2, stopAt).Any(Function(n) n.Where(Function(x) x.IsSym(".")).Count() >= 2) Then
+            Throw New SqlError(166, "'DROP " & If(t(i + 1).IsWord("TRIGGER"), "TRIGGER", "PROCEDURE") & "' does not allow specifying the database name as a prefix to the object name.", 15)
+        End If
         Dim simple As New Statement With {.Tokens = t.GetRange(i, stopAt - i)}
         i = stopAt
         Return simple
@@ -552,19 +557,24 @@ Public Class SqlEngine
     End Class
 
     ''' <summary>
-    ''' CREATE TRIGGER name ON table FOR|AFTER events AS body keeps the trigger in the __triggers table of the table's
-    ''' database, where sysobjects lists it. It is not fired: no job here changes a table that has one.
+    ''' CREATE TRIGGER name ON table FOR|AFTER events AS body keeps the trigger in the __triggers table of the current
+    ''' database, where sysobjects lists it. As SQL Server, it refuses a name with a database (error 166) and a table of
+    ''' another database (error 2108). It is not fired: no job here changes a table that has one.
     ''' </summary>
     Private Sub CreateTrigger(t As List(Of Token))
         Dim onAt As Integer = t.FindIndex(Function(x) x.IsWord("ON"))
         Dim forAt As Integer = t.FindIndex(Function(x) x.IsWord("FOR", "AFTER"))
         Dim asAt As Integer = t.FindIndex(Function(x) x.IsWord("AS"))
         If onAt < 3 OrElse forAt < onAt OrElse asAt < forAt Then Throw New SqlError(156, "Incorrect syntax near the keyword 'TRIGGER'.")
+        If t.GetRange(2, onAt - 2).Where(Function(x) x.IsSym(".")).Count() >= 2 Then
+            Throw New SqlError(166, "'CREATE/ALTER TRIGGER' does not allow specifying the database name as a prefix to the object name.", 15)
+        End If
         Dim name As String = t(onAt - 1).Name
         Dim table As List(Of Token) = t.GetRange(onAt + 1, forAt - onAt - 1).Where(Function(x) Not x.IsSym(".")).ToList()
-        Dim schema As String = If(table.Count >= 3, SchemaOf(table(0).Name), "")
-        Dim triggers As String = If(schema = "", "__triggers", """" & schema & """.__triggers")
-        Query(Tokenize("INSERT INTO " & triggers & " (name, tbl, events, body) VALUES (" & Token.Literal(name).Text & ", " & Token.Literal(table.Last().Name).Text & ", " &
+        If table.Count >= 3 AndAlso SchemaOf(table(0).Name) <> "" Then
+            Throw New SqlError(2108, "Cannot create trigger on '" & Join(t.GetRange(onAt + 1, forAt - onAt - 1)) & "' as the target is not in the current database.", 15)
+        End If
+        Query(Tokenize("INSERT INTO __triggers (name, tbl, events, body) VALUES (" & Token.Literal(name).Text & ", " & Token.Literal(table.Last().Name).Text & ", " &
                        Token.Literal(Join(t.GetRange(forAt + 1, asAt - forAt - 1))).Text & ", " & Token.Literal(Join(t.Skip(asAt + 1))).Text & ")"), False)
     End Sub
 
@@ -622,7 +632,15 @@ Public Class SqlEngine
             For k As Integer = 2 To args.Count - 1
                 values(args(k).Key) = args(k).Value
             Next
-            ExecuteBatch(Convert.ToString(args(0).Value), values, sink)
+            ' [db].[schema].sp_executesql runs its batch in that database, as SQL Server does, and the session is back in
+            ' its own database after it (here by a USE each way, so outside a transaction).
+            Dim home As String = _database
+            If parts.Count >= 3 AndAlso parts(0) <> "" AndAlso Not parts(0).Equals(home, StringComparison.OrdinalIgnoreCase) Then UseDatabase(parts(0))
+            Try
+                ExecuteBatch(Convert.ToString(args(0).Value), values, sink)
+            Finally
+                If Not String.Equals(_database, home, StringComparison.OrdinalIgnoreCase) Then UseDatabase(home)
+            End Try
             outputs = values
             Return 0
         End If
