@@ -20,8 +20,8 @@ Public Class AElasticTests
     ''' A person opens MRP Item Inquiry on an item and chooses its Extensions menu item: the
     ''' extension window opens, keyed by the host record's item, with the custom field of its tab;
     ''' the host window moving to another item shows that item's saved value, and the toolbar's data
-    ''' grid shows the tab's table. The module is on as a good licence turns it on; a message box
-    ''' shown on the way is answered.
+    ''' grid shows the tab's table; the window counts as extended until the host window closes. The
+    ''' module is on as a good licence turns it on; a message box shown on the way is answered.
     ''' </summary>
     <Fact>
     Public Sub ExtensionsMenuItemOpensTheExtensionWindowForTheHostRecord()
@@ -42,6 +42,7 @@ Public Class AElasticTests
 
                                Dim ext = A.CO_advTitaniumGP_TitaniumGP.CO_fExtMRPItemInquiry
                                Assert.True(ext.Visible)
+                               Assert.True(A.CO_advTitaniumGP_tgpElasticWindows.CO_IsWindowsExtended(A.CO_advTitaniumGP_TitaniumGP.CO_sWNMRPItemInquiry))
                                Assert.Equal("100XLG", ext.CO_Key1)
                                Dim note As Control = Find(ext, "BUYERNOTE")
                                Assert.Equal("", note.Text)
@@ -54,6 +55,7 @@ Public Class AElasticTests
                                Assert.Equal(1, CType(grid.CO_dgvEWView.DataSource, DataTable).Rows.Count)
                                grid.Close()
                                mrp.Close()
+                               Assert.False(A.CO_advTitaniumGP_tgpElasticWindows.CO_IsWindowsExtended(A.CO_advTitaniumGP_TitaniumGP.CO_sWNMRPItemInquiry))
                                ext.Close()
                            Finally
                                answer.Stop()

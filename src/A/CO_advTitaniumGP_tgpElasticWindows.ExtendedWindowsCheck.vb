@@ -79,6 +79,7 @@ Namespace A
                     ' parent entry window.
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNInvTransactionLot : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_isItemTransactionLotsExtended
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNInvTransactionSerial : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_isItemTransactionSerialsExtended
+                    Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemTransInquiry : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsItemTransactionInquiryExtended
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNItemTransferEntry : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsItemTransferEntryExtended
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNInvTransferLot : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_isItemTransferLotsExtended
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNInvTransferSerial : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_isItemTransferSerialsExtended
@@ -95,6 +96,10 @@ Namespace A
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNEquipmentMaintenance : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsEquipmentMaintExtended
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNDeferrals : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsDeferralsExtended
                     Case CO_advTitaniumGP_TitaniumGP.CO_sWNMOEntry : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsMOEntryExtended
+                    Case CO_advTitaniumGP_TitaniumGP.CO_sWNMRPItemInquiry : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsMRPItemInquiryExtended
+                    Case CO_advTitaniumGP_TitaniumGP.CO_sWNMRPWorkbench : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsMRPWorkbenchExtended
+                    Case CO_advTitaniumGP_TitaniumGP.CO_sWNMFGBillOfMaterialsView : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsMFGBOMViewExtended
+                    Case CO_advTitaniumGP_TitaniumGP.CO_sWNMFGBillOfMaterialsEntry : l_bAns = CO_advTitaniumGP_TitaniumGP.CO_IsMFGBOMEntryExtended
                     ' Unknown windows report not extended. This expression is always False.
                     Case Else : l_bAns = (0 <> 0)
                 End Select
