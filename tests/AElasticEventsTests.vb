@@ -112,6 +112,24 @@ Public Class AElasticEventsTests
     End Sub
 
     ''' <summary>
+    ''' A delete on 100XLG that fails on one of the window's tabs (its table a view over the items and the extension
+    ''' table, which can't be deleted from) answers False, and the add-in's connection serves the next command.
+    ''' </summary>
+    <Fact>
+    Public Sub AFailedDeleteSaysSoAndLeavesTheConnectionUsable()
+        OnExtension("Item Maintenance", "INSERT INTO TGPEXT01 VALUES ('100XLG', 'Green')",
+                        Sub(ext, color, key, save)
+                            Company("CREATE VIEW TGPEXT02 AS SELECT i.ITEMNMBR, e.COLOR FROM IV00101 i JOIN TGPEXT01 e ON e.ITEMNMBR = i.ITEMNMBR",
+                                    "INSERT INTO tgp_FormTabs (SQLWindow, SQLTable, SQLType, PostImage, WindowCaption) VALUES ('Item Maintenance', 'TGPEXT02', 'Master', '', 'Item')")
+                            Try
+                                Assert.False(CBool(A.CO_advTitaniumGP_tgpElasticWindows.CO_DeleteRecord(ext, False, "", "100XLG")))
+                            Finally
+                                Company("DROP VIEW TGPEXT02")
+                            End Try
+                        End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Receivings Transaction Entry on a receipt line with its extension window open (one tab keyed by receipt, vendor,
     ''' item and line): the host window's Delete removes the receipt line's extension record with it.
     ''' </summary>

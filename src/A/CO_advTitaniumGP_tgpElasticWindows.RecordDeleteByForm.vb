@@ -663,7 +663,8 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
             CO_ForAllReader.Close()
             ' The result is set back to True after all tables, so the False values set for skipped
-            ' tables never reach the caller. Only a window name with no key columns returns False.
+            ' tables never reach the caller. Only a window name with no key columns, or an error,
+            ' returns False.
             CO_DeleteRecord = True
             ' The whole form is cleared and its changed marker hidden only for window-driven
             ' deletes. A call with a modify key number leaves the form as it is.
@@ -676,8 +677,10 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
             End If
 
         Catch CO_ERROR As Exception
+            ' The table reader on the shared connection is closed, or every later command on it fails.
+            If CO_ForAllReader IsNot Nothing AndAlso CO_ForAllReader.IsClosed = False Then CO_ForAllReader.Close()
             If CO_ERROR.Message.ToLower.Contains("busy") = True Then
-                CO_DeleteRecord = True
+                CO_DeleteRecord = False
                 ' A TopMost form stays above other windows, so it is lowered before the message
                 ' box appears.
                 CO_sFORM.TopMost = False
@@ -685,9 +688,9 @@ Partial Public Class CO_advTitaniumGP_tgpElasticWindows
 
                 CO_sFORM.TopMost = False
             End If
-            ' Any exception is logged and the caller still gets True. The busy message box is
+            ' Any exception is logged and the caller gets False. The busy message box is
             ' shown only when the error text contains "busy".
-            CO_DeleteRecord = True
+            CO_DeleteRecord = False
             CO_advTitaniumGP_TitaniumGP.CO_advLogging("ERROR ON DELETE RECORD FUNCTION.", CO_sWindowName, CO_sSQL, CO_ERROR.Message)
 
         End Try
