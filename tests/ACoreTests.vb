@@ -116,6 +116,27 @@ Public Class ACoreTests
     End Sub
 
     ''' <summary>
+    ''' CO_PrepareDictionary shows its notice and, once it is closed, fills its tables and returns.
+    ''' </summary>
+    <Fact>
+    Public Sub PrepareDictionaryReturnsAfterItsNotice()
+        AFormsTests.OnWindowThread(Sub()
+                                       Dim answer As New System.Windows.Forms.Timer With {.Interval = 250}
+                                       AddHandler answer.Tick, Sub()
+                                                                   For Each f In System.Windows.Forms.Application.OpenForms.Cast(Of System.Windows.Forms.Form)().Where(Function(x) x.GetType().Name = "MessageBoxForm").ToList()
+                                                                       f.Close()
+                                                                   Next
+                                                               End Sub
+                                       answer.Start()
+                                       Try
+                                           A.CO_advTitaniumGP_tgpFunctions.CO_PrepareDictionary()
+                                       Finally
+                                           answer.Stop()
+                                       End Try
+                                   End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Turning the tray notification on a second time replaces the icon and disposes the earlier one,
     ''' so only one icon stays in the tray.
     ''' </summary>

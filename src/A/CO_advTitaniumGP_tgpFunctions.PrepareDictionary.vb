@@ -66,7 +66,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
         Parent.Add("Str120428", "Str84417")
         Fields.Add("Str120461", "Str83367")
         Parent.Add("Str120461", "Str83390")
-        Fields.Add("Str120461", "Str83409")
+        Fields("Str120461") = "Str83409"
         Fields.Add("Str120494", "Str84503")
         Parent.Add("Str120494", "Str84520")
         Neighbor.Add("Str120494", "Str84142")
@@ -124,7 +124,7 @@ Partial Public Class CO_advTitaniumGP_tgpFunctions
         Parent.Add("Str121156", "Str83592")
         Neighbor.Add("Str121156", "Str83541")
         prefixForFields.Add("Str121156", "Str83950")
-        prefixForFields.Add("Str121156", "Str83971")
+        prefixForFields("Str121156") = "Str83971"
         FieldControlType.Add("Str121156", "Str11084")
         FieldCaption.Add("Str121156", "Str120686")
         Fields.Add("Str121181", "Str83995")
