@@ -172,11 +172,12 @@ Friend Module AMenuItems
     ''' A's messages and the server's message boxes are noted and closed, an input message goes on, a save dialog gets
     ''' the file name given; the add-in's own windows the item opens are handed to <paramref name="inWindow"/>. Copy
     ''' and paste can be left off the licence for the run itself, and a run after another can keep the connections it left.
-    ''' Returns the messages shown.
+    ''' A message box with a <paramref name="boxAnswer"/> button is answered with it. Returns the messages shown.
     ''' </summary>
     Friend Function Run(ByVal form As DictionaryForm, ByVal caption As String,
                         Optional ByVal inWindow As Action = Nothing, Optional ByVal saveAs As String = Nothing,
-                        Optional ByVal copyPasteLicensed As Boolean = True, Optional ByVal reconnect As Boolean = True) As List(Of String)
+                        Optional ByVal copyPasteLicensed As Boolean = True, Optional ByVal reconnect As Boolean = True,
+                        Optional ByVal boxAnswer As String = Nothing) As List(Of String)
         Dim messages As New List(Of String)
         AFormsTests.OnWindowThread(
             Sub()
@@ -189,7 +190,7 @@ Friend Module AMenuItems
                 TGP.CO_EnabledCopy = True : TGP.CO_EnabledSaveToExcel = True : TGP.CO_EnabledNextID = True
                 Dim answer As New Timer With {.Interval = 100}
                 Dim handed As Boolean = False
-                AddHandler answer.Tick, Sub() AnswerDialogs(messages, saveAs, inWindow, handed)
+                AddHandler answer.Tick, Sub() AnswerDialogs(messages, saveAs, inWindow, handed, boxAnswer)
                 Try
                     Dim item = HostRegistry.MenuItems.LastOrDefault(Function(m) m.Form Is form AndAlso m.Caption = caption)
                     If item Is Nothing Then
@@ -219,7 +220,7 @@ Friend Module AMenuItems
         Return messages
     End Function
 
-    Private Sub AnswerDialogs(ByVal messages As List(Of String), ByVal saveAs As String, ByVal inWindow As Action, ByRef handed As Boolean)
+    Private Sub AnswerDialogs(ByVal messages As List(Of String), ByVal saveAs As String, ByVal inWindow As Action, ByRef handed As Boolean, ByVal boxAnswer As String)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If Not f.Visible Then Continue For
             If TypeOf f Is A.CO_advTitaniumGP_frmMessage Then
@@ -233,7 +234,8 @@ Friend Module AMenuItems
             ElseIf f.GetType().Name = "MessageBoxForm" Then
                 Dim text = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                 messages.Add(f.Text & " | " & If(text Is Nothing, "", CStr(text.GetValue(f))))
-                f.Close()
+                Dim button = Controls(f).OfType(Of Button).FirstOrDefault(Function(b) b.Text.Replace("&", "") = boxAnswer)
+                If button Is Nothing Then f.Close() Else button.PerformClick()
             ElseIf saveAs IsNot Nothing AndAlso Controls(f).OfType(Of Button).Any(Function(b) b.Text.Replace("&", "") = "Save") Then
                 ' the save dialog: its file name box is the one combo box the user types into
                 Controls(f).OfType(Of ComboBox).First(Function(b) b.GetType() Is GetType(ComboBox) AndAlso b.DropDownStyle <> ComboBoxStyle.DropDownList).Text = saveAs

@@ -226,6 +226,33 @@ Public Class APasteTests
         End Try
     End Sub
 
+    ''' <summary>Answered NO at the zero amount prompt, the paste skips the zero line and a row without an account.</summary>
+    <Fact>
+    Public Sub JournalEntryPasteSkippingZeroLinesWritesOnlyLinesWithAnAccount()
+        Dim window = A.CO_advTitaniumGP_TitaniumGP.CO_tnJEWindow
+        Try
+            window.Reference.Value = "Rent"
+            window.SourceDocument.Value = "GJ"
+            window.JournalEntry.Value = 7
+            If Microsoft.Dexterity.Applications.Dynamics.Globals.AccountSegmentSeperator.Value = "" Then Microsoft.Dexterity.Applications.Dynamics.Globals.AccountSegmentSeperator.Value = "-"
+            AFormsTests.OnWindowThread(Sub() Clipboard.SetText("Account Number" & vbTab & "Debit" & vbTab & "Credit" & vbTab & "Description" & vbCrLf &
+                                                               "000-1100-00" & vbTab & "100" & vbTab & "0" & vbTab & "Rent" & vbCrLf &
+                                                               "000-1100-00" & vbTab & "0" & vbTab & "0" & vbTab & "Zero" & vbCrLf &
+                                                               "" & vbTab & "" & vbTab & "" & vbTab & "Checked" & vbCrLf &
+                                                               "000-1100-00" & vbTab & "0" & vbTab & "100" & vbTab & "Cash" & vbCrLf))
+            Dim messages = AMenuItems.Run(A.CO_advTitaniumGP_TitaniumGP.CO_tn_frmJE, "Paste", boxAnswer:="No")
+
+            Assert.Contains(messages, Function(m) m.StartsWith("Zero amount lines"))
+            Using c = AMenuItems.Open(), cmd As New SqlCommand("SELECT DSCRIPTN FROM GL10001 WHERE JRNENTRY = 7 ORDER BY SQNCLINE", c)
+                Assert.Equal({"Rent", "Cash"}, Rows(cmd))
+            End Using
+        Finally
+            window.Reference.Clear()
+            window.SourceDocument.Clear()
+            window.JournalEntry.Clear()
+        End Try
+    End Sub
+
     ''' <summary>
     ''' On a blank expense window (no type, number, date or employee) the copied lines go to the expense work table and
     ''' the batch number is shown.

@@ -645,10 +645,10 @@ Namespace A
                             ' thread.
                             System.Windows.Forms.Application.DoEvents()
                             ' With YES (also the value when no zero line was found) only rows with
-                            ' an account are written. With NO every row is written except one that
-                            ' has an account and both amounts at 0.00, so rows without an account
-                            ' pass this test. The AA block below runs for every row either way.
-                            If (CO_iZeroAnswer = DialogResult.Yes And (CO_t.Rows(CO_l)("ACTNUMST").ToString.Trim = "") = False) Or (CO_iZeroAnswer = DialogResult.No And Not ((CO_t.Rows(CO_l)("ACTNUMST").ToString.Trim = "") = False And CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(CO_t.Rows(CO_l)("CRDTAMNT").ToString, "0", 2) = "0.00" And CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(CO_t.Rows(CO_l)("DEBITAMT").ToString, "0", 2) = "0.00")) Then
+                            ' an account are written. With NO only rows with an account are written
+                            ' too, except one with both amounts at 0.00. The AA block below runs for
+                            ' every row either way.
+                            If (CO_iZeroAnswer = DialogResult.Yes And (CO_t.Rows(CO_l)("ACTNUMST").ToString.Trim = "") = False) Or (CO_iZeroAnswer = DialogResult.No And (CO_t.Rows(CO_l)("ACTNUMST").ToString.Trim = "") = False And Not ((CO_t.Rows(CO_l)("ACTNUMST").ToString.Trim = "") = False And CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(CO_t.Rows(CO_l)("CRDTAMNT").ToString, "0", 2) = "0.00" And CO_advTitaniumGP_tgpFunctions.CO_PrepAmount(CO_t.Rows(CO_l)("DEBITAMT").ToString, "0", 2) = "0.00")) Then
                                 CO_iAACount = 0
                                 CO_SqlStr += CO_sInsert
 
